@@ -1,0 +1,212 @@
+Namespace A
+Partial Module c52080fed7a06549a293eb622e8e3a48a
+
+    ''' <summary>
+    ''' Builds one sale item per entry of the type list, pairing entries of every other list by
+    ''' position. Any list shorter than the type list throws and ends in Nothing, as does an empty
+    ''' type list.
+    ''' </summary>
+    Public Function c337666122c3c5bf4c702fcfba0bc0d32(row As System.Data.DataRow) As List(Of cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586)
+        Try
+            Dim priceText As String = row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(1183))
+            Dim idText As String = row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144867))
+            Dim typeText As String = row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148625))
+            ' This column is optional. It is used only when it is longer than 100 characters, or
+            ' when it is numeric once three separator strings are removed. Any other value is
+            ' treated as empty.
+            Dim absText As String = If(row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148665)) AndAlso
+                row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148665)) IsNot DBNull.Value AndAlso (row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148665)).ToString().Length > 100 OrElse
+                IsNumeric(row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148665)).ToString().Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485), ""))),
+                row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148665)), "")
+            Dim decimalText As String = If(row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148757)) Is DBNull.Value, "", row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148757)))
+            Dim wholeText As String = If(row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148967)) Is DBNull.Value, "", row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148967)))
+            Dim certificateText As String = If(row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148705)) = False OrElse row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148705)) Is DBNull.Value, "", row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148705)))
+            Dim intText As String = If(row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(304584)) = False OrElse row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(304584)) Is DBNull.Value OrElse row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(304584)).ToString().Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781), "") = "", "", row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(304584)))
+            Dim signedText As String = If(row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(304645)) = False OrElse row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(304645)) Is DBNull.Value, "", row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(304645)))
+            Dim extraText As String = If(row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(232393)) = False OrElse row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(232393)) Is DBNull.Value, "", row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(232393)))
+
+            ' The type list is normalised before the emptiness test, so a value holding only
+            ' separators still counts as empty.
+            typeText = c8ea5b0c0aab5f9ea98418928250618fa(typeText)
+
+            ' With no type codes there is nothing to build, so the user is told and no list is
+            ' returned.
+            If typeText = "" Then
+                If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102))
+                If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 = False Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), CInt(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102)))
+                Return Nothing
+            End If
+
+
+            ' The same two strings are stripped from every list before splitting, so parts line up
+            ' by position across lists.
+            priceText = priceText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            idText = idText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            typeText = typeText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            absText = absText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            decimalText = decimalText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            wholeText = wholeText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            certificateText = certificateText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            intText = intText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            signedText = signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            extraText = extraText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
+            Dim priceParts = CType(priceText.Split(","), String())
+            ' Prices are required. An empty or malformed part makes Decimal.Parse throw under the
+            ' current culture, which ends in the outer catch.
+            Dim prices() As Decimal = Array.ConvertAll(priceParts, New Converter(Of String, Decimal)(AddressOf Decimal.Parse))
+            typeText = c8ea5b0c0aab5f9ea98418928250618fa(typeText)
+            ' The loop count comes from this array, so every other list must have at least this
+            ' many parts.
+            Dim typeCodes As Integer() = Array.ConvertAll(typeText.Split(","), New Converter(Of String, Integer)(AddressOf Integer.Parse))
+            idText = c8ea5b0c0aab5f9ea98418928250618fa(idText)
+            Dim itemIds As Int64() = Array.ConvertAll(idText.Split(","), New Converter(Of String, Int64)(AddressOf Int64.Parse))
+            decimalText = c8ea5b0c0aab5f9ea98418928250618fa(decimalText)
+            Dim decimalValues() As Decimal
+            ' Optional lists stay Nothing when empty, and the matching item field is then left
+            ' unset.
+            If decimalText <> "" Then
+                Dim decimalParts = CType(decimalText.Split(","), String())
+                decimalValues = Array.ConvertAll(decimalParts, New Converter(Of String, Decimal)(AddressOf Decimal.Parse))
+            End If
+            intText = c8ea5b0c0aab5f9ea98418928250618fa(intText)
+            Dim intValues As Integer()
+            If intText <> "" Then intValues = Array.ConvertAll(intText.Split(","), New Converter(Of String, Integer)(AddressOf Integer.Parse))
+            ' The integer -1 is passed as the replacement string "-1" here, before normalising.
+            signedText = c8ea5b0c0aab5f9ea98418928250618fa(signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567215), -1))
+            Dim signedValues As Integer()
+            ' Parsing happens only when something remains after both substitutions.
+            If signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567204), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567215), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(25083)) <> "" Then signedValues = Array.ConvertAll(signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567204), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567215), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(25083)).Split(","), New Converter(Of String, Integer)(AddressOf Integer.Parse))
+
+            certificateText = c8ea5b0c0aab5f9ea98418928250618fa(certificateText)
+            Dim certificateCodes() As String
+            ' A certificate list holding nothing but this string counts as absent.
+            If certificateText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
+                certificateCodes = certificateText.Split(",")
+            End If
+            extraText = c8ea5b0c0aab5f9ea98418928250618fa(extraText)
+            Dim extraParts As String()
+            If extraText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
+                extraParts = extraText.Split(",")
+            End If
+
+            wholeText = c8ea5b0c0aab5f9ea98418928250618fa(wholeText)
+            Dim wholeValues As Integer()
+            If wholeText <> "" Then
+                Dim wholeParts = CType(wholeText.Split(","), String())
+                wholeValues = Array.ConvertAll(wholeParts, New Converter(Of String, Integer)(AddressOf Integer.Parse))
+            End If
+            absText = c8ea5b0c0aab5f9ea98418928250618fa(absText)
+            Dim absValues As Integer()
+            If absText <> "" Then
+                Dim absParts = CType(absText.Split(","), String())
+                absValues = Array.ConvertAll(absParts, New Converter(Of String, Integer)(AddressOf Integer.Parse))
+            End If
+
+            Dim result As New List(Of cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586)
+
+            For i As Integer = 0 To typeCodes.Length - 1
+                Dim item As New cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586
+                item.c8012ba37c00135587bd4ed34b066ec53 = itemIds(i)
+
+                Dim index As Integer
+                ' The last digit of the type code picks the table. For example, 231 is looked up
+                ' in the first table and 230 in the second. Any other last digit, including
+                ' negative codes (VB Mod keeps the sign, so -11 Mod 10 = -1), gets no lookup.
+                If typeCodes(i) Mod 10 = 1 Then
+                    ' FindIndex returns the first match, so with duplicate values the earlier
+                    ' entry wins.
+                    index = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142.ToList().FindIndex(Function(entry) entry.Value = typeCodes(i))
+                    If index > -1 Then
+                        item.c21565bcf91979e43559d6cc23a794a38 = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(index).c21565bcf91979e43559d6cc23a794a38
+                        item.cbfe1464694ce0d8380f4f9e8c1c696ec = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(index).cbfe1464694ce0d8380f4f9e8c1c696ec
+                    Else
+                        ' An unmatched code still yields an item, with this fallback text in place
+                        ' of the looked-up value.
+                        item.c21565bcf91979e43559d6cc23a794a38 = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(158)
+                    End If
+                ElseIf typeCodes(i) Mod 10 = 0 Then
+                    index = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633.ToList().FindIndex(Function(entry) entry.Value = typeCodes(i))
+                    If index > -1 Then
+                        item.c21565bcf91979e43559d6cc23a794a38 = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).c21565bcf91979e43559d6cc23a794a38
+                        item.c27662d0eae721fc0bec2b0ca331e77a6 = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).c27662d0eae721fc0bec2b0ca331e77a6
+                        item.cbfe1464694ce0d8380f4f9e8c1c696ec = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).cbfe1464694ce0d8380f4f9e8c1c696ec
+                        item.cb6a2895faf46920d347b656a46a0037a = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).cb6a2895faf46920d347b656a46a0037a
+                        item.cb4264664ab406c40014f957f4358fe76 = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).cb4264664ab406c40014f957f4358fe76
+                        item.cb4c955f666d3d6e299b6eb2113254f60 = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).cb4c955f666d3d6e299b6eb2113254f60
+                    Else
+                        item.c21565bcf91979e43559d6cc23a794a38 = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(158)
+                    End If
+                End If
+
+                If certificateCodes IsNot Nothing Then
+                    item.c4fe38c36b4a34ee728fa4f177ee9a9f1 = New List(Of cdaf16d731dbf4e360a6a17c02e426fdf.c02724073370150834a4a7fa9c5d3efac)
+                    ' Each certificate entry is a backtick-separated list, and every piece is
+                    ' resolved on its own.
+                    For j As Integer = 0 To certificateCodes(i).ToString.Split("`").Length - 1
+                        ' This tests the whole entry, not the current piece, so an entry that is
+                        ' empty after stripping skips all of its pieces.
+                        If certificateCodes(i).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") = "" Then Continue For
+                        Dim foundIndex As Integer
+                        Try
+                            ' A piece packs two numbers: the low six digits give the id and the
+                            ' rest give a count. For example, 3000123 gives id 123 and 3. A piece
+                            ' that fails to parse is skipped instead of failing the invoice.
+                            Dim certificateId As Integer = CInt(CDbl(certificateCodes(i).Split("`")(j)) Mod 1000000)
+                            foundIndex = cdaf16d731dbf4e360a6a17c02e426fdf.c3ecb8cf420142604eb46f7edeeaa02ad.ToList().FindIndex(Function(certificateEntry) certificateEntry.Value = certificateId)
+                        Catch ex As Exception
+                            foundIndex = -1
+                        End Try
+                        If foundIndex > -1 Then
+                            Dim certificate As cdaf16d731dbf4e360a6a17c02e426fdf.c02724073370150834a4a7fa9c5d3efac = cdaf16d731dbf4e360a6a17c02e426fdf.c3ecb8cf420142604eb46f7edeeaa02ad(foundIndex)
+                            ' The high part is stored on the entry taken from the table, using
+                            ' integer division by 1,000,000.
+                            certificate.c83119401d76c7a3282d13337baf97b16 = CInt(CLng(certificateCodes(i).Split("`")(j)) \ 1000000)
+                            item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Add(certificate)
+                        End If
+                    Next
+                    ' The raw entry text is kept alongside the resolved list.
+                    item.ccc897a05e559c6e9c349ba57accc34e7 = certificateCodes(i).ToString
+                End If
+
+                If decimalValues IsNot Nothing Then
+                    item.ce5122452945ece573e2154fd5fda97f8 = decimalValues(i)
+                End If
+
+                If wholeValues IsNot Nothing Then
+                    item.cb790b4a58caf5f7e93b265c74d4ac9dc = wholeValues(i)
+                End If
+
+                If absValues IsNot Nothing Then
+                    ' Only the magnitude is kept, so a sign in this list is dropped.
+                    item.cb9535d08c14ab1c18cbea675552290fb = Math.Abs(absValues(i))
+                End If
+
+                If intValues IsNot Nothing Then
+                    item.cf7ab7a87a53ca1e9d531e274dd74e8d6 = intValues(i)
+                End If
+
+                ' This runs after the table lookup, so a value from this list replaces the one
+                ' copied from the table.
+                If signedValues IsNot Nothing Then
+                    item.cbfe1464694ce0d8380f4f9e8c1c696ec = signedValues(i)
+                End If
+
+                item.c45db667cf78ba2e785500ef4edb23d51 = typeCodes(i)
+
+                ' Prices are stored as magnitudes; a negative price becomes positive.
+                item.c83119401d76c7a3282d13337baf97b16 = Math.Abs(prices(i))
+
+                result.Add(item)
+            Next
+            Return result
+        Catch ex As Exception
+            ' Source is set before the exception is handed on, and the caller receives Nothing
+            ' instead of a partial list.
+            ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(852708)
+            cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            Return Nothing
+        End Try
+    End Function
+
+End Module
+End Namespace

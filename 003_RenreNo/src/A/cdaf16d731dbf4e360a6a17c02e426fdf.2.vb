@@ -1,0 +1,218 @@
+Imports System.Data.SqlClient
+Imports RenreNo
+
+Namespace A
+    Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+
+        ''' <summary>
+        ''' Saves one bill payment through set_PaymentBill and returns the procedure's result set.
+        ''' Returns Nothing when the connection cannot be opened or any step throws, so callers must
+        ''' check for Nothing.
+        ''' </summary>
+        Function c38d255d908ebed848e2158b59d72fce6(ByVal billInfo As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+            Try
+
+                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.c45db667cf78ba2e785500ef4edb23d51 < y.c45db667cf78ba2e785500ef4edb23d51)
+                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.c83119401d76c7a3282d13337baf97b16 < y.c83119401d76c7a3282d13337baf97b16)
+                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.ce5122452945ece573e2154fd5fda97f8 < y.ce5122452945ece573e2154fd5fda97f8)
+
+                Dim dueDates = ""
+                Dim rrns = ""
+                Dim portions = ""
+                Dim descriptions = ""
+                Dim accounts = ""
+                Dim paidFlags = ""
+                Dim itemIndex As Integer = 0
+                Dim total As Long = 0
+
+                ' Every list below is built in this single pass, so position n in each list refers
+                ' to the same instalment.
+                For Each item In billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c
+                    ' A comma goes before every item except the first, so two items give "a,b".
+                    ' paidFlags gets no separator, so its values run together.
+                    If itemIndex <> 0 Then
+
+                        rrns &= ","
+                        dueDates &= ","
+                        portions &= ","
+                        descriptions &= ","
+                        accounts &= ","
+
+                    End If
+
+                    rrns &= item.c45db667cf78ba2e785500ef4edb23d51
+                    dueDates &= item.c83119401d76c7a3282d13337baf97b16
+                    portions &= item.c8012ba37c00135587bd4ed34b066ec53
+                    descriptions &= item.cb790b4a58caf5f7e93b265c74d4ac9dc
+                    accounts &= item.ce5122452945ece573e2154fd5fda97f8
+                    paidFlags &= item.ccc897a05e559c6e9c349ba57accc34e7
+
+                    total = total + (CDec(item.c8012ba37c00135587bd4ed34b066ec53) * item.c83119401d76c7a3282d13337baf97b16)
+
+                    itemIndex += 1
+
+                Next
+
+                dueDates &= ""
+                rrns &= ""
+                portions &= ""
+                descriptions &= ""
+                accounts &= ""
+                paidFlags &= ""
+
+                If Not billInfo.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing AndAlso billInfo.c95e0841ff1ec644df3f14e79b23bd706.ToList.FindIndex(Function(pay) pay.PayBillTypeID = 4) > -1 Then
+
+                    billInfo.c7b2df992722c81c4be62eaaa86707be2 = False
+
+                Else
+
+                    billInfo.c7b2df992722c81c4be62eaaa86707be2 = True
+
+                End If
+
+                Dim payments = ""
+                ' This reads .Length without the Nothing check used above. A Nothing payment array
+                ' throws here, and the outer Catch logs it and returns Nothing.
+                For i = 0 To billInfo.c95e0841ff1ec644df3f14e79b23bd706.Length - 1
+                    If i > 0 Then payments &= ","
+                    ' Each payment line is seven fields joined by "|" in the order type, amount,
+                    ' RRN, account, due date, description, pay type. Lines are separated by ",",
+                    ' e.g. "4|500|r1|7|d|x|2,1|300|r2|7|d|y|1".
+                    payments &= billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).PayBillTypeID & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).Amount & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).RRN & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).AccountID & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).DueDate & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).Description & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).PayTypeID
+                Next
+
+                Dim resultTable As New DataTable
+
+                ' The timeout text is appended directly, so the stored connection string must
+                ' already end with ";". This 1000-second limit covers opening only; the command
+                ' has its own 60-second limit.
+                Using connection As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & "Connection Timeout=1000;")
+
+                    Dim command As New SqlCommand
+                    command.Connection = connection
+                    command.CommandTimeout = 60
+                    Dim adapter As New SqlDataAdapter(command)
+
+                    ' Open is wrapped on its own so an unreachable server yields a user message
+                    ' instead of the generic handler below.
+                    Try
+                        connection.Open()
+                    Catch ex As Exception
+                        ex.Source = "PaymentBill_Set"
+                        ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                        ' The caller is expected to show these title, text and style values, since
+                        ' this method returns Nothing without displaying anything.
+                        c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                        c820c38a5b4dac15146bdc167f751d2a8 = "خطای سرور"
+                        c54cb8bc00127ea3d2c4ba48fc09a9824 = "متاسفانه در برقراری ارتباط با سرور خطایی رخ داده است لطفا مجددا تست کنید"
+                        cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+
+                        Return Nothing
+
+                    End Try
+
+                    ' The flag is set to True only after the connection has opened.
+                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                    command.CommandType = CommandType.StoredProcedure
+                    command.Parameters.Clear()
+                    command.Parameters.Add("@UnitId", SqlDbType.UniqueIdentifier)
+                    ' An empty Guid is sent as NULL rather than as all zeros.
+                    command.Parameters("@UnitId").Value = If(billInfo.cf03123dbbd2b4275a21e6ec61fd22c1f = New Guid, DBNull.Value, billInfo.cf03123dbbd2b4275a21e6ec61fd22c1f)
+                    command.Parameters.Add("@Amount", SqlDbType.Int)
+                    command.Parameters("@Amount").Value = billInfo.c83119401d76c7a3282d13337baf97b16
+                    command.Parameters.Add("@Barcode", SqlDbType.NVarChar)
+                    ' A barcode made only of tabs and "|" counts as missing and is sent as NULL.
+                    command.Parameters("@Barcode").Value = If(billInfo.c9a27f977b6c72490aa63f257ff987236 Is Nothing OrElse billInfo.c9a27f977b6c72490aa63f257ff987236.Replace(vbTab, "").Replace("|", "") = "", DBNull.Value, billInfo.c9a27f977b6c72490aa63f257ff987236)
+                    command.Parameters.Add("@PayBillTypeID", SqlDbType.Int)
+                    command.Parameters("@PayBillTypeID").Value = billInfo.c86bf9c6366cc1833974872fbb02b199d
+                    ' A zero in these id fields means "not set" and is sent as NULL.
+                    command.Parameters.Add("@PayTypeID", SqlDbType.Int).Value = If(billInfo.c147637827b14e2ce6df7d034b0d8fb70 = 0, DBNull.Value, billInfo.c147637827b14e2ce6df7d034b0d8fb70)
+                    command.Parameters.Add("@ShPayTypeId", SqlDbType.Int).Value = If(billInfo.c1a046b01f34b94c7caafdde28742eb6e = 0, DBNull.Value, billInfo.c1a046b01f34b94c7caafdde28742eb6e)
+                    command.Parameters.Add("@UserID", SqlDbType.Int)
+                    command.Parameters("@UserID").Value = billInfo.c8ec87c8cdacc544d6ef6aac20730dca4.c39217f1d69c8a2d4279178392f4f7660
+
+                    ' With no instalments, these lists are sent as empty strings rather than NULL.
+                    ' Only @Account maps an empty string to NULL.
+                    command.Parameters.Add("@DueDates", SqlDbType.VarChar)
+                    command.Parameters("@DueDates").Value = dueDates
+                    command.Parameters.Add("@RRNs", SqlDbType.VarChar)
+                    command.Parameters("@RRNs").Value = rrns
+                    command.Parameters.Add("@Portion", SqlDbType.VarChar)
+                    command.Parameters("@Portion").Value = portions
+                    command.Parameters.Add("@Account", SqlDbType.VarChar)
+                    command.Parameters("@Account").Value = IIf(accounts = "", DBNull.Value, accounts)
+
+                    command.Parameters.Add("@Descriptions", SqlDbType.VarChar)
+                    command.Parameters("@Descriptions").Value = IIf(descriptions Is Nothing, DBNull.Value, descriptions)
+                    command.Parameters.Add("@isPaid", SqlDbType.NVarChar)
+                    command.Parameters("@isPaid").Value = IIf(paidFlags Is Nothing, DBNull.Value, paidFlags)
+
+                    command.Parameters.Add("@Is114", SqlDbType.Bit)
+                    command.Parameters("@Is114").Value = billInfo.cf432154c52af8483f54e1ce6c604e0dc
+                    command.Parameters.Add("@isHelper", SqlDbType.Bit)
+                    ' @isHelper is always sent as NULL from here.
+                    command.Parameters("@isHelper").Value = DBNull.Value
+                    command.Parameters.Add("@DebtID", SqlDbType.BigInt)
+                    command.Parameters("@DebtID").Value = billInfo.c40e3f2b71ebb5ab94080980a181985bb
+                    command.Parameters.Add("@BarcodeIdentifier", SqlDbType.BigInt)
+                    command.Parameters("@BarcodeIdentifier").Value = billInfo.c60eafca228dd6070b42e438bb03300d1
+                    command.Parameters.Add("@FireInsTodayId", SqlDbType.BigInt)
+                    command.Parameters("@FireInsTodayId").Value = billInfo.ce4495e6d9ed93da38d4388905cbda645
+                    command.Parameters.Add("@OtherDebtType", SqlDbType.TinyInt)
+                    command.Parameters("@OtherDebtType").Value = If(billInfo.cd0f1ad69dbcd659d8ab7422ac9f6f7d9 = 0, DBNull.Value, billInfo.cd0f1ad69dbcd659d8ab7422ac9f6f7d9)
+
+                    command.Parameters.Add("@OtherDebtStatus", SqlDbType.TinyInt)
+                    command.Parameters("@OtherDebtStatus").Value = If(billInfo.c721d57809c068ed7895efed83fc39d3d = 0, DBNull.Value, billInfo.c721d57809c068ed7895efed83fc39d3d)
+                    command.Parameters.Add("@YearNo", SqlDbType.TinyInt)
+                    command.Parameters("@YearNo").Value = If(billInfo.c57f6f4a58927923209e5dd661080fba9 = 0, DBNull.Value, billInfo.c57f6f4a58927923209e5dd661080fba9)
+
+                    command.Parameters.Add("@AccountId", SqlDbType.Int)
+                    command.Parameters("@AccountId").Value = billInfo.ceee7d19c818d3be54bc0ef497701db7f
+                    command.Parameters.Add("@Payments", SqlDbType.VarChar)
+                    command.Parameters("@Payments").Value = payments
+                    command.Parameters.Add("@BillID", SqlDbType.NVarChar)
+                    ' IIf evaluates both branches. That is harmless here because the true branch
+                    ' is only a constant.
+                    command.Parameters("@BillID").Value = IIf(billInfo.c492122916e71555a4cb39ac8976eb1dd Is Nothing, DBNull.Value, billInfo.c492122916e71555a4cb39ac8976eb1dd)
+                    command.Parameters.Add("@PaymentID", SqlDbType.NVarChar)
+                    command.Parameters("@PaymentID").Value = IIf(billInfo.ccc4c140f42c921360d2b08c781f35d5a Is Nothing, DBNull.Value, billInfo.ccc4c140f42c921360d2b08c781f35d5a)
+
+                    command.Parameters.Add("@MunicipalID", SqlDbType.NVarChar)
+                    ' A municipal id made only of "|" counts as missing.
+                    command.Parameters("@MunicipalID").Value = IIf(billInfo.cef0f6206c4cbf9e19dcf9d4bc0169847 Is Nothing OrElse billInfo.cef0f6206c4cbf9e19dcf9d4bc0169847.Replace("|", "") = "", DBNull.Value, billInfo.cef0f6206c4cbf9e19dcf9d4bc0169847)
+
+                    command.Parameters.Add("@PaymentID_Main", SqlDbType.BigInt)
+                    command.Parameters("@PaymentID_Main").Value = billInfo.c5c2c81f763f82f0df4135063697901ef
+                    command.Parameters.Add("@BarcodeOwner", SqlDbType.NVarChar)
+                    command.Parameters("@BarcodeOwner").Value = If(billInfo.c5a5c76a80dc1c61c2a2006cdb4c3d482 Is Nothing OrElse billInfo.c5a5c76a80dc1c61c2a2006cdb4c3d482.Replace(vbTab, "").Replace("|", "") = "", DBNull.Value, billInfo.c5a5c76a80dc1c61c2a2006cdb4c3d482)
+
+                    command.Parameters.Add("@BillInfoID", SqlDbType.BigInt)
+                    command.Parameters("@BillInfoID").Value = billInfo.cf804ee9922cc91be86c7dcfce86ec993
+                    command.Parameters.Add("@BillID_Main", SqlDbType.BigInt)
+                    command.Parameters("@BillID_Main").Value = billInfo.cb8039c511258e34f0d781abc9ac4a9b4
+                    command.Parameters.Add("@PeyId", SqlDbType.NVarChar)
+                    ' This uses the same source field as @PaymentID, but it is sent as NULL when
+                    ' shorter than 5 characters.
+                    command.Parameters("@PeyId").Value = IIf(billInfo.ccc4c140f42c921360d2b08c781f35d5a Is Nothing OrElse billInfo.ccc4c140f42c921360d2b08c781f35d5a.Length < 5, DBNull.Value, billInfo.ccc4c140f42c921360d2b08c781f35d5a)
+
+                    command.CommandText = "set_PaymentBill"
+                    ' Only the first result set is loaded into resultTable.
+                    Dim rowCount As Integer = adapter.Fill(resultTable)
+
+                    connection.Close()
+
+                End Using
+
+                Return resultTable
+            Catch ex As Exception
+                ex.Source = "set_PaymentBill"
+                ' Any failure after the connection check is logged here, and no user message
+                ' fields are set.
+                ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                Return Nothing
+            End Try
+
+        End Function
+
+    End Module
+End Namespace

@@ -1,0 +1,225 @@
+Imports System.Runtime.InteropServices
+Imports SergeUtils
+
+Imports System.Data.Common
+Namespace A
+Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+
+    ''' <summary>
+    ''' Builds delimited text from the order's items and payments, runs a stored procedure with it
+    ''' and returns the procedure's result table. It returns Nothing on any failure, so callers must
+    ''' check for Nothing before using the table.
+    ''' </summary>
+    Public Function ca0f03721b8a04b8bd6171bb47658feaa(order As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+        Try
+            Dim isEmptyOrder As Boolean
+            ' When this value is zero and _DBG is True, Stop breaks into the debugger. Outside
+            ' debug mode execution carries on.
+            If (order.c83119401d76c7a3282d13337baf97b16 = 0) Then
+                If (_DBG = True) Then
+                    Stop
+                Else
+                    isEmptyOrder = True
+                End If
+            End If
+            ' All ten lists start from the same opening token, which keeps them parallel.
+            Dim quantities As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim itemIds As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim unitIds As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim prices As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim optionIds As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim extraIds As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim itemNotes As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim itemTags As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim itemFlags As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+            Dim itemCodes As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
+
+            Dim itemCount As Integer = 0
+            Dim orderTotal As Long = 0
+            Dim noPayType7 As Boolean
+            Dim payType4Amount, payType2Amount As ULong
+            Dim paymentsText As String
+            Dim item As cbc0d9a2874d029e4ebea6f60b0db0586
+            Dim discountAmount As Integer
+
+            Dim i, j As Integer
+
+            For Each item In order.cbe0995a053c8d6206b92c2f3c2a34f4c
+                ' The item separator goes before every item except the first, so N items get N-1
+                ' separators. Zero items leave only the opening token and, after the loop, the
+                ' closing one.
+                If (itemCount <> 0) Then
+                    itemIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    unitIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    quantities += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    prices += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    itemFlags += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    itemTags += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    optionIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    extraIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    itemNotes += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    itemCodes += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                End If
+                itemIds &= item.c45db667cf78ba2e785500ef4edb23d51
+                unitIds &= item.cf7a6366434bf996f0c01b7c276b8a1e1
+                ' Quantities are negated for order types 6 and 8. Any new order type that should
+                ' count as negative must be added to this test.
+                quantities &= item.c83119401d76c7a3282d13337baf97b16 * If(order.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or order.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1)
+
+                If Not item.c1c4ee7a4e46888c5ab8f4f54aa477cec Is Nothing Then
+                    For i = 0 To item.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1
+                        optionIds &= item.c1c4ee7a4e46888c5ab8f4f54aa477cec(i).cf03123dbbd2b4275a21e6ec61fd22c1f
+                        ' Options within one item are joined by a different token than the one
+                        ' between items, so a single item's options don't split the item list.
+                        If (i < item.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1) Then
+                            optionIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
+                        End If
+                    Next
+                End If
+
+                prices &= item.c8012ba37c00135587bd4ed34b066ec53 + discountAmount
+                If Not item.c4fe38c36b4a34ee728fa4f177ee9a9f1 Is Nothing Then
+                    For j = 0 To item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1
+                        If (item.c4fe38c36b4a34ee728fa4f177ee9a9f1(j).cf03123dbbd2b4275a21e6ec61fd22c1f = 0) Then
+                            extraIds += item.c4fe38c36b4a34ee728fa4f177ee9a9f1(j).c21565bcf91979e43559d6cc23a794a38
+                        Else
+                            ' Packs the extra's id and quantity into one number as id + quantity *
+                            ' 1000000. For example, id 25 with quantity 2 gives 2000025. The two
+                            ' parts stay separable only while the id is below 1000000.
+                            extraIds &= item.c4fe38c36b4a34ee728fa4f177ee9a9f1(j).cf03123dbbd2b4275a21e6ec61fd22c1f + (item.c4fe38c36b4a34ee728fa4f177ee9a9f1(j).c83119401d76c7a3282d13337baf97b16 * 1000000)
+                        End If
+                        ' As with options, the inner token appears only between extras, never
+                        ' after the last one.
+                        If (j < item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1) Then
+                            extraIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
+                        End If
+                    Next
+                End If
+                itemNotes &= item.cc7ce115fb498d6b9f8f53f7b91ded952
+                itemTags &= item.cb790b4a58caf5f7e93b265c74d4ac9dc
+                itemFlags &= item.cb9535d08c14ab1c18cbea675552290fb
+                itemCodes &= item.ce5122452945ece573e2154fd5fda97f8
+                orderTotal = System.Convert.ToInt64(orderTotal + (item.c8012ba37c00135587bd4ed34b066ec53 + discountAmount) * item.c83119401d76c7a3282d13337baf97b16)
+                itemCount += 1
+            Next
+
+            ' The closing token is appended even when the order has no items.
+            quantities += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            itemIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            unitIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            prices += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            optionIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            extraIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            itemNotes += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            itemTags += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            itemFlags += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+            itemCodes += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
+
+            If Not order.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing AndAlso order.c95e0841ff1ec644df3f14e79b23bd706.ToList.FindIndex(Function(x) x.PayTypeID = 7) > -1 Then noPayType7 = False Else noPayType7 = True
+            Dim foundPayment As RenreNo.Payment = If(order.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing, Nothing, order.c95e0841ff1ec644df3f14e79b23bd706.ToList.Find(Function(x) x.PayTypeID = 4))
+            payType4Amount = If(foundPayment Is Nothing, 0, foundPayment.Amount)
+            foundPayment = If(order.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing, Nothing, order.c95e0841ff1ec644df3f14e79b23bd706.ToList.Find(Function(x) x.PayTypeID = 2))
+            payType2Amount = If(foundPayment Is Nothing, 0, foundPayment.Amount)
+            paymentsText = ""
+            If Not order.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing Then
+                ' Each payment is written as PayBillTypeID, Amount, RRN, AccountID, DueDate,
+                ' Description and PayTypeID, in that fixed order. Fields are joined by one token
+                ' and records by the item separator. Reordering them changes the text the
+                ' procedure receives. With no payment array, an empty string is passed.
+                For i = 0 To order.c95e0841ff1ec644df3f14e79b23bd706.Length - 1
+
+                    If Not i = 0 Then paymentsText += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
+                    paymentsText &= order.c95e0841ff1ec644df3f14e79b23bd706(i).PayBillTypeID
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).Amount
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).RRN
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).AccountID
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).DueDate
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).Description
+
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & CType(order.c95e0841ff1ec644df3f14e79b23bd706(i).PayTypeID, String)
+                Next
+            End If
+
+            Dim resultTable As New DataTable()
+            ' Using disposes the connection even when an exception leaves this block.
+            Using connection As New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+                Dim command As New SqlClient.SqlCommand()
+                command.Connection = connection
+                Dim adapter As New SqlClient.SqlDataAdapter(command)
+                ' An open failure is handled on its own path. It logs with False, clears the
+                ' shared flag, fills the message fields and returns Nothing without reaching the
+                ' outer handler.
+                Try
+                    connection.Open()
+                Catch openError As Exception
+                    openError.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779098)
+                    ccd5c6d0ee66f41f660f8bff5b71d43a4(openError, False)
+                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                    c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+                    c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+                    cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    Return Nothing
+                End Try
+                ' The flag is set True only once the connection has opened.
+                c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+
+                command.CommandType = CommandType.StoredProcedure
+                command.Parameters.Clear()
+                Dim pOrderId = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459), SqlDbType.UniqueIdentifier)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459)).Value = order.cf03123dbbd2b4275a21e6ec61fd22c1f
+                Dim pOrderNumber = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778779), SqlDbType.Int)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778779)).Value = order.c83119401d76c7a3282d13337baf97b16
+                Dim pItemIds = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778678), SqlDbType.VarChar)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778678)).Value = itemIds
+                Dim pPrices = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777132), SqlDbType.VarChar)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777132)).Value = prices
+                Dim pItemCodes = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777145), SqlDbType.VarChar)
+                ' An empty string is sent as NULL instead of as empty text.
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777145)).Value = IIf(itemCodes = "", DBNull.Value, itemCodes)
+                Dim pItemTags = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777456), SqlDbType.VarChar)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777456)).Value = IIf(itemTags Is Nothing, DBNull.Value, itemTags)
+                Dim pReference = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777447), SqlDbType.BigInt)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777447)).Value = order.c43d2e87164769332f719ec7d2abd5653
+                Dim pOrderType = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778754), SqlDbType.Int)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778754)).Value = order.c3c2160e5ed9a21b8962ef96bfea18d46
+                Dim pFlag = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777229), SqlDbType.Bit)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777229)).Value = order.c7b2df992722c81c4be62eaaa86707be2
+                Dim pAccount = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777330), SqlDbType.BigInt)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777330)).Value = order.c40e3f2b71ebb5ab94080980a181985bb
+                Dim pUser = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777380), SqlDbType.Int)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777380)).Value = order.ceee7d19c818d3be54bc0ef497701db7f
+                Dim pPayments = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777403), SqlDbType.VarChar)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777403)).Value = paymentsText
+                Dim pShift = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777422), SqlDbType.Int)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777422)).Value = order.c5c2c81f763f82f0df4135063697901ef
+                Dim pTable = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777496), SqlDbType.Int)
+                ' Zero stands for no value here and is sent as NULL. The next parameter follows
+                ' the same rule.
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777496)).Value = IIf(order.cb43d78025a4377333ef5849385b61ff6 = 0, DBNull.Value, order.cb43d78025a4377333ef5849385b61ff6)
+                Dim pDriver = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777469), SqlDbType.Int)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777469)).Value = IIf(order.c6622ec5ba9ae80be86d98b0751782c5f = 0, DBNull.Value, order.c6622ec5ba9ae80be86d98b0751782c5f)
+                Dim pNote = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777525), SqlDbType.NVarChar)
+                ' A missing note is sent as NULL. IIf evaluates both branches, which is harmless
+                ' here because neither has side effects.
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777525)).Value = IIf(order.c492122916e71555a4cb39ac8976eb1dd Is Nothing, DBNull.Value, order.c492122916e71555a4cb39ac8976eb1dd)
+                Dim pSpare = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779035), SqlDbType.Int)
+                ' This parameter is always sent as NULL.
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779035)).Value = DBNull.Value
+                command.CommandText = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779125)
+                ' Fill runs the procedure on the connection that is already open and loads its
+                ' first result set into resultTable.
+                adapter.Fill(resultTable)
+                connection.Close()
+            End Using
+            ' Assigning to the function name sets the return value that is used when the function
+            ' ends normally.
+            ca0f03721b8a04b8bd6171bb47658feaa = resultTable
+        Catch generalError As Exception
+            generalError.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779154)
+            ccd5c6d0ee66f41f660f8bff5b71d43a4(generalError, True)
+            Return Nothing
+        End Try
+    End Function
+
+End Module
+End Namespace

@@ -1,0 +1,7 @@
+Namespace RenreNo
+Partial Class FactureForm
+    Inherits System.Windows.Forms.Form
+
+
+End Class
+End Namespace

@@ -1,0 +1,8 @@
+Namespace RenreNo
+''' <summary>
+''' All controls and layout come from InitializeComponent in the designer partial.
+''' </summary>
+Public Class InvoicePrintProperty
+
+End Class
+End Namespace

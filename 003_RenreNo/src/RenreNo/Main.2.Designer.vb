@@ -1,0 +1,6 @@
+Namespace RenreNo
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace

@@ -1,0 +1,573 @@
+Imports System.Threading
+Imports System.Windows
+Imports System.Windows.Controls
+Imports System.Windows.Documents
+Imports System.Windows.Media
+Imports System.Windows.Media.Imaging
+Imports System.Windows.Threading
+
+Namespace LanriFen
+Partial Class MainWindow
+    Inherits System.Windows.Window
+
+    Private Sub LoadProducts(ByVal at As Integer)
+        Try
+            ' Only on the first load: the brand name is taken off the canvas when it lies within
+            ' 200 scaled pixels of the right or bottom edge. The flags stop this from running
+            ' again.
+            If BrandName.IsLoaded = True And isBrandFirstLoad = True Then
+                If BrandName.Margin.Left > G_ScreenWidth - 200 * G_Scale.XScale Or BrandName.Margin.Top > G_ScreenHeight - 200 * G_Scale.YScale Then
+                    MainCanvas.Children.Remove(BrandName)
+                    isBrandFirstLoad = False
+                    isBrandLoaded = False
+                End If
+            End If
+
+            SearchLoading = True 'اگر ظاهر شود ثابت دیده شود
+            ' Sets the x of the first (rightmost) column. With one column the grid is centred:
+            ' screen 1920 and card width 300 give (1920 - 300) / 2 = 810. With two columns it
+            ' starts 10 scaled pixels right of centre. With more, it starts near the right edge,
+            ' with a gap that depends on the layout.
+            If G_OfferData(at).Count <= FirstProductCount Then
+                ScrollLeftPos = (G_ScreenWidth - wGoodContienr.Width) / 2
+                ' In the first two cases the offset added here cancels the one subtracted per card
+                ' at 458, leaving only the narrower column gap. With more than two columns, only
+                ' the subtraction applies.
+                If dmlGlobalIsRTL = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
+                    ScrollLeftPos += offsetGoodContainer_ArabicProducts
+                End If
+            ElseIf G_OfferData(at).Count <= FirstProductCount * 2 Then
+                ScrollLeftPos = G_ScreenWidth / 2 + 10 * G_Scale.XScale
+                If dmlGlobalIsRTL = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
+                    ScrollLeftPos += offsetGoodContainer_ArabicProducts
+                End If
+            Else
+                If G_Setting.Layout = ProductLayout.Wide Then
+                    ScrollLeftPos = G_ScreenWidth - wGoodContienr.Width - 7 * G_Scale.XScale
+                ElseIf G_Setting.Layout = ProductLayout.Narrow Then
+                    ScrollLeftPos = G_ScreenWidth - wGoodContienr.Width - 40 * G_Scale.XScale
+                Else
+                    ScrollLeftPos = G_ScreenWidth - wGoodContienr.Width - 50 * G_Scale.XScale
+                End If
+
+            End If
+
+            ' Starting values only. The branch at 109 overwrites all four for each card.
+            Dim sellerLogoFromWidth As Integer = 175 * G_Scale.YScale
+            Dim sellerLogoHeight As Integer = 49 * G_Scale.YScale
+            Dim emptyOfferHeight As Integer = 293 * G_Scale.XScale
+            Dim doubleNameHeight As Integer = 293 * G_Scale.XScale
+            Dim ScrollTopPos As Integer
+            Dim goodLeftPos As Integer
+            Dim counter As Integer = 0
+            Dim maxOffset As Double = 0.0
+            Dim chkbx As New TextBox
+            Dim floorGoodAnimation As New List(Of Canvas)
+            Dim G_animationOrder As New List(Of Integer)
+            Dim G_Position As New List(Of Integer)
+
+            Dim G_maxOffset As New List(Of Double)
+
+            Dim singleProductCan As New Canvas
+
+            For Each b In G_OfferData(at)
+
+                singleProductCan = New Canvas
+
+                singleProductCan.Name = "goodCanment"
+                singleProductCan.VerticalAlignment = VerticalAlignment.Top
+                singleProductCan.HorizontalAlignment = HorizontalAlignment.Left
+                ' The handler can read goodCode from Tag to tell which card was pressed.
+                singleProductCan.Tag = b.goodCode
+                singleProductCan.IsHitTestVisible = True
+
+                MainCanvas.Children.Add(singleProductCan)
+
+                ' Only one of the two events is wired, so a touch that WPF also raises as a mouse
+                ' event is not handled twice.
+                If TouchFunction = True Then
+
+                    AddHandler singleProductCan.TouchDown, AddressOf GoodCan_Down
+                Else
+                    AddHandler singleProductCan.MouseDown, AddressOf GoodCan_Down
+                End If
+
+                goodBackImage = New System.Windows.Controls.Image()
+
+                goodBackImage.Name = "goodBackImage"
+                Dim bitmapImageGoodBack As New BitmapImage
+                bitmapImageGoodBack = CreateBitmapImage(BaseImageLocation + "/temp/goodBack.png", Rotation.Rotate0)
+                goodBackImage.Width = bitmapImageGoodBack.PixelWidth
+
+                goodBackImage.Stretch = Stretch.Fill
+                goodBackImage.Visibility = Visibility.Hidden
+                ' Without MoveFromBottom the background is drawn at half its pixel height.
+                ' Stretch.Fill then squashes it vertically.
+                If G_Setting.MoveFromBottom = True Then
+                    goodBackImage.Height = bitmapImageGoodBack.PixelHeight
+                    goodBackImage.Margin = New System.Windows.Thickness(-29 * G_Scale.XScale, -19 * G_Scale.YScale, 0, 0)
+                Else
+                    goodBackImage.Height = bitmapImageGoodBack.PixelHeight / 2
+                    goodBackImage.Margin = New System.Windows.Thickness(-29 * G_Scale.XScale, -10 * G_Scale.XScale, 0, 0)
+                End If
+
+                goodBackImage.Source = bitmapImageGoodBack
+
+                goodBackImage.IsHitTestVisible = False
+
+                goodBackImage.IsHitTestVisible = False
+
+                singleProductCan.Children.Add(goodBackImage)
+                ' These four sizes are reset for every card, so a large card never leaks its
+                ' values into the next one. Below, sellerLogoFromWidth is used as a top offset,
+                ' doubleNameHeight as the name width, and emptyOfferHeight as the price width.
+                If G_Setting.MoveFromBottom = True AndAlso b.CardType = GoodCardType.Large Then
+                    sellerLogoFromWidth = 10 * G_Scale.YScale
+                    sellerLogoHeight = 43 * G_Scale.YScale
+                    emptyOfferHeight = 200 * G_Scale.XScale
+                    doubleNameHeight = 238 * G_Scale.XScale
+                Else
+
+                    If G_Setting.MoveFromBottom = True Then
+                        sellerLogoFromWidth = 175 * G_Scale.YScale
+                        sellerLogoHeight = 40 * G_Scale.YScale
+                        emptyOfferHeight = 293 * G_Scale.XScale
+                        doubleNameHeight = 293 * G_Scale.XScale
+                    Else
+                        sellerLogoFromWidth = 60 * G_Scale.YScale
+                        sellerLogoHeight = 10 * G_Scale.YScale
+                        emptyOfferHeight = 293 * G_Scale.XScale
+                        doubleNameHeight = 293 * G_Scale.XScale
+                    End If
+
+                End If
+                Dim goodSellerImage As New Image
+
+                goodSellerImage.Name = "goodCanment"
+                Dim bitmapImageFreeOfe2 As BitmapImage
+                bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/offer.png", Rotation.Rotate0)
+                goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
+
+                goodSellerImage.Stretch = Stretch.Fill
+                If G_Setting.MoveFromBottom = True Then
+                    goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
+                Else
+                    ' Same halving as the background, so the offer frame keeps matching it.
+                    goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight / 2
+                End If
+
+                goodSellerImage.Source = bitmapImageFreeOfe2
+
+
+                goodSellerImage.IsHitTestVisible = True
+
+                singleProductCan.Children.Add(goodSellerImage)
+
+                If G_Setting.MoveFromBottom = True Then
+                    goodSellerImage = New Image
+                    ' This image is added only when MoveFromBottom is on. It is named by goodCode
+                    ' from ImageDefaultPath.
+                    bitmapImageFreeOfe2 = CreateBitmapImage(ImageDefaultPath & b.goodCode & ".png", Rotation.Rotate0)
+                    goodSellerImage.Source = bitmapImageFreeOfe2
+                    Dim bitmapImageFreeOfeMosalas As BitmapImage = CreateBitmapImage(ResourceImageDefaultPath + "/offer.png", Rotation.Rotate0)
+                    goodSellerImage.IsHitTestVisible = False
+                    If b.CardType = GoodCardType.Large Then
+                        ' Sizes the product picture against offer.png's pixel size. For a 613 x
+                        ' 475 frame, a large card gets a 200 x 475 strip starting 400 pixels from
+                        ' the left. Any other card gets 613 x 300, starting 175 pixels down.
+                        goodSellerImage.Width = bitmapImageFreeOfeMosalas.PixelWidth * 200 / 613
+                        goodSellerImage.Height = bitmapImageFreeOfeMosalas.PixelHeight * 475 / 475
+
+                        goodSellerImage.Margin = New System.Windows.Thickness((bitmapImageFreeOfeMosalas.PixelWidth * 400) / 613, 0, 0, 0)
+                    Else
+                        goodSellerImage.Width = bitmapImageFreeOfeMosalas.PixelWidth * 613 / 613
+                        goodSellerImage.Height = bitmapImageFreeOfeMosalas.PixelHeight * 300 / 475
+
+                        goodSellerImage.Margin = New System.Windows.Thickness((bitmapImageFreeOfeMosalas.PixelWidth * 0) / 613, (bitmapImageFreeOfeMosalas.PixelHeight * 175) / 475, 0, 0)
+
+                    End If
+
+                    singleProductCan.Children.Add(goodSellerImage)
+                End If
+
+
+                'tagha
+                If b.priceBuyDiscounted1 <> 0D Or b.SellerOfoghDiscount > 0 Then
+                    goodSellerImage = New System.Windows.Controls.Image()
+                    If G_Setting.MoveFromBottom = True And b.CardType = GoodCardType.Large Then
+                        bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/FreDisDone.png", Rotation.Rotate0)
+                    Else
+                        bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/FreDisDone2.png", Rotation.Rotate0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 5, 0, 0)
+                    End If
+
+                    goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
+                    goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
+
+                    goodSellerImage.Source = bitmapImageFreeOfe2
+                    goodSellerImage.IsHitTestVisible = False
+                    singleProductCan.Children.Add(goodSellerImage)
+                End If
+
+                goodSellerImage = New System.Windows.Controls.Image()
+                If G_Setting.MoveFromBottom = True And b.CardType = GoodCardType.Large Then
+
+                    bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/tolidbl.png", Rotation.Rotate0)
+                    ' When there is no discount, the badge above is missing, so this image and the
+                    ' price block below sit higher.
+                    If b.priceBuyDiscounted1 = 0D And b.SellerOfoghDiscount = 0 Then
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, 0, 0, 0)
+                    Else
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, -4 * G_Scale.YScale, 0, 0)
+                    End If
+                Else
+                    bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/tolidbl2.png", Rotation.Rotate0)
+                    If b.priceBuyDiscounted1 = 0D And b.SellerOfoghDiscount = 0 Then
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 15 * G_Scale.YScale, 0, 0)
+                    Else
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 5 * G_Scale.YScale, 0, 0)
+                    End If
+                End If
+
+                goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
+                goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
+
+                goodSellerImage.Source = bitmapImageFreeOfe2
+                goodSellerImage.IsHitTestVisible = False
+                singleProductCan.Children.Add(goodSellerImage)
+
+                ' A labelIndex of 0 means no label. Any other value indexes G_LabelTexts.
+                If b.labelIndex <> 0 Then
+                    chkbx = New TextBox
+                    If G_Setting.Language = Languages.En Then
+                        chkbx.Style = TryCast(Me.FindResource("EnTextBoxStyle"), Style)
+                        chkbx.FontFamily = New FontFamily(G_Setting.EnglishFont)
+                    Else
+                        chkbx.Style = TryCast(Me.FindResource("FaTextBoxStyle"), Style)
+                        chkbx.FontFamily = New FontFamily(G_Setting.PersianFont)
+                    End If
+                    chkbx.Text = "(" & G_LabelTexts(b.labelIndex) & ")"
+                    chkbx.FontSize = 27.34 * G_Scale.XScale
+                    If G_Setting.Language = Languages.En Then
+                        chkbx.FontFamily = New FontFamily(G_Setting.EnglishFont)
+                    Else
+                        chkbx.FontFamily = New FontFamily(G_Setting.PersianFont)
+                    End If
+                    If b.CardType = GoodCardType.Large Then
+                        chkbx.Margin = New System.Windows.Thickness(170 * G_Scale.XScale, 10 * G_Scale.YScale, 0, 0)
+                    Else
+                        chkbx.Margin = New System.Windows.Thickness(15 * G_Scale.XScale, 16 * G_Scale.YScale, 0, 0)
+                    End If
+                    chkbx.IsHitTestVisible = False
+                    singleProductCan.Children.Add(chkbx)
+                End If
+
+                chkbx = New TextBox
+                chkbx.FontWeight = FontWeights.Bold
+                chkbx.Text = b.goodName
+                chkbx.Width = doubleNameHeight
+                chkbx.TextAlignment = TextAlignment.Center
+                If G_Setting.Language = Languages.En Then
+                    chkbx.Style = TryCast(Me.FindResource("EnTextBoxStyle"), Style)
+                    chkbx.FontFamily = New FontFamily(G_Setting.EnglishFont)
+                    chkbx.FontSize = 26 * G_Scale.XScale
+                    chkbx.FontSize = 26 * G_Scale.XScale
+                    ' Shrink-to-fit: the name is measured with GDI+ at the text box width, and the
+                    ' font drops by one point until the measured height is below chkbx.Height. The
+                    ' 2200-pixel bitmap only supplies a Graphics to measure with. The font size is
+                    ' rounded to whole points for measuring.
+                    Dim nameBitmap As New System.Drawing.Bitmap(CInt(chkbx.Width), 2200)
+                    Dim nameGraphics As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(nameBitmap)
+                    Do
+                        Dim nameFont As New System.Drawing.Font(chkbx.FontFamily.ToString(), CInt(chkbx.FontSize), System.Drawing.FontStyle.Bold)
+                        Dim nameSize As New System.Drawing.SizeF
+                        nameSize = nameGraphics.MeasureString(chkbx.Text, nameFont, CInt(chkbx.Width))
+                        ' If Height is not set on the text box or by its style, it is NaN, this
+                        ' comparison is false, and the starting size is kept. If the text never
+                        ' fits, the size keeps falling until the Font constructor rejects it and
+                        ' the outer Catch ends the whole load.
+                        If Not nameSize.Height >= chkbx.Height Then
+                            Exit Do
+                        End If
+                        chkbx.FontSize -= 1
+                    Loop
+                Else
+                    chkbx.Style = TryCast(Me.FindResource("FaTextBoxStyle"), Style)
+                    chkbx.FontFamily = New FontFamily(G_Setting.PersianFont)
+                    chkbx.FontSize = 28 * G_Scale.XScale
+                    Dim nameBitmap As New System.Drawing.Bitmap(CInt(chkbx.Width), 2200)
+                    Dim nameGraphics As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(nameBitmap)
+                    Do
+                        Dim nameFont As New System.Drawing.Font(chkbx.FontFamily.ToString(), CInt(chkbx.FontSize), System.Drawing.FontStyle.Bold)
+                        Dim nameSize As New System.Drawing.SizeF
+                        nameSize = nameGraphics.MeasureString(chkbx.Text, nameFont, CInt(chkbx.Width))
+                        If Not nameSize.Height >= chkbx.Height Then
+                            Exit Do
+                        End If
+                        chkbx.FontSize -= 1
+                    Loop
+                End If
+                ' Only MoveFromBottom cards let the name wrap. Otherwise it stays on one line at
+                ' the shrunk size.
+                If G_Setting.MoveFromBottom = True Then
+                    chkbx.TextWrapping = TextWrapping.Wrap
+                Else
+                    chkbx.TextWrapping = TextWrapping.NoWrap
+                End If
+                ' The name is placed with Canvas.SetTop, while the other elements use Margin. Both
+                ' apply inside the card canvas.
+                Canvas.SetTop(chkbx, sellerLogoHeight)
+                chkbx.IsHitTestVisible = False
+                singleProductCan.Children.Add(chkbx)
+
+                ' Only space characters count as empty here. A subtitle of tabs or other
+                ' whitespace is still shown.
+                If b.subTitle IsNot Nothing AndAlso b.subTitle.Replace(" ", "") <> "" Then
+                    chkbx = New TextBox
+                    If G_Setting.Language = Languages.En Then
+                        chkbx.Style = TryCast(Me.FindResource("EnTextBoxStyle"), Style)
+                        chkbx.FontFamily = New FontFamily(G_Setting.EnglishFont)
+                    Else
+                        chkbx.Style = TryCast(Me.FindResource("FaTextBoxStyle"), Style)
+                        chkbx.FontFamily = New FontFamily(G_Setting.PersianFont)
+                    End If
+                    chkbx.Foreground = Brushes.Black
+                    ' A failure here is logged and the card is still built with an empty subtitle.
+                    Try
+                        chkbx.Text = String.Format("{0}", b.subTitle)
+                    Catch ex As Exception
+                        ex.Source = "LoadProducts.SubTitle"
+                        ExceptionExeptionLog(ex, False)
+                    End Try
+                    chkbx.TextAlignment = TextAlignment.Center
+                    If b.CardType = GoodCardType.Large Then
+                        chkbx.Margin = New System.Windows.Thickness(0, 120 * G_Scale.YScale, 0, 0)
+                        chkbx.Width = 238 * G_Scale.XScale
+                    Else
+                        chkbx.Margin = New System.Windows.Thickness(0, 120 * G_Scale.YScale, 0, 0)
+                        chkbx.Width = 290 * G_Scale.XScale
+                    End If
+                    chkbx.IsHitTestVisible = False
+                    singleProductCan.Children.Add(chkbx)
+                End If
+
+                Dim priceBlock As New TextBlock
+                If G_Setting.Language = Languages.En Then
+                    priceBlock.Style = TryCast(Me.FindResource("EnTextBlockStyle"), Style)
+                    priceBlock.FontFamily = New FontFamily(G_Setting.EnglishPriceFont)
+                Else
+                    priceBlock.Style = TryCast(Me.FindResource("FaTextBlockStyle"), Style)
+                    priceBlock.FontFamily = New FontFamily(G_Setting.PersianPriceFont)
+                End If
+                ' Any non-empty price message replaces the whole price with "---" and also
+                ' suppresses the old price further down.
+                If b.priceMessage IsNot Nothing AndAlso b.priceMessage.Length > 0 Then
+                    Dim messageRun As New Run
+                    messageRun.FontSize = 20 * G_Scale.XScale
+                    messageRun.Text = "---"
+                    priceBlock.Inlines.Add(messageRun)
+                Else
+                    Dim priceRun As New Run
+                    ' In Visual Basic, / is floating division, so a discount of 15 scales the
+                    ' price by 0.85. The price 250000 with discount 10 and divider 10 shows as
+                    ' 22,500. N0 rounds to whole units and uses the current culture's group
+                    ' separator.
+                    priceRun.Text = (b.priceBuy * (1 - b.SellerOfoghDiscount / 100) / G_PriceDivider).ToString("N0")
+                    Dim currencyRun As New Run
+                    If G_Setting.Language = Languages.En Then
+                        currencyRun.Text = G_CurrencyEn
+                        priceRun.FontSize = 24 * G_Scale.XScale
+                        currencyRun.FontSize = 24 * G_Scale.XScale
+                    Else
+                        currencyRun.Text = G_CurrencyFa
+                        priceRun.FontSize = 21.43 * G_Scale.XScale
+                        currencyRun.FontSize = 16.07 * G_Scale.XScale
+                    End If
+                    priceBlock.Inlines.Add(priceRun)
+                    priceBlock.Inlines.Add(currencyRun)
+                End If
+                priceBlock.Width = emptyOfferHeight
+                priceBlock.TextAlignment = TextAlignment.Center
+                ' The price's vertical place depends on whether a struck-out old price will be
+                ' drawn beside it.
+                If b.priceBuyDiscounted1 = 0D And b.SellerOfoghDiscount = 0 Then
+                    If G_Setting.Language = Languages.En Then
+                        priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 8 * G_Scale.YScale, 0, 0)
+                    Else
+                        priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth, 0, 0)
+                    End If
+                Else
+                    If G_Setting.MoveFromBottom = True And b.CardType = GoodCardType.Large Then
+                        If G_Setting.Language = Languages.En Then
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 4 * G_Scale.XScale, 0, 0)
+                        Else
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 4 * G_Scale.XScale, 0, 0)
+                        End If
+                    Else
+                        If G_Setting.Language = Languages.En Then
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 28 * G_Scale.XScale, 0, 0)
+                        Else
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 20 * G_Scale.XScale, 0, 0)
+                        End If
+                    End If
+                End If
+                priceBlock.IsHitTestVisible = False
+                singleProductCan.Children.Add(priceBlock)
+
+                ' The old price and its price line appear only when no price message replaced the
+                ' price and a discount exists. This is the same discount test as the badge above.
+                If (b.priceMessage Is Nothing OrElse b.priceMessage.Length = 0) AndAlso (b.priceBuyDiscounted1 <> 0D Or b.SellerOfoghDiscount > 0) Then
+                    priceBlock = New TextBlock
+                    If G_Setting.Language = Languages.En Then
+                        priceBlock.Style = TryCast(Me.FindResource("EnTextBlockStyle"), Style)
+                        priceBlock.FontFamily = New FontFamily(G_Setting.EnglishPriceFont)
+                    Else
+                        priceBlock.Style = TryCast(Me.FindResource("FaTextBlockStyle"), Style)
+                        priceBlock.FontFamily = New FontFamily(G_Setting.PersianPriceFont)
+                    End If
+                    Dim oldPriceRun As New Run
+                    ' With a seller discount, the struck-out price is the undiscounted priceBuy.
+                    ' Otherwise it is priceBuyDiscounted1.
+                    If b.SellerOfoghDiscount > 0 Then
+                        oldPriceRun.Text = (b.priceBuy / G_PriceDivider).ToString("N0")
+                    Else
+                        oldPriceRun.Text = (b.priceBuyDiscounted1 / G_PriceDivider).ToString("N0")
+                    End If
+                    Dim oldCurrencyRun As New Run
+                    If G_Setting.Language = Languages.En Then
+                        oldCurrencyRun.Text = G_CurrencyEn
+                        oldPriceRun.FontSize = 20 * G_Scale.XScale
+                        oldCurrencyRun.FontSize = 20 * G_Scale.XScale
+                    Else
+                        oldCurrencyRun.Text = G_CurrencyFa
+                        oldPriceRun.FontSize = 18 * G_Scale.XScale
+                        oldCurrencyRun.FontSize = 12 * G_Scale.XScale
+                    End If
+                    priceBlock.Inlines.Add(oldPriceRun)
+                    priceBlock.Inlines.Add(oldCurrencyRun)
+                    priceBlock.Width = emptyOfferHeight
+                    priceBlock.TextAlignment = TextAlignment.Center
+                    priceBlock.IsHitTestVisible = False
+                    singleProductCan.Children.Add(priceBlock)
+                    goodSellerImage = New System.Windows.Controls.Image()
+                    ' The price line is positioned to overlay the old price. Its offset depends on
+                    ' the same card-type branch as the old price margin.
+                    If G_Setting.MoveFromBottom = True And b.CardType = GoodCardType.Large Then
+                        If G_Setting.Language = Languages.En Then
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 33 * G_Scale.XScale, 0, 0)
+                        Else
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 26 * G_Scale.XScale, 0, 0)
+                        End If
+                        bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/priceLine.png", Rotation.Rotate0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(-50 * G_Scale.XScale, 30 * G_Scale.YScale, 0, 0)
+                    Else
+                        If G_Setting.Language = Languages.En Then
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 7 * G_Scale.YScale, 0, 0)
+                        Else
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 1, 0, 0)
+                        End If
+                        bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/priceLine.png", Rotation.Rotate0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 8 * G_Scale.XScale, 0, 0)
+                    End If
+                    goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
+                    goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
+                    goodSellerImage.Source = bitmapImageFreeOfe2
+                    goodSellerImage.IsHitTestVisible = False
+                    singleProductCan.Children.Add(goodSellerImage)
+                End If
+
+                ' The badge positions differ by card type: large cards put them to the right at x
+                ' 170, others stack them on the left.
+                If b.isNew Then
+                    goodSellerImage = New System.Windows.Controls.Image()
+                    bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/newBadge.png", Rotation.Rotate0)
+                    If b.CardType = GoodCardType.Large Then
+                        goodSellerImage.Margin = New System.Windows.Thickness(170 * G_Scale.XScale, 100 * G_Scale.YScale, 0, 0)
+                    Else
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, 40 * G_Scale.YScale, 0, 0)
+                    End If
+                    goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
+                    goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
+                    goodSellerImage.Source = bitmapImageFreeOfe2
+                    goodSellerImage.IsHitTestVisible = False
+                    singleProductCan.Children.Add(goodSellerImage)
+                End If
+
+                If b.isSpecial Then
+                    goodSellerImage = New System.Windows.Controls.Image()
+                    bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/specialBadge.png", Rotation.Rotate0)
+                    If b.CardType = GoodCardType.Large Then
+                        goodSellerImage.Margin = New System.Windows.Thickness(170 * G_Scale.XScale, 140 * G_Scale.YScale, 0, 0)
+                    Else
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, 80 * G_Scale.YScale, 0, 0)
+                    End If
+                    goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
+                    goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
+                    goodSellerImage.Source = bitmapImageFreeOfe2
+                    goodSellerImage.IsHitTestVisible = False
+                    singleProductCan.Children.Add(goodSellerImage)
+                End If
+
+                ' Cards fill the grid column by column: counter Mod FirstProductCount is the row
+                ' and counter \ FirstProductCount is the column. Each new column sits further left
+                ' of ScrollLeftPos. For example, with FirstProductCount = 3 the eighth card
+                ' (counter 7) goes to row 1, column 2.
+                ScrollTopPos = GoodContainerTop + (counter Mod FirstProductCount) * wGoodContienr.Height + 20 * G_Scale.YScale
+                If dmlGlobalIsRTL = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
+                    ' Assigning the Double result to the Integer goodLeftPos rounds it. In this
+                    ' right-to-left branch, columns are 5 scaled pixels apart instead of 7, and
+                    ' the Arabic offset is subtracted again.
+                    goodLeftPos = ScrollLeftPos - Math.Floor(counter \ FirstProductCount) * (wGoodContienr.Width + 5 * G_Scale.XScale) - offsetGoodContainer_ArabicProducts
+                Else
+                    goodLeftPos = ScrollLeftPos - Math.Floor(counter \ FirstProductCount) * (wGoodContienr.Width + 7 * G_Scale.XScale)
+                End If
+                singleProductCan.Margin = New System.Windows.Thickness(goodLeftPos, ScrollTopPos, 0, 0)
+                ' maxOffset rises by 0.3 at the first card of each column, so all cards of a
+                ' column share one value. Column 0 gets 0.3 and column 1 gets 0.6. Each card's
+                ' value is handed to CustomAnimation.
+                If counter Mod FirstProductCount = 0 Then
+                    maxOffset += 0.3
+                End If
+                ' MinGoodLeft and MaxGoodLeft are not reset in this method, so they keep the
+                ' extremes across calls.
+                If goodLeftPos < MinGoodLeft Then
+                    MinGoodLeft = goodLeftPos
+                End If
+                If goodLeftPos > MaxGoodLeft Then
+                    MaxGoodLeft = goodLeftPos
+                End If
+                ' These four lists always grow together, one entry per card.
+                floorGoodAnimation.Add(singleProductCan)
+                G_animationOrder.Add(goodLeftPos)
+                G_Position.Add(ScrollTopPos)
+                G_maxOffset.Add(maxOffset)
+                counter += 1
+
+            Next
+
+            If counter Mod 4 + 1 = 0 Then
+                Application.Current.Dispatcher.Invoke(DispatcherPriority.Background, New ThreadStart(AddressOf DoEvents))
+            End If
+
+            For i As Integer = 0 To floorGoodAnimation.Count - 1
+                ' The lists are read by the same index i, so card, left, top and offset stay
+                ' paired. For a card whose left is 500, the value passed as -G_animationOrder(i) -
+                ' 300 is -800.
+                CustomAnimation(floorGoodAnimation(i), G_animationOrder(i), G_Position(i), 1, -G_animationOrder(i) - 300, 0, 0.5, Canvas.LeftProperty, False, Nothing, CDec(G_maxOffset(i)), -1, 0, True)
+            Next
+
+        Catch ex As Exception
+            ' Any exception stops building the remaining cards. The cards already added stay on
+            ' the canvas and are not animated.
+            ex.Source = NameOf(LoadProducts)
+            ExceptionExeptionLog(ex, False)
+        End Try
+        ' Reached on success and after a logged failure, so Good_Loaded is raised once on every
+        ' call.
+        goodsLoaded = True
+        RaiseEvent Good_Loaded()
+
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,224 @@
+Imports System.Windows
+Imports System.Windows.Controls
+Imports System.Windows.Media
+Imports System.Windows.Media.Animation
+Imports System.Windows.Media.Imaging
+Imports A
+
+Namespace LanriFen
+Partial Public Class MainWindow
+    Inherits Window
+
+    Friend WithEvents MainCanvas As Canvas
+    Friend WithEvents HintCan As Canvas
+    Dim c09b47cb9d9f34261a569b06a0168f89a As Canvas
+    Dim cb89deef9b2729570570e020b44e4f29f As Canvas
+    Dim c632acd5524240720760fa2352e4407d9 As Boolean
+    Dim c739bd7cae1d53a3e6a3fde7b2fb65d6d As Boolean
+
+    ''<summary>
+    ''Show Final Result
+    ''</summary>
+    Private Function GetOrderListText(ByVal orderItems As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee()) As String
+        Dim result = ""
+        Try
+            For Each item In orderItems
+                result = result & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26418) & item.c8670b084c6dfd1937fb27275c4a5c5e7 & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26451) & item.c6cb939c3d94824a70324678c947f8fb3 & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26478) & item.c17b864043a3cd167d3bc1fa445a33460 & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26507)
+            Next
+        Catch ex As Exception
+            ' Source marks where the exception came from. It is handed on and not rethrown.
+            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26516)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+        End Try
+        ' If an exception occurs, the text built so far is returned.
+        Return result
+    End Function
+
+    ''<summary>
+    ''Animate a Canvas to a Location
+    ''</summary>
+    Private WithEvents Custom_DA As DoubleAnimation
+    Sub CustomAnimation(ByVal _AnimObj As Object, ByVal _X As Int32, ByVal _Y As Int32, ByVal _RepeatationNumber As Int32, ByVal _From As Int32, ByVal _To As Int32, ByVal _Duration As Double, ByVal _Property As DependencyProperty, ByVal _AutoReverse As Boolean, Optional ByVal _ease As BackEase = Nothing, Optional ByVal _BeginTime As Decimal = 0, Optional ByVal _ZIndex As Integer = -1, Optional ByVal _InitialOpacity As Double = -1, Optional ByVal SetTarget As Boolean = True)
+        Try
+            ' This flag stays True until the completion handler removes this canvas.
+            If _AnimObj.Name = c09b47cb9d9f34261a569b06a0168f89a.Name Then
+                c739bd7cae1d53a3e6a3fde7b2fb65d6d = True
+            End If
+            ' Custom_DA is WithEvents, so assigning a new animation moves the Completed handler to
+            ' it. An earlier animation still running will not reach Custom_DA_Completed.
+            Custom_DA = New DoubleAnimation
+            _AnimObj.Visibility = Visibility.Visible
+            _AnimObj.Margin = New Thickness(_X, _Y, 0, 0)
+            ' A value of -1 leaves the current z-order and opacity unchanged.
+            If _ZIndex <> -1 Then
+                Panel.SetZIndex(_AnimObj, _ZIndex)
+            End If
+            If _InitialOpacity <> -1 Then
+                ' Passing Nothing drops any opacity animation still holding the property, so the
+                ' opacity set on the next line takes effect.
+                _AnimObj.ApplyAnimationClock(UIElement.OpacityProperty, Nothing)
+                _AnimObj.Opacity = _InitialOpacity
+                Dim oFadeIn As New DoubleAnimation
+                With oFadeIn
+                    .From = _InitialOpacity
+                    .To = 1
+                    .Duration = TimeSpan.FromMilliseconds(300) : .RepeatBehavior = New RepeatBehavior(1)
+                    ' The fade starts after the same delay as the main animation, so both start
+                    ' together. The fade always lasts 300 ms, whatever _Duration is.
+                    .BeginTime = TimeSpan.FromSeconds(Convert.ToDouble(_BeginTime))
+                End With
+                _AnimObj.BeginAnimation(UIElement.OpacityProperty, oFadeIn)
+            End If
+            If SetTarget Then Storyboard.SetTarget(Custom_DA, _AnimObj)
+            If Not (_ease Is Nothing) Then Custom_DA.EasingFunction = _ease
+            With Custom_DA
+                .From = _From
+                .To = _To
+                .Duration = TimeSpan.FromSeconds(_Duration)
+                .RepeatBehavior = New RepeatBehavior(_RepeatationNumber)
+            End With
+            Custom_DA.AutoReverse = _AutoReverse
+            Custom_DA.BeginTime = TimeSpan.FromSeconds(Convert.ToDouble(_BeginTime))
+            _AnimObj.BeginAnimation(_Property, Custom_DA)
+        Catch ex As Exception
+            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26651)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+        End Try
+    End Sub
+    Private Sub Custom_DA_Completed(ByVal sender As Object, ByVal e As EventArgs) Handles Custom_DA.Completed
+        Try
+            ' The sender is the AnimationClock, and GetTarget returns the element that SetTarget
+            ' recorded in CustomAnimation. When CustomAnimation ran with SetTarget False, the
+            ' target is Nothing and no case runs.
+            Dim oDependencyObject = Storyboard.GetTarget(TryCast(sender, AnimationClock).Timeline)
+            If Not (oDependencyObject Is Nothing) Then
+                Dim criteria As String = oDependencyObject.GetValue(FrameworkElement.NameProperty)
+                Select Case criteria
+                    Case c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(21137)
+                        c1935b4e86fe68034b6359d7bb2960f8f()
+                    Case c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(23279)
+                        c632acd5524240720760fa2352e4407d9 = False
+                        c09b47cb9d9f34261a569b06a0168f89a.Children.Remove(cb89deef9b2729570570e020b44e4f29f)
+                    Case c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(21520)
+                        ' The canvas is removed only if its margin ends within 100 of either of
+                        ' these values, the same ones used as HintGrid's width and height. The
+                        ' flag set in CustomAnimation is cleared only here.
+                        If c09b47cb9d9f34261a569b06a0168f89a.Margin.Left > c37305d5e78dc1217ff6dc7284aa61855.c15dc9628ca95628fbe92b8b90cb68368 - 100 Or c09b47cb9d9f34261a569b06a0168f89a.Margin.Top > c37305d5e78dc1217ff6dc7284aa61855.c79969beab7ff2e7ec041f6b4563db8e5 - 100 Then
+                            MainCanvas.Children.Remove(c09b47cb9d9f34261a569b06a0168f89a)
+                            c739bd7cae1d53a3e6a3fde7b2fb65d6d = False
+                        End If
+                End Select
+            End If
+        Catch ex As Exception
+            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26682) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+        End Try
+    End Sub
+
+    ''<summary>
+    ''Hint Visibility True
+    ''</summary>
+    Private Shared HintIma As Image
+    Public Shared HintTxt As TextBox, HintGrid As Grid, da_Finished As Boolean
+    Private WithEvents Hint_DA As DoubleAnimation
+    Private WithEvents Hint_Opacity_DA As DoubleAnimation
+    Public Sub HintPlay(ByVal _AnimObj As Image, ByVal _X As Int32, ByVal _Y As Int32, ByVal _RepeatationNumber As Int32, ByVal _From As Int32, ByVal _To As Int32, ByVal _Duration As Double, ByVal _Property As DependencyProperty, ByVal _AutoReverse As Boolean, Optional ByVal _ease As BackEase = Nothing, Optional ByVal _BeginTime As Int32 = 0)
+
+        Try
+            HintCan.Visibility = Visibility.Visible
+            ' Hint_DA is WithEvents like Custom_DA, so only the newest hint animation hides
+            ' HintCan when it completes.
+            Hint_DA = New DoubleAnimation
+            ' Any opacity animation is cleared before and after forcing opacity to 0, so the image
+            ' starts invisible and then fades in.
+            _AnimObj.ApplyAnimationClock(UIElement.OpacityProperty, Nothing)
+            _AnimObj.Visibility = Visibility.Visible
+            _AnimObj.Margin = New Thickness(_X, _Y, 0, 0)
+            Panel.SetZIndex(_AnimObj, 10)
+            _AnimObj.Opacity = 0
+            _AnimObj.ApplyAnimationClock(UIElement.OpacityProperty, Nothing)
+            With Hint_DA
+                ' Here the delay is in whole seconds, while CustomAnimation takes a Decimal.
+                .From = _From : .To = _To : .Duration = TimeSpan.FromSeconds(_Duration) : .RepeatBehavior = New RepeatBehavior(_RepeatationNumber) : .AutoReverse = _AutoReverse : .BeginTime = TimeSpan.FromSeconds(_BeginTime)
+            End With
+            _AnimObj.BeginAnimation(_Property, Hint_DA)
+
+            With Hint_Opacity_DA
+                .From = 0 : .To = 1 : .AutoReverse = False : .Duration = TimeSpan.FromSeconds(0.1) : .BeginTime = TimeSpan.FromSeconds(_BeginTime)
+            End With
+            _AnimObj.BeginAnimation(UIElement.OpacityProperty, Hint_Opacity_DA)
+        Catch ex As Exception
+            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26682) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+        End Try
+    End Sub
+    Private Sub Hint_DA_Completed(ByVal sender As Object, ByVal e As EventArgs) Handles Hint_DA.Completed
+        ' Completed fires only after every repeat and reversal has run.
+        HintCan.Visibility = Visibility.Hidden
+    End Sub
+
+    ''<summary>
+    ''Create Hint Grid for User
+    ''</summary>
+    Private Function CreateHintGrid(ByVal left As Integer, ByVal top As Integer, ByVal imagePath As String) As Grid
+        Try
+            Dim hintBitmap = New BitmapImage
+            HintGrid.Margin = New Thickness(left, 0, 0, 0)
+            HintGrid.Width = c37305d5e78dc1217ff6dc7284aa61855.c15dc9628ca95628fbe92b8b90cb68368 : HintGrid.Height = c37305d5e78dc1217ff6dc7284aa61855.c79969beab7ff2e7ec041f6b4563db8e5 : HintGrid.VerticalAlignment = VerticalAlignment.Top : HintGrid.HorizontalAlignment = HorizontalAlignment.Center : HintGrid.Visibility = Visibility.Hidden
+            HintIma = New Image
+            hintBitmap = c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(imagePath, Rotation.Rotate0)
+            ' Width and height are both PixelWidth, so the image is square. Its top is scaled by a
+            ' factor.
+            HintIma = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, Convert.ToInt32(top * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f), hintBitmap.PixelWidth, hintBitmap.PixelWidth, c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26721), imagePath, False)
+            HintIma.HorizontalAlignment = HorizontalAlignment.Center : HintGrid.Children.Add(HintIma)
+            ' With this True, the next da_Completed call hides the image and caption instead of
+            ' spinning again.
+            da_Finished = True
+            ' This centres the 50-high caption on the image. For example, with the image at top
+            ' 100 and height 80, the caption top is 100 + 40 - 25 = 115.
+            HintTxt = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(0, HintIma.Margin.Top + HintIma.Height / 2 - 25, 200, 50, c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26736), c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26759), c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.cc5765bc89b7de8a8612e15c4308d3cd8, Convert.ToInt32(30 * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e), TextAlignment.Center, Brushes.AliceBlue, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
+            HintTxt.FontWeight = FontWeights.Bold : HintGrid.Children.Add(HintTxt)
+            Panel.SetZIndex(HintGrid, 11)
+            ' Alpha 100 of 255 gives about 39% opacity grey.
+            HintGrid.Background = New SolidColorBrush(Color.FromArgb(100, 100, 100, 100))
+        Catch ex As Exception
+            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26780)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+        End Try
+        ' If an exception occurs, the shared HintGrid is returned as far as it was built.
+        Return HintGrid
+    End Function
+
+    ''<summary>
+    ''Show Dashbord Icons Actions
+    ''</summary>
+    Private Shared WithEvents da As DoubleAnimation
+    Private Shared RotateNo As Int64
+    Private Shared RotateNo_Max As Int64
+    ''' <summary>
+    ''' While da_Finished is False, each call starts a new two-turn spin. The image and caption
+    ''' appear only once RotateNo exceeds RotateNo_Max; for example, with a maximum of 2 they appear
+    ''' on the third call.
+    ''' </summary>
+    Public Shared Sub da_Completed(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            If da_Finished Then
+                RotateNo = 0 : HintIma.Visibility = Visibility.Hidden : HintTxt.Visibility = Visibility.Hidden
+            Else
+                RotateNo += 1
+                If RotateNo > RotateNo_Max Then HintIma.Visibility = Visibility.Visible : HintTxt.Visibility = Visibility.Visible
+
+                da = New DoubleAnimation
+                ' Going from 360 to 0 turns the image counter-clockwise, one turn per second,
+                ' twice.
+                da.From = 360 : da.To = 0 : da.Duration = TimeSpan.FromSeconds(1) : da.RepeatBehavior = New RepeatBehavior(2)
+                Dim rt As New RotateTransform
+                ' A fresh RotateTransform resets the angle, and the 0.5, 0.5 origin spins the
+                ' image about its centre.
+                HintIma.RenderTransform = rt : HintIma.RenderTransformOrigin = New Point(0.5D, 0.5D)
+                rt.BeginAnimation(RotateTransform.AngleProperty, da)
+            End If
+        Catch ex As Exception : ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26813) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+        End Try
+    End Sub
+
+End Class
+End Namespace
