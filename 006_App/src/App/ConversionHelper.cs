@@ -65,12 +65,17 @@ namespace App
 		/// MinValue is the "no date" marker and formats as an empty string. Conversion failures
 		/// also give an empty string.
 		/// </summary>
-		public static string FormatPersianDate(DateTime date){ if (date == DateTime.MinValue) return ""; try { FarsiLibrary.Utils.PersianDate persianDate = new FarsiLibrary.Utils.PersianDate(date); return persianDate.ToString(StringTable.ReadPackedString(829)); } catch { return ""; } }
+		public static string FormatPersianDate(DateTime date){ if (date == DateTime.MinValue) return ""; try { return ToPersianText(date, StringTable.ReadPackedString(829)); } catch { return ""; } }
 		/// <summary>
 		/// Turns the Persian-calendar text back into a DateTime. If that text cannot be converted,
 		/// MinValue is returned.
 		/// </summary>
-		public static DateTime NormalizeToPersianDate(DateTime date){ try { FarsiLibrary.Utils.PersianDate persianDate = new FarsiLibrary.Utils.PersianDate(date); return Convert.ToDateTime(persianDate.ToString(StringTable.ReadPackedString(829))); } catch { return DateTime.MinValue; } }
+		public static DateTime NormalizeToPersianDate(DateTime date){ try { return Convert.ToDateTime(ToPersianText(date, StringTable.ReadPackedString(829))); } catch { return DateTime.MinValue; } }
+		/// <summary>
+		/// Writes the date in the Persian calendar: yyyy, mm and dd in the format take its year, month
+		/// and day.
+		/// </summary>
+		public static string ToPersianText(DateTime date, string format){ System.Globalization.PersianCalendar calendar = new System.Globalization.PersianCalendar(); return format.Replace("yyyy", calendar.GetYear(date).ToString("0000")).Replace("mm", calendar.GetMonth(date).ToString("00")).Replace("dd", calendar.GetDayOfMonth(date).ToString("00")); }
 		public static string FormatDate(DateTime date){ if (date == DateTime.MinValue) return ""; try { return date.ToString(StringTable.ReadPackedString(1735)); } catch { return ""; } }
 		public static string FormatAsEmpty(DateTime date){ return "";}
 		/// <summary>

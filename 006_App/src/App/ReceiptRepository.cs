@@ -296,7 +296,7 @@ internal class ReceiptRepository
         try
         {
             var prms = new[] { SqlHelper2.CreateInputParameter("@Amount", SqlDbType.Float, 8, Amount), SqlHelper2.CreateInputParameter("@Discount", SqlDbType.Float, 8, Discount), SqlHelper2.CreateInputParameter("@Addition", SqlDbType.Float, 8, Addition), SqlHelper2.CreateInputParameter("@Tax", SqlDbType.Float, 8, Tax), SqlHelper2.CreateInputParameter("@Rounding", SqlDbType.Float, 8, Rounding) };
-            var dt = SqlHelper.ExecuteQueryTable(false, "[dbo].[CalculatePriceVATed70f]", prms);
+            var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[CalculatePriceVATed70f]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return Value;
             foreach (DataRow dataRow in dt.Rows)
                 Value = ConversionHelper.ToSingleOrDefault(dataRow["Value"], 0f);
@@ -318,7 +318,7 @@ internal class ReceiptRepository
         try
         {
             var prms = new[] { SqlHelper2.CreateInputParameter("@Amount", SqlDbType.Float, 8, Amount), SqlHelper2.CreateInputParameter("@Discount", SqlDbType.Float, 8, Discount), SqlHelper2.CreateInputParameter("@Addition", SqlDbType.Float, 8, Addition), SqlHelper2.CreateInputParameter("@Tax", SqlDbType.Float, 8, Tax), SqlHelper2.CreateInputParameter("@Rounding", SqlDbType.Float, 8, Rounding) };
-            var dt = SqlHelper.ExecuteQueryTable(false, "[dbo].[CalculatePriceDutyce4d]", prms);
+            var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[CalculatePriceDutyce4d]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return Value;
             foreach (DataRow dataRow in dt.Rows)
                 Value = ConversionHelper.ToSingleOrDefault(dataRow["Value"], 0f);
@@ -340,7 +340,7 @@ internal class ReceiptRepository
         try
         {
             var prms = new[] { SqlHelper2.CreateInputParameter("@Price", SqlDbType.BigInt, 8, Price) };
-            var dt = SqlHelper.ExecuteQueryTable(false, "[dbo].[GetFlorinDouzdahomLen4653]", prms);
+            var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[GetFlorinDouzdahomLen4653]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return Value;
             foreach (DataRow dataRow in dt.Rows)
                 Value = ConversionHelper.ToInt32OrDefault(dataRow["Value"], 0);
@@ -396,7 +396,7 @@ internal class ReceiptRepository
 		try
 		{
             var prms = new[] {SqlHelper2.CreateInputParameter("@StationNO", SqlDbType.Int, 4, stationIP)};
-            var dt = SqlHelper.ExecuteQueryTable(false, "[dbo].[spAccGetStationByIP]", prms);
+            var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[spAccGetStationByIP]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return ret;
             foreach (DataRow dataTable in dt.Rows)
             {

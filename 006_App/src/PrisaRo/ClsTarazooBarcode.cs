@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Windows.Forms;
 using System.IO;
-using FarsiLibrary.Utils;
 using App;
 
 namespace PrisaRo
@@ -26,7 +25,7 @@ namespace PrisaRo
         public ClsTarazooBarcode()
         {
             Started = true;
-            if (System.IO.File.Exists("C:\\ZenlaRixConfig\\StationType.txt") == false)
+            if (System.IO.File.Exists(LocalPath("C:\\ZenlaRixConfig\\StationType.txt")) == false)
             {
                 ShowError("فايل آمادهسازي سيستم وجود ندارد");
                 return;
@@ -67,13 +66,30 @@ namespace PrisaRo
 
         void LoadConfig()
         {
-            StationTypeId = ConversionHelper.ToInt32OrDefault(ConversionHelper.ReadConfigValue("C:\\ZenlaRixConfig\\StationType.txt").Trim(), 0);
-            CashierPayTypeId = ConversionHelper.ToInt32OrDefault(ConversionHelper.ReadConfigValue("C:\\ZenlaRixConfig\\CashierPayTypeId.txt").Trim(), 0);
-            PishFactorReceiptTypeId = ConversionHelper.ToInt32OrDefault(ConversionHelper.ReadConfigValue("C:\\ZenlaRixConfig\\PishFactorReceiptTypeId.txt").Trim(), 0);
-            CashierReceiptTypeId = ConversionHelper.ToInt32OrDefault(ConversionHelper.ReadConfigValue("C:\\ZenlaRixConfig\\CashierReceiptTypeId.txt").Trim(), 0);
+            StationTypeId = ConversionHelper.ToInt32OrDefault(ReadConfigFile("C:\\ZenlaRixConfig\\StationType.txt").Trim(), 0);
+            CashierPayTypeId = ConversionHelper.ToInt32OrDefault(ReadConfigFile("C:\\ZenlaRixConfig\\CashierPayTypeId.txt").Trim(), 0);
+            PishFactorReceiptTypeId = ConversionHelper.ToInt32OrDefault(ReadConfigFile("C:\\ZenlaRixConfig\\PishFactorReceiptTypeId.txt").Trim(), 0);
+            CashierReceiptTypeId = ConversionHelper.ToInt32OrDefault(ReadConfigFile("C:\\ZenlaRixConfig\\CashierReceiptTypeId.txt").Trim(), 0);
             // The flag is inverted. A file that reads "TRUE" turns the stock checks off, and any
             // other content, including an empty file, keeps them on.
-            CheckAmountInFactor = ConversionHelper.ReadConfigValue("C:\\ZenlaRixConfig\\CheckAmountInFactor.txt").Trim().ToUpper() == "TRUE" ? false : true;
+            CheckAmountInFactor = ReadConfigFile("C:\\ZenlaRixConfig\\CheckAmountInFactor.txt").Trim().ToUpper() == "TRUE" ? false : true;
+        }
+
+        /// <summary>
+        /// The text of a config file. The setting PrisaRo.ConfigDrive (appSettings of the host's
+        /// config) names the folder that stands for C:\ on this machine; without it the path is
+        /// used as written.
+        /// </summary>
+        static string ReadConfigFile(string path)
+        {
+            return File.ReadAllText(LocalPath(path));
+        }
+
+        static string LocalPath(string path)
+        {
+            string drive = System.Configuration.ConfigurationManager.AppSettings["PrisaRo.ConfigDrive"];
+            if (string.IsNullOrEmpty(drive)) return path;
+            return Path.Combine(drive, path.Substring(3).Replace('\\', Path.DirectorySeparatorChar));
         }
 
         void ShowError(string ErrorMessage)
@@ -105,11 +121,11 @@ namespace PrisaRo
             try
             {
                 string No1, No2, No3, No4, No5;
-                No1 = ConversionHelper.ReadConfigValue("C:\\ZenlaRixBarcode\\No1.txt");
-                No2 = ConversionHelper.ReadConfigValue("C:\\ZenlaRixBarcode\\No2.txt");
+                No1 = ReadConfigFile("C:\\ZenlaRixBarcode\\No1.txt");
+                No2 = ReadConfigFile("C:\\ZenlaRixBarcode\\No2.txt");
                 No3 = "C:\\ZenlaRixBarcode\\No3.txt";
-                No4 = ConversionHelper.ReadConfigValue("C:\\ZenlaRixBarcode\\No4.txt");
-                No5 = ConversionHelper.ReadConfigValue("C:\\ZenlaRixBarcode\\No5.txt");
+                No4 = ReadConfigFile("C:\\ZenlaRixBarcode\\No4.txt");
+                No5 = ReadConfigFile("C:\\ZenlaRixBarcode\\No5.txt");
 
                 // No3 holds the file path itself, not the contents of the file. DefaultText and
                 // FallbackText differ only in using No4 or No5 in the second slot.
@@ -156,7 +172,7 @@ namespace PrisaRo
                 // The date key is the Persian calendar date with its first two characters removed.
                 // InsertFactor builds the same key, so both methods look up the same day's
                 // receipt.
-                string CurrentDate = new PersianDate(DateTime.Now).ToString("dd/mm/yyyy").Substring(2);
+                string CurrentDate = ConversionHelper.ToPersianText(DateTime.Now, "yyyy/mm/dd").Substring(2);
                 List<SaleRecord> factor = new ReceiptRepository().GetReceiptList(CurrentReceiptNo, CurrentScaleNo, CurrentDate);
                 if (factor == null || factor.Count == 0) throw new Exception("خطا در دريافت اطلاعات فاکتور");
                 // The price printed on the barcode has to equal the stored FinalPrice of the first
@@ -204,15 +220,15 @@ namespace PrisaRo
                         throw new Exception(BadAmountMessage);
                     }
                 }
-                double FactorTotalPrice = 0, FactorTotalDiscount = 0, FactorTotalTax = 0, FactorFinalPrice = 0;
-                bool Result = new ReceiptRepository().CalculateInvoiceTotals(currentFactor, out FactorTotalPrice, out FactorTotalDiscount, out FactorTotalTax, out FactorFinalPrice);
+                double FactorFinalPrice = 0, FactorTotalDiscount = 0, FactorTotalTax = 0, FactorTotalDuty = 0;
+                bool Result = new ReceiptRepository().CalculateInvoiceTotals(currentFactor, out FactorFinalPrice, out FactorTotalDiscount, out FactorTotalTax, out FactorTotalDuty);
                 if (!Result) throw new Exception("خطا در نهایی کردن فاکتور");
 
                 ReceiptNo = CurrentReceiptNo;
                 ScaleNo = CurrentScaleNo;
-                // Only the total before discount and tax is returned to the caller. The computed
-                // discount, tax and final price are thrown away.
-                PriceTotal = Convert.ToInt64(FactorTotalPrice);
+                // Only the final price (after discount, tax, duty and rounding) is returned to the
+                // caller. The computed discount, tax and duty are thrown away.
+                PriceTotal = Convert.ToInt64(FactorFinalPrice);
                 return true;
             }
             throw new Exception("بارکد معتبر نمي باشد");
@@ -227,7 +243,7 @@ namespace PrisaRo
         {
             if (ScaleNo < 1) throw new Exception("ماهيت ترازو قابل تشخيص نمي باشد");
             if (ReceiptNo < 1) throw new Exception("شماره فاکتور قابل تشخيص نمي باشد");
-            string CurrentDate = new PersianDate(DateTime.Now).ToString("dd/mm/yyyy").Substring(2);
+            string CurrentDate = ConversionHelper.ToPersianText(DateTime.Now, "yyyy/mm/dd").Substring(2);
             List<SaleRecord> factor = new ReceiptRepository().GetReceiptList(ReceiptNo, ScaleNo, CurrentDate);
             if (factor == null || factor.Count == 0) throw new Exception("خطا در دريافت اطلاعات فاکتور");
             List<Product> currentFactor = new List<Product>();
@@ -264,8 +280,8 @@ namespace PrisaRo
                     throw new Exception(BadAmountMessage);
                 }
             }
-            double FactorTotalPrice = 0, FactorTotalDiscount = 0, FactorTotalTax = 0, FactorFinalPrice = 0;
-            bool Result = new ReceiptRepository().CalculateInvoiceTotals(currentFactor, out FactorTotalPrice, out FactorTotalDiscount, out FactorTotalTax, out FactorFinalPrice);
+            double FactorFinalPrice = 0, FactorTotalDiscount = 0, FactorTotalTax = 0, FactorTotalDuty = 0;
+            bool Result = new ReceiptRepository().CalculateInvoiceTotals(currentFactor, out FactorFinalPrice, out FactorTotalDiscount, out FactorTotalTax, out FactorTotalDuty);
             if (!Result) throw new Exception("خطا در نهایی کردن فاکتور");
 
             int RowHeader = 0;
@@ -275,7 +291,7 @@ namespace PrisaRo
             int ReceiptTypeId = BranchNo;
             // The date used in the row is the same date key with the slashes taken out.
             string Date = CurrentDate.Replace("/", "");
-            long Mablagh = Convert.ToInt64(FactorTotalPrice);
+            long Mablagh = Convert.ToInt64(FactorFinalPrice);
             string NoFak = "";
             int ScaleNoSanad = 0;
             int SanadType = 0;
