@@ -7,7 +7,7 @@ Module Mod_Language
     ''' Because the defaults are rewritten on each call, switching language never keeps texts from
     ''' the language loaded before.
     ''' </summary>
-    Public Sub Load_Language(ByVal Language As Language)
+    Public Sub Load_Language(ByVal Language As Global.RenreNo.MC.Language)
         ' Built before anything can fail, so the table assigned at the end always has at least
         ' this instance, even if it has no columns.
         Dim DataTable1 As DataTable = New DataTable
@@ -284,7 +284,7 @@ Module Mod_Language
             Str_Language_Txt(259) = "چند درصد انتخاب شود؟"
             ' Some defaults come from Lan_Txt instead of a literal. They are filled in the same
             ' pass and can be overridden by the file like any other.
-            Str_Language_Txt(260) = Lan_Txt.Get_Text(280015)
+            Str_Language_Txt(260) = StringTable.GetString(280015)
             Str_Language_Txt(261) = "طرز کار"
             Str_Language_Txt(262) = "فعال"
             Str_Language_Txt(263) = "فعال"
@@ -346,7 +346,7 @@ Module Mod_Language
             Str_Language_Txt(319) = "پیام در زمان خرید"
             ' Index 551 is MessageWhenBuyingfromNet, the last Topic_Txt member, so this list
             ' reaches the enum's final value.
-            Str_Language_Txt(551) = Lan_Txt.Get_Text(281401)
+            Str_Language_Txt(551) = StringTable.GetString(281401)
             Str_Language_Txt(320) = "پیام هنگام آماده سازی سفارش"
             Str_Language_Txt(321) = "چاپگر"
             Str_Language_Txt(322) = "شناسه سالن"
@@ -514,7 +514,7 @@ Module Mod_Language
             Str_Language_Txt(483) = "نام اصلی تبلت وارد نشده است."
             Str_Language_Txt(484) = "نام مجازی تبلت وارد نشده است."
             Str_Language_Txt(485) = "نام کامپیوتر کیوسک وارد نشده است."
-            Str_Language_Txt(471) = Lan_Txt.Get_Text(872111)
+            Str_Language_Txt(471) = StringTable.GetString(872111)
             Str_Language_Txt(486) = "نام جایزه وارد نشده است."
             Str_Language_Txt(487) = "نام پلان جایزه وارد نشده است."
             Str_Language_Txt(488) = "فرمت آی پی درست نیست."
@@ -584,7 +584,7 @@ Module Mod_Language
             ' Only a failure to read the file is handled in this inner block. If reading fails,
             ' Str_DataTable_Language_Txt stays Nothing and only the defaults above remain in
             ' effect.
-            Dim FilePath As String = Lan_Txt.Get_Text(875635)
+            Dim FilePath As String = StringTable.GetString(875635)
             Try
                 Str_DataTable_Language_Txt = IO.File.ReadAllLines(FilePath)
                 FileClose()
@@ -592,21 +592,21 @@ Module Mod_Language
                 ' Read failures whose message contains either of these two texts are passed over
                 ' silently. Any other read failure is reported, but the method still continues
                 ' with the defaults, because the array was never assigned.
-                If ex.Message.Contains(Lan_Txt.Get_Text(875658)) = False And ex.Message.Contains(Lan_Txt.Get_Text(875727)) = False Then
-                    Handle_Error(ex, True)
+                If ex.Message.Contains(StringTable.GetString(875658)) = False And ex.Message.Contains(StringTable.GetString(875727)) = False Then
+                    Global.RenreNo.CurrentLogger.LogException(ex, True)
                 End If
             End Try
 
             ' The two fixed columns come first. Their names are the headers looked up in the
             ' file's first line, and the second one holds the Topic_Txt member name of each row.
-            Dim DataColumn_Language_Txt As DataColumn = DataTable1.Columns.Add(Lan_Txt.Get_Text(237))
-            Dim DataColumn_Language_Txt_Eng As DataColumn = DataTable1.Columns.Add(Lan_Txt.Get_Text(10565))
+            Dim DataColumn_Language_Txt As DataColumn = DataTable1.Columns.Add(StringTable.GetString(237))
+            Dim DataColumn_Language_Txt_Eng As DataColumn = DataTable1.Columns.Add(StringTable.GetString(10565))
 
 
             ' One column per Language member, named by its ToString. A member whose name equals
             ' either fixed column makes Columns.Add throw. That exception is caught by the outer
             ' handler before any row is read.
-            For Each Item In [Enum].GetValues(GetType(Language))
+            For Each Item In [Enum].GetValues(GetType(Global.RenreNo.MC.Language))
                 Dim DataColumn_Language_Txt_Lan As DataColumn = DataTable1.Columns.Add(Item.ToString)
             Next
 
@@ -632,9 +632,9 @@ Module Mod_Language
                         ' happens if the line has fewer fields than the header position. Either
                         ' way the index is out of range, the outer Catch stops the whole load, and
                         ' rows added so far are kept.
-                        rowDT(Lan_Txt.Get_Text(237)) = STRROW(Line.ToList.FindIndex(Function(x) x = Lan_Txt.Get_Text(237)))
-                        rowDT(Lan_Txt.Get_Text(10565)) = STRROW(Line.ToList.FindIndex(Function(x) x = Lan_Txt.Get_Text(10565)))
-                        For Each Item In [Enum].GetValues(GetType(Language))
+                        rowDT(StringTable.GetString(237)) = STRROW(Line.ToList.FindIndex(Function(x) x = StringTable.GetString(237)))
+                        rowDT(StringTable.GetString(10565)) = STRROW(Line.ToList.FindIndex(Function(x) x = StringTable.GetString(10565)))
+                        For Each Item In [Enum].GetValues(GetType(Global.RenreNo.MC.Language))
                             ' A missing language column is allowed and handled below. Only the two
                             ' fixed columns are required.
                             Dim iRow As Integer = Line.ToList.FindIndex(Function(x) x = Item.ToString)
@@ -646,7 +646,7 @@ Module Mod_Language
                                     ' Every data row scans all Topic_Txt members. About 552
                                     ' members are checked per row until the name matches.
                                     For Each Item_Num In [Enum].GetValues(GetType(Topic_Txt))
-                                        If Item_Num.ToString = rowDT(Lan_Txt.Get_Text(10565)) Then
+                                        If Item_Num.ToString = rowDT(StringTable.GetString(10565)) Then
                                             ' The enum value is used directly as the array index.
                                             ' An empty cell in the chosen language's column
                                             ' therefore replaces the Persian default with an empty
@@ -660,7 +660,7 @@ Module Mod_Language
                             Else
                                 ' Cells for a language the file has no column for get this fixed
                                 ' text, so every language column of every row holds a value.
-                                rowDT(Item.ToString) = Lan_Txt.Get_Text(875766)
+                                rowDT(Item.ToString) = StringTable.GetString(875766)
                             End If
                         Next
                         ' The row is added only after all its cells are filled. A row that throws
@@ -672,7 +672,7 @@ Module Mod_Language
         Catch ex As Exception
             ' Any failure while building the table or parsing rows ends the load here. Texts
             ' copied before the failure keep their new values, and later rows keep their defaults.
-            Handle_Error(ex, True)
+            Global.RenreNo.CurrentLogger.LogException(ex, True)
         End Try
         ' Assigned outside the Try, so the shared table is replaced on every call. After a failure
         ' it is the partly filled table, not the previous one.

@@ -13,7 +13,7 @@ Namespace A
                 Dim nameBytes As Byte() = Convert.FromBase64String(resourceName)
                 resourceName = System.Text.Encoding.UTF8.GetString(nameBytes, 0, nameBytes.Length)
                 Dim stream As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(resourceName)
-                Data = ResourceDecoder.Decode(97L, stream)
+                Data = ResourceDecryptor.DecryptStreamSafe(97L, stream)
             End If
         End Sub
 

@@ -31,7 +31,7 @@ Public Class ChangePass
         Me.Location = New Point(500, 300)
         ''----------------------------------''
 
-        Me.CBRoll.DataSource = VariableControl.ExTable("Users_Roles", True, True, True, 30UI, False, True)
+        Me.CBRoll.DataSource = A.ExecuteQuery("Users_Roles", True, True, True, 30UI, False, True)
         Me.CBRoll.DisplayMember = "RollName"
         Me.CBRoll.ValueMember = "RollID"
         ' Set after ValueMember so RollID is matched against the RollID column.
@@ -51,7 +51,7 @@ Public Class ChangePass
             Change = True
             ' The old password is required only when PassWord is True and the current user name
             ' differs from the fixed literal. Text made only of spaces counts as empty here.
-            If Me.OldPassTxt.Text.Replace(" ", "") = "" And Conne.CurrentUser.UName <> "بيان السجل" And Me.PassWord = True Then
+            If Me.OldPassTxt.Text.Replace(" ", "") = "" And GB.CurrentUser.UserName <> "بيان السجل" And Me.PassWord = True Then
                 Dim result As MsgBoxResult = MsgBox("ادخل كلمة السر القديمة", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبيه")
                 Exit Sub
             Else
@@ -69,8 +69,8 @@ Public Class ChangePass
                             Dim result As MsgBoxResult = MsgBox("فشل التأكيد تأكد من تطابق كلمة السر الجديدة وتأكيدها", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبيه")
                             Exit Sub
                         Else
-                            If Conne.CurrentUser.UName = "بيان السجل" Or Me.PassWord = False Then
-                                If EditUser(Me.NewPassTxt.Text, PersonalID, CBRoll.SelectedValue) Then
+                            If GB.CurrentUser.UserName = "بيان السجل" Or Me.PassWord = False Then
+                                If NM.EditUser(Me.NewPassTxt.Text, PersonalID, CBRoll.SelectedValue) Then
                                     Dim result As MsgBoxResult = MsgBox("تم التعديل بنجاح", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبيه")
                                     Me.Close()
                                 Else
@@ -80,10 +80,10 @@ Public Class ChangePass
                             Else
                                 ' Any returned row is taken as a match for the old password under
                                 ' the selected role.
-                                Dim User1 As DataTable = ChackUserAndPass(OldPassTxt.Text, CBRoll.SelectedValue)
+                                Dim User1 As DataTable = NM.GetUser(OldPassTxt.Text, CBRoll.SelectedValue)
 
                                 If User1.Rows.Count > 0 Then
-                                    If EditUser(Me.NewPassTxt.Text, PersonalID, CBRoll.SelectedValue) Then
+                                    If NM.EditUser(Me.NewPassTxt.Text, PersonalID, CBRoll.SelectedValue) Then
                                         Me.Close()
                                         Dim result As MsgBoxResult = MsgBox("تم التعديل بنجاح", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبيه")
                                     Else
@@ -101,7 +101,7 @@ Public Class ChangePass
             End If
         Catch ex As Exception
             ' Errors are logged and the dialog stays open.
-            WriteErrorLog(ex, True)
+            CurrentLogger.LogException(ex, True)
         End Try
     End Sub
 

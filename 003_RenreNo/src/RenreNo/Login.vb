@@ -4,11 +4,11 @@ Public Class Login
         Try
             NM.IsLoginWinForm = True
             If PassWordTxt.Text.Replace(" ", "") = "" Then
-                If NM.Config.PawSystem Then
-                    Dim result As MsgBoxResult = MsgBox(Lang.Words(95), MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, Lang.Words(102))
+                If Sys.RTL Then
+                    Dim result As MsgBoxResult = MsgBox(SetValuLang.DisplayContentSet(95), MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, SetValuLang.DisplayContentSet(102))
                 End If
-                If Not NM.Config.PawSystem Then
-                    Dim result As MsgBoxResult = MsgBox(Lang.Words(95), MsgBoxStyle.Exclamation, Lang.Words(102))
+                If Not Sys.RTL Then
+                    Dim result As MsgBoxResult = MsgBox(SetValuLang.DisplayContentSet(95), MsgBoxStyle.Exclamation, SetValuLang.DisplayContentSet(102))
                 End If
 
             ElseIf PassWordTxt.Text = NM.Des.Substring(8, 4) & NM.Des.Substring(0, 8) Then
@@ -19,14 +19,15 @@ Public Class Login
                 Close()
             Else
                 Dim MU As DataTable = NM.GetUser(PassWordTxt.Text, CInt(Me.CBRoll.SelectedValue))
-                If MU Is Nothing And NM.MsgText <> "" Then
+                If MU Is Nothing And A.ErrorMessage <> "" Then
                     GB.CurrentUser.UserP = "גישה לא מוגדרת"
-                    Dim result As MsgBoxResult = MsgBox(NM.MsgText, NM.MsgButtons, NM.MsgTitle)
+                    Dim result As MsgBoxResult = MsgBox(A.ErrorMessage, A.ErrorStyle, A.ErrorTitle)
                 Else
                     If MU.Rows.Count > 0 Then
                         GB.CurrentUser.UserP = If(MU.Rows(0)("אלאייווה") Is DBNull.Value, "", MU.Rows(0)("אלאייווה"))
                         GB.CurrentUser.AccessLevel = MU.Rows(0)("ColAJ")
                         GB.CurrentUser.UserName = If(MU.Rows(0)("ColX") Is DBNull.Value, "", MU.Rows(0)("ColX"))
+                        GB.CurrentUser.PersonalID = MU.Rows(0)("PersonalID")
                         GB.CurrentUser.SuperLogin = PassWordTxt.Text
                         GB.CurrentUser.SelectedRoll = Me.CBRoll.SelectedValue
                         NM.Log(True, True)
@@ -35,7 +36,7 @@ Public Class Login
                         Else
                             GB.LoginOK = False
                         End If
-                        NM.Config.MU = CType(NM.GetDataTable("USER_TABLE", True, True, True, 30UI, False, True), DataTable)
+                        NM.Users = CType(A.ExecuteQuery("USER_TABLE", True, True, True, 30UI, False, True), DataTable)
                     Else
                         GB.CurrentUser.UserP = "גישה לא מוגדרת"
                     End If
@@ -45,10 +46,10 @@ Public Class Login
                 Else
                     Close()
                 End If
-                If Not NM.Config.PawSystem Then Label4.RightToLeft = Windows.Forms.RightToLeft.No
+                If Not Sys.RTL Then Label4.RightToLeft = Windows.Forms.RightToLeft.No
             End If
         Catch ex As Exception
-            NM.SubHandleExceptionMessage(ex, True)
+            CurrentLogger.LogException(ex, True)
         End Try
     End Sub
     Private Sub Login_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -87,7 +88,7 @@ Public Class Login
                 End With
             End If
             NM.IsLoginWinForm = False
-            Me.CBRoll.DataSource = NM.GetDataTable("ROLE_TABLE", True, True, True, 30UI, False, True)
+            Me.CBRoll.DataSource = A.ExecuteQuery("ROLE_TABLE", True, True, True, 30UI, False, True)
             CBRoll.DisplayMember = "אלקוליבה"
             CBRoll.ValueMember = "IDTable"
             If GB.CurrentUser.SelectedRoll > 0 Then
@@ -100,7 +101,7 @@ Public Class Login
             GB.ACLC2()
             Me.PassWordTxt.Focus()
         Catch ex As Exception
-            NM.SubHandleExceptionMessage(ex, True)
+            CurrentLogger.LogException(ex, True)
         End Try
     End Sub
 
@@ -116,7 +117,7 @@ Public Class Login
             Dim Proc As System.Diagnostics.Process = System.Diagnostics.Process.Start("osk.exe")
             Dim b As Boolean = PassWordTxt.Focus()
         Catch ex As Exception
-            NM.SubHandleExceptionMessage(ex, True)
+            CurrentLogger.LogException(ex, True)
         End Try
     End Sub
 End Class

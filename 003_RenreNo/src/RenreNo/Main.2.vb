@@ -36,7 +36,7 @@ Partial Public Class Main
             Call VALTETEC_MVC.Used_Shared_Folder(My.Application.Info.DirectoryPath & rm(272277), My.Application.Info.DirectoryPath & rm(272300))
 
             Dim LoadingFrm As New LoadingForm
-            If Sys.Language = LanguagSystem.Arabic Then
+            If Sys.Lang = MC.Language.Ar Then
 
                 LoadingFrm.Label1.Font = New System.Drawing.Font("Arial Black", 40.0!, System.Drawing.FontStyle.Regular)
                 LoadingFrm.Label1.Text = "الرجاء الانتظار ..."
@@ -57,7 +57,7 @@ Partial Public Class Main
 
             ' In Farsi the window is maximized, so its button is hidden and each title button
             ' moves one slot over to fill the gap.
-            If Sys.Language = LanguagSystem.Farsi Then
+            If Sys.Lang = MC.Language.Fa Then
                 Me.WindowState = FormWindowState.Maximized
                 Butt_Maximize.Visible = False
                 Butt_User.Location = Butt_Help.Location
@@ -74,53 +74,53 @@ Partial Public Class Main
             RectangleShape1.Size = New Size(MainWidth, TitleBar)
             ' Role ids are grouped by hundreds, so the hundreds part is passed on; for example
             ' RollID 1203 gives LoadRoll(12).
-            LoadRoll(CInt(Math.Floor(MC.RollID / 100)))
+            LoadRoll(CInt(Math.Floor(GB.CurrentUser.SelectedRoll / 100)))
 
             If VALTETEC_MVC._IsDevelopmentComputer Then
                 ON_BOARD_DEVELOPMENT()
             End If
 
-            LoginFrm.Close()
+            Login.Close()
 
-            LoginFrm.Label1.BackColor = Color.FromArgb(154, 163, 176)
-            LoginFrm.Label2.BackColor = Color.FromArgb(154, 163, 176)
+            Login.Label1.BackColor = Color.FromArgb(154, 163, 176)
+            Login.Label2.BackColor = Color.FromArgb(154, 163, 176)
 
-            LoginFrm.Text = SetValuLang.DisplayContentSet(39)
-            LoginFrm.LoginButt.Text = SetValuLang.DisplayContentSet(39)
-            LoginFrm.Label1.Text = SetValuLang.DisplayContentSet(38)
+            Login.Text = SetValuLang.DisplayContentSet(39)
+            Login.LoginButt.Text = SetValuLang.DisplayContentSet(39)
+            Login.Label1.Text = SetValuLang.DisplayContentSet(38)
 
-            LoginFrm.Label4.Text = SetValuLang.DisplayContentSet(40)
-            LoginFrm.Label2.Text = SetValuLang.DisplayContentSet(37)
+            Login.Label4.Text = SetValuLang.DisplayContentSet(40)
+            Login.Label2.Text = SetValuLang.DisplayContentSet(37)
 
 
             If Sys.RTL = True Then
 
-                LoginFrm.RightToLeftLayout = True
-                LoginFrm.RightToLeft = Windows.Forms.RightToLeft.Yes
-                LoginFrm.CBRoll.RightToLeft = Windows.Forms.RightToLeft.Yes
-                LoginFrm.PassWordTxt.RightToLeft = Windows.Forms.RightToLeft.Yes
+                Login.RightToLeftLayout = True
+                Login.RightToLeft = Windows.Forms.RightToLeft.Yes
+                Login.CBRoll.RightToLeft = Windows.Forms.RightToLeft.Yes
+                Login.PassWordTxt.RightToLeft = Windows.Forms.RightToLeft.Yes
             Else
-                LoginFrm.RightToLeftLayout = False
-                LoginFrm.RightToLeft = Windows.Forms.RightToLeft.No
-                LoginFrm.Label1.Font = New Font("Sakkal Majalla", 12, FontStyle.Regular, GraphicsUnit.Point, CType(178, Byte))
-                LoginFrm.Label2.Font = New Font("Sakkal Majalla", 12, FontStyle.Regular, GraphicsUnit.Point, CType(178, Byte))
-                LoginFrm.PassWordTxt.Location = New Point(114, 282)
-                LoginFrm.CBRoll.Location = New Point(114, 244)
+                Login.RightToLeftLayout = False
+                Login.RightToLeft = Windows.Forms.RightToLeft.No
+                Login.Label1.Font = New Font("Sakkal Majalla", 12, FontStyle.Regular, GraphicsUnit.Point, CType(178, Byte))
+                Login.Label2.Font = New Font("Sakkal Majalla", 12, FontStyle.Regular, GraphicsUnit.Point, CType(178, Byte))
+                Login.PassWordTxt.Location = New Point(114, 282)
+                Login.CBRoll.Location = New Point(114, 244)
                 ' Left-to-right labels end where their boxes start, so a label 80 wide beside a
                 ' box at X 114 goes to X 34.
-                LoginFrm.Label1.Location = New Point(LoginFrm.PassWordTxt.Location.X - LoginFrm.Label1.Width, LoginFrm.Label1.Location.Y)
-                LoginFrm.Label2.Location = New Point(LoginFrm.CBRoll.Location.X - LoginFrm.Label2.Width, LoginFrm.Label2.Location.Y)
-                LoginFrm.Label4.Font = New Font("Sakkal Majalla", 13.25!)
-                LoginFrm.Label4.Location = New Point(70, 206)
+                Login.Label1.Location = New Point(Login.PassWordTxt.Location.X - Login.Label1.Width, Login.Label1.Location.Y)
+                Login.Label2.Location = New Point(Login.CBRoll.Location.X - Login.Label2.Width, Login.Label2.Location.Y)
+                Login.Label4.Font = New Font("Sakkal Majalla", 13.25!)
+                Login.Label4.Location = New Point(70, 206)
             End If
 
-            LoginFrm.ShowDialog()
+            Login.ShowDialog()
 
             ' After the login dialog, this code value or an empty code leads to exit, and the
-            ' screen is first set back to Fun.Witdth by Fun.Height when the width differs.
+            ' screen is first set back to ScreenResolution.SavedWidth by ScreenResolution.SavedHeight when the width differs.
             If (Flag.ValtetecCode = rm(9781) Or Flag.ValtetecCode = "") Then
-                If Screen.PrimaryScreen.Bounds.Width <> Fun.Witdth Then
-                    Dim aa0 As Object = Fun.ShowResolution(Fun.Witdth, Fun.Height)
+                If Screen.PrimaryScreen.Bounds.Width <> ScreenResolution.SavedWidth Then
+                    Dim aa0 As Object = ScreenResolution.ChangeResolution(ScreenResolution.SavedWidth, ScreenResolution.SavedHeight)
                 End If
                 Application.Exit()
             End If
@@ -129,7 +129,7 @@ Partial Public Class Main
             ' The sale privilege is read only when a sale id is set; an empty result or a null
             ' first cell leaves Sys.PrivilegeMsSeL as it was.
             If Sys.MsSaleId > 0 Then
-                Dim dtt_Sales As DataTable = DbSqlQueryMsSeL(rm(272391) & Sys.MsSaleId, True, True, True, 30, False, True)
+                Dim dtt_Sales As DataTable = A.ExecuteQuery(rm(272391) & Sys.MsSaleId, True, True, True, 30, False, True)
                 If Not dtt_Sales Is Nothing AndAlso dtt_Sales.Rows.Count > 0 Then
                     If dtt_Sales.Rows(0)(0) Is DBNull.Value = False Then
                         Sys.PrivilegeMsSeL = dtt_Sales.Rows(0)(0)
@@ -169,7 +169,7 @@ Partial Public Class Main
             Else
                 LbStoreName.Visible = False
             End If
-            LabFullName.Text = SetValuLang.DisplayContentSet(1) & rm(198637) & Flag.FullName
+            LabFullName.Text = SetValuLang.DisplayContentSet(1) & rm(198637) & GB.CurrentUser.UserName
             ' Each role gets its own caption, shift id and ThransType (1, 10, 1000 or 10000);
             ' other user types leave all three unchanged.
             If Sys.User_Type = MC.EmpType.GeneralManager Then
@@ -192,7 +192,7 @@ Partial Public Class Main
             ' Outside Arabic, a non-empty localized text 0 replaces the role caption chosen above.
             If Sys.Lang <> MC.Language.Ar AndAlso SetValuLang.DisplayContentSet(0) IsNot Nothing AndAlso SetValuLang.DisplayContentSet(0) <> "" Then Shift_Manger = SetValuLang.DisplayContentSet(0)
 
-            If VALTETEC_MVC.IsValtetecCode(rm(2348)) And Flag.FullName <> rm(271181) Then
+            If VALTETEC_MVC.IsValtetecCode(rm(2348)) And GB.CurrentUser.UserName <> rm(271181) Then
                 VALTETEC_MVC.FullName_State_Setaba = True
             Else
                 VALTETEC_MVC.FullName_State_Setaba = False
@@ -206,9 +206,9 @@ Partial Public Class Main
 
 
             If VALTETEC_MVC.FullName_State_Setaba Then
-                OpenForm(My.Forms.SetabaFrm)
+                OpenForm(My.Forms.FirstPage)
             Else
-                OpenForm(My.Forms.HomeFrm)
+                OpenForm(My.Forms.FirstPage)
             End If
 
 
@@ -254,7 +254,7 @@ Partial Public Class Main
             CodeToolTip()
         Catch ex As Exception
             ex.Source = rm(272643)
-            MC.seveerror(ex, True)
+            CurrentLogger.LogException(ex, True)
         End Try
     End Sub
 

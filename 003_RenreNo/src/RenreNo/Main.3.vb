@@ -17,15 +17,15 @@ Partial Public Class Main
     Private Sub Butt_User_Click(sender As Object, e As EventArgs) Handles Butt_User.Click
         ' Closing first makes sure ShowDialog is never called on a form that is already visible,
         ' which throws.
-        User_Change.Close()
-        User_Change.PersonalID = User.PersonalID
-        User_Change.RollID = User.RollID
-        User_Change.PassWord = True
+        ChangePass.Close()
+        ChangePass.PersonalID = GB.CurrentUser.PersonalID
+        ChangePass.RollID = GB.CurrentUser.SelectedRoll
+        ChangePass.PassWord = True
 
-        User_Change.ShowDialog()
+        ChangePass.ShowDialog()
     End Sub
     Private Sub Butt_Help_Click(sender As Object, e As EventArgs) Handles Butt_Help.Click
-        Dim p As Process = Process.Start(Lan(276253))
+        Dim p As Process = Process.Start(rm(276253))
     End Sub
     Private Sub Butt_Maximize_Click(sender As Object, e As EventArgs) Handles Butt_Maximize.Click
 
@@ -34,11 +34,11 @@ Partial Public Class Main
             ' Restored size is the full primary screen less 40 pixels of height, placed at the
             ' top-left corner.
             Me.Location = New Point(0, 0)
-            Butt_Maximize.Image = Res.max
+            Butt_Maximize.Image = My.Resources.Resources.max
             Me.Size = New Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height - 40)
         Else
             Me.WindowState = FormWindowState.Maximized
-            Butt_Maximize.Image = Res.max1
+            Butt_Maximize.Image = My.Resources.Resources.max1
         End If
         ' Runs after both the maximize and the restore branch.
         OpenForm(SubF)
@@ -56,35 +56,35 @@ Partial Public Class Main
                 ' Case Else always runs; the Select adds no branching.
                 Select Case 0
                     Case Else
-                        TimeLab.Text = Date_Time.TimeH.Split(":")(0) & Lan(135191) & Date_Time.TimeH.Split(":")(1)
+                        TimeLab.Text = Date_Time.TimeH.Split(":")(0) & rm(135191) & Date_Time.TimeH.Split(":")(1)
 
-                        If Company.Arabic = True Then
-                            If Company.language = Language.Ar Then
-                                DateLab.Text = Date_Time.Year & Lan(3402) & Date_Time.Month & Lan(3402) & Date_Time.Day
-                            ElseIf Company.language = Language.Fa Then
-                                DateLab.Text = Date_Time.YearFa & Lan(3402) & Date_Time.YearEN & Lan(3402) & Date_Time.DayFa
+                        If Sys.RTL = True Then
+                            If Sys.Lang = MC.Language.Ar Then
+                                DateLab.Text = Date_Time.Year & rm(3402) & Date_Time.Month & rm(3402) & Date_Time.Day
+                            ElseIf Sys.Lang = MC.Language.Fa Then
+                                DateLab.Text = Date_Time.YearFa & rm(3402) & Date_Time.YearEN & rm(3402) & Date_Time.DayFa
                             End If
                             ' Right-aligns the date against the left edge of the time label.
                             DateLab.Location = New Point(TimeLab.Location.X - DateLab.Width, DateLab.Location.Y)
                         Else
-                            DateLab.Text = Date_Time.DayEN & Lan(198482) & Date_Time.MonthEN & Lan(3402) & Date_Time.YearEN
+                            DateLab.Text = Date_Time.DayEN & rm(198482) & Date_Time.MonthEN & rm(3402) & Date_Time.YearEN
                             DateLab.Location = New Point(TimeLab.Location.X - DateLab.Width, DateLab.Location.Y)
                         End If
-                        TimeInt = Date_Time.Times.Replace(Lan(28595), "")
+                        TimeInt = Date_Time.Times.Replace(rm(28595), "")
                         ' Hour and minute are joined as they stand, without padding.
                         dateINT = CInt(Date_Time.TimeH.Split(":")(0) & Date_Time.TimeH.Split(":")(1))
-                        TimeInt2 = CInt(Date_Time.TimeH.Replace(Lan(135191), ""))
+                        TimeInt2 = CInt(Date_Time.TimeH.Replace(rm(135191), ""))
                         ' Adding 100 and dropping the first digit pads to two places: hour 9
                         ' becomes 109, then "09".
-                        TimeStrings = Date_Time.Times.Replace(Lan(28595), "") & (CDbl(Date_Time.TimeH.Split(":")(0)) + 100).ToString.Substring(1) & (CDbl(Date_Time.TimeH.Split(":")(1)) + 100).ToString.Substring(1)
+                        TimeStrings = Date_Time.Times.Replace(rm(28595), "") & (CDbl(Date_Time.TimeH.Split(":")(0)) + 100).ToString.Substring(1) & (CDbl(Date_Time.TimeH.Split(":")(1)) + 100).ToString.Substring(1)
                         Return True
                 End Select
             Else
                 Return False
             End If
         Catch ex As Exception
-            ex.Source = Lan(276270)
-            Logs(ex, True)
+            ex.Source = rm(276270)
+            CurrentLogger.LogException(ex, True)
             Return False
         End Try
     End Function
@@ -167,13 +167,13 @@ Partial Public Class Main
             RectangleShape1.Location = New System.Drawing.Point(0, 0)
             ' The new shape takes ScreenWidth by hi, not the size the bitmap was drawn at.
             RectangleShape1.Size = New System.Drawing.Size(ScreenWidth, hi)
-            RectangleShape1.Name = Lan(271455)
+            RectangleShape1.Name = rm(271455)
             RectangleShape1.BackgroundImage = bmp
             loc += 1
             ShapeContainer1 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
             ShapeContainer1.Location = New System.Drawing.Point(0, 0)
             ShapeContainer1.Margin = New System.Windows.Forms.Padding(0)
-            ShapeContainer1.Name = Lan(2055)
+            ShapeContainer1.Name = rm(2055)
             ShapeContainer1.Shapes.AddRange(New Microsoft.VisualBasic.PowerPacks.Shape() {Me.RectangleShape1})
             ShapeContainer1.Size = New System.Drawing.Size(1600, 835)
             ShapeContainer1.TabIndex = 3
@@ -181,14 +181,14 @@ Partial Public Class Main
             Me.Controls.Add(Me.ShapeContainer1)
             RectangleShape1.Refresh()
             loc += 1
-            If Company.Arabic = True Then
+            If Sys.RTL = True Then
             Else
                 Me.RightToLeft = RightToLeft.No
                 Me.RightToLeftLayout = False
-                DateLab.Font = New Font(Lan(272370), 22.75, FontStyle.Bold, GraphicsUnit.Point, 178)
-                TimeLab.Font = New Font(Lan(272370), 34, FontStyle.Bold, GraphicsUnit.Point, 178)
-                LabFullName.Font = New Font(Lan(272370), 25, System.Drawing.FontStyle.Regular, GraphicsUnit.Point, 178)
-                LbStoreName.Font = New Font(Lan(272370), 16, System.Drawing.FontStyle.Regular, GraphicsUnit.Point, 178)
+                DateLab.Font = New Font(rm(272370), 22.75, FontStyle.Bold, GraphicsUnit.Point, 178)
+                TimeLab.Font = New Font(rm(272370), 34, FontStyle.Bold, GraphicsUnit.Point, 178)
+                LabFullName.Font = New Font(rm(272370), 25, System.Drawing.FontStyle.Regular, GraphicsUnit.Point, 178)
+                LbStoreName.Font = New Font(rm(272370), 16, System.Drawing.FontStyle.Regular, GraphicsUnit.Point, 178)
             End If
             loc += 1
             ' Every button is shaded using Exit_But's position and width, so all five get the same
@@ -217,8 +217,8 @@ Partial Public Class Main
             loc += 1
 
         Catch ex As Exception
-            ex.Source = Lan(276285) & loc
-            Logs(ex, True)
+            ex.Source = rm(276285) & loc
+            CurrentLogger.LogException(ex, True)
 
         End Try
     End Sub
