@@ -272,3 +272,38 @@ Namespace RenreNo
         End Sub
     End Module
 End Namespace
+
+Namespace RenreNo
+    ''' <summary>
+    ''' The work of this session that Main writes to its state file on closing: the ids of the open
+    ''' tax-collect, cancel, order, sale, collect and return items, each with its kinds and flags,
+    ''' and the slots. The screens that sell fill them; none is open at the start.
+    ''' </summary>
+    Public Module CustomSystem
+        Public Class SessionEntity
+            Public Id As Integer
+            Public Code As String
+        End Class
+
+        Public SessionKey As String = Guid.NewGuid().ToString("N")
+        Public SessionUser As New SessionEntity
+        Public SessionShift As New SessionEntity
+        Public TaxCollectIds, CancelIds, OrderIds, SaleIds, CollectIds, ReturnIds As New List(Of String)
+        Public TaxCollectKinds, CancelKinds, OrderKinds, SaleKinds, CollectKinds, ReturnKinds As New List(Of Integer)
+        Public TaxCollectFlags, CancelFlags, OrderFlags, SaleFlags, CollectFlags, ReturnFlags As New List(Of Boolean)
+        Public TaxCollectExtraFlags, CancelExtraFlags, OrderExtraFlags, SaleExtraFlags, CollectExtraFlags, ReturnExtraFlags As List(Of Boolean)
+        Public AllIds As List(Of String)() = {}
+        Public AllKinds As List(Of Integer)() = {}
+        Public AllFlags As List(Of Boolean)() = {}
+        Public AllExtraFlags As List(Of Boolean)() = {}
+    End Module
+
+    Public Module AppMain
+        Public Class SessionState
+            Public StateNumber As Integer
+            Public StateText As String = ""
+        End Class
+
+        Public Session As New SessionState
+    End Module
+End Namespace
