@@ -194,13 +194,13 @@ Namespace RenreNo
 
         ''' <summary>The user of this role with this password (no rows when there is none).</summary>
         Public Function GetUser(ByVal password As String, ByVal roleId As Integer) As DataTable
-            Return A.ExecuteQuery("SELECT * FROM USER_TABLE WHERE PassWord = @PassWord AND RollID = @RollID", True, True, True, 30UI, False, True,
+            Return A.ExecuteQuery("SELECT * FROM Users WHERE PassWord = @PassWord AND RollID = @RollID", True, True, True, 30UI, False, True,
                                   {New SqlParameter("@PassWord", password), New SqlParameter("@RollID", roleId)})
         End Function
 
         ''' <summary>Sets the password of the user with this personal id and role.</summary>
         Public Function EditUser(ByVal password As String, ByVal personalId As Integer, ByVal roleId As Integer) As Boolean
-            Return A.ExecuteQuery("UPDATE USER_TABLE SET PassWord = @PassWord WHERE PersonalID = @PersonalID AND RollID = @RollID", False, True, True, 30UI, False, True,
+            Return A.ExecuteQuery("UPDATE Users SET PassWord = @PassWord WHERE PersonalID = @PersonalID AND RollID = @RollID", False, True, True, 30UI, False, True,
                                   {New SqlParameter("@PassWord", password), New SqlParameter("@PersonalID", personalId), New SqlParameter("@RollID", roleId)})
         End Function
 
