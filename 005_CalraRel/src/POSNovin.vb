@@ -6,9 +6,7 @@ Imports System.Threading
 Imports Intek.PcPosLibrary
 Imports System.Timers
 Imports System.Xml
-Imports LanriFen.POS
 
-Namespace LanriFen
 Public Class POSNovin
 
     Dim WithEvents ti As System.Timers.Timer
@@ -215,7 +213,7 @@ Public Class POSNovin
             Catch ex2 As Exception
             End Try
             ex.Source = "<PayAmount_SSP1126>"
-            ErrorLog.WriteLog(ex, False)
+            Runtime.ErrorLogger.LogException(ex, False)
             Dim ErrResp As POS.POS.POSResponseData = New POS.POS.POSResponseData()
             ErrResp.ResponseCode = 100
             ErrResp.ResponseFa = "<TRANSACTION_ERROR>"
@@ -575,4 +573,3 @@ Partial Public Class POSNovin
     End Class
 
 End Class
-End Namespace

@@ -9,7 +9,6 @@ Imports System.Net.Sockets
 Imports System.Net.NetworkInformation
 Imports System.IO.Ports
 
-Namespace LanriFen
 ''' <summary>
 ''' Drives a networked card terminal through the PC-POS library, copies the terminal's result into
 ''' one reused POSResponseData, and reports it through the POSResponse event.
@@ -346,7 +345,7 @@ Public Class POSOmidPay
 
             End Try
             ex.Source = "PayAmount"
-            GenericLogErrorFunction.LogError(ex, False)
+            Runtime.ErrorLogger.LogException(ex, False)
             Dim _theError As POS.POS.POSResponseData = New POS.POS.POSResponseData
             _theError.ResponseCode = 100
             _theError.ResponseFa = "خطا در برقراری ارتباط با پایانه پرداخت"
@@ -368,4 +367,3 @@ Public Class POSOmidPay
     End Sub
 End Class
 
-End Namespace

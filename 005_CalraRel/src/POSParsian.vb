@@ -71,7 +71,7 @@ Public Class POSParsian
     Private Responded As Boolean
     Private LastReq As Byte()
 
-    Private RespObj As Response
+    Private RespObj As Intek.PcPosLibrary.Response
 
     ''' <summary>
     ''' Only configures the port: 19200 baud, 8 data bits, no parity, one stop bit, no

@@ -1,12 +1,9 @@
-Imports LanriFen.Class_Functions
 Imports PcPosClassLibrary
 Imports System.Text
 Imports System.Threading
 Imports System.Net.Sockets
 Imports System.Net
-Imports LanriFen.Class_Settings
 
-Namespace LanriFen
 ''' <summary>
 ''' Drives a PcPos terminal through one card sale: send the amount, wait for the kiosk to
 ''' acknowledge, then confirm or reverse. POSResponse is raised at most once while Raised stays
@@ -43,6 +40,7 @@ Public Class POSPasargad
     Private HeaderByte As Byte() = {Convert.ToByte(69), Convert.ToByte(205), Convert.ToByte(242), Convert.ToByte(147), Convert.ToByte(219), Convert.ToByte(181), Convert.ToByte(117), Convert.ToByte(142)}
 
     Private m_ip As EndPoint
+    Private m_ReferenceNumber As String
     Private m_Socket As Socket
 
     Private Crc16Tab As UShort() = New UShort(255) {}
@@ -189,7 +187,7 @@ Public Class POSPasargad
 
         Catch ex As Exception
             ex.Source = "fgrg"
-            WriteToLog(ex, False)
+            Runtime.ErrorLogger.LogException(ex, False)
             Dim thePOSResponseData As New POS.POS.POSResponseData
             ' Code 100 is not in the error table, so it marks a local connection failure rather
             ' than a bank response.
@@ -359,4 +357,3 @@ Public Class POSPasargad
 #End Region
 
 End Class
-End Namespace

@@ -27,6 +27,14 @@ Public Class TlvNode
         Return Me
     End Function
 
+    ''' <summary>
+    ''' The value of the first entry added or read under Tag (padding aside), or "" when there is none.
+    ''' </summary>
+    Public Function GetValue(ByVal Tag As String) As String
+        Dim n As TlvNode = lst.Find(Function(x) x.Tag.Trim() = Tag)
+        Return If(n Is Nothing, "", n.Value)
+    End Function
+
     Public Function Print(ByVal indent As String) As String
         Dim accum As String = ""
         If lst.Count = 0 Then
