@@ -7,3 +7,4 @@ cd "$(dirname "$0")/.."
 : > stubs/.pids
 start() { nohup "$@" > "stubs/.$(basename "$1").log" 2>&1 & echo $! >> stubs/.pids; }
 # One line a stand-in:
+start stubs/SqlServer/bin/Debug/net10.0/SqlServer 14330 stubs/.RenreNo.db 003_RenreNo/src/Database/Schema.sql
