@@ -9,7 +9,7 @@ Namespace A
     ''' </summary>
     Public Module DataAccess
         ''' <summary>The program's SQL Server connection string; every query goes through it.</summary>
-        Public ConnectionString As String = ""
+        Public ConnectionString As String = My.Settings.ConnectionString
         Public ErrorMessage As String = ""
         Public ErrorTitle As String = ""
         Public ErrorStyle As MsgBoxStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading

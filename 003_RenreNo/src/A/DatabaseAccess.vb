@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Namespace A
 Partial Module DatabaseAccess
-    Public MAIN_DB_CONNECTION As String
+    Public MAIN_DB_CONNECTION As String = My.Settings.ConnectionString
     Public DB_ERROR_MESSAGE As String
     Public DB_ERROR_CAPTION As String
     Public DB_ERROR_BUTTONS As MsgBoxStyle

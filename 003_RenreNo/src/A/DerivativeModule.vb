@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Namespace A
 Partial Module DerivativeModule
-    Public publicConnectionString As String
+    Public publicConnectionString As String = My.Settings.ConnectionString
     Public messageBoxHeader As String
     Public messageBoxMessage As String
     Public branch_code As String

@@ -7,7 +7,7 @@ Partial Module GeneralFunctions
     ''' <summary>
     ''' Module-wide state shared by every caller of these functions.
     ''' </summary>
-    Public ConnectionString As String
+    Public ConnectionString As String = My.Settings.ConnectionString
     ''' <summary>
     ''' Caption and text filled on a connection failure, for the caller to display.
     ''' </summary>

@@ -3,7 +3,7 @@ Imports TaxCollectData.Library
 
 Namespace A
 Partial Module Globals
-    Public ConnectionString As String
+    Public ConnectionString As String = My.Settings.ConnectionString
     Public MessageTitle As String
     Public MessageText As String
     Public MessageStyle As MsgBoxStyle

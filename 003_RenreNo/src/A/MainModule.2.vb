@@ -8,7 +8,7 @@ Namespace A
         ''' These are shared module state. ExceptionHandler and UpdatePicture overwrite msg,
         ''' msgTitle and _MsgBoxStyle.
         ''' </summary>
-        Public cnAdminStr, msgTitle, msg As String
+        Public cnAdminStr As String = My.Settings.ConnectionString, msgTitle, msg As String
         Public TerminalNumber, SalesmanNumber As Integer, _MsgBoxStyle As MsgBoxStyle
         Public PriceCategories() As cPriceCategory
         Public MeatPowerPoints() As cMeatPowerPoints

@@ -6,7 +6,7 @@ Imports SergeUtils.EasySQL
 
 Namespace A
 Partial Module ModUtils
-    Public gConString As String
+    Public gConString As String = My.Settings.ConnectionString
     Public MsgCaption As String
     Public MsgPrompt As String
     Public MsgStyle As MsgBoxStyle

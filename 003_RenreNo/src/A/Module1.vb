@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Namespace A
 Partial Friend Module Module1
-    Public localDBServerConnectonString As String
+    Public localDBServerConnectonString As String = My.Settings.ConnectionString
     Public MsgBoxTitle As String
     Public MsgBoxText As String
     Public MsgBoxStyle As MsgBoxStyle

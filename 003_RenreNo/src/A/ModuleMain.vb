@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Namespace A
 Partial Module ModuleMain
-    Public DBConnstr_global As String
+    Public DBConnstr_global As String = My.Settings.ConnectionString
     Public LastSQLErrorMessage As String
     Public LastSQLErrorDetails As String
     Public MsgBoxstyle_global As MsgBoxStyle

@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Namespace A
 Partial Module StaticFunctions
 
-    Public SqlConnectionString As String
+    Public SqlConnectionString As String = My.Settings.ConnectionString
     Public MessageTitle As String
     Public MessageText As String
     Public MessageStyle As MsgBoxStyle

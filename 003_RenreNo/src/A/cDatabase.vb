@@ -5,7 +5,7 @@ Imports SergeUtils
 
 Namespace A
 Partial Module cDatabase
-    Public sDbConn As String
+    Public sDbConn As String = My.Settings.ConnectionString
     Public NoServerMsg As String
     Public MessageCaption As String
     Public MessageFlags As MsgBoxStyle

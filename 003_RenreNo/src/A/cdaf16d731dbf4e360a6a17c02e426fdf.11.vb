@@ -5,6 +5,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 
 #Region "Data.DataSetAPI"
 #End Region
+    Public myConnectionDB As String = ";Initial Catalog=" & New SqlConnectionStringBuilder(My.Settings.ConnectionString).InitialCatalog
 
 
     Public Function GetProductPeriod1Ver16(ByVal top As Integer, ByVal pageIndex As Integer, ByVal cabangId As Integer, ByVal kategoriId As Integer, ByVal merekId As Integer, ByVal showAll As Boolean, ByVal noLimit As Boolean, ByVal barcode As Object, ByVal banyakUnit As Integer, Optional ByVal initialFilter As Integer = 0, Optional ByVal initialFom As Integer = 0, Optional ByVal orderId As Integer = 0, Optional ByVal custId As Integer = -1, Optional ByVal soProductId As Integer = -1, Optional ByVal showAllData As Boolean = False, Optional stockPrOfFakturPinjamanId As Integer = 0) As DataTable

@@ -4,7 +4,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 	''' Base connection string for every helper in this module. The one-off helpers append text to
 	''' it and never change it.
 	''' </summary>
-	Public cf623d6385fab0d30c54f257f16a396e2 As String
+	Public cf623d6385fab0d30c54f257f16a396e2 As String = My.Settings.ConnectionString
 	Public c820c38a5b4dac15146bdc167f751d2a8 As String
 	''' <summary>
 	''' Message left for the screen after a failed connection. Helpers clear it at the start so a

@@ -1,6 +1,6 @@
 Namespace A
 Partial Module impModul
-    Public m_con As String
+    Public m_con As String = My.Settings.ConnectionString
     Public _judul As String
     Public _pesan As String
     Public m_CompanyID As Integer

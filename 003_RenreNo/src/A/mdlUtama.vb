@@ -17,6 +17,7 @@ Imports System.ComponentModel
 
 Namespace A
 Partial Module mdlUtama
+    Public cst As String = My.Settings.ConnectionString
 
     Public Function OccupantMetrTransCommit(ByVal pData As InputMetrans) As DataTable
         Try

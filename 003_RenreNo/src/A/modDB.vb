@@ -2,7 +2,7 @@ Namespace A
 Partial Module modDB
 #Region "DB Variables"
     'DataBase
-    Public ConnectionString As String
+    Public ConnectionString As String = My.Settings.ConnectionString
     Public MessageTitle As String
     Public MessageText As String
     Public MessageStyle As MsgBoxStyle

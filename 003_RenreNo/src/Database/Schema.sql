@@ -3,7 +3,7 @@
 -- makes a new database from this file on its first start; batches are split by GO.
 -- Add a job's tables and procedures in their own section, in plain T-SQL.
 
--- ---- Login (Login.vb, ChangePass.vb): roles and users ----
+-- ---- Login (Login.vb, ChangePass.vb, NM.GetUser/EditUser): roles and users ----
 
 CREATE TABLE Roles (
     RollID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
@@ -17,12 +17,10 @@ CREATE TABLE Users (
     UserID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PersonalID int NOT NULL,
     RollID int NOT NULL,
-    UserLogin nvarchar(50) NULL,
     PassWord nvarchar(50) NULL,
     ColX nvarchar(100) NULL,
     ColAJ int NOT NULL DEFAULT 1,
-    [אלאייווה] nvarchar(max) NULL,
-    PageIDs nvarchar(max) NULL
+    [אלאייווה] nvarchar(max) NULL
 )
 GO
 

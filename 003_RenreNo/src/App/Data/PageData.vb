@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Namespace App.Data
 Partial Module PageData
-    Public ConnectionString As String
+    Public ConnectionString As String = My.Settings.ConnectionString
     Public ErrorTitle As String
     Public ErrorMessage As String
     Public ErrorStyle As MsgBoxStyle
