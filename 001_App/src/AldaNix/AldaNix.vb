@@ -687,10 +687,11 @@ Namespace AldaNix
                                                 response = request.GetResponse()
                                                 j = New StreamReader(response.GetResponseStream()).ReadToEnd()
                                                 response.Close()
-
-                                                Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
-                                                ex.Source = ResourceStrings.ReadString(12038)
-                                                DatabaseSettingsLoader.LogException(ex)
+                                                If j = "" OrElse Not IsNumeric(j) Then
+                                                    Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                                    ex.Source = ResourceStrings.ReadString(12038)
+                                                    DatabaseSettingsLoader.LogException(ex)
+                                                End If
                                             Catch ex As WebException
 
                                                 Dim gex As New Exception
@@ -722,7 +723,7 @@ Namespace AldaNix
                         End If
 
                         stepNo += 1
-                        IO.File.WriteAllText(AppDomain.CurrentDomain.BaseDirectory & ResourceStrings.ReadString(7320), DatabaseSettingsLoader.DefaultContent.Remarks)
+                        IO.File.WriteAllText(AppDomain.CurrentDomain.BaseDirectory & ResourceStrings.ReadString(7320), currentDetails.Remarks)
                         stepNo += 1
                         retries = 0
                     End If

@@ -720,15 +720,14 @@ EndRead:
             ' LockTime is yyyyMMddHHmm, so the last four digits are HHmm. The text is converted to
             ' a number here.
             Dim minPart As Integer = CInt(OldDate Mod 10000)
-            ' Steps back one minute. 1430 becomes 1429, and 1400 becomes 1359 because a zero
-            ' minute borrows from the hour.
-            Dim newminpart As Integer = If(minPart Mod 100 = 0, (minPart \ 100 - 1) * 100 + 59, minPart \ 100 * 100 + minPart Mod 100 - 1)
+            ' Steps back one minute. 1430 becomes 1429, 1400 becomes 1359 because a zero
+            ' minute borrows from the hour, and 0000 becomes 2359.
+            Dim newminpart As Integer = If(minPart Mod 100 = 0, ((minPart \ 100 + 23) Mod 24) * 100 + 59, minPart \ 100 * 100 + minPart Mod 100 - 1)
             ' Adding 10000 and dropping the first digit pads the result to four digits, so 905
             ' becomes "0905". The date part stays in front.
             Dim NewDate As String = (OldDate \ 10000).ToString & (newminpart + 10000).ToString.Substring(1)
-            ' When the minute before falls on 2359, the value comes from PreDate on the date part
-            ' instead.
-            If newminpart = 2359 Then NewDate = PreDate(OldDate \ 10000)
+            ' When the minute before falls on 2359, the date part comes from PreDate instead.
+            If newminpart = 2359 Then NewDate = PreDate(OldDate \ 10000) & "2359"
             ' Accepting the previous minute lets a value written just before a minute boundary
             ' still match.
             If IsEqualArrays(Hasher.ComputeHash(System.Text.Encoding.ASCII.GetBytes(NewDate)), theStoreData.Rows(0)(0)) Then Return True

@@ -4,9 +4,13 @@ Imports System.Data.SqlClient
 Namespace App.DatabaseConfig
 Partial Module DatabaseSettingsLoader
 
-    Public ErrorMessage, DayNames(), MonthNames(), WeekdayNames() As String
+    Public ErrorMessage As String, DayNames() As String = Global.AldaNix.DBModule.DayArray, MonthNames() As String = Global.AldaNix.DBModule.MonthArray, WeekdayNames() As String = Global.AldaNix.DBModule.WeekArray
 
     Public ConnectionString, FallbackConnectionString As String
+
+    Public ConnectionPart1, ConnectionPart2, ConnectionPart3, ConnectionPart4, ConnectionPart5, ContentText As String
+    Public FeatureEnabled As Boolean
+    Public ContentColor, DisplayLevel As Integer
 
     Public Function LoadCurrentDate() As CustomerDetails
 
@@ -299,9 +303,9 @@ Partial Module DatabaseSettingsLoader
     End Function
 
     ''' <summary>
-    ''' This is untyped, so Encrypt is resolved late, at run time.
+    ''' This is untyped, so ComputeHash is resolved late, at run time.
     ''' </summary>
-    Private _hashProvider
+    Private _hashProvider = System.Security.Cryptography.SHA1.Create()
 
     Public Function IsActivationValid() As Boolean
 
@@ -316,20 +320,20 @@ Partial Module DatabaseSettingsLoader
 
             Dim stamp As String = currentDate.Remarks
 
-            If HashMatches(_hashProvider.Encrypt(System.Text.Encoding.ASCII.GetBytes(stamp)), config.Rows(0).Item(0)) Then Return True
+            If HashMatches(_hashProvider.ComputeHash(System.Text.Encoding.ASCII.GetBytes(stamp)), config.Rows(0).Item(0)) Then Return True
 
             ' The stamp's last four digits are HHmm. The code also accepts the previous minute, so
-            ' 1405 is checked again as 1404 and 1400 as 1359.
+            ' 1405 is checked again as 1404, 1400 as 1359 and 0000 as 2359 of the day before.
             Dim lastDigits As Integer = stamp Mod 10000
-            Dim previousMinute As Integer = If((lastDigits Mod 100 = 0), ((lastDigits \ 100) - 1) * 100 + 59, (lastDigits \ 100) * 100 + (lastDigits Mod 100) - 1)
+            Dim previousMinute As Integer = If((lastDigits Mod 100 = 0), (((lastDigits \ 100) + 23) Mod 24) * 100 + 59, (lastDigits \ 100) * 100 + (lastDigits Mod 100) - 1)
 
             ' Adding 10000 and dropping the first digit pads to four digits, so 905 becomes
             ' "0905".
             Dim previousStamp As String = stamp \ 10000 & (previousMinute + 10000).ToString.Substring(1)
 
-            If previousMinute = 2359 Then previousStamp = SharedHelpers.GetAdjustedDate(stamp \ 10000)
+            If previousMinute = 2359 Then previousStamp = Global.AldaNix.MainModule.PreDate(stamp \ 10000) & "2359"
 
-            If HashMatches(_hashProvider.Encrypt(System.Text.Encoding.ASCII.GetBytes(previousStamp)), config.Rows(0).Item(0)) Then Return True
+            If HashMatches(_hashProvider.ComputeHash(System.Text.Encoding.ASCII.GetBytes(previousStamp)), config.Rows(0).Item(0)) Then Return True
 
             Return False
 

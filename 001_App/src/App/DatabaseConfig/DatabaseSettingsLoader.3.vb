@@ -212,7 +212,7 @@ retry:
 
                 command.Parameters.Add(ResourceStrings.ReadString(2632), SqlDbType.Bit)
                 ' These values come from module-level state rather than arguments.
-                command.Parameters(ResourceStrings.ReadString(2632)).Value = SharedHelpers.Features.IsEnabled
+                command.Parameters(ResourceStrings.ReadString(2632)).Value = SharedHelpers.Features.[ReadOnly]
 
                 command.Parameters.Add(ResourceStrings.ReadString(2663), SqlDbType.Bit)
                 command.Parameters(ResourceStrings.ReadString(2663)).Value = isRefund

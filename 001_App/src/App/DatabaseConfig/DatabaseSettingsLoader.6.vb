@@ -88,6 +88,9 @@ Namespace App.DatabaseConfig
             Public Nonce As ULong
             Public Flags As Integer
             Public Comment As String
+            Public Id, PostPaidTypeId, SleepTime As Integer
+            Public LastSentId, BaseUrl, ApiUser, ApiPassword As String
+            Public StopSending As Boolean
         End Structure
 
     End Module

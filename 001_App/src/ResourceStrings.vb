@@ -1,0 +1,20 @@
+' ResourceStrings: this service's name for the program's one hidden-string lookup, A.StringTable
+' (003_RenreNo/src/A/StringTable.vb with A.ResourceDecryptor, both compiled into this assembly as
+' well), which reads an encoded manifest resource of the assembly it sits in. No such resource ships
+' with this service, so a lookup throws: a job whose strings are hidden stops there.
+Friend Module ResourceStrings
+    Function ReadString(ByVal index As Integer) As String
+        Return A.StringTable.GetString(index)
+    End Function
+End Module
+
+Namespace A
+    ''' <summary>
+    ''' The name A.StringTable calls A.ResourceDecryptor by.
+    ''' </summary>
+    Friend Class ResourceDecoder
+        Friend Shared Function Decode(ByVal tag As Long, ByVal source As IO.Stream) As Byte()
+            Return ResourceDecryptor.DecryptStreamSafe(tag, source)
+        End Function
+    End Class
+End Namespace
