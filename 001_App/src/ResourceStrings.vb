@@ -7,14 +7,3 @@ Friend Module ResourceStrings
         Return A.StringTable.GetString(index)
     End Function
 End Module
-
-Namespace A
-    ''' <summary>
-    ''' The name A.StringTable calls A.ResourceDecryptor by.
-    ''' </summary>
-    Friend Class ResourceDecoder
-        Friend Shared Function Decode(ByVal tag As Long, ByVal source As IO.Stream) As Byte()
-            Return ResourceDecryptor.DecryptStreamSafe(tag, source)
-        End Function
-    End Class
-End Namespace
