@@ -87,6 +87,7 @@ Partial Public Class ChangeAppset
 
         ' This call is required by the designer.
         InitializeComponent()
+        InitializeFileTools()
         ' Add any initialization after the InitializeComponent() call.
 
     End Sub

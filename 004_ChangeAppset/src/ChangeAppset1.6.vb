@@ -59,7 +59,7 @@ Partial Public Class ChangeAppset1
                     ConDB.InitialCatalog = ibInitialCatalog.Text
                     ConDB.UserID = ibUserID.Text
                     ConDB.Password = ibPwd.Text
-                    Execute_NonQuery(ConDB, Reader.ReadToEnd.Replace("#Source#", ibInitialCatalog.Text))
+                    ExecuteTotalCommand(ConDB, Reader.ReadToEnd.Replace("#Source#", ibInitialCatalog.Text))
                     Reader.Close()
                 End If
             Next
@@ -118,7 +118,7 @@ Partial Public Class ChangeAppset1
                     ConDB.UserID = ibUserID.Text
                     ConDB.Password = ibPwd.Text
 
-                    If CheckUIDValidity(ConDB) = True Then
+                    If TestSqlConnection(ConDB) = True Then
                         With New FolderBrowserDialog
                             If CheckNewStartup(ConDB) = False Then
                                 .Description = "Chọn thư mục xuất file Setup"
@@ -130,7 +130,7 @@ Partial Public Class ChangeAppset1
                                 CreateCommandBatg(fileName, ConDB, .SelectedPath)
                             ElseIf Path.GetExtension(openFileDialog1.FileName).TrimStart("."c) = "dtx" Then
                                 Dim reader = New StreamReader(fileName)
-                                Execute_NonQuery(ConDB, reader.ReadToEnd.Replace("#Source#", ibInitialCatalog.Text))
+                                ExecuteTotalCommand(ConDB, reader.ReadToEnd.Replace("#Source#", ibInitialCatalog.Text))
                             End If
                         End With
                     Else

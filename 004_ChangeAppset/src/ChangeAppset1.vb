@@ -226,5 +226,6 @@ Partial Public Class ChangeAppset1
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        InitializeExportTools()
     End Sub
 End Class

@@ -1,0 +1,105 @@
+' Layout of the settings-file tools (ChangeAppset.4 to .7): their buttons and fields, created
+' after InitializeComponent in one flow panel below the settings.
+Partial Public Class ChangeAppset
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button31 As System.Windows.Forms.Button
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents cmdLocal As System.Windows.Forms.Button
+    Friend WithEvents c1cfdf0ac8f38f323005cd19b83fecae9 As System.Windows.Forms.Button
+    Friend WithEvents c5caf8ca1e3c31005110d59db327e769a As System.Windows.Forms.Button
+    Friend WithEvents FileToolsPanel As System.Windows.Forms.FlowLayoutPanel
+
+    Private Sub InitializeFileTools()
+        Me.FileToolsPanel = New System.Windows.Forms.FlowLayoutPanel()
+        Me.Button4 = New System.Windows.Forms.Button()
+        Me.Button5 = New System.Windows.Forms.Button()
+        Me.Button8 = New System.Windows.Forms.Button()
+        Me.Button11 = New System.Windows.Forms.Button()
+        Me.Button12 = New System.Windows.Forms.Button()
+        Me.Button13 = New System.Windows.Forms.Button()
+        Me.Button14 = New System.Windows.Forms.Button()
+        Me.Button31 = New System.Windows.Forms.Button()
+        Me.cmdSave = New System.Windows.Forms.Button()
+        Me.cmdLocal = New System.Windows.Forms.Button()
+        Me.c1cfdf0ac8f38f323005cd19b83fecae9 = New System.Windows.Forms.Button()
+        Me.c5caf8ca1e3c31005110d59db327e769a = New System.Windows.Forms.Button()
+        Me.TextBox2 = New System.Windows.Forms.TextBox()
+        Me.TextBox3 = New System.Windows.Forms.TextBox()
+        Me.TextBox4 = New System.Windows.Forms.TextBox()
+        Me.CheckBox62 = New System.Windows.Forms.RadioButton()
+        Me.TextBox54 = New System.Windows.Forms.ComboBox()
+        Me.NumericUpDown15 = New System.Windows.Forms.NumericUpDown()
+        Me.NumericUpDown16 = New System.Windows.Forms.NumericUpDown()
+        Me.NumericUpDown17 = New System.Windows.Forms.NumericUpDown()
+        Me.SysConf_New_TypeDS = New System.Windows.Forms.NumericUpDown()
+        Me.SysConf_New_BP_Code = New System.Windows.Forms.NumericUpDown()
+        Me.SysConf_New_DS_ID = New System.Windows.Forms.NumericUpDown()
+        Me.SysConf_New_Price_ID = New System.Windows.Forms.NumericUpDown()
+        Me.cd1b21f4a608b8910f7c3cf61180c573c = New System.Windows.Forms.RadioButton()
+        Me.cf5a1e2827336ec8422c4cc9d8db07665 = New System.Windows.Forms.NumericUpDown()
+        Me.c99d9ad4659d83b8500b3fc614d602f27 = New System.Windows.Forms.TextBox()
+        Me.Button4.Name = "Button4"
+        Me.Button4.Text = "Button4"
+        Me.Button5.Name = "Button5"
+        Me.Button5.Text = "Button5"
+        Me.Button8.Name = "Button8"
+        Me.Button8.Text = "Button8"
+        Me.Button11.Name = "Button11"
+        Me.Button11.Text = "Button11"
+        Me.Button12.Name = "Button12"
+        Me.Button12.Text = "Button12"
+        Me.Button13.Name = "Button13"
+        Me.Button13.Text = "Button13"
+        Me.Button14.Name = "Button14"
+        Me.Button14.Text = "Button14"
+        Me.Button31.Name = "Button31"
+        Me.Button31.Text = "Button31"
+        Me.cmdSave.Name = "cmdSave"
+        Me.cmdSave.Text = "cmdSave"
+        Me.cmdLocal.Name = "cmdLocal"
+        Me.cmdLocal.Text = "cmdLocal"
+        Me.c1cfdf0ac8f38f323005cd19b83fecae9.Name = "c1cfdf0ac8f38f323005cd19b83fecae9"
+        Me.c1cfdf0ac8f38f323005cd19b83fecae9.Text = "c1cfdf0ac8f38f323005cd19b83fecae9"
+        Me.c5caf8ca1e3c31005110d59db327e769a.Name = "c5caf8ca1e3c31005110d59db327e769a"
+        Me.c5caf8ca1e3c31005110d59db327e769a.Text = "c5caf8ca1e3c31005110d59db327e769a"
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox4.Name = "TextBox4"
+        Me.CheckBox62.Name = "CheckBox62"
+        Me.CheckBox62.Text = "CheckBox62"
+        Me.TextBox54.Name = "TextBox54"
+        Me.NumericUpDown15.Name = "NumericUpDown15"
+        Me.NumericUpDown16.Name = "NumericUpDown16"
+        Me.NumericUpDown17.Name = "NumericUpDown17"
+        Me.SysConf_New_TypeDS.Name = "SysConf_New_TypeDS"
+        Me.SysConf_New_BP_Code.Name = "SysConf_New_BP_Code"
+        Me.SysConf_New_DS_ID.Name = "SysConf_New_DS_ID"
+        Me.SysConf_New_Price_ID.Name = "SysConf_New_Price_ID"
+        Me.cd1b21f4a608b8910f7c3cf61180c573c.Name = "cd1b21f4a608b8910f7c3cf61180c573c"
+        Me.cd1b21f4a608b8910f7c3cf61180c573c.Text = "cd1b21f4a608b8910f7c3cf61180c573c"
+        Me.cf5a1e2827336ec8422c4cc9d8db07665.Name = "cf5a1e2827336ec8422c4cc9d8db07665"
+        Me.c99d9ad4659d83b8500b3fc614d602f27.Name = "c99d9ad4659d83b8500b3fc614d602f27"
+        Me.FileToolsPanel.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button4, Me.Button5, Me.Button8, Me.Button11, Me.Button12, Me.Button13, Me.Button14, Me.Button31, Me.cmdSave, Me.cmdLocal, Me.c1cfdf0ac8f38f323005cd19b83fecae9, Me.c5caf8ca1e3c31005110d59db327e769a, Me.TextBox2, Me.TextBox3, Me.TextBox4, Me.CheckBox62, Me.TextBox54, Me.NumericUpDown15, Me.NumericUpDown16, Me.NumericUpDown17, Me.SysConf_New_TypeDS, Me.SysConf_New_BP_Code, Me.SysConf_New_DS_ID, Me.SysConf_New_Price_ID, Me.cd1b21f4a608b8910f7c3cf61180c573c, Me.cf5a1e2827336ec8422c4cc9d8db07665, Me.c99d9ad4659d83b8500b3fc614d602f27})
+        Me.FileToolsPanel.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.FileToolsPanel.AutoSize = True
+        Me.Controls.Add(Me.FileToolsPanel)
+    End Sub
+
+    ' The file the tools work on is the one chosen in the form's own dialog.
+    Private Sub ChangeAppset_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        If ImageOpenFileDialog.ShowDialog() = DialogResult.OK Then
+            DirectoryName = ImageOpenFileDialog.FileName
+            FileAddress = DirectoryName
+            strFileName = DirectoryName
+            c85bd41754f539970bbbb5e57fd468240 = DirectoryName
+        End If
+    End Sub
+End Class
