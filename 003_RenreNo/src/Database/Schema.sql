@@ -262,3 +262,79 @@ BEGIN
     DROP TABLE #Items
 END
 GO
+
+-- ---- 001_App, the AldaNix sync service (DatabaseSettingsLoader, DBModule): the store row, the
+-- activation code and the Persian date that the trial and lock check read ----
+
+-- The store, as DBModule.ReadStore reads it: PrintSetting and OrderSetting are flag bytes,
+-- HolidayMode and NormalMode 8 bytes each, SMS the panel's 'Code,UserName,PassWord[,Company[,LineType]]'
+-- as UTF-8, StartVal the install day as UTF-8 digits, and StoreVal the lock's SHA-1, which the lock
+-- service (007_Lock) writes each minute and DBModule.CheckLock compares.
+CREATE TABLE Store (
+    StoreName nvarchar(100) NULL,
+    StoreLogo varbinary(max) NULL,
+    AddedTime int NULL,
+    FishMessage nvarchar(max) NULL,
+    CourierFishMessage nvarchar(max) NULL,
+    KioskFishMessage nvarchar(max) NULL,
+    TotalDiscount smallint NULL,
+    KioskDiscount smallint NULL,
+    LastNetID int NULL,
+    SMS varbinary(max) NULL,
+    SMSSell nvarchar(max) NULL,
+    SMSReady nvarchar(max) NULL,
+    SMSCourier nvarchar(max) NULL,
+    PrintSetting varbinary(2) NULL,
+    OrderSetting varbinary(3) NULL,
+    HolidayMode varbinary(8) NULL,
+    NormalMode varbinary(8) NULL,
+    StartVal varbinary(20) NULL,
+    StoreVal varbinary(20) NULL
+)
+GO
+
+-- The activation code DatabaseSettingsLoader.IsActivationValid compares (row Id 1).
+CREATE TABLE Config (
+    Id int NOT NULL PRIMARY KEY,
+    PasswordCode varbinary(50) NULL
+)
+GO
+
+-- The Persian (solar) date of @d as yyyyMMdd, as DBModule.GiveDateWeek reads it for the lock's
+-- minute stamp.
+CREATE FUNCTION dbo.CalculatePersianDate (@d datetime)
+RETURNS varchar(8)
+AS
+BEGIN
+    DECLARE @gy int, @gm int, @gd int, @gy2 int, @days int, @jy int, @jm int, @jd int
+    SET @gy = YEAR(@d)
+    SET @gm = MONTH(@d)
+    SET @gd = DAY(@d)
+    SET @gy2 = CASE WHEN @gm > 2 THEN @gy + 1 ELSE @gy END
+    -- Days from a fixed start, then whole 33-year and 4-year cycles of the solar calendar.
+    SET @days = 355666 + 365 * @gy + (@gy2 + 3) / 4 - (@gy2 + 99) / 100 + (@gy2 + 399) / 400 + @gd
+        + CASE @gm WHEN 1 THEN 0 WHEN 2 THEN 31 WHEN 3 THEN 59 WHEN 4 THEN 90 WHEN 5 THEN 120 WHEN 6 THEN 151
+                   WHEN 7 THEN 181 WHEN 8 THEN 212 WHEN 9 THEN 243 WHEN 10 THEN 273 WHEN 11 THEN 304 ELSE 334 END
+    SET @jy = -1595 + 33 * (@days / 12053)
+    SET @days = @days % 12053
+    SET @jy = @jy + 4 * (@days / 1461)
+    SET @days = @days % 1461
+    IF @days > 365
+    BEGIN
+        SET @jy = @jy + (@days - 1) / 365
+        SET @days = (@days - 1) % 365
+    END
+    -- Months 1 to 6 have 31 days, the others 30 (29 or 30 for the last).
+    IF @days < 186
+    BEGIN
+        SET @jm = 1 + @days / 31
+        SET @jd = 1 + @days % 31
+    END
+    ELSE
+    BEGIN
+        SET @jm = 7 + (@days - 186) / 30
+        SET @jd = 1 + (@days - 186) % 30
+    END
+    RETURN CAST(@jy * 10000 + @jm * 100 + @jd AS varchar(8))
+END
+GO
