@@ -46,7 +46,7 @@ sealed partial class Engine : IDisposable
     SqliteConnection conn;
     int registered = -1, tranCount, tryDepth, lastError, nextHandle = 1;
     long tranId, rowcount;
-    bool nocount;
+    bool nocount, fmtOnly, browse;
     readonly List<string> savepoints = new();
     readonly Dictionary<int, (string decl, string stmt)> prepared = new();
     internal SqlError Caught;
@@ -81,7 +81,7 @@ sealed partial class Engine : IDisposable
     public void Reset()
     {
         conn.Dispose();
-        tranCount = 0; savepoints.Clear(); nocount = false; prepared.Clear();
+        tranCount = 0; savepoints.Clear(); nocount = fmtOnly = browse = false; prepared.Clear();
         Open();
     }
 
@@ -162,8 +162,11 @@ sealed partial class Engine : IDisposable
         }
     }
 
+    static readonly bool trace = Environment.GetEnvironmentVariable("SQLSERVER_TRACE") == "1";
+
     public void Batch(string text, TdsWriter w)
     {
+        if (trace) Console.WriteLine("batch: " + text);
         try
         {
             Sync();
@@ -182,6 +185,7 @@ sealed partial class Engine : IDisposable
     {
         string proc = name;
         Frame f = null;
+        if (trace) Console.WriteLine("rpc " + (name ?? "#" + procId) + ": " + string.Join(", ", ps.Select(p => p.Name + "=" + Conv.Text(Conv.ToSqlite(p.Value)))));
         try
         {
             Sync();
@@ -323,6 +327,8 @@ sealed partial class Engine : IDisposable
                 }
             case OptionStmt o:
                 if (o.T.Count > 1 && o.T[0].Is("NOCOUNT")) nocount = o.T[1].Is("ON");
+                if (o.T.Count > 1 && o.T[0].Is("FMTONLY")) fmtOnly = o.T[1].Is("ON");
+                if (o.T.Count > 1 && o.T[0].Is("NO_BROWSETABLE")) browse = o.T[1].Is("ON");
                 break;
             case SqlStmt q: RunSql(q.T, f); break;
             case ExecStmt e: ExecProc(e, f); break;
@@ -435,7 +441,7 @@ sealed partial class Engine : IDisposable
             if (m.StartsWith("no such table: ")) e = new SqlError(208, "Invalid object name '" + m[15..] + "'.");
             else if (m.StartsWith("no such column: ")) e = new SqlError(207, "Invalid column name '" + m[16..] + "'.");
             else if (m.StartsWith("no such function: ")) e = new SqlError(195, "'" + m[18..] + "' is not a recognized built-in function name.");
-            else if (m.StartsWith("UNIQUE constraint failed")) e = new SqlError(2627, "Violation of UNIQUE KEY constraint. Cannot insert duplicate key (" + m[25..] + ").", true, 14);
+            else if (m.StartsWith("UNIQUE constraint failed: ")) e = Duplicate(m[26..]);
             else if (m.StartsWith("NOT NULL constraint failed: ")) e = new SqlError(515, "Cannot insert the value NULL into column '" + m[28..] + "'; column does not allow nulls. INSERT fails.", true);
             else if (m.StartsWith("FOREIGN KEY")) e = new SqlError(547, "The statement conflicted with a FOREIGN KEY constraint.", true);
             else if (m.Contains("syntax error")) e = new SqlError(102, "Incorrect syntax: " + m);
@@ -446,9 +452,28 @@ sealed partial class Engine : IDisposable
         }
     }
 
+    // "T.a, T.b" of SQLite's message: a PRIMARY KEY or a UNIQUE KEY violation, as SQL Server words it.
+    SqlError Duplicate(string cols)
+    {
+        var parts = cols.Split(", ").Select(x => x.Trim()).ToList();
+        string table = parts[0][..Math.Max(0, parts[0].LastIndexOf('.'))];
+        var names = parts.Select(x => x[(x.LastIndexOf('.') + 1)..]).ToHashSet(StringComparer.OrdinalIgnoreCase);
+        var pk = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+        using (var c = conn.CreateCommand())
+        {
+            c.CommandText = "SELECT name FROM pragma_table_info(@t) WHERE pk > 0";
+            c.Parameters.AddWithValue("@t", table);
+            using var r = c.ExecuteReader();
+            while (r.Read()) pk.Add(r.GetString(0));
+        }
+        bool isPk = pk.Count > 0 && pk.SetEquals(names);
+        return new SqlError(2627, "Violation of " + (isPk ? "PRIMARY KEY constraint 'PK_" : "UNIQUE KEY constraint 'UQ_") + table + "'. Cannot insert duplicate key in object 'dbo." + table + "'.", true, 14);
+    }
+
     void RunSql(List<Tok> toks, Frame f)
     {
         var k = toks[0];
+        if (fmtOnly && !k.Is("SELECT", "WITH")) return;
         if (k.Is("SELECT"))
         {
             int i = 1;
@@ -509,7 +534,9 @@ sealed partial class Engine : IDisposable
                     if (f.W != null)
                     {
                         var names = Enumerable.Range(0, r.FieldCount).Select(r.GetName).ToArray();
-                        f.W.Result(Columns(sql, names, rows), rows);
+                        var cols = Columns(sql, names, rows, ItemTypes(toks, f));
+                        if (fmtOnly) rows.Clear();
+                        f.W.Result(cols, rows, browse);
                         Done(f, 0xC1, rows.Count);
                     }
                 }
@@ -529,18 +556,78 @@ sealed partial class Engine : IDisposable
     void Done(Frame f, int cmd, long count) => f.W?.Done(f.InProc ? (byte)0xFF : (byte)0xFD, nocount ? 0x01 : 0x11, cmd, count);
 
     // Column types: the declared type of a table column, else what the values are.
-    Column[] Columns(string sql, string[] names, List<object[]> rows)
+    // The types a SELECT's items name: a variable, CAST/CONVERT to a type, an N'' literal.
+    static ColType[] ItemTypes(List<Tok> t, Frame f)
+    {
+        if (!t[0].Is("SELECT")) return null;
+        int i = 1;
+        if (i < t.Count && t[i].Is("DISTINCT", "ALL")) i++;
+        if (i < t.Count && t[i].Is("TOP")) i = t[i + 1].Op("(") ? Lexer.Close(t, i + 1) + 1 : i + 2;
+        int end = i, d = 0;
+        for (; end < t.Count; end++)
+        {
+            if (t[end].Op("(") || t[end].Is("CASE")) d++;
+            else if (t[end].Op(")") || (t[end].Is("END") && d > 0)) d--;
+            else if (d == 0 && t[end].Is("FROM", "INTO", "WHERE", "GROUP", "ORDER", "UNION", "HAVING", "EXCEPT", "INTERSECT")) break;
+        }
+        if (end < t.Count && t[end].Is("UNION", "EXCEPT", "INTERSECT")) return null;
+        var items = Lexer.Split(t, i, end);
+        var r = new ColType[items.Count];
+        for (int k = 0; k < items.Count; k++)
+        {
+            var it = items[k];
+            int n = it.Count;
+            if (n >= 2 && it[n - 2].Is("AS")) n -= 2;
+            else if (n >= 2 && (it[n - 1].K == TK.Quoted || (it[n - 1].K == TK.Word && !it[n - 1].Is("END")) || it[n - 1].K == TK.Str) && !it[n - 2].Op(".") && !it[n - 2].K.Equals(TK.Op)) n -= 1;
+            if (n == 1 && it[0].K == TK.Var && f.Vars.TryGetValue(it[0].T, out var v)) r[k] = v.Type;
+            else if (n == 1 && it[0].K == TK.Str) r[k] = ColType.NVarChar;
+            else if (n > 3 && it[0].Is("CAST", "TRY_CAST", "CONVERT", "TRY_CONVERT") && it[1].Op("(") && Lexer.Close(it, 1) == n - 1)
+            {
+                List<Tok> type;
+                if (it[0].Is("CAST", "TRY_CAST"))
+                {
+                    int dd = 0, asAt = -1;
+                    for (int j = 2; j < n - 1; j++) { if (it[j].Op("(")) dd++; else if (it[j].Op(")")) dd--; else if (dd == 0 && it[j].Is("AS")) asAt = j; }
+                    type = asAt < 0 ? new() : it.GetRange(asAt + 1, n - 2 - asAt);
+                }
+                else type = Lexer.Split(it, 2, n - 1)[0];
+                r[k] = ColType.FromDecl(string.Concat(type.Select(x => x.T)));
+            }
+        }
+        return r;
+    }
+
+    Column[] Columns(string sql, string[] names, List<object[]> rows, ColType[] hints = null)
     {
         var decl = new string[names.Length];
+        var table = new string[names.Length];
+        var origin = new string[names.Length];
         if (SQLitePCL.raw.sqlite3_prepare_v2(conn.Handle, sql, out var stmt) == 0)
         {
-            for (int i = 0; i < decl.Length; i++) decl[i] = SQLitePCL.raw.sqlite3_column_decltype(stmt, i).utf8_to_string();
+            for (int i = 0; i < decl.Length; i++)
+            {
+                decl[i] = SQLitePCL.raw.sqlite3_column_decltype(stmt, i).utf8_to_string();
+                if (!browse) continue;
+                table[i] = SQLitePCL.raw.sqlite3_column_table_name(stmt, i).utf8_to_string();
+                origin[i] = SQLitePCL.raw.sqlite3_column_origin_name(stmt, i).utf8_to_string();
+            }
             SQLitePCL.raw.sqlite3_finalize(stmt);
+        }
+        var keys = new Dictionary<string, (HashSet<string> pk, string identity)>(StringComparer.OrdinalIgnoreCase);
+        foreach (var tn in table.Where(x => x != null).Distinct())
+        {
+            var pk = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+            string identity = null;
+            using var c = conn.CreateCommand();
+            c.CommandText = "SELECT name, type, pk FROM pragma_table_info(@t) WHERE pk > 0";
+            c.Parameters.AddWithValue("@t", tn);
+            using (var r = c.ExecuteReader()) while (r.Read()) { pk.Add(r.GetString(0)); if (r.GetString(1) == "INTEGER") identity = r.GetString(0); }
+            keys[tn] = (pk, pk.Count == 1 ? identity : null);
         }
         var cols = new Column[names.Length];
         for (int i = 0; i < cols.Length; i++)
         {
-            var ct = ColType.FromDecl(decl[i] is "INTEGER" or "REAL" or "TEXT" or "BLOB" ? null : decl[i]);
+            var ct = ColType.FromDecl(decl[i] is "INTEGER" or "REAL" or "TEXT" or "BLOB" ? null : decl[i]) ?? (hints != null && i < hints.Length ? hints[i] : null);
             bool anyLong = false, anyDouble = false, anyStr = false, anyBlob = false, allDates = true, big = false, max = false;
             foreach (var row in rows)
             {
@@ -556,7 +643,12 @@ sealed partial class Engine : IDisposable
                 ct = anyBlob ? ColType.VarBinary : anyStr ? (allDates && !anyLong && !anyDouble ? ColType.DateTime : ColType.NVarChar)
                     : anyDouble ? ColType.Float : ColType.Int;
             if (ct.T == Ty.Int && big) ct = ColType.BigInt;
-            cols[i] = new Column(names[i], ct) { Max = max || (ct.T == Ty.VarBinary && anyBlob) };
+            cols[i] = new Column(names[i], ct) { Max = max || (ct.T == Ty.VarBinary && anyBlob), Table = table[i], Origin = origin[i] };
+            if (table[i] != null && keys.TryGetValue(table[i], out var k))
+            {
+                cols[i].Key = k.pk.Contains(origin[i]);
+                cols[i].Identity = origin[i].Equals(k.identity, StringComparison.OrdinalIgnoreCase);
+            }
         }
         return cols;
     }

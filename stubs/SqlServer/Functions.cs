@@ -40,7 +40,7 @@ static class Functions
             var m = System.Text.RegularExpressions.Regex.Match(s, rx.TrimStart('^').StartsWith(".*") ? rx.Replace("^.*", "") : rx, System.Text.RegularExpressions.RegexOptions.IgnoreCase);
             return m.Success ? (long)m.Index + 1 : 0L;
         });
-        F("TSQL_CONVERT", a => Convert(Conv.Text(A(a, 0)), A(a, 1), A(a, 2), false));
+        F("TSQL_CONVERT", a => Convert(Conv.Text(A(a, 0)), A(a, 3) is long scale && Conv.Num(A(a, 1)) is double x ? x.ToString("F" + scale, Inv) : A(a, 1), A(a, 2), false));
         F("TSQL_TRY_CONVERT", a => Convert(Conv.Text(A(a, 0)), A(a, 1), A(a, 2), true));
         F("TSQL_DATEADD", a =>
         {

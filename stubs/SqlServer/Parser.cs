@@ -67,7 +67,7 @@ sealed class Parser
 
     Stmt Statement()
     {
-        var k = Cur;
+        var k = Cur ?? throw Syntax();
         if (k.Is("BEGIN"))
         {
             if (Next != null && Next.Is("TRAN", "TRANSACTION", "DISTRIBUTED"))

@@ -211,6 +211,8 @@ static class Translator
         t = Names(t, cx);
         t = Functions(t);
         t = Top(t);
+        t = Output(t);
+        t = Joins(t);
         t = Plus(t, cx);
         var r = new List<Tok>();
         for (int i = 0; i < t.Count; i++)
@@ -269,9 +271,17 @@ static class Translator
                     type = parts[0]; expr = parts[1]; rest = parts.Count > 2 ? parts[2] : null;
                 }
                 r.Add(new Tok(TK.Word, k.Is("TRY_CAST", "TRY_CONVERT") ? "TSQL_TRY_CONVERT" : "TSQL_CONVERT")); r.Add(new Tok(TK.Op, "("));
-                r.Add(new Tok(TK.Str, string.Concat(type.Select(x => x.T)).ToLowerInvariant()));
+                string tn = string.Concat(type.Select(x => x.T)).ToLowerInvariant();
+                r.Add(new Tok(TK.Str, tn));
                 r.Add(new Tok(TK.Op, ",")); r.AddRange(expr);
-                if (rest != null) { r.Add(new Tok(TK.Op, ",")); r.AddRange(rest); }
+                // a money or decimal(p,s) value made text keeps its scale: the scale goes along
+                var inner2 = expr.Count > 3 && expr[0].T.EndsWith("_CONVERT") && expr[2].K == TK.Str && Lexer.Close(expr, 1) == expr.Count - 1 ? ColType.FromDecl(expr[2].T) : null;
+                if ((tn.Contains("char") || tn.Contains("text")) && inner2 != null && (inner2.T == Ty.Money || inner2.T == Ty.Decimal))
+                {
+                    r.Add(new Tok(TK.Op, ",")); r.AddRange(rest ?? new List<Tok> { new(TK.Word, "NULL") });
+                    r.Add(new Tok(TK.Op, ",")); r.Add(new Tok(TK.Num, inner2.T == Ty.Money ? "2" : inner2.S.ToString()));
+                }
+                else if (rest != null) { r.Add(new Tok(TK.Op, ",")); r.AddRange(rest); }
                 r.Add(new Tok(TK.Op, ")"));
                 i = close;
                 continue;
@@ -319,6 +329,123 @@ static class Translator
             t.InsertRange(end, lim);
         }
         return t;
+    }
+
+    // INSERT/UPDATE/DELETE ... OUTPUT INSERTED.x, DELETED.y ... becomes ... RETURNING x, y.
+    static List<Tok> Output(List<Tok> t)
+    {
+        if (t.Count == 0 || !t[0].Is("INSERT", "UPDATE", "DELETE")) return t;
+        int d = 0, at = -1;
+        for (int i = 1; i < t.Count && at < 0; i++)
+        {
+            if (t[i].Op("(")) d++; else if (t[i].Op(")")) d--;
+            else if (d == 0 && t[i].Is("OUTPUT")) at = i;
+        }
+        if (at < 0) return t;
+        int end = at + 1;
+        for (d = 0; end < t.Count; end++)
+        {
+            if (t[end].Op("(")) d++; else if (t[end].Op(")")) d--;
+            else if (d == 0 && t[end].Is("VALUES", "SELECT", "FROM", "WHERE", "DEFAULT", "INTO")) break;
+        }
+        if (end < t.Count && t[end].Is("INTO")) throw new SqlError(50000, "OUTPUT ... INTO is not supported by this server.");
+        var list = new List<Tok>();
+        for (int i = at + 1; i < end; i++)
+        {
+            if (t[i].Is("INSERTED", "DELETED") && i + 1 < end && t[i + 1].Op(".")) { i++; continue; }
+            list.Add(t[i]);
+        }
+        var r = t.Take(at).Concat(t.Skip(end)).ToList();
+        r.Add(new Tok(TK.Word, "RETURNING"));
+        r.AddRange(list);
+        return r;
+    }
+
+    static readonly string[] JoinWords = { "JOIN", "INNER", "LEFT", "RIGHT", "FULL", "CROSS", "OUTER" };
+    static readonly string[] ClauseEnds = { "WHERE", "GROUP", "ORDER", "HAVING", "UNION", "EXCEPT", "INTERSECT", "LIMIT", "OPTION", "FOR", "WINDOW", "RETURNING", "SET", "ON" };
+
+    // T-SQL's nested joins (A JOIN B JOIN C ON c1 ON c2) get SQLite's parentheses: A JOIN (B JOIN C ON c1) ON c2.
+    static List<Tok> Joins(List<Tok> t)
+    {
+        bool nested = false;
+        for (int i = 0; i + 1 < t.Count && !nested; i++)
+            if (t[i].Is("JOIN"))
+            {
+                // after the joined table, another JOIN comes before this one's ON
+                int d = 0;
+                for (int j = i + 1; j < t.Count; j++)
+                {
+                    if (t[j].Op("(")) d++; else if (t[j].Op(")")) { if (--d < 0) break; }
+                    else if (d == 0 && t[j].Is("ON", "WHERE", "GROUP", "ORDER", "HAVING", "UNION", "CROSS") || t[j].Op(",")) break;
+                    else if (d == 0 && t[j].Is("JOIN")) { nested = true; break; }
+                }
+            }
+        if (!nested) return t;
+        var r = new List<Tok>();
+        int p = 0;
+        while (p < t.Count)
+        {
+            r.Add(t[p]);
+            if (t[p++].Is("FROM")) r.AddRange(Source(t, ref p));
+        }
+        return r;
+    }
+
+    static bool AtJoin(List<Tok> t, int p) => p < t.Count && t[p].Is(JoinWords);
+
+    static List<Tok> Source(List<Tok> t, ref int p)
+    {
+        var left = Primary(t, ref p);
+        while (AtJoin(t, p))
+        {
+            var jt = new List<Tok>();
+            while (p < t.Count && !t[p].Is("JOIN")) jt.Add(t[p++]);
+            jt.Add(t[p++]);
+            bool cross = jt[0].Is("CROSS");
+            var right = cross ? Primary(t, ref p) : Source(t, ref p);
+            bool group = right.Count > 0 && !cross && NestedJoin(right);
+            var res = new List<Tok>(left);
+            res.AddRange(jt);
+            if (group) res.Add(new Tok(TK.Op, "("));
+            res.AddRange(right);
+            if (group) res.Add(new Tok(TK.Op, ")"));
+            if (!cross && p < t.Count && t[p].Is("ON"))
+            {
+                res.Add(t[p++]);
+                int d = 0;
+                while (p < t.Count)
+                {
+                    if (t[p].Op("(")) d++; else if (t[p].Op(")")) { if (d == 0) break; d--; }
+                    else if (d == 0 && (t[p].Is(JoinWords) || t[p].Is(ClauseEnds) || t[p].Op(",") || t[p].Op(";"))) break;
+                    res.Add(t[p++]);
+                }
+            }
+            left = res;
+            if (p < t.Count && t[p].Is("ON")) break;      // the ON of an outer join
+        }
+        if (p < t.Count && t[p].Op(",")) { left.Add(t[p++]); left.AddRange(Source(t, ref p)); }
+        return left;
+    }
+
+    static bool NestedJoin(List<Tok> s)
+    {
+        int d = 0;
+        foreach (var k in s) { if (k.Op("(")) d++; else if (k.Op(")")) d--; else if (d == 0 && k.Is("JOIN")) return true; }
+        return false;
+    }
+
+    static List<Tok> Primary(List<Tok> t, ref int p)
+    {
+        var r = new List<Tok>();
+        int d = 0;
+        while (p < t.Count)
+        {
+            if (t[p].Op("(")) d++;
+            else if (t[p].Op(")")) { if (d == 0) break; d--; }
+            else if (d == 0 && (t[p].Is(JoinWords) || t[p].Is(ClauseEnds) || t[p].Op(",") || t[p].Op(";"))) break;
+            r.Add(t[p++]);
+        }
+        return r;
     }
 
     static bool Stringy(List<Tok> t, int i, IContext cx, bool left)

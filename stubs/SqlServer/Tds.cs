@@ -51,6 +51,7 @@ sealed class ColType
 sealed class Column
 {
     public string Name; public ColType Type; public bool Max;
+    public string Table, Origin; public bool Key, Identity;   // where a table column comes from (browse mode)
     public Column(string name, ColType type) { Name = name; Type = type; }
 }
 
@@ -107,10 +108,35 @@ sealed class TdsWriter
         B(0xAC); U16(ordinal); BVarChar(name); B(1); I32(0); U16(1); TypeInfo(c); Value(c, v);
     }
 
-    public void Result(Column[] cols, List<object[]> rows)
+    public void Result(Column[] cols, List<object[]> rows, bool browse = false)
     {
         B(0x81); U16(cols.Length);
-        foreach (var c in cols) { I32(0); U16(1); TypeInfo(c); BVarChar(c.Name); }
+        foreach (var c in cols) { I32(0); U16(c.Identity ? 0x19 : 0x09); TypeInfo(c); BVarChar(c.Name); }
+        if (browse)
+        {
+            // TABNAME and COLINFO: the base table, key and expression of each column (for SqlCommandBuilder)
+            var tables = cols.Where(c => c.Table != null).Select(c => c.Table).Distinct(StringComparer.OrdinalIgnoreCase).ToList();
+            Sized(0xA4, t =>
+            {
+                foreach (var tn in tables)
+                {
+                    var parts = tn.Split('.');
+                    t.B((byte)parts.Length);
+                    foreach (var part in parts) t.USVarChar(part);
+                }
+            });
+            Sized(0xA5, t =>
+            {
+                for (int i = 0; i < cols.Length; i++)
+                {
+                    var c = cols[i];
+                    int tn = c.Table == null ? 0 : tables.FindIndex(x => x.Equals(c.Table, StringComparison.OrdinalIgnoreCase)) + 1;
+                    bool renamed = c.Origin != null && !c.Origin.Equals(c.Name, StringComparison.Ordinal);
+                    t.B((byte)(i + 1)); t.B((byte)tn); t.B((byte)((tn == 0 ? 0x04 : 0) | (c.Key ? 0x08 : 0) | (renamed ? 0x20 : 0)));
+                    if (renamed) t.BVarChar(c.Origin);
+                }
+            });
+        }
         foreach (var r in rows) { B(0xD1); for (int i = 0; i < cols.Length; i++) Value(cols[i], r[i]); }
     }
 
