@@ -59,7 +59,8 @@ sealed partial class Engine : IDisposable
     {
         conn = new SqliteConnection(new SqliteConnectionStringBuilder { DataSource = DatabaseFile, Pooling = false, DefaultTimeout = 30 }.ToString());
         conn.Open();
-        Run("PRAGMA busy_timeout = 15000; PRAGMA journal_mode = WAL; CREATE TABLE IF NOT EXISTS __modules (name TEXT PRIMARY KEY COLLATE NOCASE, kind TEXT, source TEXT)");
+        Run("PRAGMA busy_timeout = 15000; PRAGMA journal_mode = WAL; CREATE TABLE IF NOT EXISTS __modules (name TEXT PRIMARY KEY COLLATE NOCASE, kind TEXT, source TEXT);"
+            + "CREATE VIEW IF NOT EXISTS \"sys.sysprocesses\" AS SELECT 0 AS spid, 0 AS dbid WHERE 0");
         Functions.Register(conn, this);
         registered = -1;
     }

@@ -68,6 +68,7 @@ sealed class Parser
     Stmt Statement()
     {
         var k = Cur ?? throw Syntax();
+        if (k.Is("ELSE", "END")) throw Syntax();
         if (k.Is("BEGIN"))
         {
             if (Next != null && Next.Is("TRAN", "TRANSACTION", "DISTRIBUTED"))
@@ -283,7 +284,7 @@ sealed class Parser
                     else if (kind == "INSERT" && !body && k.Is("SELECT", "EXEC", "EXECUTE")) cont = body = true;
                     else if (kind == "UPDATE" && !set && k.Is("SET")) cont = set = true;
                     else if (kind == "WITH" && k.Is("SELECT", "INSERT", "UPDATE", "DELETE", "MERGE")) { kind = k.Up; cont = true; }
-                    else if (kind == "ALTER" && k.Is("ALTER", "DROP", "SET")) cont = true;
+                    else if (kind == "ALTER" && (k.Is("ALTER", "DROP", "SET") || (k.Is("ROLLBACK") && prev.Is("WITH")))) cont = true;
                     else if (kind == "DELETE" && k.Is("SELECT") && prev.Is("AS")) cont = true;
                     if (!cont) break;
                 }
