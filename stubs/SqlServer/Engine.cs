@@ -859,7 +859,9 @@ sealed partial class Engine : IDisposable
             pf.Vars[p.Name] = new Var { Type = ct, Decl = p.Decl, Value = Coerce(ct, p.Decl, v) };
         }
         bool saved = nocount;
-        try { ExecList(m.Body, pf); } finally { nocount = saved; }
+        try { ExecList(m.Body, pf); }
+        catch (SqlError e) { e.Proc ??= m.Name; throw; }
+        finally { nocount = saved; }
         return pf;
     }
 
