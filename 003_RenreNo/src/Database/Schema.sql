@@ -338,3 +338,28 @@ BEGIN
     RETURN CAST(@jy * 10000 + @jm * 100 + @jd AS varchar(8))
 END
 GO
+
+-- ---- 004_ChangeAppset (ChangeAppset1.7: AppSetOnOff, FillObj): module switches, trial day count ----
+
+-- The module switches (0 or 1) and the trial's start (Web_Txt01, a Persian yyyyMMdd), one row a
+-- store; FillObj reads the row with ID 06, AppSetOnOff writes a switch to every row.
+CREATE TABLE appsettings (
+    ID int NOT NULL PRIMARY KEY,
+    Opt_Int01 int NULL, Opt_Int02 int NULL, Opt_Int03 int NULL, Opt_Int04 int NULL, Opt_Int05 int NULL,
+    Opt_Int06 int NULL, Opt_Int07 int NULL, Opt_Int08 int NULL, Opt_Int09 int NULL, Opt_Int10 int NULL,
+    Opt_Int11 int NULL, Opt_Int12 int NULL, Opt_Int13 int NULL, Opt_Int14 int NULL, Opt_Int15 int NULL,
+    Opt_Int16 int NULL, Opt_Int17 int NULL, Opt_Int18 int NULL, Opt_Int19 int NULL, Opt_Int20 int NULL,
+    Opt_Int21 int NULL, Opt_Int22 int NULL, Opt_Int23 int NULL, Opt_Int24 int NULL, Opt_Int25 int NULL,
+    Opt_Int26 int NULL, Opt_Int27 int NULL, Opt_Int28 int NULL, Opt_Int29 int NULL,
+    Web_Int01 int NULL, Web_Int02 int NULL, Web_Int03 int NULL, Web_Int04 int NULL, Web_Int05 int NULL,
+    Web_Int06 int NULL, Web_Int07 int NULL, Web_Int08 int NULL, Web_Int09 int NULL, Web_Int10 int NULL,
+    Web_Txt01 nvarchar(50) NULL
+)
+GO
+
+-- Stored values by number; FillObj keeps the trial day count in object 06.
+CREATE TABLE Objects (
+    ObjID int NOT NULL PRIMARY KEY,
+    Object01 varbinary(max) NULL
+)
+GO
