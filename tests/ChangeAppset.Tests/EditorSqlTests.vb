@@ -34,7 +34,7 @@ Public Class EditorSqlTests
     Public Sub LoginTestSaysWhetherTheServerAnswers()
         Using e = Editor()
             e.DataBaseName.PerformClick()
-            e.SQLServerInstanceNameText.Text = ",14339"
+            e.SQLServerInstanceNameText.Text = ",1"
             e.DataBaseName.PerformClick()
         End Using
         Assert.Equal({"پیام سیستم", "خطا"}, Captions.ToArray())
