@@ -40,6 +40,7 @@ sealed partial class Engine : IDisposable
     static int schemaVersion = -1, modulesVersion = -1;
     static HashSet<string> tables = new(StringComparer.OrdinalIgnoreCase), functions = new(StringComparer.OrdinalIgnoreCase);
     static HashSet<string> textCols = new(StringComparer.OrdinalIgnoreCase), numCols = new(StringComparer.OrdinalIgnoreCase);
+    static Dictionary<string, ColType> colTypes = new(StringComparer.OrdinalIgnoreCase);   // a column name's type, where all tables agree
     static readonly Dictionary<string, Module> modules = new(StringComparer.OrdinalIgnoreCase);
     static int spids = 50;
 
@@ -55,12 +56,26 @@ sealed partial class Engine : IDisposable
 
     public Engine() { Open(); }
 
+    // SQL Server's catalog views, over SQLite's (the stand-in's own tables left out).
+    const string Objects = "FROM sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite%' AND substr(name,1,2) <> '__' AND name NOT LIKE 'sys.%' AND name NOT LIKE 'INFORMATION_SCHEMA.%'";
+    const string Catalog =
+        "CREATE VIEW IF NOT EXISTS \"sys.sysprocesses\" AS SELECT 0 AS spid, 0 AS dbid WHERE 0;"
+        + "CREATE VIEW IF NOT EXISTS \"sys.objects\" AS SELECT name, rowid AS object_id, CASE type WHEN 'view' THEN 'V' ELSE 'U' END AS type, 1 AS schema_id " + Objects
+        + " UNION ALL SELECT name, 100000 + rowid, CASE kind WHEN 'F' THEN 'FN' WHEN 'T' THEN 'TR' ELSE 'P' END, 1 FROM __modules;"
+        + "CREATE VIEW IF NOT EXISTS \"sys.tables\" AS SELECT name, rowid AS object_id, 1 AS schema_id " + Objects + " AND type = 'table';"
+        + "CREATE VIEW IF NOT EXISTS \"INFORMATION_SCHEMA.TABLES\" AS SELECT 'RenreNo' AS TABLE_CATALOG, CASE WHEN instr(name,'.') > 0 THEN substr(name,1,instr(name,'.')-1) ELSE 'dbo' END AS TABLE_SCHEMA,"
+        + " CASE WHEN instr(name,'.') > 0 THEN substr(name,instr(name,'.')+1) ELSE name END AS TABLE_NAME, CASE type WHEN 'view' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE " + Objects + ";"
+        + "CREATE VIEW IF NOT EXISTS \"INFORMATION_SCHEMA.COLUMNS\" AS SELECT 'RenreNo' AS TABLE_CATALOG, CASE WHEN instr(m.name,'.') > 0 THEN substr(m.name,1,instr(m.name,'.')-1) ELSE 'dbo' END AS TABLE_SCHEMA,"
+        + " CASE WHEN instr(m.name,'.') > 0 THEN substr(m.name,instr(m.name,'.')+1) ELSE m.name END AS TABLE_NAME, p.name AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, p.dflt_value AS COLUMN_DEFAULT,"
+        + " CASE WHEN p.\"notnull\" OR p.pk THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, replace(lower(CASE WHEN instr(p.type,'(') > 0 THEN substr(p.type,1,instr(p.type,'(')-1) ELSE p.type END), 'integer', 'int') AS DATA_TYPE"
+        + " FROM (SELECT name " + Objects + ") m JOIN pragma_table_info(m.name) p;";
+
     void Open()
     {
         conn = new SqliteConnection(new SqliteConnectionStringBuilder { DataSource = DatabaseFile, Pooling = false, DefaultTimeout = 30 }.ToString());
         conn.Open();
         Run("PRAGMA busy_timeout = 15000; PRAGMA journal_mode = WAL; CREATE TABLE IF NOT EXISTS __modules (name TEXT PRIMARY KEY COLLATE NOCASE, kind TEXT, source TEXT);"
-            + "CREATE VIEW IF NOT EXISTS \"sys.sysprocesses\" AS SELECT 0 AS spid, 0 AS dbid WHERE 0");
+            + Catalog);
         Functions.Register(conn, this);
         registered = -1;
     }
@@ -103,6 +118,7 @@ sealed partial class Engine : IDisposable
             if (schemaVersion != version)
             {
                 tables = new(StringComparer.OrdinalIgnoreCase); textCols = new(StringComparer.OrdinalIgnoreCase); numCols = new(StringComparer.OrdinalIgnoreCase);
+                colTypes = new(StringComparer.OrdinalIgnoreCase);
                 functions = new(StringComparer.OrdinalIgnoreCase);
                 using (var c = conn.CreateCommand())
                 {
@@ -115,6 +131,8 @@ sealed partial class Engine : IDisposable
                         var ct = ColType.FromDecl(r.IsDBNull(2) ? "" : r.GetString(2));
                         if (ct == null) continue;
                         (ct.T == Ty.NVarChar ? textCols : numCols).Add(r.GetString(1));
+                        string cn = r.GetString(1);
+                        colTypes[cn] = colTypes.TryGetValue(cn, out var had) && (had == null || had.T != ct.T || had.S != ct.S) ? null : ct;
                     }
                 }
                 using (var c = conn.CreateCommand())
@@ -557,7 +575,8 @@ sealed partial class Engine : IDisposable
     void Done(Frame f, int cmd, long count) => f.W?.Done(f.InProc ? (byte)0xFF : (byte)0xFD, nocount ? 0x01 : 0x11, cmd, count);
 
     // Column types: the declared type of a table column, else what the values are.
-    // The types a SELECT's items name: a variable, CAST/CONVERT to a type, an N'' literal.
+    // The types a SELECT's items name: a variable, CAST/CONVERT to a type, an N'' literal, SUM/MIN/MAX/AVG of
+    // a decimal or money column.
     static ColType[] ItemTypes(List<Tok> t, Frame f)
     {
         if (!t[0].Is("SELECT")) return null;
@@ -580,6 +599,14 @@ sealed partial class Engine : IDisposable
             int n = it.Count;
             if (n >= 2 && it[n - 2].Is("AS")) n -= 2;
             else if (n >= 2 && (it[n - 1].K == TK.Quoted || (it[n - 1].K == TK.Word && !it[n - 1].Is("END")) || it[n - 1].K == TK.Str) && !it[n - 2].Op(".") && !it[n - 2].K.Equals(TK.Op)) n -= 1;
+            int a0 = n > 5 && it[0].Is("ISNULL", "COALESCE") && it[1].Op("(") ? 2 : 0;
+            if (n - a0 >= 4 && it[a0].Is("SUM", "MIN", "MAX", "AVG") && it[a0 + 1].Op("(") && it[Lexer.Close(it, a0 + 1) - 1].IsName)
+            {
+                int c = Lexer.Close(it, a0 + 1);
+                bool plain = c - a0 - 2 == 1 || (c - a0 - 2 == 3 && it[a0 + 3].Op("."));
+                lock (vlock)
+                    if (plain && colTypes.TryGetValue(it[c - 1].T, out var ct) && ct != null && (ct.T == Ty.Decimal || ct.T == Ty.Money)) r[k] = ct;
+            }
             if (n == 1 && it[0].K == TK.Var && f.Vars.TryGetValue(it[0].T, out var v)) r[k] = v.Type;
             else if (n == 1 && it[0].K == TK.Str) r[k] = ColType.NVarChar;
             else if (n > 3 && it[0].Is("CAST", "TRY_CAST", "CONVERT", "TRY_CONVERT") && it[1].Op("(") && Lexer.Close(it, 1) == n - 1)

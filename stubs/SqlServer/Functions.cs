@@ -136,6 +136,13 @@ static class Functions
             cmd.Parameters.AddWithValue("@n", n);
             return cmd.ExecuteScalar();
         });
+        F("IDENT_CURRENT", a =>
+        {
+            using var cmd = c.CreateCommand();
+            cmd.CommandText = "SELECT seq FROM sqlite_sequence WHERE name = @n";
+            cmd.Parameters.AddWithValue("@n", Parser.ModuleName(Conv.Text(A(a, 0)) ?? ""));
+            try { return cmd.ExecuteScalar(); } catch (SqliteException) { return null; }
+        });
         F("DB_NAME", a => e.Database);
         F("DB_ID", a => 5L);
         F("HOST_NAME", a => Environment.MachineName);

@@ -236,6 +236,7 @@ static class Translator
                 continue;
             }
             else if (k.Is("CURRENT_TIMESTAMP")) { r.AddRange(Lexer.Lex("GETDATE()")); continue; }
+            else if (k.Is("COLLATE") && i + 1 < t.Count && t[i + 1].IsName) { i++; continue; }
             r.Add(k);
         }
         return r;
@@ -314,7 +315,7 @@ static class Translator
             if (percent) after++;
             if (after + 1 < t.Count && t[after].Is("WITH") && t[after + 1].Is("TIES")) after += 2;
             t = t.Take(j).Concat(t.Skip(after)).ToList();
-            if (!t[i].Is("SELECT")) continue;
+            if (!t[i].Is("SELECT") || (percent && n.Count == 1 && n[0].T == "100")) continue;
             // the end of this SELECT: the close of its parenthesis, or the end
             int d = 0, end = t.Count;
             for (int k = i + 1; k < t.Count; k++)

@@ -226,7 +226,8 @@ static class Conv
         d = default;
         if (v is DateTime dt) { d = dt; return true; }
         if (v is string s)
-            return DateTime.TryParseExact(s.Trim(), DateFormats, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces, out d);
+            return DateTime.TryParseExact(s.Trim(), DateFormats, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces, out d)
+                || (s.Length >= 6 && DateTime.TryParse(s, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces, out d));
         if (v is double || v is long)
         {
             d = new DateTime(1900, 1, 1).AddDays(Convert.ToDouble(v)); return true;
