@@ -9,3 +9,4 @@ start() { nohup "$@" > "stubs/.$(basename "$1").log" 2>&1 & echo $! >> stubs/.pi
 # One line a stand-in:
 start stubs/SqlServer/bin/Debug/net10.0/SqlServer 14330 stubs/.RenreNo.db 003_RenreNo/src/Database/Schema.sql
 start mono stubs/SyncApi/bin/Debug/net48/SyncApi.exe http://127.0.0.1:18083/ stubs/.syncapi
+bash stubs/cups-pdf.sh   # printer: CUPS with the PDF queue "PDF" (default printer)

@@ -5,7 +5,7 @@ Namespace BarcodeImaging
 ''' Module fields are shared by every caller. EncodeText overwrites checksumPattern and
 ''' checksumValue on each call, and SetChecksumPattern reads them.
 ''' </summary>
-Module BarcodeGenerator
+Public Module BarcodeGenerator
 
     Public IsEnabled As Boolean
     Private checksumPattern As String

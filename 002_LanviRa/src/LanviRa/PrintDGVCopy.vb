@@ -9,7 +9,7 @@ Imports BarcodeImaging
 
 
 Namespace LanviRa
-Public Class PrintDGVCopy
+Partial Public Class PrintDGVCopy
     ''' <summary>
     ''' These fields are Shared, so all instances use the same grid, column lists, formats and
     ''' counters. Only one print should run at a time.

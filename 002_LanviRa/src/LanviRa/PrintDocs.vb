@@ -289,7 +289,7 @@ Partial Public Class PrintDocs
     ''' Print one or more data tables to the printer
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub PrintDataTables(ByVal DatagridArray() As DataTable, ByVal _HeaderTxt As String(), ByVal _Width As Integer(),
+    Public Sub PrintDocs(ByVal DatagridArray() As DataTable, ByVal _HeaderTxt As String(), ByVal _Width As Integer(),
                                   ByVal _HeaderCellStyle As DataGridViewCellStyle,
                                   ByVal _DefaultCellStyle As DataGridViewCellStyle)
         Try

@@ -124,6 +124,9 @@ Public Class Print_SubTotal
             RemoveHandler PrintDoc.PrintPage, AddressOf PrintDoc_PrintPage4In1
             If thePrintType.Landscape Then
                 AddHandler PrintDoc.PrintPage, AddressOf PrintDoc_PrintPageLandScape
+            ElseIf thePrintType.MergePrint Then
+                ' The items of several printers merged into one job go on one page.
+                AddHandler PrintDoc.PrintPage, AddressOf PrintDoc_PrintPage4In1
             Else
                 AddHandler PrintDoc.PrintPage, AddressOf PrintDoc_PrintPage
             End If
