@@ -47,5 +47,34 @@ Namespace A
                 If returnTable Then Return Nothing Else Return False
             End Try
         End Function
+        ' ExecuteQuery under the other names the modules and screens call it by.
+        Public Function GetData(ByVal sqlText As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+
+        Public Function RunQuery(ByVal sqlText As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+
+        Public Function GetDataTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+
+        Public Function ExecuteDataTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+
+        ' The program's error log (RenreNo.CurrentLogger.LogException) under the other names it is called by.
+        Public Sub LogError(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            Global.RenreNo.CurrentLogger.LogException(ex, showMessage)
+        End Sub
+
+        Public Sub ShowError(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            Global.RenreNo.CurrentLogger.LogException(ex, showMessage)
+        End Sub
+
+        Public Sub ShowException(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            Global.RenreNo.CurrentLogger.LogException(ex, showMessage)
+        End Sub
     End Module
 End Namespace
