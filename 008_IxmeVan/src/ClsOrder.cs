@@ -7,7 +7,7 @@ using System.Drawing;
 using System.Linq;
 using System.Timers;
 using System.Windows.Forms;
-using FarsiLibrary.Utils;
+using App;
 using System.Runtime.InteropServices;
 using System.Web.Services.Protocols;
 
@@ -42,9 +42,9 @@ namespace IxmeVan
             if (!CheckTokenKey())
                 return;
             SetTimer();
-            if (!Tools.Common.ConnectToServer(StringPool.ReadString(1)))
+            if (!Tools.Common.ConnectToServer(StringTable.ReadPackedString(1)))
             {
-                ShowMassage(StringPool.ReadString(1580));
+                ShowMassage(StringTable.ReadPackedString(1580));
                 return;
             }
             if (!CheckStation())
@@ -81,31 +81,31 @@ namespace IxmeVan
         {
             if (CanChangeDefaultValues)
                 return true;
-            DialogResult res = MessageBox.Show(StringPool.ReadString(64));
+            DialogResult res = MessageBox.Show(StringTable.ReadPackedString(64));
             return false;
         }
         private string GetSettingForService()
         {
             string setting = "";
-            setting = string.Concat(setting, StringPool.ReadString(121));
-            setting = string.Concat(setting, StringPool.ReadString(130));
-            setting = string.Concat(setting, StringPool.ReadString(137));
+            setting = string.Concat(setting, StringTable.ReadPackedString(121));
+            setting = string.Concat(setting, StringTable.ReadPackedString(130));
+            setting = string.Concat(setting, StringTable.ReadPackedString(137));
             return setting;
         }
         private bool CheckStation()
         {
-            string stationCode = ConfigHelper.ReadConfigValue(StringPool.ReadString(146));
+            string stationCode = ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(146));
 
             if (string.IsNullOrEmpty(stationCode))
             {
-                ShowMassage(StringPool.ReadString(163));
+                ShowMassage(StringTable.ReadPackedString(163));
                 return false;
             }
 
             HS = Tools.Common.GetHeaderService();
             // The station code from the settings is trimmed and wrapped in pool texts to make the
             // header value, and every later service call sends this value.
-            HS.DateTimeValue = string.Concat(StringPool.ReadString(212), stationCode.Trim(), StringPool.ReadString(227));
+            HS.DateTimeValue = string.Concat(StringTable.ReadPackedString(212), stationCode.Trim(), StringTable.ReadPackedString(227));
             return true;
         }
         /// <summary>
@@ -114,15 +114,15 @@ namespace IxmeVan
         /// </summary>
         private void SetDefaultValues()
         {
-            AutologoutEnable = ConfigHelper.ReadConfigValue(StringPool.ReadString(332)).Trim().Equals(StringPool.ReadString(347));
-            mIgroupCode = ConfigHelper.ParseIntOrDefault(ConfigHelper.ReadConfigValue(StringPool.ReadString(356)).Trim(), 0);
+            AutologoutEnable = ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(332)).Trim().Equals(StringTable.ReadPackedString(347));
+            mIgroupCode = ConversionHelper.ParseInt32(ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(356)).Trim(), 0);
             mObjCode = Tools.CommonClient.ObjCode(HS, GetSettingForService());
-            mGuestNo = ConfigHelper.ParseIntOrDefault(ConfigHelper.ReadConfigValue(StringPool.ReadString(375)).Trim(), 0);
-            mDutCode = ConfigHelper.ParseIntOrDefault(ConfigHelper.ReadConfigValue(StringPool.ReadString(388)).Trim(), 0);
-            mService = ConfigHelper.ParseIntOrDefault(ConfigHelper.ReadConfigValue(StringPool.ReadString(411)).Trim(), 0);
-            IsSaleWithGood = ConfigHelper.ReadConfigValue(StringPool.ReadString(434)).Trim().Equals(StringPool.ReadString(463));
-            mPuanPrice = ConfigHelper.ParseIntOrDefault(ConfigHelper.ReadConfigValue(StringPool.ReadString(474)).Trim(), 0);
-            IsDoPrint = ConfigHelper.ReadConfigValue(StringPool.ReadString(485)).Trim().Equals(StringPool.ReadString(347));
+            mGuestNo = ConversionHelper.ParseInt32(ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(375)).Trim(), 0);
+            mDutCode = ConversionHelper.ParseInt32(ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(388)).Trim(), 0);
+            mService = ConversionHelper.ParseInt32(ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(411)).Trim(), 0);
+            IsSaleWithGood = ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(434)).Trim().Equals(StringTable.ReadPackedString(463));
+            mPuanPrice = ConversionHelper.ParseInt32(ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(474)).Trim(), 0);
+            IsDoPrint = ConversionHelper.ReadConfigValue(StringTable.ReadPackedString(485)).Trim().Equals(StringTable.ReadPackedString(347));
         }
         /// <summary>
         /// Shows a message for seven seconds and swallows any error while doing so. It always
@@ -132,7 +132,7 @@ namespace IxmeVan
         {
             try
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(massage, StringPool.ReadString(508), 7000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(massage, StringTable.ReadPackedString(508), 7000u);
             }
             catch { }
             finally
@@ -152,21 +152,21 @@ namespace IxmeVan
             try
             {
                 computerName = Environment.MachineName;
-                ipAddress = ConfigHelper.GetLocalIPAddress();
+                ipAddress = ConversionHelper.GetLocalIPv4Address();
                 station = Tools.CommonClient.GetStationInfo(HS, mIgroupCode, GetSettingForService());
                 if (station == null)
-                    throw new Exception(StringPool.ReadString(515));
+                    throw new Exception(StringTable.ReadPackedString(515));
                 if (string.IsNullOrEmpty(station.ComputerName) || !station.ComputerName.ToLower().Equals(computerName.ToLower()))
-                    throw new Exception(StringPool.ReadString(548) + computerName);
+                    throw new Exception(StringTable.ReadPackedString(548) + computerName);
                 // Only the server side is lowercased here, while the local IP address is compared
                 // as it is.
                 if (string.IsNullOrEmpty(station.IPAddress) || !station.IPAddress.ToLower().Equals(ipAddress))
-                    throw new Exception(StringPool.ReadString(617) + ipAddress);
+                    throw new Exception(StringTable.ReadPackedString(617) + ipAddress);
                 mStationInfo = station;
             }
             catch (Exception ex)
             {
-                ShowMassage(StringPool.ReadString(694) + ex.Message);
+                ShowMassage(StringTable.ReadPackedString(694) + ex.Message);
                 return false;
             }
             return true;
@@ -197,7 +197,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                ShowMassage(StringPool.ReadString(755) + ex.Message);
+                ShowMassage(StringTable.ReadPackedString(755) + ex.Message);
             }
         }
         private void ReConnectService()
@@ -215,7 +215,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                ShowMassage(StringPool.ReadString(755) + ex.Message);
+                ShowMassage(StringTable.ReadPackedString(755) + ex.Message);
             }
         }
 
@@ -243,7 +243,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringPool.ReadString(782) + ex.Message, 5000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(782) + ex.Message, 5000u);
                 serveplaces = null;
             }
             if (serveplaces is null) return null;
@@ -265,14 +265,14 @@ namespace IxmeVan
                 {
                     var gg = new Model.GoodGroup();
                     gg.GroupCode = srv.ObjCode;
-                    gg.GroupName = srv.ObjName;
+                    gg.GroupNameFa = srv.ObjName;
                     gg.IsParent = srv.IsParent;
                     goodgroup.Add(gg);
                 }
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringPool.ReadString(849) + ex.Message, 5000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(849) + ex.Message, 5000u);
                 goodgroup = null;
             }
             if (goodgroup is null) return null;
@@ -294,10 +294,10 @@ namespace IxmeVan
                 {
                     var good = new Model.Good();
 
-                    good.GoodName = srv.Name;
+                    good.GoodNameFa = srv.Name;
                     good.GoodCode = srv.Code;
-                    good.GoodPrice = srv.Price;
-                    good.GroupCode = srv.IGroup;
+                    good.SellPrice = srv.Price;
+                    good.GoodGroup = srv.IGroup;
                     good.BarCode = srv.BarCode;
                     good.IsSendToKitchen = srv.LDel;
                     good.Unit = srv.Unit;
@@ -308,7 +308,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringPool.ReadString(906) + ex.Message, 5000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(906) + ex.Message, 5000u);
                 goods = null;
             }
             if (goods is null) return null;
@@ -334,10 +334,10 @@ namespace IxmeVan
                     {
                         var good = new Model.Good();
 
-                        good.GoodName = srv.Name;
+                        good.GoodNameFa = srv.Name;
                         good.GoodCode = srv.Code;
-                        good.GoodPrice = srv.Price;
-                        good.GroupCode = srv.IGroup;
+                        good.SellPrice = srv.Price;
+                        good.GoodGroup = srv.IGroup;
                         good.BarCode = srv.BarCode;
                         good.IsSendToKitchen = srv.LDel;
                         good.Unit = srv.Unit;
@@ -349,7 +349,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringPool.ReadString(906) + ex.Message, 5000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(906) + ex.Message, 5000u);
                 goods = null;
             }
             if (goods is null) return null;
@@ -371,13 +371,13 @@ namespace IxmeVan
                 {
                     var good = new Model.Good();
                     good.GoodCode = srv.Code;
-                    good.GoodName = srv.Name;
+                    good.GoodNameFa = srv.Name;
                     goods.Add(good);
                 }
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringPool.ReadString(961) + ex.Message, 5000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(961) + ex.Message, 5000u);
                 goods = null;
             }
             if (goods is null) return null;
@@ -407,7 +407,7 @@ namespace IxmeVan
             // اگر هدر ست نشده باشد از تابع خارج می شود            
             if (!ToCheckTokenKey()) return 0.0;
             if (goods is null || goods.Length == 0)
-                throw new Exception(StringPool.ReadString(1020));
+                throw new Exception(StringTable.ReadPackedString(1020));
 
             // ایجاد نام کالاها
             string goodCodeSrt = "";
@@ -416,23 +416,23 @@ namespace IxmeVan
             // of the chosen differences, then a closing separator.
             foreach (var good in goods)
             {
-                if (good.Count <= 0)
+                if (good.GoodAmount <= 0)
                     continue;
 
-                goodCodeSrt += good.Count.ToString() + StringPool.ReadString(1083) + good.GoodCode + StringPool.ReadString(1083) + good.GoodPrice.ToString() + StringPool.ReadString(1083) + good.Takhfif.ToString() + StringPool.ReadString(1083) + 1 + StringPool.ReadString(1086) + mDutCode + StringPool.ReadString(1093) + ServePlace + StringPool.ReadString(1083);
+                goodCodeSrt += good.GoodAmount.ToString() + StringTable.ReadPackedString(1083) + good.GoodCode + StringTable.ReadPackedString(1083) + good.SellPrice.ToString() + StringTable.ReadPackedString(1083) + good.GoodDiscount.ToString() + StringTable.ReadPackedString(1083) + 1 + StringTable.ReadPackedString(1086) + mDutCode + StringTable.ReadPackedString(1093) + ServePlace + StringTable.ReadPackedString(1083);
 
-                if (good.SelectedDifferences != null && good.SelectedDifferences.Count() > 0)
+                if (good.GoodDifferences != null && good.GoodDifferences.Count() > 0)
                 {
-                    foreach (var diff in good.SelectedDifferences)
-                        goodCodeSrt += diff.DifferenceCode.ToString() + StringPool.ReadString(1083);
+                    foreach (var diff in good.GoodDifferences)
+                        goodCodeSrt += diff.DifferenceCode.ToString() + StringTable.ReadPackedString(1083);
                 }
 
-                goodCodeSrt += StringPool.ReadString(1098);
+                goodCodeSrt += StringTable.ReadPackedString(1098);
             }
             // The string stays empty when every line has a count of zero or less, and then nothing
             // is sent.
             if (string.IsNullOrEmpty(goodCodeSrt))
-                throw new Exception(StringPool.ReadString(1101));
+                throw new Exception(StringTable.ReadPackedString(1101));
             InvoiceInfoV2 info;
 
             // Stock is checked only when sale with goods is turned on in the settings. If any item
@@ -448,10 +448,10 @@ namespace IxmeVan
                 }
                 catch (Exception exMojoodi)
                 {
-                    throw new Exception(StringPool.ReadString(1164) + exMojoodi.Message);
+                    throw new Exception(StringTable.ReadPackedString(1164) + exMojoodi.Message);
                 }
                 if (shortGoods.Length > 0)
-                    throw new Exception(StringPool.ReadString(1219));
+                    throw new Exception(StringTable.ReadPackedString(1219));
             }
 
             double sumPrice, serviceTotal, discountTotal, taxTotal, dutyTotal;
@@ -495,7 +495,7 @@ namespace IxmeVan
             string visitorInfo;
             // Payment details are sent only for payments that are not Naghd.
             if (payment != PaymentType.Naghd)
-                visitorInfo = ConfigHelper.BuildConnectionString("", Tools.Common.GetPaymentName((int)payment), StringPool.ReadString(1248), StringPool.ReadString(1248), StringPool.ReadString(1248), StringPool.ReadString(1248), "", mPuanPrice.ToString(), ReceivedAmount.ToString(), "", "");
+                visitorInfo = ConversionHelper.JoinWithSeparators("", Tools.Common.GetPaymentName((int)payment), StringTable.ReadPackedString(1248), StringTable.ReadPackedString(1248), StringTable.ReadPackedString(1248), StringTable.ReadPackedString(1248), "", mPuanPrice.ToString(), ReceivedAmount.ToString(), "", "");
             else
                 visitorInfo = "";
             info.VisitorInfInfo = visitorInfo;
@@ -510,7 +510,7 @@ namespace IxmeVan
             {
                 int invoiceResId = Tools.CommonClient.GetInvoice(HS, info, GetSettingForService());
                 if (invoiceResId <= 0)
-                    throw new Exception(StringPool.ReadString(1251));
+                    throw new Exception(StringTable.ReadPackedString(1251));
 
                 // ثبت سرویس
                 long lftServiceCode = 0;
@@ -538,7 +538,7 @@ namespace IxmeVan
 
                 // The service code is cut down to three characters. A result of 0 is replaced by
                 // 1000, so the returned value is never 0.
-                int r = Convert.ToInt32(ConfigHelper.TruncateText(lftServiceCode.ToString(), 3));
+                int r = Convert.ToInt32(Microsoft.VisualBasic.Strings.Left(lftServiceCode.ToString(), 3));
                 if (r == 0)
                     r = 1000;
                 return r;
@@ -547,7 +547,7 @@ namespace IxmeVan
             {
                 // Every failure from this point on, including a saved invoice with a later error,
                 // comes back to the caller as one exception with the pool prefix.
-                throw new Exception(StringPool.ReadString(1294) + ex.Message);
+                throw new Exception(StringTable.ReadPackedString(1294) + ex.Message);
             }
         }
 
@@ -581,7 +581,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                throw new Exception(StringPool.ReadString(1331) + ex.Message);
+                throw new Exception(StringTable.ReadPackedString(1331) + ex.Message);
             }
 
 
@@ -591,7 +591,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                throw new Exception(StringPool.ReadString(1366) + ex.Message);
+                throw new Exception(StringTable.ReadPackedString(1366) + ex.Message);
             }
             return true;
         }
@@ -618,7 +618,7 @@ namespace IxmeVan
             // اگر هدر ست نشده باشد از تابع خارج می شود
             if (!ToCheckTokenKey()) return;
             if (goods is null || goods.Length == 0)
-                throw new Exception(StringPool.ReadString(1020));
+                throw new Exception(StringTable.ReadPackedString(1020));
 
             // دریافت اطلاعات عوارض و مالیات از سرور
             TaxDutyServiceDefault TaxDuty = null;
@@ -630,7 +630,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                throw new Exception(StringPool.ReadString(1413) + ex.Message);
+                throw new Exception(StringTable.ReadPackedString(1413) + ex.Message);
             }
 
             double sumDuty = 0.0;
@@ -640,18 +640,18 @@ namespace IxmeVan
             double sumDisc = 0.0;
             foreach (var good in goods)
             {
-                if (good.Count <= 0) continue;
+                if (good.GoodAmount <= 0) continue;
                 // Only items with IsServiceFree set add to the duty base. Each count-zero or
                 // negative line is skipped here as well as in the goods string.
-                sumDuty += good.GoodPrice * good.Count * (good.IsServiceFree ? 1 : 0);
-                sumTax += good.GoodPrice * good.Count * (good.TaxStatus ? 1 : 0);
-                // Takhfif is a percent of the line amount: price 50000, count 2 and Takhfif 10
+                sumDuty += good.SellPrice * good.GoodAmount * (good.IsServiceFree ? 1 : 0);
+                sumTax += good.SellPrice * good.GoodAmount * (good.GoodTaxSale ? 1 : 0);
+                // GoodDiscount is a percent of the line amount: price 50000, count 2 and discount 10
                 // give a discount of 10000.
-                sumDisc += good.GoodPrice * good.Count * ((double)(good.Takhfif) * 0.01);
+                sumDisc += good.SellPrice * good.GoodAmount * ((double)(good.GoodDiscount) * 0.01);
                 // Service is charged on every line at the server's DutyPercent: price 50000, count
                 // 2 and DutyPercent 10 give 10000.
-                sumService += good.GoodPrice * good.Count * TaxDuty.DutyPercent * 0.01;
-                sumTotal += good.GoodPrice * good.Count;
+                sumService += good.SellPrice * good.GoodAmount * TaxDuty.DutyPercent * 0.01;
+                sumTotal += good.SellPrice * good.GoodAmount;
             }
 
             // The server works out the tax from these sums, replacing sumTax and writing the duty
@@ -700,9 +700,9 @@ namespace IxmeVan
                     good.GoodCode = srv.Code;
                     try
                     {
-                        // A missing or unreadable image file leaves Image null and does not stop
+                        // A missing or unreadable image file leaves GoodImage null and does not stop
                         // the good from being added.
-                        good.Image = Image.FromFile(srv.ImagePath);
+                        good.GoodImage = System.IO.File.ReadAllBytes(srv.ImagePath);
                     }
                     catch { }
                     goods.Add(good);
@@ -711,7 +711,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringPool.ReadString(1464) + ex.Message, 5000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1464) + ex.Message, 5000u);
                 goods = null;
             }
             if (goods is null) return null;
@@ -735,14 +735,14 @@ namespace IxmeVan
 
                     difference.DifferenceCode = srv.Code;
                     difference.DifferenceName = srv.Name;
-                    difference.DPrice = srv.Price;
+                    difference.DifferenceCost = srv.Price;
 
                     differences.Add(difference);
                 }
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringPool.ReadString(1523) + ex.Message, 5000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1523) + ex.Message, 5000u);
                 differences = null;
             }
             if (differences is null) return null;
@@ -766,14 +766,14 @@ namespace IxmeVan
 
                     difference.DifferenceCode = srv.Code;
                     difference.DifferenceName = srv.Name;
-                    difference.DPrice = srv.Price;
+                    difference.DifferenceCost = srv.Price;
 
                     differences.Add(difference);
                 }
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringPool.ReadString(1523) + ex.Message, 5000u);
+                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1523) + ex.Message, 5000u);
                 differences = null;
             }
             if (differences is null) return null;

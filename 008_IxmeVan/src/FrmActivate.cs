@@ -6,6 +6,7 @@ using System.ComponentModel;
 using Microsoft.Win32;
 using Utility;
 using Holders;
+using App;
 
 namespace IxmeVan
 {
@@ -35,13 +36,13 @@ namespace IxmeVan
             // Check Setup
             ModifyRegistry oMyReg = Shared.GetRegistry();
             string sCode = (string)oMyReg.GetValue("Code");
-            int i_Code = ConfigHelper.ParseIntOrDefault(sCode, 0);
+            int i_Code = ConversionHelper.ParseInt32(sCode, 0);
             if (string.IsNullOrEmpty(m_TxtSerial.Text) || i_Code == 0)
             {
                 return false;
             }
             string sCodeTmp = ConvertTo10(m_TxtSerial.Text.Trim());
-            int i_CodeTmp = ConfigHelper.ParseIntOrDefault(sCodeTmp, 0);
+            int i_CodeTmp = ConversionHelper.ParseInt32(sCodeTmp, 0);
             if (i_CodeTmp == 0 || !(i_CodeTmp == i_Code))
             {
                 return false;
@@ -57,8 +58,8 @@ namespace IxmeVan
                 return;
             }
             string sCode = ConvertTo10(m_TxtSerial.Text.Trim());
-            int i_Code = ConfigHelper.ParseIntOrDefault(sCode, 0);
-            int i_TmpCode = ConfigHelper.ParseIntOrDefault(m_TxtSerialAct.Text.Trim(), 0);
+            int i_Code = ConversionHelper.ParseInt32(sCode, 0);
+            int i_TmpCode = ConversionHelper.ParseInt32(m_TxtSerialAct.Text.Trim(), 0);
             if (i_Code == 0 || !(i_Code == i_TmpCode))
             {
                 MessageBox.Show(StaticResources.ACTIVATION_CODE_IS_INVALID);

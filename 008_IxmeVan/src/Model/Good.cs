@@ -21,6 +21,10 @@ namespace IxmeVan.Model
         private bool m_GoodTaxSale;
         private bool m_GoodDutySale;
         private Difference[] m_GoodDifferences;
+        private string m_BarCode;
+        private bool m_IsSendToKitchen;
+        private string m_Unit;
+        private bool m_IsServiceFree;
 
         /// <summary>
         /// Kept public and parameterless so COM can create the type; unset strings and arrays stay
@@ -105,6 +109,30 @@ namespace IxmeVan.Model
         {
             get { return m_GoodDifferences; }
             set { m_GoodDifferences = value; }
+        }
+
+        public string BarCode
+        {
+            get { return m_BarCode; }
+            set { m_BarCode = value; }
+        }
+
+        public bool IsSendToKitchen
+        {
+            get { return m_IsSendToKitchen; }
+            set { m_IsSendToKitchen = value; }
+        }
+
+        public string Unit
+        {
+            get { return m_Unit; }
+            set { m_Unit = value; }
+        }
+
+        public bool IsServiceFree
+        {
+            get { return m_IsServiceFree; }
+            set { m_IsServiceFree = value; }
         }
     }
 }

@@ -12,6 +12,7 @@ namespace IxmeVan.Model
         private int m_GroupCode;
         private string m_GroupNameFa;
         private string m_GroupNameEn;
+        private bool m_IsParent;
 
         /// <summary>
         /// Public and parameterless so COM can create it; both names stay null until set.
@@ -34,6 +35,12 @@ namespace IxmeVan.Model
         {
             get { return m_GroupNameEn; }
             set { m_GroupNameEn = value; }
+        }
+
+        public bool IsParent
+        {
+            get { return m_IsParent; }
+            set { m_IsParent = value; }
         }
     }
 }

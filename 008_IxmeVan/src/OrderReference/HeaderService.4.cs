@@ -7,10 +7,6 @@ namespace IxmeVan.OrderReference {
     using System.ComponentModel;
     using System.Web.Services;
 
-    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")]
-    [System.Diagnostics.DebuggerStepThroughAttribute()]
-    [System.ComponentModel.DesignerCategoryAttribute("code")]
-    [System.Web.Services.WebServiceBindingAttribute(Name="HeaderServiceSoap", Namespace="http://tempuri.org/")]
     public partial class HeaderService : System.Web.Services.Protocols.SoapHttpClientProtocol {
         public event GetCurrentDateCompletedEventHandler GetCurrentDateCompleted {
             [MethodImpl(MethodImplOptions.Synchronized)]

@@ -474,7 +474,7 @@ namespace IxmeVan.OrderReference {
         
         /// <remarks/>
         public HeaderService() {
-            this.Url = global::IxmeVan.Properties.Settings.Default.IxmeVan_Reference_HeaderService;
+            this.Url = global::IxmeVan.Properties.Settings.Default.IxmeVan_OrderReference_HeaderService;
             if ((this.IsValidServiceUrl(this.Url) == true)) {
                 this.UseDefaultCredentials = true;
                 this.useDefaultCredentialsSetExplicitly = false;
