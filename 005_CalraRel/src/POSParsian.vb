@@ -396,10 +396,12 @@ Public Class POSParsian
                             ' A non-empty read is followed by one more interval and a second
                             ' read, which joins a reply split across two bursts. A reply
                             ' spread wider is parsed in pieces.
-                            others = ParsianPort.ReadExisting()
+                            ' Under Mono, ReadExisting with nothing waiting waits ReadTimeout and throws, so it
+                            ' is read only when bytes are there, as .NET's returns "" at once.
+                            others = If(ParsianPort.BytesToRead > 0, ParsianPort.ReadExisting(), "")
                             If others <> "" Then
                                 Thread.Sleep(sleep)
-                                Dim st1 As String = ParsianPort.ReadExisting
+                                Dim st1 As String = If(ParsianPort.BytesToRead > 0, ParsianPort.ReadExisting(), "")
                                 If st1 <> "" Then
                                     others = others & st1
                                 End If
