@@ -191,7 +191,7 @@ sealed partial class Engine
         if (def != null) s += " DEFAULT " + def;
         if (pk) s += " PRIMARY KEY";
         if (unique) s += " UNIQUE";
-        if (ColType.FromDecl(type)?.T == Ty.NVarChar) s += " COLLATE NOCASE";
+        if (ColType.FromDecl(type)?.T is Ty.NVarChar or Ty.Guid) s += " COLLATE NOCASE";
         return s;
     }
 

@@ -502,11 +502,7 @@ sealed partial class Engine : IDisposable
             int into = Depth0(toks, 1, "INTO");
             if (into > 0)
             {
-                var name = toks[into + 1];
-                var t = new List<Tok> { new(TK.Word, "CREATE"), new(TK.Word, "TABLE"), name, new(TK.Word, "AS") };
-                t.AddRange(toks.Take(into));
-                t.AddRange(toks.Skip(into + 2));
-                Ddl(t, f, name.T.StartsWith('#') ? "CREATE TEMP TABLE " + new Tok(TK.Quoted, name.T) + " AS " + Translator.Sql(t.Skip(4).ToList(), new Ctx(f), null) : null);
+                SelectInto(toks, into, f);
                 return;
             }
         }
@@ -518,6 +514,38 @@ sealed partial class Engine : IDisposable
         if (k.Is("DELETE") && !toks[1].Is("FROM")) toks.Insert(1, new Tok(TK.Word, "FROM"));
         if (k.Is("INSERT") && Depth0(toks, 2, "EXEC", "EXECUTE") is int ex && ex > 0) { InsertExec(toks, ex, f); return; }
         Query(toks, f);
+    }
+
+    // SELECT ... INTO t: a new table with the declared types of the query's columns, then its rows.
+    void SelectInto(List<Tok> toks, int into, Frame f)
+    {
+        var (name, after) = ObjName(toks, into + 1);
+        var sel = toks.Take(into).Concat(toks.Skip(after)).ToList();
+        var (sql, cmd) = Command(sel, f);
+        using (cmd)
+        {
+            var defs = Guard(sql, sel, () =>
+            {
+                int rc = SQLitePCL.raw.sqlite3_prepare_v2(conn.Handle, sql, out var stmt);
+                if (rc != 0) throw new SqliteException(SQLitePCL.raw.sqlite3_errmsg(conn.Handle).utf8_to_string(), rc);
+                var d = new List<string>();
+                for (int i = 0; i < SQLitePCL.raw.sqlite3_column_count(stmt); i++)
+                {
+                    string type = SQLitePCL.raw.sqlite3_column_decltype(stmt, i).utf8_to_string() ?? "";
+                    d.Add(Q(SQLitePCL.raw.sqlite3_column_name(stmt, i).utf8_to_string()) + " " + type
+                        + (ColType.FromDecl(type)?.T is Ty.NVarChar or Ty.Guid ? " COLLATE NOCASE" : ""));
+                }
+                SQLitePCL.raw.sqlite3_finalize(stmt);
+                return d;
+            });
+            string create = "CREATE " + (name.StartsWith('#') ? "TEMP " : "") + "TABLE " + Q(name) + " (" + string.Join(", ", defs) + ")";
+            Guard(create, toks, () => { Run(create); return 0; });
+            cmd.CommandText = "INSERT INTO " + Q(name) + " " + sql;
+            rowcount = Guard(cmd.CommandText, toks, () => cmd.ExecuteNonQuery());
+        }
+        if (!name.StartsWith('#')) { Bump(); Sync(); }
+        Done(f, 0xC3, rowcount);
+        lastError = 0;
     }
 
     static int Depth0(List<Tok> t, int from, params string[] words)
@@ -655,7 +683,8 @@ sealed partial class Engine : IDisposable
         var cols = new Column[names.Length];
         for (int i = 0; i < cols.Length; i++)
         {
-            var ct = ColType.FromDecl(decl[i] is "INTEGER" or "REAL" or "TEXT" or "BLOB" ? null : decl[i]) ?? (hints != null && i < hints.Length ? hints[i] : null);
+            // SQLite names INT, INTEGER, REAL, TEXT and BLOB in capitals (and so types SELECT ... INTO makes): REAL is float
+            var ct = ColType.FromDecl(decl[i] is "REAL" ? "float" : decl[i]) ?? (hints != null && i < hints.Length ? hints[i] : null);
             bool anyLong = false, anyDouble = false, anyStr = false, anyBlob = false, allDates = true, big = false, max = false;
             foreach (var row in rows)
             {
@@ -764,6 +793,9 @@ sealed partial class Engine : IDisposable
                 if (!Guid.TryParse(Conv.Text(v), out var g)) throw new SqlError(8169, "Conversion failed when converting from a character string to uniqueidentifier.", true);
                 return g.ToString().ToUpperInvariant();
             case Ty.VarBinary: return v is byte[] ? v : System.Text.Encoding.Unicode.GetBytes(Conv.Text(v));
+            case Ty.Time:
+                if (Conv.To(ct, v) is not TimeSpan ts) throw new SqlError(241, "Conversion failed when converting date and/or time from character string.", true);
+                return Conv.ToSqlite(ts);
             default:
                 {
                     string s = Conv.Text(v);

@@ -7,7 +7,7 @@ using System.Text;
 
 namespace SqlServer;
 
-enum Ty { Int, BigInt, SmallInt, TinyInt, Bit, Decimal, Money, Float, NVarChar, VarBinary, DateTime, Guid }
+enum Ty { Int, BigInt, SmallInt, TinyInt, Bit, Decimal, Money, Float, NVarChar, VarBinary, DateTime, Time, Guid }
 
 sealed class ColType
 {
@@ -36,7 +36,8 @@ sealed class ColType
         if (d.StartsWith("float") || d.StartsWith("real") || d.StartsWith("double")) return Float;
         if (d.StartsWith("uniqueidentifier")) return Guid;
         if (d.Contains("date")) return DateTime;
-        if (d.Contains("char") || d.Contains("text") || d == "xml" || d == "sysname" || d.StartsWith("time")) return NVarChar;
+        if (d.StartsWith("time")) return new ColType(Ty.Time);
+        if (d.Contains("char") || d.Contains("text") || d == "xml" || d == "sysname") return NVarChar;
         if (d.Contains("binary") || d == "image" || d == "blob" || d == "rowversion") return VarBinary;
         return null;
     }
@@ -152,6 +153,7 @@ sealed class TdsWriter
             case Ty.Decimal: B(0x6A); B(17); B(38); B(c.Type.S); break;
             case Ty.Money: B(0x6E); B(8); break;
             case Ty.Float: B(0x6D); B(8); break;
+            case Ty.Time: B(0x29); B(7); break;
             case Ty.DateTime: B(0x6F); B(8); break;
             case Ty.Guid: B(0x24); B(16); break;
             case Ty.NVarChar: B(0xE7); U16(c.Max ? 0xFFFF : 8000); Bytes(Collation); break;
@@ -177,6 +179,10 @@ sealed class TdsWriter
                 break;
             case Ty.Bit: if (v == null) B(0); else { B(1); B((byte)((long)v != 0 ? 1 : 0)); } break;
             case Ty.Float: if (v == null) B(0); else { B(8); Bytes(BitConverter.GetBytes((double)v)); } break;
+            case Ty.Time:
+                if (v == null) { B(0); break; }
+                B(5); Bytes(BitConverter.GetBytes(((TimeSpan)v).Ticks).AsSpan(0, 5).ToArray());
+                break;
             case Ty.Money:
                 if (v == null) { B(0); break; }
                 long mv = (long)Math.Round((decimal)v * 10000m);
@@ -247,7 +253,7 @@ static class Conv
         decimal m => (double)m,
         DateTime d => DateText(d),
         DateTimeOffset o => DateText(o.DateTime),
-        TimeSpan t => t.ToString(),
+        TimeSpan t => t.ToString("hh\\:mm\\:ss\\.fffffff", CultureInfo.InvariantCulture),
         Guid g => g.ToString().ToUpperInvariant(),
         _ => v,
     };
@@ -289,6 +295,9 @@ static class Conv
                 if (v is string bs && t.T == Ty.Bit) { if (bs.Equals("true", StringComparison.OrdinalIgnoreCase)) return 1L; if (bs.Equals("false", StringComparison.OrdinalIgnoreCase)) return 0L; }
                 var n = Num(v); return n == null ? null : (long)Math.Truncate(n.Value);
             case Ty.Float: return Num(v);
+            case Ty.Time:
+                if (TimeSpan.TryParse(Text(v), CultureInfo.InvariantCulture, out var ts) && ts >= TimeSpan.Zero && ts.Days == 0) return ts;
+                return TryDate(v, out var td) ? td.TimeOfDay : null;
             case Ty.Decimal: case Ty.Money:
                 if (v is string ds && decimal.TryParse(ds.Trim(), NumberStyles.Float, CultureInfo.InvariantCulture, out var dm)) return dm;
                 var x = Num(v); return x == null ? null : (decimal)x.Value;
@@ -518,13 +527,13 @@ sealed class Reader
                 {
                     byte scale = t == 0x28 ? (byte)0 : Byte();
                     int n = Byte();
-                    p.Type = t == 0x29 ? ColType.NVarChar : ColType.DateTime; p.Decl = t == 0x29 ? "time" : "datetime";
+                    p.Type = t == 0x29 ? new ColType(Ty.Time) : ColType.DateTime; p.Decl = t == 0x29 ? "time" : "datetime";
                     if (n == 0) return;
                     var b = Take(n);
                     int tl = t == 0x28 ? 0 : t == 0x2B ? n - 5 : t == 0x2A ? n - 3 : n;
                     long units = 0; for (int i = tl - 1; i >= 0; i--) units = units << 8 | b[i];
                     var time = TimeSpan.FromTicks(units * (long)Math.Pow(10, 7 - scale));
-                    if (t == 0x29) { p.Value = time.ToString(); return; }
+                    if (t == 0x29) { p.Value = time; return; }
                     int days = b[tl] | b[tl + 1] << 8 | b[tl + 2] << 16;
                     p.Value = new DateTime(1, 1, 1).AddDays(days).Add(time);
                     if (t == 0x2B) p.Value = ((DateTime)p.Value).AddMinutes((short)(b[n - 2] | b[n - 1] << 8)).ToLocalTime();
