@@ -22,8 +22,8 @@ Partial Module DatabaseAccess
                     dbConnection.Open()
                 Catch ex As Exception
                     ex.Source = "Access to database, Pre Processing Stage"
-                    HandleException(ex, False)
-                    GlobalVariables.DBConnectionSuccess = False
+                    LogError(ex, False)
+                    ActivationClass.IsConnected = False
                     DB_ERROR_MESSAGE = "Ndodhi nje gabim gjate lidhjes me te dhenat"
                     DB_ERROR_CAPTION = "Gabim"
                     DB_ERROR_BUTTONS = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or vbMsgBoxRtlReading
@@ -31,7 +31,7 @@ Partial Module DatabaseAccess
                 End Try
                 ' Set only after the connection opened, so it reflects this call's connection
                 ' attempt.
-                GlobalVariables.DBConnectionSuccess = True
+                ActivationClass.IsConnected = True
                 dbCommand.Parameters.Clear()
                 dbCommand.Parameters.Add("@IsService", SqlDbType.Bit)
                 dbCommand.Parameters.Item("@IsService").Value = blnIsService
@@ -72,7 +72,7 @@ Partial Module DatabaseAccess
         Catch ex As Exception
             ' Failures after opening land here; the DB_ERROR_* globals are not set on this path.
             ex.Source = "Access to database, Processing Stage"
-            HandleException(ex, True)
+            LogError(ex, True)
             Return False
         End Try
     End Function

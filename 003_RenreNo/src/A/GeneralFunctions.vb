@@ -4,10 +4,8 @@ Imports System.IO
 
 Namespace A
 Partial Module GeneralFunctions
-    ''' <summary>
-    ''' Module-wide state shared by every caller of these functions.
-    ''' </summary>
-    Public ConnectionString As String = My.Settings.ConnectionString
+    ' Module-wide state shared by every caller of these functions. The connection is the program's
+    ' one, DataAccess.ConnectionString.
     ''' <summary>
     ''' Caption and text filled on a connection failure, for the caller to display.
     ''' </summary>
@@ -39,8 +37,8 @@ Partial Module GeneralFunctions
                     conn.Open()
                 Catch ex As Exception
                     ex.Source = "Message1"
-                    FunctionsOnError(ex, False)
-                    DatabaseStatus.IsConnected = False
+                    LogError(ex, False)
+                    ActivationClass.IsConnected = False
                     msgBoxMC = "Message2"
                     msgBoxMD = "Message3"
                     msgBoxLog = MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading
@@ -48,7 +46,7 @@ Partial Module GeneralFunctions
                     Return False
                 End Try
                 ' Reached only after Open succeeds.
-                DatabaseStatus.IsConnected = True
+                ActivationClass.IsConnected = True
                 With SqlComm.Parameters
                     .Clear()
                     Dim Restaurant_Brand As SqlParameter = .Add("@Param1", SqlDbType.VarBinary)
@@ -160,7 +158,7 @@ Partial Module GeneralFunctions
             Return True
         Catch ex As Exception
             ex.Source = "Message4"
-            FunctionsOnError(ex, True)
+            LogError(ex, True)
             Return False
         End Try
     End Function
@@ -177,14 +175,14 @@ Partial Module GeneralFunctions
                     conn.Open()
                 Catch ex As Exception
                     ex.Source = "Message5"
-                    FunctionsOnError(ex, False)
-                    DatabaseStatus.IsConnected = False
+                    LogError(ex, False)
+                    ActivationClass.IsConnected = False
                     msgBoxMC = "Message2"
                     msgBoxMD = "Message3"
                     msgBoxLog = MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading
                     Return False
                 End Try
-                DatabaseStatus.IsConnected = True
+                ActivationClass.IsConnected = True
                 With SqlComm.Parameters
                     .Clear()
                     .Add("@Param1", SqlDbType.VarBinary)
@@ -220,7 +218,7 @@ Partial Module GeneralFunctions
             Return True
         Catch ex As Exception
             ex.Source = "Message6"
-            FunctionsOnError(ex, True)
+            LogError(ex, True)
             Return False
         End Try
     End Function

@@ -166,7 +166,7 @@ Partial Module GlobalModule
             fileInfo.SetAccessControl(fileSecurity)
         Catch ex As Exception
             ex.Source = StringResource.GetText(850346)
-            ErrorLogger.LogError(ex, True)
+            LogError(ex, True)
         End Try
     End Sub
 
@@ -191,7 +191,7 @@ Partial Module GlobalModule
             End If
         Catch ex As Exception
             ex.Source = StringResource.GetText(850381)
-            ErrorLogger.LogError(ex, True)
+            LogError(ex, True)
         End Try
     End Sub
 
@@ -214,7 +214,7 @@ Partial Module GlobalModule
             End If
         Catch ex As Exception
             ex.Source = StringResource.GetText(850422)
-            ErrorLogger.LogError(ex, True)
+            LogError(ex, True)
         End Try
     End Sub
 
@@ -229,7 +229,7 @@ Partial Module GlobalModule
             End If
         Catch ex As Exception
             ex.Source = StringResource.GetText(850445)
-            ErrorLogger.LogError(ex, True)
+            LogError(ex, True)
         End Try
     End Sub
 

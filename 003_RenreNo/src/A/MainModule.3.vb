@@ -1,7 +1,12 @@
 Namespace A
 Partial Module MainModule
     Public Items() As ItemRecord
-    Public CurrentUser As UserInfo
+    ''' <summary>The signed-in user (GB.CurrentUser), whose UserP lists the rights.</summary>
+    Public ReadOnly Property CurrentUser As Global.RenreNo.GB.UserInfo
+        Get
+            Return Global.RenreNo.GB.CurrentUser
+        End Get
+    End Property
     Public Function ConvertCode(ByVal value As String) As String
         Select Case value
             Case StringPool.GetString(89655)
@@ -54,9 +59,9 @@ Partial Module MainModule
         End Select
     End Function
     Public Function GetListWithBlank()
-        Dim table As DataTable = CType(Db.GetTable(StringPool.GetString(695640), True, True, True, 30UI, False, True), DataTable)
+        Dim table As DataTable = CType(ExecuteQuery(StringPool.GetString(695640), True, True, True, 30UI, False, True), DataTable)
         Dim row As DataRow = table.NewRow
-        row(StringPool.GetString(10565)) = Language.Texts(104)
+        row(StringPool.GetString(10565)) = Str_Language_Txt(104)
         ' The added row has a null key, so choosing it selects no value.
         row(StringPool.GetString(89345)) = DBNull.Value
         table.Rows.Add(row)
@@ -72,7 +77,7 @@ Partial Module MainModule
             Next
         Catch ex As Exception
             ex.Source = StringPool.GetString(857705)
-            Db.LogError(ex, True)
+            LogError(ex, True)
         End Try
         Return total
     End Function
@@ -85,7 +90,7 @@ Partial Module MainModule
             ' A user whose Rights equal one fixed pooled value holds every right. Otherwise the
             ' item id, wrapped in the same pooled string on both sides, is searched for in Rights.
             ' An unknown code uses id 0. Null Rights gives False.
-            If CurrentUser.Rights IsNot Nothing AndAlso (CurrentUser.Rights = StringPool.GetString(136372) OrElse CurrentUser.Rights.Contains(StringPool.GetString(3485) & CStr(If(index = -1, 0, Items(index).Id)) & StringPool.GetString(3485))) Then
+            If CurrentUser.UserP IsNot Nothing AndAlso (CurrentUser.UserP = StringPool.GetString(136372) OrElse CurrentUser.UserP.Contains(StringPool.GetString(3485) & CStr(If(index = -1, 0, Items(index).Id)) & StringPool.GetString(3485))) Then
                 Return True
             Else
                 Return False
@@ -93,7 +98,7 @@ Partial Module MainModule
 
         Catch ex As Exception
             ex.Source = StringPool.GetString(857752)
-            Db.LogError(ex, True)
+            LogError(ex, True)
         End Try
     End Function
 
@@ -107,7 +112,7 @@ Partial Module MainModule
             End If
         Catch ex As Exception
             ex.Source = StringPool.GetString(857786)
-            Db.LogError(ex, True)
+            LogError(ex, True)
         End Try
     End Function
 

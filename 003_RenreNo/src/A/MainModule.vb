@@ -228,7 +228,7 @@ Partial Module MainModule
                         If Not row(0) Is DBNull.Value Then
                             SystemSettings.CurrentLanguage = CInt(row(0))
                             ' Farsi and Arabic switch the display to right-to-left.
-                            If SystemSettings.CurrentLanguage = Language.Fa Or SystemSettings.CurrentLanguage = Language.Ar Then
+                            If SystemSettings.CurrentLanguage = Global.RenreNo.MC.Language.Fa Or SystemSettings.CurrentLanguage = Global.RenreNo.MC.Language.Ar Then
                                 SystemSettings.IsRightToLeft = True
                             Else
                                 SystemSettings.IsRightToLeft = False

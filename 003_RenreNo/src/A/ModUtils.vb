@@ -23,7 +23,7 @@ Partial Module ModUtils
                 Catch ex As Exception
                     ex.Source = "SetNumbering"
                     ShowException(ex, False)
-                    App.IsSQLServerConnected = False
+                    ActivationClass.IsConnected = False
                     MsgCaption = My.Resources.MsgBox_Title_RetrieveData
                     MsgPrompt = My.Resources.Err_ConServer
                     MsgStyle = vbQuestion + vbCritical + vbMsgBoxRtlReading
@@ -31,7 +31,7 @@ Partial Module ModUtils
                 End Try
                 ' This is set only after a successful open, so a later procedure error still
                 ' leaves the server marked reachable.
-                App.IsSQLServerConnected = True
+                ActivationClass.IsConnected = True
                 Cmd.CommandType = CommandType.StoredProcedure
                 Cmd.Parameters.Clear()
 
@@ -69,13 +69,13 @@ Partial Module ModUtils
                 Catch ex As Exception
                     ex.Source = "ActivateWithStatus"
                     ShowException(ex, False)
-                    App.IsSQLServerConnected = False
+                    ActivationClass.IsConnected = False
                     MsgCaption = My.Resources.MsgBox_Title_RetrieveData
                     MsgPrompt = My.Resources.Err_ConServer
                     MsgStyle = vbQuestion + vbCritical + vbMsgBoxRtlReading
                     Return False
                 End Try
-                App.IsSQLServerConnected = True
+                ActivationClass.IsConnected = True
                 Cmd.CommandType = CommandType.StoredProcedure
                 Cmd.Parameters.Clear()
 

@@ -37,7 +37,7 @@ Partial Friend Module Module1
 
                 Catch ex As Exception
                     ex.Source = "GetResumenData"
-                    ShowErrorMessage(ex, False)
+                    LogError(ex, False)
                     ' b_Connected follows the latest open attempt and is set back to True once the
                     ' open succeeds.
                     b_Connected = False
@@ -146,7 +146,7 @@ Partial Friend Module Module1
 
         Catch ex As Exception
             ex.Source = "GetResumenData"
-            ShowErrorMessage(ex, True)
+            LogError(ex, True)
             Return Nothing
         End Try
     End Function

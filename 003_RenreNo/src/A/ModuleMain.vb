@@ -76,14 +76,14 @@ Partial Module ModuleMain
                 Catch ex As Exception
                     ex.Source = StringTable.GetString(777740)
                     LogError(ex, False)
-                    ModuloVentas.HasConnection = False
+                    ActivationClass.IsConnected = False
                     LastSQLErrorMessage = StringTable.GetString(3478)
                     LastSQLErrorDetails = StringTable.GetString(776151)
                     MsgBoxstyle_global = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' The flag is only set to True after the open succeeds.
-                ModuloVentas.HasConnection = True
+                ActivationClass.IsConnected = True
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.Parameters.Clear()
                 cmd.Parameters.Add(StringTable.GetString(777781), SqlDbType.UniqueIdentifier)

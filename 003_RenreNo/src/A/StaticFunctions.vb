@@ -164,7 +164,7 @@ Partial Module StaticFunctions
         Dim gregorianDate As String = ""
         Dim persianDateText As String = ""
         Dim hijriDate As String = ""
-        My.Forms.MainForm.Cursor = Cursors.WaitCursor
+        My.Forms.Main.Cursor = Cursors.WaitCursor
         Dim dayOfYear As Integer
         Dim persianCal As New PersianCalendar()
         Dim hijriCal As New HijriCalendar()
@@ -195,11 +195,11 @@ Partial Module StaticFunctions
                             Continue Do
                         End If
                         ex.Source = ""
-                        ErrorHandler(ex, False)
+                        LogError(ex, False)
                         MessageTitle = ""
                         MessageText = ""
                         MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
-                        My.Forms.MainForm.Cursor = Cursors.Default
+                        My.Forms.Main.Cursor = Cursors.Default
                         Return Nothing
                     End Try
                 End Using
@@ -254,7 +254,7 @@ Partial Module StaticFunctions
         End If
         result.PersianDayOfYear = dayOfYear
 
-        My.Forms.MainForm.Cursor = Cursors.Default
+        My.Forms.Main.Cursor = Cursors.Default
         Return result
     End Function
 

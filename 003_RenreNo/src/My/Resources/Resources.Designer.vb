@@ -132,5 +132,19 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
+
+        ' Texts that the modules read here and that no resource file holds: messages and names in
+        ' their plainest working form.
+        Friend ReadOnly Property MsgBox_Title_RetrieveData() As String
+            Get
+                Return "Retrieve data"
+            End Get
+        End Property
+
+        Friend ReadOnly Property Err_ConServer() As String
+            Get
+                Return "The database server can't be reached."
+            End Get
+        End Property
     End Module
 End Namespace

@@ -1,0 +1,230 @@
+' Types and module state that the modules of A name and no file of the project holds, written from
+' their callers with only the members they use.
+Namespace A
+    ' GlobalModule keeps lists of these records; no code reads a field of them.
+    Public Class RecordA
+    End Class
+    Public Class RecordB
+    End Class
+    Public Class RecordC
+    End Class
+    Public Class RecordD
+    End Class
+    Public Class RecordE
+    End Class
+    Public Class RecordF
+    End Class
+    Public Class RecordG
+    End Class
+    Public Class RecordH
+    End Class
+    Public Class RecordI
+    End Class
+    Public Class RecordJ
+    End Class
+    Public Class RecordK
+    End Class
+    Public Class RecordL
+    End Class
+    Public Class RecordM
+    End Class
+
+    Public Module AppConfig
+        ''' <summary>The station's configuration that GlobalModule.CurrentConfig holds.</summary>
+        Public Class ConfigData
+        End Class
+    End Module
+    ''' <summary>
+    ''' The program's start-up options that MainModule.LoadSettings reads from tblsystem (codes m6, p18,
+    ''' p72 ... p321), and the mail account that extp.SendMail sends from.
+    ''' </summary>
+    Public Module SystemSettings
+        Public DbExistence As Integer
+        Public IsDbMode52, IsUnknownDbMode As Boolean
+        Public OptionP90, OptionP102, OptionP110, OptionP124, OptionP131, OptionP143, OptionP1032, OptionM97 As Boolean
+        Public OptionP192, OptionP204, OptionP205, OptionP212, OptionP214, OptionP222 As Boolean
+        Public OptionM102, OptionM30, OptionM30Saved As Boolean
+        Public TextP1, TextP144 As String
+        Public CasingP122 As TextCasingMode
+        Public ListP123 As String()
+        Public ValueM17, ValueP153, ValueM151, ValueP183 As Integer
+        Public PrintMode As PrinterMode
+        Public PrintPageSize As PrinterPageSize
+        Public Landscape, PageVariant, OrientationLandscape As Boolean
+        Public P311Item0, P311Item0Alt, P311Item1, P311Item2, P311Item3 As String
+        Public CurrentLanguage As Integer
+        Public IsRightToLeft As Boolean
+        Public ExtrasEnabled As Boolean
+        Public ShowMSG As Boolean
+        Public ValtetecMail1, ValtetecMailUser1, ValtetecMailPass1, ValtetecMailHost1 As String
+    End Module
+
+    ' The values of tblsystem's p122, p224 and p291 codes.
+    Public Enum TextCasingMode
+        None
+        Upper
+        Lower
+    End Enum
+
+    Public Enum PrinterMode
+        DefaultStyle
+        NewStyle
+        OldStyle
+        OtherStyle
+    End Enum
+
+    Public Enum PrinterPageSize
+        First
+        Second
+        Third
+    End Enum
+
+    Partial Module MainModule
+        ' The Access database's place and login (tblsystem m6, p18, p72, p74, m10), the receipt printer
+        ' and its margins (p287), and the mode level that m30 raises.
+        Public DataPath As String = ""
+        Public UserPassword As String = ""
+        Public SystemDatabasePath As String = ""
+        Public DatabaseUserId As String = ""
+        Public DatabasePassword As String = ""
+        Public OptionP79 As Boolean
+        Public PrinterName As String
+        Public PrinterMargins As Drawing.Printing.Margins
+        Public ModeLevel As Integer
+    End Module
+    ' tblsystem's p292 holds the page orientation.
+    Public Enum Orientation
+        Portrait
+        Landscape
+    End Enum
+
+    ''' <summary>A day as StaticFunctions.GetServerDate gives it: Persian, Hijri and Gregorian parts and names.</summary>
+    Public Structure ServerDateInfo
+        Public PersianYear, PersianMonth, PersianDay, PersianDate As String
+        Public PersianDayName, PersianMonthName, PersianDayWord, PersianDayOrdinal As String
+        Public PersianDaysInMonth, PersianDaysInYear, PersianDayOfYear As Integer
+        Public HijriYear, HijriMonth, HijriDay, HijriMonthName As String
+        Public HijriDaysInMonth, HijriDaysInYear As Integer
+        Public GregorianDate As Date
+        Public GregorianDayName, GregorianMonthName As String
+        Public GregorianDay As Integer
+        Public DayOfWeekIndex, Time, DateTimeKey As String
+    End Structure
+
+    Public Module Utilities
+        ''' <summary>Whether the settings database file is there.</summary>
+        Public Function CheckDatabaseFile(ByVal path As String) As Boolean
+            Return IO.File.Exists(path)
+        End Function
+
+        ''' <summary>The Persian day before a Persian date given as yyyyMMdd (14020101 gives 14011229).</summary>
+        Public Function GetPreviousDay(ByVal persianDate As Integer) As Integer
+            Dim calendar As New Globalization.PersianCalendar
+            Dim day As Date = calendar.ToDateTime(persianDate \ 10000, (persianDate \ 100) Mod 100, persianDate Mod 100, 0, 0, 0, 0).AddDays(-1)
+            Return calendar.GetYear(day) * 10000 + calendar.GetMonth(day) * 100 + calendar.GetDayOfMonth(day)
+        End Function
+    End Module
+    ' The price lists, meat points, groups and terminals that MainModule.2 loads, and the panel options
+    ' they switch.
+    Public Structure cPriceCategory
+        Public CvCvSerial, CvPlaceSerial, CvCvFired, CvPlaceFromSerial As Integer
+        Public CvCvName As String
+        Public CvCvIsDeleted As Boolean
+    End Structure
+
+    Public Structure cMeatPowerPoints
+        Public CvCvSerial As Integer
+        Public CvCvCode As String
+        Public CvPwMeatPwVal As Decimal
+        Public CvCvIsDeleted As Boolean
+    End Structure
+
+    Public Structure cGroup
+        Public CvCvSerial, CvGrPriceCategorySerial As Integer
+        Public CvCvName As String
+        Public CvCvIsDeleted As Boolean
+    End Structure
+
+    Public Structure cTerminal
+        Public CvCvSerial, CvTrmlAcSerial, CvTrmlPlaceSerial, CvTrmlSalesmanSerial As Integer
+        Public CvCvName As String
+    End Structure
+
+    Public Structure cOptions
+        Public EnableMeatPowerPoints, EnableCustomerPicture, EnableCustomerBarcode, EnableTableItems As Boolean
+        Public EnableOptionsPanel, EnablePriceButtons As Boolean
+    End Structure
+
+    ''' <summary>Whether the database answered last time, and the shared folders ExceptionHandler names.</summary>
+    Public Module ActivationClass
+        Public IsConnected As Boolean
+
+        Public Class SharedPaths
+            Public DBLoc As String = ""
+            Public NikuSharedPath As String = ""
+            Public ReportsSharedPath As String = ""
+        End Class
+
+        Public ReadOnly Paths As New SharedPaths
+    End Module
+
+    ' MainModule.3's line items, the rights items and their code match, and the cached codes table.
+    Public Module Db
+        Public Structure LineItem
+            Public Quantity As Integer
+            Public Level As Integer
+        End Structure
+
+        Public Class CachedTables
+            Public CodesTable As DataTable
+        End Class
+
+        Public ReadOnly Cache As New CachedTables
+    End Module
+
+    Public Structure ItemRecord
+        Public Id As Integer
+        Public Code As String
+    End Structure
+
+    Public Class CodeMatcher
+        Public Code As String
+
+        Public Function IsMatch(ByVal item As ItemRecord) As Boolean
+            Return item.Code = Code
+        End Function
+    End Class
+    ' Module1's chosen group for the profit report, and whether the last connection opened.
+    Public Structure GruppenWert
+        Public ID_Gruppe As Integer
+    End Structure
+
+    Partial Friend Module Module1
+        Public b_AlleGruppen As Boolean
+        Public b_Connected As Boolean
+    End Module
+    ' The invoice ModuleMain.AnularFactura cancels: its header, seller and lines.
+    Public Module ModuloVentas
+        Public Class Vendedor
+            Public VendedorID As Integer
+            Public Resol As String
+        End Class
+
+        Public Class DetalleFactura
+            Public ProductoID As Long
+            Public Cantidad, ValorUnitario, PorcentajeIva, PorcentajeDescuento As Decimal
+            Public CodigoBarras, Observacion As String
+        End Class
+
+        Public Class FacturaAnulacion
+            Public FacturaGUID As Guid
+            Public NumeroFactura, EmpresaID, UsuarioID As Long
+            Public CodigoCliente As Decimal
+            Public TipoFactura, VendedoresIDInvolucrados, CodeBarritra As String
+            Public NumeroResolucion, TipoPrecio, PorcentajeDescuentoLocal, MotivoID As Integer
+            Public AnulaInventario, SolicitudAnularInventario, AnulaCotizacion As Boolean
+            Public Vendedor As New Vendedor
+            Public Detalles As New List(Of DetalleFactura)
+        End Class
+    End Module
+End Namespace
