@@ -227,4 +227,29 @@ Namespace A
             Public Detalles As New List(Of DetalleFactura)
         End Class
     End Module
+    ' cDatabase's message texts by name (read from the program's resources, whose name is hidden),
+    ' the answer for a register with no closing, and its query option.
+    Public Module clsGen
+        Public Function i18n(ByVal key As String) As String
+            Return My.Resources.ResourceManager.GetString(key, My.Resources.Culture)
+        End Function
+    End Module
+
+    Partial Module cDatabase
+        Public NoData As String
+    End Module
+
+    Public Module AppOptions
+        Public UseAlternateQuery As Boolean
+    End Module
+
+    ' The goods categories whose pictures Utility.GetCategoryImage finds.
+    Partial Public Module Common
+        Public Class Category
+            Public CategoryId As Integer
+            Public Image As Image
+        End Class
+
+        Public Categories As New List(Of Category)
+    End Module
 End Namespace

@@ -15,7 +15,7 @@ Partial Module Utility
             End If
         Catch ex As Exception
             ex.Source = "GetCategoryImage"
-            Common.ThrowLog(ex, True)
+            LogError(ex, True)
             Return Nothing
         End Try
     End Function

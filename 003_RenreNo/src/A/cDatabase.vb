@@ -22,14 +22,14 @@ Partial Module cDatabase
                 Catch ex As Exception
                     ex.Source = clsGen.i18n("et0012")
                     ShowError(ex, False)
-                    sServer = False
+                    ActivationClass.IsConnected = False
                     NoServerMsg = i18n("et0012")
                     MessageCaption = i18n("et0153")
                     MessageFlags = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
-                sServer = True
-                cmd.CommandText = "select top 1 SystemId as ID from cSystem where BranchId=" & BranchId & "" & RegisterNo & " and YearId=" & YearId
+                ActivationClass.IsConnected = True
+                cmd.CommandText = "select top 1 SystemId as ID from cSystem where BranchId=" & BranchId & " and RegisterNo=" & RegisterNo & " and YearId=" & YearId
                 StatusTbl = New DataTable
                 da.Fill(StatusTbl)
                 If StatusTbl IsNot Nothing AndAlso StatusTbl.Rows.Count > 0 Then
@@ -71,13 +71,13 @@ Partial Module cDatabase
                 Catch ex As Exception
                     ex.Source = clsGen.i18n("et0012")
                     ShowError(ex, False)
-                    sServer = False
+                    ActivationClass.IsConnected = False
                     NoServerMsg = i18n("et0012")
                     MessageCaption = i18n("et0153")
                     MessageFlags = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
-                sServer = True
+                ActivationClass.IsConnected = True
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.CommandTimeout = 60
                 cmd.Parameters.Clear()
@@ -112,13 +112,13 @@ Partial Module cDatabase
                 Catch ex As Exception
                     ex.Source = clsGen.i18n("et0012")
                     ShowError(ex, False)
-                    sServer = False
+                    ActivationClass.IsConnected = False
                     NoServerMsg = i18n("et0012")
                     MessageCaption = i18n("et0153")
                     MessageFlags = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
-                sServer = True
+                ActivationClass.IsConnected = True
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.CommandTimeout = 90
                 cmd.Parameters.Clear()
@@ -154,13 +154,13 @@ Partial Module cDatabase
                 Catch ex As Exception
                     ex.Source = clsGen.i18n("et0012")
                     ShowError(ex, False)
-                    sServer = False
+                    ActivationClass.IsConnected = False
                     NoServerMsg = i18n("et0012")
                     MessageCaption = i18n("et0153")
                     MessageFlags = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
-                sServer = True
+                ActivationClass.IsConnected = True
                 cmd.CommandTimeout = 60
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.Parameters.Clear()
@@ -194,13 +194,13 @@ Partial Module cDatabase
                 Catch ex As Exception
                     ex.Source = ""
                     ShowError(ex, False)
-                    sServer = False
+                    ActivationClass.IsConnected = False
                     NoServerMsg = i18n("et0012")
                     MessageCaption = i18n("et0153")
                     MessageFlags = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
-                sServer = True
+                ActivationClass.IsConnected = True
                 cmd.CommandType = CommandType.Text
                 cmd.Parameters.Clear()
                 cmd.Parameters.Add("", SqlDbType.Int)
@@ -228,7 +228,7 @@ Partial Module cDatabase
                 cmd.Connection = cn
                 cmd.CommandType = CommandType.Text
                 Dim da As New SqlDataAdapter(cmd)
-                sServer = True
+                ActivationClass.IsConnected = True
                 Dim FieldList As String = ""
                 Dim FromPart As String = ""
                 Dim TailPart As String = "" & FromPart

@@ -131,7 +131,7 @@ Partial Module extp
                                 ct.Series(SerName).Points(index - 1).MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
                                 ct.Series(SerName).Points(index - 1).LegendText = If(dr("List:" & dc.ColumnName.Split(":")(1)) Is DBNull.Value, "", dr("List:" & dc.ColumnName.Split(":")(1)))
                             Catch ex As Exception
-                                ex.SaveError(True)
+                                LogError(ex, True)
                             End Try
                             i = i + 1
                         Next
@@ -146,7 +146,7 @@ Partial Module extp
 
         Catch ex As Exception
             ex.Source = "Graph Error"
-            ex.SaveError(True)
+            LogError(ex, True)
         End Try
 
         Return ct
@@ -226,12 +226,12 @@ Partial Module extp
             If SystemSettings.ShowMSG Then
 
 
-                MsgBox(BoxERP(188), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, BoxERP(101))
+                MsgBox(Str_Language_Txt(188), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Str_Language_Txt(101))
 
             End If
 
             If Not SystemSettings.ShowMSG Then
-                MsgBox(BoxERP(188), , BoxERP(101))
+                MsgBox(Str_Language_Txt(188), , Str_Language_Txt(101))
             End If
 
             Return True
@@ -240,12 +240,12 @@ Partial Module extp
 
             If SystemSettings.ShowMSG Then
 
-                MsgBox(BoxERP(64), MsgBoxStyle.MsgBoxRtlReading, BoxERP(189))
+                MsgBox(Str_Language_Txt(64), MsgBoxStyle.MsgBoxRtlReading, Str_Language_Txt(189))
             End If
 
             If Not SystemSettings.ShowMSG Then
 
-                MsgBox(BoxERP(64), , BoxERP(189))
+                MsgBox(Str_Language_Txt(64), , Str_Language_Txt(189))
             End If
             Return False
 

@@ -44,9 +44,9 @@ Partial Module impModul
                     conn.Open()
                 Catch ex As Exception
                     ex.Source = "Provider Connection"
-                    ShowMessageError(ex, False)
+                    LogError(ex, False)
 
-                    modOnline.online_conn = False
+                    ActivationClass.IsConnected = False
 
                     _judul = "Notifikasi Online Server Error"
                     _pesan = "STATUS Online : False"
@@ -56,7 +56,7 @@ Partial Module impModul
                 End Try
                 ' Set only after Open succeeds, so a server that is reachable again switches the
                 ' shop back online.
-                modOnline.online_conn = True
+                ActivationClass.IsConnected = True
 
                 cmd.Parameters.Clear()
 
@@ -184,7 +184,7 @@ Partial Module impModul
         Catch ex As Exception
             ex.Source = "Provider Connection"
             ' Errors after the connection opened leave online_conn True and also return False.
-            ShowMessageError(ex, True)
+            LogError(ex, True)
 
             Return False
         End Try
