@@ -24,11 +24,10 @@ Partial Module DepartmentTools
     End Function
 
     Public Function GetImage(FileName As String) As Object
-        ' Info.DirectoryPath must end with a path separator for this concatenation to form a valid
-        ' path. A missing file returns Nothing.
-        If File.Exists(Info.DirectoryPath & "Img\" & FileName) Then
+        ' The pictures are in the Img folder beside the program. A missing file returns Nothing.
+        If File.Exists(Path.Combine(My.Application.Info.DirectoryPath, "Img", FileName)) Then
             ' Image.FromFile keeps the file open until the returned image is disposed.
-            Return Image.FromFile(Info.DirectoryPath & "Img\" & FileName)
+            Return Image.FromFile(Path.Combine(My.Application.Info.DirectoryPath, "Img", FileName))
         Else
             Return Nothing
         End If
@@ -235,7 +234,7 @@ Partial Module DepartmentTools
         Public Age As Integer
         Public IsAge As Boolean
         Public IsAgePrintSeparately As Boolean
-        Public Print_Type_Code As PrintType
+        Public Print_Type_Code As LanviRa.Print_SubTotal.PrintType
         Public BuyerTypeCode As Integer
         Public DepartmentCode As Integer
         Public Mode_Name As String

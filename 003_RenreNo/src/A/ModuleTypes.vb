@@ -252,4 +252,39 @@ Namespace A
 
         Public Categories As New List(Of Category)
     End Module
+    ' Which fields of a department page DepartmentTools.LoadPrintSettings marks to print, and which
+    ' of them print on their own.
+    Public Structure ThisPageEntities
+        Public IsAge, IsFullName, IsFatherName, IsMobile, IsMelliCode, IsImmitation, IsAmount, IsNumber, IsPrintSeparately, IsProvince As Boolean
+        Public IsAgePrintSeparately, IsFullNamePrintSeparately, IsFatherNamePrintSeparately, IsMobilePrintSeparately, IsMelliCodePrintSeparately As Boolean
+        Public IsImmitationPrintSeparately, IsAmountPrintSeparately, IsNumberPrintSeparately, IsPrintSeparatelyPrintSeparately, IsProvincePrintSeparately As Boolean
+    End Structure
+    ' What the SMS senders (modAPI, SharedFunctions) read besides their SMS settings: the program's
+    ' direction (Sys.RTL), the barcode an SMS names as {ID}, the product inventory text, and the
+    ' company and branch numbers of a message id.
+    Partial Module Globals
+        Public ReadOnly Property IsRightToLeft As Boolean
+            Get
+                Return Global.RenreNo.Sys.RTL
+            End Get
+        End Property
+
+        Public TemporaryBarcode As String
+    End Module
+
+    Partial Public Module PublicVariables
+        Partial Public Class Settings
+            Public ReadOnly Property IsRightToLeft As Boolean
+                Get
+                    Return Global.RenreNo.Sys.RTL
+                End Get
+            End Property
+
+            Public ProductInventory As String
+        End Class
+
+        Public ReadOnly Current As New Settings
+        Public CompanyCode As Long
+        Public BranchCode As Long
+    End Module
 End Namespace

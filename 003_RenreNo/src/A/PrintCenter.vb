@@ -34,9 +34,9 @@ Partial Module PrintCenter
 			Dim SubTotal = ""
 			' Expr takes precedence over Food, so at most one of these two labels is added.
 			If theSerial.Expr Then
-				SubTotal += LanguagePack.Text(108)
+				SubTotal += Str_Language_Txt(108)
 			ElseIf theSerial.Food Then
-				SubTotal += LanguagePack.Text(109)
+				SubTotal += Str_Language_Txt(109)
 			End If
 			' The takeout label is added only outside detailed mode, and only when some item's
 			' tableName equals this literal exactly.
@@ -44,23 +44,23 @@ Partial Module PrintCenter
 				' Each label after the first is preceded by two spaces. The seat branch below
 				' relies on that width when it strips a separator again.
 				If SubTotal <> "" Then SubTotal += "  "
-				SubTotal += LanguagePack.Text(110)
+				SubTotal += Str_Language_Txt(110)
 			End If
 			If PrintOptions.HeaderKioskOrder Then
 				If theSerial.FullSet = 2 Then
 					If SubTotal <> "" Then SubTotal += "  "
-					SubTotal += LanguagePack.Text(119)
+					SubTotal += Str_Language_Txt(119)
 				ElseIf theSerial.FullSet = 3 Then
 					If SubTotal <> "" Then SubTotal += "  "
-					SubTotal += LanguagePack.Text(118)
+					SubTotal += Str_Language_Txt(118)
 				End If
 			End If
 			' Seats whose Seat equals text 124 are counted. A seat name goes into the header only
 			' when more than one such seat exists.
-			Dim SeatIndex = PosData.Seats.ToList.FindIndex(Function(x) x.Seat = LanguagePack.Text(124))
-			Dim SeatName As String = LanguagePack.Text(124)
+			Dim SeatIndex = PosData.Seats.ToList.FindIndex(Function(x) x.Seat = Str_Language_Txt(124))
+			Dim SeatName As String = Str_Language_Txt(124)
 			If SeatIndex > -1 Then SeatName = PosData.Seats(SeatIndex).Name
-			Dim TotalSeat = PosData.Seats.ToList.FindAll(Function(x) x.Seat = LanguagePack.Text(124)).Count
+			Dim TotalSeat = PosData.Seats.ToList.FindAll(Function(x) x.Seat = Str_Language_Txt(124)).Count
 			Dim SeatIndex_Sub = PosData.Seats.ToList.FindIndex(Function(x) x.OrderGuid = theSerial.OrderGuid)
 			If TotalSeat > 1 Then
 				If SubTotal <> "" Then SubTotal += "  "
@@ -70,7 +70,7 @@ Partial Module PrintCenter
 					If SeatIndex_Sub > -1 Then
 						SubTotal += PosData.Seats(SeatIndex_Sub).Name
 					Else
-						SubTotal += LanguagePack.Text(121)
+						SubTotal += Str_Language_Txt(121)
 					End If
 				ElseIf theSerial.BillDisplayOptions = 5 Then
 					If SeatIndex_Sub > -1 Then
@@ -82,19 +82,19 @@ Partial Module PrintCenter
 					If SeatIndex_Sub > -1 Then
 						SubTotal += PosData.Seats(SeatIndex_Sub).Name
 					Else
-						SubTotal += LanguagePack.Text(122)
+						SubTotal += Str_Language_Txt(122)
 					End If
 				ElseIf theSerial.BillDisplayOptions = 2 Then
 					If SeatIndex_Sub > -1 Then
 						SubTotal += PosData.Seats(SeatIndex_Sub).Name
 					Else
-						SubTotal += LanguagePack.Text(123)
+						SubTotal += Str_Language_Txt(123)
 					End If
 				ElseIf theSerial.BillDisplayOptions = 1 Then
 					If SeatIndex_Sub > -1 Then
 						SubTotal += PosData.Seats(SeatIndex_Sub).Name
 					Else
-						SubTotal += LanguagePack.Text(124)
+						SubTotal += Str_Language_Txt(124)
 					End If
 				Else
 					' Any other option adds no seat text. This removes the two-space separator
@@ -216,12 +216,12 @@ Partial Module PrintCenter
 							End If
 						Catch ex As Exception
 							ex.Source = "Print_Goods.vb"
-							PosData.LogErrorMessage(ex, True)
+							LogError(ex, True)
 						End Try
 					End If
 				Catch ex As Exception
 					ex.Source = StringPool.GetString(851376)
-					PosData.LogErrorMessage(ex, True)
+					LogError(ex, True)
 				End Try
 			Next
 
@@ -649,7 +649,7 @@ Partial Module PrintCenter
 						End If
 					Catch ex As Exception
 						ex.Source = StringPool.GetString(851442)
-						PosData.LogErrorMessage(ex, True)
+						LogError(ex, True)
 					End Try
 				Next
 			End If
@@ -658,7 +658,7 @@ Partial Module PrintCenter
 			' This catch is reached only by failures outside the per-printer Try blocks. It logs
 			' the error and shows a message with the order number and time.
 			ex.Source = StringPool.GetString(851471)
-			PosData.LogErrorMessage(ex, True)
+			LogError(ex, True)
 			MsgBox("VBONLY 出單數量過多，請重新登入在試一次" & theSerial.Number & "," & theSerial.OrderTime & "  ")
 		End Try
 

@@ -363,3 +363,23 @@ CREATE TABLE Objects (
     Object01 varbinary(max) NULL
 )
 GO
+
+-- ---- 003_RenreNo modules (issue 4; A/cDatabase): the registers' closing vouchers ----
+
+-- One row a branch's register and year; SystemId is the voucher usp_GetVoucher returns.
+CREATE TABLE cSystem (
+    SystemId uniqueidentifier NOT NULL PRIMARY KEY,
+    BranchId int NOT NULL,
+    RegisterNo int NOT NULL,
+    YearId int NOT NULL,
+    Voucher nvarchar(max) NULL
+)
+GO
+
+-- The closing voucher of a register (cDatabase.GetBranchClosingBytes, GetVoucherBytes).
+CREATE PROCEDURE usp_GetVoucher
+    @VoucherId uniqueidentifier,
+    @LanguageId int
+AS
+    SELECT Voucher FROM cSystem WHERE SystemId = @VoucherId
+GO
