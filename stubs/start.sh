@@ -9,6 +9,7 @@ start() { nohup "$@" > "stubs/.$(basename "$1").log" 2>&1 & echo $! >> stubs/.pi
 # One line a stand-in:
 start stubs/SqlServer/bin/Debug/net10.0/SqlServer 14330 stubs/.RenreNo.db 003_RenreNo/src/Database/Schema.sql
 start mono stubs/SyncApi/bin/Debug/net48/SyncApi.exe http://127.0.0.1:18083/ stubs/.syncapi
+start mono stubs/OrderService/bin/Debug/net48/OrderService.exe http://127.0.0.1:18084/
 bash stubs/cups-pdf.sh   # printer: CUPS with the PDF queue "PDF" (default printer)
 start socat pty,raw,echo=0,link=stubs/.ttyPOS0 pty,raw,echo=0,link=stubs/.ttyPOS0.terminal
 start socat pty,raw,echo=0,link=stubs/.ttyPOS1 pty,raw,echo=0,link=stubs/.ttyPOS1.terminal

@@ -14,7 +14,7 @@ namespace IxmeVan.Properties {
         
         [global::System.Configuration.ApplicationScopedSettingAttribute()]
         [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
-        [global::System.Configuration.DefaultSettingValueAttribute("http://orderserver.example:8010/MobileApplicationWebService/HeaderService.asmx")]
+        [global::System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:18084/MobileApplicationWebService/HeaderService.asmx")]
         [global::System.Configuration.SpecialSettingAttribute(global::System.Configuration.SpecialSetting.WebServiceUrl)]
         public string IxmeVan_OrderReference_HeaderService {
             get {

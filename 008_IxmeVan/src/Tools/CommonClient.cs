@@ -60,7 +60,7 @@ namespace Tools
 
         /// <summary>
         /// Gives the saved invoice its factor number (serviceCode) and its service number
-        /// (serviceResCode); a light-way station asks for the temporary number.
+        /// (serviceResCode); isLightWay goes as the temporary-number flag.
         /// </summary>
         public static long GetService(HeaderService hs, int invoiceId, bool isLightWay, string credentials, out long serviceCode, out int serviceResCode)
         {
