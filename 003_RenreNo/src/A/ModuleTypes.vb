@@ -287,4 +287,86 @@ Namespace A
         Public CompanyCode As Long
         Public BranchCode As Long
     End Module
+    ' The receipt a NikuAll.ReceiptData or SaleInfo carries, and the state of a sale; no code reads
+    ' their fields.
+    Public Module Receipts
+        Public Class ReceiptHeader
+        End Class
+
+        Public Class ReceiptLine
+        End Class
+    End Module
+
+    Partial Module NikuAll
+        Public Class StateKind
+        End Class
+    End Module
+    ' Globals' label and discount-card print records, its printer prices and its state; no code reads
+    ' their fields.
+    Public Class DisCardObjednavkaOut
+    End Class
+    Public Class DisCardSL
+    End Class
+    Public Class DisCardSP
+    End Class
+    Public Class DisCardSP85
+    End Class
+    Public Class DisCardSR
+    End Class
+    Public Class LabelAB110x70
+    End Class
+    Public Class LabelOP
+    End Class
+    Public Class LabelObchodniPripad
+    End Class
+    Public Class LabelOdhad
+    End Class
+    Public Class LabelOdhadBOZSW
+    End Class
+    Public Class LabelPP
+    End Class
+    Public Class LabelSL
+    End Class
+    Public Class LabelSL150
+    End Class
+    Public Class LabelSP
+    End Class
+    Public Class LabelSPR
+    End Class
+    Public Class LabelSR
+    End Class
+    Public Class LabelSb
+    End Class
+    Public Class LabelSu
+    End Class
+    Public Class PrinterPrices
+    End Class
+    Public Class StateData
+    End Class
+    ' The program's main window, which the screens open inside (MainForm.OpenForm) and whose tray
+    ' icon the modules use.
+    Public Module ProgramForms
+        Public ReadOnly Property MainForm As Global.RenreNo.Main
+            Get
+                Return My.Forms.Main
+            End Get
+        End Property
+    End Module
+End Namespace
+
+Namespace RenreNo
+    ''' <summary>
+    ''' One payment of a bill, as the selling and invoice screens and the modules fill it: the pay
+    ''' type (1 cash...), the amount, the card terminal's reference (RRN), the account, and for a
+    ''' cheque or credit its due date (Persian yyyyMMdd), description and kind.
+    ''' </summary>
+    Public Class Payment
+        Public PayBillTypeID As Integer
+        Public Amount As Long
+        Public RRN As String
+        Public AccountID As Integer
+        Public DueDate As Integer
+        Public Description As String
+        Public PayTypeID As Short
+    End Class
 End Namespace

@@ -9,7 +9,7 @@ Namespace My.Resources
     <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "17.0.0.0"),  _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
-    Friend Module Resources
+    Partial Friend Module Resources
         
         Private resourceMan As Global.System.Resources.ResourceManager
         
@@ -144,6 +144,25 @@ Namespace My.Resources
         Friend ReadOnly Property Err_ConServer() As String
             Get
                 Return "The database server can't be reached."
+            End Get
+        End Property
+
+        ' The fonts of three dialogs' buttons, by family name.
+        Friend ReadOnly Property Check_Font() As String
+            Get
+                Return "Tahoma"
+            End Get
+        End Property
+
+        Friend ReadOnly Property Lell() As String
+            Get
+                Return "Tahoma"
+            End Get
+        End Property
+
+        Friend ReadOnly Property FontBahijBadr() As String
+            Get
+                Return "Bahij Badr"
             End Get
         End Property
     End Module
