@@ -245,12 +245,12 @@ Namespace A
 
     ' The goods categories whose pictures Utility.GetCategoryImage finds.
     Partial Public Module Common
-        Public Class Category
+        Public Class GoodsCategory
             Public CategoryId As Integer
             Public Image As Image
         End Class
 
-        Public Categories As New List(Of Category)
+        Public Categories As New List(Of GoodsCategory)
     End Module
     ' Which fields of a department page DepartmentTools.LoadPrintSettings marks to print, and which
     ' of them print on their own.
@@ -273,7 +273,7 @@ Namespace A
     End Module
 
     Partial Public Module PublicVariables
-        Partial Public Class Settings
+        Partial Public Class PublicSettings
             Public ReadOnly Property IsRightToLeft As Boolean
                 Get
                     Return Global.RenreNo.Sys.RTL
@@ -283,7 +283,7 @@ Namespace A
             Public ProductInventory As String
         End Class
 
-        Public ReadOnly Current As New Settings
+        Public ReadOnly Current As New PublicSettings
         Public CompanyCode As Long
         Public BranchCode As Long
     End Module

@@ -10,7 +10,7 @@ Partial Module StartUp
             Dim customerName As String = ""
             Dim orderPayAmount As Long
             Dim payments As New List(Of Payment)()
-            Dim sql As String = "select * from Tacc where taccid = " & Guid.Parse(row.Cells("TaccID" & columnSuffix).Value.ToString()).ToString() & ""
+            Dim sql As String = "select * from Tacc where taccid = '" & Guid.Parse(row.Cells("TaccID" & columnSuffix).Value.ToString()).ToString() & "'"
             Dim dt As DataTable = ExecuteDataTable(sql, True)
             ' With no match, a new empty row is used, and all its fields are DBNull.
             Dim taccRow As DataRow = If(dt.Rows.Count <> 0, dt.Rows(0), dt.NewRow)
