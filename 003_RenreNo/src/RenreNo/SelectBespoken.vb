@@ -139,7 +139,7 @@ Public Class SelectBespoken
         End If
     End Sub
 
-    Private Sub EnterButt_GotFocus(sender As Object, e As EventArgs)
+    Private Sub EnterButt_GotFocus(sender As Object, e As EventArgs) Handles EnterButt.GotFocus
         Me.DialogResult = Windows.Forms.DialogResult.None
     End Sub
 End Class

@@ -25,7 +25,7 @@ Public Class SelectParent
             ParentID = -1
 
         Catch ex As Exception
-            NorberiaUtils.Log.Ex(ex, True)
+            CurrentLogger.LogException(ex, True)
         End Try
     End Sub
 

@@ -28,8 +28,6 @@ Partial Class TouchView
     Private LayoutWidth As Integer = 245
     Private LayoutHeight As Integer = 398
     Private PressStatus As PressStatuse = PressStatuse.GoodID
-    Private Property Price1 As New TextBox
-    Private Property Price2 As New TextBox
     Private ColumnCount As Integer = 3
     Private ButtonToolTip As ToolTip = New ToolTip
     Public Selected_Order_Type(3) As Boolean

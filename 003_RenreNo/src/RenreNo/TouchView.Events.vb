@@ -15,8 +15,6 @@ Partial Public Class TouchView
     Dim HeightSlct As Integer
     Dim WidthSlct As Integer
 
-    Private Property Price1 As System.Windows.Forms.TextBox
-    Private Property Price2 As System.Windows.Forms.TextBox
 
     Private Sub HidingTabs()
         Dim constr As String = ""

@@ -1,0 +1,97 @@
+Imports System.Data.SqlClient
+
+Namespace RenreNo
+    ''' <summary>
+    ''' The program's one query function (A.ExecuteQuery: a DataTable when returnTable is True, else
+    ''' True; Nothing or False on a failure) under the other names the screens call it by.
+    ''' </summary>
+    Public Module QueryNames
+        Public Function LoadAnyQuery(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function ShowData(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function S_P_Select(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function TableFromSql(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function GetDataTable_MODATATABLE(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function R(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+    End Module
+
+    ''' <summary>The query as DBManager.ReadSQL, with the failure's message, style and title and the log.</summary>
+    Public NotInheritable Class DBManager
+        Public Shared Function ReadSQL(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Shared ReadOnly Property mydbmessage As String
+            Get
+                Return A.DataAccess.ErrorMessage
+            End Get
+        End Property
+        Public Shared ReadOnly Property MessageStyle As MsgBoxStyle
+            Get
+                Return A.DataAccess.ErrorStyle
+            End Get
+        End Property
+        Public Shared ReadOnly Property MessageTitle As String
+            Get
+                Return A.DataAccess.ErrorTitle
+            End Get
+        End Property
+        Public Shared Sub LogException(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            CurrentLogger.LogException(ex, showMessage)
+        End Sub
+    End Class
+
+    ''' <summary>The query, the log and the screens' font as M's members.</summary>
+    Partial Public Class M
+        Public Shared Function ReadRecordsOf(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Shared Sub ShowError(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            CurrentLogger.LogException(ex, showMessage)
+        End Sub
+        ''' <summary>The screens' font: the system's own.</summary>
+        Public Shared ReadOnly Property FontName As String
+            Get
+                Return SystemFonts.DefaultFont.FontFamily.Name
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class DB
+        Public Shared Function GetTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+    End Class
+
+    Public NotInheritable Class DesignUtils
+        Public Shared Function SelectDataTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+    End Class
+
+    ''' <summary>The query as ExcSQLsrv.Runsql, and the fiscal year that the stock functions take.</summary>
+    Public NotInheritable Class ExcSQLsrv
+        Public Shared Function Runsql(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        ''' <summary>The Persian year of the server's date (of this machine's when the server can't be read).</summary>
+        Public Shared ReadOnly Property ServerYear As Integer
+            Get
+                Dim serverDate As Object = Fun.ServiceDate()
+                Return New Globalization.PersianCalendar().GetYear(If(TypeOf serverDate Is Date, CDate(serverDate), Now))
+            End Get
+        End Property
+        ''' <summary>The last day of a Persian year, as MMdd.</summary>
+        Public Const YearEndMonthDay As Integer = 1229
+    End Class
+End Namespace
