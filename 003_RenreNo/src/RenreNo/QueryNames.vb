@@ -67,12 +67,6 @@ Namespace RenreNo
         End Property
     End Class
 
-    Partial Public Class DB
-        Public Shared Function GetTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
-            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
-        End Function
-    End Class
-
     Public NotInheritable Class DesignUtils
         Public Shared Function SelectDataTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
             Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
@@ -94,4 +88,13 @@ Namespace RenreNo
         ''' <summary>The last day of a Persian year, as MMdd.</summary>
         Public Const YearEndMonthDay As Integer = 1229
     End Class
+End Namespace
+
+Namespace A
+    ' The query as Db.GetTable.
+    Partial Public Module Db
+        Public Function GetTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+    End Module
 End Namespace
