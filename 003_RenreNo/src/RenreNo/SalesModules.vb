@@ -158,19 +158,3 @@ Namespace RenreNo
         Public Const ContentText As String = "Tahoma"
     End Class
 End Namespace
-
-Namespace My.Resources
-    ' Font names the layouts read from the program's resources, which hold none: the system's own font.
-    Partial Friend Module Resources
-        Friend ReadOnly Property Check_Font() As String
-            Get
-                Return SystemFonts.DefaultFont.FontFamily.Name
-            End Get
-        End Property
-        Friend ReadOnly Property Lell() As String
-            Get
-                Return SystemFonts.DefaultFont.FontFamily.Name
-            End Get
-        End Property
-    End Module
-End Namespace
