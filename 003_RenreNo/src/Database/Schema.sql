@@ -383,3 +383,98 @@ CREATE PROCEDURE usp_GetVoucher
 AS
     SELECT Voucher FROM cSystem WHERE SystemId = @VoucherId
 GO
+
+-- ---- 003_RenreNo reports (issue 9; MenuReport): the places, goods, ledgers, members and orders the
+-- report menu reads ----
+
+-- The program's kinds of things by ShortTitle (order types 'Order', pay types 'PayBill', goods
+-- categories 'CategoryGoods', delivery types 'DeliveryType', provinces, companies...).
+CREATE TABLE Place (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Topic nvarchar(100) NULL,
+    Title nvarchar(100) NULL,
+    ShortTitle nvarchar(50) NULL,
+    DataCode nvarchar(20) NULL,
+    TypeID int NULL,
+    Deleted bit NOT NULL DEFAULT 0
+)
+GO
+
+CREATE TABLE Goods (
+    Id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Topic nvarchar(100) NULL,
+    DeleteUser int NOT NULL DEFAULT 1
+)
+GO
+
+CREATE TABLE Ledger (
+    Id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Topic nvarchar(100) NULL,
+    Deleted bit NOT NULL DEFAULT 0
+)
+GO
+
+CREATE TABLE Members (
+    Id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FullName nvarchar(100) NULL
+)
+GO
+
+CREATE TABLE CompanyInfo (
+    Name nvarchar(100) NULL,
+    LastSaleDate datetime NULL
+)
+GO
+
+-- One row an order: Date and WorkDate are Persian yyyyMMdd (20000000 marks a cancelled order's
+-- date), FirstEvent the date of its first event, FirstTime HHmm, OrderType the order type ids each
+-- closed by ',', Total the amount after
+-- Discount; IsPaid once its bills are paid.
+CREATE TABLE Orders (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderNumber int NULL,
+    Date int NOT NULL,
+    WorkDate int NOT NULL,
+    FirstTime int NOT NULL DEFAULT 0,
+    FirstEvent int NULL,
+    EventID int NOT NULL DEFAULT 0,
+    OrderType nvarchar(50) NULL,
+    CustomerCode int NOT NULL DEFAULT 0,
+    CustomerID int NULL,
+    CustomerIDName nvarchar(100) NULL,
+    FatherName nvarchar(100) NULL,
+    Address1 nvarchar(200) NULL,
+    CustomerComment nvarchar(200) NULL,
+    CacheName nvarchar(100) NULL,
+    Total decimal(18,0) NOT NULL DEFAULT 0,
+    Discount decimal(18,0) NOT NULL DEFAULT 0,
+    CourierCost decimal(18,0) NOT NULL DEFAULT 0,
+    Tax decimal(18,0) NOT NULL DEFAULT 0,
+    Credit decimal(18,0) NOT NULL DEFAULT 0,
+    Coupon decimal(18,0) NOT NULL DEFAULT 0,
+    Pay decimal(18,0) NOT NULL DEFAULT 0,
+    Balance decimal(18,0) NOT NULL DEFAULT 0,
+    IsCancel bit NOT NULL DEFAULT 0,
+    IsPaid bit NOT NULL DEFAULT 0,
+    PackCount int NULL,
+    Sell decimal(18,0) NULL,
+    GoodsID1 nvarchar(max) NULL,
+    GoodNum nvarchar(max) NULL,
+    Num nvarchar(max) NULL,
+    SoporshatPack nvarchar(50) NULL,
+    PackClose bit NULL,
+    DeliveryPayChoice nvarchar(50) NULL,
+    PaymentID nvarchar(50) NULL,
+    PayChoice nvarchar(100) NULL,
+    DeliveryType nvarchar(50) NULL,
+    priPK int NULL,
+    PersonalID int NULL,
+    Official bit NOT NULL DEFAULT 0,
+    RPCode int NULL,
+    CompanyPartnerID int NULL,
+    CompanyID int NULL
+)
+GO
+
+CREATE VIEW ViewOrders AS SELECT * FROM Orders
+GO

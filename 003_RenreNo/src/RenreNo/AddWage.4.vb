@@ -1,4 +1,4 @@
-Imports MenuPayroll
+Imports RenreNo.MenuPayroll
 Namespace RenreNo
 Partial Public Class AddWage
     Inherits System.Windows.Forms.Form

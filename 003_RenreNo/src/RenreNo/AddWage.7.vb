@@ -1,4 +1,4 @@
-Imports MenuPayroll
+Imports RenreNo.MenuPayroll
 Imports SergeUtils
 
 Namespace RenreNo

@@ -9,7 +9,7 @@ Partial Public Class MenuPayroll
     ''' </summary>
     Dim HolidayBits As UInteger()
 
-    Dim DT_Main As PersianDateInfo
+    Dim DT_Main As Functions.PersianDate
     Dim PreMonth As Integer
     Dim ToDayYear As Integer
     Dim PreYear As Integer

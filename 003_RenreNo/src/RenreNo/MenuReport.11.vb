@@ -3,7 +3,7 @@ Namespace RenreNo
 Partial Public Class MenuReport
     Inherits System.Windows.Forms.Form
 
-    Private Sub RBActiveGoods_Click(sender As RadioButton, e As System.EventArgs)
+    Private Sub RBActiveGoods_Click(sender As RadioButton, e As System.EventArgs) Handles RBActiveGoods.CheckedChanged, RBAllGoods.CheckedChanged
 
 
         Try
@@ -47,7 +47,7 @@ Partial Public Class MenuReport
         End Try
     End Sub
 
-    Private Sub DGVReportByDay_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs)
+    Private Sub DGVReportByDay_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs) Handles DGVOrders.DataError, DGVReportByDay.DataError
         If e.RowIndex > -1 Then
         End If
     End Sub

@@ -35,7 +35,7 @@ Partial Public Class MenuReport
 
             ' When there is no data source, no chart is added, and the panel stays empty because
             ' it was cleared above.
-            If Not DGVReportByDay.DataSource Is Nothing Then
+            If Not DGVOrders.DataSource Is Nothing Then
                 For Each row As DataRow In DGVOrders.DataSource.Rows
                     Dim newrow As DataRow = DT_Bar.NewRow
                     newrow("Date") = row(Col_Date) / 10000
@@ -70,7 +70,7 @@ Partial Public Class MenuReport
     ''' other than the two report export buttons and the order export button exports the by-day
     ''' grid.
     ''' </summary>
-    Private Sub ExportOrderReportButt_Click(sender As Button, e As EventArgs)
+    Private Sub ExportOrderReportButt_Click(sender As Button, e As EventArgs) Handles ExportDateReportButt.Click, ExportGoodSellReportButt.Click, ExportIngredientSellReportButt.Click, ExportOrderReportButt.Click
         Dim columnValue As String = ""
         Dim stringBuilder As String = ""
         Try
@@ -143,35 +143,6 @@ Partial Public Class MenuReport
             FileClose(1)
         End Try
     End Sub
-    Private Sub Butt_ColSalesSelect_Click_C(sender As Object, e As EventArgs) Handles Butt_ColSelect_C.Click
-        ' The shared selection form is closed before it is set up again, so ShowDialog is never
-        ' called while it is still shown.
-        ColumnSelection.Close()
-        If sender.name = Butt_ColSelect_C.Name Then
-            ' The orders grid has priority. The report grid is edited only when the orders grid is
-            ' hidden, and nothing happens when neither grid is visible. Each grid saves its layout
-            ' under its own setting keys.
-            If DGVOrders.Visible = True Then
-                ColumnSelection.DGV = DGVOrders
-                If ColumnSelection.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    Setting.DisplayColumn = ColumnSelection.Col_DisplayIndexes
-                    Setting.VisibleColumn = ColumnSelection.Col_Values
-                    Setting.TitleColumn = ColumnSelection.Col_Name
-                    DGVOrders = ColumnSelection.DGV
-                End If
-            Else
-                If DGVReport.Visible Then
-                    ColumnSelection.DGV = DGVReport
-                    If ColumnSelection.ShowDialog = Windows.Forms.DialogResult.OK Then
-                        Setting.DisplayVente_Col_VIP = ColumnSelection.Col_DisplayIndexes
-                        Setting.VisibleVente_Col_VIP = ColumnSelection.Col_Values
-                        Setting.TitleVente_Col_VIP = ColumnSelection.Col_Name
-                        DGVReport = ColumnSelection.DGV
-                    End If
-                End If
-            End If
-        End If
-    End Sub
 
 #Region " Change Panel "
 
@@ -185,7 +156,7 @@ Partial Public Class MenuReport
         CLDeliveryType1.Visible = Not CB_Purchase.Checked
         GBCash.Visible = Not CB_Purchase.Checked
     End Sub
-    Private Sub CBPrintTicket_CheckStateChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CBPrintTicket_CheckStateChanged(sender As ComboBox, e As EventArgs) Handles CBOrderType.SelectedValueChanged, CB_IngredientType.SelectedValueChanged
         Dim dt_DeliveryMode As DataTable
         ' Only a DBNull or Integer selection is handled. Any other value type leaves the controls
         ' as they are.
@@ -223,7 +194,7 @@ Partial Public Class MenuReport
     ''' Both radio buttons share this handler. It acts only for the button becoming checked, so one
     ''' switch resets the filters once.
     ''' </summary>
-    Private Sub RB_Bespoken_Ingredient_CheckedChanged(sender As RadioButton, e As EventArgs)
+    Private Sub RB_Bespoken_Ingredient_CheckedChanged(sender As RadioButton, e As EventArgs) Handles RBBespoken.CheckedChanged, RBIngredient.CheckedChanged
         If sender.Checked Then
             CBDateSeveranceIngredient.Visible = True
             CBTimeSeveranceIngredient.Visible = True

@@ -9,8 +9,8 @@ Partial Public Class MenuReport
     ''' Index 0 is DGVOrders, 1 is DGVReport and 2 is DGVReportByDay; ASCoDESC uses the same
     ''' indexes.
     ''' </summary>
-    Dim LastSortedColumn() As String
-    Dim ASCoDESC() As ListSortDirection
+    Dim LastSortedColumn(2) As String
+    Dim ASCoDESC(2) As ListSortDirection
 
     Private Sub SortedReport(ByVal dgv As DataGridView, ByVal e As System.EventArgs) Handles DGVOrders.Sorted, DGVReportByDay.Sorted, DGVReport.Sorted
 
@@ -145,7 +145,7 @@ Partial Public Class MenuReport
         Dim ff As MsgBoxResult = MsgBox(e.Exception.Message)
     End Sub
 
-    Private Sub CBOrderType_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CBOrderType_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBOrderType.SelectedIndexChanged
         If Not sender.SelectedValue Is Nothing AndAlso Not sender.SelectedValue Is DBNull.Value Then
             ' For the bespoke order type with RBBespoken checked, the customer selector keeps its
             ' current visibility.

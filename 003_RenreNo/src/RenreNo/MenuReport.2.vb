@@ -16,7 +16,7 @@ Partial Public Class MenuReport
     ''' Draws the profit column's text right-aligned in place of the grid's default painting. Other
     ''' columns, and rows with index 0 or below, keep the default painting.
     ''' </summary>
-    Private Sub GoodsSectionDataGrid_CellPainting(sender As DataGridView, e As DataGridViewCellPaintingEventArgs)
+    Private Sub GoodsSectionDataGrid_CellPainting(sender As DataGridView, e As DataGridViewCellPaintingEventArgs) Handles DGVReport.CellPainting
         If sender.Columns(e.ColumnIndex).Name = BenefitCol_.Name AndAlso e.RowIndex > 0 Then
             ' Passing True also paints the selection colour, so a selected row still looks
             ' selected in this column.

@@ -6,13 +6,13 @@ Partial Public Class MenuReport
         ' The return target depends on IsPOSTIME: the POS screen when true, the manager menu
         ' otherwise.
         If Functions.IsPOSTIME Then
-            My.Forms.MainForm.OpenForm(My.Forms.POSForm)
+            CurrentOpenedFormsManager.OpenForm(FormsNames.Orders)
         Else
-            My.Forms.MainForm.OpenForm(My.Forms.MenuManager)
+            My.Forms.Main.OpenForm(My.Forms.FirstPage)
         End If
     End Sub
 
-    Private Sub DateRButt_CheckedChanged(sender As RadioButton, e As EventArgs)
+    Private Sub DateRButt_CheckedChanged(sender As RadioButton, e As EventArgs) Handles NowDayRButt.CheckedChanged, NowMonthRButt.CheckedChanged
         Const FuncName As String = NameOf(DateRButt_CheckedChanged)
         Try
             Dim FixTime As Integer = TimeNow
@@ -78,7 +78,7 @@ Partial Public Class MenuReport
         End Try
     End Sub
 
-    Private Sub CheckBoxes_CheckedChanged(sender As CheckBox, e As EventArgs)
+    Private Sub CheckBoxes_CheckedChanged(sender As CheckBox, e As EventArgs) Handles CBToday.CheckedChanged, CBTotalReport.CheckStateChanged, CBGoodType.CheckedChanged, CBIngredientType.CheckedChanged, CBLedger.CheckedChanged, CB_SpecificIngredient.CheckedChanged
         Dim FixTime As Integer
         If sender.Name = CBToday.Name Then
             If sender.Checked Then
@@ -131,6 +131,119 @@ Partial Public Class MenuReport
                 OrderReportTotal = Nothing
                 CreateReportTotal()
             End If
+        ElseIf sender.Name = CBGoodType.Name Then
+            If sender.Checked Then
+                CB_Bespoken.Visible = False
+                CBVitamineh.Visible = False
+                CBElse.Visible = False
+                CBGood1.Visible = False
+                CBGood2.Visible = False
+                CBGood3.Visible = False
+                Label9.Visible = False
+                Label20.Visible = False
+                Label21.Visible = False
+                CBTimeSeverance.Visible = False
+                CBDateSeverance.Visible = False
+                CBCustomersGood.Visible = False
+                CB_GoodType.Visible = True
+                RBActiveGoods.Visible = False
+                RBAllGoods.Visible = False
+            Else
+                If Not HasAccess("119") Then CB_Bespoken.Visible = False
+
+                CBElse.Visible = True
+                CBCustomersGood.Visible = True
+                ' Forcing this on runs CBVitamineh_CheckedChanged only when it was unchecked,
+                ' which recomputes the goods rows.
+                CBVitamineh.Checked = True
+                CBVitamineh.Visible = True
+                CBTimeSeverance.Visible = True
+                CBDateSeverance.Visible = True
+                CB_GoodType.Visible = False
+                RBActiveGoods.Visible = True
+                RBAllGoods.Visible = True
+                ' Leaving goods-type mode drops its selection so it does not filter later
+                ' searches.
+                CB_GoodType.SelectedValue = DBNull.Value
+            End If
+        ElseIf sender.Name = CBIngredientType.Name Then
+            CB_IngredientType.Visible = CBIngredientType.Checked
+            ' With feature "119" on and RBBespoken checked, only the ingredient type combo follows
+            ' the check box.
+            If Not HasFeature("119") OrElse Not RBBespoken.Checked Then
+                CBIngredient.SelectedValue = DBNull.Value
+                CBLedger.Visible = Not CBIngredientType.Checked
+                CB_SpecificIngredient.Visible = Not sender.Checked
+                CBIngredient.Visible = Not sender.Checked
+                CBTimeSeveranceIngredient.Visible = Not sender.Checked
+                CBDateSeveranceIngredient.Visible = Not sender.Checked
+                CBCustomers.Visible = Not sender.Checked
+                ' Any change here clears the customer filter.
+                CBCustomers.Checked = False
+                If sender.Checked Then
+                    CBLedger.Checked = False
+                    CB_SpecificIngredient.Checked = False
+                Else
+                    CB_IngredientType.SelectedValue = DBNull.Value
+                End If
+            End If
+
+        ElseIf sender.Name = CBLedger.Name Then
+            If Not HasFeature("119") OrElse Not RBBespoken.Checked Then
+                CB_Ledger.Visible = CBLedger.Checked
+                CBIngredientType.Visible = Not CBLedger.Checked
+                CBCustomers.Checked = False
+                If sender.Checked Then
+                    CB_SpecificIngredient.Checked = False
+                    CB_SpecificIngredient.Visible = False
+                    CBIngredient.Visible = False
+                    CBTimeSeveranceIngredient.Visible = False
+                    CBDateSeveranceIngredient.Visible = False
+                    ' Ledger and ingredient type are exclusive, so checking the ledger unchecks
+                    ' the type.
+                    CBIngredientType.Checked = False
+                Else
+                    CB_SpecificIngredient.Visible = True
+                    ' The ingredient list reappears only if a specific ingredient is still
+                    ' requested.
+                    CBIngredient.Visible = CB_SpecificIngredient.Checked
+                    CBTimeSeveranceIngredient.Visible = True
+                    CBDateSeveranceIngredient.Visible = True
+                    CB_Ledger.SelectedValue = DBNull.Value
+                End If
+            End If
+
+        ElseIf sender.Name = CB_SpecificIngredient.Name Then
+            CBIngredient.Visible = sender.Checked
+            If sender.Checked Then
+                If RBIngredient.Checked Then
+                    Dim dt As DataTable = fillCombo(MANAGER_TBLITEM_GOOD_TABLENAME, True, True, True, 30UI, False, True)
+                    If dt Is Nothing Then
+                        MsgBox(DATA_ERROR_STR, DATA_ERROR_STYLE, DATA_ERROR_TITLE)
+                        Exit Sub
+                    End If
+                    CBIngredient.DataSource = dt
+                    CBIngredient.DisplayMember = "Name"
+                    ' Goods are keyed by Code, while ingredients below are keyed by AutoNum.
+                    CBIngredient.ValueMember = "Code"
+                    ' DBNull starts the list with nothing selected.
+                    CBIngredient.SelectedValue = DBNull.Value
+                Else
+                    Dim dt As DataTable = fillCombo(MANAGER_TBLITEM_INGREDIENT_TABLENAME, True, True, True, 30UI, False, True)
+                    If dt Is Nothing Then
+                        ' On failure the combo keeps its previous data source.
+                        Dim responce As MsgBoxResult = MsgBox(DATA_ERROR_STR, DATA_ERROR_STYLE, DATA_ERROR_TITLE)
+                    Else
+                        CBIngredient.DataSource = dt
+                        CBIngredient.DisplayMember = "Name"
+                        CBIngredient.ValueMember = "AutoNum"
+                        CBIngredient.SelectedValue = DBNull.Value
+                    End If
+                End If
+            Else
+                CBIngredient.SelectedValue = DBNull.Value
+            End If
+
         End If
     End Sub
 

@@ -5,7 +5,7 @@ Partial Public Class MenuReport
 
 #Region "Click Events"
 
-    Private Sub SearchButton_Click(sender As Button, e As EventArgs)
+    Private Sub SearchButton_Click(sender As Button, e As EventArgs) Handles SearchDate.Click, SearchGoods.Click, SearchIngredient.Click, SearchOrder.Click
 
         Try
             If e IsNot Nothing Then

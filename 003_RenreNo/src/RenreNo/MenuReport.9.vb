@@ -10,7 +10,7 @@ Partial Public Class MenuReport
     ''' report grid is visible. Which grid is printed depends only on Visible, so the tab handler
     ''' must leave exactly one grid shown.
     ''' </summary>
-    Private Sub btnPrint_Click(sender As Button, e As EventArgs)
+    Private Sub btnPrint_Click(sender As Button, e As EventArgs) Handles PrintDate.Click, PrintGoods.Click, PrintIngredient.Click, PrintOrder.Click, Butt_PrintTotal.Click
         Try
             Dim print As New PrintDGVCopy("B Nazanin", "B Nazanin", "14")
             print.Logo = GlobalVariables.Company_INFO.NameLogo
@@ -18,9 +18,9 @@ Partial Public Class MenuReport
             print.Facture_Ima_Off = GlobalVariables.Company_INFO.Title_Ima_Off
             print.LogoShow = True
             If GlobalVariables.Company_INFO.RestaurantType = GlobalVariables.PrintRestaurant._FastFood Then
-                print.LogoLocation = PrintDGVCopy.PrintLocation._LeftTitle
+                print.LogoLocation = PrintDGVCopy.PrintLocation.Left_Left
             Else
-                print.LogoLocation = PrintDGVCopy.PrintLocation._RightTitle
+                print.LogoLocation = PrintDGVCopy.PrintLocation.Right_Right
             End If
             print.NewFontRows = New Font("B Nazanin", 11, FontStyle.Regular)
 
@@ -156,7 +156,7 @@ Partial Public Class MenuReport
     ''' <summary>
     ''' Ticks CBToday when the chosen start date counts as today.
     ''' </summary>
-    Private Sub DateCombo_SelectedIndexChanged(ByVal sender As ComboBox, ByVal e As EventArgs)
+    Private Sub DateCombo_SelectedIndexChanged(ByVal sender As ComboBox, ByVal e As EventArgs) Handles DAYCOMBOS.SelectedIndexChanged, MONTHCOMBOS.SelectedIndexChanged, YEARCOMBOS.SelectedIndexChanged
         ' Returns while any combo is still empty, since CDbl would throw on "". This also covers
         ' the time while the combos are being filled.
         If Me.YEARCOMBOS.Text = "" Or Me.MONTHCOMBOS.Text = "" Or Me.DAYCOMBOS.Text = "" Then Return
@@ -210,7 +210,7 @@ Partial Public Class MenuReport
             Me.DGVReportByDay.Visible = False
         End If
     End Sub
-    Private Sub DGVOrders_CellContentClick(sender As Object, e As EventArgs)
+    Private Sub DGVOrders_CellContentClick(sender As Object, e As EventArgs) Handles DGVOrders.CellClick
     End Sub
     Private Sub btnVirtualKeyboard_Click(sender As Object, e As EventArgs) Handles VirtualKeyboardButt.Click
         ' Launches the Windows on-screen keyboard.
@@ -220,7 +220,7 @@ Partial Public Class MenuReport
     ''' Ticking checks every payment type and shows the list. Unticking clears them all and hides
     ''' the list. An empty list only toggles visibility.
     ''' </summary>
-    Private Sub CBAllPayBillType_CheckedChanged(ByVal sender As CheckBox, ByVal e As EventArgs)
+    Private Sub CBAllPayBillType_CheckedChanged(ByVal sender As CheckBox, ByVal e As EventArgs) Handles CBPay.CheckedChanged
         For i As Integer = 0 To CLPayBillType.Items.Count - 1
 
             CLPayBillType.SetItemChecked(i, sender.Checked)

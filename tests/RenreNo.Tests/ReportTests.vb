@@ -1,0 +1,62 @@
+Imports System.Data.SqlClient
+Imports RenreNo
+
+''' <summary>The report menu (MenuReport) behind the licence check: no licence code is kept, so no feature is granted.</summary>
+Public Class ReportTests
+
+    Private Shared Function Execute(ByVal sql As String, ParamArray values As Object()) As Object
+        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
+            cn.Open()
+            Dim cmd As New SqlCommand(sql, cn)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>The one order type of the report, and a day of its own with two orders; returns the day (Persian yyyyMMdd).</summary>
+    Private Shared Function DayWithTwoOrders() As Integer
+        Dim orderType As Object = Execute("SELECT MIN(ID) FROM Place WHERE ShortTitle = 'Order'")
+        If orderType Is DBNull.Value Then orderType = Execute("INSERT INTO Place (Topic, Title, ShortTitle) VALUES (N'بیرون بر', N'بیرون بر', 'Order'); SELECT CAST(SCOPE_IDENTITY() AS int)")
+        Dim rnd As New Random()
+        Dim day As Integer = (1300 + rnd.Next(0, 90)) * 10000 + rnd.Next(1, 13) * 100 + rnd.Next(1, 29)
+        Const insert As String = "INSERT INTO Orders (Date, WorkDate, FirstEvent, FirstTime, OrderType, Total, Discount, Tax, CourierCost, IsPaid) VALUES (@p0, @p0, @p0, @p1, @p2, @p3, @p4, @p5, @p6, 1)"
+        Execute(insert, day, 1230, orderType & ",", 120000, 0, 10000, 0)
+        Execute(insert, day, 1315, orderType & ",", 80000, 20000, 0, 5000)
+        Return day
+    End Function
+
+    <Fact>
+    Public Sub Orders_of_a_day_give_its_totals_behind_the_licence_check()
+        Dim day As Integer = DayWithTwoOrders()
+        Dim frm As New MenuReport
+        Try
+            ' Load stops at the first hidden text (the order types' "all" row, a program resource): accepted.
+            MessageBoxes.Answer(Sub() frm.Show())
+            ' A new install keeps no licence: the month report and the purchases stay hidden.
+            Assert.False(frm.NowMonthRButt.Visible)
+            Assert.False(frm.CB_Purchase.Visible)
+
+            frm.CBWorkDate.Checked = False
+            frm.CB_Fast.Checked = True
+            For i As Integer = 0 To frm.CLPayBillType.Items.Count - 1
+                frm.CLPayBillType.SetItemChecked(i, False)
+            Next
+            frm.YEARCOMBOS.Text = (day \ 10000).ToString()
+            frm.MONTHCOMBOS.Text = ((day \ 100) Mod 100).ToString("00")
+            frm.DAYCOMBOS.Text = (day Mod 100).ToString("00")
+            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() frm.SearchOrder.PerformClick())
+            Assert.Empty(shown)
+
+            Assert.Equal(2, CType(frm.DGVOrders.DataSource, DataTable).Rows.Count)
+            Assert.Equal(220000.ToString("N0"), frm.TSell.Text)
+            Assert.Equal(2.ToString("N0"), frm.TOrderNumber.Text)
+            Assert.Equal(20000.ToString("N0"), frm.TDiscount.Text)
+            Assert.Equal(10000.ToString("N0"), frm.AddedValueTax.Text)
+            Assert.Equal(5000.ToString("N0"), frm.TCorierCost.Text)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+End Class
