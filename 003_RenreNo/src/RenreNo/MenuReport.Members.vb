@@ -486,10 +486,51 @@ Partial Public Class MenuReport
     Private Function IsSelectedOrderType(ByVal orderType As Integer) As Boolean
         Return CBOrderType.SelectedValue IsNot Nothing AndAlso CBOrderType.SelectedValue IsNot DBNull.Value AndAlso CInt(CBOrderType.SelectedValue) = orderType
     End Function
-    Private NotInheritable Class ReportSetting
-        Public MultiBespoken As Boolean
-    End Class
-    Private ReadOnly Setting As New ReportSetting
+    ''' <summary>The report's settings: the bespoke report's members, and the column layouts the column chooser saves.</summary>
+    Private ReadOnly Property Setting As MenuReport
+        Get
+            Return Me
+        End Get
+    End Property
+    Private MultiBespoken As Boolean
+    ''' <summary>The column chooser (SelectColumns) under the name the report calls it by.</summary>
+    Private ReadOnly Property ColumnSelection As SelectColumns
+        Get
+            Return My.Forms.SelectColumns
+        End Get
+    End Property
+    ''' <summary>The orders grid's layout, kept where ColumnReorder reads it (WMenuR).</summary>
+    Private WriteOnly Property DisplayColumn As List(Of Byte)
+        Set(value As List(Of Byte))
+            A.WMenuR.ColsDisplayIndex = value.Select(Function(b) CInt(b)).ToList()
+        End Set
+    End Property
+    Private WriteOnly Property VisibleColumn As List(Of Boolean)
+        Set(value As List(Of Boolean))
+            A.WMenuR.ColsVisible = value
+        End Set
+    End Property
+    Private WriteOnly Property TitleColumn As List(Of String)
+        Set(value As List(Of String))
+            A.WMenuR.ColsName = value
+        End Set
+    End Property
+    ''' <summary>The goods grid's layout, kept where the goods search reads it.</summary>
+    Private WriteOnly Property DisplayVente_Col_VIP As List(Of Byte)
+        Set(value As List(Of Byte))
+            lstColumnDisplayIndex = value.Select(Function(b) CInt(b)).ToList()
+        End Set
+    End Property
+    Private WriteOnly Property VisibleVente_Col_VIP As List(Of Boolean)
+        Set(value As List(Of Boolean))
+            lstDataGridViewColumnSetting = value
+        End Set
+    End Property
+    Private WriteOnly Property TitleVente_Col_VIP As List(Of String)
+        Set(value As List(Of String))
+            MovedGoodColumnTitle = value
+        End Set
+    End Property
     ''' <summary>The column layout of the bills grid (ColumnReorder) under the name the bills report calls it by.</summary>
     Private Sub LoadDataGridViewSettings(ByVal query As String, ByVal apply As Boolean)
         ColumnReorder(query, apply)
