@@ -14,3 +14,4 @@ bash stubs/cups-pdf.sh   # printer: CUPS with the PDF queue "PDF" (default print
 start socat pty,raw,echo=0,link=stubs/.ttyPOS0 pty,raw,echo=0,link=stubs/.ttyPOS0.terminal
 start socat pty,raw,echo=0,link=stubs/.ttyPOS1 pty,raw,echo=0,link=stubs/.ttyPOS1.terminal
 start mono stubs/PosTerminal/bin/Debug/net48/PosTerminal.exe 18082
+start mono stubs/Sms/bin/Debug/net48/Sms.exe http://127.0.0.1:18081/ stubs/.sms

@@ -29,11 +29,11 @@ Partial Module SharedFunctions
                     ' Only the part of the text before its first apostrophe is used. A missing
                     ' password or a Nothing ProductInventory is replaced with an empty string.
                     p22.Add(p2.Split("'")(0).Replace("%Password%", If(p.Split("'").Length > i, p.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
-                    ' A request is made only when i is 99, 199 and so on. p22 is cleared only
-                    ' after a reply of 1.
-                    If (i + 1) Mod 100 = 0 Then
+                    ' A request goes for each 100 numbers and for the last ones, with the numbers of
+                    ' that batch. p22 is cleared only after a reply of 1.
+                    If (i + 1) Mod 100 = 0 OrElse i = p11.Count - 1 Then
                         Try
-                            i2 = p3.SendSms(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p11.ToArray(), PublicVariables.Current.SmsSettings.SenderNumber, p22(0), False, "", i3, i4)
+                            i2 = p3.SendSms(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p11.GetRange(i + 1 - p22.Count, p22.Count).ToArray(), PublicVariables.Current.SmsSettings.SenderNumber, p22(0), False, "", i3, i4)
                         Catch tt As Exception
                             tt.Source = "متد ارسال پیغام"
                             PublicVariables.LogError(tt, False)
@@ -182,14 +182,14 @@ Partial Module SharedFunctions
                     Dim m2 As String = smsData.Split(",")(1)
                     Dim receptor = ""
                     Dim mList As List(Of Int64)
-                    Dim newKave As RenreNo.KaveNegar.v1Client = New RenreNo.KaveNegar.v1Client
+                    Dim newKave As RenreNo.KaveNegar.v1SoapClient = New RenreNo.KaveNegar.v1SoapClient
                     ' A setting longer than 15 characters is taken as an API key on its first
                     ' line, optionally followed by a sender line. Otherwise the user name and
                     ' password are used with the fixed default line.
                     If PublicVariables.Current.SmsSettings.SenderNumber IsNot Nothing AndAlso PublicVariables.Current.SmsSettings.SenderNumber.Length > 15 Then
-                        mList = newKave.SendSimpleByApikey(PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf)(0), If(PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf)(1), "2000660110"), m2.Replace("%Password%", "").Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)), m1.ToList(), 0, 1, 0, receptor)
+                        mList = newKave.SendSimpleByApikey(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0), If(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(1), "2000660110"), m2.Replace("%Password%", "").Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)), New RenreNo.KaveNegar.ArrayOfString(m1), 0, 1, 0, receptor)
                     Else
-                        mList = newKave.SendSimpleByLoginInfo(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, "2000660110", m2, m1.ToList(), 0, 1, 0, receptor)
+                        mList = newKave.SendSimpleByLoginInfo(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, "2000660110", m2, New RenreNo.KaveNegar.ArrayOfString(m1), 0, 1, 0, receptor)
                     End If
                     ' A Nothing reply is the only failure signal here. Exceptions go to the outer
                     ' Catch and show no message.
@@ -212,16 +212,16 @@ Partial Module SharedFunctions
                         ' text for each number. They are passed in that order to the SendArray
                         ' calls.
                         receptorlist.Add(m2(0).Split("'")(0).Replace("%Password%", If(p.Split("'").Length > i, p.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
-                        messagelist(i) = If(PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf)(1), "2000660110")
+                        messagelist(i) = If(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(1), "2000660110")
                         sendarraymessages(i) = 1
                     Next
 
-                    Dim newKave As RenreNo.KaveNegar.v1Client = New RenreNo.KaveNegar.v1Client
+                    Dim newKave As RenreNo.KaveNegar.v1SoapClient = New RenreNo.KaveNegar.v1SoapClient
                     Dim rnn As List(Of Int64)
                     If PublicVariables.Current.SmsSettings.SenderNumber IsNot Nothing AndAlso PublicVariables.Current.SmsSettings.SenderNumber.Length > 15 Then
-                        rnn = newKave.SendArrayByApikey(PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf)(0), messagelist.ToList, receptorlist, m1.ToList, 0, sendarraymessages.ToList, 0, PublicVariables.KaveNegarStatus)
+                        rnn = newKave.SendArrayByApikey(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0), New RenreNo.KaveNegar.ArrayOfString(messagelist), New RenreNo.KaveNegar.ArrayOfString(receptorlist), New RenreNo.KaveNegar.ArrayOfString(m1), 0, New RenreNo.KaveNegar.ArrayOfInt(sendarraymessages), 0, PublicVariables.KaveNegarStatus)
                     Else
-                        rnn = newKave.SendArrayByLoginInfo(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, messagelist.ToList, receptorlist, m1.ToList, 0, sendarraymessages.ToList, 0, PublicVariables.KaveNegarStatus)
+                        rnn = newKave.SendArrayByLoginInfo(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, New RenreNo.KaveNegar.ArrayOfString(messagelist), New RenreNo.KaveNegar.ArrayOfString(receptorlist), New RenreNo.KaveNegar.ArrayOfString(m1), 0, New RenreNo.KaveNegar.ArrayOfInt(sendarraymessages), 0, PublicVariables.KaveNegarStatus)
                     End If
                     If rnn Is Nothing Then
                         If PublicVariables.Current.IsRightToLeft Then MsgBox(LanguageTexts.Messages(63), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LanguageTexts.Messages(102))
@@ -295,7 +295,7 @@ Partial Module SharedFunctions
                 ' The sender line is the part of SenderNumber after its first line, or the fixed
                 ' default, with dashes removed. The first part is passed to SendMultiple as its
                 ' first argument.
-                Dim p4 As String = If(PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf)(1), "2000660110").Replace("-", "")
+                Dim p4 As String = If(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(1), "2000660110").Replace("-", "")
                 Dim p5(p1.Count - 1) As String
                 Dim p6(p1.Count - 1) As Long
                 For i As Integer = 0 To p5.Length - 1
@@ -306,7 +306,7 @@ Partial Module SharedFunctions
                     ' both below 10000.
                     p6(i) = (PublicVariables.CompanyCode * 10000 + PublicVariables.BranchCode) * 10000 + i
                 Next
-                Dim usernane As String = PublicVariables.Current.SmsSettings.SenderNumber.Split(vbCrLf)(0)
+                Dim usernane As String = PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0)
                 ' Texts are sent as split, without placeholder substitution. The reply is not
                 ' examined and no message box is shown.
                 Dim aa = p3.SendMultiple(usernane, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p5, p2, p1.ToArray, p6)

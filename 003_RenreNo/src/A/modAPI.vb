@@ -28,7 +28,7 @@ Partial Module modAPI
                     servicess.Open()
                     Dim fdg As String = ""
                     ' Errors from the call are dropped without logging. fdg then stays empty and
-                    ' is shown through NumberToWord2Manager.
+                    ' is shown through GetSmsErrorText.
                     Try
                         fdg = servicess.SendSimpleSMS2(Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, PhoneNumber, Globals.CurrentDatabaseConfiguration.SMSLogin, message, False)
                     Catch ex As Exception
@@ -36,11 +36,11 @@ Partial Module modAPI
                     servicess.Close()
                     If Globals.IsRightToLeft Then
                         ' A reply longer than 3 characters counts as success. Shorter replies are
-                        ' passed to NumberToWord2Manager for display.
-                        Dim d As MsgBoxResult = MsgBox(If(fdg.Length > 3, Language.Values(62), NumberToWord2Manager(fdg)), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Language.Values(101))
+                        ' passed to GetSmsErrorText for display.
+                        Dim d As MsgBoxResult = MsgBox(If(fdg.Length > 3, Language.Values(62), GetSmsErrorText(fdg)), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Language.Values(101))
                     End If
                     If Not Globals.IsRightToLeft Then
-                        Dim d As MsgBoxResult = MsgBox(If(fdg.Length > 3, Language.Values(62), NumberToWord2Manager(fdg)), MsgBoxStyle.OkOnly, Language.Values(101))
+                        Dim d As MsgBoxResult = MsgBox(If(fdg.Length > 3, Language.Values(62), GetSmsErrorText(fdg)), MsgBoxStyle.OkOnly, Language.Values(101))
                     End If
                 End If
             ElseIf Globals.CurrentDatabaseConfiguration.SMSServiceProvider = ServiceProvider.SMSNegin Then
@@ -140,7 +140,7 @@ p:
 
                 Dim arrayofstr As New KaveNegar.ArrayOfString
                 arrayofstr.Add(PhoneNumber)
-                Dim kaveNegarClient As New KaveNegar.v1Client
+                Dim kaveNegarClient As New KaveNegar.v1SoapClient
 
                 Dim statusCode As Integer
                 Dim model As KaveNegar.SendSimpleByApikeyRequest
@@ -148,8 +148,8 @@ p:
                 ' the key and its second line, with "UserName" removed, is the sender. Shorter
                 ' values use the username and password login below.
                 If Globals.CurrentDatabaseConfiguration.SMSLogin IsNot Nothing AndAlso Globals.CurrentDatabaseConfiguration.SMSLogin.Length > 15 Then
-                    Dim uname As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split(vbCrLf).Length > 1, Globals.CurrentDatabaseConfiguration.SMSLogin.Split(vbCrLf)(1), "").Replace("UserName", "")
-                    Dim PasswordKey As String = Globals.CurrentDatabaseConfiguration.SMSLogin.Split(vbCrLf)(0)
+                    Dim uname As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 1, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(1), "").Replace("UserName", "")
+                    Dim PasswordKey As String = Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(0)
 
 
                     Dim v1 = New KaveNegar.SendSimpleByApikeyRequestBody(PasswordKey, uname, message, arrayofstr, 0, 1, statusCode, result)
@@ -158,7 +158,7 @@ p:
                 Else
                     ' In login mode the first line of SMSLogin, with "UserName" removed, is passed
                     ' as the sender.
-                    Dim PasswordKey As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split(vbCrLf).Length > 0, Globals.CurrentDatabaseConfiguration.SMSLogin.Split(vbCrLf)(0), "").Replace("UserName", "")
+                    Dim PasswordKey As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 0, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(0), "").Replace("UserName", "")
                     Dim v1 = New KaveNegar.SendSimpleByLoginInfoRequestBody(Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, PasswordKey, message, arrayofstr, 0, 1, statusCode, result)
                     Dim loginModel As New KaveNegar.SendSimpleByLoginInfoRequest(v1)
                     SendSimpleByApikeyResponse = kaveNegarClient.SendSimpleByLoginInfo(Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, PasswordKey, message, arrayofstr, 0, 1, 0, result)
@@ -243,8 +243,8 @@ p:
 
                 ' SMSLogin holds the key on its first line and the sender on its second. When the
                 ' second line is missing the sender is empty.
-                Dim uname As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split(vbCrLf).Length > 1, Globals.CurrentDatabaseConfiguration.SMSLogin.Split(vbCrLf)(1), "").Replace("UserName", "")
-                Dim PasswordKey As String = Globals.CurrentDatabaseConfiguration.SMSLogin.Split(vbCrLf)(0)
+                Dim uname As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 1, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(1), "").Replace("UserName", "")
+                Dim PasswordKey As String = Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(0)
 
                 ' The send results are not checked and no dialog is shown.
                 result = services.Send(PasswordKey, Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, uname, message, mobileList.ToArray)

@@ -586,12 +586,12 @@ Namespace RenreNo.KaveNegar
     Public Class ReceiveByApikeyResponseBody
         
         ''' <summary>
-        ''' Unlike the other results, this is a plain ApiRecive array rather than one of the ArrayOf
+        ''' Unlike the other results, this is a plain ApiReceive array rather than one of the ArrayOf
         ''' types. If the element is absent or nil, the field stays Nothing, so check it before
         ''' iterating.
         ''' </summary>
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
-        Public ReceiveByApikeyResult() As ApiRecive
+        Public ReceiveByApikeyResult() As ApiReceive
         
         <System.Runtime.Serialization.DataMemberAttribute(Order:=1)>  _
         Public status As Integer
@@ -603,7 +603,7 @@ Namespace RenreNo.KaveNegar
             MyBase.New
         End Sub
         
-        Public Sub New(ReceiveByApikeyResult() As ApiRecive, status As Integer, statusmessage As String)
+        Public Sub New(ReceiveByApikeyResult() As ApiReceive, status As Integer, statusmessage As String)
             MyBase.New
             Me.ReceiveByApikeyResult = ReceiveByApikeyResult
             Me.status = status
@@ -627,7 +627,7 @@ Namespace RenreNo.KaveNegar
         ''' Stays Nothing when the element comes back nil or absent, so check it before indexing.
         ''' </summary>
         <System.Runtime.Serialization.DataMemberAttribute(Order:=0)>  _
-        Public ReceiveByLoginInfoResult() As ApiRecive
+        Public ReceiveByLoginInfoResult() As ApiReceive
         
         ''' <summary>
         ''' Written and read at Order 1, after the result, as in every other response body here.
@@ -642,7 +642,7 @@ Namespace RenreNo.KaveNegar
             MyBase.New
         End Sub
         
-        Public Sub New(ReceiveByLoginInfoResult() As ApiRecive, status As Integer, statusmessage As String)
+        Public Sub New(ReceiveByLoginInfoResult() As ApiReceive, status As Integer, statusmessage As String)
             MyBase.New
             Me.ReceiveByLoginInfoResult = ReceiveByLoginInfoResult
             Me.status = status
