@@ -5,7 +5,7 @@
 set -eu
 cd "$(dirname "$0")/.."
 : > stubs/.pids
-start() { nohup "$@" > "stubs/.$(basename "$1").log" 2>&1 & echo $! >> stubs/.pids; }
+start() { local name; name=$(basename "$1"); [ "$1" = mono ] && name=$(basename "$2" .exe); nohup "$@" > "stubs/.$name.log" 2>&1 & echo $! >> stubs/.pids; }
 # One line a stand-in:
 start stubs/SqlServer/bin/Debug/net10.0/SqlServer 14330 stubs/.RenreNo.db 003_RenreNo/src/Database/Schema.sql
 start mono stubs/SyncApi/bin/Debug/net48/SyncApi.exe http://127.0.0.1:18083/ stubs/.syncapi

@@ -68,6 +68,7 @@ Module Sms
         End If
         Dim request As XElement = XDocument.Load(context.Request.InputStream).Root.Element(SoapNs + "Body").Elements().First()
         Dim panel As String = context.Request.Url.AbsolutePath.Trim("/"c).ToLowerInvariant()
+        Console.WriteLine(Now.ToString("HH:mm:ss.fff") & " /" & panel & " " & request.Name.LocalName)
         Dim reply As XElement
         SyncLock Gate
             Select Case panel

@@ -1,4 +1,5 @@
 Imports System.Net
+Imports System.Threading
 Imports A
 Imports RenreNo
 
@@ -13,6 +14,17 @@ Public Class SmsTests
     Public Sub New()
         MessageBoxes.Answer(Sub() Sys.Lang = MC.Language.Fa)
     End Sub
+
+    ''' <summary>
+    ''' Runs a send as the screens do it, on a thread with no window's synchronization context
+    ''' (SMSOrder and MenuCustomers start a thread of their own for it): under Mono a web-service
+    ''' call may wait for that context, which the call itself blocks, until its timeout. Returns the
+    ''' texts of the message boxes shown.
+    ''' </summary>
+    Private Shared Function Run(ByVal send As Action) As List(Of String)
+        SynchronizationContext.SetSynchronizationContext(Nothing)
+        Return MessageBoxes.Answer(send)
+    End Function
 
     ''' <summary>What the stand-in has sent from this account: one row a message (panel, operation, account, sender, number, text).</summary>
     Private Shared Function Sent(ByVal account As String) As List(Of String())
@@ -39,7 +51,7 @@ Public Class SmsTests
         PublicVariables.Current.SmsSettings = New PublicVariables.SmsSetting With {.Provider = provider, .UserName = account, .Password = "secret", .SenderNumber = "3000" & vbCrLf & "30001234", .ServiceCode = 1}
         If provider = PublicVariables.SmsProviders.Negin OrElse provider = PublicVariables.SmsProviders.Nornemex Then PublicVariables.Current.SmsSettings.SenderNumber = "3000"
 
-        MessageBoxes.Answer(Sub() A.SharedFunctions.SendSms("6912345678'6987654321,Your order is ready"))
+        Run(Sub() A.SharedFunctions.SendSms("6912345678'6987654321,Your order is ready"))
 
         Dim rows As List(Of String()) = Sent(account)
         Assert.Equal({"6912345678", "6987654321"}, rows.Select(Function(r) r(4)).ToArray())
@@ -64,7 +76,7 @@ Public Class SmsTests
         Globals.CurrentDatabaseConfiguration = New DatabaseConfiguration With {.SMSServiceProvider = provider, .SMSUsername = account, .SMSPassword = "secret", .SMSLogin = login, .SMSSenderNumber = "1"}
         Globals.TemporaryBarcode = "B-17"
 
-        Dim shown As List(Of String) = MessageBoxes.Answer(Sub() A.modAPI.SendSMS("6912345678,Order {ID} for {CellNumber},6955555555"))
+        Dim shown As List(Of String) = Run(Sub() A.modAPI.SendSMS("6912345678,Order {ID} for {CellNumber},6955555555"))
 
         Dim rows As List(Of String()) = Sent(If(provider = ServiceProvider.KavehNegar, "key" & account, account))
         Dim row As String() = Assert.Single(rows)
@@ -80,7 +92,7 @@ Public Class SmsTests
         Dim account As String = NewAccount()
         Globals.CurrentDatabaseConfiguration = New DatabaseConfiguration With {.SMSServiceProvider = ServiceProvider.KavehNegar, .SMSUsername = account, .SMSPassword = "secret", .SMSLogin = "3000"}
 
-        Dim shown As List(Of String) = MessageBoxes.Answer(Sub() A.modAPI.SendSMS(",Your order is ready"))
+        Dim shown As List(Of String) = Run(Sub() A.modAPI.SendSMS(",Your order is ready"))
 
         Assert.Empty(Sent(account))
         Assert.StartsWith(Str_Language_Txt(63), Assert.Single(shown))
@@ -90,10 +102,12 @@ Public Class SmsTests
     Public Sub The_panel_credit_falls_by_the_messages_sent()
         Dim account As String = NewAccount()
         PublicVariables.Current.SmsSettings = New PublicVariables.SmsSetting With {.Provider = PublicVariables.SmsProviders.Razpayamak, .UserName = account, .Password = "secret", .SenderNumber = "3000"}
+        SynchronizationContext.SetSynchronizationContext(Nothing)
         Dim before As Double = New RenreNo.Razpayamak.SendSoapClient().GetCredit(account, "secret")
 
-        MessageBoxes.Answer(Sub() A.SharedFunctions.SendSms("6912345678'6987654321,Your order is ready"))
+        Run(Sub() A.SharedFunctions.SendSms("6912345678'6987654321,Your order is ready"))
 
+        SynchronizationContext.SetSynchronizationContext(Nothing)
         Assert.Equal(before - 2, New RenreNo.Razpayamak.SendSoapClient().GetCredit(account, "secret"))
     End Sub
 End Class
