@@ -36,7 +36,7 @@ Partial Module SharedFunctions
                             i2 = p3.SendSms(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p11.GetRange(i + 1 - p22.Count, p22.Count).ToArray(), PublicVariables.Current.SmsSettings.SenderNumber, p22(0), False, "", i3, i4)
                         Catch tt As Exception
                             tt.Source = "متد ارسال پیغام"
-                            PublicVariables.LogError(tt, False)
+                            LogError(tt, False)
                         End Try
 
                         ' A reply of 1 counts as accepted. Any other value stops further batches
@@ -84,7 +84,7 @@ Partial Module SharedFunctions
                     p4 = p3.MultiSMSEngine(PublicVariables.Current.SmsSettings.SenderNumber, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p11.ToArray(), p22.ToArray(), False, PublicVariables.Current.SmsSettings.ServiceCode, 0)
                 Catch ex As Exception
                     ex.Source = "متد ارسال پیغام"
-                    PublicVariables.LogError(ex, True)
+                    LogError(ex, True)
                 End Try
 
                 p3.Close()
@@ -110,7 +110,7 @@ Partial Module SharedFunctions
 
                     Catch tt As Exception
                         tt.Source = "متد ارسال پیغام"
-                        PublicVariables.LogError(tt, False)
+                        LogError(tt, False)
                     End Try
                 Next
                 ph3.Close()
@@ -315,7 +315,7 @@ Partial Module SharedFunctions
             ' Any exception from any branch, including one caused by malformed smsData, is logged
             ' here with True, and the function ends without a message box.
             ex.Source = "تابع ارسال پیامک"
-            PublicVariables.LogError(ex, True)
+            LogError(ex, True)
         End Try
     End Function
 

@@ -24,19 +24,10 @@ Namespace A
 
     Partial Module Globals
         Public CurrentDatabaseConfiguration As New DatabaseConfiguration
-        ''' <summary>The barcode that takes the place of {ID} in a message; none until a sale sets one.</summary>
-        Public TemporaryBarcode As String
-
-        ''' <summary>The direction of this station's texts (Sys.RTL).</summary>
-        Public ReadOnly Property IsRightToLeft As Boolean
-            Get
-                Return Global.RenreNo.Sys.RTL
-            End Get
-        End Property
     End Module
 
-    ''' <summary>The state SharedFunctions.SendSms reads: the SMS panel's settings and the station's.</summary>
-    Partial Public Class PublicVariables
+    ''' <summary>The SMS panel's settings SharedFunctions.SendSms reads (PublicVariables.Current.SmsSettings).</summary>
+    Partial Public Module PublicVariables
         Public Enum SmsProviders
             Razpayamak
             Negin
@@ -57,26 +48,13 @@ Namespace A
             Public ServiceCode As Integer
         End Class
 
-        Public Shared Current As New PublicVariables
-        Public Shared CompanyCode As Integer
-        Public Shared BranchCode As Integer
+        Partial Public Class PublicSettings
+            Public SmsSettings As New SmsSetting
+        End Class
+
         ''' <summary>The status text of the last array send through KaveNegar.</summary>
-        Public Shared KaveNegarStatus As String
-
-        Public SmsSettings As New SmsSetting
-        ''' <summary>The text that takes the place of %Inventory of product% in a message.</summary>
-        Public ProductInventory As String
-
-        Public ReadOnly Property IsRightToLeft As Boolean
-            Get
-                Return Global.RenreNo.Sys.RTL
-            End Get
-        End Property
-
-        Public Shared Sub LogError(ByVal ex As Exception, ByVal showMessage As Boolean)
-            Global.RenreNo.CurrentLogger.LogException(ex, showMessage)
-        End Sub
-    End Class
+        Public KaveNegarStatus As String
+    End Module
 
     ''' <summary>The program's texts by number (Mod_Language's table), as modAPI reads them.</summary>
     Partial Module Language
@@ -94,12 +72,6 @@ Namespace A
                 Return Str_Language_Txt
             End Get
         End Property
-    End Module
-
-    Partial Module modAPI
-        Private Sub SetToLog(ByVal ex As Exception, ByVal showMessage As Boolean)
-            Global.RenreNo.CurrentLogger.LogException(ex, showMessage)
-        End Sub
     End Module
 
     Partial Module SharedFunctions

@@ -60,7 +60,7 @@ Partial Module modAPI
                         ' Source is replaced with a fixed message before logging, so the log entry
                         ' describes the connection problem and not the throwing component.
                         ex.Source = "مشکل در اتصال این سرویس به اینترنت"
-                        SetToLog(ex, False)
+                        LogError(ex, False)
                     End Try
                     servicess.Close()
                     If Globals.IsRightToLeft Then MsgBox(Language.Values(62), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Language.Values(101))
@@ -80,7 +80,7 @@ Partial Module modAPI
                         result = servicess.singleSMS(CInt(Globals.CurrentDatabaseConfiguration.SMSLogin), Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, PhoneNumber, message, Globals.CurrentDatabaseConfiguration.SMSSenderNumber)
                     Catch ex As Exception
                         ex.Source = "مشکل در اتصال این سرویس به اینترنت"
-                        SetToLog(ex, False)
+                        LogError(ex, False)
                         ' Jumps into the failure branch below, so a failed call shows the failure
                         ' dialog and skips Close.
                         GoTo p
@@ -254,7 +254,7 @@ p:
             ' a missing SMSLogin. It is logged with the same fixed Source text as the inner
             ' handlers.
             c.Source = "مشکل در اتصال این سرویس به اینترنت"
-            SetToLog(c, True)
+            LogError(c, True)
         End Try
     End Sub
 End Module
