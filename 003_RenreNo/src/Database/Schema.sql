@@ -477,4 +477,355 @@ CREATE TABLE Orders (
 GO
 
 CREATE VIEW ViewOrders AS SELECT * FROM Orders
+-- ---- 003_RenreNo customers and store settings (issue 10: MenuCustomers, AddCustomer, AddCurier,
+-- AddKiosk, AddTablet, AddBoneCodes, MainSetting) ----
+
+-- The customers (MenuCustomers' list, AddCustomer, the order screen's SelectCustomer). Dates are
+-- Persian yyyyMMdd numbers, birth and marriage days month and day; IsLegal marks a company.
+CREATE TABLE Customer (
+    CustomerCode int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CustomerID nvarchar(50) NULL,
+    FullName nvarchar(200) NULL,
+    Phone nvarchar(20) NULL,
+    Mobile nvarchar(20) NULL,
+    Address nvarchar(500) NULL,
+    Email nvarchar(100) NULL,
+    ElseTels nvarchar(500) NULL,
+    MelliCode nvarchar(20) NULL,
+    Description nvarchar(500) NULL,
+    FavoriteFood nvarchar(200) NULL,
+    CharacterType nvarchar(200) NULL,
+    CulturalBrigade nvarchar(200) NULL,
+    EconomicBrigade nvarchar(200) NULL,
+    DiscountPercent int NULL,
+    CourierCost bigint NULL,
+    Sex bit NULL, IsLegal bit NULL, PSP bit NULL, Married bit NULL, Infant bit NULL, Child bit NULL,
+    BirthDate nvarchar(10) NULL,
+    MarriageDate nvarchar(10) NULL,
+    CompanyID int NULL,
+    NeighbourhoodID int NULL,
+    ProvinceID int NULL,
+    Age int NULL,
+    PostalCode nvarchar(20) NULL,
+    InsuranceCode bigint NULL,
+    StartWorkDate int NULL,
+    StartInsuranceDate int NULL,
+    FatherName nvarchar(100) NULL,
+    BirthCertificateNo bigint NULL,
+    BirthCertificateSerial bigint NULL,
+    BirthCertificateIssuePlace nvarchar(100) NULL,
+    CustomerType int NULL,
+    RegistrationDate int NULL,
+    TotalBuy bigint NULL,
+    LastBuydate_M int NULL,
+    IsCurrentOrder int NULL
+)
+GO
+
+-- The companies of the customers and of the voucher codes (tblCompany), the voucher companies of
+-- AddBoneCodes (CompanyBone), their price lists and the voucher codes.
+CREATE TABLE tblCompany (
+    CompanyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CompanyName nvarchar(200) NULL,
+    CompanyMaxValue bigint NULL,
+    HeaderName nvarchar(200) NULL,
+    HeaderMobile nvarchar(20) NULL,
+    PriceWuntID int NULL
+)
+GO
+
+CREATE TABLE tblPriceWunt (
+    PriceWunt_IDB1 int NOT NULL PRIMARY KEY
+)
+GO
+
+CREATE TABLE CompanyBone (
+    CompanyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CompanyName nvarchar(200) NULL,
+    MaxVal bigint NULL,
+    HeaderName nvarchar(200) NULL,
+    HeaderMobile nvarchar(20) NULL
+)
+GO
+
+CREATE TABLE BoneCode (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BoneCode nvarchar(50) NULL,
+    CompanyID int NULL,
+    StoreID int NULL,
+    Customer_Code nvarchar(50) NULL,
+    FullName nvarchar(200) NULL,
+    MelliCode nvarchar(20) NULL,
+    BuyPrice bigint NULL,
+    DependantsNumber int NULL,
+    Used bit NULL
+)
+GO
+
+-- The couriers (AddCurier, MenuCustomers' courier tab), the lending partners and the
+-- neighbourhoods with their delivery cost by delivery type.
+CREATE TABLE tblPick (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FullName nvarchar(200) NULL,
+    Phone nvarchar(20) NULL,
+    Mobile nvarchar(20) NULL,
+    PickNumberPlate nvarchar(50) NULL,
+    Address nvarchar(500) NULL,
+    Commission nvarchar(50) NULL,
+    IDCardNo nvarchar(20) NULL,
+    NationalCardNo nvarchar(20) NULL,
+    Active bit NULL,
+    CustomerID int NULL
+)
+GO
+
+CREATE TABLE CompanyPartner (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PartnerName nvarchar(200) NULL,
+    LendingPercent decimal(5, 2) NULL,
+    Active bit NULL
+)
+GO
+
+CREATE TABLE DeliveryType (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Topic nvarchar(100) NULL,
+    GoodID int NULL
+)
+GO
+
+CREATE TABLE Neighbourhood (
+    NeighbourhoodID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Topic nvarchar(200) NULL,
+    Cost bigint NULL,
+    Active bit NULL,
+    DeliveryTypeID int NULL
+)
+GO
+
+-- The store's settings that MainSetting keeps in the Store row besides those the sync service reads:
+-- OrderSetting and PrintSetting hold its order and print flags, one bit each.
+ALTER TABLE Store ADD StoreID int NULL, IsActive bit NULL, StoreName_En nvarchar(100) NULL, Logo2 varbinary(max) NULL,
+    TaxPercent decimal(5, 2) NULL, FishMessage_En nvarchar(max) NULL, KioskFishMessage_En nvarchar(max) NULL,
+    DisplayMessage nvarchar(max) NULL, SalesTax int NULL, LedgerIDTax int NULL, LedgerIDSales int NULL, LedgerIDStore int NULL,
+    LedgerIDCash int NULL, SaloonTypeRequired bit NULL, SMSLineType int NULL, SMSLineNumber nvarchar(200) NULL,
+    SMSUserName nvarchar(100) NULL, SMSPassword nvarchar(100) NULL, SMSSellWebsite nvarchar(max) NULL,
+    SMSTableEmpty nvarchar(max) NULL, SMSPanel int NULL
+GO
+
+-- The stores as the setting lists show them.
+CREATE VIEW vStore AS
+    SELECT StoreID AS ID, StoreName AS LName, 0 AS TabletOnline FROM Store
+GO
+
+-- The first order number of each store (StartOrderNumber, written by the store tab; Gadget, read by it).
+CREATE TABLE StartOrderNumber (
+    StoreID int NOT NULL,
+    StartNumber int NOT NULL
+)
+GO
+
+CREATE VIEW Gadget AS
+    SELECT StoreID AS ID, StoreID, StartNumber FROM StartOrderNumber
+GO
+
+-- The roles of Login (Roles) with the rights each has (a list ",3,7," of RoleAccess IDs), under the
+-- names the user tab reads them by; the users (Login's Users) under the names it shows and saves them by.
+ALTER TABLE Roles ADD AccessIDList nvarchar(max) NULL
+GO
+
+CREATE VIEW Role AS
+    SELECT RollID AS ID, RollName AS LName, AccessIDList AS Access FROM Roles
+GO
+
+CREATE VIEW Roll AS
+    SELECT RollID, RollName AS Name, AccessIDList FROM Roles
+GO
+
+-- The rights a role can have, each under the part of the program (ParentTag) it belongs to.
+CREATE TABLE RoleAccess (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LName nvarchar(100) NULL,
+    ParentTag int NULL
+)
+GO
+
+CREATE VIEW Access AS
+    SELECT UserID, PersonalID, RollID, PassWord, ColX AS FullName, ColAJ AS AccessLevel, [אלאייווה] AS Access FROM Users
+GO
+
+CREATE VIEW vUser AS
+    SELECT UserID, PersonalID, RollID, PassWord, ColX AS FullName, ColAJ AS AccessLevel, [אלאייווה] AS Access FROM Users
+GO
+
+CREATE PROCEDURE U_GetUsers
+AS
+    SELECT * FROM vUser
+GO
+
+-- The section printers: the station's printer (PrinterName, one installed on this machine), its
+-- name, path and place, its kind and the goods' type it prints.
+CREATE TABLE PrinterType (
+    ID int NOT NULL PRIMARY KEY,
+    LName nvarchar(100) NULL
+)
+GO
+
+CREATE TABLE Printer (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PrinterName nvarchar(200) NULL,
+    Printer_Name nvarchar(200) NULL,
+    Printer_Path nvarchar(200) NULL,
+    Printer_LocationStationValue nvarchar(200) NULL,
+    PrinterTypeID int NULL,
+    GoodTypeID int NULL,
+    IP nvarchar(50) NULL
+)
+GO
+
+-- The saloons (LNSH the name, LNLA the type) and their tables (the order screen shows them).
+CREATE TABLE Saloon (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LNSH nvarchar(100) NULL,
+    LNLA int NULL,
+    Image varbinary(max) NULL,
+    Active bit NULL,
+    del bit NULL
+)
+GO
+
+CREATE TABLE [Table] (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NameTA nvarchar(100) NULL,
+    SaloonID int NULL,
+    Display bit NULL
+)
+GO
+
+-- The kiosks and tablets of the kiosk tab (Instance), the kiosks of AddKiosk and the tablets of
+-- AddTablet, and the modes a store works in.
+CREATE TABLE Instance (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    KioskOrTablet nvarchar(10) NULL,
+    InstanceName nvarchar(100) NULL,
+    PC_Name nvarchar(100) NULL,
+    Tablet_Name nvarchar(100) NULL,
+    KioskID int NULL,
+    TabletID int NULL,
+    IP nvarchar(50) NULL,
+    Place nvarchar(100) NULL,
+    AccountID int NULL,
+    StoreID int NULL,
+    Customer_PDID int NULL
+)
+GO
+
+CREATE PROCEDURE Bk_GetKiosk
+AS
+    SELECT * FROM Instance WHERE KioskOrTablet = 'Kiosk'
+GO
+
+CREATE PROCEDURE Bk_GetTablet
+AS
+    SELECT * FROM Instance WHERE KioskOrTablet = 'Tablet'
+GO
+
+CREATE TABLE Kiosk (
+    KioskID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InstanceName nvarchar(100) NULL,
+    KioskName nvarchar(100) NULL,
+    PlaceName nvarchar(100) NULL,
+    IPAddress nvarchar(50) NULL,
+    IP_PosServer nvarchar(50) NULL,
+    IPPrinter nvarchar(50) NULL,
+    KioskAppVersion nvarchar(50) NULL,
+    RemoteID bigint NULL,
+    RemoteID2 bigint NULL,
+    IsActive bit NULL,
+    FaEnArConfig varbinary(10) NULL,
+    StoreID int NULL,
+    AccountID int NULL,
+    DetailAccountID int NULL
+)
+GO
+
+CREATE TABLE POSTerminals.PosTerminal (
+    POSID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InstanceName nvarchar(100) NULL,
+    PCName nvarchar(100) NULL,
+    Place nvarchar(100) NULL,
+    IP nvarchar(50) NULL,
+    StoreID int NULL,
+    AccountID int NULL,
+    DetailAccountID int NULL,
+    Active bit NULL,
+    Options varbinary(10) NULL
+)
+GO
+
+CREATE TABLE Mode (
+    ID int NOT NULL PRIMARY KEY,
+    LName nvarchar(100) NULL
+)
+GO
+
+-- The awards: customer ranks, gifts and gift plans (GiftTbl and GiftPlanView as the award tab
+-- reads them), the award plan, the discount plan, and the password of the orders received.
+CREATE TABLE Rank (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LName nvarchar(100) NULL
+)
+GO
+
+CREATE TABLE Gift (
+    GiftID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LName nvarchar(100) NULL,
+    RankID int NULL
+)
+GO
+
+CREATE VIEW GiftTbl AS
+    SELECT * FROM Gift
+GO
+
+CREATE TABLE GiftPlan (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LName nvarchar(100) NULL,
+    RankID int NULL,
+    GiftID int NULL
+)
+GO
+
+CREATE VIEW GiftPlanView AS
+    SELECT * FROM GiftPlan
+GO
+
+CREATE TABLE AdminSetting (
+    MaxAwardInDay int NULL,
+    InHour int NULL,
+    FiHour int NULL,
+    GetAwardDay nvarchar(7) NULL,
+    MaxAwardOf_Different_Activity int NULL,
+    MinimumSpaceForSendAward int NULL
+)
+GO
+
+CREATE TABLE AdminDiscount (
+    DayAndHour varbinary(3) NULL
+)
+GO
+
+CREATE TABLE AdminPassword (
+    Password nvarchar(50) NULL
+)
+GO
+
+-- The sayings printed on the receipts (a hadith, a poem or a quote).
+CREATE TABLE Quote (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Quote nvarchar(100) NULL,
+    TxtAwardType nvarchar(100) NULL,
+    Message nvarchar(max) NULL,
+    Plate nvarchar(100) NULL
+)
 GO

@@ -16,10 +16,10 @@ Partial Public Class AddCustomer
         Call CheckPhoneNumbers()
 
     End Sub
-    Private Sub PhoneTxt_LostFocus(sender As TextBox, e As EventArgs)
+    Private Sub PhoneTxt_LostFocus(sender As TextBox, e As EventArgs) Handles FullNameTxt.LostFocus
         LB_FullNames.Visible = False
     End Sub
-    Private Sub FullNameTxt_TextChanged(sender As TextBox, e As EventArgs)
+    Private Sub FullNameTxt_TextChanged(sender As TextBox, e As EventArgs) Handles FullNameTxt.TextChanged
         If LB_FullNames.Visible Then
             Dim tb As DataTable
             ' When the name is blank after removing Seperator5, tb stays Nothing and the list's
@@ -40,14 +40,14 @@ Partial Public Class AddCustomer
         End If
     End Sub
 
-    Private Sub DGV1_CellClick(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGV1_CellClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVTels.CellClick
         ' RowIndex -1 is the header. The new-row placeholder is excluded because RemoveAt throws
         ' on it.
         If e.RowIndex > -1 AndAlso sender.Columns(e.ColumnIndex).Name = DelCol.Name AndAlso Not sender.Rows(e.RowIndex).IsNewRow Then
             sender.Rows.RemoveAt(e.RowIndex)
         End If
     End Sub
-    Private Sub DGV1_CellEndEdit(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGV1_CellEndEdit(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVTels.CellEndEdit
         If e.RowIndex > -1 AndAlso sender.Columns(e.ColumnIndex).Name = TelNumberCol.Name AndAlso Not sender.Rows(e.RowIndex).IsNewRow Then
             If sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot Nothing AndAlso sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.Replace(Seperator5, "") <> "" Then
 
@@ -104,7 +104,7 @@ Partial Public Class AddCustomer
         End If
     End Sub
 
-    Private Sub Txt_ZipCode_TextChanged(sender As TextBox, e As EventArgs)
+    Private Sub Txt_ZipCode_TextChanged(sender As TextBox, e As EventArgs) Handles CourierCostTxt.TextChanged
         ' A single character is left unformatted, because grouping cannot change it.
         If sender.TextLength > 1 Then
 
@@ -165,7 +165,7 @@ Partial Public Class AddCustomer
             End If
         End If
     End Sub
-    Private Sub SearchCustomers(sender As TextBox, e As EventArgs)
+    Private Sub SearchCustomers(sender As TextBox, e As EventArgs) Handles PhoneTxt.Validated, MobileTxt.Validated, PostalCodeTxt.Validated
         ' Mobile input needs 11 characters before searching and other fields need 5, so short
         ' partial input never queries.
         Dim limit = If(sender.Name = MobileTxt.Name, 11, 5)
@@ -197,7 +197,7 @@ Partial Public Class AddCustomer
         End If
 
     End Sub
-    Private Sub TelNumberTxt_KeyPress(sender As TextBox, e As KeyPressEventArgs)
+    Private Sub TelNumberTxt_KeyPress(sender As TextBox, e As KeyPressEventArgs) Handles MobileTxt.KeyPress, PhoneTxt.KeyPress, PostalCodeTxt.KeyPress, NationalIDTxt.KeyPress, CourierCostTxt.KeyPress, Txt_InsuranceCode.KeyPress, Txt_SSN.KeyPress, Txt_SSN_SN.KeyPress
         ' Control characters such as Backspace stay allowed. Every other non-numeric key is
         ' discarded.
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then

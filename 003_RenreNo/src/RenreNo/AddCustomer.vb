@@ -20,7 +20,7 @@ Partial Public Class AddCustomer
         Process.Start("https://billidentify.gov.ir/blog/fetch-%D8%A8%D8%B1%D8%AF%D8%A7%DB%8C%DB%8C-%D9%81%D9%87%D8%B1%D8%B3%D8%AA-%D8%AF%D8%A7%D8%AF%D9%87-%D9%87%D8%A7/")
     End Sub
 
-    Private Sub Initialize()
+    Private Sub Initialize() Handles Me.Load
         Try
             ' KeyPreview lets the form's KeyDown see Escape before the focused control does.
             Me.KeyPreview = True

@@ -44,7 +44,7 @@ Partial Public Class MainSetting
                 Dim SendSe As New Nornemex.services_smsSoapClient()
 
             ElseIf MainServer.Self.SettingPanelBar.ServerEst = EServers.KaveNegar Then
-                Dim SendSe As New KaveNegar.v1Client()
+                Dim SendSe As New KaveNegar.v1SoapClient()
                 Dim Status As Integer
                 Dim StatusMessage As String
                 ' A line-number value longer than 15 characters is taken as an API key. Only the

@@ -251,7 +251,7 @@ Partial Public Class MainSetting
         End If
     End Sub
 
-    Private Sub MainSetting_Load(sender As Object, e As EventArgs)
+    Private Sub MainSetting_Load2(sender As Object, e As EventArgs)
         ' The handler is called directly with Nothing as the event arguments, so it must not rely
         ' on e.
         Call CBRoll_SelectedIndexChanged(CBRoll, Nothing)

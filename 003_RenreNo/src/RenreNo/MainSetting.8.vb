@@ -41,7 +41,7 @@ Partial Public Class MainSetting
     ''' cancelled, no backup is taken and the caller still goes on. File name example: PostNo "1:2"
     ''' and PostName "A.B" give "12AB_Backup.bak".
     ''' </summary>
-    Public Sub BackupBut_Click()
+    Public Sub BackupBut_Click() Handles BackupBut.Click
         Dim FolderB As New FolderBrowserDialog()
         If FolderB.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim folderPath As String = FolderB.SelectedPath

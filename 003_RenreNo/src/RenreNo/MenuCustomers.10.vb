@@ -34,7 +34,7 @@ Partial Public Class MenuCustomers
     ''' Three buttons share this handler, and the sender's Name picks which grid and columns are
     ''' read.
     ''' </summary>
-    Private Sub SendSMSButt_Click(sender As Button, e As EventArgs)
+    Private Sub SendSMSButt_Click(sender As Button, e As EventArgs) Handles SendSMSButt.Click, SendSMSButt1.Click, SendSMSButt2.Click
         Dim PhoneList As New List(Of String)()
         Dim FullNameList As New List(Of String)()
         If sender.Name = SendSMSButt.Name Then

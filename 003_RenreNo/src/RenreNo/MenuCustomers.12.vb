@@ -19,7 +19,7 @@ Partial Public Class MenuCustomers
 
         LoadData("", False, True, True, 30, False, True)
     End Sub
-    Private Sub ExportButt_Click(sender As Button, e As EventArgs)
+    Private Sub ExportButt_Click(sender As Button, e As EventArgs) Handles ExportCustomerButt.Click, ExportCustomerReportButt.Click, ExportExcelButt.Click
 
         Dim txts As String = ""
         Dim DGV As DataGridView
@@ -152,7 +152,7 @@ Partial Public Class MenuCustomers
         CBCourier.SelectedValue = DBNull.Value
     End Sub
 
-    Private Sub MinBuyOption_CheckedChanged(sender As RadioButton, e As EventArgs)
+    Private Sub MinBuyOption_CheckedChanged(sender As RadioButton, e As EventArgs) Handles RBReport.CheckedChanged
         Dim stat As Boolean = Not sender.Checked
         MinBuyTxt.Visible = stat
         Label38.Visible = stat
@@ -178,7 +178,7 @@ Partial Public Class MenuCustomers
             sender.SelectionStart = sender.TextLength
         End If
     End Sub
-    Private Sub RestaurantCombo_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub RestaurantCombo_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBDeliveryType.SelectedIndexChanged
         Dim RestID As String = ""
         If sender IsNot Nothing AndAlso sender.SelectedValue IsNot DBNull.Value AndAlso TypeOf sender.SelectedValue Is Integer Then
             RestID = " WHERE VRestID=" & sender.SelectedValue

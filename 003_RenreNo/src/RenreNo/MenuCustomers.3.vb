@@ -70,6 +70,7 @@ Partial Public Class MenuCustomers
                 B.Name = ANS_Customer
                 AddButtCustomer_Click(B, Nothing)
             ElseIf TabControl1.SelectedTab.Name = TabCuriers.Name Then
+                LastCommand = DataBase.Curier
                 Dim CuriersTab As DataTable = GetDataTab(DataBase.Curier, True, True, True)
                 DGVCourier.DataSource = CuriersTab
 
@@ -166,7 +167,7 @@ Partial Public Class MenuCustomers
     ''' <summary>
     ''' The branch is chosen by comparing the sender's Name with the buttons' names.
     ''' </summary>
-    Private Sub AddButt_Click(sender As Button, e As EventArgs)
+    Private Sub AddButt_Click(sender As Button, e As EventArgs) Handles AddButtCourier.Click, AddButtCustomer.Click
 
         If sender.Name = AddButtCourier.Name Then
             Select_Customer.Close()

@@ -9,7 +9,7 @@ Partial Public Class MenuCustomers
     ''' The clicked button's name picks which list is checked and saved. In each branch the first
     ''' invalid row stops the save, and a successful save reloads that list.
     ''' </summary>
-    Private Sub ButtonClicks(sender As Button, e As EventArgs)
+    Private Sub ButtonClicks(sender As Button, e As EventArgs) Handles SaveCurier.Click, SaveCustomer.Click, SaveCompanyCustomer.Click, SaveCompanyPartner.Click, SaveNeighbourhood.Click
         If sender.Name = SaveCurier.Name Then
 
 
@@ -286,7 +286,7 @@ Partial Public Class MenuCustomers
 
             Next
 
-            If MyAdapter.Save(CType(DGVCompanyPartner.DataSource, DataTable), LastCommand, False, Nothing) Then
+            If MyAdapter.Save(CType(DGVCompanyPartner.DataSource, DataTable), LastCommandPartner, False, Nothing) Then
 
                 ' The reload uses LastCommandPartner, while the save above uses LastCommand.
                 Dim dt As DataTable = CType(MyAdapter.GetData(LastCommandPartner, True, True, True, 30UI, False, True), DataTable)

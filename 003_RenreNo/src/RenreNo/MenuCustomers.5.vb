@@ -14,7 +14,7 @@ Partial Public Class MenuCustomers
         ' focus.
         CBCompany1.Text = ""
     End Sub
-    Private Sub CompanyNameTxt_KeyUp(sender As System.Windows.Forms.TextBox, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CompanyNameTxt_KeyUp(sender As System.Windows.Forms.TextBox, e As System.Windows.Forms.KeyEventArgs) Handles SearchBoneCodeTxt.KeyDown, SearchCompanyTxt.KeyDown, SearchCourierTxt.KeyDown, SearchCustomerTxt.KeyDown
         If e.KeyCode = Keys.Enter Then
 
             Search(sender, Nothing)
@@ -22,7 +22,7 @@ Partial Public Class MenuCustomers
         End If
     End Sub
 
-    Private Sub DGVCustomer_CellClick(sender As System.Windows.Forms.DataGridView, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVCustomer_CellClick(sender As System.Windows.Forms.DataGridView, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVCustomer.CellClick, DGVCompanyCustomer.CellClick
         Try
             ' Clicks on data cells are handled here; header clicks use the ElseIf branch.
             If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 Then
@@ -126,7 +126,7 @@ Partial Public Class MenuCustomers
 
     End Sub
 
-    Private Sub DGVCustomers_CellValidating(sender As DataGridView, e As DataGridViewCellValidatingEventArgs)
+    Private Sub DGVCustomers_CellValidating(sender As DataGridView, e As DataGridViewCellValidatingEventArgs) Handles DGVCustomer.CellValidating, DGVCompanyPartner.CellValidating, DGVNeighbourhood.CellValidating
 
 
         Try
@@ -202,7 +202,7 @@ Partial Public Class MenuCustomers
 
     End Sub
 
-    Private Sub DGVCustomers_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs)
+    Private Sub DGVCustomers_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs) Handles DGVCustomer.DataError
 
         ' For ElseTelCol in DGVCustomer a bad value is cleared to DBNull; any other data error
         ' shows column, row, value and exception, separated by tabs.
@@ -215,7 +215,7 @@ Partial Public Class MenuCustomers
 
     End Sub
 
-    Private Sub DGVCustomers_DataBindingComplete(sender As DataGridView, e As DataGridViewBindingCompleteEventArgs)
+    Private Sub DGVCustomers_DataBindingComplete(sender As DataGridView, e As DataGridViewBindingCompleteEventArgs) Handles DGVCustomer.DataBindingComplete
         Try
 
             ' An empty first binding leaves FirstBinding False, so the rescale waits for a binding
@@ -242,10 +242,10 @@ Partial Public Class MenuCustomers
 
     End Sub
 
-    Private Sub DGVCustomers_Sorted(sender As DataGridView, e As EventArgs)
+    Private Sub DGVCustomers_Sorted(sender As DataGridView, e As EventArgs) Handles DGVCustomer.Sorted
         ' Records the sort column and direction after each sort.
         LastSorted = sender.SortedColumn
-        SortOrder = sender.SortOrder
+        Customer_List_SortOrder = sender.SortOrder
 
     End Sub
 

@@ -7,7 +7,7 @@ Partial Public Class MenuCustomers
     Private _SelectAll As Boolean
     Private previousScrollIndex As Integer
 
-    Private Sub OrderCellContentClick(DGVCustomerReport As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub OrderCellContentClick(DGVCustomerReport As DataGridView, e As DataGridViewCellEventArgs) Handles DGVCourierOrder.CellContentClick
         If e.RowIndex > -1 Then
             If DGVCustomerReport.Columns(e.ColumnIndex).Name = OrderNumberCol.Name Then
                 ' The shared dialog is closed before reuse because an already visible form cannot
@@ -19,7 +19,7 @@ Partial Public Class MenuCustomers
         End If
     End Sub
 
-    Private Sub DGVCustomerClick(DGVCustomerReport As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGVCustomerClick(DGVCustomerReport As DataGridView, e As DataGridViewCellEventArgs) Handles DGVCustomer.CellContentClick, DGVCustomerReport.CellContentClick, DGVSMS.CellContentClick
         If e.RowIndex = -1 Then
             If DGVCustomerReport.Columns(e.ColumnIndex).DataPropertyName = Langs.strSelect Then
                 ' Only the first row decides. A DBNull or 1 there counts as checked, so the click

@@ -74,7 +74,7 @@ Partial Public Class MenuCustomers
             End If
         End If
     End Sub
-    Private Sub CBCompany_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CBCompany_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBCompany.SelectedIndexChanged
         If sender IsNot Nothing Then
             If sender.SelectedValue IsNot DBNull.Value Then
                 If TypeOf sender.SelectedValue Is Integer Then

@@ -1,4 +1,3 @@
-Imports A = NorberiaUtils.EasyCompressor
 Imports CalraRel
 Imports System.ComponentModel
 Imports NorberiaUtils
