@@ -477,6 +477,8 @@ CREATE TABLE Orders (
 GO
 
 CREATE VIEW ViewOrders AS SELECT * FROM Orders
+GO
+
 -- ---- 003_RenreNo customers and store settings (issue 10: MenuCustomers, AddCustomer, AddCurier,
 -- AddKiosk, AddTablet, AddBoneCodes, MainSetting) ----
 

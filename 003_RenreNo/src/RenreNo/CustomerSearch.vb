@@ -1,5 +1,5 @@
 ' The customer and voucher-code searches of MenuCustomers (MenuCustomers.9) call these under A:
-' the SQL pieces of each search (Cns), the store's number, today's date and the month names.
+' the SQL pieces of each search (Cns), the store's number and today's date.
 Namespace A
     ''' <summary>
     ''' The pieces the customer and voucher-code searches are built from, in the order MenuCustomers.9
@@ -51,9 +51,6 @@ Namespace A
                 Return pc.GetYear(Now) * 10000 + pc.GetMonth(Now) * 100 + pc.GetDayOfMonth(Now)
             End Get
         End Property
-
-        ''' <summary>The month names (Persian calendar) the customer report heads its month columns with.</summary>
-        Public ReadOnly MonthNames As String() = Globalization.CultureInfo.GetCultureInfo("fa-IR").DateTimeFormat.MonthNames
 
         ''' <summary>Writes the failure to the program's log and shows it.</summary>
         Public Sub ErrorToLogAndUser(ByVal ex As Exception, ByVal showMessage As Boolean)

@@ -82,10 +82,10 @@ Namespace RenreNo
             CurrentLogger.LogException(ex, showMessage)
         End Sub
 
-        ''' <summary>The detail-account picker of the order screen (its own issue); Nothing while it is not in the build.</summary>
-        Private ReadOnly Property ChooseDetailAccountNew As Object
+        ''' <summary>The detail-account picker (SelectLedger).</summary>
+        Private ReadOnly Property ChooseDetailAccountNew As SelectLedger
             Get
-                Return ProgramForm("SelectLedger")
+                Return My.Forms.SelectLedger
             End Get
         End Property
 
@@ -179,10 +179,10 @@ Namespace RenreNo
         End Property
         Private Const NotificationError As MsgBoxStyle = MsgBoxStyle.Exclamation
 
-        ''' <summary>The detail-account picker of the order screen (its own issue); Nothing while it is not in the build.</summary>
-        Private ReadOnly Property WaitForm As Object
+        ''' <summary>The detail-account picker (SelectLedger).</summary>
+        Private ReadOnly Property WaitForm As SelectLedger
             Get
-                Return ProgramForm("SelectLedger")
+                Return My.Forms.SelectLedger
             End Get
         End Property
 

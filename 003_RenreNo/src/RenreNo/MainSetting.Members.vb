@@ -783,19 +783,14 @@ Namespace RenreNo
         End Property
         ' Dialogs of the order screen (its own issue): each is the program's form of that name once
         ' it is in the build, and Nothing before.
-        Private ReadOnly Property MainUserManagment As Object
+        Private ReadOnly Property MainUserManagment As SelectPermission
             Get
-                Return ProgramForm("SelectPermission")
+                Return My.Forms.SelectPermission
             End Get
         End Property
         Private ReadOnly Property SelectCustomer As Object
             Get
                 Return ProgramForm("SelectCustomer")
-            End Get
-        End Property
-        Private ReadOnly Property theInputBox As Object
-            Get
-                Return ProgramForm("theInputBox")
             End Get
         End Property
 #End Region

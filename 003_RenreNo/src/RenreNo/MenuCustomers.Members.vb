@@ -364,9 +364,6 @@ Namespace RenreNo
         Private Shared Function GetDataTab(ByVal sqlText As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True) As Object
             Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, 30UI, False, True)
         End Function
-        Private Shared Function GetTable(ByVal sqlText As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
-            Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
-        End Function
         Private Shared Function LoadData(ByVal sqlText As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
             Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
         End Function
@@ -424,12 +421,6 @@ Namespace RenreNo
             CurrentLogger.LogException(ex, showMessage)
         End Sub
         Private Shared Sub ShowErrorBox(ByVal ex As Exception, ByVal showMessage As Boolean)
-            CurrentLogger.LogException(ex, showMessage)
-        End Sub
-        Private Shared Sub ErrorHandler(ByVal ex As Exception, ByVal showMessage As Boolean)
-            CurrentLogger.LogException(ex, showMessage)
-        End Sub
-        Private Shared Sub SendError(ByVal ex As Exception, ByVal showMessage As Boolean)
             CurrentLogger.LogException(ex, showMessage)
         End Sub
         Private Shared Sub PrintErrSub(ByVal ex As Exception, ByVal showMessage As Boolean)
@@ -606,6 +597,21 @@ Namespace RenreNo
                 Return My.Forms.FirstPage
             End Get
         End Property
+        Private ReadOnly Property Select_Customer As theInputBox
+            Get
+                Return My.Forms.theInputBox
+            End Get
+        End Property
+        Private ReadOnly Property MenuElseTels As Edit_ElseTel
+            Get
+                Return My.Forms.Edit_ElseTel
+            End Get
+        End Property
+        Private ReadOnly Property SMSForm As theInputBox
+            Get
+                Return My.Forms.theInputBox
+            End Get
+        End Property
         ' Dialogs of the order screen (its own issue): each is the program's form of that name
         ' once it is in the build, and Nothing before.
         Private ReadOnly Property Mesa As Object
@@ -613,19 +619,9 @@ Namespace RenreNo
                 Return ProgramForm("TouchView")
             End Get
         End Property
-        Private ReadOnly Property Select_Customer As Object
-            Get
-                Return ProgramForm("theInputBox")
-            End Get
-        End Property
         Private ReadOnly Property SelectCustomer As Object
             Get
                 Return ProgramForm("SelectCustomer")
-            End Get
-        End Property
-        Private ReadOnly Property MenuElseTels As Object
-            Get
-                Return ProgramForm("Edit_ElseTel")
             End Get
         End Property
         Private ReadOnly Property MenuCustomerOrders As Object
@@ -636,11 +632,6 @@ Namespace RenreNo
         Private ReadOnly Property CourierForm As Object
             Get
                 Return ProgramForm("SetPayBill")
-            End Get
-        End Property
-        Private ReadOnly Property SMSForm As Object
-            Get
-                Return ProgramForm("theInputBox")
             End Get
         End Property
         ''' <summary>The order screen's dialogs this form opens (its order, its call and message history).</summary>
