@@ -830,4 +830,66 @@ CREATE TABLE Quote (
     Message nvarchar(max) NULL,
     Plate nvarchar(100) NULL
 )
+-- ---- 003_RenreNo accounting (issue 7; MenuAccounting, AddLedger, AddDocs, AddTreasury, BalanceSheet):
+-- the chart's ledgers, the vouchers and the fiscal years ----
+
+-- The ledgers of the chart (AddLedger adds and edits them, SelectLedger picks them): LedgerID is
+-- the parent's code followed by two digits; CategoryID the level, TypeID a CodingTypes row;
+-- Detailable marks the ledgers whose voucher rows need a detail account. Balance is set from the
+-- chart's context menu.
+CREATE TABLE Ledgers (
+    LedgerID int NOT NULL PRIMARY KEY,
+    Topic nvarchar(200) NOT NULL,
+    Topic_En nvarchar(200) NULL,
+    CategoryID int NULL,
+    ParentID int NULL,
+    TypeID int NULL,
+    Active bit NOT NULL DEFAULT 1,
+    Detailable bit NOT NULL DEFAULT 0,
+    Deleted bit NOT NULL DEFAULT 0,
+    WithTaxCollect bit NOT NULL DEFAULT 0,
+    SalePrice bigint NULL,
+    SellPrice bigint NULL,
+    Balance bigint NULL
+)
+GO
+-- The kinds of ledger the ledger dialog offers.
+CREATE TABLE CodingTypes (TypeID int NOT NULL PRIMARY KEY, TypeName nvarchar(100) NOT NULL)
+GO
+-- The journal vouchers (AddDocs): a voucher's header (Num in its fiscal year, RegDate yyyyMMdd,
+-- Rank its recorder, ID2 the ledger it is booked under, Draft, Val 0 until checked) and its rows,
+-- which carry the header's ID in DocumentID (ledger, description, debit, credit, detail accounts).
+CREATE TABLE Doc_Tbl (
+    ID uniqueidentifier NOT NULL DEFAULT NEWID() PRIMARY KEY,
+    RegDate int NULL,
+    Rank int NULL,
+    Description nvarchar(250) NULL,
+    Num int NULL,
+    Num2 int NULL,
+    ID2 int NULL,
+    Draft int NOT NULL DEFAULT 0,
+    Val int NOT NULL DEFAULT 0,
+    DocumentID uniqueidentifier NULL,
+    RowNo int NULL,
+    LedgerID int NULL,
+    Debit bigint NULL,
+    Credit bigint NULL,
+    DetailAccountID int NULL,
+    DetailAccountID1 int NULL,
+    PayBillID uniqueidentifier NULL,
+    FactureID uniqueidentifier NULL,
+    Lock bit NULL,
+    DocumentNumber int NULL,
+    RecordDate int NULL
+)
+GO
+-- AddDocs reads the voucher it inserts back from its insert (its ID, number and date).
+CREATE TRIGGER Doc_Tbl_Inserted ON Doc_Tbl AFTER INSERT AS
+    SELECT ID, Num, RegDate FROM inserted
+GO
+-- The fiscal years and the month each starts with.
+CREATE TABLE FiscalYears (FiscalYear int NOT NULL PRIMARY KEY, StartMonth int NOT NULL DEFAULT 1)
+GO
+-- The general ledger's settlement accounts (the balance sheet's adjustment account).
+CREATE TABLE General_Ledger_Settings (Account_Setting_ID int NOT NULL PRIMARY KEY, Account_Name nvarchar(200) NOT NULL)
 GO

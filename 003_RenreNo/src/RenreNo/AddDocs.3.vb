@@ -25,7 +25,7 @@ Partial Public Class AddDocs
         theToolTipMaster.SetToolTip(SaveButt, "Αποθήκευση ΔΑ")
     End Sub
 
-    Public Sub PasteData()
+    Public Sub PasteData() Handles Butt_Paste.Click
         Dim i As Integer
         Dim CurRow As Integer
         Dim CurCol As Integer

@@ -14,7 +14,8 @@ Partial Public Class AddDocs
                 Exit Sub
             End If
             ' A new document can be saved only when both balance boxes read zero.
-            If theDocument.Number <= 0 AndAlso Not (BalanceDebitTxt.Text.Replace(",", "") = 0 And BalanceCreditTxt.Text.Replace(",", "") = 0) Then
+            If theDocument.Number <= 0 AndAlso Not (Val(BalanceDebitTxt.Text.Replace(",", "")) = 0 And Val(BalanceCreditTxt.Text.Replace(",", "")) = 0) Then
+
                 Dim Result As MsgBoxResult = MsgBox("بدهکار و بستانکار سند برابر نیستند", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical + MsgBoxStyle.Question, "")
                 Exit Sub
             End If
@@ -111,11 +112,11 @@ Partial Public Class AddDocs
                 ' Deleted DataRows are skipped because reading their current values throws. This
                 ' second pass sums the bound table, not the visible grid rows.
                 If thisDgvDoc_Table.Rows(rw).RowState <> DataRowState.Deleted Then
-                    SumD += thisDgvDoc_Table.Rows(rw)(DebitCol.Name)
-                    SumC += thisDgvDoc_Table.Rows(rw)(CreditCol.Name)
+                    SumD += thisDgvDoc_Table.Rows(rw)(DebitCol.DataPropertyName)
+                    SumC += thisDgvDoc_Table.Rows(rw)(CreditCol.DataPropertyName)
                     ' CloseIsCandE becomes True when any row's ledger ID starts with the digit 4
                     ' or 5. The closing-ledger checks below apply only in that case.
-                    If thisDgvDoc_Table.Rows(rw)(LedgerIDCol.Name).ToString.Substring(0, 1) = 4 Or thisDgvDoc_Table.Rows(rw)(LedgerIDCol.Name).ToString.Substring(0, 1) = 5 Then
+                    If thisDgvDoc_Table.Rows(rw)(LedgerIDCol.DataPropertyName).ToString.Substring(0, 1) = 4 Or thisDgvDoc_Table.Rows(rw)(LedgerIDCol.DataPropertyName).ToString.Substring(0, 1) = 5 Then
                         CloseIsCandE = True
                     End If
                 End If

@@ -4,7 +4,7 @@ Partial Public Class AddDocs
 
     Private isCellValueChanged As Boolean
 
-    Private Sub LongValidating(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs)
+    Private Sub LongValidating(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs) Handles DocumentNumberTxt.TextChanged
         ' Text of one character is not checked. Longer text must parse as an unsigned whole number
         ' once c_ is removed, or it is cleared.
         If sender.TextLength > 1 Then
@@ -20,7 +20,7 @@ Partial Public Class AddDocs
         End If
     End Sub
 
-    Private Sub DGVEditing(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVDoc_CellMouseDoubleClick(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVDoc.CellClick
 
         ' Saved documents (Number > 0) can be edited only with permission. Header clicks are
         ' ignored.
@@ -118,7 +118,7 @@ Partial Public Class AddDocs
 
 
 
-    Private Sub DGVDoc_CellValueChanged(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVDoc_CellValueChanged(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVDoc.CellValueChanged
 
         If e.RowIndex = -1 Then Return
         isCellValueChanged = True
@@ -197,7 +197,7 @@ Partial Public Class AddDocs
         BalanceCreditTxt.Text = If(BalanceCredit > 0, BalanceCredit.ToString("n0"), "")
     End Sub
 
-    Private Sub DGVDoc_DataError(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub DGVDoc_DataError(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGVDoc.DataError
         ' The combo column raises this when a cell's ID is not among its items. The cell is
         ' reported, then cleared to DBNull.
         If e.RowIndex > -1 AndAlso sender.Columns(e.ColumnIndex).Name = LedgerIDCol.Name Then
@@ -209,7 +209,7 @@ Partial Public Class AddDocs
         End If
     End Sub
 
-    Private Sub DGVDoc_EditingControlShowing(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+    Private Sub DGVDoc_EditingControlShowing(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DGVDoc.EditingControlShowing
         Dim DGVDoccol As String = sender.Columns(sender.CurrentCell.ColumnIndex).Name
         ' Editing controls are reused across columns, so the handler is always removed first.
         ' Otherwise it could be attached twice, or stay on a text column.

@@ -5,7 +5,7 @@ Partial Public Class AddDocs
 
     Dim LedgerID, TypeID, Credit As Integer
 
-    Private Sub PreNext_Doc(ByVal sender As Button, ByVal e As System.EventArgs)
+    Private Sub NexDocButt_Click(ByVal sender As Button, ByVal e As System.EventArgs) Handles NexDocButt.Click, PreDocButt.Click
         Dim result As DataTable
         Dim FinalYearMonth As Integer = BranchID
         Dim i As Integer

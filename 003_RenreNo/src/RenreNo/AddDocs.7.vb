@@ -193,7 +193,7 @@ Partial Public Class AddDocs
         Timer_Exit.Enabled = False
         Close()
     End Sub
-    Private Sub DVGDoc_KeyDonw(sender As DataGridView, ByVal e As KeyEventArgs)
+    Private Sub DVGDoc_KeyDonw(sender As DataGridView, ByVal e As KeyEventArgs) Handles DGVDoc.KeyDown
         Dim ColNumber As Integer
         Dim rowNumber As Integer
 

@@ -77,7 +77,7 @@ Partial Public Class AddDocs
     Private Sub DGVDoc_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DGVDoc.CellMouseUp
         MouseFlag = False
     End Sub
-    Private Sub DGVDocument_CellClick(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGVDocument_CellClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGV_DocArchives.CellContentClick
         If e.RowIndex > -1 Then
             ' Loads the archived lines of the clicked version into the entry grid.
             Dim Dt As DataTable = My.Forms.PrincipalMain.RunSql("select * from DBDoc.POSDocumentIDArchive where DocumentIDRecord= " & SqlNumber(sender.Rows(e.RowIndex).Cells(RecordDateTimeColArchive.Name).Value) & " and DocumentID=" & SqlNumber(sender.Rows(e.RowIndex).Cells(DocumentIDColArchive.Name).Value) & " and RecordDateTimeArchive=" & SqlNumber(sender.Rows(e.RowIndex).Cells(RecordDateTimeColArchive.Name).Value), True, True, True, 30, False, True)
@@ -152,7 +152,7 @@ Partial Public Class AddDocs
     Private Sub Butt_Restore_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Butt_Restore.Click
         RestoreDocument(Butt_Restore, Nothing)
     End Sub
-    Private Sub DGVDocument_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs)
+    Private Sub DGVDocument_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs) Handles DGV_DocArchives.DataError
         ' A value the cell cannot accept is cleared to DBNull.
         sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = DBNull.Value
     End Sub

@@ -126,7 +126,7 @@ Partial Class AddDocs
         '
         Me.CBDay.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(178,Byte))
         Me.CBDay.FormattingEnabled = true
-        Me.CBDay.Items.AddRange(New Object() {"01", "02", "03", "04", "05", "06", "07", "08", "09", "010", "011", "012", "013", "014", "015", "016", "017", "018", "019", "020", "021", "022", "023", "024", "025", "026", "027", "028", "029", "030", "031"})
+        Me.CBDay.Items.AddRange(New Object() {"01", "02", "03", "04", "05", "06", "07", "08", "09", "10", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20", "21", "22", "23", "24", "25", "26", "27", "28", "29", "30", "31"})
         Me.CBDay.Location = New System.Drawing.Point(304, 7)
         Me.CBDay.Name = "CBDay"
         Me.CBDay.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -138,7 +138,7 @@ Partial Class AddDocs
         '
         Me.CBMonth.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(178,Byte))
         Me.CBMonth.FormattingEnabled = true
-        Me.CBMonth.Items.AddRange(New Object() {"01", "02", "03", "04", "05", "06", "07", "08", "09", "010", "011", "012"})
+        Me.CBMonth.Items.AddRange(New Object() {"01", "02", "03", "04", "05", "06", "07", "08", "09", "10", "11", "12"})
         Me.CBMonth.Location = New System.Drawing.Point(355, 7)
         Me.CBMonth.Name = "CBMonth"
         Me.CBMonth.RightToLeft = System.Windows.Forms.RightToLeft.No

@@ -40,7 +40,7 @@ Public Class AddLedger
 
         Else
             If LedgerID = 0 Then
-                If ExecSQL("INSERT INTO CT.Ledgers " _
+                If ExecSQL("INSERT INTO Ledgers " _
             & "(LedgerID, Topic, Topic_En, CategoryID, ParentID, TypeID, Active, Detailable) " _
             & "VALUES (" & LedgerIDTxt.Text & ",'" & TopicTxt.Text.Replace("'", "''") & "','" & Topic_EnTxt.Text.Replace("'", "''") & "'," & CategoryID & "," _
             & If(CBParent.SelectedValue Is DBNull.Value, "NULL", CBParent.SelectedValue) & "," _

@@ -9,7 +9,7 @@ Partial Public Class AddTreasury
     ''' entry into the controls. Any exception is passed to HandleException, so the steps after the
     ''' failing one are skipped.
     ''' </summary>
-    Private Sub AddTreasury_Load()
+    Private Sub AddTreasury_Load() Handles Me.Load
         Try
             Me.KeyPreview = True
 

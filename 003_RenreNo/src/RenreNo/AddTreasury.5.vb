@@ -14,7 +14,7 @@ Partial Public Class AddTreasury
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True
         If Char.IsLetter(e.KeyChar) Then e.Handled = True
     End Sub
-    Private Sub btn_ledger_Click(sender As ComboBox, e As EventArgs)
+    Private Sub btn_ledger_Click(sender As ComboBox, e As EventArgs) Handles CB_Ledger.Click, CB_Ledger_.Click, CB_DetalAccount.Click
         ' This flag stops the Enter handler from opening the dialog again while this selection
         ' runs. It is cleared at the end.
         ManualSelected = True
@@ -96,7 +96,7 @@ Partial Public Class AddTreasury
             LB_Search.Visible = False
         End If
     End Sub
-    Private Sub CBDetailAccount_TextChanged(ByVal sender As ComboBox, ByVal e As EventArgs)
+    Private Sub CBDetailAccount_TextChanged(ByVal sender As ComboBox, ByVal e As EventArgs) Handles CBDetailAccountFacture.GotFocus
         ' SelectedNumberSearch records which combo the search list feeds. It is switched only when
         ' a different combo starts typing.
         If sender.Enabled AndAlso EditMode And SelectedNumberSearch.Name <> sender.Name Then
@@ -105,14 +105,14 @@ Partial Public Class AddTreasury
             CBDetailAccountFacture_TextChanged(sender, Nothing)
         End If
     End Sub
-    Private Sub LB_SearchDetailAccount_SelectedValueChanged(sender As ListBox, e As EventArgs)
+    Private Sub LB_SearchDetailAccount_SelectedValueChanged(sender As ListBox, e As EventArgs) Handles LB_Search.SelectedValueChanged
         ' This reacts only while the list has focus, so setting its DataSource in code does not
         ' push a selection into the combo.
         If sender.SelectedValue IsNot Nothing AndAlso sender.Focused Then
             LB_Search_Click(sender, Nothing)
         End If
     End Sub
-    Private Sub LB_Search_Click(sender As ListBox, e As EventArgs)
+    Private Sub LB_Search_Click(sender As ListBox, e As EventArgs) Handles LB_Search.Click
         If sender.SelectedValue IsNot Nothing And SelectedNumberSearch.DataSource IsNot Nothing Then
             SelectedNumberSearch.SelectedValue = sender.SelectedValue
             If SelectedNumberSearch.Name = CBDetailAccountFacture.Name Then
@@ -134,14 +134,14 @@ Partial Public Class AddTreasury
             LB_Search.Visible = False
         End If
     End Sub
-    Private Sub CB_Disciplinary_CheckedChanged(sender As CheckBox, e As EventArgs)
+    Private Sub CB_Disciplinary_CheckedChanged(sender As CheckBox, e As EventArgs) Handles CB_Disciplinary.CheckedChanged
         CB_TreasuryStatus.Visible = Not CB_Disciplinary.Checked
         Lb_Status.Visible = Not CB_Disciplinary.Checked
         Lb_Account.Visible = Not CB_Disciplinary.Checked
         ' A disciplinary item is always given Guarantee status.
         If sender.Checked Then CB_TreasuryStatus.SelectedValue = MenuAccounting.TreasuryStatus.Guarantee
     End Sub
-    Private Sub CB_TreasuryStatus_SelectedValueChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CB_TreasuryStatus_SelectedValueChanged(sender As ComboBox, e As EventArgs) Handles CB_TreasuryStatus.SelectedIndexChanged
         CB_Ledger_.Visible = False
         ' The TypeOf check skips values that are not Integer, such as DBNull. The bank menu is
         ' offered only for a cashed item that is Debit_Credit or of type Credit, and never when
@@ -208,7 +208,7 @@ Partial Public Class AddTreasury
         ' becomes "1234567".
         If Txt_Amount.Text.Length > 3 Then Txt_Amount.Text = Convert.ToInt64(Txt_Amount.Text.Replace(",", ""))
     End Sub
-    Private Sub CBDetailAccount_KeyDown(sender As ComboBox, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CBDetailAccount_KeyDown(sender As ComboBox, e As System.Windows.Forms.KeyEventArgs) Handles CB_Ledger.KeyDown, CB_Ledger_.KeyDown
         If e.KeyCode = Keys.Enter AndAlso Not ManualSelected Then
             btn_ledger_Click(sender, Nothing)
         End If
@@ -219,7 +219,7 @@ Partial Public Class AddTreasury
         CB_Applicant.Visible = Debit_Credit = False AndAlso Not CB_Hired.Checked
         Label4.Visible = If(Debit_Credit = False, Not CB_Hired.Checked, False)
     End Sub
-    Private Sub CB_Prereceived_CheckedChanged(sender As CheckBox, e As EventArgs)
+    Private Sub CB_Prereceived_CheckedChanged(sender As CheckBox, e As EventArgs) Handles CB_Prereceived.CheckedChanged, CB_Fund.CheckedChanged
         ' Prereceived and fund exclude each other. Checking either one clears any chosen bank
         ' account, because the cashed bank menu is skipped for both.
         If TreasuryType = MenuAccounting.TreasuryTpe.Credit Then

@@ -13,7 +13,7 @@ Partial Public Class BalanceSheet
     Dim TriggerCB As ComboBox
     Dim TriggerByList As Boolean
 
-    Private Sub ExportExcellButt_Click(sender As Button, e As EventArgs)
+    Private Sub ExportExcellButt_Click(sender As Button, e As EventArgs) Handles ExportExcellButt.Click
         Dim cad As String
         Dim cadaux As String = ""
         Dim dgv As DataGridView
@@ -132,7 +132,7 @@ Partial Public Class BalanceSheet
     End Sub
 
 
-    Private Sub CBDetailAccounts1_Leave(sender As ComboBox, e As EventArgs)
+    Private Sub CBDetailAccounts1_Leave(sender As ComboBox, e As EventArgs) Handles CBLedger.TextChanged, CBParentCode.TextChanged, CBParentDetail.TextChanged
         ' The match list opens only for non-blank text. CBParentDetail also allows text made only
         ' of spaces.
         If Not UpdatingCB AndAlso sender.Text IsNot Nothing AndAlso sender.Text <> "" AndAlso (sender.Text.Replace(" ", "") <> "" Or sender.Name = Me.CBParentDetail.Name) Then
@@ -175,7 +175,7 @@ Partial Public Class BalanceSheet
         Me.Close()
     End Sub
 
-    Private Sub LB_Search_Click(sender As ListBox, e As EventArgs)
+    Private Sub LB_Search_Click(sender As ListBox, e As EventArgs) Handles LB_Search.Click
         If sender.SelectedValue IsNot Nothing Then
             Dim dt As DataTable = CType(TriggerCB.DataSource, DataTable)
             If dt IsNot Nothing Then
@@ -199,7 +199,7 @@ Partial Public Class BalanceSheet
         End If
     End Sub
 
-    Private Sub TextBoxes_KeyDown(sender As ComboBox, e As KeyEventArgs)
+    Private Sub TextBoxes_KeyDown(sender As ComboBox, e As KeyEventArgs) Handles CBLedger.KeyDown, CBParentCode.KeyDown, CBParentDetail.KeyDown
         If e.KeyCode = Keys.Enter Then
             LB_Search_Click(Me.LB_Search, Nothing)
         ElseIf e.KeyCode = Keys.Down Then
@@ -229,7 +229,7 @@ Partial Public Class BalanceSheet
 
         Return scbtable
     End Function
-    Private Sub CB_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CB_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBLedger.GotFocus, CBParentCode.GotFocus, CBParentDetail.GotFocus
         ' The data source is copied even while UpdatingCB is set.
         Me.TriggerCB.DataSource = sender.DataSource
         ' A search is run only when the change comes from a different combo than the last one, and
@@ -239,7 +239,7 @@ Partial Public Class BalanceSheet
             CBDetailAccounts1_Leave(sender, Nothing)
         End If
     End Sub
-    Private Sub CBDetailAccounts2_DropDownClosed(sender As ComboBox, e As EventArgs)
+    Private Sub CBDetailAccounts2_DropDownClosed(sender As ComboBox, e As EventArgs) Handles CBLedger.LostFocus, CBParentCode.LostFocus, CBParentDetail.LostFocus
         ' The list stays visible if the user has moved into it.
         If Not LB_Search.Focused Then
             Me.LB_Search.Visible = False

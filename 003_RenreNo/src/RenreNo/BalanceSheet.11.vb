@@ -10,7 +10,7 @@ Partial Public Class BalanceSheet
     Dim Doc_Search_Value As String
     Dim Search_DocFunc_Name As String
 
-    Private Sub CB_Initial_Month_SelectedIndexChanged(ByVal sender As System.Windows.Forms.ComboBox, ByVal e As System.EventArgs)
+    Private Sub CB_Initial_Month_SelectedIndexChanged(ByVal sender As System.Windows.Forms.ComboBox, ByVal e As System.EventArgs) Handles CB_Initial_Year.SelectedIndexChanged, CB_Final_Year.SelectedIndexChanged
 
         ' Keeps the final year from being earlier than the initial year.
         If CB_Initial_Year.SelectedIndex > CB_Final_Year.SelectedIndex Then CB_Final_Year.SelectedIndex = CB_Initial_Year.SelectedIndex
@@ -117,11 +117,11 @@ Partial Public Class BalanceSheet
 
     End Sub
 
-    Private Sub CB_SixCol_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_SixCol.CheckedChanged
+    Private Sub CB_SixCol_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
 
-    Private Sub DGVDoc_CellEnter(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVDoc_CellEnter(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVDoc.CellEnter
 
         If (sender.Name = DGVDoc.Name AndAlso sender.Columns(e.ColumnIndex).Name = RegDateCol2.Name) And _
             sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is DBNull.Value Then
@@ -133,7 +133,7 @@ Partial Public Class BalanceSheet
         End If
     End Sub
 
-    Private Sub DGVDoc_CellLeave(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As DataGridViewCellEventArgs)
+    Private Sub DGVDoc_CellLeave(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As DataGridViewCellEventArgs) Handles DGVDoc.CellValidated
 
         If sender.Name = DGVDoc.Name AndAlso DGVDoc.Columns(e.ColumnIndex).Name = RegDateCol2.Name Then
             If sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot DBNull.Value Then
@@ -179,7 +179,7 @@ Partial Public Class BalanceSheet
         Doc_Search_Value = Nothing
     End Sub
 
-    Private Sub DGVDoc_DataError(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As DataGridViewDataErrorEventArgs)
+    Private Sub DGVDoc_DataError(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As DataGridViewDataErrorEventArgs) Handles DGVDoc.DataError
         Try
             MsgBox(sender.Columns(e.ColumnIndex).Name + "خطا در ستون" + e.Exception.Message + sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString)
             If sender.Columns(e.ColumnIndex).Name = RecorderIDCol.Name Then
@@ -193,7 +193,7 @@ Partial Public Class BalanceSheet
         End Try
     End Sub
 
-    Private Sub SearchAccountButt_Click(ByVal sender As System.Windows.Forms.ComboBox, ByVal e As System.EventArgs)
+    Private Sub SearchAccountButt_Click(ByVal sender As System.Windows.Forms.ComboBox, ByVal e As System.EventArgs) Handles CBDetailAccounts1.Click, CBDetailAccounts2.Click
         ' The shared dialog is closed first, because ShowDialog throws on a form that is already
         ' visible.
         Search_Detailed_Account.Close()
@@ -204,7 +204,7 @@ Partial Public Class BalanceSheet
         End If
     End Sub
 
-    Private Sub DGVDoc_SelectionChanged(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As EventArgs)
+    Private Sub DGVDoc_SelectionChanged(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As EventArgs) Handles DGVDoc.SelectionChanged
         ' A sum is shown only when the last selected cell's column binds to a name built solely
         ' from Debtor, Creditor, ByCurrency and Currency_Value. Every selected row is summed in
         ' that one column, even if other columns are selected.
@@ -231,7 +231,7 @@ Partial Public Class BalanceSheet
         End If
     End Sub
 
-    Private Sub DGVBalance_Sorted(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As EventArgs)
+    Private Sub DGVBalance_Sorted(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As EventArgs) Handles DGVDoc.Sorted
         ' Sort at the end raises Sorted again. Leaving when the order column is the sorted column
         ' stops that from looping, and fewer than two rows need no renumbering.
         If boolTagSort = True Or sender.SortedColumn Is sender.Columns(sender.Name.Replace("DGV", "OrderNumCol")) OrElse sender.Rows.Count < 2 Then Exit Sub

@@ -35,7 +35,7 @@ Partial Public Class BalanceSheet
     Dim c17a6edd4bf5808c406ed1264b4f5a637(2) As Boolean
 
     Public Sub New()
-        cdabd14dd454244a016b0627b9932d4b3()
+        InitializeComponent()
     End Sub
 
     'Form overrides dispose to clean up the component list.

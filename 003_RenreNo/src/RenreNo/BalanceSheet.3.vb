@@ -8,8 +8,8 @@ Partial Public Class BalanceSheet
 
     Dim SearchRan As Boolean
     Dim LostVenueRecord_Load As Boolean
-    Dim ConfirmDateSelect() As Boolean
-    Dim LoadDate() As Boolean
+    Dim ConfirmDateSelect(1) As Boolean
+    Dim LoadDate(1) As Boolean
 
     Private Sub BalanceSheet_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 

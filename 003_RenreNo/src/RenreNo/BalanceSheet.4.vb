@@ -8,7 +8,7 @@ Namespace RenreNo
 Partial Public Class BalanceSheet
     '#############################################################################################################################################
 #Region "Search"
-    Sub SearchButt_Click(sender As Button, e As EventArgs)
+    Sub SearchButt_Click(sender As Button, e As EventArgs) Handles SearchDocButt.Click
         Dim TotalCredit As Long
         Dim TotalDebit As Long
         Dim TotalOpeningCredit As Long

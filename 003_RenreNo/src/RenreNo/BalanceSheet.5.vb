@@ -29,7 +29,7 @@ Partial Public Class BalanceSheet
     Dim LastParentCodeSelected() As Boolean
     Dim LastDetailAccountsSelected() As Boolean
 
-    Private Sub SearchArticleButt_Click(DetAcb As Button, e As EventArgs)
+    Private Sub SearchArticleButt_Click(DetAcb As Button, e As EventArgs) Handles RefreshButt.Click
         If DetAcb.Name = RefreshButt.Name Then
             SetSearch(False)
             SearchButt_Click(SearchDocButt, Nothing)
@@ -117,7 +117,7 @@ Partial Public Class BalanceSheet
         IsActionCB = True
     End Sub
 
-    Private Sub BackDocButt_Click(DetAcb As Button, e As EventArgs)
+    Private Sub BackDocButt_Click(DetAcb As Button, e As EventArgs) Handles BackDocButt.Click
         Dim RBtType As Integer
         ' Going back moves up one level. Article goes to detail when FFindValue2 finds the ledger
         ' in the catalog, otherwise to ledger. Detail goes to ledger, ledger to total balance, and
@@ -179,7 +179,7 @@ Partial Public Class BalanceSheet
         End If
     End Sub
 
-    Private Sub DGVDoc_CellDoubleClick(DetAcb As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGVDoc_CellDoubleClick(DetAcb As DataGridView, e As DataGridViewCellEventArgs) Handles DGVDoc.CellDoubleClick
         ' RowIndex -1 is the header row.
         If (e.RowIndex > -1) Then
             If DetAcb.Name = DGVDoc.Name Then
@@ -272,7 +272,7 @@ Partial Public Class BalanceSheet
         End If
     End Sub
 
-    Private Sub RBTotalTotally_CheckedChanged(DetAcb As RadioButton, e As EventArgs)
+    Private Sub RBTotalTotally_CheckedChanged(DetAcb As RadioButton, e As EventArgs) Handles RBArticle.CheckedChanged, RBDetail.CheckedChanged, RBLedger.CheckedChanged, RBTotalBalance.CheckedChanged, RBTotalTotally.CheckedChanged
         If DetAcb.Checked Then
             ' During a back step or drill-down, the filters are kept. The search below still runs.
             If Not DDBBackDoc Then

@@ -10,7 +10,7 @@ Partial Public Class BalanceSheet
     ''' back afterwards, because changing DataSource resets the selection. Nothing happens while the
     ''' search list is open.
     ''' </summary>
-    Private Sub CB_ParentSearch_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CB_ParentSearch_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBParentCode.SelectedIndexChanged, CBParentParentCode.SelectedIndexChanged
         If LB_Search.Visible Then
             Exit Sub
         End If
@@ -77,7 +77,7 @@ Partial Public Class BalanceSheet
 
         End If
     End Sub
-    Private Sub TextBox_Input_TextChanged(sender As TextBox, e As EventArgs)
+    Private Sub TextBox_Input_TextChanged(sender As TextBox, e As EventArgs) Handles DocumentNumberTxt.TextChanged
         Dim r_n As Long
         If sender.TextLength > 1 Then
             ' Brackets and dashes are stripped before parsing, so "12-15" is checked as 1215. A
@@ -94,7 +94,7 @@ Partial Public Class BalanceSheet
             sender.SelectionStart = sender.TextLength
         End If
     End Sub
-    Private Sub Combo_TextUpdate(sender As ComboBox, e As EventArgs)
+    Private Sub Combo_TextUpdate(sender As ComboBox, e As EventArgs) Handles CBParentCode.Validated, CBParentParentCode.Validated
 
         ' Emptying a picker's text clears its selection and widens the lists below it.
         If sender.Text = "" Then
@@ -150,7 +150,7 @@ Partial Public Class BalanceSheet
 
 
     End Sub
-    Private Sub TextBox_Input_TextChanged_LimitCharacter(sender As TextBox, e As EventArgs)
+    Private Sub TextBox_Input_TextChanged_LimitCharacter(sender As TextBox, e As EventArgs) Handles Txt_DocNo_F.TextChanged, Txt_DocNo_I.TextChanged
         Dim DocNo_I As Long
         If sender.TextLength > 0 Then
             Dim DongBo As Boolean = ULong.TryParse(sender.Text, DocNo_I)
@@ -164,7 +164,7 @@ Partial Public Class BalanceSheet
             DocumentNumberTxt.Text = Txt_DocNo_I.Text & If(Txt_DocNo_I.Text = "" OrElse Txt_DocNo_F.Text = "", "", "-") & Txt_DocNo_F.Text
         End If
     End Sub
-    Private Sub TextBox_Input_KeyUp(sender As TextBox, e As KeyEventArgs)
+    Private Sub TextBox_Input_KeyUp(sender As TextBox, e As KeyEventArgs) Handles DocumentNumberTxt.KeyDown, Txt_DocDes.KeyDown, Txt_DocNo_F.KeyDown, Txt_DocNo_I.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter in any document field runs the document search, with the search button passed
             ' as sender.

@@ -34,7 +34,7 @@ Partial Public Class BalanceSheet
     ''' A radio button raises this event both when it becomes checked and when it becomes unchecked.
     ''' Only the newly checked button does the work.
     ''' </summary>
-    Private Sub RB_CheckChanged(ByVal RadioButtonInput As RadioButton, ByVal e As System.EventArgs)
+    Private Sub RB_CheckChanged(ByVal RadioButtonInput As RadioButton, ByVal e As System.EventArgs) Handles RB_Balance.CheckedChanged, RB_ProfitandLoss.CheckedChanged
         If RadioButtonInput.Checked = True Then
             ' The reload runs when the coding changed elsewhere, or when the checked report type
             ' differs from the one already loaded. With 0 loaded, the first check always reloads.

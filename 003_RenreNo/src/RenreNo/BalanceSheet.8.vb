@@ -11,7 +11,7 @@ Namespace RenreNo
     Partial Public Class BalanceSheet
         Inherits Form
 
-        Private Sub PrintButtons_Click(ByVal sender As System.Windows.Forms.Button, ByVal e As System.EventArgs)
+        Private Sub PrintButtons_Click(ByVal sender As System.Windows.Forms.Button, ByVal e As System.EventArgs) Handles PrintButt.Click
 
             Try
                 ' The empty-grid check applies only to PrintButt. The totals step further down

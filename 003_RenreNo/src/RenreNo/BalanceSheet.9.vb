@@ -17,7 +17,7 @@ Partial Public Class BalanceSheet
     ''' Stores the grid's current sort under the checked report level, then rebuilds the running
     ''' balance so it follows the new row order.
     ''' </summary>
-    Private Sub DGVDoc_ColumnHeaderMouseClick(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.EventArgs)
+    Private Sub DGVDoc_ColumnHeaderMouseClick(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.EventArgs) Handles DGVDoc.ColumnHeaderMouseClick
         If RBTotalTotally.Checked Then
             Ordering_Columns(0) = DGVDoc.SortedColumn.Name
             ' If the grid reports SortOrder.None, the level keeps its previous direction.
@@ -96,7 +96,7 @@ Partial Public Class BalanceSheet
     ''' A header click sorts the bound view. A click on the edit column opens the row's document in
     ''' its own tab.
     ''' </summary>
-    Private Sub DGVDoc_CellMouseClick(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVDoc_CellMouseClick(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVDoc.CellClick
 
         If e.RowIndex = -1 Then 'in headers of datagridview
             ' A grid with one row or fewer is left unsorted.
@@ -249,7 +249,7 @@ Partial Public Class BalanceSheet
     ''' One handler serves all four clear buttons and picks the ComboBox by the button's name.
     ''' DBNull clears the selection.
     ''' </summary>
-    Private Sub CB_ClearBalanceSheet(ByVal sender As Windows.Forms.Button, ByVal e As System.EventArgs)
+    Private Sub CB_ClearBalanceSheet(ByVal sender As Windows.Forms.Button, ByVal e As System.EventArgs) Handles Butt_ClearParentCode.Click, Butt_ClearLedger.Click, Butt_ClearDetail1.Click, Butt_ClearDetail2.Click
         If sender.Name = Butt_ClearParentCode.Name Then
             CBParentCode.SelectedValue = DBNull.Value
             CBParentCode.SelectedValue = DBNull.Value

@@ -15,7 +15,7 @@ Partial Public Class MenuAccounting
     ''' Shared by the three ledger radio buttons, told apart by Name. Only the newly checked button
     ''' acts, so the unchecked one's event does no work.
     ''' </summary>
-    Private Sub RBParentLedger1_CheckedChanged(sender As RadioButton, e As EventArgs)
+    Private Sub RBParentLedger1_CheckedChanged(sender As RadioButton, e As EventArgs) Handles RBLedger1.CheckedChanged, RBParentLedger1.CheckedChanged, RBParentParentLedger1.CheckedChanged
         If sender.Checked Then
             If sender.Name = RBLedger1.Name Then
                 ' Expand everything first so that levels above the target are open. The collapse
@@ -77,7 +77,7 @@ Partial Public Class MenuAccounting
 #End Region
 
 #Region "Treeview generic"
-    Private Sub TreeviewGeneric_NodeMouseClick(sender As TreeView, e As TreeNodeMouseClickEventArgs)
+    Private Sub TreeviewGeneric_NodeMouseClick(sender As TreeView, e As TreeNodeMouseClickEventArgs) Handles TreeView_Coding.NodeMouseClick, TreeView_DetailAccount.NodeMouseClick
         ' The context menu appears only when one of the stock flags is set. Left clicks fall
         ' through untouched.
         If e.Button = MouseButtons.Right AndAlso (ShowStockValuation Or ShowStockBalance) Then

@@ -102,7 +102,7 @@ Partial Public Class MenuAccounting
     ''' This applies a checkbox preset for fee notices or quotes and then searches. Any other
     ''' document type changes nothing and runs no search.
     ''' </summary>
-    Public Sub Butt_SearchSpecial1_Click(sender As Button, e As EventArgs)
+    Public Sub Butt_SearchSpecial1_Click(sender As Button, e As EventArgs) Handles Butt_SearchSpecial1.Click
         If CBFactoreType.SelectedValue = modGeneralFunctions.StatoFattura.AvvisoParcella Then
             ' The checkboxes must be set before the search runs, because the search uses their
             ' state.

@@ -25,7 +25,7 @@ Partial Public Class MenuAccounting
     ''' Checks the date range, sets the filter options and labels for the chosen document type,
     ''' loads the invoices, recomputes each row's line values and adds one totals row at the end.
     ''' </summary>
-    Public Sub SearchFactureButt_Click(sender As Button, e As EventArgs)
+    Public Sub SearchFactureButt_Click(sender As Button, e As EventArgs) Handles SearchFactureButt.Click
         Try
             If Not FormLoaded Then Exit Sub
             ' Once the grid is bound, the customer column is removed if present and added again at
@@ -116,7 +116,7 @@ Partial Public Class MenuAccounting
             ' The PSP column is rebuilt once, with its source chosen by document type, and the
             ' flag is then cleared. Add puts the column at the end, so its old display position is
             ' restored.
-            If CB_PSP Then
+            If CB_PSP.Checked Then
                 Dim ColIndex = DGV_Facture.Columns(Col_PSP.Name).DisplayIndex
                 Dim ColIndex2 = DGV_Facture.Columns(Col_PSP.Name).Index
                 DGV_Facture.Columns.Remove(DGV_Facture.Columns(Col_PSP.Name))
@@ -125,7 +125,7 @@ Partial Public Class MenuAccounting
                 Else
                     Col_PSP.DataSource = Pinfo.PSP
                 End If
-                CB_PSP = False
+                CB_PSP.Checked = False
                 Col_PSP.DisplayMember = GetTxt(10565)
                 Col_PSP.ValueMember = GetTxt(194128)
                 DGV_Facture.Columns.Add(Col_PSP)

@@ -10,7 +10,7 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
-    Private Sub DGV_Treasury_CellContentClick(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGV_Treasury_CellContentClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGV_Treasury.CellClick
 
         ' Header and row-header clicks arrive with index -1 and are ignored.
         If e.RowIndex > -1 And e.ColumnIndex > -1 Then

@@ -158,7 +158,7 @@ Partial Public Class MenuAccounting
     ''' Rebuilds the account selector from the goods or the ingredient table, depending on which
     ''' radio button raised the event; any other sender is ignored.
     ''' </summary>
-    Private Sub RB_Buttun_Change(sender As RadioButton, e As EventArgs)
+    Private Sub RB_Buttun_Change(sender As RadioButton, e As EventArgs) Handles RB_Good.CheckedChanged, RB_Ingredient.CheckedChanged
         If sender.Name = RB_Good.Name Or sender.Name = RB_Ingredient.Name Then
             Dim mDataTable As New DataTable
             ' AccountID is typed Int32 so the 0 entry below and the copied IDs share one type for

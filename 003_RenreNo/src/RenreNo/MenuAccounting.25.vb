@@ -10,7 +10,7 @@ Partial Public Class MenuAccounting
     ''' cellArgs is Nothing, it reuses the row saved in LastRowIndexes(1), so a refresh reopens the
     ''' same item.
     ''' </summary>
-    Private Sub ShowInventoryStuff(grid As DataGridView, cellArgs As DataGridViewCellEventArgs)
+    Private Sub ShowInventoryStuff(grid As DataGridView, cellArgs As DataGridViewCellEventArgs) Handles DGV_Inventory.CellDoubleClick
 
         ' Clicks on the header row (index -1) and on rows without a StuffID are ignored.
         If Not cellArgs Is Nothing Then
@@ -198,7 +198,7 @@ Partial Public Class MenuAccounting
     ''' Runs on the search button. It shows or hides the price columns in all four grids according
     ''' to RB_Amount, then reloads whichever grid is visible.
     ''' </summary>
-    Private Sub RBPriceOrInventoryVisible(sender As Object, e As EventArgs) Handles Butt_Search_Inventory.Click
+    Private Sub RBPriceOrInventoryVisible(sender As Object, e As EventArgs) Handles Butt_Search_Inventory.Click, RB_Amount.CheckedChanged, RB_Number.CheckedChanged
         Dim showPrice As Boolean
         If RB_Amount.Checked Then
             showPrice = True

@@ -4,7 +4,7 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
-    Private Sub OpenTreasuryDialog(SENDER As Button, e As EventArgs)
+    Private Sub Butt_Save_Treasury_Click(SENDER As Button, e As EventArgs) Handles Butt_Save_Treasury.Click
         AddTreasury.Close()
         If SENDER.Tag IsNot Nothing Then
             AddTreasury.TreasuryID = CType(SENDER.Tag, Guid)

@@ -2,7 +2,7 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits Form
 
-    Private Sub LBLookupIngredient_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub LBLookupIngredient_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBStoreInventory.SelectedValueChanged
         If TypeOf sender.SelectedValue Is Integer Or IsNumeric(sender.SelectedValue) Then
             SearchTxtIngredient.Visible = True
             Lb_Topic.Visible = False

@@ -6,7 +6,7 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits Form
 
-    Private Sub DGV_Treasury_EditingControlShowing(sender As DataGridView, e As DataGridViewEditingControlShowingEventArgs)
+    Private Sub DGV_Treasury_EditingControlShowing(sender As DataGridView, e As DataGridViewEditingControlShowingEventArgs) Handles DGV_Treasury.EditingControlShowing
         ' Only the column-10 editor, and only while RBRecievable is checked, gets its
         ' SelectionChangeCommitted handler switched from the accounting handler to the treasury
         ' one.
@@ -117,7 +117,7 @@ Partial Public Class MenuAccounting
         If Txt_DocDes_Doc.Text IsNot Nothing AndAlso Txt_DocDes_Doc.Text.Replace(vbCr & vbLf, "") <> "" Then
             ' Doubling single quotes keeps the typed text inside the SQL string literal.
             Dim descText As String = Txt_DocDes_Doc.Text.Replace("'", "''")
-            query_Addition &= " and (" & DescriptionCol & " like '%" & descText & "%' or " & DescriptionCol & " like '%" & descText & "%'"
+            query_Addition &= " and (" & DescriptionCol.DataPropertyName & " like '%" & descText & "%' or " & DescriptionCol.DataPropertyName & " like '%" & descText & "%'"
             ' Numeric text also searches both mode columns and matches the line Id exactly.
             If IsNumeric(Txt_DocDes_Doc.Text) Then
                 query_Addition &= " or " & DModeCol & " like '%" & descText & "%' or " & DBillModeCol & " like '%" & descText & "%' or " & IdCol & "=" & descText

@@ -205,7 +205,7 @@ Partial Public Class MenuAccounting
     ''' The back button steps through the grids in order: the stuff grid goes back to the inventory
     ''' grid, and the inventory grid goes back to the main inventory grid.
     ''' </summary>
-    Private Sub Button_Click(ByVal sender As Button, ByVal e As EventArgs)
+    Private Sub Button_Click(ByVal sender As Button, ByVal e As EventArgs) Handles Butt_Back_Inventory.Click
         If sender.Name = Butt_Back_Inventory.Name Then
             Lb_Topic.Visible = False
             If DGV_Stuff.Visible = True Then

@@ -13,7 +13,7 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
-    Private Sub Btn_Aggregate_Treasury_Click(ByVal eventSender As System.Windows.Forms.Button, ByVal eventArgs As System.EventArgs)
+    Private Sub Butt_SearchTreasury_Click(ByVal eventSender As System.Windows.Forms.Button, ByVal eventArgs As System.EventArgs) Handles Butt_SearchTreasury.Click
         Dim DT_Treasury As DataTable
 
         If IsAccess(119612) = False Then Exit Sub

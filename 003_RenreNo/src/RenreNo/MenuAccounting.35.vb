@@ -25,7 +25,7 @@ DUp:
         End If
     End Sub
 
-    Private Sub SavePrimaryButt_Click(sender As Button, e As EventArgs)
+    Private Sub SavePrimaryButt_Click(sender As Button, e As EventArgs) Handles Butt_SaveFactureType.Click, SavePrimaryButt.Click, SavePrimaryDeatailButt.Click
         ' This handler is shared by several save buttons and dispatches on the sender's Name.
         If sender.Name = SavePrimaryButt.Name Then
             If TestDataGridView(CType(DGVPrimaryCode.DataSource, DataTable), getST(504912), False, Nothing) Then

@@ -157,7 +157,7 @@ Partial Public Class MenuAccounting
     End Sub
 
 
-    Private Sub Butt_ExportExcel_Click(sender As Button, e As EventArgs)
+    Private Sub Butt_ExportExcel_Click(sender As Button, e As EventArgs) Handles Butt_ExportExcelCoding.Click, Butt_ExportExcelDetailAccount.Click
         Dim saveDB As New SaveFileDialog()
         saveDB.Filter = getresstr(84779)
         If saveDB.ShowDialog() = Windows.Forms.DialogResult.OK Then

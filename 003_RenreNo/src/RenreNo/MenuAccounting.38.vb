@@ -13,7 +13,7 @@ Partial Public Class MenuAccounting
     ''' Right-click only: each press opens one more balance sheet or profit and loss view in its own
     ''' numbered tab, beside the two fixed pages.
     ''' </summary>
-    Private Sub Tabpage_closing(ByVal sender As Button, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Tabpage_closing(ByVal sender As Button, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BalanceButt.MouseDown, ProfitandLossButt.MouseDown
 
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Dim Balance_SheetFrm As New BalanceSheet
@@ -51,7 +51,7 @@ Partial Public Class MenuAccounting
         End If
     End Sub
 
-    Public Sub Butt_Click(ByVal sender As Button, ByVal e As System.EventArgs)
+    Public Sub Butt_Click(ByVal sender As Button, ByVal e As System.EventArgs) Handles BalanceButt.Click, Butt_Doc.Click, Butt_Warehousing.Click, ChequeButt.Click, CodingsButt.Click, ConvertButt.Click, FactureButt.Click, PrimarySettingButt.Click, ProfitandLossButt.Click
 
         ' Every menu button is reset to grey before the sender is lit, so a new menu button must
         ' be added here or it keeps its old highlight.

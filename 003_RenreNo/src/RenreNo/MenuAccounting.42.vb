@@ -44,7 +44,7 @@ Partial Public Class MenuAccounting
 
     End Sub
 
-    Private Sub Butt_Save_Settings_Click(sender As Button, e As EventArgs)
+    Private Sub Butt_Save_Settings_Click(sender As Button, e As EventArgs) Handles Butt_Save_Settings.Click
         If sender.Name = Butt_Save_Settings.Name Then
             ' The lookup and the save are both keyed by the year of SelectedDate. No row means an
             ' insert is needed, otherwise the existing row is updated.
@@ -68,7 +68,7 @@ Partial Public Class MenuAccounting
 
     End Sub
 
-    Private Sub Butt_Print_Inventory_Click(sender As Button, e As EventArgs)
+    Private Sub Butt_Print_Inventory_Click(sender As Button, e As EventArgs) Handles Butt_Print_Inventory.Click
 
         If sender.Name = Butt_Print_Inventory.Name Then
             ' F is passed as TitleRowCount. Every grid uses 1 except DGV_Stuff, which uses 0.

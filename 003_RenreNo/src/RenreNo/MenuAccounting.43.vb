@@ -281,43 +281,41 @@ Partial Public Class MenuAccounting
             SaveError(ex, True)
         End Try
     End Sub
-    Private Sub PrintButt_Click_SanadLedger(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintButtLedger_Doc.Click, _
-            PrintButtCover_Doc.Click, PrintButtSeries_Doc.Click, PrintButtJournal_Doc.Click
+    Private Sub PrintButt_Click_SanadLedger(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
-    Private Sub SearchPrintButt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButt_Facture.Click,
-        Butt_Print_Treasury.Click, PrintButt_Doc.Click
+    Private Sub SearchPrintButt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
-    Private Sub CheckCBDetailAccounts(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBDetailAccounts1_Doc.Click, CBDetailAccounts2_Doc.Click
+    Private Sub CheckCBDetailAccounts(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
-    Private Sub Checknameandcode(sender As Object, e As KeyEventArgs) Handles DocumentNumberTxt_Doc.KeyDown, Txt_DocNo_F_Doc.KeyDown, Txt_DocNo_I_Doc.KeyDown, Txt_DocDes_Doc.KeyDown
+    Private Sub Checknameandcode(sender As Object, e As KeyEventArgs)
     End Sub
 
     Private Sub SearchFactureButt_Click_Excel(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
 
-    Private Sub RefreshButt_Doc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshButt_Doc.Click
+    Private Sub RefreshButt_Doc_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
 
-    Private Sub ShowColumn(sender As Object, e As EventArgs) Handles YEARCOMBOF.SelectedIndexChanged, YEARCOMBOS.SelectedIndexChanged, CB_Year_Inventory.SelectedIndexChanged, CB_Final_Year_Doc.SelectedIndexChanged, CB_Final_Year_Cheque.SelectedIndexChanged, CB_Initial_Year_Cheque.SelectedIndexChanged, CB_Year_Inventory_I.SelectedIndexChanged
+    Private Sub ShowColumn(sender As Object, e As EventArgs)
 
     End Sub
 
-    Private Sub TxtDocNo_F_Doc_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_DocNo_F_Doc.TextChanged, Txt_DocNo_I_Doc.TextChanged
+    Private Sub TxtDocNo_F_Doc_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
 
-    Private Sub DGVDoc_Doc_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVDoc_Doc.CellClick
+    Private Sub DGVDoc_Doc_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
     End Sub
 
-    Private Sub MenuAccounting_Data_DataBindingComplete(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DGV_Facture.DataBindingComplete, DGV_Stuff.DataBindingComplete, DGVDoc_Doc.DataBindingComplete, DGV_Treasury.DataBindingComplete, DGV_MainInventory.DataBindingComplete, DGV_Inventory.DataBindingComplete, DGV_Report.DataBindingComplete
+    Private Sub MenuAccounting_Data_DataBindingComplete(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs)
 
     End Sub
-    Private Sub GridEX1_Treasury_CellEdited(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGV_Facture.DataError, DGVDoc_Doc.DataError, DGVPrimaryCode.DataError, DGV_Treasury.DataError, DGV_Inventory.DataError, DGV_Stuff.DataError
+    Private Sub GridEX1_Treasury_CellEdited(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
 
     End Sub
 End Class

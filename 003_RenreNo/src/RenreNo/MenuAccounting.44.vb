@@ -29,61 +29,61 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
-    Private Sub DGV_Device_Products_RowPrePaint(sender As Object, e As EventArgs) Handles DGV_Facture.Sorted, DGV_Inventory.Sorted, DGV_Stuff.Sorted, DGV_MainInventory.Sorted, DGV_Treasury.Sorted, DGVDoc_Doc.Sorted, DGV_Report.Sorted
+    Private Sub DGV_Device_Products_RowPrePaint(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub AddDocsButt_Doc_Click(sender As Object, e As EventArgs) Handles AddDocsButt_Doc.Click
+    Private Sub AddDocsButt_Doc_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub CB_Filter_CheckedChanged(sender As Object, e As EventArgs) Handles CB_Docs.CheckedChanged, CB_Store.CheckedChanged, CB_Official.CheckedChanged, CB_Reserved.CheckedChanged, CB_Storable.CheckedChanged, CB_Cancel_.CheckedChanged
+    Private Sub CB_Filter_CheckedChanged(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub Butt_AggregateInvoice_Click(sender As Object, e As EventArgs) Handles Butt_AggregateInvoice.Click
+    Private Sub Butt_AggregateInvoice_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub Butt_ColumnSelect_Click(sender As Object, e As EventArgs) Handles Butt_ColumnSelect.Click, Butt_ColumnSelectTreasury.Click
+    Private Sub Butt_ColumnSelect_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub Butt_UnifyDoc_Click(sender As Object, e As EventArgs) Handles Butt_UnifyDoc.Click, Butt_UnifyDocFacture.Click
+    Private Sub Butt_UnifyDoc_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub Butt_RecordDoc_Click(sender As Object, e As EventArgs) Handles Butt_RecordDoc.Click
+    Private Sub Butt_RecordDoc_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub CBDetailAccount_TextChanged(sender As Object, e As EventArgs) Handles CBDetailAccountFacture.TextChanged, CBDetailAccountFacture_Treasury.TextChanged, CBRecorder.TextChanged
+    Private Sub CBDetailAccount_TextChanged(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub CBDetailAccount_GotFocus(sender As Object, e As EventArgs) Handles CBDetailAccountFacture.GotFocus, CBDetailAccountFacture_Treasury.GotFocus, CBRecorder.GotFocus
+    Private Sub CBDetailAccount_GotFocus(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub CBDetailAccount_KeyDown(sender As Object, e As KeyEventArgs) Handles CBDetailAccountFacture.KeyDown, CBDetailAccountFacture_Treasury.KeyDown, CBRecorder.KeyDown
+    Private Sub CBDetailAccount_KeyDown(sender As Object, e As KeyEventArgs)
     End Sub
 
-    Private Sub CBDetailAccount_LostFocus(sender As Object, e As EventArgs) Handles CBDetailAccountFacture.LostFocus, CBDetailAccountFacture_Treasury.LostFocus, CBRecorder.LostFocus
+    Private Sub CBDetailAccount_LostFocus(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub DGV_Facture_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGV_Facture.CellClick
+    Private Sub DGV_Facture_CellClick(sender As Object, e As DataGridViewCellEventArgs)
     End Sub
 
-    Private Sub DGV_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DGV_Facture.ColumnHeaderMouseClick, DGV_Treasury.ColumnHeaderMouseClick
+    Private Sub DGV_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
     End Sub
 
-    Private Sub CBDetailAccountFacture_SelectedValueChanged(sender As Object, e As EventArgs) Handles CBDetailAccountFacture.SelectedValueChanged
+    Private Sub CBDetailAccountFacture_SelectedValueChanged(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub FactureNumberTxt_KeyDown(sender As Object, e As KeyEventArgs) Handles FactureNumberTxt.KeyDown
+    Private Sub FactureNumberTxt_KeyDown(sender As Object, e As KeyEventArgs)
     End Sub
 
-    Private Sub SearchFactureButt_Click(sender As Object, e As EventArgs) Handles SearchFactureButt.Click
+    Private Sub SearchFactureButt_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub DateCombos_SelectedIndexChanged(sender As Object, e As EventArgs) Handles DAYCOMBOS.SelectedIndexChanged, MONTHCOMBOS.SelectedIndexChanged
+    Private Sub DateCombos_SelectedIndexChanged(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub NowRButt_CheckedChanged(sender As Object, e As EventArgs) Handles NowMonthRButt.CheckedChanged, NowDayRButt.CheckedChanged
+    Private Sub NowRButt_CheckedChanged(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub CBFactoreType_SelectedValueChanged(sender As Object, e As EventArgs) Handles CBFactoreType.SelectedValueChanged
+    Private Sub CBFactoreType_SelectedValueChanged(sender As Object, e As EventArgs)
     End Sub
 
     ''' <summary>

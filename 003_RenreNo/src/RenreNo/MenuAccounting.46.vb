@@ -15,7 +15,7 @@ Partial Public Class MenuAccounting
     ''' <summary>
     ''' One handler serves several grids and picks its branch by sender.Name.
     ''' </summary>
-    Private Sub DGV_MainInventory_CellContentDoubleClick(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGV_MainInventory_CellContentDoubleClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGV_MainInventory.CellClick, DGV_Inventory.CellClick, DGV_Signs.CellClick
 
         If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 Then
 
@@ -147,7 +147,7 @@ Partial Public Class MenuAccounting
     ''' <summary>
     ''' Before the selection moves, the colours of the old node and its direct children are reset.
     ''' </summary>
-    Private Sub TreeView_BeforeSelect(sender As TreeView, e As TreeViewCancelEventArgs)
+    Private Sub TreeView_BeforeSelect(sender As TreeView, e As TreeViewCancelEventArgs) Handles TreeView_Coding.BeforeSelect, TreeView_DetailAccount.BeforeSelect
         If sender.SelectedNode IsNot Nothing Then
             For i As Integer = 0 To sender.SelectedNode.Nodes.Count - 1
                 sender.SelectedNode.Nodes(i).BackColor = Color.Transparent
@@ -253,7 +253,7 @@ Partial Public Class MenuAccounting
 
         End If
     End Sub
-    Private Sub LB_Search_GotFocus(sender As ListBox, e As EventArgs)
+    Private Sub LB_Search_GotFocus(sender As ListBox, e As EventArgs) Handles LB_Search.SelectedValueChanged
         ' The list's selection is applied only on the first focus, until ValueIsSelected is set.
         ' Later focus events do not pick a value again.
         If sender.SelectedValue IsNot Nothing AndAlso sender.Focused Then
@@ -265,7 +265,7 @@ Partial Public Class MenuAccounting
         ValueIsSelected = True
 
     End Sub
-    Private Sub LB_Search_DoubleClick(sender As ListBox, e As EventArgs)
+    Private Sub LB_Search_DoubleClick(sender As ListBox, e As EventArgs) Handles LB_Search.Click
         If sender.SelectedValue IsNot Nothing Then
             Dim dt As DataTable
             Dim cnt As Integer

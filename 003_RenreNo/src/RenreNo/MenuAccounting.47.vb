@@ -23,7 +23,7 @@ Partial Public Class MenuAccounting
 
 #Region "Other Interface"
 
-    Private Sub Butt_AttachImage_Click(Butt_Attach As Button, e As EventArgs)
+    Private Sub Butt_AttachImage_Click(Butt_Attach As Button, e As EventArgs) Handles Butt_Attach_Facture_Ima.Click, Butt_Attach_Facture_Ima_Off.Click, Butt_Attach_Sign_Ima.Click, Butt_Attach_Sign_Ima_CEO.Click, Butt_Attach_Sign_Ima_Off.Click
         Dim OpenFileDialog As New OpenFileDialog
 
         Dim ImageFileInfo As FileInfo
@@ -66,7 +66,7 @@ Partial Public Class MenuAccounting
     ''' This only clears the displayed image. CompanyInfo keeps the previous image until Save is
     ''' pressed.
     ''' </summary>
-    Private Sub Butt_DeleteImage_Click(Butt_Attach As Button, e As EventArgs)
+    Private Sub Butt_DeleteImage_Click(Butt_Attach As Button, e As EventArgs) Handles Butt_Clear_Facture_Ima.Click, Butt_Clear_Facture_Ima_Off.Click, Butt_Clear_Sign_Ima.Click, Butt_Clear_Sign_Ima_CEO.Click, Butt_Clear_Sign_Ima_Off.Click
         If Butt_Attach.Name = Butt_Attach_Facture_Ima.Name Then
             PB_Facture_Ima.Image = Nothing
         ElseIf Butt_Attach.Name = Butt_Attach_Facture_Ima_Off.Name Then
@@ -194,7 +194,7 @@ Partial Public Class MenuAccounting
 
 #Region "Global Event"
 
-    Private Sub CalculateSum(sender As DataGridView, e As System.EventArgs)
+    Private Sub CalculateSum(sender As DataGridView, e As System.EventArgs) Handles DGV_Treasury.SelectionChanged
         ' The column of the last selected cell decides everything. Its DataPropertyName must be
         ' AccountingColumns.Amount, optionally with "²" characters, so that removing both leaves
         ' an empty string. A single selected cell hides the sum.
@@ -256,7 +256,7 @@ Partial Public Class MenuAccounting
         End If
     End Sub
 
-    Private Sub CellEndEdit_Treasury(sender As DataGridView, e As DataGridViewCellCancelEventArgs)
+    Private Sub CellEndEdit_Treasury(sender As DataGridView, e As DataGridViewCellCancelEventArgs) Handles DGV_Treasury.CellBeginEdit
 
         ' Only edits to the received or deposited amount columns are checked.
         If sender.Columns(e.ColumnIndex).Name = Col_Received_Treasury.Name Or sender.Columns(e.ColumnIndex).Name = Col_DepositedAmount_Treasury.Name Then

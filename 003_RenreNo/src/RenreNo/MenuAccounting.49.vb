@@ -25,6 +25,11 @@ Partial Public Class MenuAccounting
         Vitiate = 5
         Guarantee = 6
         Spent = 7
+        Received = Drawn
+        Pending = Wait
+        PresentedAtBank = Wait
+        CollectedinBank = cashed
+        Completed = cashed
     End Enum
 #End Region
 

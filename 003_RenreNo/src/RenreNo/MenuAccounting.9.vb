@@ -23,7 +23,7 @@ Partial Public Class MenuAccounting
     ''' call comes from code and only rebuilds the list filter. A real click opens the search dialog
     ''' and highlights the match in the tree.
     ''' </summary>
-    Public Sub SearchButt_Click(sender As Button, e As EventArgs)
+    Public Sub SearchButt_Click(sender As Button, e As EventArgs) Handles SearchCodingsButt.Click, SearchDeatailAccountButt.Click
         Try
             ' This returns before the wait cursor is set, so the cursor does not need restoring on
             ' this path.
@@ -202,7 +202,7 @@ Partial Public Class MenuAccounting
     End Sub
 
 
-    Private Sub Doc_Click(sender As ComboBox, e As EventArgs)
+    Private Sub Doc_Click(sender As ComboBox, e As EventArgs) Handles CBDetailAccount.SelectedIndexChanged, CBGroups.SelectedIndexChanged
 
 
         ' This guard ignores the combo box until it holds a real Integer value and visible text.

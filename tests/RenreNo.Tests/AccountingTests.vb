@@ -1,0 +1,95 @@
+Imports System.Data.SqlClient
+Imports RenreNo
+
+''' <summary>The accounting screens (issue 7): the menu and the ledger dialog.</summary>
+Public Class AccountingTests
+
+    Private Shared Function Query(ByVal sqlText As String, ParamArray parameters As SqlParameter()) As DataTable
+        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
+            Dim cmd As New SqlCommand(sqlText, cn)
+            cmd.Parameters.AddRange(parameters)
+            Dim table As New DataTable
+            Using adapter As New SqlDataAdapter(cmd)
+                adapter.Fill(table)
+            End Using
+            Return table
+        End Using
+    End Function
+
+    ''' <summary>The program's own instance of a form by its name, as My.Forms hands it out.</summary>
+    Private Shared Function DefaultForm(ByVal name As String) As Form
+        Dim forms As Object = GetType(MenuAccounting).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty(name).GetValue(forms), Form)
+    End Function
+
+    <Fact>
+    Public Sub Home_menu_name_opens_the_accounting_menu_whose_buttons_switch_its_tabs()
+        ' FirstPage's AccountingButt opens the form named FormsNames.AccountingForm out of My.Forms.
+        Dim menu As MenuAccounting = CType(DefaultForm(FormsNames.AccountingForm), MenuAccounting)
+
+        Try
+            Assert.Equal(8, menu.TabControl1.TabPages.Count)
+            menu.Butt_Click(menu.CodingsButt, EventArgs.Empty)
+            Assert.Same(menu.TabCodings, menu.TabControl1.SelectedTab)
+            menu.Butt_Click(menu.ChequeButt, EventArgs.Empty)
+            Assert.Same(menu.Tab_Treasury, menu.TabControl1.SelectedTab)
+            Assert.Equal(Drawing.Color.FromArgb(250, 250, 250), menu.ChequeButt.BackColor)
+            Assert.Equal(Drawing.Color.FromArgb(224, 224, 224), menu.CodingsButt.BackColor)
+        Finally
+            menu.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>The ledger dialog as the chart's "new ledger" menu item sets it up under group 9xx.</summary>
+    Private Shared Function NewLedgerDialog(ByVal parent As Integer, ByVal code As String, ByVal topic As String) As AddLedger
+        Dim dialog As New AddLedger With {.CategoryID = 2}
+        Dim types As New DataTable
+        types.Columns.Add("TypeName") : types.Columns.Add("TypeID", GetType(Integer))
+        types.Rows.Add("کالا", 1)
+        dialog.CBTypeID.DataSource = types
+        dialog.CBTypeID.DisplayMember = "TypeName"
+        dialog.CBTypeID.ValueMember = "TypeID"
+        Dim parents As New DataTable
+        parents.Columns.Add("TypeName") : parents.Columns.Add("TopLedgerID", GetType(Integer))
+        parents.Rows.Add("group", parent)
+        dialog.CBParent.DataSource = parents
+        dialog.CBParent.DisplayMember = "TypeName"
+        dialog.CBParent.ValueMember = "TopLedgerID"
+        MessageBoxes.Answer(Sub() dialog.Show())
+        dialog.CBParent.SelectedValue = parent
+        dialog.CBTypeID.SelectedValue = 1
+        dialog.TopicTxt.Text = topic
+        dialog.LedgerIDTxt.Text = code
+        dialog.CBActive.Checked = True
+        Return dialog
+    End Function
+
+    <Fact>
+    Public Sub Ledger_dialog_adds_a_ledger_under_its_group_and_refuses_a_code_of_another_group()
+        Dim group As Integer = New Random().Next(100, 999)
+        Dim topic As String = "ledger " & Guid.NewGuid().ToString("N")
+        Dim dialog As AddLedger = NewLedgerDialog(group, (group * 100 + 1).ToString(), topic)
+        Try
+            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() dialog.SaveButt.PerformClick())
+            Assert.Equal({"با موفقیت ذخیره شد"}, shown)
+            Assert.Equal(DialogResult.OK, dialog.DialogResult)
+            Dim saved As DataTable = Query("SELECT LedgerID, CategoryID, ParentID, TypeID, Active FROM Ledgers WHERE Topic = @Topic", New SqlParameter("@Topic", topic))
+            Assert.Equal(group * 100 + 1, CInt(saved.Rows(0)("LedgerID")))
+            Assert.Equal(group, CInt(saved.Rows(0)("ParentID")))
+            Assert.Equal(1, CInt(saved.Rows(0)("TypeID")))
+        Finally
+            dialog.Dispose()
+        End Try
+
+        topic = "ledger " & Guid.NewGuid().ToString("N")
+        dialog = NewLedgerDialog(group, ((group + 1) * 100 + 1).ToString(), topic)
+        Try
+            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() dialog.SaveButt.PerformClick())
+            Assert.Equal({"شماره حساب انتخابی با گروه حساب هم خوانی ندارد"}, shown)
+            Assert.False(dialog.IsDisposed)
+            Assert.Equal(0, Query("SELECT LedgerID FROM Ledgers WHERE Topic = @Topic", New SqlParameter("@Topic", topic)).Rows.Count)
+        Finally
+            dialog.Dispose()
+        End Try
+    End Sub
+End Class
