@@ -51,6 +51,16 @@ sealed partial class Engine
                 list.Add("DROP VIEW IF EXISTS " + Q(name));
                 list.Add("CREATE VIEW " + Q(name) + cols + " AS " + Translator.Sql(t.Skip(j + 1).ToList(), cx, null));
             }
+            else if (t[i].Is("LOGIN") && i + 5 < t.Count && t[i + 2].Is("WITH") && t[i + 3].Is("PASSWORD") && t[i + 5].K == TK.Str)
+            {
+                // A SQL Server login: LOGIN7's user and password are checked against __logins.
+                using var c = conn.CreateCommand();
+                c.CommandText = "INSERT INTO __logins (name, password) VALUES (@n, @p)";
+                c.Parameters.AddWithValue("@n", t[i + 1].T);
+                c.Parameters.AddWithValue("@p", t[i + 5].T);
+                Guard(c.CommandText, t, () => c.ExecuteNonQuery());
+                return;
+            }
             else if (t[i].Is("SCHEMA", "DATABASE", "LOGIN", "USER", "ROLE", "STATISTICS", "SYNONYM", "TYPE")) return;
             else throw new SqlError(50000, "CREATE " + t[i].T + " is not supported by this server.");
         }

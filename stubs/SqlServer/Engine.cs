@@ -75,12 +75,23 @@ sealed partial class Engine : IDisposable
         conn = new SqliteConnection(new SqliteConnectionStringBuilder { DataSource = DatabaseFile, Pooling = false, DefaultTimeout = 30 }.ToString());
         conn.Open();
         Run("PRAGMA busy_timeout = 15000; PRAGMA journal_mode = WAL; CREATE TABLE IF NOT EXISTS __modules (name TEXT PRIMARY KEY COLLATE NOCASE, kind TEXT, source TEXT);"
+            + "CREATE TABLE IF NOT EXISTS __logins (name TEXT PRIMARY KEY COLLATE NOCASE, password TEXT);"
             + Catalog);
         Functions.Register(conn, this);
         registered = -1;
     }
 
     public void Dispose() { conn?.Dispose(); conn = null; }
+
+    // Whether a login of CREATE LOGIN has this password.
+    public bool LoginMatches(string name, string password)
+    {
+        using var c = conn.CreateCommand();
+        c.CommandText = "SELECT count(*) FROM __logins WHERE name = @n AND password = @p";
+        c.Parameters.AddWithValue("@n", name);
+        c.Parameters.AddWithValue("@p", password);
+        return (long)c.ExecuteScalar() > 0;
+    }
 
     // The hash of the schema file the database was made from (stored in __schema).
     public static string SchemaHash()

@@ -335,6 +335,7 @@ sealed class Session
                     if (data == null) break;
                     Handle(type, status, data);
                     Send();
+                    if (type == 0x10 && eng == null) break;
                 }
             }
         }
@@ -421,16 +422,27 @@ sealed class Session
 
     void Login(byte[] d)
     {
-        string Field(int i)
+        byte[] Raw(int i)
         {
             int off = BitConverter.ToUInt16(d, 36 + i * 4), len = BitConverter.ToUInt16(d, 38 + i * 4);
-            return Encoding.Unicode.GetString(d, off, len * 2);
+            return d.AsSpan(off, len * 2).ToArray();
         }
+        string Field(int i) => Encoding.Unicode.GetString(Raw(i));
         int size = BitConverter.ToInt32(d, 8);
         packetSize = size >= 512 && size <= 32767 ? size : 4096;
-        string db = Field(8);
+        string db = Field(8), user = Field(1);
+        var pw = Raw(2);
+        for (int i = 0; i < pw.Length; i++) { int b = pw[i] ^ 0xA5; pw[i] = (byte)(b << 4 | b >> 4); }
         if (db == "") db = "master";
         eng = new Engine { Database = db };
+        if (!eng.LoginMatches(user, Encoding.Unicode.GetString(pw)))
+        {
+            // refused as SQL Server refuses it; the connection then ends (Run)
+            w.Message(true, 18456, 14, "Login failed for user '" + user + "'.", "", 1);
+            w.Done(0xFD, 2, 0, 0);
+            eng.Dispose(); eng = null;
+            return;
+        }
         w.EnvChange(1, db, "master");
         w.EnvChange(2, "us_english", "");
         w.EnvChange(7, TdsWriter.Collation, Array.Empty<byte>());

@@ -31,10 +31,10 @@ Public Class EditorSqlTests
     End Function
 
     <Fact>
-    Public Sub LoginTestSaysWhetherTheServerAnswers()
+    Public Sub LoginTestSaysWhetherTheLoginWorks()
         Using e = Editor()
             e.DataBaseName.PerformClick()
-            e.SQLServerInstanceNameText.Text = ",1"
+            e.SQLServerPasswordText.Text = "renreno"
             e.DataBaseName.PerformClick()
         End Using
         Assert.Equal({"پیام سیستم", "خطا"}, Captions.ToArray())

@@ -3,6 +3,13 @@
 -- makes a new database from this file on its first start; batches are split by GO.
 -- Add a job's tables and procedures in their own section, in plain T-SQL.
 
+-- ---- SQL Server logins: the users and passwords the connection strings name (User ID=...) ----
+
+CREATE LOGIN RenreNo WITH PASSWORD = 'RenreNo'
+GO
+CREATE LOGIN PrisaRo WITH PASSWORD = 'PrisaRo'
+GO
+
 -- ---- Login (Login.vb, ChangePass.vb, NM.GetUser/EditUser): roles and users ----
 
 CREATE TABLE Roles (
