@@ -15,7 +15,6 @@ Partial Public Class AddDocs
             End If
             ' A new document can be saved only when both balance boxes read zero.
             If theDocument.Number <= 0 AndAlso Not (Val(BalanceDebitTxt.Text.Replace(",", "")) = 0 And Val(BalanceCreditTxt.Text.Replace(",", "")) = 0) Then
-
                 Dim Result As MsgBoxResult = MsgBox("بدهکار و بستانکار سند برابر نیستند", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical + MsgBoxStyle.Question, "")
                 Exit Sub
             End If
