@@ -123,6 +123,10 @@ Public Module Buttons
 
     Public Sub OpenTab(ByVal tabs As TabControl, ByVal page As TabPage)
         tabs.SelectedTab = page
-        GetType(TabControl).GetMethod("OnSelectedIndexChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tabs, {EventArgs.Empty})
+        Try
+            GetType(TabControl).GetMethod("OnSelectedIndexChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tabs, {EventArgs.Empty})
+        Catch ex As TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+        End Try
     End Sub
 End Module

@@ -64,7 +64,7 @@ Namespace RenreNo
 
     ''' <summary>The store's name and pictures for the prints, read from the Store row.</summary>
     Public Class StoreInfo
-        Public StoreName As String
+        Public StoreName As String = ""
         Public Logo As Image
         Public Facture_Ima As Image
         Public Facture_Ima_Off As Image

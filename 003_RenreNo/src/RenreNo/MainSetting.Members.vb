@@ -433,12 +433,13 @@ Namespace RenreNo
                 Return GetTextByKey(name)
             End Function
         End Class
+        ''' <summary>The saloon tab's captions: the language table's "warning" and "all".</summary>
         Private Enum captionenum
-            alertname
-            allsaloon
+            alertname = 100
+            allsaloon = 455
         End Enum
         Private Shared Function caption(ByVal name As captionenum) As String
-            Return GetTextByKey(name.ToString())
+            Return Str_Language_Txt(name)
         End Function
         Private Shared ReadOnly Property NoLoad As String
             Get
@@ -897,10 +898,10 @@ Namespace RenreNo
             NameTab = TabControl_Main.SelectedTab.Name
             _IsDirty = False
         End Sub
-        ''' <summary>The saloon tab: the saloons and all the tables.</summary>
+        ''' <summary>The saloon tab: all the tables and the saloons.</summary>
         Private Sub SaloonSetting()
-            BindDGVSaloon()
             DGVTable.DataSource = ExecuteSqlForDataTable("Select * From [Table] Order By NameTA", True, True, True, 30, False, True)
+            BindDGVSaloon()
         End Sub
         Private Sub LoadCBRule()
             BindDGVSaloon()

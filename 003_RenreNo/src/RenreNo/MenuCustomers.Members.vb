@@ -717,5 +717,19 @@ Namespace RenreNo
         ''' <summary>The courier's record was written by the UPDATE before it: nothing is kept here to write again.</summary>
         Private Shared Sub WriteToDocumentCustomer(ByVal openConnection As Boolean, ByVal closeConnection As Boolean)
         End Sub
+        ''' <summary>
+        ''' Sends a message to the one number of a payload "numbers;message;names" (the numbers joined
+        ''' by ", "), through the program's SMS panel (modAPI.SendSMS: "number,message").
+        ''' </summary>
+        Private Shared Sub SendSingleSMS(ByVal payload As Object)
+            Dim parts As String() = CStr(payload).Split(";"c)
+            A.modAPI.SendSMS(parts(0) & "," & parts(1))
+        End Sub
+
+        ''' <summary>Sends it to every number of the payload (SharedFunctions.SendSms: "number'number,message").</summary>
+        Private Shared Sub SendSMS(ByVal payload As Object)
+            Dim parts As String() = CStr(payload).Split(";"c)
+            A.SharedFunctions.SendSms(parts(0).Replace(", ", "'") & "," & parts(1))
+        End Sub
     End Class
 End Namespace
