@@ -899,4 +899,151 @@ CREATE TABLE FiscalYears (FiscalYear int NOT NULL PRIMARY KEY, StartMonth int NO
 GO
 -- The general ledger's settlement accounts (the balance sheet's adjustment account).
 CREATE TABLE General_Ledger_Settings (Account_Setting_ID int NOT NULL PRIMARY KEY, Account_Name nvarchar(200) NOT NULL)
+
+-- ---- 003_RenreNo payroll (issue 9; MenuPayroll, AddContract, AddWage): staff, cost centres, the
+-- year's calendar, contracts and wages ----
+
+CREATE TABLE Staff (
+    Number int NOT NULL PRIMARY KEY,
+    FullName nvarchar(100) NULL,
+    Email nvarchar(100) NULL,
+    MelliCode nvarchar(20) NULL
+)
+GO
+
+-- The cost centres: a headline one has no HeadlineEmploymentId.
+CREATE TABLE Employment (
+    PostId int NOT NULL PRIMARY KEY,
+    PostTitle nvarchar(100) NULL,
+    HeadlineEmploymentId uniqueidentifier NULL
+)
+GO
+
+CREATE TABLE Workhouse (Number int NOT NULL PRIMARY KEY, Title nvarchar(100) NULL)
+GO
+CREATE TABLE TaxOffice (Number int NOT NULL PRIMARY KEY, Title nvarchar(100) NULL)
+GO
+
+-- The year's calendar: four bytes a month (most significant first), bit d-1 set when day d is a
+-- working day.
+CREATE TABLE WorkDays (FiscalYear int NOT NULL PRIMARY KEY, Number varbinary(48) NOT NULL)
+GO
+
+-- A staff member's contract from EffectiveMonth to DueMonth (EffectiveDate, DueDate: yyyyMM).
+-- The factors are in tenths (15 is 1.5); WorkPlan is byte 0 the working weekdays' bits, then the
+-- start, finish, overtime, D and rest times of the seven days (hhm, 173 for 17:30).
+CREATE TABLE Contract (
+    ID uniqueidentifier NOT NULL PRIMARY KEY,
+    StaffCode int NOT NULL,
+    EffectiveYear int NOT NULL, EffectiveMonth int NOT NULL, DueYear int NOT NULL, DueMonth int NOT NULL,
+    EffectiveDate int NULL, DueDate int NULL, RegDate int NULL, IsEnable bit NOT NULL DEFAULT 1,
+    MonthlySalary int NOT NULL DEFAULT 0, MonthlySalaryBalance int NOT NULL DEFAULT 0, OtherBenefits int NOT NULL DEFAULT 0,
+    OtherDeductions int NOT NULL DEFAULT 0, RentRebate int NOT NULL DEFAULT 0, BasicYears int NULL, PositionAllowance int NULL,
+    ResponsibilityRight int NULL, FamilyAllowance int NOT NULL DEFAULT 0, ChildrenAllowance int NOT NULL DEFAULT 0,
+    MeritPay int NOT NULL DEFAULT 0, FreightAllowance int NOT NULL DEFAULT 0, GroceryRight int NOT NULL DEFAULT 0,
+    HourlyWages int NOT NULL DEFAULT 0, DailyWages int NOT NULL DEFAULT 0, SeverancePay int NOT NULL DEFAULT 0, LoanDeduction int NOT NULL DEFAULT 0,
+    InsuranceDeduction int NOT NULL DEFAULT 0, Insurance int NOT NULL DEFAULT 0, ComplementaryInsurance int NULL, TaxDeduction int NULL,
+    OfficialSalary int NULL, OfficialJobAllowance int NULL, ComplementaryInsuranceDeduction int NOT NULL DEFAULT 0,
+    PromissoryNoteAmount int NOT NULL DEFAULT 0, DelayFactor int NOT NULL DEFAULT 10, MissionFactor int NOT NULL DEFAULT 10,
+    OvertimeFactor int NOT NULL DEFAULT 10, LeaveClearanceInMonth int NULL, LeaveBalance int NULL, WorkPlan varbinary(36) NOT NULL,
+    JobPosition nvarchar(100) NULL, WorkhouseID int NULL, MedicalInsuranceID int NULL, CostCenterID int NULL, HeadlineCostCenterID int NULL
+)
+GO
+
+-- A month's wage of a contract (Date: yyyyMM); the hours are in tenths. Balance marks a leave
+-- settlement, whose AllowLeaveHours the next months start from.
+CREATE TABLE Wage (
+    ID uniqueidentifier NOT NULL PRIMARY KEY,
+    Year int NOT NULL, Month int NOT NULL, Date int NOT NULL, StaffCode int NOT NULL, ContractID uniqueidentifier NOT NULL,
+    Balance bit NOT NULL DEFAULT 0, AllowLeaveHours decimal(18,2) NULL, AllowOvertimeHours decimal(18,2) NULL,
+    Wage bigint NULL, NetPay bigint NULL, Remaining bigint NULL, Reward bigint NULL, leaveBalance bigint NULL, Porsant bigint NULL,
+    MeritPay bigint NULL, SeverancePay bigint NULL, OtherBenefits bigint NULL, OtherDeductions bigint NULL, TaxDeduction bigint NULL,
+    AdvancePayment bigint NULL, AdvancePaymentDeduction bigint NULL, LoanDeduction bigint NULL, Loan bigint NULL,
+    FamilyAllowance bigint NULL, ChildrenAllowance bigint NULL, FreightAllowance bigint NULL, GroceryRight bigint NULL,
+    RentRebate bigint NULL, BasicYears bigint NULL, ResponsibilityRight bigint NULL, PositionAllowance bigint NULL,
+    InsuranceDeduction bigint NULL, ComplementaryInsuranceDeduction bigint NULL, OfficialSalary bigint NULL, OfficialJobAllowance bigint NULL,
+    DutyHours decimal(18,2) NULL, OvertimeHours decimal(18,2) NULL, DeductionHours decimal(18,2) NULL, LeaveHoursInMonth decimal(18,2) NULL,
+    WorkHoursInMonth decimal(18,2) NOT NULL DEFAULT 0, DelayHours decimal(18,2) NOT NULL DEFAULT 0, LeaveHours decimal(18,2) NOT NULL DEFAULT 0,
+    VacationHours decimal(18,2) NOT NULL DEFAULT 0, MissionHours decimal(18,2) NOT NULL DEFAULT 0,
+    CostCenterID int NULL, HeadlineCostCenterID int NULL, WorkhouseID int NULL
+)
+GO
+
+-- The tax and insurance settings: a nonzero EmployerIncomeTaxX puts the wage screen's amount X in
+-- the taxable base, a nonzero EmployeeIncomeTaxX in the insurable base.
+CREATE TABLE TotalTaxes (
+    EmployerIncomeTaxLeaveHoursInMonth int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxRemainLeaveHours int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxDeductionHours int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxOvertimeHours int NOT NULL DEFAULT 0, EmployerIncomeTaxDutyHours int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxNetPay int NOT NULL DEFAULT 0, EmployerIncomeTaxWage int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxWage1 int NOT NULL DEFAULT 0, EmployerIncomeTaxReward int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxLeaveBalance int NOT NULL DEFAULT 0, EmployerIncomeTaxRentRebate int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxFamilyAllowance int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxChildrenAllowance int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxFreightAllowance int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxGroceryRight int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxSeverancePay int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxLoanDeduction int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxInsuranceDeduction int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxInsuranceEmployer int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxComplementaryInsuranceDeduction int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxMeritPay int NOT NULL DEFAULT 0, EmployerIncomeTaxOtherDeduction int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxOtherBenefits int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxAdvancePayment int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxAdvancePaymentDeduction int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxAllowOvertimeHours int NOT NULL DEFAULT 0, EmployerIncomeTaxLoan int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxTaxDeduction int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxOfficialSalary int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxOfficialJobAllowance int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxOverTime int NOT NULL DEFAULT 0, EmployerIncomeTaxDelay int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxMission int NOT NULL DEFAULT 0, EmployerIncomeTaxDeduction int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxPorsant int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxPositionAllowance int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxResponsibilityRight int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxBasicYears int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxRemainingBefore int NOT NULL DEFAULT 0,
+    EmployerIncomeTaxRemaining int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxLeaveHoursInMonth int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxRemainLeaveHours int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxDeductionHours int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxOvertimeHours int NOT NULL DEFAULT 0, EmployeeIncomeTaxDutyHours int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxNetPay int NOT NULL DEFAULT 0, EmployeeIncomeTaxWage int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxWage1 int NOT NULL DEFAULT 0, EmployeeIncomeTaxReward int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxLeaveBalance int NOT NULL DEFAULT 0, EmployeeIncomeTaxRentRebate int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxFamilyAllowance int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxChildrenAllowance int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxFreightAllowance int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxGroceryRight int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxSeverancePay int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxLoanDeduction int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxInsuranceDeduction int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxInsuranceEmployer int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxComplementaryInsuranceDeduction int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxMeritPay int NOT NULL DEFAULT 0, EmployeeIncomeTaxOtherDeduction int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxOtherBenefits int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxAdvancePayment int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxAdvancePaymentDeduction int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxAllowOvertimeHours int NOT NULL DEFAULT 0, EmployeeIncomeTaxLoan int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxTaxDeduction int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxOfficialSalary int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxOfficialJobAllowance int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxOverTime int NOT NULL DEFAULT 0, EmployeeIncomeTaxDelay int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxMission int NOT NULL DEFAULT 0, EmployeeIncomeTaxDeduction int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxPorsant int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxPositionAllowance int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxResponsibilityRight int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxBasicYears int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxRemainingBefore int NOT NULL DEFAULT 0,
+    EmployeeIncomeTaxRemaining int NOT NULL DEFAULT 0
+)
+GO
+
+-- The official payslip's items that are paid (PBasic, POffic, HOvertime...), by ID.
+CREATE TABLE Wage_Calc (ID nvarchar(20) NOT NULL PRIMARY KEY)
+GO
+
+-- The contract screen's cost kinds: PayOrDeduct 'sayli' counts CostName in the tax base, 'Sotooh'
+-- in the insurance base.
+CREATE TABLE StaffCosts (CostName nvarchar(50) NOT NULL, PayOrDeduct nvarchar(20) NOT NULL)
 GO

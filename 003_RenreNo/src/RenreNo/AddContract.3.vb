@@ -8,7 +8,7 @@ Partial Public Class AddContract
     Private month_ids As String
     Private _IsReady As Boolean
 
-    Private Sub CB_Month_SelectionChangeCommitted(sender As ComboBox, e As EventArgs)
+    Private Sub CB_Month_SelectionChangeCommitted(sender As ComboBox, e As EventArgs) Handles CB_Month.SelectedIndexChanged
 
         If _IsReady = False Or CB_Month.SelectedValue Is DBNull.Value Or CB_Month.SelectedValue Is Nothing Then Return
 

@@ -8,7 +8,7 @@ Partial Public Class AddContract
     ''' The delete column asks for confirmation, sets IsEnable = 0 on the contract and reloads the
     ''' grid for the current staff code and year. Any other column loads that contract by its ID.
     ''' </summary>
-    Private Sub DGVContracts_CellContentClick(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGVContracts_CellContentClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVContracts.CellContentClick
         If e.RowIndex > -1 Then
             Dim dt As DataTable
 

@@ -3,7 +3,7 @@ Namespace RenreNo
 Partial Public Class AddWage
     Inherits System.Windows.Forms.Form
 
-    Private InitialWorkDays() As UInt32
+    Private InitialWorkDays(11) As UInt32
     Private NeedToSave As Boolean
 
     Private dtEmployment As DataTable
@@ -12,7 +12,7 @@ Partial Public Class AddWage
 
     Dim ThisWage As Wage
 
-    Private Sub AddWage_Load()
+    Private Sub AddWage_Load() Handles Me.Load
         Try
             ' The form receives key events before its controls do.
             Me.KeyPreview = True
@@ -103,8 +103,8 @@ Partial Public Class AddWage
             For i As Integer = 0 To 11
                 Dim dr As DataRow = Dt.NewRow
                 dr("Title") = Clinic.MonthNames(i)
-                ' Numbers are stored as strings so that SelectedValue matches Month.ToString().
-                dr("Number") = (i + 1).ToString()
+                ' Two-digit strings, as the month's yyyyMM conditions and dates join them to the year.
+                dr("Number") = (i + 1).ToString("00")
                 Dt.Rows.Add(dr)
             Next
 
@@ -113,12 +113,12 @@ Partial Public Class AddWage
             CB_Month.DataSource = Dt
 
             ' Month 1 needs no selection, because binding already selects the first row, January.
-            If Month > 1 Then CB_Month.SelectedValue = Month.ToString()
+            If Month > 1 Then CB_Month.SelectedValue = Month.ToString("00")
             NeedToSave = True
             ' Only Guid.Empty turns into an empty string once its zeros and dashes are removed. An
             ' existing wage therefore fixes its month and locks the month box.
             If WageID.ToString().Replace("0", "").Replace("-", "") <> "" And CB_Month.SelectedValue <> "" Then
-                CB_Month.SelectedValue = Month.ToString()
+                CB_Month.SelectedValue = Month.ToString("00")
                 CB_Month.Enabled = False
             End If
             ' The handler is called directly so the month-based setup runs for the starting month,

@@ -8,7 +8,7 @@ Partial Public Class AddWage
     ''' plan, and fills the salary fields. It then loads the saved wage row for that month if there
     ''' is one. All hour figures are kept in tenths of an hour until they are shown.
     ''' </summary>
-    Private Sub LoadWages(sender As ComboBox, e As EventArgs)
+    Private Sub LoadWages(sender As ComboBox, e As EventArgs) Handles CB_Month.SelectedIndexChanged
         Dim canWork As Boolean
         Dim FirstMonth As Integer
         ' Does nothing unless LoadingEmployeeContract is set.
@@ -545,10 +545,10 @@ Partial Public Class AddWage
             ' Empty fields become "0" before the conversion below.
             If toFix(i).Text = "" Then toFix(i).Text = 0
             ' Names containing "Hour" (case-sensitive) keep their decimal text. Other fields drop
-            ' " IRR", are cut at the first "." without rounding and are shown with N0, so
+            ' separators and " IRR", are cut at the first "." without rounding and are shown with N0, so
             ' "1500.75" becomes "1,500".
             If Not toFix(i).Name.Contains("Hour") Then _
-                toFix(i).Text = Convert.ToInt64(toFix(i).Text.Replace(" IRR", "").Split("."c)(0)) _
+                toFix(i).Text = Convert.ToInt64(toFix(i).Text.Replace(",", "").Replace(" IRR", "").Split("."c)(0)) _
                     .ToString("N0")
         Next
     End Sub

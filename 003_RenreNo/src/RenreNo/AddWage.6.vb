@@ -17,7 +17,7 @@ Namespace RenreNo
 Partial Public Class AddWage
     Inherits Form
 
-    Private Sub CalWage(ByVal Butt_SendEmail As Button, ByVal e As EventArgs)
+    Private Sub CalWage(ByVal Butt_SendEmail As Button, ByVal e As EventArgs) Handles CalculateWageButt.Click
         ' Missions plus vacation above duty hours would make every later split negative, so
         ' nothing is calculated.
         If NUD_MissionHours.Value + NUD_VacationHours.Value > CType(Txt_DutyHours.Text, Double) Then
@@ -270,9 +270,9 @@ Partial Public Class AddWage
     End Sub
 
     Private Sub Butt_SendEmail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Butt_SendEmail.Click
-        ' The ID with both markers removed is empty only for an unsaved wage, which is not printed
+        ' The ID without its zeros and dashes is empty only for an unsaved wage, which is not printed
         ' or sent.
-        If CurrentWage.WageID.ToString().Replace("WageIdMark1", "").Replace("WageIdMark2", "") <> "" Then
+        If CurrentWage.WageID.ToString().Replace("0", "").Replace("-", "") <> "" Then
             Dim Images() As Image = Printing.Payslips.Printer.Print_Payslip_Official(CurrentWage, Customer, False, False)
             If Images IsNot Nothing AndAlso Images.Length > 0 Then
                 PB_Image.Image = Images(0)
@@ -284,7 +284,7 @@ Partial Public Class AddWage
     End Sub
 
     Private Sub PrintButt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintButt.Click
-        If CurrentWage.WageID.ToString().Replace("WageIdMark1", "").Replace("WageIdMark2", "") <> "" Then
+        If CurrentWage.WageID.ToString().Replace("0", "").Replace("-", "") <> "" Then
             PayslipImages = Printing.Payslips.Printer.Print_Payslip(CurrentWage, Customer, False, False)
             If PayslipImages IsNot Nothing AndAlso PayslipImages.Length > 0 Then PB_Image.Image = PayslipImages(0)
         Else

@@ -15,7 +15,7 @@ Partial Public Class AddWage
     Dim imageArray As System.Drawing.Image()
 
     Private Sub PrintButt_Official_Click(sender As Object, e As EventArgs) Handles PrintButt_Official.Click
-        If CurrentWage.WageID.ToString.Replace("", "").Replace("", "") <> "" Then
+        If CurrentWage.WageID.ToString.Replace("0", "").Replace("-", "") <> "" Then
             imageArray = Print_Payslip_Official(CurrentWage, Contract, False, False)
             ' Only the first printed page is previewed, and only when any page came back.
             If imageArray IsNot Nothing AndAlso imageArray.Length > 0 Then

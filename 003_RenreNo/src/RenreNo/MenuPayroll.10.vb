@@ -4,8 +4,8 @@ Imports RenreNo.A
 Namespace RenreNo
 Partial Public Class MenuPayroll
     Inherits System.Windows.Forms.Form
-    Dim _PrintPageSetting As PageSettings
-    Public Function Print_Payslip(_Wage As Wage, _Contract As Contract, Advance_Deactive As Boolean, _Fast As Boolean) As Image()
+    Shared _PrintPageSetting As PageSettings
+    Public Shared Function Print_Payslip(_Wage As Wage, _Contract As Contract, Advance_Deactive As Boolean, _Fast As Boolean) As Image()
         Dim _Print As New LanviRa.PrintDGVCopy(A.Font_Name, A.Font_Name, A.Font_Size)
         _Print.Logo = Company.Logo
         _Print.Facture_Ima = Company.Facture_Ima
@@ -118,7 +118,7 @@ Partial Public Class MenuPayroll
             _Print.FastPrint = _Fast
             _Print.Advance_Deactive = Advance_Deactive
             _Print.LogoShow = False
-            _Print.LogoLocation = LanviRa.PrintDGVCopy.PrintLocation.TopCenter
+            _Print.LogoLocation = LanviRa.PrintDGVCopy.PrintLocation.Center_Center
             _Print.PrintTheDataGridView(_datagridview, Nothing)
             ' These settings are kept on the form for later printing.
             _PrintPageSetting = _Print._PrintPageSetting

@@ -7,7 +7,7 @@ Partial Public Class MenuPayroll
     ''' Builds the payslip as a six-column grid of attendance figures, earnings and deductions,
     ''' followed by total and net rows, and returns the page images that the print helper renders.
     ''' </summary>
-    Function Print_Payslip_Official(_Wage As Wage, _Contract As Contract, Advance_Deactive As Boolean, _Fast As Boolean) As Image()
+    Shared Function Print_Payslip_Official(_Wage As Wage, _Contract As Contract, Advance_Deactive As Boolean, _Fast As Boolean) As Image()
         Dim Missing As DataTable = MySql_Set_Table("Select * From Wage_Calc", True, True, True, 30UI, False, True)
         If Missing.Rows.Count > 0 Then
             ' Hours are zeroed before the amounts are computed further down, so a disabled item

@@ -17,7 +17,7 @@ Partial Public Class MenuPayroll
     ''' </summary>
     Dim StyleTotal As DataGridViewCellStyle
 
-    Function Read_Contract(ByVal DT As DataTable) As Contract
+    Shared Function Read_Contract(ByVal DT As DataTable) As Contract
         Dim C1 As New Contract
         Try
             ' Only the first row is read. An empty table throws here, and the caller gets a blank
@@ -74,7 +74,7 @@ Partial Public Class MenuPayroll
         Return C1
     End Function
 
-    Private Sub Butt_ExcelExport_Click(sender As Button, e As EventArgs)
+    Private Sub Butt_ExcelExport_Click(sender As Button, e As EventArgs) Handles Butt_ExcelExport.Click, Butt_ExcelExport_C.Click
         Dim Str As String = ""
         Dim MyDataGrid As DataGridView
         Try
@@ -171,7 +171,7 @@ Partial Public Class MenuPayroll
     ''' </summary>
     Dim LetSort As Boolean
 
-    Private Sub DGV_Wages_ColumnHeaderMouseClick(ByVal sender As DataGridView, ByVal e As EventArgs)
+    Private Sub DGV_Wages_ColumnHeaderMouseClick(ByVal sender As DataGridView, ByVal e As EventArgs) Handles DGV_Wages.Sorted
         ' Returns when LetSort is True or the grid is already sorted by the row-number column. In
         ' that case the row order does not need renumbering.
         If LetSort = True Or DGV_Wages.SortedColumn Is DGV_Wages.Columns(RadifCol.Name) Then Exit Sub
@@ -198,7 +198,7 @@ Partial Public Class MenuPayroll
 
     End Sub
 
-    Private Sub Butt_Print_Click(sender As Button, e As EventArgs)
+    Private Sub Butt_Print_Click(sender As Button, e As EventArgs) Handles Butt_Print.Click, Butt_Print_C.Click
 
         Dim PrDGV = New PrintDGVCopy("", "", "")
         PrDGV.Logo = ShopInfo.Lg
@@ -241,6 +241,33 @@ Partial Public Class MenuPayroll
                 PrDGV.PrintTheDataGridView(DGV_Contract, Nothing)
             End If
 
+        End If
+    End Sub
+
+    Private Sub Butt_ColSelect_Click(sender As Button, e As EventArgs) Handles Butt_ColSelect.Click, Butt_ColSelect_C.Click
+        ' Closes any earlier instance before the chooser is shown again for the chosen grid.
+        Col_Chooser_Frm.Close()
+        If sender.Name = Butt_ColSelect.Name Then
+            Col_Chooser_Frm.DGV = DGV_Wages
+            If Col_Chooser_Frm.ShowDialog() = DialogResult.OK Then
+                ' The wages grid's column layout is stored separately from the contract grid's
+                ' "_A" layout.
+                CI_Display = Col_Chooser_Frm.Col_DisplayIndexes
+                CI_Value = Col_Chooser_Frm.Col_Values
+                CI_Name = Col_Chooser_Frm.Col_Name
+                DGV_Wages = Col_Chooser_Frm.DGV
+                ' The chosen grid is passed back to TotalRowStyle once its columns have changed.
+                Dim X112 As New TotalRowStyle(DGV_Wages)
+            End If
+        ElseIf sender.Name = Butt_ColSelect_C.Name Then
+            Col_Chooser_Frm.DGV = DGV_Contract
+            If Col_Chooser_Frm.ShowDialog() = DialogResult.OK Then
+                CI_Display_A = Col_Chooser_Frm.Col_DisplayIndexes
+                CI_Value_A = Col_Chooser_Frm.Col_Values
+                CI_Name_A = Col_Chooser_Frm.Col_Name
+                DGV_Contract = Col_Chooser_Frm.DGV
+                Dim X112 As New TotalRowStyle(DGV_Contract)
+            End If
         End If
     End Sub
 

@@ -4,7 +4,7 @@ Namespace RenreNo
 
         Dim ButtMenu() As Button
         Dim LoadAllData As Boolean
-        Dim AllStatus() As UInteger
+        Dim AllStatus(11) As UInteger
         '*********************************************tab staff
         Dim GridStyle As DataGridViewCellStyle
 
@@ -158,7 +158,7 @@ Namespace RenreNo
             End Try
         End Sub
 
-        Private Sub Txt_FullName_KeyDown(sender As TextBox, e As KeyEventArgs)
+        Private Sub Txt_FullName_KeyDown(sender As TextBox, e As KeyEventArgs) Handles Txt_FullName.KeyDown, Txt_FullName_Con.KeyDown
             If e.KeyCode = Keys.Enter Then
                 ' One handler serves both name boxes; the sender is identified by its Name.
                 If sender.Name = Txt_FullName.Name Or sender.Name = Txt_FullName_Con.Name Then
@@ -190,7 +190,7 @@ Namespace RenreNo
         ''' Every button in ButtMenu is reset to grey before the sender is highlighted, so ButtMenu
         ''' must contain all menu buttons.
         ''' </summary>
-        Private Sub ButtMenu_Click(sender As Button, e As EventArgs)
+        Private Sub ButtMenu_Click(sender As Button, e As EventArgs) Handles PrimarySettingButt.Click, SalaryListButt.Click, StuffButt.Click
             For Each butt As Button In ButtMenu
                 butt.BackColor = Color.FromArgb(255, 224, 224, 224)
             Next
@@ -204,7 +204,7 @@ Namespace RenreNo
             End If
         End Sub
 
-        Private Sub TabControl1_SelectedIndexChanged(sender As TabControl, e As EventArgs)
+        Private Sub TabControl1_SelectedIndexChanged(sender As TabControl, e As EventArgs) Handles TabControl1.SelectedIndexChanged, TabControl1.TabIndexChanged
             Try
                 ' The staff tab needs no reload here, because its grids are filled in Load and by
                 ' the name search.

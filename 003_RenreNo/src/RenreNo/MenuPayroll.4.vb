@@ -102,7 +102,7 @@ Partial Public Class MenuPayroll
         End Select
     End Sub
 
-    Private Sub NextPreviouseButtons_Click(ByVal sender As Button, e As EventArgs)
+    Private Sub NextPreviouseButtons_Click(ByVal sender As Button, e As EventArgs) Handles Butt_Next.Click, Butt_Pre.Click
         If sender.Name = Butt_Pre.Name Then
             Dim DDDay As Integer = (PreMonth - 2 + 12) Mod 12 + 1
             'تمام دایره های روزها پاک میشوند و روز های ماه جدید ترسیم میشوند
@@ -146,7 +146,7 @@ Partial Public Class MenuPayroll
         Next
     End Sub
 
-    Private Sub TimerConn_Tick(ByVal sender As Button, ByVal e As EventArgs)
+    Private Sub TimerConn_Tick(ByVal sender As Button, ByVal e As EventArgs) Handles Butt_Save_WorkDays.Click
 
         Dim SQLL = "update Time_TBL set "
         For X As Integer = 0 To HolidayBits.Length - 1

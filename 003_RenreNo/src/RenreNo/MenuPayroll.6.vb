@@ -6,7 +6,7 @@ Partial Public Class MenuPayroll
     ''' One click handler serves all four grids and branches on sender.Name. Header clicks, which
     ''' have RowIndex -1, are ignored.
     ''' </summary>
-    Private Sub OnDGView(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub OnDGView(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVStaff.CellClick, DGV_Contract.CellClick, DGV_Staff_Function.CellDoubleClick, DGV_Wages.CellClick
         If e.RowIndex < 0 Then Exit Sub
         If sender.Name = DGVStaff.Name Then
             Try

@@ -24,7 +24,7 @@ Namespace RenreNo
         ''' Reports a grid cell error with the exception message, the error context and the cell's
         ''' value.
         ''' </summary>
-        Private Sub dgvCalculPayroll_DataError(dgvDegats As DataGridView, e As DataGridViewDataErrorEventArgs)
+        Private Sub dgvCalculPayroll_DataError(dgvDegats As DataGridView, e As DataGridViewDataErrorEventArgs) Handles DGV_Wages.DataError
             ' The context is a flags enum, so the number shown may combine several context values.
             MsgBox(e.Exception.Message & CInt(e.Context) & dgvDegats.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
         End Sub

@@ -12,7 +12,7 @@ Partial Public Class MenuPayroll
     Private IsCalculationDone As Boolean
 
 
-    Private Sub CB_Month_SelectedIndexChanged(ByVal sender As System.Windows.Forms.ComboBox, ByVal e As System.EventArgs)
+    Private Sub CB_Month_SelectedIndexChanged(ByVal sender As System.Windows.Forms.ComboBox, ByVal e As System.EventArgs) Handles CB_Month.SelectedIndexChanged
 
         Try
             ' Clearing the selection further down raises this event again with DBNull, and this
