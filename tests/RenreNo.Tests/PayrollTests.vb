@@ -133,11 +133,11 @@ Public Class PayrollTests
             Answer(Sub() frm.SaveButt.PerformClick())
             Dim before As String() = PrintedPdfs()
             Answer(Sub() frm.PrintButt.PerformClick(), print:=True)
-            ' The payslip's title is drawn at a point, so it is in the PDF's text.
+            ' The payslips' titles are drawn at a point, so they are in the PDFs' text.
             Assert.True(SpinWait.SpinUntil(Function() PrintedPdfs().Except(before).Any(Function(pdf) PdfText(pdf).Contains("titlepaymentpay")), 60000))
             before = PrintedPdfs()
             Answer(Sub() frm.PrintButt_Official.PerformClick(), print:=True)
-            Assert.True(SpinWait.SpinUntil(Function() PrintedPdfs().Except(before).Any(Function(pdf) PdfText(pdf).Contains("كشف")), 60000))
+            Assert.True(SpinWait.SpinUntil(Function() PrintedPdfs().Except(before).Any(Function(pdf) PdfText(pdf).Contains("حساب")), 60000))
             ' The e-mail sends the official payslip's page pictures, which the print library keeps
             ' none of (LanviRa's PrintDGVCopy.Images): it stops there, with nothing to send.
             Answer(Sub() frm.Butt_SendEmail.PerformClick())
