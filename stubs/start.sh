@@ -13,5 +13,6 @@ start mono stubs/OrderService/bin/Debug/net48/OrderService.exe http://127.0.0.1:
 bash stubs/cups-pdf.sh   # printer: CUPS with the PDF queue "PDF" (default printer)
 start socat pty,raw,echo=0,link=stubs/.ttyPOS0 pty,raw,echo=0,link=stubs/.ttyPOS0.terminal
 start socat pty,raw,echo=0,link=stubs/.ttyPOS1 pty,raw,echo=0,link=stubs/.ttyPOS1.terminal
-start mono stubs/PosTerminal/bin/Debug/net48/PosTerminal.exe 18082
+start socat pty,raw,echo=0,link=stubs/.ttyPOS2 pty,raw,echo=0,link=stubs/.ttyPOS2.terminal
+start mono stubs/PosTerminal/bin/Debug/net48/PosTerminal.exe 18082 stubs/.PosTerminal.received stubs/.ttyPOS0.terminal stubs/.ttyPOS1.terminal stubs/.ttyPOS2.terminal
 start mono stubs/Sms/bin/Debug/net48/Sms.exe http://127.0.0.1:18081/ stubs/.sms

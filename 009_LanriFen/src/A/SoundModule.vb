@@ -105,14 +105,14 @@ Module SoundModule
                 fstTime = True
             End If
         Else
-            If IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & "_" & AppConfig.Language.ToString() & ".wav") Then
+            If IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & "_" & Config.Language.ToString() & ".wav") Then
                 ' Assigning a WithEvents field moves the MediaEnded handler to the new player.
                 mplayer = New MediaPlayer
-                mplayer.Open(New Uri(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & "_" & AppConfig.Language.ToString() & ".wav"))
+                mplayer.Open(New Uri(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & "_" & Config.Language.ToString() & ".wav"))
                 mplayer.Play()
-            ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & "_" & AppConfig.Language.ToString() & ".mp3") Then
+            ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & "_" & Config.Language.ToString() & ".mp3") Then
                 mplayer = New MediaPlayer
-                mplayer.Open(New Uri(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & "_" & AppConfig.Language.ToString() & ".mp3"))
+                mplayer.Open(New Uri(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & "_" & Config.Language.ToString() & ".mp3"))
                 mplayer.Play()
             ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\Media\HomePageTxt\" & ssd(index) & ".wav") Then
                 mplayer = New MediaPlayer
@@ -156,8 +156,8 @@ Module SoundModule
             ' text throws in CDbl and goes to ExceptionPage.
             inx = (CDbl(inx) + 100).ToString.Substring(1)
             mplayer1 = New MediaPlayer
-            If IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\Media\VasSize\" & inx & "_" & AppConfig.Language.ToString() & ".wav") Then
-                mplayer1.Open(New Uri(AppDomain.CurrentDomain.BaseDirectory & "\Media\VasSize\" & inx & "_" & AppConfig.Language.ToString() & ".wav"))
+            If IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\Media\VasSize\" & inx & "_" & Config.Language.ToString() & ".wav") Then
+                mplayer1.Open(New Uri(AppDomain.CurrentDomain.BaseDirectory & "\Media\VasSize\" & inx & "_" & Config.Language.ToString() & ".wav"))
 
                 mplayer1.Play()
 
@@ -168,7 +168,7 @@ Module SoundModule
 
             End If
         Catch ex As Exception
-            ExceptionPage(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

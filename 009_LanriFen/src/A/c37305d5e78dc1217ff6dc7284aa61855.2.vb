@@ -146,10 +146,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             r.VerticalAlignment = VerticalAlignment.Top
             r.HorizontalAlignment = HorizontalAlignment.Center
             If c4435278ec68f6307ebdf541ed83bb685 = True Then
-                r.Width = c51014ea48453e7f4a45911224da0e372 * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e
-                r.Height = c60191131a09a2f8ca7016581100456df * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f
-                r.Margin = New System.Windows.Thickness(c0f53f504a0e667b74939a070d69af93a * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e, cd9245eb8943e006c30de96c978aaf0cd * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f, 0, 0)
-                r.FontSize = c00bf5bd00d2f50bf94098b610213b6af * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e
+                r.Width = c51014ea48453e7f4a45911224da0e372 * ScreenScale.WidthRatio
+                r.Height = c60191131a09a2f8ca7016581100456df * ScreenScale.HeightRatio
+                r.Margin = New System.Windows.Thickness(c0f53f504a0e667b74939a070d69af93a * ScreenScale.WidthRatio, cd9245eb8943e006c30de96c978aaf0cd * ScreenScale.HeightRatio, 0, 0)
+                r.FontSize = c00bf5bd00d2f50bf94098b610213b6af * ScreenScale.WidthRatio
             Else
                 r.Width = c51014ea48453e7f4a45911224da0e372
                 r.Height = c60191131a09a2f8ca7016581100456df
@@ -191,7 +191,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             img.HorizontalAlignment = HorizontalAlignment.Center
 
             Dim Src As Media.Imaging.BitmapImage = New System.Windows.Media.Imaging.BitmapImage
-            Src = c9da2ddf8b90081da9967a11fd3b5952f("Resources/" & cb2175be790234d386c55fa3ad2bd581a & ".png", Media.Imaging.Rotation.Rotate0)
+            Src = LoadImage("Resources/" & cb2175be790234d386c55fa3ad2bd581a & ".png", Media.Imaging.Rotation.Rotate0)
             img.Source = Src
 
             ' Only a given width switches to Fill, which stretches the image to the exact box and
@@ -201,9 +201,9 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             End If
 
             If c4435278ec68f6307ebdf541ed83bb685 = True Then
-                img.Width = If(c51014ea48453e7f4a45911224da0e372 = 0, Src.PixelWidth, c51014ea48453e7f4a45911224da0e372 * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e)
-                img.Height = If(c60191131a09a2f8ca7016581100456df = 0, Src.PixelHeight, c60191131a09a2f8ca7016581100456df * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f)
-                img.Margin = New System.Windows.Thickness(c0f53f504a0e667b74939a070d69af93a * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e, cd9245eb8943e006c30de96c978aaf0cd * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f, 0, 0)
+                img.Width = If(c51014ea48453e7f4a45911224da0e372 = 0, Src.PixelWidth, c51014ea48453e7f4a45911224da0e372 * ScreenScale.WidthRatio)
+                img.Height = If(c60191131a09a2f8ca7016581100456df = 0, Src.PixelHeight, c60191131a09a2f8ca7016581100456df * ScreenScale.HeightRatio)
+                img.Margin = New System.Windows.Thickness(c0f53f504a0e667b74939a070d69af93a * ScreenScale.WidthRatio, cd9245eb8943e006c30de96c978aaf0cd * ScreenScale.HeightRatio, 0, 0)
             Else
                 img.Width = If(c51014ea48453e7f4a45911224da0e372 = 0, Src.PixelWidth, c51014ea48453e7f4a45911224da0e372)
                 img.Height = If(c60191131a09a2f8ca7016581100456df = 0, Src.PixelHeight, c60191131a09a2f8ca7016581100456df)
@@ -278,7 +278,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' The line logger's parameter has this same name and shadows this field inside that method.
     ''' </summary>
     Public cc8cffa17895b2f6e2c479e9d7ca93b28 As String
-    Public cbce8f88dbd063eef71cd359b8882ea19 As c101c57909357ebd54c811fe19843cefb
+    Public cbce8f88dbd063eef71cd359b8882ea19 As ScaleInfo
     Public ca75ba595435709878de1d67d8a86b84d As MsgBoxStyle
     Public c2365ce7a35342e3934ec4f170c5176bb As Integer
     Public c261c1b32e895c552e7751329f5bb88ad As Integer

@@ -17,10 +17,10 @@ Namespace A
             Try
                 Dim dayIndex As Integer
                 ' This is the time text kept when the query returns no rows.
-                Dim timeText As String = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30200)
+                Dim timeText As String = StringTable.GetString(30200)
                 Dim dateTimeText As String = ""
                 Dim dateText As String = ""
-                Dim connection As New SqlConnection(c9619650c04015c94fd4d1268c17f373d)
+                Dim connection As New SqlConnection(ConnectionString)
                 Using connection
                     Dim command As New SqlCommand
                     command.Connection = connection
@@ -28,21 +28,21 @@ Namespace A
                     Dim adapter As New SqlDataAdapter(command)
                     Try
                         Dim table As New DataTable
-                        command.CommandText = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30207)
+                        command.CommandText = StringTable.GetString(30207)
                         Dim rowCount As Integer = adapter.Fill(table)
                         ' Every row overwrites the same variables, so the last row wins. With no
                         ' rows, dateText stays empty and the first Substring below throws into the
                         ' outer catch.
                         For Each row As DataRow In table.Rows
-                            dateTimeText = row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30607))
-                            dateText = row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30620))
-                            timeText = row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30633))
+                            dateTimeText = row(StringTable.GetString(30607))
+                            dateText = row(StringTable.GetString(30620))
+                            timeText = row(StringTable.GetString(30633))
                             ' VB Mod keeps the dividend's sign: 9 gives 2, but -2 gives -2. A
                             ' negative value then makes CUShort below throw.
-                            dayIndex = row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30650)) Mod 7
+                            dayIndex = row(StringTable.GetString(30650)) Mod 7
                         Next
                     Catch ex As Exception
-                        ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30669)
+                        ex.Source = StringTable.GetString(30669)
                         c61ba90f001b3b84b800ed40e2c389895(ex, False)
                         ' This Nothing differs from the outer catch, which returns a partly filled
                         ' result.
@@ -55,7 +55,7 @@ Namespace A
                 result.cc01022f96f2ad7c807a908bc6ec32818 = dateText.Substring(4, 2)
                 result.c391e70900f193110bf4c06f35d399b77 = dateText.Substring(6, 2)
                 result.c9dec410db335ee5414a077a26c8f55c5 = dateText.Substring(0, 4) &
-                          c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(3618) & dateText.Substring(4, 2) & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(3618) &
+                          StringTable.GetString(3618) & dateText.Substring(4, 2) & StringTable.GetString(3618) &
                           dateText.Substring(6, 2)
                 result.c24795578a417acffd95ec65436a70c5e = cc4f573efb8fb15f8bf06af0083d70042(dayIndex)
                 result.c39dedf040eac63063c02635bb7f9b39e = CUShort(dayIndex)
@@ -70,11 +70,11 @@ Namespace A
                 result.cfc001920445c32c5e66f1013ad9f6b42 = ca8f4b2295c463c2d6c28d0a8f4949d42((dayIndex + 6) Mod 7)
                 ' The day comes from the parsed dateTimeText, not from dateText.
                 result.c63ce4050ac02b41459eebfa7abae6083 = result.c42e860c41f352a690c53e0b70c0c3c9f.Day
-                Dim compactDate As String = dateText.Replace(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(3618), "")
+                Dim compactDate As String = dateText.Replace(StringTable.GetString(3618), "")
                 ' The separator is removed and integer division by 100 drops the last two digits.
                 ' For example, digits 143520 become 1435.
-                Dim hourMinute As Long = CLng(timeText.Replace(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(3624), "")) \ 100
-                result.ce8f11eb15926cbe9a9908f60b8d57ddd = compactDate + hourMinute.ToString(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(25205))
+                Dim hourMinute As Long = CLng(timeText.Replace(StringTable.GetString(3624), "")) \ 100
+                result.ce8f11eb15926cbe9a9908f60b8d57ddd = compactDate + hourMinute.ToString(StringTable.GetString(25205))
                 Dim dayOfYear As Integer
                 ' Months 1 to 6 count 31 days and later months count 30. Month 7 reaches the same
                 ' total through either branch: 6*31 = 186.
@@ -91,7 +91,7 @@ Namespace A
                 result.cc2a61c9590785ca45282c9994b0053b8 = (CDbl(dateText.Substring(0, 4)) - 1395) * 365 + dayOfYear
 
             Catch ex As Exception
-                ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30669)
+                ex.Source = StringTable.GetString(30669)
                 c61ba90f001b3b84b800ed40e2c389895(ex, False)
             End Try
             Return result
@@ -104,13 +104,13 @@ Namespace A
         Public Shared Function c15ac333c9ec021249c230280701f524a() As Boolean
             Try
                 c4e2e9bcd4e05dab57d44135169aef29a = ""
-                Using connection As New SqlConnection(c9619650c04015c94fd4d1268c17f373d)
+                Using connection As New SqlConnection(ConnectionString)
                     Try
                         connection.Open()
                     Catch ex As Exception
                         ' Each catch here uses its own Source text, so Open failures can be told
                         ' apart from other failures.
-                        ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30694)
+                        ex.Source = StringTable.GetString(30694)
                         c61ba90f001b3b84b800ed40e2c389895(ex, False)
                         Return False
                     End Try
@@ -118,7 +118,7 @@ Namespace A
                 End Using
                 Return True
             Catch ex As Exception
-                ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30733)
+                ex.Source = StringTable.GetString(30733)
                 c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 c4e2e9bcd4e05dab57d44135169aef29a = ex.ToString
                 Return False
@@ -134,10 +134,10 @@ Namespace A
             Try
                 c4e2e9bcd4e05dab57d44135169aef29a = ""
                 Dim table As New DataTable
-                Dim connectionString As String = c9619650c04015c94fd4d1268c17f373d
+                Dim connectionString As String = LanriFen.Globals.ConnectionString
                 ' The default of 30 leaves the connection string untouched; any other value is
                 ' appended to it.
-                Dim timeoutPart As String = If(connectTimeout = 30, "", c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30762) & connectTimeout)
+                Dim timeoutPart As String = If(connectTimeout = 30, "", StringTable.GetString(30762) & connectTimeout)
                 Dim connection As New SqlConnection(connectionString & timeoutPart)
                 Using connection
                     Dim command As New SqlCommand
@@ -147,7 +147,7 @@ Namespace A
                     Try
                         connection.Open()
                     Catch ex As Exception
-                        ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30779)
+                        ex.Source = StringTable.GetString(30779)
                         c61ba90f001b3b84b800ed40e2c389895(ex, False)
                         Return False
                     End Try
@@ -162,12 +162,12 @@ Namespace A
                     End If
                 End Using
             Catch ex As Exception
-                ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30812)
+                ex.Source = StringTable.GetString(30812)
                 c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 ' One recognised message is replaced by a fixed text; all other messages are
                 ' stored as they are.
-                If ex.Message.Contains(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10420)) Then
-                    c4e2e9bcd4e05dab57d44135169aef29a = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10435)
+                If ex.Message.Contains(StringTable.GetString(10420)) Then
+                    c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(10435)
                     Return Nothing
                 End If
                 c4e2e9bcd4e05dab57d44135169aef29a = ex.Message
@@ -182,7 +182,7 @@ Namespace A
         Public Function ce26e7e2448ad7532a79b3a85aa8d60f7() As Object
             Try
                 Dim table As New DataTable
-                Dim connection As New SqlConnection(c9619650c04015c94fd4d1268c17f373d)
+                Dim connection As New SqlConnection(ConnectionString)
                 Using connection
                     Dim command As New SqlCommand
                     command.Connection = connection
@@ -191,10 +191,10 @@ Namespace A
                     Try
                         connection.Open()
                     Catch ex As Exception
-                        ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(31759)
+                        ex.Source = StringTable.GetString(31759)
                         c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                        c5430f5377450edaa55b76ad522cd8079 = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(1142)
-                        c4e2e9bcd4e05dab57d44135169aef29a = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(29424)
+                        c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
+                        c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(29424)
                         ' Runs only when the delegate is assigned. Execution then continues, and
                         ' Fill opens a closed connection itself, so the procedure is still
                         ' attempted.
@@ -203,17 +203,17 @@ Namespace A
                     command.Parameters.Clear()
                     ' Gives the procedure 60 seconds, compared with the 30 second default.
                     command.CommandTimeout = 60
-                    command.CommandText = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(31794)
+                    command.CommandText = StringTable.GetString(31794)
                     adapter.Fill(table)
                     connection.Close()
                 End Using
                 ' An empty table makes this throw, so the catch returns Nothing.
                 Return table.Rows(0)(0)
             Catch ex As Exception
-                ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(31813)
+                ex.Source = StringTable.GetString(31813)
                 c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                If ex.Message.Contains(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10420)) Then
-                    c4e2e9bcd4e05dab57d44135169aef29a = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10435)
+                If ex.Message.Contains(StringTable.GetString(10420)) Then
+                    c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(10435)
                 Else
                     c4e2e9bcd4e05dab57d44135169aef29a = ex.Message
                 End If
@@ -229,7 +229,7 @@ Namespace A
         Public Shared Function cf88d3d7a781e9368e6c3d0d21b464c71(id As Guid) As Object
             Try
                 Dim table As New DataTable
-                Dim connection As New SqlConnection(c9619650c04015c94fd4d1268c17f373d)
+                Dim connection As New SqlConnection(ConnectionString)
                 Using connection
                     Dim command As New SqlCommand
                     command.Connection = connection
@@ -238,28 +238,28 @@ Namespace A
                     Try
                         connection.Open()
                     Catch ex As Exception
-                        ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(31838)
+                        ex.Source = StringTable.GetString(31838)
                         c61ba90f001b3b84b800ed40e2c389895(ex, False)
                         Return False
                     End Try
                     command.Parameters.Clear()
-                    Dim idParameter As SqlParameter = command.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30877), SqlDbType.UniqueIdentifier)
-                    command.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30877)).Value = id
+                    Dim idParameter As SqlParameter = command.Parameters.Add(StringTable.GetString(30877), SqlDbType.UniqueIdentifier)
+                    command.Parameters(StringTable.GetString(30877)).Value = id
                     table = New DataTable
-                    command.CommandText = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(31877)
+                    command.CommandText = StringTable.GetString(31877)
                     Dim rowCount As Integer = adapter.Fill(table)
                     ' The second command reuses the same parameter, because Parameters is not
                     ' cleared in between.
                     If table IsNot Nothing AndAlso table.Rows.Count = 1 Then
                         command.CommandText =
-                            c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32051)
+                            StringTable.GetString(32051)
                         command.ExecuteNonQuery()
                         Return True
                     End If
                     Return False
                 End Using
             Catch ex As Exception
-                ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32154)
+                ex.Source = StringTable.GetString(32154)
                 c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 Return Nothing
 
@@ -272,7 +272,7 @@ Namespace A
         ''' </summary>
         Public Shared Function c2d8075365894a13657123d8064569fda(recordId As Integer, imageBytes() As Byte, Optional saveToDisk As Boolean = False) As Object
             Try
-                Dim connection As New SqlConnection(c9619650c04015c94fd4d1268c17f373d)
+                Dim connection As New SqlConnection(ConnectionString)
                 Using connection
                     Dim command As New SqlCommand
                     command.Connection = connection
@@ -281,38 +281,38 @@ Namespace A
                     Try
                         connection.Open()
                     Catch ex As Exception
-                        ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32183)
+                        ex.Source = StringTable.GetString(32183)
                         c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                        c5430f5377450edaa55b76ad522cd8079 = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(1142)
-                        c4e2e9bcd4e05dab57d44135169aef29a = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(29424)
+                        c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
+                        c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(29424)
                         ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
                         Return False
                     End Try
                     command.Parameters.Clear()
-                    Dim imageParameter As SqlParameter = command.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32224), SqlDbType.VarBinary)
-                    command.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32224)).Value = imageBytes
+                    Dim imageParameter As SqlParameter = command.Parameters.Add(StringTable.GetString(32224), SqlDbType.VarBinary)
+                    command.Parameters(StringTable.GetString(32224)).Value = imageBytes
                     ' The file is written before the database update, so a failed update leaves
                     ' the file behind. Passing False overwrites any earlier file for the same
                     ' recordId.
                     If saveToDisk Then
-                        FileIO.FileSystem.WriteAllBytes(AppDomain.CurrentDomain.BaseDirectory & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10140) & recordId & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10180), imageBytes, False)
-                        command.CommandText = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32233) & c2365ce7a35342e3934ec4f170c5176bb & c261c1b32e895c552e7751329f5bb88ad & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32320) &
+                        FileIO.FileSystem.WriteAllBytes(AppDomain.CurrentDomain.BaseDirectory & StringTable.GetString(10140) & recordId & StringTable.GetString(10180), imageBytes, False)
+                        command.CommandText = StringTable.GetString(32233) & c2365ce7a35342e3934ec4f170c5176bb & c261c1b32e895c552e7751329f5bb88ad & StringTable.GetString(32320) &
                                            recordId
                     Else
-                        command.CommandText = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32357) & recordId
+                        command.CommandText = StringTable.GetString(32357) & recordId
                     End If
                     Dim affectedRows As Integer = command.ExecuteNonQuery
                     connection.Close()
                 End Using
                 Return True
             Catch ex As Exception
-                ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32436)
+                ex.Source = StringTable.GetString(32436)
                 c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                If ex.Message.Contains(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10420)) Then
-                    c4e2e9bcd4e05dab57d44135169aef29a = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10435)
+                If ex.Message.Contains(StringTable.GetString(10420)) Then
+                    c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(10435)
                     Return False
                 End If
-                c5430f5377450edaa55b76ad522cd8079 = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(1142)
+                c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
                 c4e2e9bcd4e05dab57d44135169aef29a = ex.ToString
                 ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Exclamation
                 Return False

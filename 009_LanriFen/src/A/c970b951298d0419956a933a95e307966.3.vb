@@ -1,10 +1,10 @@
 Imports System.Data.SqlClient
 
 Namespace A
-Partial Module c970b951298d0419956a933a95e307966
+Partial Class c970b951298d0419956a933a95e307966
 
-    Public cd63e1e7f610604c8521c90b01e6081c4 As ce7a0d92397a9c97b481a47fe357fcff9()
-    Private c310e3e64538d2fdafeb387a0968a040d As Object
+    Public Shared cd63e1e7f610604c8521c90b01e6081c4 As ce7a0d92397a9c97b481a47fe357fcff9()
+    Private Shared c310e3e64538d2fdafeb387a0968a040d As Object
 
     Public Delegate Sub c31752c9144335208a9377b40246316db(_Ro As DataRow)
 
@@ -18,10 +18,10 @@ Partial Module c970b951298d0419956a933a95e307966
 
 #Region " تاريخ شمسي 8 رقمي "
 
-    Function cde0b9ba08685cf5c98e3e09d6438652f() As Boolean
+    Shared Function cde0b9ba08685cf5c98e3e09d6438652f() As Boolean
         Try
 
-            Dim _entityHashV As DataTable = c0c6ac9cc8d9518dc6570189d79b9587e(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32467), True, 30)
+            Dim _entityHashV As DataTable = c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(32467), True, 30)
 
             If _entityHashV Is Nothing OrElse _entityHashV.Rows.Count = 0 OrElse _entityHashV.Rows(0)(0) Is DBNull.Value Then
                 Return False
@@ -29,7 +29,7 @@ Partial Module c970b951298d0419956a933a95e307966
             Dim _fingerBac As c37305d5e78dc1217ff6dc7284aa61855.c93b0db8d2e30c388867becf3d741c48f = ca1ee3f75fe92fb9efad0996d51daf262()
             Dim s As String = _fingerBac.ce8f11eb15926cbe9a9908f60b8d57ddd
 
-            If CompareBytes(CType(CallByName(c310e3e64538d2fdafeb387a0968a040d, c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32520), CallType.Get, System.Text.Encoding.ASCII.GetBytes(s)), Byte()), CType(_entityHashV.Rows(0)(0), Byte())) Then
+            If CompareBytes(CType(CallByName(c310e3e64538d2fdafeb387a0968a040d, StringTable.GetString(32520), CallType.Get, System.Text.Encoding.ASCII.GetBytes(s)), Byte()), CType(_entityHashV.Rows(0)(0), Byte())) Then
                 Return True
             End If
 
@@ -40,18 +40,18 @@ Partial Module c970b951298d0419956a933a95e307966
 
             If fix = 2359 Then h_a = CStr(GetPreviousDate(CInt(CLng(s) \ 10000)))
 
-            If CompareBytes(CType(CallByName(c310e3e64538d2fdafeb387a0968a040d, c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32520), CallType.Get, System.Text.Encoding.ASCII.GetBytes(h_a)), Byte()), CType(_entityHashV.Rows(0)(0), Byte())) Then
+            If CompareBytes(CType(CallByName(c310e3e64538d2fdafeb387a0968a040d, StringTable.GetString(32520), CallType.Get, System.Text.Encoding.ASCII.GetBytes(h_a)), Byte()), CType(_entityHashV.Rows(0)(0), Byte())) Then
                 Return True
             End If
             Return False
         Catch _exp As Exception
-            _exp.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32543)
+            _exp.Source = StringTable.GetString(32543)
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(_exp, False)
             Return False
         End Try
     End Function
 
-    Private Function GetPreviousDate(dateValue As Integer) As Object
+    Private Shared Function GetPreviousDate(dateValue As Integer) As Object
         Dim _Output As Integer = dateValue
         Try
 
@@ -72,14 +72,14 @@ Partial Module c970b951298d0419956a933a95e307966
                 End Select
             End If
         Catch ex As Exception
-            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32562)
+            ex.Source = StringTable.GetString(32562)
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
         Return _Output
     End Function
 
-    Private Function IsLeapYear(year As Integer) As Object
+    Private Shared Function IsLeapYear(year As Integer) As Object
         Dim cycleYear As Integer = year Mod 33
         Dim _int As Integer() = {1, 5, 9, 13, 17, 22, 26, 30}
         Dim _list = _int.ToList
@@ -92,7 +92,7 @@ Partial Module c970b951298d0419956a933a95e307966
 
     End Function
 
-    Private Function CompareBytes(shorter As Byte(), longer As Byte()) As Boolean
+    Private Shared Function CompareBytes(shorter As Byte(), longer As Byte()) As Boolean
         Try
 
             If shorter.Length > longer.Length Then Return False
@@ -110,7 +110,7 @@ Partial Module c970b951298d0419956a933a95e307966
             Next
 
         Catch ex As Exception
-            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32577)
+            ex.Source = StringTable.GetString(32577)
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         Return True
@@ -119,15 +119,15 @@ Partial Module c970b951298d0419956a933a95e307966
 #End Region
 
 #Region "Load Paraxter Json"
-    Public Sub c5558b7949cb74dcd25085cc71da67a57(customerId As Integer)
+    Public Shared Sub c5558b7949cb74dcd25085cc71da67a57(customerId As Integer)
         cd63e1e7f610604c8521c90b01e6081c4 = Nothing
         Dim strParaxter As String
         If customerId = 0 Then
-            strParaxter = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32604)
+            strParaxter = StringTable.GetString(32604)
         Else
-            strParaxter = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32647) & customerId
+            strParaxter = StringTable.GetString(32647) & customerId
         End If
-        Dim odt As DataTable = c0c6ac9cc8d9518dc6570189d79b9587e(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32676) & strParaxter, True, 30)
+        Dim odt As DataTable = c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(32676) & strParaxter, True, 30)
         c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.ceda577d7955252eb4dc25fe6e591fc24 = False
         If odt IsNot Nothing AndAlso odt.Rows.Count > 0 Then
             c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.ceda577d7955252eb4dc25fe6e591fc24 = True
@@ -137,15 +137,15 @@ Partial Module c970b951298d0419956a933a95e307966
 
             For Each _Row As DataRow In odt.Rows
                 Dim n As New ce7a0d92397a9c97b481a47fe357fcff9
-                n.c4e3f06bec5137c3af0f78b1779474818 = CInt(_Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(16824)))
-                If Not (_Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(2259)) Is DBNull.Value) Then n.c582e13d3c77db126587dbb5a136882e5 = CStr(_Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(2259)))
-                If Not (_Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(16839)) Is DBNull.Value) Then n.c18240382118f04116ba99a3f31a8f698 = CBool(_Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(16839)))
-                If _Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(16862)) Is DBNull.Value OrElse _Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(16862)) = 1 Then
+                n.c4e3f06bec5137c3af0f78b1779474818 = CInt(_Row(StringTable.GetString(16824)))
+                If Not (_Row(StringTable.GetString(2259)) Is DBNull.Value) Then n.c582e13d3c77db126587dbb5a136882e5 = CStr(_Row(StringTable.GetString(2259)))
+                If Not (_Row(StringTable.GetString(16839)) Is DBNull.Value) Then n.c18240382118f04116ba99a3f31a8f698 = CBool(_Row(StringTable.GetString(16839)))
+                If _Row(StringTable.GetString(16862)) Is DBNull.Value OrElse _Row(StringTable.GetString(16862)) = 1 Then
                     n.cef3c5c69f59915b45e844aaa3e546ed7 = 1
                 Else
                     Continue For
                 End If
-                If Not (_Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10380)) Is DBNull.Value) Then n.cfa69bf191dad67f91ecfdba591b30d63 = CInt(_Row(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(10380)))
+                If Not (_Row(StringTable.GetString(10380)) Is DBNull.Value) Then n.cfa69bf191dad67f91ecfdba591b30d63 = CInt(_Row(StringTable.GetString(10380)))
 
                 _ListOf.Add(n)
             Next
@@ -156,7 +156,7 @@ Partial Module c970b951298d0419956a933a95e307966
 
 #End Region
 
-    Public Function c175a07b316919f017efe0ae76c8fbed9(typeId As Integer _
+    Public Shared Function c175a07b316919f017efe0ae76c8fbed9(typeId As Integer _
                                          , platformId As Integer _
                                          , amount As Decimal _
                                          , referenceId As Guid _
@@ -169,11 +169,11 @@ Partial Module c970b951298d0419956a933a95e307966
         Try
 
             Dim Rtn As New DataTable
-            Dim clm As DataColumn = Rtn.Columns.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(2283), GetType(Long))
+            Dim clm As DataColumn = Rtn.Columns.Add(StringTable.GetString(2283), GetType(Long))
 
-            Dim cl As DataColumn = Rtn.Columns.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(21482))
+            Dim cl As DataColumn = Rtn.Columns.Add(StringTable.GetString(21482))
 
-            Using myCon As New SqlConnection(c37305d5e78dc1217ff6dc7284aa61855.c9619650c04015c94fd4d1268c17f373d)
+            Using myCon As New SqlConnection(ConnectionString)
 
                 Dim Cmm As New SqlCommand()
                 Dim DtAdp As New SqlDataAdapter(Cmm)
@@ -184,67 +184,67 @@ Partial Module c970b951298d0419956a933a95e307966
                 Try
                     myCon.Open()
                 Catch ex As Exception
-                    ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32868)
+                    ex.Source = StringTable.GetString(32868)
                     c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                    c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(1142)
-                    c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32921)
+                    c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
+                    c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(32921)
                     c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
 
                 Cmm.Parameters.Clear()
-                Dim pp2_3 As SqlParameter = Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32964), SqlDbType.UniqueIdentifier)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32964)).Value = If(groupId.ToString.Replace(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(21209), "").Replace(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(3621), "") = "", DBNull.Value, groupId)
+                Dim pp2_3 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(32964), SqlDbType.UniqueIdentifier)
+                Cmm.Parameters(StringTable.GetString(32964)).Value = If(groupId.ToString.Replace(StringTable.GetString(21209), "").Replace(StringTable.GetString(3621), "") = "", DBNull.Value, groupId)
 
-                Dim pp3 As SqlParameter = Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32975), SqlDbType.Int)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32975)).Value = typeId
+                Dim pp3 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(32975), SqlDbType.Int)
+                Cmm.Parameters(StringTable.GetString(32975)).Value = typeId
 
-                Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32992), SqlDbType.Int)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(32992)).Value = platformId
+                Cmm.Parameters.Add(StringTable.GetString(32992), SqlDbType.Int)
+                Cmm.Parameters(StringTable.GetString(32992)).Value = platformId
 
-                Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33019), SqlDbType.Decimal)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33019)).Value = amount
+                Cmm.Parameters.Add(StringTable.GetString(33019), SqlDbType.Decimal)
+                Cmm.Parameters(StringTable.GetString(33019)).Value = amount
 
-                Dim pp2_7 As SqlParameter = Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33048), SqlDbType.UniqueIdentifier)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33048)).Value = referenceId
+                Dim pp2_7 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33048), SqlDbType.UniqueIdentifier)
+                Cmm.Parameters(StringTable.GetString(33048)).Value = referenceId
 
-                Dim pp5_2 As SqlParameter = Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33069), SqlDbType.Int)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33069)).Value = IIf(externalId = 0, DBNull.Value, externalId)
+                Dim pp5_2 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33069), SqlDbType.Int)
+                Cmm.Parameters(StringTable.GetString(33069)).Value = IIf(externalId = 0, DBNull.Value, externalId)
 
-                Dim pp5_3 As SqlParameter = Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33094), SqlDbType.Int)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33094)).Value = IIf(customerId = 0, DBNull.Value, customerId)
+                Dim pp5_3 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33094), SqlDbType.Int)
+                Cmm.Parameters(StringTable.GetString(33094)).Value = IIf(customerId = 0, DBNull.Value, customerId)
 
-                Dim ppCreateCard As SqlParameter = Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33119), SqlDbType.Bit)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33119)).Value = createCard
+                Dim ppCreateCard As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33119), SqlDbType.Bit)
+                Cmm.Parameters(StringTable.GetString(33119)).Value = createCard
 
-                Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30964), SqlDbType.BigInt)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30964)).Direction = System.Data.ParameterDirection.Output
+                Cmm.Parameters.Add(StringTable.GetString(30964), SqlDbType.BigInt)
+                Cmm.Parameters(StringTable.GetString(30964)).Direction = System.Data.ParameterDirection.Output
 
-                Dim ppxml As SqlParameter = Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33144), SqlDbType.NVarChar, 5000)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33144)).Direction = System.Data.ParameterDirection.InputOutput
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33144)).Value = If(xmlData IsNot Nothing, xmlData, DBNull.Value)
+                Dim ppxml As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33144), SqlDbType.NVarChar, 5000)
+                Cmm.Parameters(StringTable.GetString(33144)).Direction = System.Data.ParameterDirection.InputOutput
+                Cmm.Parameters(StringTable.GetString(33144)).Value = If(xmlData IsNot Nothing, xmlData, DBNull.Value)
 
-                Dim ppTitle As SqlParameter = Cmm.Parameters.Add(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(31552), SqlDbType.NVarChar)
-                Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(31552)).Value = If(title IsNot Nothing, title, DBNull.Value)
+                Dim ppTitle As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(31552), SqlDbType.NVarChar)
+                Cmm.Parameters(StringTable.GetString(31552)).Value = If(title IsNot Nothing, title, DBNull.Value)
 
-                Cmm.CommandText = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33161)
+                Cmm.CommandText = StringTable.GetString(33161)
                 Dim q As Integer = Cmm.ExecuteNonQuery()
 
                 myCon.Close()
                 Dim r As DataRow = Rtn.NewRow()
-                r(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(2283)) = Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(30964)).Value
-                r(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(21482)) = Cmm.Parameters(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33144)).Value
+                r(StringTable.GetString(2283)) = Cmm.Parameters(StringTable.GetString(30964)).Value
+                r(StringTable.GetString(21482)) = Cmm.Parameters(StringTable.GetString(33144)).Value
 
                 Rtn.Rows.Add(r)
             End Using
             Return Rtn
         Catch ex As Exception
-            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(33161)
+            ex.Source = StringTable.GetString(33161)
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, True)
             Return Nothing
         End Try
 
     End Function
 
-End Module
+End Class
 End Namespace

@@ -18,7 +18,7 @@ Partial Friend Class c970b951298d0419956a933a95e307966
             Dim dtGetCurrentdesina As New DataTable()
             Dim dtDeletedFromSure As New DataTable()
             ' Using closes the connection even if Fill throws.
-            Using sqlcon As New SqlClient.SqlConnection(c9619650c04015c94fd4d1268c17f373d)
+            Using sqlcon As New SqlClient.SqlConnection(ConnectionString)
                 Dim sqlcom As New SqlClient.SqlCommand()
                 sqlcom.Connection = sqlcon
                 sqlcom.CommandType = CommandType.Text
@@ -28,14 +28,14 @@ Partial Friend Class c970b951298d0419956a933a95e307966
                 Try
                     sqlcon.Open()
                 Catch ex As Exception
-                    ex.Source = GetText(29395)
+                    ex.Source = StringTable.GetString(29395)
                     c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                    c5430f5377450edaa55b76ad522cd8079 = GetText(1142)
-                    c4e2e9bcd4e05dab57d44135169aef29a = GetText(29424)
+                    c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
+                    c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(29424)
                     ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
                     Return False
                 End Try
-                sqlcom.CommandText = GetText(29467)
+                sqlcom.CommandText = StringTable.GetString(29467)
                 dtGetCurrentdesina = New DataTable
                 da.Fill(dtGetCurrentdesina)
                 sqlcon.Close()
@@ -43,39 +43,39 @@ Partial Friend Class c970b951298d0419956a933a95e307966
             ' Every row overwrites the same shared fields, so the last row wins. With zero rows,
             ' nothing changes and the method returns True.
             For Each r As DataRow In dtGetCurrentdesina.Rows
-                If r(GetText(29508)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.cf67268a3f7c6504f65e52b6e25c5316d = r(GetText(29508))
+                If r(StringTable.GetString(29508)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.cf67268a3f7c6504f65e52b6e25c5316d = r(StringTable.GetString(29508))
                 End If
-                If r.Table.Columns.Contains(GetText(29527)) AndAlso r(GetText(29527)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.ceefda23cfc836af7c78be25f78bac203 = r(GetText(29527))
+                If r.Table.Columns.Contains(StringTable.GetString(29527)) AndAlso r(StringTable.GetString(29527)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.ceefda23cfc836af7c78be25f78bac203 = r(StringTable.GetString(29527))
                 End If
-                If r.Table.Columns.Contains(GetText(29552)) AndAlso r(GetText(29552)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.c7634d00f8eab43aa1c40d75eed6ac605 = r(GetText(29552))
+                If r.Table.Columns.Contains(StringTable.GetString(29552)) AndAlso r(StringTable.GetString(29552)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.c7634d00f8eab43aa1c40d75eed6ac605 = r(StringTable.GetString(29552))
                 End If
-                If r(GetText(29579)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.c7606352cfee26f41489935d380b67b29 = r(GetText(29579))
+                If r(StringTable.GetString(29579)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.c7606352cfee26f41489935d380b67b29 = r(StringTable.GetString(29579))
                 End If
                 ' A value that is empty after removing that text falls back to the second column.
-                If r(GetText(29598)) IsNot DBNull.Value AndAlso Not r(GetText(29598)).ToString().Replace(GetText(3630), "") = "" Then
-                    cf2c726005d70f0d41903b7308749b340.c3536a82eaf6ae82e612fc9a283db4ab9 = r(GetText(29598))
-                ElseIf r(GetText(29631)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.c3536a82eaf6ae82e612fc9a283db4ab9 = r(GetText(29631))
+                If r(StringTable.GetString(29598)) IsNot DBNull.Value AndAlso Not r(StringTable.GetString(29598)).ToString().Replace(StringTable.GetString(3630), "") = "" Then
+                    cf2c726005d70f0d41903b7308749b340.c3536a82eaf6ae82e612fc9a283db4ab9 = r(StringTable.GetString(29598))
+                ElseIf r(StringTable.GetString(29631)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.c3536a82eaf6ae82e612fc9a283db4ab9 = r(StringTable.GetString(29631))
                 End If
                 ' The Contains checks let the method accept a result set that lacks these columns.
-                If r.Table.Columns.Contains(GetText(29654)) AndAlso (r(GetText(29654)) IsNot DBNull.Value AndAlso Not r(GetText(29654)).ToString().Replace(GetText(3630), "") = "") Then
-                    cf2c726005d70f0d41903b7308749b340.c20fcee7b55b1ca2e2fafb1db35f415e9 = r(GetText(29654))
-                ElseIf r.Table.Columns.Contains(GetText(29693)) AndAlso r(GetText(29693)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.c20fcee7b55b1ca2e2fafb1db35f415e9 = r(GetText(29693))
+                If r.Table.Columns.Contains(StringTable.GetString(29654)) AndAlso (r(StringTable.GetString(29654)) IsNot DBNull.Value AndAlso Not r(StringTable.GetString(29654)).ToString().Replace(StringTable.GetString(3630), "") = "") Then
+                    cf2c726005d70f0d41903b7308749b340.c20fcee7b55b1ca2e2fafb1db35f415e9 = r(StringTable.GetString(29654))
+                ElseIf r.Table.Columns.Contains(StringTable.GetString(29693)) AndAlso r(StringTable.GetString(29693)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.c20fcee7b55b1ca2e2fafb1db35f415e9 = r(StringTable.GetString(29693))
                 End If
-                If r(GetText(29722)) IsNot DBNull.Value Then
+                If r(StringTable.GetString(29722)) IsNot DBNull.Value Then
                     ' Image.FromStream needs the stream to stay open for the image's lifetime, so
                     ' the stream must not be disposed here.
-                    Dim byte_image() As Byte = DirectCast(r(GetText(29722)), Byte())
+                    Dim byte_image() As Byte = DirectCast(r(StringTable.GetString(29722)), Byte())
                     Dim mstrm As New MemoryStream(byte_image)
                     cf2c726005d70f0d41903b7308749b340.cc7011ad685baf3b989f30aa6ef3a47b6 = Drawing.Image.FromStream(mstrm)
                 End If
-                If r(GetText(28434)) IsNot DBNull.Value Then
-                    Dim licenseNumb As String = Text.Encoding.UTF8.GetString(DirectCast(r(GetText(28434)), Byte()))
+                If r(StringTable.GetString(28434)) IsNot DBNull.Value Then
+                    Dim licenseNumb As String = Text.Encoding.UTF8.GetString(DirectCast(r(StringTable.GetString(28434)), Byte()))
                     ' Fields 0–2 are required: a value with fewer than three commas-separated
                     ' parts throws, and the outer handler reports it. Fields 3 and 4 are optional.
                     ' For "12,A,B", field 3 takes the default text and field 4 becomes 1.
@@ -84,84 +84,84 @@ Partial Friend Class c970b951298d0419956a933a95e307966
                     cf2c726005d70f0d41903b7308749b340.c3a50eac2173059054c210cff327a4f59.c4fe73de17f4661fcbeaf56f9402eb9cc = If(licenseNumb.Split(New Char() {","c})(0) <> "", licenseNumb.Split(New Char() {","c})(0), 0)
                     cf2c726005d70f0d41903b7308749b340.c3a50eac2173059054c210cff327a4f59.c43b5e6a939b198ef9c043243fbec7d94 = licenseNumb.Split(New Char() {","c})(1)
                     cf2c726005d70f0d41903b7308749b340.c3a50eac2173059054c210cff327a4f59.c277aa1767e2d3ad683b3bef3fe921655 = licenseNumb.Split(New Char() {","c})(2)
-                    cf2c726005d70f0d41903b7308749b340.c3a50eac2173059054c210cff327a4f59.c1c388148867916d4efd664c6d955e6b2 = If(licenseNumb.Split(New Char() {","c}).Length <= 3, GetText(21209), licenseNumb.Split(New Char() {","c})(3))
+                    cf2c726005d70f0d41903b7308749b340.c3a50eac2173059054c210cff327a4f59.c1c388148867916d4efd664c6d955e6b2 = If(licenseNumb.Split(New Char() {","c}).Length <= 3, StringTable.GetString(21209), licenseNumb.Split(New Char() {","c})(3))
                     ' A non-numeric fifth part makes CInt throw, so loading fails.
                     cf2c726005d70f0d41903b7308749b340.c3a50eac2173059054c210cff327a4f59.ca88d66fd7f8605f8c8f5b35881e5ca56 = If(licenseNumb.Split(New Char() {","c}).Length <= 4, 1, CInt(licenseNumb.Split(New Char() {","c})(4)))
                 End If
-                If r(GetText(29741)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.c3a50eac2173059054c210cff327a4f59.ce23aac48800f7ad43d9992c155813838 = r(GetText(29741))
+                If r(StringTable.GetString(29741)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.c3a50eac2173059054c210cff327a4f59.ce23aac48800f7ad43d9992c155813838 = r(StringTable.GetString(29741))
                 End If
-                If r(GetText(29756)) IsNot DBNull.Value Then
+                If r(StringTable.GetString(29756)) IsNot DBNull.Value Then
                     ' Splits byte 0 into single bits, most significant first. For example, 165
                     ' gives 1,0,1,0,0,1,0,1.
-                    c8acaaaed7e1a4e729d86e5c64774a16a.c3d36315d83ecd92fa49208d54b5e6aa4 = ((r(GetText(29756))(0) Mod 256) \ 128)
-                    c8acaaaed7e1a4e729d86e5c64774a16a.c44f699fc82d4c3bf9e46bc152791b0a5 = ((r(GetText(29756))(0) Mod 128) \ 64)
-                    c8acaaaed7e1a4e729d86e5c64774a16a.c41186f4ed5bbd5ed5e24636d80e9d9e2 = ((r(GetText(29756))(0) Mod 64) \ 32)
-                    c8acaaaed7e1a4e729d86e5c64774a16a.c51ba0567fb7b40bcc98474ca2b673059 = ((r(GetText(29756))(0) Mod 32) \ 16)
-                    c8acaaaed7e1a4e729d86e5c64774a16a.cf99a84a53c7bc458e3acd4429cd5c47f = ((r(GetText(29756))(0) Mod 16) \ 8)
-                    c8acaaaed7e1a4e729d86e5c64774a16a.c0f40bc8651bea183ec3dfadd6f998990 = ((r(GetText(29756))(0) Mod 8) \ 4)
-                    c8acaaaed7e1a4e729d86e5c64774a16a.c143f4021ecb0ae2ea1e0bc44af5bc7fb = ((r(GetText(29756))(0) Mod 4) \ 2)
-                    c8acaaaed7e1a4e729d86e5c64774a16a.c81791a64212cbb8d85188d87dd772a53 = (r(GetText(29756))(0) Mod 2)
+                    c8acaaaed7e1a4e729d86e5c64774a16a.c3d36315d83ecd92fa49208d54b5e6aa4 = ((r(StringTable.GetString(29756))(0) Mod 256) \ 128)
+                    c8acaaaed7e1a4e729d86e5c64774a16a.c44f699fc82d4c3bf9e46bc152791b0a5 = ((r(StringTable.GetString(29756))(0) Mod 128) \ 64)
+                    c8acaaaed7e1a4e729d86e5c64774a16a.c41186f4ed5bbd5ed5e24636d80e9d9e2 = ((r(StringTable.GetString(29756))(0) Mod 64) \ 32)
+                    c8acaaaed7e1a4e729d86e5c64774a16a.c51ba0567fb7b40bcc98474ca2b673059 = ((r(StringTable.GetString(29756))(0) Mod 32) \ 16)
+                    c8acaaaed7e1a4e729d86e5c64774a16a.cf99a84a53c7bc458e3acd4429cd5c47f = ((r(StringTable.GetString(29756))(0) Mod 16) \ 8)
+                    c8acaaaed7e1a4e729d86e5c64774a16a.c0f40bc8651bea183ec3dfadd6f998990 = ((r(StringTable.GetString(29756))(0) Mod 8) \ 4)
+                    c8acaaaed7e1a4e729d86e5c64774a16a.c143f4021ecb0ae2ea1e0bc44af5bc7fb = ((r(StringTable.GetString(29756))(0) Mod 4) \ 2)
+                    c8acaaaed7e1a4e729d86e5c64774a16a.c81791a64212cbb8d85188d87dd772a53 = (r(StringTable.GetString(29756))(0) Mod 2)
 
 
                     ' The second and third bytes are read only when the CallByName result is large
                     ' enough. Otherwise their fields keep their previous values.
-                    If CallByName(r(GetText(29756)), GetText(29792), CallType.Get) > 1 Then
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c0f98aaaea3002f1f2ee7318fbdb9ba38 = ((r(GetText(29756))(1) Mod 256) \ 128)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c7c940073e4b4921da614d148729d86dd = ((r(GetText(29756))(1) Mod 128) \ 64)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c4fd33df4b6d185bbc5928681ffd51960 = ((r(GetText(29756))(1) Mod 64) \ 32)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c3ac0a430a221bc3b7a6a190fa953a3db = ((r(GetText(29756))(1) Mod 32) \ 16)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c2df5f21065b58eee6dce32bc3e7cadf3 = ((r(GetText(29756))(1) Mod 16) \ 8)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.cac118f5ea5839406998d208db1109d92 = ((r(GetText(29756))(1) Mod 8) \ 4)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c8a3076feb645681d904c6b80d3ba5eb6 = ((r(GetText(29756))(1) Mod 4) \ 2)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c794ecfde357524049edca5dbd0784386 = (r(GetText(29756))(1) Mod 2)
+                    If CallByName(r(StringTable.GetString(29756)), StringTable.GetString(29792), CallType.Get) > 1 Then
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c0f98aaaea3002f1f2ee7318fbdb9ba38 = ((r(StringTable.GetString(29756))(1) Mod 256) \ 128)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c7c940073e4b4921da614d148729d86dd = ((r(StringTable.GetString(29756))(1) Mod 128) \ 64)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c4fd33df4b6d185bbc5928681ffd51960 = ((r(StringTable.GetString(29756))(1) Mod 64) \ 32)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c3ac0a430a221bc3b7a6a190fa953a3db = ((r(StringTable.GetString(29756))(1) Mod 32) \ 16)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c2df5f21065b58eee6dce32bc3e7cadf3 = ((r(StringTable.GetString(29756))(1) Mod 16) \ 8)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.cac118f5ea5839406998d208db1109d92 = ((r(StringTable.GetString(29756))(1) Mod 8) \ 4)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c8a3076feb645681d904c6b80d3ba5eb6 = ((r(StringTable.GetString(29756))(1) Mod 4) \ 2)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c794ecfde357524049edca5dbd0784386 = (r(StringTable.GetString(29756))(1) Mod 2)
                     End If
 
-                    If CallByName(r(GetText(29756)), GetText(29792), CallType.Get) > 2 Then
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c3d6b6939fcab9fd5af792da791980c6e = ((r(GetText(29756))(2) Mod 256) \ 128)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c119c3b5a0d85b021274eb7c7d6fa5bcb = ((r(GetText(29756))(2) Mod 128) \ 64)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c000946922e9f70c7497bc053991938e3 = ((r(GetText(29756))(2) Mod 64) \ 32)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.ca6feb612d860b5b5adb636a7292fcb06 = ((r(GetText(29756))(2) Mod 32) \ 16)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c90fef180d3a9d64a8e24a7c8571b316e = ((r(GetText(29756))(2) Mod 16) \ 8)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.cb2ece5345d2e0aa13f27e428b12d5498 = ((r(GetText(29756))(2) Mod 8) \ 4)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.cf5416955dd7093985403490f135e4cf6 = ((r(GetText(29756))(2) Mod 4) \ 2)
-                        c8acaaaed7e1a4e729d86e5c64774a16a.c4ccb412e6ff51c892d421fe46354a363 = (r(GetText(29756))(2) Mod 2)
+                    If CallByName(r(StringTable.GetString(29756)), StringTable.GetString(29792), CallType.Get) > 2 Then
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c3d6b6939fcab9fd5af792da791980c6e = ((r(StringTable.GetString(29756))(2) Mod 256) \ 128)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c119c3b5a0d85b021274eb7c7d6fa5bcb = ((r(StringTable.GetString(29756))(2) Mod 128) \ 64)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c000946922e9f70c7497bc053991938e3 = ((r(StringTable.GetString(29756))(2) Mod 64) \ 32)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.ca6feb612d860b5b5adb636a7292fcb06 = ((r(StringTable.GetString(29756))(2) Mod 32) \ 16)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c90fef180d3a9d64a8e24a7c8571b316e = ((r(StringTable.GetString(29756))(2) Mod 16) \ 8)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.cb2ece5345d2e0aa13f27e428b12d5498 = ((r(StringTable.GetString(29756))(2) Mod 8) \ 4)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.cf5416955dd7093985403490f135e4cf6 = ((r(StringTable.GetString(29756))(2) Mod 4) \ 2)
+                        c8acaaaed7e1a4e729d86e5c64774a16a.c4ccb412e6ff51c892d421fe46354a363 = (r(StringTable.GetString(29756))(2) Mod 2)
                     End If
 
                 End If
-                If r(GetText(29805)) IsNot DBNull.Value Then
+                If r(StringTable.GetString(29805)) IsNot DBNull.Value Then
                     ' Once this column is present, this flag is cleared. Only the selected bits of
                     ' each byte are used.
                     c0ac79750c9bb08e99216a3073b2b5976.cc27b354aeaeb5745c0bd13fdf073b656 = False
 
-                    c0ac79750c9bb08e99216a3073b2b5976.cf9339f96824bcf58dfef27a9b04f7243 = ((r(GetText(29805))(0) Mod 128) \ 64)
-                    c0ac79750c9bb08e99216a3073b2b5976.c5ea17eec486d0adfca5c58848bcf3732 = ((r(GetText(29805))(0) Mod 64) \ 32)
-                    c0ac79750c9bb08e99216a3073b2b5976.c475ffb69ed1a881fa026014e5c0a1894 = ((r(GetText(29805))(0) Mod 32) \ 16)
-                    c0ac79750c9bb08e99216a3073b2b5976.cf53802f131a0fc263a361425f243f762 = (r(GetText(29805))(0) Mod 2)
+                    c0ac79750c9bb08e99216a3073b2b5976.cf9339f96824bcf58dfef27a9b04f7243 = ((r(StringTable.GetString(29805))(0) Mod 128) \ 64)
+                    c0ac79750c9bb08e99216a3073b2b5976.c5ea17eec486d0adfca5c58848bcf3732 = ((r(StringTable.GetString(29805))(0) Mod 64) \ 32)
+                    c0ac79750c9bb08e99216a3073b2b5976.c475ffb69ed1a881fa026014e5c0a1894 = ((r(StringTable.GetString(29805))(0) Mod 32) \ 16)
+                    c0ac79750c9bb08e99216a3073b2b5976.cf53802f131a0fc263a361425f243f762 = (r(StringTable.GetString(29805))(0) Mod 2)
 
-                    If CallByName(r(GetText(29805)), GetText(29792), CallType.Get) > 1 Then
-                        c0ac79750c9bb08e99216a3073b2b5976.cf5793b142ba9b6f53a44550e6cecd4c8 = ((r(GetText(29805))(1) Mod 8) \ 4)
-                        c0ac79750c9bb08e99216a3073b2b5976.ceefaa5cc16655e6c29c0f8400b094b4c = ((r(GetText(29805))(1) Mod 4) \ 2)
+                    If CallByName(r(StringTable.GetString(29805)), StringTable.GetString(29792), CallType.Get) > 1 Then
+                        c0ac79750c9bb08e99216a3073b2b5976.cf5793b142ba9b6f53a44550e6cecd4c8 = ((r(StringTable.GetString(29805))(1) Mod 8) \ 4)
+                        c0ac79750c9bb08e99216a3073b2b5976.ceefaa5cc16655e6c29c0f8400b094b4c = ((r(StringTable.GetString(29805))(1) Mod 4) \ 2)
                     End If
 
-                    If CallByName(r(GetText(29805)), GetText(29792), CallType.Get) > 2 Then
-                        c0ac79750c9bb08e99216a3073b2b5976.c1c509e44f0336706d48dca4bc02336ef = ((r(GetText(29805))(2) Mod 4) \ 2)
+                    If CallByName(r(StringTable.GetString(29805)), StringTable.GetString(29792), CallType.Get) > 2 Then
+                        c0ac79750c9bb08e99216a3073b2b5976.c1c509e44f0336706d48dca4bc02336ef = ((r(StringTable.GetString(29805))(2) Mod 4) \ 2)
                     End If
 
                 End If
 
-                If r(GetText(29830)) IsNot DBNull.Value Then
+                If r(StringTable.GetString(29830)) IsNot DBNull.Value Then
                     ' BitConverter.ToInt64 needs at least 8 bytes starting at index 0 and uses the
                     ' machine byte order. Shorter data throws and fails the whole load.
-                    cf2c726005d70f0d41903b7308749b340.cda8daa1e836185414b73487af64f0db7 = BitConverter.ToInt64(DirectCast(r(GetText(29830)), Byte()), 0)
+                    cf2c726005d70f0d41903b7308749b340.cda8daa1e836185414b73487af64f0db7 = BitConverter.ToInt64(DirectCast(r(StringTable.GetString(29830)), Byte()), 0)
                 End If
 
-                If r(GetText(29853)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.c9faab8ab30474a0f8a9d556a79724145 = BitConverter.ToInt64(DirectCast(r(GetText(29853)), Byte()), 0)
+                If r(StringTable.GetString(29853)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.c9faab8ab30474a0f8a9d556a79724145 = BitConverter.ToInt64(DirectCast(r(StringTable.GetString(29853)), Byte()), 0)
                 End If
 
-                If r(GetText(29874)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.cb8b2bfedb9fceebf253a29871986cb6b = r(GetText(29874))
+                If r(StringTable.GetString(29874)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.cb8b2bfedb9fceebf253a29871986cb6b = r(StringTable.GetString(29874))
                     ' The flag bits come from the first Int64 only when this column equals 1.
                     ' Otherwise they come from the second Int64 if it is positive. If neither
                     ' applies, the flags keep their earlier values. Bits 4 and 5 also need the
@@ -183,10 +183,10 @@ Partial Friend Class c970b951298d0419956a933a95e307966
                     End If
                 End If
 
-                If r(GetText(29883)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a = r(GetText(29883))
-                ElseIf r(GetText(29910)) IsNot DBNull.Value Then
-                    cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a = r(GetText(29910))
+                If r(StringTable.GetString(29883)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a = r(StringTable.GetString(29883))
+                ElseIf r(StringTable.GetString(29910)) IsNot DBNull.Value Then
+                    cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a = r(StringTable.GetString(29910))
                 End If
 
                 If checkLicense Then
@@ -194,8 +194,8 @@ Partial Friend Class c970b951298d0419956a933a95e307966
                     ' when the flag is False.
                     If cf2c726005d70f0d41903b7308749b340.cfcbe43ac6c82abb23e3461f57829b82f And Not cde0b9ba08685cf5c98e3e09d6438652f() Then
                         Dim currentDate As c93b0db8d2e30c388867becf3d741c48f = ca1ee3f75fe92fb9efad0996d51daf262()
-                        If r(GetText(29937)) Is DBNull.Value Then
-                            c4e2e9bcd4e05dab57d44135169aef29a = GetText(29954)
+                        If r(StringTable.GetString(29937)) Is DBNull.Value Then
+                            c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(29954)
                             Return False
                         End If
 
@@ -203,12 +203,12 @@ Partial Friend Class c970b951298d0419956a933a95e307966
                         ' stored number must not exceed the limit. With 1400, 10 and a stored
                         ' "1800": 5 × 365 + 10 − 1800 = 35. If the stored bytes do not form a
                         ' number, CDbl throws and the outer handler returns False.
-                        If (CDbl(currentDate.c32b4d87cc5d6cc0da410e96f02abfe8b) - 1395) * 365 + currentDate.cc2a61c9590785ca45282c9994b0053b8 - CDbl(System.Text.Encoding.UTF8.GetString(CType(r(GetText(29937)), Byte()))) > cf2c726005d70f0d41903b7308749b340.ca6791e526b6c0f8466e5f1401e56a6ce Then
-                            c4e2e9bcd4e05dab57d44135169aef29a = GetText(29999)
+                        If (CDbl(currentDate.c32b4d87cc5d6cc0da410e96f02abfe8b) - 1395) * 365 + currentDate.cc2a61c9590785ca45282c9994b0053b8 - CDbl(System.Text.Encoding.UTF8.GetString(CType(r(StringTable.GetString(29937)), Byte()))) > cf2c726005d70f0d41903b7308749b340.ca6791e526b6c0f8466e5f1401e56a6ce Then
+                            c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(29999)
                             Return False
                         End If
                     ElseIf cf2c726005d70f0d41903b7308749b340.c340f0eaca11fd798505dcdef31e67faf AndAlso Not cde0b9ba08685cf5c98e3e09d6438652f() Then
-                        c4e2e9bcd4e05dab57d44135169aef29a = GetText(30054)
+                        c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(30054)
                         Return False
                     End If
                 End If
@@ -219,16 +219,16 @@ Partial Friend Class c970b951298d0419956a933a95e307966
                 If cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a <> 0 Then
                     Dim cmpUserInDeleted As Integer = cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a
                     cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a = 0
-                    dtDeletedFromSure = CType(c0c6ac9cc8d9518dc6570189d79b9587e(GetText(30081), True, 30), DataTable)
+                    dtDeletedFromSure = CType(c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(30081), True, 30), DataTable)
                     If dtDeletedFromSure IsNot Nothing AndAlso dtDeletedFromSure.Rows.Count > 0 Then
                         Dim rowForChecking As DataRow = dtDeletedFromSure.Rows(0)
-                        If rowForChecking(GetText(30156)) IsNot DBNull.Value Then
+                        If rowForChecking(StringTable.GetString(30156)) IsNot DBNull.Value Then
                             Dim bitLen As Integer = c4728029a9b67890b5a64b41811646d71.c39dedf040eac63063c02635bb7f9b39e
                             ' Tests bit bitLen of the first byte. For example, bitLen 3 gives (b
                             ' Mod 16) \ 8. The Double result counts as True when it is nonzero.
-                            If ((rowForChecking(GetText(30156))(0) Mod (2 ^ (bitLen + 1))) \ (2 ^ bitLen)) Then
-                                Dim dayFromA As Byte = r(GetText(30156))(1)
-                                Dim dayFromR As Byte = r(GetText(30156))(2)
+                            If ((rowForChecking(StringTable.GetString(30156))(0) Mod (2 ^ (bitLen + 1))) \ (2 ^ bitLen)) Then
+                                Dim dayFromA As Byte = r(StringTable.GetString(30156))(1)
+                                Dim dayFromR As Byte = r(StringTable.GetString(30156))(2)
                                 ' Only the text before the first colon is compared, and both
                                 ' bounds are inclusive.
                                 If c4728029a9b67890b5a64b41811646d71.c54823bc66b10ed862f01e2da9794fbce.Split(New Char() {":"c})(0) >= dayFromA And c4728029a9b67890b5a64b41811646d71.c54823bc66b10ed862f01e2da9794fbce.Split(New Char() {":"c})(0) <= dayFromR Then
@@ -246,13 +246,13 @@ Partial Friend Class c970b951298d0419956a933a95e307966
 
             Return True
         Catch ex As Exception
-            ex.Source = GetText(30181)
+            ex.Source = StringTable.GetString(30181)
             c61ba90f001b3b84b800ed40e2c389895(ex, False)
-            c5430f5377450edaa55b76ad522cd8079 = GetText(1142)
+            c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
             ' One known message is replaced by fixed text with a critical, right-to-left style.
             ' Any other error shows its raw message with an exclamation style.
-            If ex.Message.Contains(GetText(10420)) Then
-                c4e2e9bcd4e05dab57d44135169aef29a = GetText(10435)
+            If ex.Message.Contains(StringTable.GetString(10420)) Then
+                c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(10435)
                 ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
                 Return False
             End If

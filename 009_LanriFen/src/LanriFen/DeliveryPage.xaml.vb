@@ -26,8 +26,8 @@ Public Class DeliveryPage
 
     Private Sub DeliveryPage_Loaded(sender As Object, e As RoutedEventArgs) Handles Me.Loaded
         Try
-            Width = Globals.ScreenWidth
-            Height = Globals.ScreenHeight
+            Width = ScreenWidth
+            Height = ScreenHeight
 
             Dim bi3 As New ImageBrush(New BitmapImage(New Uri(AppDomain.CurrentDomain.BaseDirectory + "Images//FastFood1//bgIMG.jpg")))
             Background = bi3
@@ -36,30 +36,30 @@ Public Class DeliveryPage
             MainGrid.HorizontalAlignment = Windows.HorizontalAlignment.Center
             ' This centres a 1024-unit design height scaled by DpiW. For example, a 1080 high
             ' screen at DpiW 1 gives a top margin of 28.
-            MainGrid.Margin = New Thickness(0, CDbl(((Globals.ScreenHeight - (1024 * Globals.Dpi.DpiW)) / 2)), 0, 0)
+            MainGrid.Margin = New Thickness(0, CDbl(((ScreenHeight - (1024 * ScreenScale.WidthRatio)) / 2)), 0, 0)
 
             TextImage = New Windows.Controls.Image
             TextImage.Name = "logo"
             TextImage.VerticalAlignment = Windows.VerticalAlignment.Top
             TextImage.HorizontalAlignment = Windows.HorizontalAlignment.Center
             Dim Gbi As New BitmapImage
-            If Globals.settings.Language = Globals.Languages.Farsi Then
-                Gbi = Globals.GetBitmapImage("Images//logo.png", Rotation.Rotate0)
+            If Config.Language = Languages.Fa Then
+                Gbi = LoadImage("Images//logo.png", Rotation.Rotate0)
             Else
-                Gbi = Globals.GetBitmapImage("Images//Texlogo.png", Rotation.Rotate0)
+                Gbi = LoadImage("Images//Texlogo.png", Rotation.Rotate0)
             End If
             TextImage.Source = Gbi
             TextImage.Width = Gbi.PixelWidth
             TextImage.Height = Gbi.PixelHeight
             TextImage.Stretch = Stretch.Fill
-            TextImage.Margin = New Thickness(0, CDbl((189 * Globals.Dpi.DpiW)), 0, 0)
+            TextImage.Margin = New Thickness(0, CDbl((189 * ScreenScale.WidthRatio)), 0, 0)
             MainGrid.Children.Add(TextImage)
 
             Dim PicX As Decimal = 1
             Dim PicY As Decimal = 1
             ' Width scales with DpiW1 and height with DpiW.
-            Dim WidthW As Integer = CInt((249 * Globals.Dpi.DpiW1))
-            Dim HeightW As Integer = CInt((387 * Globals.Dpi.DpiW))
+            Dim WidthW As Integer = CInt((249 * ScreenScale.WidthRatio))
+            Dim HeightW As Integer = CInt((387 * ScreenScale.WidthRatio))
 
             ' CShort(True) is -1 in VB, so the sum is minus the number of enabled options and
             ' Math.Abs turns it into the count. The AddCard term uses the same condition as the
@@ -94,10 +94,10 @@ Public Class DeliveryPage
                 AddCard.VerticalAlignment = Windows.VerticalAlignment.Top
                 AddCard.HorizontalAlignment = Windows.HorizontalAlignment.Center
                 Dim Masterbi As New BitmapImage
-                Masterbi = Globals.GetBitmapImage("Images//FastFood1//Banksell.png", Rotation.Rotate0)
+                Masterbi = LoadImage("Images//FastFood1//Banksell.png", Rotation.Rotate0)
                 AddCard.Source = Masterbi
                 AddCard.Width = WidthW * PicX
-                AddCard.Height = CDbl(324 * PicX * Globals.Dpi.DpiW)
+                AddCard.Height = CDbl(324 * PicX * ScreenScale.WidthRatio)
                 AddCard.Margin = New Thickness(points(n).X, points(n).Y, 0, 0)
                 Dim idx As Integer = MainGrid.Children.Add(AddCard)
                 n += 1
@@ -109,10 +109,10 @@ Public Class DeliveryPage
                 VisaCard.VerticalAlignment = Windows.VerticalAlignment.Top
                 VisaCard.HorizontalAlignment = Windows.HorizontalAlignment.Center
                 Dim Visabi As New BitmapImage
-                Visabi = Globals.GetBitmapImage("Images//FastFood1//Sadadsell.png", Rotation.Rotate0)
+                Visabi = LoadImage("Images//FastFood1//Sadadsell.png", Rotation.Rotate0)
                 VisaCard.Source = Visabi
                 VisaCard.Width = WidthW * PicX
-                VisaCard.Height = CDbl(324 * PicX * Globals.Dpi.DpiW)
+                VisaCard.Height = CDbl(324 * PicX * ScreenScale.WidthRatio)
                 VisaCard.Margin = New Thickness(points(n).X, points(n).Y, 0, 0)
                 Dim idx As Integer = MainGrid.Children.Add(VisaCard)
                 n += 1
@@ -124,10 +124,10 @@ Public Class DeliveryPage
                 BahmanCard.VerticalAlignment = Windows.VerticalAlignment.Top
                 BahmanCard.HorizontalAlignment = Windows.HorizontalAlignment.Center
                 Dim Bahmanbi As New BitmapImage
-                Bahmanbi = Globals.GetBitmapImage("Images//FastFood1//Enercell.png", Rotation.Rotate0)
+                Bahmanbi = LoadImage("Images//FastFood1//Enercell.png", Rotation.Rotate0)
                 BahmanCard.Source = Bahmanbi
                 BahmanCard.Width = WidthW * PicX
-                BahmanCard.Height = CDbl(324 * PicX * Globals.Dpi.DpiW)
+                BahmanCard.Height = CDbl(324 * PicX * ScreenScale.WidthRatio)
                 BahmanCard.Margin = New Thickness(points(n).X, points(n).Y, 0, 0)
                 Dim idx As Integer = MainGrid.Children.Add(BahmanCard)
                 n += 1
@@ -139,10 +139,10 @@ Public Class DeliveryPage
                 AyandehCard.VerticalAlignment = Windows.VerticalAlignment.Top
                 AyandehCard.HorizontalAlignment = Windows.HorizontalAlignment.Center
                 Dim Ayandehbi As New BitmapImage
-                Ayandehbi = Globals.GetBitmapImage("Images//FastFood1//cash.png", Rotation.Rotate0)
+                Ayandehbi = LoadImage("Images//FastFood1//cash.png", Rotation.Rotate0)
                 AyandehCard.Source = Ayandehbi
                 AyandehCard.Width = WidthW * PicX
-                AyandehCard.Height = CDbl(324 * PicX * Globals.Dpi.DpiW)
+                AyandehCard.Height = CDbl(324 * PicX * ScreenScale.WidthRatio)
                 AyandehCard.Margin = New Thickness(points(n).X, points(n).Y, 0, 0)
                 Dim idx As Integer = MainGrid.Children.Add(AyandehCard)
                 n += 1
@@ -150,17 +150,17 @@ Public Class DeliveryPage
 
             Dim bi As New BitmapImage
             BackButton.Name = "BackButton"
-            bi = Globals.GetBitmapImage("Images//BackButtonF.png", Rotation.Rotate0)
+            bi = LoadImage("Images//BackButtonF.png", Rotation.Rotate0)
             BackButton.Width = bi.PixelWidth
             BackButton.Height = bi.PixelHeight
             BackButton.Source = bi
             ' A negative left margin of the logo width pulls the back button left of the centred
             ' logo.
-            BackButton.Margin = New Thickness(-(TextImage.Width), CDbl((107 * Globals.Dpi.DpiW)), 0, 0)
+            BackButton.Margin = New Thickness(-(TextImage.Width), CDbl((107 * ScreenScale.WidthRatio)), 0, 0)
             BackButton.VerticalAlignment = Windows.VerticalAlignment.Top
             BackButton.HorizontalAlignment = Windows.HorizontalAlignment.Center
             Dim ix As Integer = MainGrid.Children.Add(BackButton)
-            If Globals.IsTouchActive Then
+            If IsTouchScreen Then
                 ' Handlers are attached to all four option images, including ones never added to
                 ' the grid. Those stay as the field's empty Image and receive no input. Back
                 ' reacts on release, and the options react on press.
@@ -178,7 +178,7 @@ Public Class DeliveryPage
             End If
         Catch ex As Exception
             ex.Source = "DeliveryPage.xaml.vb/DeliveryPage_Loaded : "
-            Globals.Monitorerror(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -319,9 +319,9 @@ Public Class DeliveryPage
                         AddCardImg = New Windows.Controls.Image
                         AddCardImg.Name = "Card"
                         Addbi = New BitmapImage
-                        Addbi = Globals.GetBitmapImage("Images//FastFood1//SmallCard.png", Rotation.Rotate0)
+                        Addbi = LoadImage("Images//FastFood1//SmallCard.png", Rotation.Rotate0)
                         AddCardImg.Stretch = Stretch.Fill
-                        If Globals.settings.Language = Globals.Languages.Farsi Then
+                        If Config.Language = Languages.Fa Then
                             ' In Farsi the card is drawn at two thirds of its pixel width.
                             AddCardImg.Width = Addbi.PixelWidth / 1.5
                         Else
@@ -333,7 +333,7 @@ Public Class DeliveryPage
                         AddCardImg.IsHitTestVisible = True
                         AddCardImg.Tag = Globals.SaloonList(i).SaloonId
                         A1.Children.Add(AddCardImg)
-                        If Globals.IsTouchActive Then
+                        If IsTouchScreen Then
                             AddHandler AddCardImg.TouchDown, AddressOf Pay_Down
                         Else
                             AddHandler AddCardImg.MouseDown, AddressOf Pay_Down
@@ -342,7 +342,7 @@ Public Class DeliveryPage
                         tbImg = New Windows.Controls.Image
                         tbImg.Name = "Logo"
                         Addbi = New BitmapImage
-                        Addbi = Globals.GetBitmapImage("Images//Addresses//" + CStr(Globals.SaloonList(i).SaloonId) + ".PNG", Rotation.Rotate0)
+                        Addbi = LoadImage("Images//Addresses//" + CStr(Globals.SaloonList(i).SaloonId) + ".PNG", Rotation.Rotate0)
                         tbImg.Width = AddCardImg.Width / 2
                         tbImg.Height = AddCardImg.Height - 10
                         tbImg.Source = Addbi
@@ -371,7 +371,7 @@ Public Class DeliveryPage
             End If
         Catch ex As Exception
             ex.Source = "DeliveryPage.xaml.vb/Pay_Down : "
-            Globals.Monitorerror(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -386,7 +386,7 @@ Public Class DeliveryPage
             Dim AddImg As New Image
             Dim Addbi As New BitmapImage
             Addbi = New BitmapImage
-            Addbi = Globals.GetBitmapImage("Images//FastFood1//SmallCard.png", Rotation.Rotate0)
+            Addbi = LoadImage("Images//FastFood1//SmallCard.png", Rotation.Rotate0)
             Dim tb = New TextBox
             Dim CardcolumnN As Integer = 2
             ' Despite its name, rowsN is the number of cards per row: logo width minus 20, divided
@@ -420,7 +420,7 @@ Public Class DeliveryPage
                     AddImg.IsHitTestVisible = True
                     AddImg.Tag = DataLayer.GritOnline(i).SaloonId
                     A1.Children.Add(AddImg)
-                    If Globals.IsTouchActive Then
+                    If IsTouchScreen Then
                         AddHandler AddImg.TouchDown, AddressOf Pay_Down
                     Else
                         AddHandler AddImg.MouseDown, AddressOf Pay_Down
@@ -463,13 +463,13 @@ Public Class DeliveryPage
                         ' The left margin is (card width + 2) * (column * 2 - rowsN). With width
                         ' 250 and rowsN 3, the columns get -756, -252 and 252. Each row is card
                         ' height + 2 lower, starting 60*DpiW above AddCard's top.
-                        A1.Margin = New Thickness((AddImg.Width + CardcolumnN) * ((i Mod rowsN) * 2 - rowsN), AddCard.Margin.Top - CDbl(60 * Globals.Dpi.DpiW) + (i \ rowsN) * (AddImg.Height + CardcolumnN), 0, 0)
+                        A1.Margin = New Thickness((AddImg.Width + CardcolumnN) * ((i Mod rowsN) * 2 - rowsN), AddCard.Margin.Top - CDbl(60 * ScreenScale.WidthRatio) + (i \ rowsN) * (AddImg.Height + CardcolumnN), 0, 0)
                     Else
                         ' This is the number of cards in the last row, which replaces rowsN in the
                         ' offset. For the 7-entry example it is 1, so index 6 gets (0 * 2 - 1) *
                         ' 252 = -252.
                         lastRowN = DataLayer.GritOnline.Length - (DataLayer.GritOnline.Length \ rowsN) * rowsN
-                        A1.Margin = New Thickness((AddImg.Width + CardcolumnN) * ((i Mod rowsN) * 2 - lastRowN), AddCard.Margin.Top - CDbl(60 * Globals.Dpi.DpiW) + (i \ rowsN) * (AddImg.Height + CardcolumnN), 0, 0)
+                        A1.Margin = New Thickness((AddImg.Width + CardcolumnN) * ((i Mod rowsN) * 2 - lastRowN), AddCard.Margin.Top - CDbl(60 * ScreenScale.WidthRatio) + (i \ rowsN) * (AddImg.Height + CardcolumnN), 0, 0)
                     End If
                 End If
             Next

@@ -28,8 +28,8 @@ Public Class GuestNumberPage
     Public Event DenyDown()
     Public LastClick As Boolean
     Private Sub GuestNumberPage_Loaded(sender As Object, e As RoutedEventArgs) Handles MyClass.Loaded
-        Me.Width = REC_WIDTH
-        Me.Height = REC_HEIGHT
+        Me.Width = ScreenWidth
+        Me.Height = ScreenHeight
 
 
         Dim backBrush As New ImageBrush(New BitmapImage(New Uri(AppDomain.CurrentDomain.BaseDirectory & ImgSplash)))
@@ -37,18 +37,18 @@ Public Class GuestNumberPage
 
         MainGrid.VerticalAlignment = Windows.VerticalAlignment.Top
         MainGrid.HorizontalAlignment = Windows.HorizontalAlignment.Center
-        ' Centres a 1024-unit-tall design vertically. For example, REC_HEIGHT 1200 with ScaleHt 1
+        ' Centres a 1024-unit-tall design vertically. For example, ScreenHeight 1200 with ScaleHt 1
         ' gives a top margin of 88.
-        MainGrid.Margin = New Thickness(0, (REC_HEIGHT - 1024 * ScreenScale.ScaleHt) / 2, 0, 0)
+        MainGrid.Margin = New Thickness(0, (ScreenHeight - 1024 * ScreenScale.HeightRatio) / 2, 0, 0)
         '--------------------------------------Person Number--------------------------------------------
         Dim PersonNum As New System.Windows.Controls.Image
         Dim Source As New BitmapImage
-        Source = FullSourceAddress(ImgPersonNum, 0)
+        Source = LoadImage(ImgPersonNum, 0)
         ' Sized from the bitmap's pixel dimensions, so this image is not scaled by ScreenScale.
         PersonNum.Width = Source.PixelWidth
         PersonNum.Height = Source.PixelHeight
         PersonNum.Source = Source
-        PersonNum.Margin = New Thickness(0, 186 * ScreenScale.ScaleHt, 0, 0)
+        PersonNum.Margin = New Thickness(0, 186 * ScreenScale.HeightRatio, 0, 0)
         PersonNum.VerticalAlignment = Windows.VerticalAlignment.Top
         PersonNum.HorizontalAlignment = Windows.HorizontalAlignment.Center
         MainGrid.Children.Add(PersonNum)
@@ -56,14 +56,14 @@ Public Class GuestNumberPage
         Dim LineArr(2) As Integer
         Dim LineArr_V(3) As Integer
         '------------
-        LineArr(0) = -150 * ScreenScale.ScaleW
+        LineArr(0) = -150 * ScreenScale.WidthRatio
         LineArr(1) = 0
-        LineArr(2) = 150 * ScreenScale.ScaleW
+        LineArr(2) = 150 * ScreenScale.WidthRatio
         '------------
-        LineArr_V(0) = 509 * ScreenScale.ScaleHt
-        LineArr_V(1) = 583 * ScreenScale.ScaleHt
-        LineArr_V(2) = 657 * ScreenScale.ScaleHt
-        LineArr_V(3) = 731 * ScreenScale.ScaleHt
+        LineArr_V(0) = 509 * ScreenScale.HeightRatio
+        LineArr_V(1) = 583 * ScreenScale.HeightRatio
+        LineArr_V(2) = 657 * ScreenScale.HeightRatio
+        LineArr_V(3) = 731 * ScreenScale.HeightRatio
         '-------------
         Dim NumBox_ImgArr(11) As Image
         NumBox_ImgArr(0) = Ima_One
@@ -129,10 +129,10 @@ Public Class GuestNumberPage
             NumBox_ImgArr(i).Name = NumBtnArr(i)
             NumBox_ImgArr(i).VerticalAlignment = Windows.VerticalAlignment.Top
             NumBox_ImgArr(i).HorizontalAlignment = Windows.HorizontalAlignment.Center
-            NumBox_ImgArr(i).Width = 64 * ScreenScale.ScaleW
-            NumBox_ImgArr(i).Height = 64 * ScreenScale.ScaleHt
+            NumBox_ImgArr(i).Width = 64 * ScreenScale.WidthRatio
+            NumBox_ImgArr(i).Height = 64 * ScreenScale.HeightRatio
             Source = New BitmapImage
-            Source = FullSourceAddress(ImgNumberBox_Initial, 0)
+            Source = LoadImage(ImgNumberBox_Initial, 0)
             NumBox_ImgArr(i).Source = Source
             ' With Center alignment a left margin shifts the key by half its value. The -150/0/150
             ' columns land 75 scaled units either side of centre. The -50 lifts every row by a
@@ -142,11 +142,11 @@ Public Class GuestNumberPage
         Next
         '-----------------------------------------Number back---------------------------------
         Source = New BitmapImage
-        Source = FullSourceAddress(ImgNumBack, 0)
+        Source = LoadImage(ImgNumBack, 0)
         NumBack.Width = Source.PixelWidth
         NumBack.Height = Source.PixelHeight
         NumBack.Source = Source
-        NumBack.Margin = New Thickness(0, 475 * ScreenScale.ScaleHt, 0, 0)
+        NumBack.Margin = New Thickness(0, 475 * ScreenScale.HeightRatio, 0, 0)
         NumBack.VerticalAlignment = Windows.VerticalAlignment.Top
         NumBack.HorizontalAlignment = Windows.HorizontalAlignment.Center
         ' NumBack is added after the keys and sits above them. Disabling hit testing lets presses
@@ -157,16 +157,16 @@ Public Class GuestNumberPage
         '--------------------------------------Deny------------------------------------------
         Source = New BitmapImage
         Deny.Name = NameDeny
-        Source = FullSourceAddress(ImgDeny, 0)
+        Source = LoadImage(ImgDeny, 0)
         Deny.Width = Source.PixelWidth
         Deny.Height = Source.PixelHeight
         Deny.Source = Source
-        Deny.Margin = New Thickness(-700 * ScreenScale.ScaleW, 107 * ScreenScale.ScaleHt, 0, 0)
+        Deny.Margin = New Thickness(-700 * ScreenScale.WidthRatio, 107 * ScreenScale.HeightRatio, 0, 0)
         Deny.VerticalAlignment = Windows.VerticalAlignment.Top
         Deny.HorizontalAlignment = Windows.HorizontalAlignment.Center
         MainGrid.Children.Add(Deny)
         '-------------------------------------------------------------------------
-        If GlobalHardTouch = True Then
+        If IsTouchScreen = True Then
             ' Touch mode wires TouchUp/TouchDown; otherwise the mouse events are used. The
             ' handlers' loose signatures rely on relaxed delegate conversion.
             AddHandler Deny.TouchUp, AddressOf Ima_Deny_Up
@@ -189,12 +189,12 @@ Public Class GuestNumberPage
     End Sub
     '*********************************************Touch Event**************************************************
     Private Sub Ima_GuestNumber_Down(sender As Image, e As EventArgs)
-        ' BeginInvoke queues the sound on SoundDispatcher and returns at once, so the key image
+        ' BeginInvoke queues the sound on Dispatcher and returns at once, so the key image
         ' changes without waiting for playback.
-        SoundDispatcher.BeginInvoke(DispatcherPriority.Background, New PlaySoundDelegate(AddressOf PlaySound), SoundKind.KeyDown)
+        Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.KeyDown)
 
         Dim Source As New BitmapImage
-        Source = FullSourceAddress(ImgNumberBox_Down, 0)
+        Source = LoadImage(ImgNumberBox_Down, 0)
         sender.Source = Source
 
     End Sub
@@ -202,7 +202,7 @@ Public Class GuestNumberPage
     Private Sub Ima_GuestNumber_Up(sender As Image, e As EventArgs)
         Dim Source As New BitmapImage
 
-        Source = FullSourceAddress(ImgNumberBox_Up, 0)
+        Source = LoadImage(ImgNumberBox_Up, 0)
         sender.Source = Source
 
         ' Appends whatever follows "Ima_" in the key's Name, so the text added depends on the
@@ -215,7 +215,7 @@ Public Class GuestNumberPage
         Try
             TmrMainWindowContactKeyboard.[Stop]()
             TmrMainWindowNewActivation.[Stop]()
-            SoundDispatcher.BeginInvoke(DispatcherPriority.Background, New PlaySoundDelegate(AddressOf PlaySound), SoundKind.KeyUp)
+            Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.KeyUp)
 
 
             ' Latch shared with the Deny key: only the first press on either raises an event.
@@ -226,14 +226,14 @@ Public Class GuestNumberPage
                 RaiseEvent ApproveDown()
             End If
         Catch ex As Exception
-            Log(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
     Private Sub Ima_Deny_Up()
         TmrMainWindowContactKeyboard.[Stop]()
         TmrMainWindowNewActivation.[Stop]()
-        SoundDispatcher.BeginInvoke(DispatcherPriority.Background, New PlaySoundDelegate(AddressOf PlaySound), SoundKind.KeyUp)
+        Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.KeyUp)
 
         If LastClick = False Then
             LastClick = True

@@ -13,7 +13,7 @@ Partial Public Class MainWindow
 #Region "variable"
     Dim TextBox_OnScreen As TextBox
     Dim _actPage As Page
-    Public MyDispatcher As Object
+    Public MyDispatcher As Object = Me.Dispatcher
     Dim OkStat As Boolean
     Dim StopStart As Boolean
     Dim StopStart2 As Boolean
@@ -43,7 +43,6 @@ Partial Public Class MainWindow
     Dim IsFirstOpen As Boolean
     Dim IsAgreeClk As Boolean
     Dim IsAgreeShow As Boolean
-    Friend WithEvents MyGrid As Grid
 #End Region
 
     ''' <summary>
@@ -67,7 +66,7 @@ Partial Public Class MainWindow
                 Else
                     IsSale = True
                 End If
-                imgMsg = New Canvas With {.Margin = New Thickness(92 * ScreenRatio.w, 34 * ScreenRatio.h, 0, 0)}
+                imgMsg = New Canvas With {.Margin = New Thickness(92 * ScreenScale.WidthRatio, 34 * ScreenScale.HeightRatio, 0, 0)}
                 MainCanvas.Children.Add(imgMsg)
                 ' The dialog draws over siblings with a lower ZIndex.
                 Panel.SetZIndex(imgMsg, 4)
@@ -75,7 +74,7 @@ Partial Public Class MainWindow
                 img = New Image
                 bit = New BitmapImage
                 img.Name = "ImgMSG_a"
-                bit = GetImagePath("Msg_2.png", Rotation.Rotate0)
+                bit = LoadImage("Msg_2.png", Rotation.Rotate0)
                 ' The image is sized from the bitmap's pixels, while only the margins are scaled
                 ' by ScreenRatio.
                 img.Width = bit.PixelWidth
@@ -87,15 +86,15 @@ Partial Public Class MainWindow
                 img = New Image
                 bit = New BitmapImage
                 img.Name = "ImgYes_a"
-                bit = GetImagePath("Msg_3.png", Rotation.Rotate0)
+                bit = LoadImage("Msg_3.png", Rotation.Rotate0)
                 img.Width = bit.PixelWidth
                 img.Height = bit.PixelHeight
                 img.Source = bit
-                img.Margin = New Thickness(234 * ScreenRatio.w, 75 * ScreenRatio.h, 0, 0)
+                img.Margin = New Thickness(234 * ScreenScale.WidthRatio, 75 * ScreenScale.HeightRatio, 0, 0)
                 imgMsg.Children.Add(img)
                 ' Only one input event is wired, because WPF promotes touch to mouse events and
                 ' wiring both could fire a tap twice.
-                If isTouch Then
+                If IsTouchScreen Then
                     AddHandler img.TouchDown, AddressOf ExiteIma_Down
                 Else
                     AddHandler img.MouseDown, AddressOf ExiteIma_Down
@@ -105,21 +104,21 @@ Partial Public Class MainWindow
                 img = New Image
                 bit = New BitmapImage
                 img.Name = "ImgNo_a"
-                bit = GetImagePath("Msg_4.png", Rotation.Rotate0)
+                bit = LoadImage("Msg_4.png", Rotation.Rotate0)
                 img.Width = bit.PixelWidth
                 img.Height = bit.PixelHeight
                 img.Source = bit
-                img.Margin = New Thickness(70 * ScreenRatio.w, 75 * ScreenRatio.h, 0, 0)
+                img.Margin = New Thickness(70 * ScreenScale.WidthRatio, 75 * ScreenScale.HeightRatio, 0, 0)
                 imgMsg.Children.Add(img)
-                If isTouch Then
+                If IsTouchScreen Then
                     AddHandler img.TouchDown, AddressOf ExiteIma_Down
                 Else
                     AddHandler img.MouseDown, AddressOf ExiteIma_Down
                 End If
             ElseIf sender.Name = "ImgYes_a" Then
                 RecordVal = False
-                SoundPlayerAction.Stop()
-                SoundPlayerAction1.Stop()
+                mplayer.Stop()
+                mplayer1.Stop()
                 tim.Stop()
                 tim.Enabled = False
 
@@ -239,7 +238,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' The method name is set as Source so the log shows where the error came from.
             ex.Source = "ExiteIma_Down"
-            GC_V1.LogHnadller(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         ' This runs after every branch, including when an exception was logged, because it sits
         ' outside the Try.

@@ -67,17 +67,17 @@ Namespace LanriFen
                 End If
                 ' Compact with eight or fewer per column overrides this scaled value below with an
                 ' unscaled 123.
-                g_imageheight = g_imageheight * ObjectScaleRatio.y
+                g_imageheight = g_imageheight * ScreenScale.HeightRatio
                 If ShopData.LocalReadKiosklayout = Kiosklayout.Compact Then
                     g_categoryfontsize = 12
                     G_CatBtnHeigth = 5
                     If (g_counttoshowpercolumn <= 8) Then
                         g_categoryheigth = 3
-                        g_categoryimagetop = 190 * ObjectScaleRatio.y
+                        g_categoryimagetop = 190 * ScreenScale.HeightRatio
                         g_imageheight = 123
                     Else
                         g_categoryheigth = 2
-                        g_categoryimagetop = 314 * ObjectScaleRatio.y
+                        g_categoryimagetop = 314 * ScreenScale.HeightRatio
                     End If
 
                 Else
@@ -93,15 +93,15 @@ Namespace LanriFen
                     End If
                 End If
                 ' The values above are in design pixels and are scaled only after the branch is
-                ' chosen. For example, with ObjectScaleRatio.y = 1.5 a button height of 28 becomes
+                ' chosen. For example, with ScreenScale.HeightRatio = 1.5 a button height of 28 becomes
                 ' 42.
-                G_BtnHeigth = G_BtnHeigth * ObjectScaleRatio.y
-                G_BtnFirstTextTop = G_BtnFirstTextTop * ObjectScaleRatio.y
-                G_BtnFirstTop = G_BtnFirstTop * ObjectScaleRatio.y
-                G_categoryfirstimage = G_categoryfirstimage * ObjectScaleRatio.y
+                G_BtnHeigth = G_BtnHeigth * ScreenScale.HeightRatio
+                G_BtnFirstTextTop = G_BtnFirstTextTop * ScreenScale.HeightRatio
+                G_BtnFirstTop = G_BtnFirstTop * ScreenScale.HeightRatio
+                G_categoryfirstimage = G_categoryfirstimage * ScreenScale.HeightRatio
 
                 ' Screens that are not fast-touch get double the category height.
-                If Not ShopData.LocalReadisfasttouch Then g_categoryheigth = g_categoryheigth * 2
+                If Not IsTouchScreen Then g_categoryheigth = g_categoryheigth * 2
 
                 Dim NewImageTop = New Image
                 Dim NewImage = New BitmapImage
@@ -125,7 +125,7 @@ Namespace LanriFen
                     NewImageTop = New Image
                     NewImageTop.Name = "NewImageTop"
                     NewImage = New BitmapImage
-                    NewImage = RotateBitmapImage("images/MainImage_Top.png", Rotation.Rotate0)
+                    NewImage = LoadImage("images/MainImage_Top.png", Rotation.Rotate0)
                     NewImageTop.Stretch = Stretch.Fill
                     NewImageTop.Width = ScreenWidth
                     ' The image is stretched to the full screen width but keeps the bitmap's
@@ -149,9 +149,9 @@ Namespace LanriFen
                 NewImage = New BitmapImage
 
                 If g_counttoshowpercolumn > 6 And ShopData.LocalReadKiosklayout = Kiosklayout.Portrait Or g_counttoshowpercolumn <= 8 And ShopData.LocalReadKiosklayout = Kiosklayout.Compact Or g_counttoshowpercolumn > 8 And Not ShopData.LocalReadKiosklayout = Kiosklayout.Portrait Then
-                    NewImage = RotateBitmapImage("images/MainImage_TopMain.png", Rotation.Rotate0)
+                    NewImage = LoadImage("images/MainImage_TopMain.png", Rotation.Rotate0)
                 Else
-                    NewImage = RotateBitmapImage("images/MainImage_TopMain_Porttrait.png", Rotation.Rotate0)
+                    NewImage = LoadImage("images/MainImage_TopMain_Porttrait.png", Rotation.Rotate0)
                 End If
                 NewImageTop.Stretch = Stretch.Fill
                 NewImageTop.Width = ScreenWidth
@@ -171,7 +171,7 @@ Namespace LanriFen
                 If ShopData.LocalReadKiosklayout = Kiosklayout.Portrait And g_counttoshowpercolumn > 5 Then
                     img_leftarrow.VerticalAlignment = VerticalAlignment.Top
                     img_leftarrow.HorizontalAlignment = HorizontalAlignment.Left
-                    NewImage = RotateBitmapImage("images/Btn_Prev.png", Rotation.Rotate0)
+                    NewImage = LoadImage("images/Btn_Prev.png", Rotation.Rotate0)
 
                     img_leftarrow.Margin = New Thickness(0, 0, 0, 0)
                     MyGrid.Children.Add(img_leftarrow)
@@ -180,7 +180,7 @@ Namespace LanriFen
                     img_leftarrow.Width = NewImage.PixelWidth - 10
                     img_leftarrow.Height = NewImage.PixelHeight - 10
                 Else
-                    NewImage = RotateBitmapImage("images/Btn_Prev.png", Rotation.Rotate0)
+                    NewImage = LoadImage("images/Btn_Prev.png", Rotation.Rotate0)
                     img_leftarrow.Margin = New Thickness(0, 28, 0, 0)
                     MainCanvas.Children.Add(img_leftarrow)
                     Panel.SetZIndex(img_leftarrow, 5)
@@ -199,9 +199,9 @@ Namespace LanriFen
                 Dim NewImageLine = New BitmapImage
                 ' This bitmap is shared as the source of every separator placed between tiles.
                 If g_counttoshowpercolumn > 6 And ShopData.LocalReadKiosklayout = Kiosklayout.Portrait Or g_counttoshowpercolumn <= 8 And ShopData.LocalReadKiosklayout = Kiosklayout.Compact Or g_counttoshowpercolumn > 8 And Not ShopData.LocalReadKiosklayout = Kiosklayout.Portrait Then
-                    NewImageLine = RotateBitmapImage("images/Btn_left_porttrait.png", Rotation.Rotate0)
+                    NewImageLine = LoadImage("images/Btn_left_porttrait.png", Rotation.Rotate0)
                 Else
-                    NewImageLine = RotateBitmapImage("images/Btn_left.png", Rotation.Rotate0)
+                    NewImageLine = LoadImage("images/Btn_left.png", Rotation.Rotate0)
                 End If
 
                 NewImage = New BitmapImage
@@ -211,15 +211,15 @@ Namespace LanriFen
                 MainCanvas.Children.Remove(img_rightarrow)
 
                 If g_counttoshowpercolumn <= 6 And ShopData.LocalReadKiosklayout = Kiosklayout.Landscape Or g_counttoshowpercolumn <= 4 And ShopData.LocalReadKiosklayout = Kiosklayout.Portrait Then
-                    NewImage = RotateBitmapImage("images/Btn_right_porttrait.png", Rotation.Rotate0)
+                    NewImage = LoadImage("images/Btn_right_porttrait.png", Rotation.Rotate0)
                 Else
                     If g_counttoshowpercolumn <= 8 And Not (ShopData.LocalReadKiosklayout = Kiosklayout.Compact) Then
-                        NewImage = RotateBitmapImage("images/Btn_right.png", Rotation.Rotate0)
+                        NewImage = LoadImage("images/Btn_right.png", Rotation.Rotate0)
                     Else
                         If g_counttoshowpercolumn <= 12 Then
-                            NewImage = RotateBitmapImage("images/Btn_right1.png", Rotation.Rotate0)
+                            NewImage = LoadImage("images/Btn_right1.png", Rotation.Rotate0)
                         Else
-                            NewImage = RotateBitmapImage("images/Btn_right.png", Rotation.Rotate0)
+                            NewImage = LoadImage("images/Btn_right.png", Rotation.Rotate0)
                         End If
                     End If
                 End If
@@ -257,21 +257,21 @@ Namespace LanriFen
                     Dim Textn As New TextBox
                     Textn.Name = "txttitle" & i
                     'Creating Main Letters Functionality
-                    Textn.Width = 170 * ObjectScaleRatio.x
-                    Textn.Height = 90 * ObjectScaleRatio.y
+                    Textn.Width = 170 * ScreenScale.WidthRatio
+                    Textn.Height = 90 * ScreenScale.HeightRatio
                     Textn.Text = PCData_GoodList(i).goodname
-                    If ShopData.LocalReadlanguage1 = LanguageType.En Then
+                    If Config.Language = Languages.En Then
                         Textn.Style = TryCast(Me.FindResource("txtstylebulanji"), Style)
-                        Textn.FontFamily = New System.Windows.Media.FontFamily(ShopData.LocalReadlanguage1pos)
-                        Textn.FontSize = 20 * ObjectScaleRatio.x
+                        Textn.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
+                        Textn.FontSize = 20 * ScreenScale.WidthRatio
 
 
-                        Textn.FontFamily = New System.Windows.Media.FontFamily(ShopData.LocalReadlanguage1pos)
+                        Textn.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
                     Else
                         Textn.Style = TryCast(Me.FindResource("txtstylebulanji"), Style)
-                        Textn.FontFamily = New System.Windows.Media.FontFamily(ShopData.LocalReadlanguage2pos)
-                        Textn.FontSize = 25 * ObjectScaleRatio.x
-                        Textn.FontFamily = New System.Windows.Media.FontFamily(ShopData.LocalReadlanguage2pos)
+                        Textn.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
+                        Textn.FontSize = 25 * ScreenScale.WidthRatio
+                        Textn.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
                     End If
                     Textn.TextWrapping = TextWrapping.Wrap
 
@@ -316,38 +316,38 @@ Namespace LanriFen
 
                     CustomImage.Name = "img_main" & i
                     NewImage = New BitmapImage
-                    NewImage = RotateBitmapImage("images/uploaded/" & PCData_GoodList(i).goodimage, Rotation.Rotate0)
+                    NewImage = LoadImage("images/uploaded/" & PCData_GoodList(i).goodimage, Rotation.Rotate0)
 
 
                     If g_counttoshowpercolumn <= 5 And ShopData.LocalReadKiosklayout = Kiosklayout.Portrait Or g_counttoshowpercolumn <= 6 And ShopData.LocalReadKiosklayout = Kiosklayout.Landscape Then
-                        Textn.Width = 170 * ObjectScaleRatio.x
-                        CustomImage.Width = 170 * ObjectScaleRatio.x
+                        Textn.Width = 170 * ScreenScale.WidthRatio
+                        CustomImage.Width = 170 * ScreenScale.WidthRatio
                         CustomImage.Height = CustomImage.Width
                     Else
                         If g_counttoshowpercolumn <= 6 And ShopData.LocalReadKiosklayout = Kiosklayout.Portrait OrElse g_counttoshowpercolumn <= 8 And ShopData.LocalReadKiosklayout = Kiosklayout.Landscape Then
-                            Textn.Width = 134 * ObjectScaleRatio.x
-                            CustomImage.Width = 134 * ObjectScaleRatio.x
+                            Textn.Width = 134 * ScreenScale.WidthRatio
+                            CustomImage.Width = 134 * ScreenScale.WidthRatio
 
                             ' This size keeps a 4:3 aspect ratio.
                             CustomImage.Height = CustomImage.Width * 3 / 4
                         Else
                             If g_counttoshowpercolumn <= 12 And Not (ShopData.LocalReadKiosklayout = Kiosklayout.Portrait) Then
-                                Textn.Width = 151 * ObjectScaleRatio.x
-                                CustomImage.Width = 151 * ObjectScaleRatio.x
+                                Textn.Width = 151 * ScreenScale.WidthRatio
+                                CustomImage.Width = 151 * ScreenScale.WidthRatio
                                 CustomImage.Height = CustomImage.Width
                             Else
                                 If PCData_GoodList.Length > 6 Then
-                                    Textn.Width = 134 * ObjectScaleRatio.x
+                                    Textn.Width = 134 * ScreenScale.WidthRatio
 
-                                    CustomImage.Width = 134 * ObjectScaleRatio.x
+                                    CustomImage.Width = 134 * ScreenScale.WidthRatio
 
 
                                     CustomImage.Height = CustomImage.Width
 
                                 Else
-                                    Textn.Width = 134 * ObjectScaleRatio.x
+                                    Textn.Width = 134 * ScreenScale.WidthRatio
 
-                                    CustomImage.Width = 134 * ObjectScaleRatio.x
+                                    CustomImage.Width = 134 * ScreenScale.WidthRatio
 
 
                                     CustomImage.Height = CustomImage.Width
@@ -439,7 +439,7 @@ Namespace LanriFen
 
                 MainLayoutTop.Name = "MainLayoutTop"
                 MainLayoutTop.Stretch = Stretch.Fill
-                NewImage = RotateBitmapImage("images/LogoImage.png", Rotation.Rotate0)
+                NewImage = LoadImage("images/LogoImage.png", Rotation.Rotate0)
                 MainLayoutTop.Width = NewImage.PixelWidth
                 MainLayoutTop.Height = NewImage.PixelHeight
                 MainLayoutTop.Source = NewImage
@@ -458,7 +458,7 @@ Namespace LanriFen
                 MainLayoutDown.Stretch = Stretch.Fill
 
                 NewImage = New BitmapImage
-                NewImage = RotateBitmapImage("images/LogoImage.png", Rotation.Rotate0)
+                NewImage = LoadImage("images/LogoImage.png", Rotation.Rotate0)
                 MainLayoutDown.Width = NewImage.PixelWidth
                 MainLayoutDown.Height = NewImage.PixelHeight
                 MainLayoutDown.Source = NewImage
@@ -486,7 +486,7 @@ Namespace LanriFen
 
 
                 NewImage = New BitmapImage
-                NewImage = RotateBitmapImage("images/ProgressImage.png", Rotation.Rotate0)
+                NewImage = LoadImage("images/ProgressImage.png", Rotation.Rotate0)
                 img_bottomboxleft.Width = NewImage.PixelWidth
                 img_bottomboxleft.Height = NewImage.PixelHeight
                 img_bottomboxleft.Source = NewImage
@@ -505,7 +505,7 @@ Namespace LanriFen
 
 
                 NewImage = New BitmapImage
-                NewImage = RotateBitmapImage("images/ProgressImage.png", Rotation.Rotate0)
+                NewImage = LoadImage("images/ProgressImage.png", Rotation.Rotate0)
                 img_bottomboxright.Width = NewImage.PixelWidth
                 img_bottomboxright.Height = NewImage.PixelHeight
                 img_bottomboxright.Source = NewImage
@@ -528,7 +528,7 @@ Namespace LanriFen
                 ' Source is set so the report names this screen.
                 ex.Source = "Main.xaml"
 
-                ExceptionError(ex, False)
+                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
             End Try
         End Sub
 

@@ -10,16 +10,16 @@ Namespace LanriFen
 Partial Public Class MainWindow
     Inherits Window
     Dim ShowListDesc As Boolean
-    Private Ibtn_Next As Image
-    Private Icbo_Next As Image
-    Private Chk_Rotate As Image
-    Private Icbo_Prv As Image
+    Private Ibtn_Next As New Image
+    Private Icbo_Next As New Image
+    Private Chk_Rotate As New Image
+    Private Icbo_Prv As New Image
     Private Move_Start As Integer
-    Private ux_Good As Canvas
-    Private TypeCanvas As Canvas
-    Private SubTypeCanvas As Canvas
-    Private ImgBtn_Container As Image
-    Private IBtn_AllProductLeft As Image
+    Private ux_Good As New Canvas
+    Private TypeCanvas As New Canvas
+    Private SubTypeCanvas As New Canvas
+    Private ImgBtn_Container As New Image
+    Private IBtn_AllProductLeft As New Image
     Private ItemMinLeft As Integer
     Private ItemMaxLeft As Integer
     Private Move_End As Integer
@@ -56,7 +56,7 @@ Partial Public Class MainWindow
                         Else
                             ' The next arrow and rotate check hide once the leftmost card is no
                             ' further left than -316 scaled units.
-                            If ItemMinLeft >= -316 * RZScale.X Then
+                            If ItemMinLeft >= -316 * ScreenScale.WidthRatio Then
                                 Ibtn_Next.Visibility = Visibility.Hidden
                                 Chk_Rotate.Visibility = Visibility.Hidden
                             Else
@@ -64,14 +64,14 @@ Partial Public Class MainWindow
                                 Chk_Rotate.Visibility = Visibility.Visible
                             End If
                             If Icbo_Next.Visibility = Visibility.Visible Then
-                                Move_Left = CInt(Move_Left + (ItemWidth - 300 * RZScale.X))
+                                Move_Left = CInt(Move_Left + (ItemWidth - 300 * ScreenScale.WidthRatio))
                             Else
                                 Move_Left += ItemWidth
                             End If
                         End If
 
                     Else
-                        If ItemMinLeft >= -316 * RZScale.X Then
+                        If ItemMinLeft >= -316 * ScreenScale.WidthRatio Then
                             Ibtn_Next.Visibility = Visibility.Hidden
                             Chk_Rotate.Visibility = Visibility.Hidden
                         Else
@@ -83,7 +83,7 @@ Partial Public Class MainWindow
                         Else
                             Icbo_Next.Visibility = Visibility.Visible
                             Icbo_Prv.Visibility = Visibility.Visible
-                            Move_Left = CInt(Move_Left + 300 * RZScale.X)
+                            Move_Left = CInt(Move_Left + 300 * ScreenScale.WidthRatio)
                         End If
 
                     End If
@@ -91,12 +91,12 @@ Partial Public Class MainWindow
                     If e IsNot Nothing Then
                         ' On a tap, if the rightmost card already sits within 300 scaled units of
                         ' the canvas edge, nothing moves.
-                        If ItemMaxLeft < Data.Canvas_Width - 300 * RZScale.X Then
+                        If ItemMaxLeft < Data.Canvas_Width - 300 * ScreenScale.WidthRatio Then
                             Exit Sub
                         End If
                         Ibtn_Next.Visibility = Visibility.Visible
                         Chk_Rotate.Visibility = Visibility.Visible
-                        Move_Left = CInt(Move_Left + -300 * RZScale.X)
+                        Move_Left = CInt(Move_Left + -300 * ScreenScale.WidthRatio)
                     Else
                         Move_Left += -ItemWidth
                     End If
@@ -156,7 +156,7 @@ Partial Public Class MainWindow
             Dim LastItemLeft = ItemMaxLeft
         Catch ex As Exception
             ex.Source = "ArrowKey_Down"
-            ShowErrMsg(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -166,7 +166,7 @@ Partial Public Class MainWindow
         Dim IsGoodLoaded = ux_Good.IsLoaded
         Try
             MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New ArgDelegate(AddressOf Me.ClearRotationImage), RotateAction.Clear)
-            IdleTimer.Stop()
+            Timer_i = 0
             Dim SubIndexdCnt As Integer
 
             ' The detail view is cleared only when ItemDetailNo is 0 or over 30, and the counter
@@ -187,12 +187,12 @@ Partial Public Class MainWindow
             If Tmr_AppSetup.cFontSize = AppFontSize.Large Then
                 If SubIndexdCnt = 0 And SubIndex > -1 Then
                     DBNo = 3
-                    Move_Start = CInt(190 * RZScale.Y)
-                    Move_End = CInt(371 * RZScale.Y)
+                    Move_Start = CInt(190 * ScreenScale.HeightRatio)
+                    Move_End = CInt(371 * ScreenScale.HeightRatio)
                 Else
                     DBNo = 2
-                    Move_Start = CInt(314 * RZScale.Y)
-                    Move_End = CInt(315 * RZScale.Y)
+                    Move_Start = CInt(314 * ScreenScale.HeightRatio)
+                    Move_End = CInt(315 * ScreenScale.HeightRatio)
                 End If
                 If Not Tmr_AppSetup.EnableScanMobile Then
                     ' Without mobile scanning DBNo doubles, e.g. 3 becomes 6.
@@ -207,10 +207,10 @@ Partial Public Class MainWindow
                 If Tmr_AppSetup.cFontSize = AppFontSize.Small Then
                     If SubIndexdCnt = 0 And SubIndex > -1 Then
                         DBNo = 5
-                        Move_Start = CInt(150 * RZScale.Y)
+                        Move_Start = CInt(150 * ScreenScale.HeightRatio)
                     Else
                         DBNo = 4
-                        Move_Start = CInt(314 * RZScale.Y)
+                        Move_Start = CInt(314 * ScreenScale.HeightRatio)
                     End If
 
                 End If
@@ -299,7 +299,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "Button_Down_Type"
-            ShowErrMsg(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub GoodType_DownMore()
@@ -312,7 +312,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "Button_Down_Type"
-            ShowErrMsg(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

@@ -16,7 +16,7 @@ Partial Class MainWindow
             ' 200 scaled pixels of the right or bottom edge. The flags stop this from running
             ' again.
             If BrandName.IsLoaded = True And isBrandFirstLoad = True Then
-                If BrandName.Margin.Left > G_ScreenWidth - 200 * G_Scale.XScale Or BrandName.Margin.Top > G_ScreenHeight - 200 * G_Scale.YScale Then
+                If BrandName.Margin.Left > ScreenWidth - 200 * ScreenScale.WidthRatio Or BrandName.Margin.Top > ScreenHeight - 200 * ScreenScale.HeightRatio Then
                     MainCanvas.Children.Remove(BrandName)
                     isBrandFirstLoad = False
                     isBrandLoaded = False
@@ -29,34 +29,34 @@ Partial Class MainWindow
             ' starts 10 scaled pixels right of centre. With more, it starts near the right edge,
             ' with a gap that depends on the layout.
             If G_OfferData(at).Count <= FirstProductCount Then
-                ScrollLeftPos = (G_ScreenWidth - wGoodContienr.Width) / 2
+                ScrollLeftPos = (ScreenWidth - wGoodContienr.Width) / 2
                 ' In the first two cases the offset added here cancels the one subtracted per card
                 ' at 458, leaving only the narrower column gap. With more than two columns, only
                 ' the subtraction applies.
-                If dmlGlobalIsRTL = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
+                If (Config.Language <> Languages.En) = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
                     ScrollLeftPos += offsetGoodContainer_ArabicProducts
                 End If
             ElseIf G_OfferData(at).Count <= FirstProductCount * 2 Then
-                ScrollLeftPos = G_ScreenWidth / 2 + 10 * G_Scale.XScale
-                If dmlGlobalIsRTL = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
+                ScrollLeftPos = ScreenWidth / 2 + 10 * ScreenScale.WidthRatio
+                If (Config.Language <> Languages.En) = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
                     ScrollLeftPos += offsetGoodContainer_ArabicProducts
                 End If
             Else
                 If G_Setting.Layout = ProductLayout.Wide Then
-                    ScrollLeftPos = G_ScreenWidth - wGoodContienr.Width - 7 * G_Scale.XScale
+                    ScrollLeftPos = ScreenWidth - wGoodContienr.Width - 7 * ScreenScale.WidthRatio
                 ElseIf G_Setting.Layout = ProductLayout.Narrow Then
-                    ScrollLeftPos = G_ScreenWidth - wGoodContienr.Width - 40 * G_Scale.XScale
+                    ScrollLeftPos = ScreenWidth - wGoodContienr.Width - 40 * ScreenScale.WidthRatio
                 Else
-                    ScrollLeftPos = G_ScreenWidth - wGoodContienr.Width - 50 * G_Scale.XScale
+                    ScrollLeftPos = ScreenWidth - wGoodContienr.Width - 50 * ScreenScale.WidthRatio
                 End If
 
             End If
 
             ' Starting values only. The branch at 109 overwrites all four for each card.
-            Dim sellerLogoFromWidth As Integer = 175 * G_Scale.YScale
-            Dim sellerLogoHeight As Integer = 49 * G_Scale.YScale
-            Dim emptyOfferHeight As Integer = 293 * G_Scale.XScale
-            Dim doubleNameHeight As Integer = 293 * G_Scale.XScale
+            Dim sellerLogoFromWidth As Integer = 175 * ScreenScale.HeightRatio
+            Dim sellerLogoHeight As Integer = 49 * ScreenScale.HeightRatio
+            Dim emptyOfferHeight As Integer = 293 * ScreenScale.WidthRatio
+            Dim doubleNameHeight As Integer = 293 * ScreenScale.WidthRatio
             Dim ScrollTopPos As Integer
             Dim goodLeftPos As Integer
             Dim counter As Integer = 0
@@ -85,7 +85,7 @@ Partial Class MainWindow
 
                 ' Only one of the two events is wired, so a touch that WPF also raises as a mouse
                 ' event is not handled twice.
-                If TouchFunction = True Then
+                If IsTouchScreen = True Then
 
                     AddHandler singleProductCan.TouchDown, AddressOf GoodCan_Down
                 Else
@@ -96,7 +96,7 @@ Partial Class MainWindow
 
                 goodBackImage.Name = "goodBackImage"
                 Dim bitmapImageGoodBack As New BitmapImage
-                bitmapImageGoodBack = CreateBitmapImage(BaseImageLocation + "/temp/goodBack.png", Rotation.Rotate0)
+                bitmapImageGoodBack = LoadImage(BaseImageLocation + "/temp/goodBack.png", Rotation.Rotate0)
                 goodBackImage.Width = bitmapImageGoodBack.PixelWidth
 
                 goodBackImage.Stretch = Stretch.Fill
@@ -105,10 +105,10 @@ Partial Class MainWindow
                 ' Stretch.Fill then squashes it vertically.
                 If G_Setting.MoveFromBottom = True Then
                     goodBackImage.Height = bitmapImageGoodBack.PixelHeight
-                    goodBackImage.Margin = New System.Windows.Thickness(-29 * G_Scale.XScale, -19 * G_Scale.YScale, 0, 0)
+                    goodBackImage.Margin = New System.Windows.Thickness(-29 * ScreenScale.WidthRatio, -19 * ScreenScale.HeightRatio, 0, 0)
                 Else
                     goodBackImage.Height = bitmapImageGoodBack.PixelHeight / 2
-                    goodBackImage.Margin = New System.Windows.Thickness(-29 * G_Scale.XScale, -10 * G_Scale.XScale, 0, 0)
+                    goodBackImage.Margin = New System.Windows.Thickness(-29 * ScreenScale.WidthRatio, -10 * ScreenScale.WidthRatio, 0, 0)
                 End If
 
                 goodBackImage.Source = bitmapImageGoodBack
@@ -122,22 +122,22 @@ Partial Class MainWindow
                 ' values into the next one. Below, sellerLogoFromWidth is used as a top offset,
                 ' doubleNameHeight as the name width, and emptyOfferHeight as the price width.
                 If G_Setting.MoveFromBottom = True AndAlso b.CardType = GoodCardType.Large Then
-                    sellerLogoFromWidth = 10 * G_Scale.YScale
-                    sellerLogoHeight = 43 * G_Scale.YScale
-                    emptyOfferHeight = 200 * G_Scale.XScale
-                    doubleNameHeight = 238 * G_Scale.XScale
+                    sellerLogoFromWidth = 10 * ScreenScale.HeightRatio
+                    sellerLogoHeight = 43 * ScreenScale.HeightRatio
+                    emptyOfferHeight = 200 * ScreenScale.WidthRatio
+                    doubleNameHeight = 238 * ScreenScale.WidthRatio
                 Else
 
                     If G_Setting.MoveFromBottom = True Then
-                        sellerLogoFromWidth = 175 * G_Scale.YScale
-                        sellerLogoHeight = 40 * G_Scale.YScale
-                        emptyOfferHeight = 293 * G_Scale.XScale
-                        doubleNameHeight = 293 * G_Scale.XScale
+                        sellerLogoFromWidth = 175 * ScreenScale.HeightRatio
+                        sellerLogoHeight = 40 * ScreenScale.HeightRatio
+                        emptyOfferHeight = 293 * ScreenScale.WidthRatio
+                        doubleNameHeight = 293 * ScreenScale.WidthRatio
                     Else
-                        sellerLogoFromWidth = 60 * G_Scale.YScale
-                        sellerLogoHeight = 10 * G_Scale.YScale
-                        emptyOfferHeight = 293 * G_Scale.XScale
-                        doubleNameHeight = 293 * G_Scale.XScale
+                        sellerLogoFromWidth = 60 * ScreenScale.HeightRatio
+                        sellerLogoHeight = 10 * ScreenScale.HeightRatio
+                        emptyOfferHeight = 293 * ScreenScale.WidthRatio
+                        doubleNameHeight = 293 * ScreenScale.WidthRatio
                     End If
 
                 End If
@@ -145,7 +145,7 @@ Partial Class MainWindow
 
                 goodSellerImage.Name = "goodCanment"
                 Dim bitmapImageFreeOfe2 As BitmapImage
-                bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/offer.png", Rotation.Rotate0)
+                bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/offer.png", Rotation.Rotate0)
                 goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
 
                 goodSellerImage.Stretch = Stretch.Fill
@@ -167,9 +167,9 @@ Partial Class MainWindow
                     goodSellerImage = New Image
                     ' This image is added only when MoveFromBottom is on. It is named by goodCode
                     ' from ImageDefaultPath.
-                    bitmapImageFreeOfe2 = CreateBitmapImage(ImageDefaultPath & b.goodCode & ".png", Rotation.Rotate0)
+                    bitmapImageFreeOfe2 = LoadImage(ImageDefaultPath & b.goodCode & ".png", Rotation.Rotate0)
                     goodSellerImage.Source = bitmapImageFreeOfe2
-                    Dim bitmapImageFreeOfeMosalas As BitmapImage = CreateBitmapImage(ResourceImageDefaultPath + "/offer.png", Rotation.Rotate0)
+                    Dim bitmapImageFreeOfeMosalas As BitmapImage = LoadImage(ResourceImageDefaultPath + "/offer.png", Rotation.Rotate0)
                     goodSellerImage.IsHitTestVisible = False
                     If b.CardType = GoodCardType.Large Then
                         ' Sizes the product picture against offer.png's pixel size. For a 613 x
@@ -195,9 +195,9 @@ Partial Class MainWindow
                 If b.priceBuyDiscounted1 <> 0D Or b.SellerOfoghDiscount > 0 Then
                     goodSellerImage = New System.Windows.Controls.Image()
                     If G_Setting.MoveFromBottom = True And b.CardType = GoodCardType.Large Then
-                        bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/FreDisDone.png", Rotation.Rotate0)
+                        bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/FreDisDone.png", Rotation.Rotate0)
                     Else
-                        bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/FreDisDone2.png", Rotation.Rotate0)
+                        bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/FreDisDone2.png", Rotation.Rotate0)
                         goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 5, 0, 0)
                     End If
 
@@ -212,20 +212,20 @@ Partial Class MainWindow
                 goodSellerImage = New System.Windows.Controls.Image()
                 If G_Setting.MoveFromBottom = True And b.CardType = GoodCardType.Large Then
 
-                    bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/tolidbl.png", Rotation.Rotate0)
+                    bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/tolidbl.png", Rotation.Rotate0)
                     ' When there is no discount, the badge above is missing, so this image and the
                     ' price block below sit higher.
                     If b.priceBuyDiscounted1 = 0D And b.SellerOfoghDiscount = 0 Then
                         goodSellerImage.Margin = New System.Windows.Thickness(0, 0, 0, 0)
                     Else
-                        goodSellerImage.Margin = New System.Windows.Thickness(0, -4 * G_Scale.YScale, 0, 0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, -4 * ScreenScale.HeightRatio, 0, 0)
                     End If
                 Else
-                    bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/tolidbl2.png", Rotation.Rotate0)
+                    bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/tolidbl2.png", Rotation.Rotate0)
                     If b.priceBuyDiscounted1 = 0D And b.SellerOfoghDiscount = 0 Then
-                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 15 * G_Scale.YScale, 0, 0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 15 * ScreenScale.HeightRatio, 0, 0)
                     Else
-                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 5 * G_Scale.YScale, 0, 0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 5 * ScreenScale.HeightRatio, 0, 0)
                     End If
                 End If
 
@@ -239,24 +239,24 @@ Partial Class MainWindow
                 ' A labelIndex of 0 means no label. Any other value indexes G_LabelTexts.
                 If b.labelIndex <> 0 Then
                     chkbx = New TextBox
-                    If G_Setting.Language = Languages.En Then
+                    If Config.Language = Languages.En Then
                         chkbx.Style = TryCast(Me.FindResource("EnTextBoxStyle"), Style)
-                        chkbx.FontFamily = New FontFamily(G_Setting.EnglishFont)
+                        chkbx.FontFamily = New FontFamily(Config.FontName)
                     Else
                         chkbx.Style = TryCast(Me.FindResource("FaTextBoxStyle"), Style)
-                        chkbx.FontFamily = New FontFamily(G_Setting.PersianFont)
+                        chkbx.FontFamily = New FontFamily(Config.FontName)
                     End If
                     chkbx.Text = "(" & G_LabelTexts(b.labelIndex) & ")"
-                    chkbx.FontSize = 27.34 * G_Scale.XScale
-                    If G_Setting.Language = Languages.En Then
-                        chkbx.FontFamily = New FontFamily(G_Setting.EnglishFont)
+                    chkbx.FontSize = 27.34 * ScreenScale.WidthRatio
+                    If Config.Language = Languages.En Then
+                        chkbx.FontFamily = New FontFamily(Config.FontName)
                     Else
-                        chkbx.FontFamily = New FontFamily(G_Setting.PersianFont)
+                        chkbx.FontFamily = New FontFamily(Config.FontName)
                     End If
                     If b.CardType = GoodCardType.Large Then
-                        chkbx.Margin = New System.Windows.Thickness(170 * G_Scale.XScale, 10 * G_Scale.YScale, 0, 0)
+                        chkbx.Margin = New System.Windows.Thickness(170 * ScreenScale.WidthRatio, 10 * ScreenScale.HeightRatio, 0, 0)
                     Else
-                        chkbx.Margin = New System.Windows.Thickness(15 * G_Scale.XScale, 16 * G_Scale.YScale, 0, 0)
+                        chkbx.Margin = New System.Windows.Thickness(15 * ScreenScale.WidthRatio, 16 * ScreenScale.HeightRatio, 0, 0)
                     End If
                     chkbx.IsHitTestVisible = False
                     singleProductCan.Children.Add(chkbx)
@@ -267,11 +267,11 @@ Partial Class MainWindow
                 chkbx.Text = b.goodName
                 chkbx.Width = doubleNameHeight
                 chkbx.TextAlignment = TextAlignment.Center
-                If G_Setting.Language = Languages.En Then
+                If Config.Language = Languages.En Then
                     chkbx.Style = TryCast(Me.FindResource("EnTextBoxStyle"), Style)
-                    chkbx.FontFamily = New FontFamily(G_Setting.EnglishFont)
-                    chkbx.FontSize = 26 * G_Scale.XScale
-                    chkbx.FontSize = 26 * G_Scale.XScale
+                    chkbx.FontFamily = New FontFamily(Config.FontName)
+                    chkbx.FontSize = 26 * ScreenScale.WidthRatio
+                    chkbx.FontSize = 26 * ScreenScale.WidthRatio
                     ' Shrink-to-fit: the name is measured with GDI+ at the text box width, and the
                     ' font drops by one point until the measured height is below chkbx.Height. The
                     ' 2200-pixel bitmap only supplies a Graphics to measure with. The font size is
@@ -293,8 +293,8 @@ Partial Class MainWindow
                     Loop
                 Else
                     chkbx.Style = TryCast(Me.FindResource("FaTextBoxStyle"), Style)
-                    chkbx.FontFamily = New FontFamily(G_Setting.PersianFont)
-                    chkbx.FontSize = 28 * G_Scale.XScale
+                    chkbx.FontFamily = New FontFamily(Config.FontName)
+                    chkbx.FontSize = 28 * ScreenScale.WidthRatio
                     Dim nameBitmap As New System.Drawing.Bitmap(CInt(chkbx.Width), 2200)
                     Dim nameGraphics As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(nameBitmap)
                     Do
@@ -324,12 +324,12 @@ Partial Class MainWindow
                 ' whitespace is still shown.
                 If b.subTitle IsNot Nothing AndAlso b.subTitle.Replace(" ", "") <> "" Then
                     chkbx = New TextBox
-                    If G_Setting.Language = Languages.En Then
+                    If Config.Language = Languages.En Then
                         chkbx.Style = TryCast(Me.FindResource("EnTextBoxStyle"), Style)
-                        chkbx.FontFamily = New FontFamily(G_Setting.EnglishFont)
+                        chkbx.FontFamily = New FontFamily(Config.FontName)
                     Else
                         chkbx.Style = TryCast(Me.FindResource("FaTextBoxStyle"), Style)
-                        chkbx.FontFamily = New FontFamily(G_Setting.PersianFont)
+                        chkbx.FontFamily = New FontFamily(Config.FontName)
                     End If
                     chkbx.Foreground = Brushes.Black
                     ' A failure here is logged and the card is still built with an empty subtitle.
@@ -337,33 +337,33 @@ Partial Class MainWindow
                         chkbx.Text = String.Format("{0}", b.subTitle)
                     Catch ex As Exception
                         ex.Source = "LoadProducts.SubTitle"
-                        ExceptionExeptionLog(ex, False)
+                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                     End Try
                     chkbx.TextAlignment = TextAlignment.Center
                     If b.CardType = GoodCardType.Large Then
-                        chkbx.Margin = New System.Windows.Thickness(0, 120 * G_Scale.YScale, 0, 0)
-                        chkbx.Width = 238 * G_Scale.XScale
+                        chkbx.Margin = New System.Windows.Thickness(0, 120 * ScreenScale.HeightRatio, 0, 0)
+                        chkbx.Width = 238 * ScreenScale.WidthRatio
                     Else
-                        chkbx.Margin = New System.Windows.Thickness(0, 120 * G_Scale.YScale, 0, 0)
-                        chkbx.Width = 290 * G_Scale.XScale
+                        chkbx.Margin = New System.Windows.Thickness(0, 120 * ScreenScale.HeightRatio, 0, 0)
+                        chkbx.Width = 290 * ScreenScale.WidthRatio
                     End If
                     chkbx.IsHitTestVisible = False
                     singleProductCan.Children.Add(chkbx)
                 End If
 
                 Dim priceBlock As New TextBlock
-                If G_Setting.Language = Languages.En Then
+                If Config.Language = Languages.En Then
                     priceBlock.Style = TryCast(Me.FindResource("EnTextBlockStyle"), Style)
-                    priceBlock.FontFamily = New FontFamily(G_Setting.EnglishPriceFont)
+                    priceBlock.FontFamily = New FontFamily(Config.FontName)
                 Else
                     priceBlock.Style = TryCast(Me.FindResource("FaTextBlockStyle"), Style)
-                    priceBlock.FontFamily = New FontFamily(G_Setting.PersianPriceFont)
+                    priceBlock.FontFamily = New FontFamily(Config.FontName)
                 End If
                 ' Any non-empty price message replaces the whole price with "---" and also
                 ' suppresses the old price further down.
                 If b.priceMessage IsNot Nothing AndAlso b.priceMessage.Length > 0 Then
                     Dim messageRun As New Run
-                    messageRun.FontSize = 20 * G_Scale.XScale
+                    messageRun.FontSize = 20 * ScreenScale.WidthRatio
                     messageRun.Text = "---"
                     priceBlock.Inlines.Add(messageRun)
                 Else
@@ -372,16 +372,16 @@ Partial Class MainWindow
                     ' price by 0.85. The price 250000 with discount 10 and divider 10 shows as
                     ' 22,500. N0 rounds to whole units and uses the current culture's group
                     ' separator.
-                    priceRun.Text = (b.priceBuy * (1 - b.SellerOfoghDiscount / 100) / G_PriceDivider).ToString("N0")
+                    priceRun.Text = (b.priceBuy * (1 - b.SellerOfoghDiscount / 100) / MoneyUnitDivider).ToString("N0")
                     Dim currencyRun As New Run
-                    If G_Setting.Language = Languages.En Then
-                        currencyRun.Text = G_CurrencyEn
-                        priceRun.FontSize = 24 * G_Scale.XScale
-                        currencyRun.FontSize = 24 * G_Scale.XScale
+                    If Config.Language = Languages.En Then
+                        currencyRun.Text = MoneyUnitShortName
+                        priceRun.FontSize = 24 * ScreenScale.WidthRatio
+                        currencyRun.FontSize = 24 * ScreenScale.WidthRatio
                     Else
-                        currencyRun.Text = G_CurrencyFa
-                        priceRun.FontSize = 21.43 * G_Scale.XScale
-                        currencyRun.FontSize = 16.07 * G_Scale.XScale
+                        currencyRun.Text = MoneyUnitName
+                        priceRun.FontSize = 21.43 * ScreenScale.WidthRatio
+                        currencyRun.FontSize = 16.07 * ScreenScale.WidthRatio
                     End If
                     priceBlock.Inlines.Add(priceRun)
                     priceBlock.Inlines.Add(currencyRun)
@@ -391,23 +391,23 @@ Partial Class MainWindow
                 ' The price's vertical place depends on whether a struck-out old price will be
                 ' drawn beside it.
                 If b.priceBuyDiscounted1 = 0D And b.SellerOfoghDiscount = 0 Then
-                    If G_Setting.Language = Languages.En Then
-                        priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 8 * G_Scale.YScale, 0, 0)
+                    If Config.Language = Languages.En Then
+                        priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 8 * ScreenScale.HeightRatio, 0, 0)
                     Else
                         priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth, 0, 0)
                     End If
                 Else
                     If G_Setting.MoveFromBottom = True And b.CardType = GoodCardType.Large Then
-                        If G_Setting.Language = Languages.En Then
-                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 4 * G_Scale.XScale, 0, 0)
+                        If Config.Language = Languages.En Then
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 4 * ScreenScale.WidthRatio, 0, 0)
                         Else
-                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 4 * G_Scale.XScale, 0, 0)
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 4 * ScreenScale.WidthRatio, 0, 0)
                         End If
                     Else
-                        If G_Setting.Language = Languages.En Then
-                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 28 * G_Scale.XScale, 0, 0)
+                        If Config.Language = Languages.En Then
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 28 * ScreenScale.WidthRatio, 0, 0)
                         Else
-                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 20 * G_Scale.XScale, 0, 0)
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 20 * ScreenScale.WidthRatio, 0, 0)
                         End If
                     End If
                 End If
@@ -418,30 +418,30 @@ Partial Class MainWindow
                 ' price and a discount exists. This is the same discount test as the badge above.
                 If (b.priceMessage Is Nothing OrElse b.priceMessage.Length = 0) AndAlso (b.priceBuyDiscounted1 <> 0D Or b.SellerOfoghDiscount > 0) Then
                     priceBlock = New TextBlock
-                    If G_Setting.Language = Languages.En Then
+                    If Config.Language = Languages.En Then
                         priceBlock.Style = TryCast(Me.FindResource("EnTextBlockStyle"), Style)
-                        priceBlock.FontFamily = New FontFamily(G_Setting.EnglishPriceFont)
+                        priceBlock.FontFamily = New FontFamily(Config.FontName)
                     Else
                         priceBlock.Style = TryCast(Me.FindResource("FaTextBlockStyle"), Style)
-                        priceBlock.FontFamily = New FontFamily(G_Setting.PersianPriceFont)
+                        priceBlock.FontFamily = New FontFamily(Config.FontName)
                     End If
                     Dim oldPriceRun As New Run
                     ' With a seller discount, the struck-out price is the undiscounted priceBuy.
                     ' Otherwise it is priceBuyDiscounted1.
                     If b.SellerOfoghDiscount > 0 Then
-                        oldPriceRun.Text = (b.priceBuy / G_PriceDivider).ToString("N0")
+                        oldPriceRun.Text = (b.priceBuy / MoneyUnitDivider).ToString("N0")
                     Else
-                        oldPriceRun.Text = (b.priceBuyDiscounted1 / G_PriceDivider).ToString("N0")
+                        oldPriceRun.Text = (b.priceBuyDiscounted1 / MoneyUnitDivider).ToString("N0")
                     End If
                     Dim oldCurrencyRun As New Run
-                    If G_Setting.Language = Languages.En Then
-                        oldCurrencyRun.Text = G_CurrencyEn
-                        oldPriceRun.FontSize = 20 * G_Scale.XScale
-                        oldCurrencyRun.FontSize = 20 * G_Scale.XScale
+                    If Config.Language = Languages.En Then
+                        oldCurrencyRun.Text = MoneyUnitShortName
+                        oldPriceRun.FontSize = 20 * ScreenScale.WidthRatio
+                        oldCurrencyRun.FontSize = 20 * ScreenScale.WidthRatio
                     Else
-                        oldCurrencyRun.Text = G_CurrencyFa
-                        oldPriceRun.FontSize = 18 * G_Scale.XScale
-                        oldCurrencyRun.FontSize = 12 * G_Scale.XScale
+                        oldCurrencyRun.Text = MoneyUnitName
+                        oldPriceRun.FontSize = 18 * ScreenScale.WidthRatio
+                        oldCurrencyRun.FontSize = 12 * ScreenScale.WidthRatio
                     End If
                     priceBlock.Inlines.Add(oldPriceRun)
                     priceBlock.Inlines.Add(oldCurrencyRun)
@@ -453,21 +453,21 @@ Partial Class MainWindow
                     ' The price line is positioned to overlay the old price. Its offset depends on
                     ' the same card-type branch as the old price margin.
                     If G_Setting.MoveFromBottom = True And b.CardType = GoodCardType.Large Then
-                        If G_Setting.Language = Languages.En Then
-                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 33 * G_Scale.XScale, 0, 0)
+                        If Config.Language = Languages.En Then
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 33 * ScreenScale.WidthRatio, 0, 0)
                         Else
-                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 26 * G_Scale.XScale, 0, 0)
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 26 * ScreenScale.WidthRatio, 0, 0)
                         End If
-                        bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/priceLine.png", Rotation.Rotate0)
-                        goodSellerImage.Margin = New System.Windows.Thickness(-50 * G_Scale.XScale, 30 * G_Scale.YScale, 0, 0)
+                        bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/priceLine.png", Rotation.Rotate0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(-50 * ScreenScale.WidthRatio, 30 * ScreenScale.HeightRatio, 0, 0)
                     Else
-                        If G_Setting.Language = Languages.En Then
-                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 7 * G_Scale.YScale, 0, 0)
+                        If Config.Language = Languages.En Then
+                            priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth + 7 * ScreenScale.HeightRatio, 0, 0)
                         Else
                             priceBlock.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 1, 0, 0)
                         End If
-                        bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/priceLine.png", Rotation.Rotate0)
-                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 8 * G_Scale.XScale, 0, 0)
+                        bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/priceLine.png", Rotation.Rotate0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, sellerLogoFromWidth - 8 * ScreenScale.WidthRatio, 0, 0)
                     End If
                     goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
                     goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
@@ -480,11 +480,11 @@ Partial Class MainWindow
                 ' 170, others stack them on the left.
                 If b.isNew Then
                     goodSellerImage = New System.Windows.Controls.Image()
-                    bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/newBadge.png", Rotation.Rotate0)
+                    bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/newBadge.png", Rotation.Rotate0)
                     If b.CardType = GoodCardType.Large Then
-                        goodSellerImage.Margin = New System.Windows.Thickness(170 * G_Scale.XScale, 100 * G_Scale.YScale, 0, 0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(170 * ScreenScale.WidthRatio, 100 * ScreenScale.HeightRatio, 0, 0)
                     Else
-                        goodSellerImage.Margin = New System.Windows.Thickness(0, 40 * G_Scale.YScale, 0, 0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, 40 * ScreenScale.HeightRatio, 0, 0)
                     End If
                     goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
                     goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
@@ -495,11 +495,11 @@ Partial Class MainWindow
 
                 If b.isSpecial Then
                     goodSellerImage = New System.Windows.Controls.Image()
-                    bitmapImageFreeOfe2 = CreateBitmapImage(ResourceImageDefaultPath + "/specialBadge.png", Rotation.Rotate0)
+                    bitmapImageFreeOfe2 = LoadImage(ResourceImageDefaultPath + "/specialBadge.png", Rotation.Rotate0)
                     If b.CardType = GoodCardType.Large Then
-                        goodSellerImage.Margin = New System.Windows.Thickness(170 * G_Scale.XScale, 140 * G_Scale.YScale, 0, 0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(170 * ScreenScale.WidthRatio, 140 * ScreenScale.HeightRatio, 0, 0)
                     Else
-                        goodSellerImage.Margin = New System.Windows.Thickness(0, 80 * G_Scale.YScale, 0, 0)
+                        goodSellerImage.Margin = New System.Windows.Thickness(0, 80 * ScreenScale.HeightRatio, 0, 0)
                     End If
                     goodSellerImage.Width = bitmapImageFreeOfe2.PixelWidth
                     goodSellerImage.Height = bitmapImageFreeOfe2.PixelHeight
@@ -512,14 +512,14 @@ Partial Class MainWindow
                 ' and counter \ FirstProductCount is the column. Each new column sits further left
                 ' of ScrollLeftPos. For example, with FirstProductCount = 3 the eighth card
                 ' (counter 7) goes to row 1, column 2.
-                ScrollTopPos = GoodContainerTop + (counter Mod FirstProductCount) * wGoodContienr.Height + 20 * G_Scale.YScale
-                If dmlGlobalIsRTL = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
+                ScrollTopPos = GoodContainerTop + (counter Mod FirstProductCount) * wGoodContienr.Height + 20 * ScreenScale.HeightRatio
+                If (Config.Language <> Languages.En) = True And Not (G_Setting.Layout = ProductLayout.Wide) Then
                     ' Assigning the Double result to the Integer goodLeftPos rounds it. In this
                     ' right-to-left branch, columns are 5 scaled pixels apart instead of 7, and
                     ' the Arabic offset is subtracted again.
-                    goodLeftPos = ScrollLeftPos - Math.Floor(counter \ FirstProductCount) * (wGoodContienr.Width + 5 * G_Scale.XScale) - offsetGoodContainer_ArabicProducts
+                    goodLeftPos = ScrollLeftPos - Math.Floor(counter \ FirstProductCount) * (wGoodContienr.Width + 5 * ScreenScale.WidthRatio) - offsetGoodContainer_ArabicProducts
                 Else
-                    goodLeftPos = ScrollLeftPos - Math.Floor(counter \ FirstProductCount) * (wGoodContienr.Width + 7 * G_Scale.XScale)
+                    goodLeftPos = ScrollLeftPos - Math.Floor(counter \ FirstProductCount) * (wGoodContienr.Width + 7 * ScreenScale.WidthRatio)
                 End If
                 singleProductCan.Margin = New System.Windows.Thickness(goodLeftPos, ScrollTopPos, 0, 0)
                 ' maxOffset rises by 0.3 at the first card of each column, so all cards of a
@@ -560,7 +560,7 @@ Partial Class MainWindow
             ' Any exception stops building the remaining cards. The cards already added stay on
             ' the canvas and are not animated.
             ex.Source = NameOf(LoadProducts)
-            ExceptionExeptionLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         ' Reached on success and after a logged failure, so Good_Loaded is raised once on every
         ' call.

@@ -32,7 +32,7 @@ Partial Public Class MainWindow
         Try
 
             Dim ObjImageSource1 As New BitmapImage()
-            If (CountRowGroup > 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.Fa) Or (CountRowGroup <= 8 And GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.Ar) Or (CountRowGroup > 8 And Not GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.Fa) Then
+            If (CountRowGroup > 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa) Or (CountRowGroup <= 8 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Ar) Or (CountRowGroup > 8 And Not GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa) Then
                 ObjImageSource1 = ConvertImageBitmap2ImageSourcePic(GetFileImageApplicationFromMemory(ListImageApplication, 17805), Rotation.Rotate0)
             Else
                 ObjImageSource1 = ConvertImageBitmap2ImageSourcePic(GetFileImageApplicationFromMemory(ListImageApplication, 17850), Rotation.Rotate0)
@@ -50,7 +50,7 @@ Partial Public Class MainWindow
 
             ' Only Farsi caps the first row, at 6 tiles. Tiles past the cap go to a second row. In
             ' other languages every tile shares one row.
-            If GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.Fa Then
+            If GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa Then
                 If CountRowInPage > 6 Then
                     CountRowInPage = 6
                 End If
@@ -63,7 +63,7 @@ Partial Public Class MainWindow
             CanvasSelectedBook.Name = "CanvasSelectedBook"
             CanvasSelectedBook.VerticalAlignment = Windows.VerticalAlignment.Top
             CanvasSelectedBook.HorizontalAlignment = HorizontalAlignment.Left
-            If GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.Ar AndAlso ListMenuBarItems.Count > 0 Then
+            If GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Ar AndAlso ListMenuBarItems.Count > 0 Then
                 CanvasSelectedBook.Margin = New Thickness(-OffsetLeftCanvas / 2, 0, 0, 0)
             Else
                 CanvasSelectedBook.Margin = New Thickness(0, 0, 0, 0)
@@ -150,15 +150,15 @@ Partial Public Class MainWindow
 
                 ' Tile width depends on tile count and language. With CoefficientWidth 1: 170
                 ' gives a 170x170 tile, 151 gives 151x151, and 134 gives 134x100.5 (3:4).
-                If (CountRowGroup <= 5 And GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.Fa) Or (CountRowGroup <= 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.En) Then
+                If (CountRowGroup <= 5 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa) Or (CountRowGroup <= 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.En) Then
                     txt.Width = 170 * MainWindowBorderPadding.CoefficientWidth
                     img.Width = 170 * MainWindowBorderPadding.CoefficientWidth
                     img.Height = img.Width
-                ElseIf ((CountRowGroup <= 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.Fa) OrElse (CountRowGroup <= 8 And GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.En)) Then
+                ElseIf ((CountRowGroup <= 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa) OrElse (CountRowGroup <= 8 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.En)) Then
                     txt.Width = 134 * MainWindowBorderPadding.CoefficientWidth
                     img.Width = 134 * MainWindowBorderPadding.CoefficientWidth
                     img.Height = (img.Width * 3) / 4
-                ElseIf CountRowGroup <= 12 And Not GetTicketsCurrentStyleTickets.CurrentLanguage = EnLanguage.Fa Then
+                ElseIf CountRowGroup <= 12 And Not GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa Then
                     txt.Width = 151 * MainWindowBorderPadding.CoefficientWidth
                     img.Width = 151 * MainWindowBorderPadding.CoefficientWidth
                     img.Height = img.Width
@@ -255,7 +255,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' This names the method in the report passed to ShowException.
             ex.Source = "InitializeScreenBoughtedBooks"
-            ShowException(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

@@ -54,19 +54,19 @@ Partial Public Class MainWindow
             End If
             MyDispatcher.Invoke(DispatcherPriority.Background, New CanvasDelegates.HideCanvasesHandler(AddressOf HideAllAllImageCanvases), CanvasDelegates.CanvasScope.All)
 
-            Dim RadIndex As Integer = CInt(SelectedCategoryItem.Tag)
+            Dim RadIndex As Integer = CInt(ImgBtn_Container.Tag)
             ' Only the first product with the inventory flag and this warehouse is used. When none
             ' matches, the tap does nothing after the canvases are hidden.
             Dim GroupIndex As Integer = ProductsInfo(RadIndex).ToList.FindIndex(Function(x) x.StockFlag = IS_INVENTORY AndAlso x.WarehouseId = WAREHOUSE_ID)
             If GroupIndex <> -1 Then
                 If ProductsInfo(RadIndex)(GroupIndex).Barcode IsNot Nothing AndAlso ProductsInfo(RadIndex)(GroupIndex).Barcode.Length > 0 Then
-                    If Sender.Name > ScreenWidth - (450 * Factor.X) Then
-                        PosX = Coordinates.X - (400 * Factor.X)
+                    If Sender.Name > ScreenWidth - (450 * ScreenScale.WidthRatio) Then
+                        PosX = Coordinates.X - (400 * ScreenScale.WidthRatio)
                     Else
                         If TypeOf Sender Is Canvas Then
-                            PosX = Coordinates.X + (100 * Factor.X)
+                            PosX = Coordinates.X + (100 * ScreenScale.WidthRatio)
                         Else
-                            PosX = Coordinates.X - (50 * Factor.X)
+                            PosX = Coordinates.X - (50 * ScreenScale.WidthRatio)
                         End If
                     End If
 
@@ -78,18 +78,18 @@ Partial Public Class MainWindow
                     Next
                     If Counter < 4 Then
                         ' Below 4 linked items the pop-up is raised 40 per item from a base 80
-                        ' below the tile: with 2 items and Factor.Y 1 it opens level with the tile
+                        ' below the tile: with 2 items and ScreenScale.HeightRatio 1 it opens level with the tile
                         ' (Y - 80 + 80). From 4 items it is raised 80 per item from a base 250
                         ' below.
-                        PosY = Coordinates.Y - (Counter * 40 * Factor.Y) + (80 * Factor.Y)
+                        PosY = Coordinates.Y - (Counter * 40 * ScreenScale.HeightRatio) + (80 * ScreenScale.HeightRatio)
                     Else
                         ' The larger shift is used only while the top stays below 50. With 5 items
                         ' at Y 300 it gives 150. At Y 200 it gives exactly 50, so the fallback of
                         ' Y - 100 is used.
-                        If Coordinates.Y - (Counter * 80 * Factor.Y) + (250 * Factor.Y) > 50 Then
-                            PosY = Coordinates.Y - (Counter * 80 * Factor.Y) + (250 * Factor.Y)
+                        If Coordinates.Y - (Counter * 80 * ScreenScale.HeightRatio) + (250 * ScreenScale.HeightRatio) > 50 Then
+                            PosY = Coordinates.Y - (Counter * 80 * ScreenScale.HeightRatio) + (250 * ScreenScale.HeightRatio)
                         Else
-                            PosY = Coordinates.Y - (100 * Factor.Y)
+                            PosY = Coordinates.Y - (100 * ScreenScale.HeightRatio)
                         End If
                     End If
 
@@ -107,31 +107,31 @@ Partial Public Class MainWindow
                     HideCanvas(New Point(PosX, PosY), ProductsInfo(RadIndex)(GroupIndex))
                 Else
                     If TypeOf Sender Is Canvas Then
-                        If Sender.Name > ScreenWidth - (400 * Factor.X) Then
-                            PosX = Coordinates.X - (300 * Factor.X)
+                        If Sender.Name > ScreenWidth - (400 * ScreenScale.WidthRatio) Then
+                            PosX = Coordinates.X - (300 * ScreenScale.WidthRatio)
                         Else
-                            PosX = Coordinates.X + (100 * Factor.X)
+                            PosX = Coordinates.X + (100 * ScreenScale.WidthRatio)
                         End If
                         ' Tiles near the bottom open the pop-up higher. Compact layout skips the
                         ' highest shift.
-                        If Sender.Name > ScreenHeight - (230 * Factor.X) And Not AppSettings.CompactLayout Then
-                            PosY = Coordinates.Y - (395 * Factor.X)
+                        If Sender.Name > ScreenHeight - (230 * ScreenScale.WidthRatio) And Not (ShopData.LocalReadKiosklayout = Kiosklayout.Compact) Then
+                            PosY = Coordinates.Y - (395 * ScreenScale.WidthRatio)
                         ElseIf Sender.Name > ScreenHeight - 350 Then
-                            PosY = Coordinates.Y - (275 * Factor.X)
+                            PosY = Coordinates.Y - (275 * ScreenScale.WidthRatio)
                         Else
-                            PosY = Coordinates.Y - (80 * Factor.X)
+                            PosY = Coordinates.Y - (80 * ScreenScale.WidthRatio)
                         End If
                     Else
-                        If Sender.Name + GoodImageCan.Margin.Left > ScreenWidth - (400 * Factor.X) Then
-                            PosX = Coordinates.X - (300 * Factor.X)
+                        If Sender.Name + GoodImageCan.Margin.Left > ScreenWidth - (400 * ScreenScale.WidthRatio) Then
+                            PosX = Coordinates.X - (300 * ScreenScale.WidthRatio)
                         Else
                             PosX = Coordinates.X
                         End If
 
-                        If Sender.Name + GoodImageCan.Margin.Top > 350 * Factor.Y Then
-                            PosY = Coordinates.Y - (370 * Factor.X)
+                        If Sender.Name + GoodImageCan.Margin.Top > 350 * ScreenScale.HeightRatio Then
+                            PosY = Coordinates.Y - (370 * ScreenScale.WidthRatio)
                         Else
-                            PosY = Coordinates.Y - (70 * Factor.X)
+                            PosY = Coordinates.Y - (70 * ScreenScale.WidthRatio)
                         End If
                     End If
 
@@ -168,7 +168,7 @@ Partial Public Class MainWindow
                         If TempItem.HasOptions OrElse CategoryOrderState(CategoryIndex).HasOptions Then
                             ' Display mode 2 opens the options panel, and any other value opens
                             ' the product view.
-                            If AppSettings.OptionDisplayMode = 2 Then
+                            If G_Setting.OptionDisplayMode = 2 Then
                                 ShowOptionsCanvas(New Point(PosX, PosY))
                             Else
                                 ShowItemDetails(New Point(PosX, PosY), TempItem.ImageAddress)
@@ -195,7 +195,7 @@ Partial Public Class MainWindow
             ' Errors are reported under this source and not rethrown, so a failed tap leaves the
             ' screen as it stands.
             ex.Source = "Stock Good Clicked "
-            BugsReport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

@@ -25,8 +25,8 @@ Partial Public Class MainWindow
         Try
             ' Grid units scale 61 pixels by a factor, and CInt rounds the result. For example, a
             ' factor of 1.25 gives 76.25, stored as 76.
-            Dim unitWidth As Integer = CInt(61 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e)
-            Dim unitHeight As Integer = CInt(61 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f)
+            Dim unitWidth As Integer = CInt(61 * ScreenScale.WidthRatio)
+            Dim unitHeight As Integer = CInt(61 * ScreenScale.HeightRatio)
 
             ' Invoke is synchronous, so both delegates have run at Background priority before the
             ' old overlay is removed below.
@@ -48,7 +48,7 @@ Partial Public Class MainWindow
             Dim bitmap As BitmapImage
             img = New Image
             bitmap = New BitmapImage
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & _ImageName_ErrorGrid, Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & _ImageName_ErrorGrid, Rotation.Rotate0)
             ' This image and the next use their natural pixel size, not the scaled units used by
             ' the header and HR images.
             img.Width = bitmap.PixelWidth
@@ -63,7 +63,7 @@ Partial Public Class MainWindow
             img = New Image
             img.Name = "error"
             bitmap = New BitmapImage
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & _ImageName_ErrorButton, Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & _ImageName_ErrorButton, Rotation.Rotate0)
             img.Width = bitmap.PixelWidth
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
@@ -72,7 +72,7 @@ Partial Public Class MainWindow
 
             img = New Image
             bitmap = New BitmapImage
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & _ImageName_ErrorHeader, Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & _ImageName_ErrorHeader, Rotation.Rotate0)
             img.Width = unitWidth * 2
             img.Height = unitHeight
             img.Source = bitmap
@@ -81,7 +81,7 @@ Partial Public Class MainWindow
 
             img = New Image
             bitmap = New BitmapImage
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & _ImageName_ErrorHR, Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & _ImageName_ErrorHR, Rotation.Rotate0)
             img.Width = unitWidth
             img.Height = unitHeight
             img.Source = bitmap
@@ -127,18 +127,18 @@ Partial Public Class MainWindow
             Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36 = New TextBox
             Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Width = unitWidth * 2
             ' The box is 64 scaled units tall, slightly more than one 61-unit row.
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Height = 64 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f
+            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Height = 64 * ScreenScale.HeightRatio
             Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Background = System.Windows.Media.Brushes.Transparent
             If A.c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.c29d163aec72a633a83933718699a66b1 = A.c37305d5e78dc1217ff6dc7284aa61855.cb94c872cc602f3f427545560fd8eb01a.En Then
                 ' Both language branches use the same margin. Only the font family and size
                 ' differ.
                 Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Margin = New Thickness(0, unitHeight, 0, 0)
                 Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontFamily = New System.Windows.Media.FontFamily(A.c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef)
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontSize = 42 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f
+                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontSize = 42 * ScreenScale.HeightRatio
             Else
                 Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Margin = New Thickness(0, unitHeight, 0, 0)
                 Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontFamily = New System.Windows.Media.FontFamily("Bahij2")
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontSize = 44 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f
+                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontSize = 44 * ScreenScale.HeightRatio
             End If
             Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.BorderThickness = New Thickness(0)
             Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.VerticalAlignment = Windows.VerticalAlignment.Top
@@ -159,7 +159,7 @@ Partial Public Class MainWindow
             ' The exception goes to the shared handler tagged with this method's name. Any parts
             ' of the overlay already added stay on screen.
             ex.Source = "LanriFen.MainWindow.ShowTicketNumber"
-            A.c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub ' ShowTicketNumber
 
@@ -203,11 +203,11 @@ Partial Public Class MainWindow
                 suffix = _BodyName_ErrorExit_F
             End If
             ' The header image takes no suffix, so it is the same for every error type.
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & "ErrorHeaderJohnDoe.png", Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & "ErrorHeaderJohnDoe.png", Rotation.Rotate0)
             img.Width = bitmap.PixelWidth
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
-            img.Margin = New Thickness(0, 53 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f, 0, 0)
+            img.Margin = New Thickness(0, 53 * ScreenScale.HeightRatio, 0, 0)
             Dim headerIndex = Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
             ' The header and the retry image start hidden. The close, Class1 and again images are
             ' visible from the start.
@@ -217,12 +217,12 @@ Partial Public Class MainWindow
             img = New Image
             img.Name = "error"
             bitmap = New BitmapImage
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & "ErrorTakrar" & suffix & ".png", Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & "ErrorTakrar" & suffix & ".png", Rotation.Rotate0)
             img.Width = bitmap.PixelWidth
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             ' Offsets are design pixels multiplied by the horizontal or vertical scale factor.
-            img.Margin = New Thickness(41 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e, 108 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f, 0, 0)
+            img.Margin = New Thickness(41 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
             img.Visibility = Windows.Visibility.Hidden
             Dim repeatIndex = Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
             c318dcc7d6e080c6a82fda97b04f88985 = img
@@ -244,33 +244,33 @@ Partial Public Class MainWindow
 
             img = New Image
             bitmap = New BitmapImage
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & "ErrorClose" & suffix & ".png", Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & "ErrorClose" & suffix & ".png", Rotation.Rotate0)
             img.Width = bitmap.PixelWidth
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
-            img.Margin = New Thickness(132 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e, 0, 0, 0)
+            img.Margin = New Thickness(132 * ScreenScale.WidthRatio, 0, 0, 0)
             Dim closeIndex = Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
 
             img = New Image
             bitmap = New BitmapImage
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & "Class1.png", Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & "Class1.png", Rotation.Rotate0)
             img.Width = bitmap.PixelWidth
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
-            img.Margin = New Thickness(174 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e, 108 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f, 0, 0)
+            img.Margin = New Thickness(174 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
             Dim deliveryIndex = Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
             Me.c104aa6521c6b4c02f09d167dc9b41052 = img
 
             img = New Image
             img.Name = "button"
             bitmap = New BitmapImage
-            bitmap = A.c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(_ImagePath_Error & "ErrorAgain" & suffix & ".png", Rotation.Rotate0)
+            bitmap = LoadImage(_ImagePath_Error & "ErrorAgain" & suffix & ".png", Rotation.Rotate0)
             img.Width = bitmap.PixelWidth
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             ' The again image sits one unit left of the Class1 image. Because it is added later,
             ' it is drawn on top of it.
-            img.Margin = New Thickness(173 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e, 108 * A.c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f, 0, 0)
+            img.Margin = New Thickness(173 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
             Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
             If errorType = 1 Then
                 If A.c37305d5e78dc1217ff6dc7284aa61855.c338e27458eb3e63025f8f1e2c278c1e8 Then
@@ -288,7 +288,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "LanriFen.MainWindow.ShowErrorMessage"
-            A.c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub ' ShowErrorMessage
 

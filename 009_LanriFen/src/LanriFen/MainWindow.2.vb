@@ -9,9 +9,7 @@ Namespace LanriFen
 Partial Public Class MainWindow
     Inherits Window
 
-    Friend WithEvents MainCanvas As Canvas
-    Friend WithEvents HintCan As Canvas
-    Dim c09b47cb9d9f34261a569b06a0168f89a As Canvas
+    Dim c09b47cb9d9f34261a569b06a0168f89a As New Canvas
     Dim cb89deef9b2729570570e020b44e4f29f As Canvas
     Dim c632acd5524240720760fa2352e4407d9 As Boolean
     Dim c739bd7cae1d53a3e6a3fde7b2fb65d6d As Boolean
@@ -23,11 +21,11 @@ Partial Public Class MainWindow
         Dim result = ""
         Try
             For Each item In orderItems
-                result = result & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26418) & item.c8670b084c6dfd1937fb27275c4a5c5e7 & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26451) & item.c6cb939c3d94824a70324678c947f8fb3 & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26478) & item.c17b864043a3cd167d3bc1fa445a33460 & c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26507)
+                result = result & StringTable.GetString(26418) & item.c8670b084c6dfd1937fb27275c4a5c5e7 & StringTable.GetString(26451) & item.c6cb939c3d94824a70324678c947f8fb3 & StringTable.GetString(26478) & item.c17b864043a3cd167d3bc1fa445a33460 & StringTable.GetString(26507)
             Next
         Catch ex As Exception
             ' Source marks where the exception came from. It is handed on and not rethrown.
-            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26516)
+            ex.Source = StringTable.GetString(26516)
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         ' If an exception occurs, the text built so far is returned.
@@ -81,7 +79,7 @@ Partial Public Class MainWindow
             Custom_DA.BeginTime = TimeSpan.FromSeconds(Convert.ToDouble(_BeginTime))
             _AnimObj.BeginAnimation(_Property, Custom_DA)
         Catch ex As Exception
-            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26651)
+            ex.Source = StringTable.GetString(26651)
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
@@ -94,23 +92,23 @@ Partial Public Class MainWindow
             If Not (oDependencyObject Is Nothing) Then
                 Dim criteria As String = oDependencyObject.GetValue(FrameworkElement.NameProperty)
                 Select Case criteria
-                    Case c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(21137)
+                    Case StringTable.GetString(21137)
                         c1935b4e86fe68034b6359d7bb2960f8f()
-                    Case c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(23279)
+                    Case StringTable.GetString(23279)
                         c632acd5524240720760fa2352e4407d9 = False
                         c09b47cb9d9f34261a569b06a0168f89a.Children.Remove(cb89deef9b2729570570e020b44e4f29f)
-                    Case c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(21520)
+                    Case StringTable.GetString(21520)
                         ' The canvas is removed only if its margin ends within 100 of either of
                         ' these values, the same ones used as HintGrid's width and height. The
                         ' flag set in CustomAnimation is cleared only here.
-                        If c09b47cb9d9f34261a569b06a0168f89a.Margin.Left > c37305d5e78dc1217ff6dc7284aa61855.c15dc9628ca95628fbe92b8b90cb68368 - 100 Or c09b47cb9d9f34261a569b06a0168f89a.Margin.Top > c37305d5e78dc1217ff6dc7284aa61855.c79969beab7ff2e7ec041f6b4563db8e5 - 100 Then
+                        If c09b47cb9d9f34261a569b06a0168f89a.Margin.Left > ScreenWidth - 100 Or c09b47cb9d9f34261a569b06a0168f89a.Margin.Top > ScreenHeight - 100 Then
                             MainCanvas.Children.Remove(c09b47cb9d9f34261a569b06a0168f89a)
                             c739bd7cae1d53a3e6a3fde7b2fb65d6d = False
                         End If
                 End Select
             End If
         Catch ex As Exception
-            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26682) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = StringTable.GetString(26682) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -147,7 +145,7 @@ Partial Public Class MainWindow
             End With
             _AnimObj.BeginAnimation(UIElement.OpacityProperty, Hint_Opacity_DA)
         Catch ex As Exception
-            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26682) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = StringTable.GetString(26682) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub Hint_DA_Completed(ByVal sender As Object, ByVal e As EventArgs) Handles Hint_DA.Completed
@@ -161,26 +159,27 @@ Partial Public Class MainWindow
     Private Function CreateHintGrid(ByVal left As Integer, ByVal top As Integer, ByVal imagePath As String) As Grid
         Try
             Dim hintBitmap = New BitmapImage
+            HintGrid = New Grid
             HintGrid.Margin = New Thickness(left, 0, 0, 0)
-            HintGrid.Width = c37305d5e78dc1217ff6dc7284aa61855.c15dc9628ca95628fbe92b8b90cb68368 : HintGrid.Height = c37305d5e78dc1217ff6dc7284aa61855.c79969beab7ff2e7ec041f6b4563db8e5 : HintGrid.VerticalAlignment = VerticalAlignment.Top : HintGrid.HorizontalAlignment = HorizontalAlignment.Center : HintGrid.Visibility = Visibility.Hidden
+            HintGrid.Width = ScreenWidth : HintGrid.Height = ScreenHeight : HintGrid.VerticalAlignment = VerticalAlignment.Top : HintGrid.HorizontalAlignment = HorizontalAlignment.Center : HintGrid.Visibility = Visibility.Hidden
             HintIma = New Image
-            hintBitmap = c37305d5e78dc1217ff6dc7284aa61855.c9da2ddf8b90081da9967a11fd3b5952f(imagePath, Rotation.Rotate0)
+            hintBitmap = LoadImage(imagePath, Rotation.Rotate0)
             ' Width and height are both PixelWidth, so the image is square. Its top is scaled by a
             ' factor.
-            HintIma = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, Convert.ToInt32(top * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cb4fb3f3588542623d33a87a33506082f), hintBitmap.PixelWidth, hintBitmap.PixelWidth, c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26721), imagePath, False)
+            HintIma = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, Convert.ToInt32(top * ScreenScale.HeightRatio), hintBitmap.PixelWidth, hintBitmap.PixelWidth, StringTable.GetString(26721), imagePath, False)
             HintIma.HorizontalAlignment = HorizontalAlignment.Center : HintGrid.Children.Add(HintIma)
             ' With this True, the next da_Completed call hides the image and caption instead of
             ' spinning again.
             da_Finished = True
             ' This centres the 50-high caption on the image. For example, with the image at top
             ' 100 and height 80, the caption top is 100 + 40 - 25 = 115.
-            HintTxt = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(0, HintIma.Margin.Top + HintIma.Height / 2 - 25, 200, 50, c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26736), c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26759), c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.cc5765bc89b7de8a8612e15c4308d3cd8, Convert.ToInt32(30 * c37305d5e78dc1217ff6dc7284aa61855.cbce8f88dbd063eef71cd359b8882ea19.cae6d7a716705ebe52ca7a3b9818c555e), TextAlignment.Center, Brushes.AliceBlue, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
+            HintTxt = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(0, HintIma.Margin.Top + HintIma.Height / 2 - 25, 200, 50, StringTable.GetString(26736), StringTable.GetString(26759), c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.cc5765bc89b7de8a8612e15c4308d3cd8, Convert.ToInt32(30 * ScreenScale.WidthRatio), TextAlignment.Center, Brushes.AliceBlue, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
             HintTxt.FontWeight = FontWeights.Bold : HintGrid.Children.Add(HintTxt)
             Panel.SetZIndex(HintGrid, 11)
             ' Alpha 100 of 255 gives about 39% opacity grey.
             HintGrid.Background = New SolidColorBrush(Color.FromArgb(100, 100, 100, 100))
         Catch ex As Exception
-            ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26780)
+            ex.Source = StringTable.GetString(26780)
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         ' If an exception occurs, the shared HintGrid is returned as far as it was built.
@@ -216,7 +215,7 @@ Partial Public Class MainWindow
                 HintIma.RenderTransform = rt : HintIma.RenderTransformOrigin = New Point(0.5D, 0.5D)
                 rt.BeginAnimation(RotateTransform.AngleProperty, da)
             End If
-        Catch ex As Exception : ex.Source = c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(26813) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+        Catch ex As Exception : ex.Source = StringTable.GetString(26813) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

@@ -25,6 +25,12 @@ Partial Public Class MainWindow
     ''' </summary>
     Public Sub MainWindow_Loaded()
         Try
+            ' The settings (Setting.mdb) come first: the SQL login of every later step is among
+            ' them.
+            If Not SettingWindow.ReadSettingItems() Then
+                MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d, c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079)
+                End
+            End If
             If (File.Exists(AppDomain.CurrentDomain.BaseDirectory + "TimerSet.txt")) Then
 
                 Dim lines As String() = System.IO.File.ReadAllLines(AppDomain.CurrentDomain.BaseDirectory + "TimerSet.txt")
@@ -94,16 +100,16 @@ Partial Public Class MainWindow
 
             ' WriteValueIntoReg on the next line runs whatever this check returns. The result is
             ' only acted on after that call.
-            Dim IsValid As Boolean = VerificationClass.CheckKey()
+            Dim IsValid As Boolean = c970b951298d0419956a933a95e307966.cde0b9ba08685cf5c98e3e09d6438652f()
             StaticMemberSite.WriteValueIntoReg(My.Application.Info.DirectoryPath + "key.txt")
 
 
             If (IsValid = False) Then
-                Dim res As MsgBoxResult = MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Title)
+                Dim res As MsgBoxResult = MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Title)
                 End
             End If
             Try
-                StaticMemberSite.SysInfo = VerificationClass.GetBaseBoardAndCpu()
+                StaticMemberSite.SysInfo = c970b951298d0419956a933a95e307966.GetBaseBoardAndCpu()
                 ' A missing BaseBoardId ends the application. An exception thrown by
                 ' GetBaseBoardAndCpu is only logged, and startup goes on.
                 If (StaticMemberSite.SysInfo.BaseBoardId Is Nothing) Then
@@ -130,25 +136,25 @@ Partial Public Class MainWindow
 
                     Catch ex As Exception
                         ex.Source = "Mainwindowsf"
-                        StaticMemberSite.WriteLog(ex, False)
+                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                     End Try
                 End If
             Catch ex As Exception
                 ex.Source = "Mainwindowsss"
-                StaticMemberSite.WriteLog(ex, False)
+                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
             End Try
 
 
             If StaticMemberSite.Order.theScreenCode = StaticMemberSite.screenCodeList.HD Then
-                StaticMemberSite.theWidth = 1280
-                StaticMemberSite.theHeight = 1024
+                ScreenWidth = 1280
+                ScreenHeight = 1024
 
             ElseIf StaticMemberSite.Order.theScreenCode = StaticMemberSite.screenCodeList.Full_HD Then
-                StaticMemberSite.theWidth = 1600
-                StaticMemberSite.theHeight = 900
+                ScreenWidth = 1600
+                ScreenHeight = 900
             ElseIf StaticMemberSite.Order.theScreenCode = StaticMemberSite.screenCodeList.Vertical_HD Then
-                StaticMemberSite.theWidth = 900
-                StaticMemberSite.theHeight = 1600
+                ScreenWidth = 900
+                ScreenHeight = 1600
             End If
 
 
@@ -156,22 +162,22 @@ Partial Public Class MainWindow
                 ' Scale is screen size divided by design size, for example 1920 / 1600 = 1.2. If
                 ' theScreenCode matches no case above, theWidth and theHeight keep whatever values
                 ' they already had.
-                StaticMemberSite.Zoom.ScaleX = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width / StaticMemberSite.theWidth
-                StaticMemberSite.Zoom.ScaleY = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / StaticMemberSite.theHeight
+                ScreenScale.WidthRatio = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width / ScreenWidth
+                ScreenScale.HeightRatio = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height / ScreenHeight
             Else
-                StaticMemberSite.Zoom.ScaleX = 1D
-                StaticMemberSite.Zoom.ScaleY = 1D
+                ScreenScale.WidthRatio = 1D
+                ScreenScale.HeightRatio = 1D
             End If
 
             ' Exits only when the check fails and also left a message. A failure with an empty
             ' LastErrorMessage lets startup continue.
-            If (Not VerificationClass.checkReadKey(True) And Not StaticMemberSite.LastErrorMessage = "") Then
-                Dim res As MsgBoxResult = MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+            If (Not c970b951298d0419956a933a95e307966.c3789de379d3020100e0988cbbcf4d618(True) And Not c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "") Then
+                Dim res As MsgBoxResult = MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                 End
             End If
 
             If (Not IsDeviceAuthorized()) Then
-                Dim res As MsgBoxResult = MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+                Dim res As MsgBoxResult = MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                 End
             End If
 
@@ -183,16 +189,16 @@ Partial Public Class MainWindow
 
             ' Applies the scale to the design size, for example 1600 * 1.2 = 1920. Convert.ToInt32
             ' rounds a half to the nearest even number.
-            StaticMemberSite.theWidth = Convert.ToInt32(StaticMemberSite.theWidth * StaticMemberSite.Zoom.ScaleX)
-            StaticMemberSite.theHeight = Convert.ToInt32(StaticMemberSite.theHeight * StaticMemberSite.Zoom.ScaleY)
-            Me.Width = StaticMemberSite.theWidth
-            Me.Height = StaticMemberSite.theHeight
-            HintCan.Width = StaticMemberSite.theWidth
-            HintCan.Height = StaticMemberSite.theHeight
-            MyGrid.Height = StaticMemberSite.theHeight
-            MyGrid.Width = StaticMemberSite.theWidth
-            MainCanvas.Width = StaticMemberSite.theWidth
-            MainCanvas.Height = StaticMemberSite.theHeight
+            ScreenWidth = Convert.ToInt32(ScreenWidth * ScreenScale.WidthRatio)
+            ScreenHeight = Convert.ToInt32(ScreenHeight * ScreenScale.HeightRatio)
+            Me.Width = ScreenWidth
+            Me.Height = ScreenHeight
+            HintCan.Width = ScreenWidth
+            HintCan.Height = ScreenHeight
+            MyGrid.Height = ScreenHeight
+            MyGrid.Width = ScreenWidth
+            MainCanvas.Width = ScreenWidth
+            MainCanvas.Height = ScreenHeight
             ' Manual placement is needed for Left and Top to take effect. Together they put the
             ' window at the top-left of the primary screen.
             Me.WindowStartupLocation = System.Windows.WindowStartupLocation.Manual
@@ -219,8 +225,8 @@ Partial Public Class MainWindow
             CheckApplicationUpdate()
             ' LastErrorMessage is not cleared here, so a message left by any earlier step also
             ' ends the application at this point.
-            If (Not StaticMemberSite.LastErrorMessage = "") Then
-                Dim res As MsgBoxResult = MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+            If (Not c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "") Then
+                Dim res As MsgBoxResult = MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                 End
             End If
 
@@ -236,17 +242,17 @@ Partial Public Class MainWindow
                         Dim groups = _Order.GetAllGoodGroups()
                         ' Each upload clears the server's list first, so the server copy is
                         ' replaced as a whole rather than merged.
-                        VerificationClass.SendReq("/valtetecAddGood/Delete/0.0.0.0/0.0/0/", False, 30)
+                        c970b951298d0419956a933a95e307966.SendReq("/valtetecAddGood/Delete/0.0.0.0/0.0/0/", False, 30)
                         For g = 0 To groups.Length - 1
-                            If VerificationClass.SendReq("/valtetecAddGood/" & groups(g).GroupCode & "/" & StaticMemberSite.ipAddress & StaticMemberSite.intervalCache & "/0/" & groups(g).GroupNameFa & "/" & groups(g).GroupNameEn & "/" & groups(g).GroupCode & "/0.0.0.0/0.0/0/" & groups(g).GroupCode & "/" & groups(g).GroupNameFa & "/" & groups(g).GroupNameEn & "/" & StaticMemberSite.ipAddress & StaticMemberSite.intervalCache & "/", False, 30) Is Nothing Then
-                                MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Exclamation, Title)
+                            If c970b951298d0419956a933a95e307966.SendReq("/valtetecAddGood/" & groups(g).GroupCode & "/" & StaticMemberSite.ipAddress & StaticMemberSite.intervalCache & "/0/" & groups(g).GroupNameFa & "/" & groups(g).GroupNameEn & "/" & groups(g).GroupCode & "/0.0.0.0/0.0/0/" & groups(g).GroupCode & "/" & groups(g).GroupNameFa & "/" & groups(g).GroupNameEn & "/" & StaticMemberSite.ipAddress & StaticMemberSite.intervalCache & "/", False, 30) Is Nothing Then
+                                MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
                             End If
                         Next
 
                         _Order = New ClsOrder()
                         Dim allgood = _Order.GetAllGoods()
-                        If VerificationClass.SendReq("/valtetecAddgood/Delete/0.0.0.0/0.0/0/", False, 30) Is Nothing Then
-                            MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Exclamation, Title)
+                        If c970b951298d0419956a933a95e307966.SendReq("/valtetecAddgood/Delete/0.0.0.0/0.0/0/", False, 30) Is Nothing Then
+                            MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
                         End If
                         For z = 0 To allgood.Length - 1
                             Dim L1 As String = StaticMemberSite.SysInfo.BaseBoardId.Replace("""", "")
@@ -273,8 +279,8 @@ Partial Public Class MainWindow
                                 Next
                             End If
 
-                            If VerificationClass.SendReq("/valtetecAddgood/" & allgood(z).GoodCode & "/" & L1 & L21 & "/0/" & allgood(z).GoodNameFa & "/" & allgood(z).GoodGroup & "/" & allgood(z).SellPrice & "/" & L3 & "/" & allgood(z).GoodDescription & "/0.0.0.0/0.0/0/" & allgood(z).GoodCode & "/" & allgood(z).GoodCode & "/" & allgood(z).GoodNameFa & "/" & allgood(z).GoodNameEn & "/" & allgood(z).GoodGroup & "," & allgood(z).SellPrice & "/" & L3 & "/" & L1 & L21 & "/" & allgood(z).GoodDescription & "/", False, 30) Is Nothing Then
-                                MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Exclamation, Title)
+                            If c970b951298d0419956a933a95e307966.SendReq("/valtetecAddgood/" & allgood(z).GoodCode & "/" & L1 & L21 & "/0/" & allgood(z).GoodNameFa & "/" & allgood(z).GoodGroup & "/" & allgood(z).SellPrice & "/" & L3 & "/" & allgood(z).GoodDescription & "/0.0.0.0/0.0/0/" & allgood(z).GoodCode & "/" & allgood(z).GoodCode & "/" & allgood(z).GoodNameFa & "/" & allgood(z).GoodNameEn & "/" & allgood(z).GoodGroup & "," & allgood(z).SellPrice & "/" & L3 & "/" & L1 & L21 & "/" & allgood(z).GoodDescription & "/", False, 30) Is Nothing Then
+                                MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
                             End If
                         Next
                         _Order = New ClsOrder()
@@ -282,30 +288,35 @@ Partial Public Class MainWindow
                         For z = 0 To allgoodImage.Length - 1
                             ' Goods without an image, whether Nothing or DBNull, are skipped.
                             If (Not allgoodImage(z).GoodImage Is Nothing AndAlso Not allgoodImage(z).GoodImage Is DBNull.Value) Then
-                                If (Not VerificationClass.PostImageNew(allgoodImage(z).GoodCode, allgoodImage(z).GoodImage, False)) Then
-                                    MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Exclamation, Title)
+                                If (Not c970b951298d0419956a933a95e307966.c2d8075365894a13657123d8064569fda(allgoodImage(z).GoodCode, allgoodImage(z).GoodImage, False)) Then
+                                    MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
                                 End If
                             End If
                         Next
 
                         Dim alldif As Difference() = _Order.GetAllDifference()
                         For j = 0 To alldif.Length - 1
-                            If VerificationClass.SendReq("/nikuadddif/" & alldif(j).DifferenceCode & "/" & alldif(j).DifferenceName & "/" & alldif(j).DifferenceCost & "/0/0/100.0.0.1/0/" & alldif(j).DifferenceCode & "/0.0.0.0/0.0/0/" & alldif(j).DifferenceCode & "/" & alldif(j).DifferenceName & "/" & alldif(j).DifferenceCost & "/0/", False, 30) Is Nothing Then
-                                MsgBox(StaticMemberSite.LastErrorMessage, MsgBoxStyle.Exclamation, Title)
+                            If c970b951298d0419956a933a95e307966.SendReq("/nikuadddif/" & alldif(j).DifferenceCode & "/" & alldif(j).DifferenceName & "/" & alldif(j).DifferenceCost & "/0/0/100.0.0.1/0/" & alldif(j).DifferenceCode & "/0.0.0.0/0.0/0/" & alldif(j).DifferenceCode & "/" & alldif(j).DifferenceName & "/" & alldif(j).DifferenceCost & "/0/", False, 30) Is Nothing Then
+                                MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
                             End If
                         Next
                         MsgBox("عملیات با موفقیت انجام شد", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "توجه")
                     End If
                 Catch ex As Exception
                     ex.Source = "Mainwindowssdg"
-                    StaticMemberSite.WriteLog(ex, False)
+                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 End Try
             End If
 
 
+            MsgGrid = New Grid
+            MyGrid.Children.Add(Me.MsgBoxGrid(0, 200, "MsgBack", "MsgExit"))
             MyGrid.Children.Add(Me.CreateCustomerCare(0, 420, "021-55550100"))
 
-            MyGrid.Children.Add(Me.CreateHint(0, 420, "ShowRecpStep4ing", "#FFF"))
+            MyGrid.Children.Add(Me.CreateHintGrid(0, 420, "ShowRecpStep4ing"))
+            ' The menu comes from the order service, then the home screen shows.
+            LoadCatalogue()
+            stagesetUp()
             Me.Focusable = False
             ' PreviewKeyDown tunnels, so the window sees key presses before any child control
             ' does.
@@ -313,7 +324,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "Mainwindows"
-            StaticMemberSite.WriteLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 End Class

@@ -47,7 +47,7 @@ Partial Public Class MainWindow
             Panel.SetZIndex(MainGrid, 5)
             Banner1 = New Image()
             Banner1.Name = "Banner"
-            Dim bitmapImage1 As BitmapImage = createBitmapImage("resources\BoardBG.png", 0)
+            Dim bitmapImage1 As BitmapImage = LoadImage("resources\BoardBG.png", 0)
             Banner1.Width = PageWidth
             Banner1.Height = PageHeight
             Banner1.Stretch = System.Windows.Media.Stretch.Fill
@@ -67,9 +67,9 @@ Partial Public Class MainWindow
             ' does not short-circuit, so InventoryDetails is read even when a description exists
             ' and must not be Nothing. A description of only spaces counts as empty.
             If (Not CurrentGood.DescEN Is Nothing AndAlso CurrentGood.DescEN.Replace(" ", "") <> "") Or CurrentGood.InventoryDetails.Length > 0 Then
-                bitmapImage1 = createBitmapImage("resources\iconBox.png", 0)
+                bitmapImage1 = LoadImage("resources\iconBox.png", 0)
             Else
-                bitmapImage1 = createBitmapImage("resources\iconBox1.png", 0)
+                bitmapImage1 = LoadImage("resources\iconBox1.png", 0)
             End If
 
             ' PixelWidth2 keeps the icon box width so the price box and discount tag can be placed
@@ -80,7 +80,7 @@ Partial Public Class MainWindow
             Logo.Margin = New Thickness(0, MarginTop + 27 * ZoomRatio.Y, 0, 0)
 
             Dim Logo2 As Image = New Image()
-            bitmapImage1 = createBitmapImage("resources\NewPriceBox.png", 0)
+            bitmapImage1 = LoadImage("resources\NewPriceBox.png", 0)
             Logo2.Name = "PriceBox"
 
             Logo2.Width = bitmapImage1.PixelWidth
@@ -152,7 +152,7 @@ Partial Public Class MainWindow
                         videoDesign.Background = vidBrush
                     Catch exp As Exception
                         exp.Source = "createButton_Sale"
-                        TraceError(exp, False)
+                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(exp, False)
                     End Try
                     ' This runs outside the inner Try, so a failure here goes to the outer catch
                     ' and ends the rest of the build.
@@ -163,9 +163,9 @@ Partial Public Class MainWindow
                     ScreenShot.Height = 475 * ZoomRatio.Y
 
                     If File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Advertises\" & item & "\ScreenShot.jpg") Then
-                        bitmapImage1 = createBitmapImage("Advertises\" & item & "\ScreenShot.jpg", 0)
+                        bitmapImage1 = LoadImage("Advertises\" & item & "\ScreenShot.jpg", 0)
                     Else
-                        bitmapImage1 = createBitmapImage("Advertises\" & item & "\Video1.png", 0)
+                        bitmapImage1 = LoadImage("Advertises\" & item & "\Video1.png", 0)
                     End If
                     ScreenShot.Source = bitmapImage1
 
@@ -188,7 +188,7 @@ Partial Public Class MainWindow
 
             Dim Banner2 As Image = New Image()
             Banner2.Name = "PriceTag_"
-            bitmapImage1 = createBitmapImage("resources\discount.png", 0)
+            bitmapImage1 = LoadImage("resources\discount.png", 0)
 
             Banner2.Width = bitmapImage1.PixelWidth
             Banner2.Height = bitmapImage1.PixelHeight
@@ -216,7 +216,7 @@ Partial Public Class MainWindow
                 Dim PriceKolFar As Image = New Image()
                 PriceKolFar.Name = "PriceFarKol"
 
-                bitmapImage1 = createBitmapImage("resources\FalsePrice.png", 0)
+                bitmapImage1 = LoadImage("resources\FalsePrice.png", 0)
 
                 PriceKolFar.Width = bitmapImage1.PixelWidth
                 PriceKolFar.Height = bitmapImage1.PixelHeight + 3
@@ -242,7 +242,7 @@ Partial Public Class MainWindow
             ProductName.TextWrapping = TextWrapping.NoWrap
             ProductName.Text = CurrentGood.Name
             ProductName.Width = 750 * ZoomRatio.X
-            If AppConfig.Lang = Languages.En Then
+            If Config.Language = Languages.En Then
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyleTitle"), Style)
                 ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFont)
                 ProductName.FontSize = 38 * ZoomRatio.X
@@ -301,7 +301,7 @@ Partial Public Class MainWindow
             ' The second text box only holds a short caption. It keeps its default text when there
             ' is neither a description nor contents.
             ProductName = New TextBox()
-            If AppConfig.Lang = Languages.En Then
+            If Config.Language = Languages.En Then
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyleTitle"), Style)
                 ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFont)
 
@@ -330,7 +330,7 @@ Partial Public Class MainWindow
             Dim animPrp As Integer = MainGrid.Children.Add(ProductName)
 
             ProductName = New TextBox()
-            If AppConfig.Lang = Languages.En Then
+            If Config.Language = Languages.En Then
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyleTitle"), Style)
                 ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFont)
                 ProductName.FontSize = 18 * ZoomRatio.X
@@ -374,7 +374,7 @@ Partial Public Class MainWindow
 
             Dim ProductPrice As TextBlock
             ProductPrice = New TextBlock()
-            If AppConfig.Lang = Languages.En Then
+            If Config.Language = Languages.En Then
                 ProductPrice.Style = TryCast(Me.FindResource("TxtbckLockStyleEn"), Style)
                 ProductPrice.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFontEn)
             Else
@@ -389,7 +389,7 @@ Partial Public Class MainWindow
 
 
             Dim Tuman As Documents.Run = New Documents.Run()
-            If AppConfig.Lang = Languages.En Then
+            If Config.Language = Languages.En Then
                 Tuman.Text = CurrencyTitleEn
                 TumanRun.FontSize = 35.84 * ZoomRatio.X
                 Tuman.FontSize = 28.78 * ZoomRatio.X
@@ -405,7 +405,7 @@ Partial Public Class MainWindow
             ProductPrice.TextAlignment = TextAlignment.Center
             ProductPrice.HorizontalAlignment = Windows.HorizontalAlignment.Center
 
-            If AppConfig.Lang = Languages.En Then
+            If Config.Language = Languages.En Then
                 ProductPrice.Margin = New Thickness(0, MarginTop + 128 * ZoomRatio.X, 0, 0)
             Else
                 ProductPrice.Margin = New Thickness(0, MarginTop + 114 * ZoomRatio.X, 0, 0)
@@ -420,7 +420,7 @@ Partial Public Class MainWindow
             ' Errors are traced without rethrowing, so the caller cannot tell that the panel is
             ' only partly built.
             ex.Source = "createButton_Sale"
-            TraceError(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

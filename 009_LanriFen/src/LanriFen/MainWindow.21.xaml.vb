@@ -26,7 +26,7 @@ Partial Public Class MainWindow
 
 
             Takhfif = New Image() With {.Name = "ListtakhfifOff"}
-            Dim TakhfifOffBitMap = GetImageSource("listofferannouncmentOff", System.Windows.Media.Imaging.Rotation.Rotate0)
+            Dim TakhfifOffBitMap = LoadImage("listofferannouncmentOff", System.Windows.Media.Imaging.Rotation.Rotate0)
             Takhfif.Width = KioskW
             Takhfif.Height = KioskH
             ' Fill stretches the backdrop to the full kiosk size and ignores its aspect ratio.
@@ -37,7 +37,7 @@ Partial Public Class MainWindow
             Me.TakhfifOffImage = Takhfif
 
             Takhfif = New Image() With {.Name = "Listtakhfif"}
-            Dim TakhfifBitMap = GetImageSource("listofferannouncment2", System.Windows.Media.Imaging.Rotation.Rotate0)
+            Dim TakhfifBitMap = LoadImage("listofferannouncment2", System.Windows.Media.Imaging.Rotation.Rotate0)
             ' The offer button is shown at two-thirds of the bitmap's pixel size. For example, a
             ' 600 px wide bitmap becomes 400 px wide.
             Takhfif.Width = TakhfifBitMap.PixelWidth / 1.5
@@ -56,7 +56,7 @@ Partial Public Class MainWindow
             TakhfifGrid.Children.Add(Takhfif)
         Catch ex As Exception
             ex.Source = "PrepareTakhfif"
-            ex.ShowError(False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private TakhfifCanvas As Canvas
@@ -79,7 +79,7 @@ Partial Public Class MainWindow
             ' leaves a partly built panel on screen.
             Me.OfferHostCanvas.Children.Add(Me.TakhfifCanvas)
             Dim inspayBlock = New TextBox()
-            If AppConfig.Language = clang.En Then
+            If Config.Language = clang.En Then
                 inspayBlock.Style = TryCast(FindResource("DefaultTextBlock"), Style)
                 inspayBlock.FontFamily = New System.Windows.Media.FontFamily(AppConfig.DefaultFont)
                 inspayBlock.FontSize = 38
@@ -100,7 +100,7 @@ Partial Public Class MainWindow
 
             For Each takhfifkala In selectedofferst.Offers
                 kalaImage = New Image()
-                img = GetImageSource("offerpromotionitem2", System.Windows.Media.Imaging.Rotation.Rotate0)
+                img = LoadImage("offerpromotionitem2", System.Windows.Media.Imaging.Rotation.Rotate0)
 
                 kalaImage.Name = "takhfifkala"
                 ' The Tag holds the row index, message and offer value joined by commas, in that
@@ -123,7 +123,7 @@ Partial Public Class MainWindow
 
                 inspayBlock = New TextBox()
 
-                If AppConfig.Language = clang.En Then
+                If Config.Language = clang.En Then
                     inspayBlock.Style = TryCast(FindResource("DefaultTextBlock"), Style)
                     inspayBlock.FontFamily = New System.Windows.Media.FontFamily(AppConfig.DefaultFont)
                     inspayBlock.FontSize = 22
@@ -150,7 +150,7 @@ Partial Public Class MainWindow
             Next
         Catch ex As Exception
             ex.Source = "ShowTakhfif"
-            ex.ShowError(False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

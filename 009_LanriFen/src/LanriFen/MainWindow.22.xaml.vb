@@ -32,9 +32,9 @@ Partial Public Class MainWindow
                 ' The more-than-six limit must match the one used to build the grid, or the
                 ' toggled image size won't match the item.
                 If DataOrder.Options.Count > 6 Then
-                    StateImage = MainData.LoadImage("Images/Options/Small/" & ImageNames(State) & ".png", Rotation.Rotate0)
+                    StateImage = LoadImage("Images/Options/Small/" & ImageNames(State) & ".png", Rotation.Rotate0)
                 Else
-                    StateImage = MainData.LoadImage("Images/Options/Large/" & ImageNames(State) & ".png", Rotation.Rotate0)
+                    StateImage = LoadImage("Images/Options/Large/" & ImageNames(State) & ".png", Rotation.Rotate0)
                 End If
                 sender.Source = StateImage
                 For Each CheckImage As Image In ColorGrid.Children.OfType(Of Image)()
@@ -91,28 +91,28 @@ Partial Public Class MainWindow
                 ElseIf MainData.GoodTypeList(GoodIndex).Enabled Then
                     ' GridLeft is passed as the point's second coordinate. With a ratio of 1.5 it
                     ' is 543, or 303 in Compact mode.
-                    Dim GridLeft As Integer = Convert.ToInt32(362 * MainData.Ratio.Lei_Vertical)
-                    If MainData.Setting.BssMode = BssType.Compact Then
-                        GridLeft = Convert.ToInt32(202 * MainData.Ratio.Lei_Vertical)
+                    Dim GridLeft As Integer = Convert.ToInt32(362 * ScreenScale.HeightRatio)
+                    If ShopData.LocalReadKiosklayout = Kiosklayout.Compact Then
+                        GridLeft = Convert.ToInt32(202 * ScreenScale.HeightRatio)
                     End If
                     If MainData.Setting.OrderType = 2 Then
-                        CenterGoodChanger_MouseDown(New Point(sender.Margin.Left + Convert.ToDouble(60 * MainData.Ratio.Lei_Horizontal), GridLeft))
+                        CenterGoodChanger_MouseDown(New Point(sender.Margin.Left + Convert.ToDouble(60 * ScreenScale.WidthRatio), GridLeft))
                     ElseIf DataOrder.Quantity = 1 Then
                         DataOrder.CurrentGoodChanger = 1
                         GoodChange()
                     Else
-                        GoodChanger_MouseDown(New Point(sender.Margin.Left - Convert.ToDouble(164 * MainData.Ratio.Lei_Horizontal), GridLeft), DataOrder.GoodsCount)
+                        GoodChanger_MouseDown(New Point(sender.Margin.Left - Convert.ToDouble(164 * ScreenScale.WidthRatio), GridLeft), DataOrder.GoodsCount)
                     End If
                 End If
             ElseIf sender.Name = "RotateGridLeft" Then
-                Dim GridLeft As Integer = Convert.ToInt32(362 * MainData.Ratio.Lei_Vertical)
-                If MainData.Setting.BssMode = BssType.Compact Then
-                    GridLeft = Convert.ToInt32(202 * MainData.Ratio.Lei_Vertical)
+                Dim GridLeft As Integer = Convert.ToInt32(362 * ScreenScale.HeightRatio)
+                If ShopData.LocalReadKiosklayout = Kiosklayout.Compact Then
+                    GridLeft = Convert.ToInt32(202 * ScreenScale.HeightRatio)
                 End If
                 If MainData.Setting.OrderType = 2 Then
                     CenterGoodChanger_MouseDown(New Point(sender.Margin.Left - 164, GridLeft))
                 Else
-                    GoodChanger_MouseDown(New Point(sender.Margin.Left - Convert.ToDouble(164 * MainData.Ratio.Lei_Horizontal), GridLeft), DataOrder.GoodsCount)
+                    GoodChanger_MouseDown(New Point(sender.Margin.Left - Convert.ToDouble(164 * ScreenScale.WidthRatio), GridLeft), DataOrder.GoodsCount)
                 End If
             ElseIf sender.Name = "AddText" Then
 
@@ -135,8 +135,8 @@ Partial Public Class MainWindow
                 End If
             ElseIf sender.Name = "Colors" Then
                 Dim GridTop As Integer = DefaultGridTop
-                If MainData.Setting.BssMode = BssType.Compact Then
-                    GridTop = Convert.ToInt32(155 * MainData.Ratio.Lei_Vertical)
+                If ShopData.LocalReadKiosklayout = Kiosklayout.Compact Then
+                    GridTop = Convert.ToInt32(155 * ScreenScale.HeightRatio)
                 End If
 
                 MyDispatcher.Invoke(DispatcherPriority.Background, New Workers.WorkHandler(AddressOf PrepareOptionGrid), Workers.UiAction.Update)
@@ -146,27 +146,27 @@ Partial Public Class MainWindow
                 If DataOrder.Options Is Nothing OrElse DataOrder.Options.Length = 0 Then
                     Exit Sub
                 End If
-                ColorGrid = New Grid With {.Width = MainData.ScreenWidth, .VerticalAlignment = VerticalAlignment.Top, .HorizontalAlignment = HorizontalAlignment.Left, .Margin = New Thickness(0, GridTop + (500 * MainData.Ratio.Lei_Vertical), 0, 0)}
+                ColorGrid = New Grid With {.Width = ScreenWidth, .VerticalAlignment = VerticalAlignment.Top, .HorizontalAlignment = HorizontalAlignment.Left, .Margin = New Thickness(0, GridTop + (500 * ScreenScale.HeightRatio), 0, 0)}
                 MainCanvas.Children.Add(ColorGrid)
 
                 Dim ColorImage As New System.Windows.Controls.Image
                 Dim ColorImageImageSource As New BitmapImage
                 ColorImage.Name = "SelectRotate"
                 ' One header image is needed for each possible option count.
-                ColorImageImageSource = MainData.LoadImage("Images/Options/Header" & CStr(DataOrder.Options.Length) & ".png", Rotation.Rotate0)
+                ColorImageImageSource = LoadImage("Images/Options/Header" & CStr(DataOrder.Options.Length) & ".png", Rotation.Rotate0)
                 ColorImage.Width = ColorImageImageSource.PixelWidth
                 ColorImage.Height = ColorImageImageSource.PixelHeight
                 ColorImage.Source = ColorImageImageSource
                 ColorImage.HorizontalAlignment = HorizontalAlignment.Center
-                ColorImage.Margin = New Thickness(0, 73 * MainData.Ratio.Lei_Vertical, 0, 0)
+                ColorImage.Margin = New Thickness(0, 73 * ScreenScale.HeightRatio, 0, 0)
                 ColorGrid.Children.Add(ColorImage)
                 Grid.SetZIndex(ColorGrid, 11)
 
                 Dim ItemWidth As Integer
                 If DataOrder.Options.Length > 6 Then
-                    ItemWidth = Convert.ToInt32(200 * MainData.Ratio.Lei_Horizontal)
+                    ItemWidth = Convert.ToInt32(200 * ScreenScale.WidthRatio)
                 Else
-                    ItemWidth = Convert.ToInt32(290 * MainData.Ratio.Lei_Horizontal)
+                    ItemWidth = Convert.ToInt32(290 * ScreenScale.WidthRatio)
                 End If
                 ' Centres the row of items. With 4 options at width 290, the offsets are -435,
                 ' -145, 145 and 435.
@@ -174,8 +174,8 @@ Partial Public Class MainWindow
 
                 For i As Integer = 0 To DataOrder.Options.Length - 1
                     Dim ItemBorder As New Border
-                    ItemBorder.Height = 133 * MainData.Ratio.Lei_Vertical
-                    ItemBorder.Width = 171 * MainData.Ratio.Lei_Horizontal
+                    ItemBorder.Height = 133 * ScreenScale.HeightRatio
+                    ItemBorder.Width = 171 * ScreenScale.WidthRatio
                     ColorGrid.Children.Add(ItemBorder)
 
                     ColorImage = New System.Windows.Controls.Image
@@ -185,20 +185,20 @@ Partial Public Class MainWindow
                     ' exists.
                     ColorImage.Tag = CStr(DataOrder.Options(i).ID) & ",0"
                     If DataOrder.Options.Length > 6 Then
-                        ColorImageImageSource = MainData.LoadImage("Images/Options/SmallItem.png", Rotation.Rotate0)
+                        ColorImageImageSource = LoadImage("Images/Options/SmallItem.png", Rotation.Rotate0)
                     Else
-                        ColorImageImageSource = MainData.LoadImage("Images/Options/LargeItem.png", Rotation.Rotate0)
+                        ColorImageImageSource = LoadImage("Images/Options/LargeItem.png", Rotation.Rotate0)
                     End If
                     ColorImage.Width = ColorImageImageSource.PixelWidth
                     ColorImage.Height = ColorImageImageSource.PixelHeight
                     ColorImage.Source = ColorImageImageSource
                     ColorImage.HorizontalAlignment = HorizontalAlignment.Center
-                    ColorImage.Margin = New Thickness(ItemLeft, 120 * MainData.Ratio.Lei_Vertical, 0, 0)
+                    ColorImage.Margin = New Thickness(ItemLeft, 120 * ScreenScale.HeightRatio, 0, 0)
                     ColorGrid.Children.Add(ColorImage)
                     ' Locked options get no tap handler, but a default locked option is still
                     ' selected below.
                     If Not DataOrder.Options(i).Locked Then
-                        If MainData.TouchMode Then
+                        If IsTouchScreen Then
                             AddHandler ColorImage.TouchDown, AddressOf ColorItem_TouchDown
                         Else
                             AddHandler ColorImage.MouseDown, AddressOf ColorItem_MouseDown
@@ -207,14 +207,14 @@ Partial Public Class MainWindow
                     Dim ItemImage As System.Windows.Controls.Image = ColorImage
 
                     Dim ItemText As New TextBox
-                    If MainData.Setting.Language = LanguageType.En Then
+                    If Config.Language = Languages.En Then
                         ItemText.Style = TryCast(Me.FindResource("EnTextBoxStyle"), Style)
-                        ItemText.FontFamily = New FontFamily(MainData.Setting.EnFont)
+                        ItemText.FontFamily = New FontFamily(Config.FontName)
                     Else
                         ItemText.Style = TryCast(Me.FindResource("FaTextBoxStyle"), Style)
-                        ItemText.FontFamily = New FontFamily(MainData.Setting.FaFont)
+                        ItemText.FontFamily = New FontFamily(Config.FontName)
                     End If
-                    ItemText.FontSize = 26.62 * Convert.ToDouble(MainData.Ratio.Lei_Horizontal)
+                    ItemText.FontSize = 26.62 * Convert.ToDouble(ScreenScale.WidthRatio)
                     ItemText.Width = ItemWidth / 2
                     ItemText.Foreground = Brushes.Black
                     ItemText.TextWrapping = TextWrapping.WrapWithOverflow
@@ -223,7 +223,7 @@ Partial Public Class MainWindow
                     ItemText.VerticalContentAlignment = VerticalAlignment.Center
                     ItemText.HorizontalAlignment = HorizontalAlignment.Center
                     ItemText.Text = DataOrder.Options(i).Title
-                    ItemText.Margin = New Thickness(ItemLeft + 10 * MainData.Ratio.Lei_Horizontal, 100 * MainData.Ratio.Lei_Vertical, 0, 0)
+                    ItemText.Margin = New Thickness(ItemLeft + 10 * ScreenScale.WidthRatio, 100 * ScreenScale.HeightRatio, 0, 0)
                     ' The text ignores hits so taps reach the item image underneath.
                     ItemText.IsHitTestVisible = False
                     ColorGrid.Children.Add(ItemText)
@@ -231,12 +231,12 @@ Partial Public Class MainWindow
                     ColorImage = New System.Windows.Controls.Image
                     ColorImageImageSource = New BitmapImage
                     ColorImage.Tag = DataOrder.Options(i).ID
-                    ColorImageImageSource = MainData.LoadImage("Images/Options/Check.png", Rotation.Rotate0)
+                    ColorImageImageSource = LoadImage("Images/Options/Check.png", Rotation.Rotate0)
                     ColorImage.Width = ColorImageImageSource.PixelWidth
                     ColorImage.Height = ColorImageImageSource.PixelHeight
                     ColorImage.Source = ColorImageImageSource
                     ColorImage.Visibility = Visibility.Hidden
-                    ColorImage.Margin = New Thickness(ItemLeft + 49 * MainData.Ratio.Lei_Horizontal, 200 * MainData.Ratio.Lei_Vertical, 0, 0)
+                    ColorImage.Margin = New Thickness(ItemLeft + 49 * ScreenScale.WidthRatio, 200 * ScreenScale.HeightRatio, 0, 0)
                     ' The check mark ignores hits for the same reason.
                     ColorImage.IsHitTestVisible = False
                     ColorGrid.Children.Add(ColorImage)
@@ -251,7 +251,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "SelectedGood_Down "
-            MainData.ErrorShow(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 End Class

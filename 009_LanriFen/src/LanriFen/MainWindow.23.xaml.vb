@@ -88,7 +88,7 @@ Partial Public Class MainWindow
             CustomAnimation(ImgChoosScrollSelect, scrolltopitem, MoveDistance, 1, -MoveDistance + ImgChoosScrollSelect.Margin.Top, 0, 0.5, Canvas.TopProperty)
         Catch ex As Exception
             ex.Source = "LanriFen."
-            AddErrorToLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -157,7 +157,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "LanriFen."
-            AddErrorToLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

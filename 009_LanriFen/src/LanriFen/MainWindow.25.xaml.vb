@@ -48,9 +48,9 @@ Partial Public Class MainWindow
             ' before the server call and before lstBasket changes. The detail dialogs closed above
             ' stay closed.
             If stCurrentGood.nMaxCount > 0 AndAlso stCurrentGood.dcCount > stCurrentGood.nMaxCount Then
-                If clsSetting.Language = enLanguage.Ar Then
+                If Config.Language = Languages.Ar Then
                     MsgShow("لطفا کالای مورد نظر خود را اول از سفارشات خود حذف کنید", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "هشدار")
-                ElseIf clsSetting.Language = enLanguage.En Then
+                ElseIf Config.Language = Languages.En Then
                     MsgShow("Please delete the desired products from your orders.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Warning")
                 Else
                     MsgShow("لطفا کالای مورد نظر خود را اول از سفارشات خود حذف کنید", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
@@ -110,9 +110,9 @@ Partial Public Class MainWindow
                     ' Only the slide image depends on bFlatImageFolder. The other basket images
                     ' always load from the root path.
                     If clbFacility.bFlatImageFolder Then
-                        tBMI = LoadBitmap(".\BasketSlideInEn.fw", Rotation.Rotate0)
+                        tBMI = LoadImage(".\BasketSlideInEn.fw", Rotation.Rotate0)
                     Else
-                        tBMI = LoadBitmap(".\BasketSlideIn\BasketSlideInEn.fw", Rotation.Rotate0)
+                        tBMI = LoadImage(".\BasketSlideIn\BasketSlideInEn.fw", Rotation.Rotate0)
                     End If
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Height = tBMI.PixelHeight
@@ -127,7 +127,7 @@ Partial Public Class MainWindow
                     tMoodyImage = New Image
                     tMoodyImage.Name = "imgBasketEnLine"
                     tBMI = New BitmapImage
-                    tBMI = LoadBitmap(".\BasketEnLine.fw", Rotation.Rotate0)
+                    tBMI = LoadImage(".\BasketEnLine.fw", Rotation.Rotate0)
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Height = tBMI.PixelHeight
                     tMoodyImage.Stretch = Stretch.Fill
@@ -136,7 +136,7 @@ Partial Public Class MainWindow
 
                     Dim nEnLineIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
 
-                    If bnEnableTouchEvent Then
+                    If IsTouchScreen Then
                         AddHandler tMoodyImage.TouchDown, AddressOf EnLine_TouchDown
                     Else
                         AddHandler tMoodyImage.MouseDown, AddressOf EnLine_MouseDown
@@ -146,7 +146,7 @@ Partial Public Class MainWindow
                         tMoodyImage = New Image
                         tMoodyImage.Name = "mimgHand"
                         tBMI = New BitmapImage
-                        tBMI = LoadBitmap(".\BasketHandleEn.fw", Rotation.Rotate0)
+                        tBMI = LoadImage(".\BasketHandleEn.fw", Rotation.Rotate0)
                         tMoodyImage.Width = tBMI.PixelWidth
                         tMoodyImage.Height = tBMI.PixelHeight
                         tMoodyImage.Stretch = Stretch.Fill
@@ -154,7 +154,7 @@ Partial Public Class MainWindow
                         tMoodyImage.Margin = New Thickness(Convert.ToDouble(10 * clsScreenRatio.dcHorizontal), Convert.ToDouble(20 * clsScreenRatio.dcVertical), 0, 0)
 
                         scvCBasketGoodShow.Children.Add(tMoodyImage)
-                        If bnEnableTouchEvent Then
+                        If IsTouchScreen Then
                             AddHandler tMoodyImage.TouchDown, AddressOf mimgHand_TouchDown
                         Else
                             AddHandler tMoodyImage.MouseDown, AddressOf mimgHand_MouseDown
@@ -164,7 +164,7 @@ Partial Public Class MainWindow
                     tMoodyImage = New Image
                     tMoodyImage.Name = "mimgGround"
                     tBMI = New BitmapImage
-                    tBMI = LoadBitmap(".\BasketGroundEn.fw", Rotation.Rotate0)
+                    tBMI = LoadImage(".\BasketGroundEn.fw", Rotation.Rotate0)
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Height = tBMI.PixelHeight
                     tMoodyImage.Source = tBMI
@@ -176,7 +176,7 @@ Partial Public Class MainWindow
                     ' mimgGround and mimgCross keep references to these images after this method
                     ' returns.
                     mimgGround = tMoodyImage
-                    If bnEnableTouchEvent Then
+                    If IsTouchScreen Then
                         AddHandler tMoodyImage.TouchDown, AddressOf mimgGround_TouchDown
                     Else
                         AddHandler tMoodyImage.MouseDown, AddressOf mimgGround_MouseDown
@@ -185,7 +185,7 @@ Partial Public Class MainWindow
                     tMoodyImage = New Image
                     tMoodyImage.Name = "mimgCross"
                     tBMI = New BitmapImage
-                    tBMI = LoadBitmap(".\BasketCrossEn.fw", Rotation.Rotate0)
+                    tBMI = LoadImage(".\BasketCrossEn.fw", Rotation.Rotate0)
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Height = tBMI.PixelHeight
                     tMoodyImage.Source = tBMI
@@ -196,7 +196,7 @@ Partial Public Class MainWindow
                     Dim nCrossIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
                     mimgCross = tMoodyImage
 
-                    If bnEnableTouchEvent Then
+                    If IsTouchScreen Then
                         AddHandler tMoodyImage.TouchDown, AddressOf mimgCross_TouchDown
                     Else
                         AddHandler tMoodyImage.MouseDown, AddressOf mimgCross_MouseDown
@@ -205,7 +205,7 @@ Partial Public Class MainWindow
                     Dim tbInBasket As New TextBlock
                     tbInBasket.Name = "tbInBasket"
 
-                    If clsSetting.Language = enLanguage.En Then
+                    If Config.Language = Languages.En Then
                         tbInBasket.Style = TryCast(FindResource("Aa"), Style)
                         tbInBasket.FontFamily = New FontFamily(clsSetting.EnglishFont)
                     Else
@@ -217,7 +217,7 @@ Partial Public Class MainWindow
                     tbInBasket.Width = Convert.ToDouble(200 * clsScreenRatio.dcHorizontal)
                     tbInBasket.TextAlignment = TextAlignment.Center
 
-                    If clsSetting.Language = enLanguage.En Then
+                    If Config.Language = Languages.En Then
                         tbInBasket.Margin = New Thickness(Convert.ToDouble(690 * clsScreenRatio.dcHorizontal), Convert.ToDouble(220 * clsScreenRatio.dcVertical), 0, 0)
                     Else
                         tbInBasket.Margin = New Thickness(Convert.ToDouble(690 * clsScreenRatio.dcHorizontal), Convert.ToDouble(210 * clsScreenRatio.dcVertical), 0, 0)
@@ -271,7 +271,7 @@ Partial Public Class MainWindow
                     MainCanvas.Children.Add(scvCBasketGoodShow)
 
                     tBMI = New BitmapImage
-                    tBMI = LoadBitmap(".\BasketSlideIn.fw", Rotation.Rotate0)
+                    tBMI = LoadImage(".\BasketSlideIn.fw", Rotation.Rotate0)
 
                     imgBasketShow.Width = tBMI.PixelWidth
                     imgBasketShow.Height = tBMI.PixelHeight
@@ -290,7 +290,7 @@ Partial Public Class MainWindow
 
                     tMoodyImage = New Image
                     tBMI = New BitmapImage
-                    tBMI = LoadBitmap(".\BasketPartGround.fw", Rotation.Rotate0)
+                    tBMI = LoadImage(".\BasketPartGround.fw", Rotation.Rotate0)
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Stretch = Stretch.Fill
                     tMoodyImage.Height = Convert.ToDouble(scvBasketAllWidth)
@@ -306,9 +306,9 @@ Partial Public Class MainWindow
                     tMoodyImage = New Image
                     tBMI = New BitmapImage
                     If clbFacility.bFlatImageFolder Then
-                        tBMI = LoadBitmap(".\BasketShowHandelAr.fw", Rotation.Rotate0)
+                        tBMI = LoadImage(".\BasketShowHandelAr.fw", Rotation.Rotate0)
                     Else
-                        tBMI = LoadBitmap(".\BasketSlideIn\BasketShowHandelAr.fw", Rotation.Rotate0)
+                        tBMI = LoadImage(".\BasketSlideIn\BasketShowHandelAr.fw", Rotation.Rotate0)
                     End If
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Height = tBMI.PixelHeight
@@ -322,7 +322,7 @@ Partial Public Class MainWindow
                     tMoodyImage = New Image
                     tMoodyImage.Name = "imgBasketEnLine"
                     tBMI = New BitmapImage
-                    tBMI = LoadBitmap(".\BasketEnLine.fw", Rotation.Rotate0)
+                    tBMI = LoadImage(".\BasketEnLine.fw", Rotation.Rotate0)
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Height = tBMI.PixelHeight
 
@@ -330,7 +330,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Margin = New Thickness(Convert.ToDouble(40 * clsScreenRatio.dcHorizontal), Convert.ToDouble(nMinTop + 75 * clsScreenRatio.dcVertical), 0, 0)
                     Dim nEnLineIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
 
-                    If bnEnableTouchEvent Then
+                    If IsTouchScreen Then
                         AddHandler tMoodyImage.TouchDown, AddressOf EnLineRight_TouchDown
                     Else
                         AddHandler tMoodyImage.MouseDown, AddressOf EnLineRight_MouseDown
@@ -339,7 +339,7 @@ Partial Public Class MainWindow
                     tMoodyImage = New Image
                     tMoodyImage.Name = "mimgGround"
                     tBMI = New BitmapImage
-                    tBMI = LoadBitmap(".\BasketEnLine.fw", Rotation.Rotate0)
+                    tBMI = LoadImage(".\BasketEnLine.fw", Rotation.Rotate0)
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Height = tBMI.PixelHeight
 
@@ -350,7 +350,7 @@ Partial Public Class MainWindow
                     Dim nGroundIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
                     mimgGround = tMoodyImage
 
-                    If bnEnableTouchEvent Then
+                    If IsTouchScreen Then
                         AddHandler tMoodyImage.TouchDown, AddressOf mimgGroundRight_TouchDown
                     Else
                         AddHandler tMoodyImage.MouseDown, AddressOf mimgGroundRight_MouseDown
@@ -359,7 +359,7 @@ Partial Public Class MainWindow
                     tMoodyImage = New Image
                     tMoodyImage.Name = "mimgCross"
                     tBMI = New BitmapImage
-                    tBMI = LoadBitmap(".\BasketCrossEn.fw", Rotation.Rotate0)
+                    tBMI = LoadImage(".\BasketCrossEn.fw", Rotation.Rotate0)
                     tMoodyImage.Width = tBMI.PixelWidth
                     tMoodyImage.Height = tBMI.PixelHeight
 
@@ -368,7 +368,7 @@ Partial Public Class MainWindow
                     Panel.SetZIndex(tMoodyImage, 4)
                     Dim nCrossIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
                     mimgCross = tMoodyImage
-                    If bnEnableTouchEvent Then
+                    If IsTouchScreen Then
                         AddHandler tMoodyImage.TouchDown, AddressOf mimgCrossRight_TouchDown
                     Else
                         AddHandler tMoodyImage.MouseDown, AddressOf mimgCrossRight_MouseDown
@@ -377,7 +377,7 @@ Partial Public Class MainWindow
 
                     Dim tbInBasket = New TextBlock
                     tbInBasket.Name = "tbInBasket"
-                    If clsSetting.Language = enLanguage.En Then
+                    If Config.Language = Languages.En Then
                         tbInBasket.Style = TryCast(FindResource("Aa"), Style)
                         tbInBasket.FontFamily = New FontFamily(clsSetting.EnglishFont)
                     Else
@@ -388,7 +388,7 @@ Partial Public Class MainWindow
                     tbInBasket.Foreground = Brushes.Black
                     tbInBasket.Width = Convert.ToDouble(230 * clsScreenRatio.dcHorizontal)
                     tbInBasket.TextAlignment = TextAlignment.Center
-                    If clsSetting.Language = enLanguage.En Then
+                    If Config.Language = Languages.En Then
                         tbInBasket.Margin = New Thickness(0, Convert.ToDouble(nMinTop + (38 * clsScreenRatio.dcVertical)), 0, 0)
                     Else
                         tbInBasket.Margin = New Thickness(0, Convert.ToDouble(nMinTop + (30 * clsScreenRatio.dcVertical)), 0, 0)
@@ -546,7 +546,7 @@ Partial Public Class MainWindow
             ' Exceptions are logged and not rethrown. Steps that ran before the failure, such as
             ' the server call or changes to lstBasket, are not undone.
             ex.Source = "MainWindow.AddCurrentGoodToBasket"
-            WriteErrorLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

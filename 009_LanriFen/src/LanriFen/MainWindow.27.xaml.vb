@@ -44,7 +44,7 @@ Partial Public Class MainWindow
             _BorderImage.Source = _BorderImageBitmap
             ' Horizontal sizes and offsets are multiplied by cMarginScale, and vertical ones by
             ' cMarginScale1.
-            _BorderImage.Margin = New Thickness(13 * ScreenScale.cMarginScale, 1, 0, 0)
+            _BorderImage.Margin = New Thickness(13 * ScreenScale.WidthRatio, 1, 0, 0)
             _BasketGoodCanvas.Children.Add(_BorderImage)
 
             ' Only one event type is wired, chosen by IS_TOUCH. On a touch build, mouse presses on
@@ -66,10 +66,10 @@ Partial Public Class MainWindow
             _BorderImage.Tag = currentOrder.SetID & "\" & String.Join("", currentOrder.GiftHistory)
             _BorderImageBitmap = New BitmapImage
             _BorderImageBitmap = ReadBitmapImage("\OrderPage\UnitSelect.png", Rotation.Rotate0)
-            _BorderImage.Width = 76 * ScreenScale.cMarginScale
-            _BorderImage.Height = 43 * ScreenScale.cMarginScale1
+            _BorderImage.Width = 76 * ScreenScale.WidthRatio
+            _BorderImage.Height = 43 * ScreenScale.HeightRatio
             _BorderImage.Source = _BorderImageBitmap
-            _BorderImage.Margin = New Thickness(13 * ScreenScale.cMarginScale, 63 * ScreenScale.cMarginScale1, 0, 0)
+            _BorderImage.Margin = New Thickness(13 * ScreenScale.WidthRatio, 63 * ScreenScale.HeightRatio, 0, 0)
             _BasketGoodCanvas.Children.Add(_BorderImage)
 
             If IS_TOUCH Then
@@ -86,7 +86,7 @@ Partial Public Class MainWindow
             _BorderImage.Width = _BorderImageBitmap.PixelWidth
             _BorderImage.Height = _BorderImageBitmap.PixelHeight
             _BorderImage.Source = _BorderImageBitmap
-            _BorderImage.Margin = New Thickness(60 * ScreenScale.cMarginScale, 0, 0, 0)
+            _BorderImage.Margin = New Thickness(60 * ScreenScale.WidthRatio, 0, 0, 0)
             _BasketGoodCanvas.Children.Add(_BorderImage)
 
             _BorderImage = New Image
@@ -96,7 +96,7 @@ Partial Public Class MainWindow
             _BorderImage.Width = _BorderImageBitmap.PixelWidth
             _BorderImage.Height = _BorderImageBitmap.PixelHeight
             _BorderImage.Source = _BorderImageBitmap
-            _BorderImage.Margin = New Thickness(74 * ScreenScale.cMarginScale, 31 * ScreenScale.cMarginScale1, 0, 0)
+            _BorderImage.Margin = New Thickness(74 * ScreenScale.WidthRatio, 31 * ScreenScale.HeightRatio, 0, 0)
 
             _BasketGoodCanvas.Children.Add(_BorderImage)
 
@@ -152,11 +152,11 @@ Partial Public Class MainWindow
 
                 End If
 
-                _BorderImage.Width = 162 * ScreenScale.cMarginScale
-                _BorderImage.Height = 50 * ScreenScale.cMarginScale1
+                _BorderImage.Width = 162 * ScreenScale.WidthRatio
+                _BorderImage.Height = 50 * ScreenScale.HeightRatio
                 _BorderImage.Source = _BorderImageBitmap
                 _BorderImage.VerticalAlignment = Windows.VerticalAlignment.Bottom
-                _BorderImage.Margin = New Thickness(62 * ScreenScale.cMarginScale, 50 * ScreenScale.cMarginScale1, 0, 0)
+                _BorderImage.Margin = New Thickness(62 * ScreenScale.WidthRatio, 50 * ScreenScale.HeightRatio, 0, 0)
                 _BasketGoodCanvas.Children.Add(_BorderImage)
             End If
 
@@ -165,16 +165,16 @@ Partial Public Class MainWindow
             If currentKioskInfo.LanguageMode = LanguageModes.En Then
                 _GoodTextBox.Style = TryCast(Me.FindResource("BasketNameStyleEn"), Style)
                 _GoodTextBox.FontFamily = New FontFamily(currentKioskInfo.P01FontFamilyEn)
-                _GoodTextBox.Width = 150 * ScreenScale.cMarginScale
-                _GoodTextBox.Margin = New Thickness(68 * ScreenScale.cMarginScale, 5 * ScreenScale.cMarginScale1, 0, 0)
+                _GoodTextBox.Width = 150 * ScreenScale.WidthRatio
+                _GoodTextBox.Margin = New Thickness(68 * ScreenScale.WidthRatio, 5 * ScreenScale.HeightRatio, 0, 0)
             Else
                 _GoodTextBox.Style = TryCast(Me.FindResource("BasketNameStyle"), Style)
                 _GoodTextBox.FontFamily = New FontFamily(currentKioskInfo.P01FontFamily)
-                _GoodTextBox.Width = 150 * ScreenScale.cMarginScale
-                _GoodTextBox.Margin = New Thickness(68 * ScreenScale.cMarginScale, 0, 0, 0)
+                _GoodTextBox.Width = 150 * ScreenScale.WidthRatio
+                _GoodTextBox.Margin = New Thickness(68 * ScreenScale.WidthRatio, 0, 0, 0)
             End If
 
-            _GoodTextBox.FontSize = 16 * ScreenScale.cMarginScale
+            _GoodTextBox.FontSize = 16 * ScreenScale.WidthRatio
             _GoodTextBox.Foreground = Brushes.Black
             _GoodTextBox.TextWrapping = TextWrapping.NoWrap
             _GoodTextBox.TextAlignment = TextAlignment.Center
@@ -198,7 +198,7 @@ Partial Public Class MainWindow
 
             End If
 
-            _GoodTextBlock.Width = 162 * ScreenScale.cMarginScale
+            _GoodTextBlock.Width = 162 * ScreenScale.WidthRatio
             _GoodTextBlock.TextAlignment = TextAlignment.Center
             _GoodTextBlock.IsHitTestVisible = False
 
@@ -219,18 +219,18 @@ Partial Public Class MainWindow
             _Text2 = New Run
 
             If currentKioskInfo.LanguageMode = LanguageModes.En Then
-                _GoodTextBlock.Margin = New Thickness(50 * ScreenScale.cMarginScale, 30 * ScreenScale.cMarginScale1, 0, 0)
+                _GoodTextBlock.Margin = New Thickness(50 * ScreenScale.WidthRatio, 30 * ScreenScale.HeightRatio, 0, 0)
 
                 _Text2.Text = BasketUnitTextEn
-                _Text2.FontSize = 18 * ScreenScale.cMarginScale
-                _Text.FontSize = 18 * ScreenScale.cMarginScale
+                _Text2.FontSize = 18 * ScreenScale.WidthRatio
+                _Text.FontSize = 18 * ScreenScale.WidthRatio
             Else
-                _GoodTextBlock.Margin = New Thickness(50 * ScreenScale.cMarginScale, 25 * ScreenScale.cMarginScale1, 0, 0)
+                _GoodTextBlock.Margin = New Thickness(50 * ScreenScale.WidthRatio, 25 * ScreenScale.HeightRatio, 0, 0)
                 _Text2.Text = BasketUnitTextFa
                 ' Persian text uses its own font sizes for the price and the unit text, unlike the
                 ' single 18 used for English.
-                _Text2.FontSize = 14.11 * ScreenScale.cMarginScale
-                _Text.FontSize = 17.64 * ScreenScale.cMarginScale
+                _Text2.FontSize = 14.11 * ScreenScale.WidthRatio
+                _Text.FontSize = 17.64 * ScreenScale.WidthRatio
 
 
             End If
@@ -255,9 +255,9 @@ Partial Public Class MainWindow
 
             End If
 
-            _GoodTextBlock.Width = 68 * ScreenScale.cMarginScale
+            _GoodTextBlock.Width = 68 * ScreenScale.WidthRatio
             _GoodTextBlock.TextAlignment = TextAlignment.Center
-            _GoodTextBlock.Margin = New Thickness(0, 12 * ScreenScale.cMarginScale1, 0, 0)
+            _GoodTextBlock.Margin = New Thickness(0, 12 * ScreenScale.HeightRatio, 0, 0)
             _GoodTextBlock.IsHitTestVisible = False
 
             _GoodTextBlock.Inlines.Clear()
@@ -272,15 +272,15 @@ Partial Public Class MainWindow
             If _UnitID = 1 Then
                 If currentKioskInfo.LanguageMode = LanguageModes.En Then
                     _Text2.Text = "(1) "
-                    _Text.FontSize = 24 * ScreenScale.cMarginScale
-                    _Text2.FontSize = 17 * ScreenScale.cMarginScale
+                    _Text.FontSize = 24 * ScreenScale.WidthRatio
+                    _Text2.FontSize = 17 * ScreenScale.WidthRatio
                     _GoodTextBlock.Inlines.Add(_Text2)
                     _GoodTextBlock.Inlines.Add(_Text)
 
                 Else
                     _Text2.Text = " )1( "
-                    _Text.FontSize = 28 * ScreenScale.cMarginScale
-                    _Text2.FontSize = 12 * ScreenScale.cMarginScale
+                    _Text.FontSize = 28 * ScreenScale.WidthRatio
+                    _Text2.FontSize = 12 * ScreenScale.WidthRatio
 
                     _GoodTextBlock.Inlines.Add(_Text)
                     _GoodTextBlock.Inlines.Add(_Text2)
@@ -290,15 +290,15 @@ Partial Public Class MainWindow
             Else
                 If currentKioskInfo.LanguageMode = LanguageModes.En Then
                     _Text2.Text = "(2) "
-                    _Text.FontSize = 24 * ScreenScale.cMarginScale
-                    _Text2.FontSize = 14 * ScreenScale.cMarginScale
+                    _Text.FontSize = 24 * ScreenScale.WidthRatio
+                    _Text2.FontSize = 14 * ScreenScale.WidthRatio
                     _GoodTextBlock.Inlines.Add(_Text)
                     _GoodTextBlock.Inlines.Add(_Text2)
 
                 Else
                     _Text2.Text = " )2( "
-                    _Text.FontSize = 24 * ScreenScale.cMarginScale
-                    _Text2.FontSize = 12 * ScreenScale.cMarginScale
+                    _Text.FontSize = 24 * ScreenScale.WidthRatio
+                    _Text2.FontSize = 12 * ScreenScale.WidthRatio
                     _GoodTextBlock.Inlines.Add(_Text)
                     _GoodTextBlock.Inlines.Add(_Text2)
 
@@ -315,11 +315,11 @@ Partial Public Class MainWindow
                 _BorderImage = New Image()
                 _BorderImageBitmap = New BitmapImage()
                 _BorderImageBitmap = ReadBitmapImage("\OrderPage\Gift.png", Rotation.Rotate0)
-                _BorderImage.Width = 50 * ScreenScale.cMarginScale
-                _BorderImage.Height = 40 * ScreenScale.cMarginScale1
+                _BorderImage.Width = 50 * ScreenScale.WidthRatio
+                _BorderImage.Height = 40 * ScreenScale.HeightRatio
                 _BorderImage.Source = _BorderImageBitmap
                 _BorderImage.Stretch = Stretch.Fill
-                _BorderImage.Margin = New Thickness(65 * ScreenScale.cMarginScale, 0, 0, 0)
+                _BorderImage.Margin = New Thickness(65 * ScreenScale.WidthRatio, 0, 0, 0)
                 _BasketGoodCanvas.Children.Add(_BorderImage)
 
             End If
@@ -331,7 +331,7 @@ Partial Public Class MainWindow
             ' Source is overwritten before logging, so the log shows "FileMng" as the origin
             ' whatever threw.
             ex.Source = "FileMng"
-            WriteErrorInLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
             Return Nothing
 
         End Try

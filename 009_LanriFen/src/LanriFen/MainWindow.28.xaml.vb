@@ -307,7 +307,7 @@ Partial Public Class MainWindow
             ' Overwrites Source so the report names this handler, and the exception's own Source
             ' is lost.
             ex.Source = "BasketArrow_Delete_ChangeNumber_Down"
-            Error_Handling_And_Sending_Error_Report(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 End Class

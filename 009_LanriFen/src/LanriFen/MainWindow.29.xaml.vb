@@ -54,7 +54,7 @@ Partial Public Class MainWindow
             BtnMenuLeft.Visibility = Visibility.Hidden
         Catch ex As Exception
             ex.Source = "ShiftMenu"
-            Handle_Error(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -124,15 +124,15 @@ Partial Public Class MainWindow
             btnMainContent = MapFoodlistImageLeft
             ''''''''''''''''''''''''''''''''set Action on List
             If type = 1 Then
-                ' Only one of TouchDown or MouseDown is wired, chosen by IsTouch, so an element
+                ' Only one of TouchDown or MouseDown is wired, chosen by IsTouchScreen, so an element
                 ' never gets both handlers.
-                If IsTouch Then
+                If IsTouchScreen Then
                     AddHandler MapFoodlistImageLeft.TouchDown, AddressOf Menu_SelectFood_Touch
                 Else
                     AddHandler MapFoodlistImageLeft.MouseDown, AddressOf Menu_SelectFood_MouseDown
                 End If
             Else
-                If IsTouch Then
+                If IsTouchScreen Then
                     AddHandler MapFoodlistImageLeft.TouchDown, AddressOf Menu_SelectSubFood_Touch
                 Else
                     AddHandler MapFoodlistImageLeft.MouseDown, AddressOf Menu_SelectSubFood_MouseDown
@@ -186,13 +186,13 @@ Partial Public Class MainWindow
             MapFoodlistImageLeft.Margin = New Thickness((10 * sizer.X), (9 * sizer.Y), 0, 0)
             MenuFoodList.Children.Add(MapFoodlistImageLeft)
             If type = 1 Then
-                If IsTouch Then
+                If IsTouchScreen Then
                     AddHandler MapFoodlistImageLeft.TouchDown, AddressOf Menu_Touch
                 Else
                     AddHandler MapFoodlistImageLeft.MouseDown, AddressOf Menu_MouseDown
                 End If
             Else
-                If IsTouch Then
+                If IsTouchScreen Then
                     AddHandler MapFoodlistImageLeft.TouchDown, AddressOf Sub_Menu_Touch
                 Else
                     AddHandler MapFoodlistImageLeft.MouseDown, AddressOf Sub_Menu_Mouse
@@ -201,7 +201,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' The Source label reported for errors from this method is "InsertMenu".
             ex.Source = "InsertMenu"
-            Handle_Error(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -312,7 +312,7 @@ Partial Public Class MainWindow
                 smallFood.Fill = New SolidColorBrush(Color.FromArgb(50, 100, 100, 100))
 
                 MenuFoodList.Children.Add(smallFood)
-                If IsTouch Then
+                If IsTouchScreen Then
                     AddHandler smallFood.TouchDown, AddressOf Menu_FastFood_Touch
                 Else
                     AddHandler smallFood.MouseDown, AddressOf Menu_FastFood_MouseDown
@@ -359,7 +359,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "InsertMenuFastFood"
-            Handle_Error(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
     End Sub

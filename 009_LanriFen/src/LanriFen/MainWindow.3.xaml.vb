@@ -15,15 +15,16 @@ Partial Public Class MainWindow
     Dim ReadBarcodePageCounter As Integer
     Dim currentPage As Page
     Public Shared MsgGrid As System.Windows.Controls.Grid
-    Dim ScanProductList As List(Of Byte)
-    Private Property tim As Timers.Timer
+    Dim ScanProductList As New List(Of Byte)
 
     Private Sub ReadBarcodePage_KeyDown(sender As Object, e As KeyEventArgs)
         Try
-            ' WPF numbers the top-row digit keys D0 to D9 as 34 to 43, so subtracting 34 stores 0
-            ' to 9. Return (6) is below the cutoff and is never buffered.
-            If Int(e.Key) > 33 Then
-                ScanProductList.Add(Int(e.Key) - 34)
+            ' The scanner types digits on the top row (D0 to D9) or the keypad (NumPad0 to
+            ' NumPad9); each is buffered as its value 0 to 9 and every other key is left out.
+            If e.Key >= Key.D0 AndAlso e.Key <= Key.D9 Then
+                ScanProductList.Add(e.Key - Key.D0)
+            ElseIf e.Key >= Key.NumPad0 AndAlso e.Key <= Key.NumPad9 Then
+                ScanProductList.Add(e.Key - Key.NumPad0)
             End If
             If e.Key = Windows.Input.Key.Return Then
                 ' Or evaluates both sides, so tim must exist even when currentPage is Non. The

@@ -67,9 +67,9 @@ Namespace LanriFen
                         ' A bascketLength of zero disables the maximum check; a rejected number
                         ' returns with the keypad still open.
                         If SelectedBasket.bascketLength > 0 AndAlso numberBasket_CheckedWithCode > SelectedBasket.bascketLength Then
-                            If KioskSetting.currentLanguage = LanguageType.Ar Then
+                            If KioskSetting.currentLanguage = Languages.Ar Then
                                 MsgShow("شماره سبد کالا غلط است", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "اعلان")
-                            ElseIf KioskSetting.currentLanguage = LanguageType.En Then
+                            ElseIf KioskSetting.currentLanguage = Languages.En Then
                                 MsgShow("این شماره سبد لغو شده است", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Attension")
                             Else
                                 MsgShow("سبد کالا خالی است", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "اعلان")
@@ -98,7 +98,7 @@ Namespace LanriFen
 
 
                                             Dim deletFrag As Run = New Run
-                                            If KioskSetting.currentLanguage = LanguageType.En Then
+                                            If KioskSetting.currentLanguage = Languages.En Then
 
                                                 deletFrag.Text = CurrencyEn
                                                 deletFrag.FontSize = 22 * ScreenRatio.sizeratioConves
@@ -118,7 +118,7 @@ Namespace LanriFen
                                             Dim Fragment As Run = New Run
                                             Fragment.Text = ListOrder(index).Tagcanvas
                                             Dim deletFrag As Run = New Run
-                                            If KioskSetting.currentLanguage = LanguageType.En Then
+                                            If KioskSetting.currentLanguage = Languages.En Then
                                                 deletFrag.Text = "Basket:"
                                                 deletFrag.FontSize = 17 * ScreenRatio.sizeratioConves
                                                 Fragment.FontSize = 28 * ScreenRatio.sizeratioConves
@@ -178,7 +178,7 @@ Namespace LanriFen
                             Next
                             Dim ArrayNumberBasketOrderByNumber As OrderBasket() = ListOrder.ToArray
                             ' The total payment is rebuilt from every basket after the relabel.
-                            PriceAllPayment = CalculateTotalPrice(ArrayNumberBasketOrderByNumber, KioskSetting.CalculationMode, 0, 0, 0, 0, 0, 0, 0)
+                            PriceAllPayment = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(ArrayNumberBasketOrderByNumber, KioskSetting.CalculationMode, 0, 0, 0, 0, 0, 0, 0)
                             UpdatePricePayment(PriceAllPayment)
                         End If
                         ' SelectedBasket takes the number even when no basket matched.
@@ -215,7 +215,7 @@ Namespace LanriFen
                 ' Errors are logged with this method's name and are not rethrown, so the entry
                 ' state stays as it was.
                 ex.Source = NameOfFunction()
-                Account(ex, False)
+                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
             End Try
         End Sub
     End Class

@@ -198,7 +198,7 @@ Partial Public Class MainWindow
             NumberBasket_10.Q_Current = Qstep
         Catch ex As Exception
             ex.Source = "MainWindow.xaml.vb | Function: DetectClickBasketNumberPage "
-            WriteToLogFile(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
     End Sub

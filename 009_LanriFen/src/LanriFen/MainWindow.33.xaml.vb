@@ -19,7 +19,7 @@ Partial Public Class MainWindow
         Try
             If Sender.Name = "AboutUsButton" Then
                 PrintAboutUs.PrinterName = PrinterName
-                PrintAboutUs.FastPrint = FastPrint
+                PrintAboutUs.FastPrint = SettingItems.AutoPrinter
                 PrintAboutUs.Print_AboutUs()
                 Exit Sub
             End If
@@ -29,8 +29,8 @@ Partial Public Class MainWindow
                 Dim GetOnePayResource As Boolean = False
                 ' At least one selected resource must accept non-cash payment. If none does,
                 ' nothing else runs and the menu stays in place.
-                For Each q In SelectedResources
-                    If q.IsCashOnly = False Then
+                For Each q In theFoodCart
+                    If q.c044cfe3dd01d15b795a16c489a1d377a = False Then
                         GetOnePayResource = True
                         Exit For
                     End If
@@ -40,7 +40,7 @@ Partial Public Class MainWindow
                     Exit Sub
                 End If
 
-                Dealer1.Stop()
+                mplayer.Stop()
 
                 ' Background priority queues the refresh behind the current handler, so it runs
                 ' after the pages below are swapped.
@@ -54,11 +54,11 @@ Partial Public Class MainWindow
                 ' second order.
                 If Not IsOrderButtonClicked = True Or e Is Nothing Then
 
-                    Dim activeResources = SelectedResources.ToArray()
+                    Dim activeResources = theFoodCart.ToArray()
 
-                    Dim persianAlphabet As Short = Kiosk.ShopCodeConfig
+                    Dim persianAlphabet As Short = theSecuritySettings.ShopCodeConfig
 
-                    Dim FactorCode As Long = GetNextFactorCode(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
+                    Dim FactorCode As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
                     If FactorCode > 500000000 Then
                         MsgShow(My.Resources.NumberOrderMoreThanLimit, MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, My.Resources.ErrorDesc)
                         Exit Sub
@@ -74,7 +74,7 @@ Partial Public Class MainWindow
                     MyGrid.Children.Add(myPageTransit)
                     myPageTransit.TransitionType = PageTransitionType.Fade
 
-                    If Kiosk.CanOnlyPayCash = True Then
+                    If SettingItems.IsCashMode = True Then
                         theConfirmPage = New ConfirmPage
                         myPageTransit.ShowPage(theConfirmPage)
                         CurrentPage = Page.ConfirmPage
@@ -84,7 +84,7 @@ Partial Public Class MainWindow
                         ' Math.Abs turns the sum into a count. For example, UsePcPos and
                         ' UseSadadPcpos both on gives -2, so the count is 2. The old terminal
                         ' counts only when its device list is not empty.
-                        Dim deviceCount As Integer = Math.Abs(CShort(Kiosk.UsePcPos) + CShort(Kiosk.UseOldPcPos And KioskTools.AryaCashCardDeviceList.Length > 0) + CShort(Kiosk.UseSadadPcpos) + CShort(Kiosk.UseOmidPayPcPos))
+                        Dim deviceCount As Integer = Math.Abs(CShort(theSecuritySettings.UsePcPos) + CShort(theSecuritySettings.UseOldPcPos And KioskTools.AryaCashCardDeviceList.Length > 0) + CShort(SettingItems.IsSadadPcPos) + CShort(SettingItems.IsOmidPayPcPos))
 
                         ' With two or more terminals the customer chooses through the delivery
                         ' page instead of being routed automatically.
@@ -93,23 +93,23 @@ Partial Public Class MainWindow
                             ' at all, the count is 0 and the payment type falls through to
                             ' SadadPcPos.
                             Dim CanPcPos As PcPosType
-                            If Kiosk.UsePcPos = True Then
+                            If theSecuritySettings.UsePcPos = True Then
                                 CanPcPos = PcPosType.NewPcPos
-                            ElseIf Kiosk.UseOmidPayPcPos = True Then
+                            ElseIf SettingItems.IsOmidPayPcPos = True Then
                                 CanPcPos = PcPosType.NewPcPos
-                            ElseIf Kiosk.UseOldPcPos = True And KioskTools.AryaCashCardDeviceList.Length > 0 Then
+                            ElseIf theSecuritySettings.UseOldPcPos = True And KioskTools.AryaCashCardDeviceList.Length > 0 Then
                                 CanPcPos = PcPosType.OldPcPos
                             Else
                                 CanPcPos = PcPosType.SadadPcPos
                             End If
                             AllFactorInfo.PaymentType = CanPcPos
-                            If Kiosk.CanUseSabteNam = True Then
+                            If theSecuritySettings.HavePhonePage = True Then
 
                                 thePhonePage = New PhonePage
                                 myPageTransit.ShowPage(thePhonePage)
                                 CurrentPage = Page.PhonePage
 
-                            ElseIf Kiosk.CanUseCodeMelli = True Then
+                            ElseIf theSecuritySettings.HaveMelliCodePage = True Then
                                 theMelliCodePage = New MelliCodePage
                                 myPageTransit.ShowPage(theMelliCodePage)
                                 CurrentPage = Page.MelliCodePage
@@ -117,16 +117,16 @@ Partial Public Class MainWindow
                             Else
 
                                 ' Only modes 1 and 3 count as enabled here.
-                                Dim OmidPayMode As Boolean = Kiosk.OmidPayPcPosMode = 1 Or Kiosk.OmidPayPcPosMode = 3
-                                Dim SadadMode As Boolean = Kiosk.SadadPcposMode = 1 Or Kiosk.SadadPcposMode = 3
-                                If OmidPayMode Or Kiosk.CanSendSms = True Then
-                                    CreateSaleFactor(Kiosk.CanSendSms, FactorCode, OmidPayMode, SadadMode, 0, 0, "")
+                                Dim OmidPayMode As Boolean = theSecuritySettings.OmidPayPcPosMode = 1 Or theSecuritySettings.OmidPayPcPosMode = 3
+                                Dim SadadMode As Boolean = theSecuritySettings.SadadPcposMode = 1 Or theSecuritySettings.SadadPcposMode = 3
+                                If OmidPayMode Or theSecuritySettings.CanSendSms = True Then
+                                    PayPrice(theSecuritySettings.CanSendSms, FactorCode, OmidPayMode, SadadMode, 0, 0, "")
                                 Else
                                     ' The invoice is created directly only while the main page is
                                     ' still current. Otherwise the flag is cleared so the order
                                     ' can be pressed again.
                                     If CurrentPage = Page.Main = True Then
-                                        Dim gg As DataRow = CreateSaleFactorNullCanPcpos("", AllFactorInfo.PaymentType, 0, 1, {""}, "", 0, 0, AllFactorInfo.ThreePointShopCode, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.FactorCode, 0, True)
+                                        Dim gg As DataRow = SaveOrder("", AllFactorInfo.PaymentType, 0, 1, {""}, "", 0, 0, AllFactorInfo.ThreePointShopCode, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.FactorCode, 0, True)
                                     Else
                                         IsOrderButtonClicked = False
                                     End If
@@ -147,14 +147,14 @@ Partial Public Class MainWindow
                     ' The state of the rejected press goes to the error handler and is not thrown.
                     Dim OrderException As New Exception(IsOrderButtonClicked.ToString() & " | " & e.ToString() & " | " & CurrentPage.ToString() & " | " & AllFactorInfo.PaymentType.ToString())
                     OrderException.Source = "ShopEnd_Down"
-                    ErrorHandeling(OrderException, False)
+                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(OrderException, False)
                 End If
             End If
         Catch ex As Exception
             ' Any failure clears the flag so the kiosk can take a new order.
             IsOrderButtonClicked = False
             ex.Source = My.Resources.ShopEndFunctionName
-            ErrorHandeling(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
 
         End Try
     End Sub
@@ -168,46 +168,46 @@ Partial Public Class MainWindow
 
         Try
             theConfirmPage = New ConfirmPage
-            Dim deviceCount As Integer = Math.Abs(CShort(Kiosk.UsePcPos) + CShort(Kiosk.UseOldPcPos And KioskTools.AryaCashCardDeviceList.Length > 0) + CShort(Kiosk.UseSadadPcpos) + CShort(Kiosk.UseOmidPayPcPos))
+            Dim deviceCount As Integer = Math.Abs(CShort(theSecuritySettings.UsePcPos) + CShort(theSecuritySettings.UseOldPcPos And KioskTools.AryaCashCardDeviceList.Length > 0) + CShort(SettingItems.IsSadadPcPos) + CShort(SettingItems.IsOmidPayPcPos))
 
             If deviceCount < 2 Then 'only one PcPos
 
                 Dim CanPcPos As PcPosType
-                If Kiosk.UsePcPos = True Then
+                If theSecuritySettings.UsePcPos = True Then
                     CanPcPos = PcPosType.NewPcPos
-                ElseIf Kiosk.UseOmidPayPcPos = True Then
+                ElseIf SettingItems.IsOmidPayPcPos = True Then
                     CanPcPos = PcPosType.NewPcPos
-                ElseIf Kiosk.UseOldPcPos = True And KioskTools.AryaCashCardDeviceList.Length > 0 Then
+                ElseIf theSecuritySettings.UseOldPcPos = True And KioskTools.AryaCashCardDeviceList.Length > 0 Then
                     CanPcPos = PcPosType.OldPcPos
                 Else
                     CanPcPos = PcPosType.SadadPcPos
                 End If
                 AllFactorInfo.PaymentType = CanPcPos
 
-                If Kiosk.CanUseSabteNam = True Then
+                If theSecuritySettings.HavePhonePage = True Then
 
                     thePhonePage = New PhonePage
                     myPageTransit.ShowPage(thePhonePage)
                     CurrentPage = Page.PhonePage
 
 
-                ElseIf Kiosk.CanUseCodeMelli = True Then
+                ElseIf theSecuritySettings.HaveMelliCodePage = True Then
                     theMelliCodePage = New MelliCodePage
                     myPageTransit.ShowPage(theMelliCodePage)
                     CurrentPage = Page.MelliCodePage
                 Else
 
-                    Dim activeResources = SelectedResources.ToArray()
-                    Dim persianAlphabet As Short = Kiosk.ShopCodeConfig
-                    Dim FactorCode As Long = GetNextFactorCode(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
+                    Dim activeResources = theFoodCart.ToArray()
+                    Dim persianAlphabet As Short = theSecuritySettings.ShopCodeConfig
+                    Dim FactorCode As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
 
-                    Dim OmidPayMode As Boolean = Kiosk.OmidPayPcPosMode = 1 Or Kiosk.OmidPayPcPosMode = 3
-                    Dim SadadMode As Boolean = Kiosk.SadadPcposMode = 1 Or Kiosk.SadadPcposMode = 3
-                    If OmidPayMode Or Kiosk.CanSendSms = True Then
-                        CreateSaleFactor(Kiosk.CanSendSms, FactorCode, OmidPayMode, SadadMode, 0, 0, "")
+                    Dim OmidPayMode As Boolean = theSecuritySettings.OmidPayPcPosMode = 1 Or theSecuritySettings.OmidPayPcPosMode = 3
+                    Dim SadadMode As Boolean = theSecuritySettings.SadadPcposMode = 1 Or theSecuritySettings.SadadPcposMode = 3
+                    If OmidPayMode Or theSecuritySettings.CanSendSms = True Then
+                        PayPrice(theSecuritySettings.CanSendSms, FactorCode, OmidPayMode, SadadMode, 0, 0, "")
                     Else
                         If CurrentPage = Page.Main = True Then
-                            Dim gg As DataRow = CreateSaleFactorNullCanPcpos("", AllFactorInfo.PaymentType, 0, 1, {""}, "", 0, 0, AllFactorInfo.ThreePointShopCode, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.FactorCode, 0, True)
+                            Dim gg As DataRow = SaveOrder("", AllFactorInfo.PaymentType, 0, 1, {""}, "", 0, 0, AllFactorInfo.ThreePointShopCode, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.FactorCode, 0, True)
                         End If
                     End If
                 End If
@@ -223,7 +223,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = My.Resources.theConfirmPageApproveDown
-            ErrorHandeling(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
 
@@ -243,7 +243,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = My.Resources.theConfirmPageDesc
-            ErrorHandeling(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

@@ -22,13 +22,13 @@ Partial Public Class MainWindow
             ' A number shorter than 9 characters shows the hint below the text box and leaves the
             ' customer on the phone page.
             If thePhonePage IsNot Nothing AndAlso thePhonePage.PhoneNum.Length < 9 Then
-                HintPlay(HintImage, CInt(screenWidthDPIFixed / 2 - HintImage.Width / 2), CInt(thePhonePage.PhoneText.Margin.Top + thePhonePage.MainGrid.Margin.Top + thePhonePage.PhoneText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                HintPlay(HintImage, CInt(ScreenWidth / 2 - HintImage.Width / 2), CInt(thePhonePage.PhoneText.Margin.Top + thePhonePage.MainGrid.Margin.Top + thePhonePage.PhoneText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
             Else
                 ' An empty number is stored as an empty string. Otherwise the number is stored
                 ' after a Persian label, and that labelled text is what is later saved with the
                 ' order.
                 theIOSaves.thePhoneNum = If(thePhonePage Is Nothing OrElse thePhonePage.PhoneNum = "", "", " شماره همراه ارسال کننده:" & thePhonePage.PhoneNum)
-                Dim theTotal As Long = CLng(CalculateTotalPrice(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
+                Dim theTotal As Long = CLng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
                 ' A missing delivery page or a delivery type of 0 is treated as type 2.
                 Dim theDeliveryType As Integer = If(theDeliveryPage Is Nothing OrElse theDeliveryPage.theDeliveryType = 0,
                                                                 2, theDeliveryPage.theDeliveryType)
@@ -45,22 +45,22 @@ Partial Public Class MainWindow
                 If theSecuritySettings.HaveMelliCodePage Then
                     theMelliCodePage = New MelliCodePage()
 
-                    thePage = Page.MelliCodePage
-                    thePageSwichter.ShowPage(theMelliCodePage)
+                    CurrentPage = Page.MelliCodePage
+                    myPageTransit.ShowPage(theMelliCodePage)
                 Else
                     ' Take-away or POS payment goes through CashPost. Otherwise the order is saved
                     ' straight away with no payment step.
                     If theTakeAwayState Or theSecuritySettings.HavePosPayment Then
-                        CashPost(theSecuritySettings.HavePosPayment, theTotal, theTakeAwayState, theReadTakeAway, 0, 0, "")
+                        PayPrice(theSecuritySettings.HavePosPayment, theTotal, theTakeAwayState, theReadTakeAway, 0, 0, "")
                     Else
-                        AddOrderToDB(theIOSaves.thePhoneNum, theIOSaves.theDeliveryZone, theIOSaves.theArrivalTime, 1, New String() {""}, "", CUInt(theIOSaves.theGuestCount), CUInt(theIOSaves.theArrivalDays), CULng(theIOSaves.theOrderDiscount), CULng(theIOSaves.theOrderPrice), CULng(theIOSaves.theDeliveryCost), 0, True)
+                        SaveOrder(theIOSaves.thePhoneNum, theIOSaves.theDeliveryZone, theIOSaves.theArrivalTime, 1, New String() {""}, "", CUInt(theIOSaves.theGuestCount), CUInt(theIOSaves.theArrivalDays), CULng(theIOSaves.theOrderDiscount), CULng(theIOSaves.theOrderPrice), CULng(theIOSaves.theDeliveryCost), 0, True)
                     End If
                 End If
             End If
         Catch ex As Exception
             ' Each handler logs under its own code, so the log shows which step failed.
             ex.Source = "E120"
-            theExceptionToFile(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -83,30 +83,30 @@ Partial Public Class MainWindow
             If theSecuritySettings.HaveGuestCounts = True AndAlso theDeliveryPage.theDeliveryType = 1 Then
                 theGuestNumberPage = New GuestNumberPage()
 
-                thePage = Page.GuestNumberPage
-                thePageSwichter.ShowPage(theGuestNumberPage)
+                CurrentPage = Page.GuestNumberPage
+                myPageTransit.ShowPage(theGuestNumberPage)
             Else
                 ' The table page appears only when no customers are loaded and the setting is on.
                 ' It also needs either delivery type 1 or no barcode waiters.
-                If (TheCustomers Is Nothing OrElse TheCustomers.Count() = 0) AndAlso theSecuritySettings.HaveTableNumberPageFor0 = True AndAlso (theDeliveryPage.theDeliveryType = 1 Or theBarcodeWaiters.Length = 0) Then
+                If (BasketData.BasketList Is Nothing OrElse BasketData.BasketList.Count() = 0) AndAlso theSecuritySettings.HaveTableNumberPageFor0 = True AndAlso (theDeliveryPage.theDeliveryType = 1 Or theBarcodeWaiters.Length = 0) Then
                     theTableNumberPage = New TableNumberPage()
 
-                    thePage = Page.TableNumberPage
-                    thePageSwichter.ShowPage(theTableNumberPage)
+                    CurrentPage = Page.TableNumberPage
+                    myPageTransit.ShowPage(theTableNumberPage)
                 Else
                     If theSecuritySettings.HavePhonePage Then
                         thePhonePage = New PhonePage()
 
-                        thePage = Page.PhonePage
-                        thePageSwichter.ShowPage(thePhonePage)
+                        CurrentPage = Page.PhonePage
+                        myPageTransit.ShowPage(thePhonePage)
                     Else
                         If theSecuritySettings.HaveMelliCodePage Then
                             Me.theMelliCodePage = New MelliCodePage()
 
-                            thePage = Page.MelliCodePage
-                            thePageSwichter.ShowPage(theMelliCodePage)
+                            CurrentPage = Page.MelliCodePage
+                            myPageTransit.ShowPage(theMelliCodePage)
                         Else
-                            Dim theTotal As Long = CLng(CalculateTotalPrice(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
+                            Dim theTotal As Long = CLng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
                             Dim theDeliveryType As Integer = If(theDeliveryPage Is Nothing OrElse theDeliveryPage.theDeliveryType = 0,
                                                                 2, theDeliveryPage.theDeliveryType)
                             Dim theTakeAwayState As Boolean = (theSecuritySettings.TakeAway = 3 Or
@@ -116,11 +116,11 @@ Partial Public Class MainWindow
                                                                 theSecuritySettings.ReadTakeAway = 1 And theDeliveryType = 2 Or
                                                                 theSecuritySettings.ReadTakeAway = 2 And theDeliveryType = 1)
                             If theTakeAwayState Or theSecuritySettings.HavePosPayment Then
-                                CashPost(theSecuritySettings.HavePosPayment, theTotal, theTakeAwayState, theReadTakeAway, 0, 0, "")
+                                PayPrice(theSecuritySettings.HavePosPayment, theTotal, theTakeAwayState, theReadTakeAway, 0, 0, "")
                             Else
                                 ' This path skips the phone and guest-count pages, so an empty
                                 ' phone and a guest count of 0 are passed.
-                                AddOrderToDB("", theIOSaves.theDeliveryZone, theIOSaves.theArrivalTime, 1, New String() {""}, "", 0, CUInt(theIOSaves.theArrivalDays), CULng(theIOSaves.theOrderDiscount), CULng(theIOSaves.theOrderPrice), CULng(theIOSaves.theDeliveryCost), 0, True)
+                                SaveOrder("", theIOSaves.theDeliveryZone, theIOSaves.theArrivalTime, 1, New String() {""}, "", 0, CUInt(theIOSaves.theArrivalDays), CULng(theIOSaves.theOrderDiscount), CULng(theIOSaves.theOrderPrice), CULng(theIOSaves.theDeliveryCost), 0, True)
                             End If
                         End If
                     End If
@@ -128,7 +128,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "E119"
-            theExceptionToFile(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -136,10 +136,10 @@ Partial Public Class MainWindow
         Try
             ' A national ID shorter than 10 characters shows the hint and stays on this page.
             If theMelliCodePage.MelliCodeNum.Length < 10 Then
-                HintPlay(HintImage, CInt(screenWidthDPIFixed / 2 - HintImage.Width / 2), CInt(theMelliCodePage.MelliCodeText.Margin.Top + theMelliCodePage.MainGrid.Margin.Top + theMelliCodePage.MelliCodeText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                HintPlay(HintImage, CInt(ScreenWidth / 2 - HintImage.Width / 2), CInt(theMelliCodePage.MelliCodeText.Margin.Top + theMelliCodePage.MainGrid.Margin.Top + theMelliCodePage.MelliCodeText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
             Else
                 theIOSaves.theMelliCodeNumber = If(theMelliCodePage Is Nothing, "", theMelliCodePage.MelliCodeNum)
-                Dim theTotal As Long = CLng(CalculateTotalPrice(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
+                Dim theTotal As Long = CLng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
                 Dim theDeliveryType As Integer = If(theDeliveryPage Is Nothing OrElse theDeliveryPage.theDeliveryType = 0,
                                                                 2, theDeliveryPage.theDeliveryType)
                 Dim theTakeAwayState As Boolean = (theSecuritySettings.TakeAway = 3 Or
@@ -149,16 +149,16 @@ Partial Public Class MainWindow
                                                                 theSecuritySettings.ReadTakeAway = 1 And theDeliveryType = 2 Or
                                                                 theSecuritySettings.ReadTakeAway = 2 And theDeliveryType = 1)
                 If theTakeAwayState Or theSecuritySettings.HavePosPayment Then
-                    CashPost(theSecuritySettings.HavePosPayment, theTotal, theTakeAwayState, theReadTakeAway, 0, 0, "")
+                    PayPrice(theSecuritySettings.HavePosPayment, theTotal, theTakeAwayState, theReadTakeAway, 0, 0, "")
                 Else
                     ' CUShort throws OverflowException for values outside 0 to 65535. Such an
                     ' exception lands in the Catch below and is only logged.
-                    AddOrderToDB(theIOSaves.thePhoneNum, theIOSaves.theDeliveryZone, theIOSaves.theArrivalTime, CUShort(theNumber), New String() {""}, theIOSaves.theMelliCodeNumber, CUInt(theIOSaves.theGuestCount), CUInt(theIOSaves.theArrivalDays), CULng(theIOSaves.theOrderDiscount), CULng(theIOSaves.theOrderPrice), CULng(theIOSaves.theDeliveryCost), 0, True)
+                    SaveOrder(theIOSaves.thePhoneNum, theIOSaves.theDeliveryZone, theIOSaves.theArrivalTime, CUShort(theNumber), New String() {""}, theIOSaves.theMelliCodeNumber, CUInt(theIOSaves.theGuestCount), CUInt(theIOSaves.theArrivalDays), CULng(theIOSaves.theOrderDiscount), CULng(theIOSaves.theOrderPrice), CULng(theIOSaves.theDeliveryCost), 0, True)
                 End If
             End If
         Catch ex As Exception
             ex.Source = "E121"
-            theExceptionToFile(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -171,9 +171,9 @@ Partial Public Class MainWindow
                 theImage.Name = "ShopEnd"
                 ShopEnd_Down(theImage, Nothing)
             Else
-                MainCanvas.Children.Add(Me.MainCanvas_ShopEnded)
-                MyGrid.Children.Remove(thePageSwichter)
-                thePage = Page.Main
+                MainCanvas.Children.Add(MainMenuBar)
+                MyGrid.Children.Remove(myPageTransit)
+                CurrentPage = Page.Main
                 ' theIOSaves is cleared here, so anything reading it afterwards must create it
                 ' again first.
                 theIOSaves = Nothing
@@ -181,7 +181,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "E25"
-            theExceptionToFile(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         ' This runs outside the Try, so it is called even when the steps above fail.
         MsgOk_Down(Nothing, Nothing)
@@ -203,7 +203,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "E26"
-            theExceptionToFile(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         MsgOk_Down(Nothing, Nothing)
     End Sub

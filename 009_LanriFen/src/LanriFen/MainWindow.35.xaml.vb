@@ -27,25 +27,25 @@ Partial Public Class MainWindow
             If Not theDeliveryPage Is Nothing AndAlso theDeliveryPage.theDeliveryType <> Nothing Then theDeliveryType = theDeliveryPage.theDeliveryType Else theDeliveryType = 2
             ' True when ShopThemeCode is 3, or 1 with delivery type 2, or 2 with delivery type 1.
             ' For example, code 1 with no delivery page gives type 2, so this is True.
-            Dim Ac_Jam_Sef_09 As Boolean = SalonData.RoundSettings.ShopThemeCode = 3 Or (SalonData.RoundSettings.ShopThemeCode = 1 And theDeliveryType = 2) Or (SalonData.RoundSettings.ShopThemeCode = 2 And theDeliveryType = 1)
+            Dim Ac_Jam_Sef_09 As Boolean = theSecuritySettings.TakeAway = 3 Or (theSecuritySettings.TakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.TakeAway = 2 And theDeliveryType = 1)
             ' Same rule as the line above, applied to ShopMainThemeCode.
-            Dim Ac_Jam_Pish_09 As Boolean = SalonData.RoundSettings.ShopMainThemeCode = 3 Or (SalonData.RoundSettings.ShopMainThemeCode = 1 And theDeliveryType = 2) Or (SalonData.RoundSettings.ShopMainThemeCode = 2 And theDeliveryType = 1)
-            Dim RegNum As SalonData.ClientData() = SalonData.ClientDatalistNum.ToArray
-            Dim theVelueSS As Short = SalonData.RoundSettings.ValtetecOrderNum
+            Dim Ac_Jam_Pish_09 As Boolean = theSecuritySettings.ReadTakeAway = 3 Or (theSecuritySettings.ReadTakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.ReadTakeAway = 2 And theDeliveryType = 1)
+            Dim RegNum As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee() = theFoodCart.ToArray
+            Dim theVelueSS As Short = theSecuritySettings.ValtetecOrderNum
             Dim theNum As ULong = Nothing
             Dim theNum9 As ULong = Nothing
             Dim theNum2 As ULong = Nothing
             Dim FinalNum As Integer = Nothing
             Dim FinalNumSS As Integer = Nothing
 
-            Dim Ac_Jam As Long = SalonData.Generate_PayActionNumber(RegNum, theVelueSS, theNum, theNum9, theNum2, FinalNum, FinalNumSS, 0, 0)
-            RoundHintClass(SalonData.RoundSettings.TransationPresent, Ac_Jam, Ac_Jam_Sef_09, Ac_Jam_Pish_09, 0, 0, "")
+            Dim Ac_Jam As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(RegNum, theVelueSS, theNum, theNum9, theNum2, FinalNum, FinalNumSS, 0, 0)
+            PayPrice(theSecuritySettings.HavePosPayment, Ac_Jam, Ac_Jam_Sef_09, Ac_Jam_Pish_09, 0, 0, "")
 
         Catch ex As Exception
             ' Each handler tags Source with its own character, so a report shows which handler
             ' failed.
             ex.Source = ChrW(24452)
-            SalonData.Bugreport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
         ' This sits outside the Try, so it still runs when the steps above throw.
@@ -59,19 +59,19 @@ Partial Public Class MainWindow
             ' Stored first because the order created below reads GuestNumber back from
             ' ValtetecOrderData.
             SalonData.ValtetecOrderData.GuestNumber = theGuestNumberPage.GuestNumberNum
-            Dim RegNum As SalonData.ClientData() = SalonData.ClientDatalistNum.ToArray
-            Dim theVelueSS As Short = SalonData.RoundSettings.ValtetecOrderNum
+            Dim RegNum As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee() = theFoodCart.ToArray
+            Dim theVelueSS As Short = theSecuritySettings.ValtetecOrderNum
             Dim theNum2 As ULong = Nothing
             Dim FinalNum As Integer = Nothing
             Dim FinalNumSS As Integer = Nothing
 
             ' Unlike the cancel path, this passes the order's own ticket fields instead of local
             ' zeros.
-            Dim Ac_Jam As Long = SalonData.Generate_PayActionNumber(RegNum, theVelueSS, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.OutLineDayTicked, theNum2, FinalNum, FinalNumSS, 0, 0)
+            Dim Ac_Jam As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(RegNum, theVelueSS, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.OutLineDayTicked, theNum2, FinalNum, FinalNumSS, 0, 0)
             Dim theDeliveryType As Integer
             If Not theDeliveryPage Is Nothing AndAlso theDeliveryPage.theDeliveryType <> Nothing Then theDeliveryType = theDeliveryPage.theDeliveryType Else theDeliveryType = 2
-            Dim Ac_Jam_Sef_09 As Boolean = SalonData.RoundSettings.ShopThemeCode = 3 Or (SalonData.RoundSettings.ShopThemeCode = 1 And theDeliveryType = 2) Or (SalonData.RoundSettings.ShopThemeCode = 2 And theDeliveryType = 1)
-            Dim Ac_Jam_Pish_09 As Boolean = SalonData.RoundSettings.ShopMainThemeCode = 3 Or (SalonData.RoundSettings.ShopMainThemeCode = 1 And theDeliveryType = 2) Or (SalonData.RoundSettings.ShopMainThemeCode = 2 And theDeliveryType = 1)
+            Dim Ac_Jam_Sef_09 As Boolean = theSecuritySettings.TakeAway = 3 Or (theSecuritySettings.TakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.TakeAway = 2 And theDeliveryType = 1)
+            Dim Ac_Jam_Pish_09 As Boolean = theSecuritySettings.ReadTakeAway = 3 Or (theSecuritySettings.ReadTakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.ReadTakeAway = 2 And theDeliveryType = 1)
 
             ' The basket must be loaded before the emptiness check below.
             BasketData.LoadBasket(-1)
@@ -79,23 +79,23 @@ Partial Public Class MainWindow
             ' The table page is shown only when the basket is empty, TableNumber is enabled, and
             ' either delivery type is 1 or no tables exist. Otherwise the first enabled step below
             ' wins: phone, national ID, payment notice, then a direct order.
-            If (BasketData.BasketList Is Nothing OrElse BasketData.BasketList.Count = 0) AndAlso SalonData.RoundSettings.TableNumber AndAlso (theDeliveryPage.theDeliveryType = 1 Or SalonData.TableList.Length = 0) Then
+            If (BasketData.BasketList Is Nothing OrElse BasketData.BasketList.Count = 0) AndAlso theSecuritySettings.HaveTableNumberPageFor0 AndAlso (theDeliveryPage.theDeliveryType = 1 Or theBarcodeWaiters.Length = 0) Then
 
                 theTableNumberPage = New TableNumberPage
-                ThePage = Page.TableNumberPage
-                ThePageTransitions.ShowPage(theTableNumberPage)
-            ElseIf SalonData.RoundSettings.ThePhoneNumber Then
+                CurrentPage = Page.TableNumberPage
+                myPageTransit.ShowPage(theTableNumberPage)
+            ElseIf theSecuritySettings.HavePhonePage Then
                 thePhonePage = New PhonePage
-                ThePage = Page.PhonePage
-                ThePageTransitions.ShowPage(thePhonePage)
-            ElseIf SalonData.RoundSettings.TheMelliCode Then
+                CurrentPage = Page.PhonePage
+                myPageTransit.ShowPage(thePhonePage)
+            ElseIf theSecuritySettings.HaveMelliCodePage Then
                 theMelliCodePage = New MelliCodePage
-                ThePage = Page.MelliCodePage
-                ThePageTransitions.ShowPage(theMelliCodePage)
-            ElseIf Ac_Jam_Sef_09 Or SalonData.RoundSettings.TransationPresent Then
-                RoundHintClass(SalonData.RoundSettings.TransationPresent, Ac_Jam, Ac_Jam_Sef_09, Ac_Jam_Pish_09, 0, 0, "")
+                CurrentPage = Page.MelliCodePage
+                myPageTransit.ShowPage(theMelliCodePage)
+            ElseIf Ac_Jam_Sef_09 Or theSecuritySettings.HavePosPayment Then
+                PayPrice(theSecuritySettings.HavePosPayment, Ac_Jam, Ac_Jam_Sef_09, Ac_Jam_Pish_09, 0, 0, "")
             Else
-                CreateNewOrder("", SalonData.ValtetecOrderData.OrderShopNum, SalonData.ValtetecOrderData.OrderKioskNum, 1, {""}, "", SalonData.ValtetecOrderData.GuestNumber, SalonData.ValtetecOrderData.TableNum, SalonData.ValtetecOrderData.OutLineDayTicked, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.ServerNumber, 0, True)
+                SaveOrder("", SalonData.ValtetecOrderData.OrderShopNum, SalonData.ValtetecOrderData.OrderKioskNum, 1, {""}, "", SalonData.ValtetecOrderData.GuestNumber, SalonData.ValtetecOrderData.TableNum, SalonData.ValtetecOrderData.OutLineDayTicked, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.ServerNumber, 0, True)
             End If
 
 
@@ -103,7 +103,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = ChrW(24501)
-            SalonData.Bugreport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
     End Sub
@@ -116,7 +116,7 @@ Partial Public Class MainWindow
             ShopEnd_Down(theImage, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24546)
-            SalonData.Bugreport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         MsgOk_Down(Nothing, Nothing)
     End Sub
@@ -126,41 +126,41 @@ Partial Public Class MainWindow
             ' is centred across the width: MainWidth 1080 with an image width of 200 gives 440.
             ' Its top is set just below the table text box.
             If theTableNumberPage.TableNum = "" Then
-                HintPlay(TheDeleteImage, (SalonData.MainWidth / 2) - TheDeleteImage.Width / 2, theTableNumberPage.TableText.Margin.Top + theTableNumberPage.MainGrid.Margin.Top + theTableNumberPage.TableText.Height, 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                HintPlay(TheDeleteImage, (ScreenWidth / 2) - TheDeleteImage.Width / 2, theTableNumberPage.TableText.Margin.Top + theTableNumberPage.MainGrid.Margin.Top + theTableNumberPage.TableText.Height, 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
             Else
                 ' Stored before any branch, because CreateNewOrder reads TableNum from
                 ' ValtetecOrderData.
                 SalonData.ValtetecOrderData.TableNum = theTableNumberPage.TableNum
-                Dim RegNum As SalonData.ClientData() = SalonData.ClientDatalistNum.ToArray
-                Dim theVelueSS As Short = SalonData.RoundSettings.ValtetecOrderNum
+                Dim RegNum As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee() = theFoodCart.ToArray
+                Dim theVelueSS As Short = theSecuritySettings.ValtetecOrderNum
                 Dim theNum2 As ULong = Nothing
                 Dim FinalNum As Integer = Nothing
                 Dim FinalNumSS As Integer = Nothing
 
-                Dim Ac_Jam As Long = SalonData.Generate_PayActionNumber(RegNum, theVelueSS, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.OutLineDayTicked, theNum2, FinalNum, FinalNumSS, 0, 0)
+                Dim Ac_Jam As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(RegNum, theVelueSS, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.OutLineDayTicked, theNum2, FinalNum, FinalNumSS, 0, 0)
                 Dim theDeliveryType As Integer
                 If Not theDeliveryPage Is Nothing AndAlso theDeliveryPage.theDeliveryType <> Nothing Then theDeliveryType = theDeliveryPage.theDeliveryType Else theDeliveryType = 2
-                Dim Ac_Jam_Sef_09 As Boolean = SalonData.RoundSettings.ShopThemeCode = 3 Or (SalonData.RoundSettings.ShopThemeCode = 1 And theDeliveryType = 2) Or (SalonData.RoundSettings.ShopThemeCode = 2 And theDeliveryType = 1)
-                Dim Ac_Jam_Pish_09 As Boolean = SalonData.RoundSettings.ShopMainThemeCode = 3 Or (SalonData.RoundSettings.ShopMainThemeCode = 1 And theDeliveryType = 2) Or (SalonData.RoundSettings.ShopMainThemeCode = 2 And theDeliveryType = 1)
+                Dim Ac_Jam_Sef_09 As Boolean = theSecuritySettings.TakeAway = 3 Or (theSecuritySettings.TakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.TakeAway = 2 And theDeliveryType = 1)
+                Dim Ac_Jam_Pish_09 As Boolean = theSecuritySettings.ReadTakeAway = 3 Or (theSecuritySettings.ReadTakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.ReadTakeAway = 2 And theDeliveryType = 1)
 
                 ' Same order of steps as after the guest count, minus the table step.
-                If SalonData.RoundSettings.ThePhoneNumber Then
+                If theSecuritySettings.HavePhonePage Then
                     thePhonePage = New PhonePage
-                    ThePage = Page.PhonePage
-                    ThePageTransitions.ShowPage(thePhonePage)
-                ElseIf SalonData.RoundSettings.TheMelliCode Then
+                    CurrentPage = Page.PhonePage
+                    myPageTransit.ShowPage(thePhonePage)
+                ElseIf theSecuritySettings.HaveMelliCodePage Then
                     theMelliCodePage = New MelliCodePage
-                    ThePage = Page.MelliCodePage
-                    ThePageTransitions.ShowPage(theMelliCodePage)
-                ElseIf Ac_Jam_Sef_09 Or SalonData.RoundSettings.TransationPresent Then
-                    RoundHintClass(SalonData.RoundSettings.TransationPresent, Ac_Jam, Ac_Jam_Sef_09, Ac_Jam_Pish_09, 0, 0, "")
+                    CurrentPage = Page.MelliCodePage
+                    myPageTransit.ShowPage(theMelliCodePage)
+                ElseIf Ac_Jam_Sef_09 Or theSecuritySettings.HavePosPayment Then
+                    PayPrice(theSecuritySettings.HavePosPayment, Ac_Jam, Ac_Jam_Sef_09, Ac_Jam_Pish_09, 0, 0, "")
                 Else
-                    CreateNewOrder("", SalonData.ValtetecOrderData.OrderShopNum, SalonData.ValtetecOrderData.OrderKioskNum, 1, {""}, "", SalonData.ValtetecOrderData.GuestNumber, SalonData.ValtetecOrderData.TableNum, SalonData.ValtetecOrderData.OutLineDayTicked, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.ServerNumber, 0, True)
+                    SaveOrder("", SalonData.ValtetecOrderData.OrderShopNum, SalonData.ValtetecOrderData.OrderKioskNum, 1, {""}, "", SalonData.ValtetecOrderData.GuestNumber, SalonData.ValtetecOrderData.TableNum, SalonData.ValtetecOrderData.OutLineDayTicked, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.ServerNumber, 0, True)
                 End If
             End If
         Catch ex As Exception
             ex.Source = ChrW(24601)
-            SalonData.Bugreport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub theTableNumberPage_DenyDown() Handles theTableNumberPage.DenyDown
@@ -169,7 +169,7 @@ Partial Public Class MainWindow
             ShopEnd_Down(theImage, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24646)
-            SalonData.Bugreport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         MsgOk_Down(Nothing, Nothing)
     End Sub
@@ -187,7 +187,7 @@ Partial Public Class MainWindow
             ExiteIma_Down(theImage, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24701)
-            SalonData.Bugreport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 #End Region

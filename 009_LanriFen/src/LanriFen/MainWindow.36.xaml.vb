@@ -53,7 +53,7 @@ Partial Public Class MainWindow
             SaadatDarkhast.IsPaid = False
             SaadatDarkhast.Reserve = True
             SaadatDarkhast.PayFaVals = PayFaVals.ToArray()
-            SaadatDarkhast.NomayandeGoodList = NomayandeGoodList.ToArray()
+            SaadatDarkhast.NomayandeGoodList = theFoodCart.ToArray()
             HintGrid.Margin = New Thickness(0, 0, 0, 0)
             HintGrid.Visibility = Visibility.Visible
             da_Finished = False
@@ -80,7 +80,7 @@ Partial Public Class MainWindow
             PayBillActive = True
         Catch ex As Exception
             ex.Source = "Public Sub PayPrice"
-            LogError(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -150,23 +150,23 @@ Partial Public Class MainWindow
                 PayFaVals_Str += PayFaVals(i).FaCode & "," & PayFaVals(i).PayPrice & "," & PayFaVals(i).Desc & "," & PayFaVals(i).PayType
             Next
 
-            If KioskConfig.SoftwareType = SoftwareTypes.Arya Then
+            If SettingItems.IsIxmeVan Then
                 Dim POSObject As New IxmeVan.ClsOrder
                 ' An empty list gives a zero-length array, because the upper bound is -1.
-                Dim Goods(NomayandeGoodList.Count - 1) As IxmeVan.Model.Good
+                Dim Goods(theFoodCart.Count - 1) As IxmeVan.Model.Good
                 Dim Major As New IxmeVan.OrderReference.ServePlace
                 For i As Integer = 0 To Goods.Length - 1
                     Goods(i) = New IxmeVan.Model.Good
-                    Goods(i).GoodAmount = CDbl(NomayandeGoodList(i).cAmount)
-                    Goods(i).GoodCode = NomayandeGoodList(i).cGoodCode
-                    Goods(i).GoodGroup = NomayandeGoodList(i).cGoodGroup
-                    Goods(i).SellPrice = CDbl(NomayandeGoodList(i).cPrice)
-                    Dim Differences(NomayandeGoodList(i).Differences.Count - 1) As IxmeVan.Model.Difference
+                    Goods(i).GoodAmount = CDbl(theFoodCart(i).c17b864043a3cd167d3bc1fa445a33460)
+                    Goods(i).GoodCode = theFoodCart(i).c8670b084c6dfd1937fb27275c4a5c5e7
+                    Goods(i).GoodGroup = theFoodCart(i).c40f15b69e26f8bb590ea3851258261bc
+                    Goods(i).SellPrice = CDbl(theFoodCart(i).c3fc189dfdee798c01dc55d4925f9b58a)
+                    Dim Differences(theFoodCart(i).c475ffb69ed1a881fa026014e5c0a1894.Count - 1) As IxmeVan.Model.Difference
                     For j As Integer = 0 To Differences.Length - 1
                         Differences(j) = New IxmeVan.Model.Difference
-                        Differences(j).DifferenceCode = NomayandeGoodList(i).Differences(j).dCode
-                        Differences(j).DifferenceCost = CInt(NomayandeGoodList(i).Differences(j).cPrice)
-                        Differences(j).DifferenceName = NomayandeGoodList(i).Differences(j).dName
+                        Differences(j).DifferenceCode = theFoodCart(i).c475ffb69ed1a881fa026014e5c0a1894(j).c4e3f06bec5137c3af0f78b1779474818
+                        Differences(j).DifferenceCost = CInt(theFoodCart(i).c475ffb69ed1a881fa026014e5c0a1894(j).c3fc189dfdee798c01dc55d4925f9b58a)
+                        Differences(j).DifferenceName = theFoodCart(i).c475ffb69ed1a881fa026014e5c0a1894(j).c582e13d3c77db126587dbb5a136882e5
                     Next
                     Goods(i).GoodDifferences = Differences
                 Next
@@ -205,7 +205,7 @@ Partial Public Class MainWindow
             SaadatDarkhast.PayFaVals = PayFaVals.ToArray()
             ' Only JensiatGoodCode 2 or 4 counts as already paid.
             SaadatDarkhast.IsPaid = JensiatGoodCode = 2 Or JensiatGoodCode = 4
-            SaadatDarkhast.NomayandeGoodList = NomayandeGoodList.ToArray()
+            SaadatDarkhast.NomayandeGoodList = theFoodCart.ToArray()
             SaadatDarkhast.CashPayPrice = CashPrice1002
             SaadatDarkhast.RefahiDiscount = GPrice1005
             SaadatDarkhast.Desc = GoodAmounts
@@ -231,7 +231,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "Public Sub PayPrice"
-            LogError(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         Return Nothing
     End Function

@@ -15,12 +15,6 @@ Partial Public Class MainWindow
     Private BoneLastClick As Boolean
     Private LastActivePage As Page
 
-    Private Property thePhonePage As PhonePage
-    Private Property thePayBillPage As PayBillPage
-    Private Property theDeliveryPage As DeliveryPage
-    Private Property theMelliCodePage As MelliCodePage
-    Private Property theBoneCodePage As BoneCodePage
-    Private Property theGuestNumberPage As GuestNumberPage
 
     Public Sub OrderCancel(ByVal ID As String)
         Try
@@ -37,7 +31,7 @@ Partial Public Class MainWindow
             RaiseEvent Canceled()
         Catch o As Exception
             o.Source = "OrderCancel"
-            HandleDamage(o, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
             ' Raised on failure too, so whoever waits on Canceled still continues.
             RaiseEvent Canceled()
         End Try
@@ -53,7 +47,7 @@ Partial Public Class MainWindow
             RemoveHandler Canceled, AddressOf OrderCanceled
         Catch o As Exception
             o.Source = "OrderCanceled"
-            HandleDamage(o, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
         End Try
     End Sub
 
@@ -62,9 +56,9 @@ Partial Public Class MainWindow
             HintGrid.Visibility = Visibility.Hidden
             TheFoundOrder.OrderGuid = Nothing
             TheFoundOrder.LoadedOrder = False
-            If TheOptions.QueueDistributIs0 Then
+            If theSecuritySettings.QueueDistributIs0 Then
                 ErrorHint(1)
-            ElseIf TheOptions.QueueDistributIs1 Then
+            ElseIf theSecuritySettings.QueueDistributIs1 Then
                 ' With no delivery page, or a delivery type of 0, this uses type 2 and saloon 0.
                 ReserveOrder(If(theDeliveryPage IsNot Nothing AndAlso theDeliveryPage.theDeliveryType <> 0, theDeliveryPage.theDeliveryType, 2),
                              If(theDeliveryPage IsNot Nothing AndAlso theDeliveryPage.theDeliveryType <> 0, theDeliveryPage.theSaloonID, 0),
@@ -73,7 +67,7 @@ Partial Public Class MainWindow
                 ' In VB, CShort(True) is -1, so the sum is minus the count of enabled sources and
                 ' Abs gives the count. For example, three enabled sources give -3, then 3, which
                 ' leads to TryAnotehrOrderNum.
-                Select Case System.Math.Abs(CShort(TheOptions.OrderSourceIs0) + CShort(TheOptions.OrderSourceIs1 And TakeCodeDeliveryScan.Length > 0) + CShort(TheOptions.OrderSourceIs3) + CShort(TheOptions.OrderSourceIs7))
+                Select Case System.Math.Abs(CShort(theSecuritySettings.OrderSourceIs0) + CShort(theSecuritySettings.OrderSourceIs1 And TakeCodeDeliveryScan.Length > 0) + CShort(theSecuritySettings.OrderSourceIs3) + CShort(theSecuritySettings.OrderSourceIs7))
                     Case Is < 2
                         LoadCancel()
                     Case Else
@@ -84,7 +78,7 @@ Partial Public Class MainWindow
 
         Catch o As Exception
             o.Source = "CanceledOrder"
-            HandleDamage(o, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
         End Try
     End Sub
 
@@ -92,10 +86,10 @@ Partial Public Class MainWindow
         Try
             da_Finished = True
             MyDispatcher.BeginInvoke(DispatcherPriority.Background, New Reserved(AddressOf _OrderReserved), _Ro)
-            RemoveHandler MDRemote.OrderReserved, AddressOf OrderReserved
+            RemoveHandler OrderManager.Reserve, AddressOf OrderReserved
         Catch ex As Exception
             ex.Source = "OrderReserved"
-            HandleDamage(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Public Sub _OrderReserved(ByVal DTRow As DataRow)
@@ -120,7 +114,7 @@ Partial Public Class MainWindow
                 Report = Report & " شماره سفارش: " &
                                         CStr(TheFoundOrder.ID)
                 LastPage = Page.PayBillPage
-                pagetran.ShowPage(thePayBillPage)
+                myPageTransit.ShowPage(thePayBillPage)
             Else
                 ' A Nothing row means the order number was not found. Click flags are cleared here
                 ' and on every page that has been created.
@@ -139,7 +133,7 @@ Partial Public Class MainWindow
             End If
         Catch o As Exception
             o.Source = "OrderReserved"
-            HandleDamage(o, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
         End Try
     End Sub
 
@@ -148,10 +142,10 @@ Partial Public Class MainWindow
             da_Finished = True
             ' This uses the Reserved delegate because it takes the same single DataRow argument.
             MyDispatcher.BeginInvoke(DispatcherPriority.Background, New Reserved(AddressOf _OrderSaved), _Ro)
-            RemoveHandler MDRemote.OrderSaved, AddressOf OrderSaved
+            RemoveHandler OrderManager.Reserve, AddressOf OrderSaved
         Catch o As Exception
             o.Source = "OrderSaved"
-            HandleDamage(o, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
         End Try
     End Sub
 

@@ -57,7 +57,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                 If LastDbError.Contains("") Or LastDbError.Contains("") And retry < 3 Then
                     ' The retry runs on a new thread and this call ends here, so no receipt is
                     ' shown on this path.
-                    AddHandler DB_Bridge.SaveCompleted, AddressOf OrderSaved
+                    AddHandler OrderManager.Reserve, AddressOf OrderSaved
                     Dim RetryThread As New Thread(AddressOf RetrySaveOrder)
                     RetryThread.Start(Order)
                     Exit Sub
@@ -83,7 +83,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                         LogStream.Close()
                     Catch logEx As Exception
                         logEx.Source = ""
-                        LogError(logEx, False)
+                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(logEx, False)
                     End Try
                     MsgShow("", MsgBoxStyle.Exclamation, "")
                     ' After the save is given up, these values come from the in-memory Order.
@@ -140,7 +140,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                     Info.TransactionNumber = TransactionNumber
                 End If
                 ' MonthNames is zero-based and Month is 1 to 12.
-                Info.MonthName = MonthNames(Info.Month - 1)
+                Info.MonthName = c37305d5e78dc1217ff6dc7284aa61855.c5d9298fd40d021d98e2d2e6b9efb450a(Info.Month - 1)
                 Info.OrderCode = OrderDate & SellId.ToString("")
                 Dim thePersianCalendar As New PersianCalendar()
                 ' The parts are read as a Persian calendar date. A day or month outside that
@@ -148,7 +148,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                 Dim theDate As New Date(CInt(Info.Year), CInt(Info.Month), CInt(Info.Day), thePersianCalendar)
                 ' GetDayOfWeek gives Sunday=0 through Saturday=6. Adding 1 mod 7 makes Saturday
                 ' index 0 and Sunday index 1 in DayNames.
-                Info.DayName = DayNames((thePersianCalendar.GetDayOfWeek(theDate) + 1) Mod 7)
+                Info.DayName = c37305d5e78dc1217ff6dc7284aa61855.cc4f573efb8fb15f8bf06af0083d70042((thePersianCalendar.GetDayOfWeek(theDate) + 1) Mod 7)
                 thelogstr &= DateTime.Now.TimeOfDay.ToString
 
                 Dim TransactionInfo As TransactionData
@@ -177,8 +177,8 @@ Public Sub _OrderSaved(DTRow As DataRow)
                     SendTransaction(TransactionInfo)
                 End If
 
-                If CurrentConfig.Language = Lang.En Then
-                    If CustomerMobile IsNot Nothing AndAlso CustomerMobile.Replace(" ", "") <> "" Then
+                If Config.Language = Languages.En Then
+                    If theIOSaves.thePhoneNum IsNot Nothing AndAlso theIOSaves.thePhoneNum.Replace(" ", "") <> "" Then
                         SendOrderMessageEn(TotalPayment, 2, Info, SellId, Order.Customer, Order.PurchasedList, payloadlist.ToArray, Order.MerchantID, "", Order.Supply + FinalPayment, Order.GateID, False, "", Order.Open, False, False, Order.Key, "", CInt(Order.PayedByKiosk), Order.Title, InitialPayment, Order.SupplyPrice, theHeyatDasteShomare)
                     End If
                 Else
@@ -190,16 +190,16 @@ Public Sub _OrderSaved(DTRow As DataRow)
                         ' OrderDate \ 100 drops the day, so 14020517 becomes 140205. Only the part
                         ' of CenterInfo(1) before the first "-" is used. dt1 needs at least one
                         ' row, and its first value must be 0 to 3 to index Labels.
-                        Dim dt1 As DataTable = CType(DB_Bridge.ExecuteQuery("" & OrderDate \ 100 & "" & Order.CenterInfo(1).Split("-"c)(0) & "", True, 30), DataTable)
+                        Dim dt1 As DataTable = CType(c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e("" & OrderDate \ 100 & "" & Order.CenterInfo(1).Split("-"c)(0) & "", True, 30), DataTable)
                         Dim LabelIndex As Integer = CInt(dt1.Rows(0)(0))
-                        Dim dt2 As DataTable = CType(DB_Bridge.ExecuteQuery("" & Convert.ToInt64(Order.CenterInfo(1).Split("-"c)(0)) & "", True, 30), DataTable)
+                        Dim dt2 As DataTable = CType(c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e("" & Convert.ToInt64(Order.CenterInfo(1).Split("-"c)(0)) & "", True, 30), DataTable)
                         If dt2 IsNot Nothing AndAlso dt2.Rows.Count > 0 Then
                             InfoText = "" & dt2.Rows(0)("")
                             InfoName = dt2.Rows(0)("")
                         End If
                         OrderAttachment = "" & InfoName & "" & InfoText & "" & Order.CenterInfo(1) & "" & Labels(LabelIndex) & ""
                     End If
-                    If CustomerMobile IsNot Nothing AndAlso CustomerMobile.Replace(" ", "") <> "" Then
+                    If theIOSaves.thePhoneNum IsNot Nothing AndAlso theIOSaves.thePhoneNum.Replace(" ", "") <> "" Then
                         SendOrderMessage(TotalPayment, 2, Info, SellId, Order.Customer, Order.PurchasedList, payloadlist.ToArray, Order.MerchantID, OrderAttachment, Order.Supply + FinalPayment, Order.GateID, False, "", Order.Open, False, False, Order.Key, "", CInt(Order.PayedByKiosk), Order.Title, InitialPayment, Order.SupplyPrice, theHeyatDasteShomare)
                     End If
                 End If
@@ -216,8 +216,8 @@ Public Sub _OrderSaved(DTRow As DataRow)
             theRecipePage.TrackingCode.Text = TotalPayment
             theRecipePage.thePayType = Order.PurchasedList(0).Payment
             theRecipePage.Award = fol
-            ContentPage = Page.RecipePage
-            Pages.ShowPage(theRecipePage)
+            CurrentPage = Page.RecipePage
+            myPageTransit.ShowPage(theRecipePage)
 
             thelogstr &= DateTime.Now.TimeOfDay.ToString
             ' Order is cleared only after the receipt page is shown. Earlier exits keep it.
@@ -225,7 +225,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
         Catch ex As Exception
             ' Errors are logged and not rethrown. The receipt page is then not shown.
             ex.Source = ""
-            LogError(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
     End Sub

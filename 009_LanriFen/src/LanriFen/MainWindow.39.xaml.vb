@@ -34,37 +34,37 @@ Partial Public Class MainWindow
     ''' Fills the shared MsgGrid, which must already exist, and leaves it hidden until MsgShow is
     ''' called. MsgGrid is returned even after an error.
     ''' </summary>
-    Private Function MsgBox(ByVal SPointx As Integer, SPointy As Integer, backPath As String, exitPath As String) As Grid
+    Private Function MsgBoxGrid(ByVal SPointx As Integer, SPointy As Integer, backPath As String, exitPath As String) As Grid
 
         Try
             Dim backBitmap As New BitmapImage
-            backBitmap = MyMainForm.MakeBitmapImage(backPath, Rotation.Rotate0)
+            backBitmap = LoadImage(backPath, Rotation.Rotate0)
 
-            MsgBackImage = MyMainForm.MakeImage(0, CInt(SPointy * MySizeForPage.WidthR), backBitmap.PixelWidth, _
-                                     CInt(backBitmap.PixelHeight + (5 * MySizeForPage.WidthR)), _
+            MsgBackImage = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, CInt(SPointy * ScreenScale.WidthRatio), backBitmap.PixelWidth, _
+                                     CInt(backBitmap.PixelHeight + (5 * ScreenScale.WidthRatio)), _
                                      backgroundOFCard, backPath, False)
 
 
             MsgGrid.Children.Add(MsgBackImage)
             MsgGrid.Margin = New Thickness(SPointx, 0, 0, 0)
-            MsgGrid.Width = MyMainForm.GoodSizeW
-            MsgGrid.Height = MyMainForm.GoodSizeH
+            MsgGrid.Width = ScreenWidth
+            MsgGrid.Height = ScreenHeight
             MsgGrid.VerticalAlignment = VerticalAlignment.Top
             MsgGrid.HorizontalAlignment = HorizontalAlignment.Center
             MsgGrid.Visibility = Windows.Visibility.Hidden
 
             MsgIma = New Image
             MsgIma.HorizontalAlignment = HorizontalAlignment.Center
-            backBitmap = MyMainForm.MakeBitmapImage(exitPath, Rotation.Rotate0)
+            backBitmap = LoadImage(exitPath, Rotation.Rotate0)
             ' Puts the close button near the card's bottom edge: card top plus card height minus
             ' 1.5 exit-image heights, e.g. 50 + 400 - 1.5 × 40 = 390.
-            MsgIma = MyMainForm.MakeImage(0, CInt(MsgBackImage.Margin.Top + MsgBackImage.Height - (backBitmap.PixelHeight * 1.5)), 0, 0, _
+            MsgIma = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, CInt(MsgBackImage.Margin.Top + MsgBackImage.Height - (backBitmap.PixelHeight * 1.5)), 0, 0, _
                                           Orangecolor, exitPath, False)
             MsgGrid.Children.Add(MsgIma)
 
             ' Only one handler is attached, so in touch mode a mouse click does not close the
             ' panel, and the other way round.
-            If IfTouch = True Then
+            If IsTouchScreen = True Then
                 AddHandler MsgIma.TouchDown, AddressOf MsgOk_Down
             Else
                 AddHandler MsgIma.MouseDown, AddressOf MsgOk_Down
@@ -72,10 +72,10 @@ Partial Public Class MainWindow
 
             ' Starting 100 scaled units below SPointy and shortening the height by the same amount
             ' keeps the message below the title, which starts at SPointy + 10.
-            MsgTxt = MyMainForm.MakeText(0, CInt((SPointy + 100) * MySizeForPage.WidthR), CInt(MsgBackImage.Width), _
-                                         CInt(MsgBackImage.Height - (100 * MySizeForPage.WidthR)), _
+            MsgTxt = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(0, CInt((SPointy + 100) * ScreenScale.WidthRatio), CInt(MsgBackImage.Width), _
+                                         CInt(MsgBackImage.Height - (100 * ScreenScale.WidthRatio)), _
                                          CardMainFontColor, BackOfText, MyFonts.MainFont, _
-                                         CInt(30 * MySizeForPage.FontR), TextAlignment.Center, Brushes.DarkGray, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
+                                         CInt(30 * ScreenScale.WidthRatio), TextAlignment.Center, Brushes.DarkGray, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
             ' MakeText is given NoWrap; switching to Wrap here lets long messages break across
             ' lines, while the title stays on one line.
             MsgTxt.TextWrapping = TextWrapping.Wrap
@@ -84,9 +84,9 @@ Partial Public Class MainWindow
             MsgGrid.Children.Add(MsgTxt)
 
 
-            MsgTitle = MyMainForm.MakeText(0, CInt((SPointy + 10) * MySizeForPage.WidthR), CInt(MsgBackImage.Width), CInt(MsgBackImage.Height), _
+            MsgTitle = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(0, CInt((SPointy + 10) * ScreenScale.WidthRatio), CInt(MsgBackImage.Width), CInt(MsgBackImage.Height), _
                                            CardMainFontColor, TitleBackColor, MyFonts.MainFont, _
-                                           CInt(40 * MySizeForPage.FontR), TextAlignment.Center, System.Windows.Media.Brushes.Red, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
+                                           CInt(40 * ScreenScale.WidthRatio), TextAlignment.Center, System.Windows.Media.Brushes.Red, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
             MsgTitle.FontWeight = FontWeights.Bold
             MsgGrid.Children.Add(MsgTitle)
 
@@ -98,7 +98,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "Main_Msg_Then_Exit"
-            MyMainForm.ShowError(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
 
         Finally
 
@@ -114,7 +114,7 @@ Partial Public Class MainWindow
             MsgTxt.Text = ""
         Catch ex As Exception
             ex.Source = "MsgOk_Down"
-            MyMainForm.ShowError(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
 
         Finally
 
@@ -123,7 +123,7 @@ Partial Public Class MainWindow
     End Sub
 
     ''' <summary>
-    ''' MsgBox must have run first. Leaving out the title clears the previous one.
+    ''' MsgBoxGrid must have run first. Leaving out the title clears the previous one.
     ''' </summary>
     Public Shared Sub MsgShow(Txt As String, Optional _Style As Microsoft.VisualBasic.MsgBoxStyle = Microsoft.VisualBasic.MsgBoxStyle.Exclamation, Optional _Title As String = "")
         Try
@@ -134,7 +134,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "goodShow"
-            MyMainForm.ShowError(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
 
         Finally
 

@@ -18,7 +18,6 @@ Partial Public Class MainWindow
     Inherits Window
 
     Dim WithEvents tim As Timers.Timer
-    Friend WithEvents theScrollViewer As ScrollViewer
 
     Dim MediaClk As MediaClock
     Dim HintTextParent3Ctrl As Integer
@@ -49,7 +48,7 @@ Partial Public Class MainWindow
         Try
 
             Dim Source As String
-            If IsTouch Then
+            If IsTouchScreen Then
                 tString = e
                 Source = tString.Source.SelectCircleValue
             Else
@@ -59,7 +58,7 @@ Partial Public Class MainWindow
             ' The tim.Enabled check ignores scroll-viewer presses while the 500 ms timer runs, so
             ' the guide is not restarted mid-cycle.
             If Source = theScrollViewer.Name And Not tim.Enabled Then
-                If KioskSetting.NavToRight Then 'RTL
+                If (Config.Language <> Languages.En) Then 'RTL
                     ' GuideOpacity of 1 means the guide is already shown, so repeated presses do
                     ' nothing.
                     If Not GuideOpacity = 1 Then
@@ -71,7 +70,7 @@ Partial Public Class MainWindow
                                 ctr.Opacity = Convert.ToDouble(GuideOpacity)
                             End If
                         Next
-                        MediaClk.Controller.Stop()
+                        clock.Controller.Stop()
                         Dim obm1 As ImageBrush
                         ' Falls back to LightSource.jpg when the RTL image is absent.
                         If File.Exists(AppDomain.CurrentDomain.BaseDirectory & "UserInterface\Kiosk\images\theme-default\LightSourceRtl.jpg") Then
@@ -103,7 +102,7 @@ Partial Public Class MainWindow
             Dim flag As Boolean = False
             ' The box counts as enlarged unless its height already equals the collapsed height, 43
             ' * FactorHeight (e.g. factor 2 gives 86). A press on "StackPanel" never shrinks it.
-            If Source = "StackPanel" OrElse imgCornerText Is Nothing OrElse Not imgCornerText.Height > 0 OrElse CInt(imgCornerText.Height) = Convert.ToInt32(43I * ScreenFactor.FactorHeight) Then 'Dar hale kootah shodan Nist
+            If Source = "StackPanel" OrElse imgCornerText Is Nothing OrElse Not imgCornerText.Height > 0 OrElse CInt(imgCornerText.Height) = Convert.ToInt32(43I * ScreenScale.HeightRatio) Then 'Dar hale kootah shodan Nist
 
                 flag = False
             Else
@@ -113,17 +112,17 @@ Partial Public Class MainWindow
                 sssss = True
                 With imgCornerText
 
-                    .Margin = New Thickness(Convert.ToDouble(13I * ScreenFactor.FactorWidth), Convert.ToDouble(63I * ScreenFactor.FactorHeight), 0, 0)
+                    .Margin = New Thickness(Convert.ToDouble(13I * ScreenScale.WidthRatio), Convert.ToDouble(63I * ScreenScale.HeightRatio), 0, 0)
                 End With
 
                 Dim ima As New BitmapImage
 
-                ima = FrozenBitmap("UserInterface\Kiosk\images\theme-default\box\materialbpy2).png", Rotation.Rotate0)
+                ima = LoadImage("UserInterface\Kiosk\images\theme-default\box\materialbpy2).png", Rotation.Rotate0)
 
                 imgCornerText.Source = ima
                 Panel.SetZIndex(imgCornerText, -1)
-                CustomAnimation(imgCornerText, imgCornerText.Margin.Left, imgCornerText.Margin.Top, 1, imgCornerText.Width, Convert.ToInt32(76I * ScreenFactor.FactorWidth), 0.5, Image.WidthProperty, False, Nothing, 0D, -1, -1.0, True)
-                CustomAnimation(imgCornerText, imgCornerText.Margin.Left, imgCornerText.Margin.Top, 1, imgCornerText.Height, Convert.ToInt32(43I * ScreenFactor.FactorHeight), 0.5, Image.HeightProperty, False, Nothing, 0D, -1, -1.0, True)
+                CustomAnimation(imgCornerText, imgCornerText.Margin.Left, imgCornerText.Margin.Top, 1, imgCornerText.Width, Convert.ToInt32(76I * ScreenScale.WidthRatio), 0.5, Image.WidthProperty, False, Nothing, 0D, -1, -1.0, True)
+                CustomAnimation(imgCornerText, imgCornerText.Margin.Left, imgCornerText.Margin.Top, 1, imgCornerText.Height, Convert.ToInt32(43I * ScreenScale.HeightRatio), 0.5, Image.HeightProperty, False, Nothing, 0D, -1, -1.0, True)
                 ' Clearing the reference makes later presses skip this branch until the box is set
                 ' again.
                 imgCornerText = Nothing
@@ -158,7 +157,7 @@ Partial Public Class MainWindow
 
             ' Handled is set only when an overlay was closed, so other presses keep routing.
             If sssss Then
-                If IsTouch Then
+                If IsTouchScreen Then
                     tString.Handled = True
                 Else
                     mString.Handled = True
@@ -169,7 +168,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
 
             ex.Source = "9014"
-            CatchMessage(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
     End Sub

@@ -19,7 +19,6 @@ Partial Public Class MainWindow
     Public SelectedFilm1 As String
     Dim clock As System.Windows.Media.MediaClock
     Public WithEvents timeline As System.Windows.Media.MediaTimeline
-    Friend WithEvents TopCanvas As System.Windows.Controls.Canvas
 
     Private Sub stagesetUp()
         ' Any exception ends setup at the point where it is thrown. Elements added before it stay
@@ -41,7 +40,7 @@ Partial Public Class MainWindow
                     timeline = New MediaTimeline(New Uri(AppDomain.CurrentDomain.BaseDirectory & SelectedFilm1))
                 End If
                 clock = timeline.CreateClock()
-                vdejg6()
+                IniMediaElement()
             Else
                 percent = 1
 
@@ -57,13 +56,13 @@ Partial Public Class MainWindow
             Dim maincanimage As New System.Windows.Controls.Image
             maincanimage.Name = "daccanvodbg"
             Dim bmpimg As New System.Windows.Media.Imaging.BitmapImage
-            bmpimg = SetImageSource("daccanvodbg.png", System.Windows.Media.Imaging.Rotation.Rotate0)
+            bmpimg = LoadImage("daccanvodbg.png", System.Windows.Media.Imaging.Rotation.Rotate0)
             maincanimage.Source = bmpimg
             maincanimage.Margin = New Thickness(0, 0, 0, 0)
-            maincanimage.Width = Escalation.ScreenWidth
+            maincanimage.Width = ScreenWidth
             maincanimage.Stretch = Stretch.Fill
             ' The top bar spans the full screen width and is 50 units high, scaled vertically.
-            maincanimage.Height = CDec(50) * Escalation.scale.scale
+            maincanimage.Height = CDec(50) * ScreenScale.HeightRatio
             maincanimage.VerticalAlignment = VerticalAlignment.Top
             maincanimage.HorizontalAlignment = HorizontalAlignment.Left
             maincanimage.Visibility = System.Windows.Visibility.Visible
@@ -73,7 +72,7 @@ Partial Public Class MainWindow
             Dim daccanempty As New System.Windows.Controls.Image
             daccanempty.Name = "daccanemptypng"
             Dim bmpimgdaccannemlty As New System.Windows.Media.Imaging.BitmapImage
-            bmpimgdaccannemlty = SetImageSource("daccanemptypng.png", System.Windows.Media.Imaging.Rotation.Rotate0)
+            bmpimgdaccannemlty = LoadImage("daccanemptypng.png", System.Windows.Media.Imaging.Rotation.Rotate0)
             If bmpimgdaccannemlty IsNot Nothing Then
                 daccanempty.Source = bmpimgdaccannemlty
                 daccanempty.Width = bmpimgdaccannemlty.PixelWidth
@@ -100,12 +99,12 @@ Partial Public Class MainWindow
             Dim daccancharg As New System.Windows.Controls.Image
             daccancharg.Name = "daccancharegpng"
             Dim bmpimgsssssdaccannemlty As New System.Windows.Media.Imaging.BitmapImage
-            bmpimgsssssdaccannemlty = SetImageSource("daccancharegpng.png", System.Windows.Media.Imaging.Rotation.Rotate0)
+            bmpimgsssssdaccannemlty = LoadImage("daccancharegpng.png", System.Windows.Media.Imaging.Rotation.Rotate0)
             daccancharg.Source = bmpimgsssssdaccannemlty
             ' Width and height use separate horizontal and vertical factors, so the drawn aspect
             ' ratio follows the screen rather than the source image.
-            daccancharg.Width = ((415) * Escalation.scale.daccanvaswidthpercent)
-            daccancharg.Height = (415) * Escalation.scale.scale
+            daccancharg.Width = ((415) * ScreenScale.WidthRatio)
+            daccancharg.Height = (415) * ScreenScale.HeightRatio
             ' This is the top edge that puts the graphic's centre at 40% of screen height (1.2 / 3
             ' = 0.4). For example, with a height of 1920 and a scale of 1, the top is 768 - 207.5
             ' = 560.5, which the Integer conversion rounds to 560. The banner and the Persian
@@ -120,7 +119,7 @@ Partial Public Class MainWindow
             Panel.SetZIndex(daccancharg, 10)
             ' Touch or mouse is chosen once, at setup. The window's Preview handler tunnels, so it
             ' runs on every press anywhere, before the image's own handler.
-            If Escalation.HasTouchScreen Then
+            If IsTouchScreen Then
                 AddHandler daccancharg.TouchDown, AddressOf daccancharg_TouchDown
                 AddHandler Me.PreviewTouchDown, AddressOf MainWindow_Down
             Else
@@ -129,11 +128,11 @@ Partial Public Class MainWindow
             End If
             daccancharg.Opacity = percent
             ' The extra option is created, and its input wired, only for Persian.
-            If Escalation.Language.IsPersian Then
+            If (Config.Language = Languages.Fa) Then
                 Dim dochardaccancheck As New System.Windows.Controls.Image
                 dochardaccancheck.Name = "doubledaccancheck"
                 Dim bmpimgssdochardaccannemlty As New System.Windows.Media.Imaging.BitmapImage
-                bmpimgssdochardaccannemlty = SetImageSource("doubledaccancheck.png", System.Windows.Media.Imaging.Rotation.Rotate0)
+                bmpimgssdochardaccannemlty = LoadImage("doubledaccancheck.png", System.Windows.Media.Imaging.Rotation.Rotate0)
                 dochardaccancheck.Width = bmpimgssdochardaccannemlty.PixelWidth
                 dochardaccancheck.Height = bmpimgssdochardaccannemlty.PixelHeight
 
@@ -144,7 +143,7 @@ Partial Public Class MainWindow
                 Panel.SetZIndex(dochardaccancheck, 10)
                 Dim gjhijoi As Integer = Me.MainCanvas.Children.Add(dochardaccancheck)
                 dochardaccancheck.Opacity = percent
-                If Escalation.HasTouchScreen Then
+                If IsTouchScreen Then
                     AddHandler dochardaccancheck.TouchDown, AddressOf dochardaccancheck_TouchDown
                 Else
                     AddHandler dochardaccancheck.MouseDown, AddressOf dochardaccancheck_MouseDown
@@ -154,10 +153,10 @@ Partial Public Class MainWindow
             Dim daccanemptyquestion As New System.Windows.Controls.Image
             daccanemptyquestion.Name = "daccanemptyquestionpng"
             Dim daccanemptyquestionimgasdsd As New System.Windows.Media.Imaging.BitmapImage
-            daccanemptyquestionimgasdsd = SetImageSource("daccanemptyquestionpng.png", System.Windows.Media.Imaging.Rotation.Rotate0)
+            daccanemptyquestionimgasdsd = LoadImage("daccanemptyquestionpng.png", System.Windows.Media.Imaging.Rotation.Rotate0)
             daccanemptyquestion.Source = daccanemptyquestionimgasdsd
-            daccanemptyquestion.Width = (585) * Escalation.scale.daccanvaswidthpercent
-            daccanemptyquestion.Height = (81) * Escalation.scale.scale
+            daccanemptyquestion.Width = (585) * ScreenScale.WidthRatio
+            daccanemptyquestion.Height = (81) * ScreenScale.HeightRatio
             daccanemptyquestion.Margin = New Thickness((ScreenWidth) / 2 - daccanemptyquestion.Width / 2, fg + 433, 0, 0)
             daccanemptyquestion.VerticalAlignment = VerticalAlignment.Top
             daccanemptyquestion.HorizontalAlignment = HorizontalAlignment.Left
@@ -169,12 +168,12 @@ Partial Public Class MainWindow
             hintImage = New Image()
             Dim tghtthfgh As New System.Windows.Media.Imaging.BitmapImage
             hintImage.Name = "hintImage"
-            tghtthfgh = SetImageSource("daccanemptyquestionpng.png", System.Windows.Media.Imaging.Rotation.Rotate0)
+            tghtthfgh = LoadImage("daccanemptyquestionpng.png", System.Windows.Media.Imaging.Rotation.Rotate0)
             hintImage.Source = tghtthfgh
             ' The first source is replaced at once, and the size is taken from bgsugestion.png at
             ' its native pixel size.
             tghtthfgh = New System.Windows.Media.Imaging.BitmapImage
-            tghtthfgh = SetImageSource("bgsugestion.png", System.Windows.Media.Imaging.Rotation.Rotate0)
+            tghtthfgh = LoadImage("bgsugestion.png", System.Windows.Media.Imaging.Rotation.Rotate0)
             hintImage.Width = tghtthfgh.PixelWidth
             hintImage.Height = tghtthfgh.PixelHeight
             hintImage.Source = tghtthfgh
@@ -186,9 +185,9 @@ Partial Public Class MainWindow
 
             Dim hintText As TextBox = New TextBox
             hintText.Name = "hintBoldText"
-            hintText.Width = 300 * Escalation.scale.daccanvaswidthpercent
-            hintText.Height = 40 * Escalation.scale.scale
-            If Escalation.Language.SelectedLanguage = Escalation.Languages.Fa Then
+            hintText.Width = 300 * ScreenScale.WidthRatio
+            hintText.Height = 40 * ScreenScale.HeightRatio
+            If Config.Language = Languages.Fa Then
                 hintText.Text = "جزییات"
             Else
                 ' Every language except Fa gets an empty bold label.
@@ -200,11 +199,11 @@ Partial Public Class MainWindow
             hintText.TextAlignment = TextAlignment.Right
             hintText.Background = Brushes.Transparent
             hintText.BorderBrush = Brushes.Transparent
-            hintText.FontSize = 20 * Escalation.scale.daccanvaswidthpercent
+            hintText.FontSize = 20 * ScreenScale.WidthRatio
             ' Only English uses the language's font. Every other language, Persian included, uses
             ' the Persian font.
-            If Escalation.Language.SelectedLanguage = Escalation.Languages.En Then
-                hintText.FontFamily = New FontFamily(Escalation.Language.fontName)
+            If Config.Language = Languages.En Then
+                hintText.FontFamily = New FontFamily(Config.FontName)
             Else
                 hintText.FontFamily = New FontFamily("IRANSans(FaNum) Bold")
             End If
@@ -214,7 +213,7 @@ Partial Public Class MainWindow
             hintText.IsReadOnly = True
             hintText.IsHitTestVisible = False
             hintText.Foreground = Brushes.Black
-            hintText.Margin = New Thickness(3 * Escalation.scale.daccanvaswidthpercent, -5 * Escalation.scale.scale, 0, 0)
+            hintText.Margin = New Thickness(3 * ScreenScale.WidthRatio, -5 * ScreenScale.HeightRatio, 0, 0)
             Me.TopCanvas.Children.Add(hintText)
             Panel.SetZIndex(hintText, 10)
             hintBoldText = hintText
@@ -222,14 +221,14 @@ Partial Public Class MainWindow
 
             hintText = New TextBox
             hintText.Name = "hintThinText"
-            hintText.Width = 300 * Escalation.scale.daccanvaswidthpercent
-            hintText.Height = 40 * Escalation.scale.scale
+            hintText.Width = 300 * ScreenScale.WidthRatio
+            hintText.Height = 40 * ScreenScale.HeightRatio
             hintText.Text = "اسپرسو سرد"
             hintText.FlowDirection = System.Windows.FlowDirection.RightToLeft
             hintText.TextAlignment = TextAlignment.Center
             hintText.Background = Brushes.Transparent
             hintText.BorderBrush = Brushes.Transparent
-            hintText.FontSize = 20 * Escalation.scale.daccanvaswidthpercent
+            hintText.FontSize = 20 * ScreenScale.WidthRatio
             hintText.FontFamily = New FontFamily("IRANSans(FaNum) Bold")
             hintText.Focusable = False
             hintText.IsReadOnly = True
@@ -239,25 +238,25 @@ Partial Public Class MainWindow
             hintText.HorizontalAlignment = HorizontalAlignment.Left
             ' This is centred. For example, with a width of 1080 and a factor of 1, the left
             ' margin is 540 - 150 = 390.
-            hintText.Margin = New Thickness((Escalation.ScreenWidth / 2) - hintText.Width / 2, -5 * Escalation.scale.scale, 0, 0)
+            hintText.Margin = New Thickness((ScreenWidth / 2) - hintText.Width / 2, -5 * ScreenScale.HeightRatio, 0, 0)
 
             Dim xfdgfg As Integer = Me.TopCanvas.Children.Add(hintText)
 
             Panel.SetZIndex(hintText, 10)
             hintThinText = hintText
             ' The placeholder text above is overwritten here by the language's hint title.
-            hintThinText.Text = Escalation.Language.HintTitle
+            hintThinText.Text = HintTitle
 
             hintText = New TextBox
             hintText.Name = "hintThinText"
-            hintText.Width = 300 * Escalation.scale.daccanvaswidthpercent
-            hintText.Height = 40 * Escalation.scale.scale
-            hintText.Text = Escalation.Language.HintPrice
+            hintText.Width = 300 * ScreenScale.WidthRatio
+            hintText.Height = 40 * ScreenScale.HeightRatio
+            hintText.Text = HintPrice
             hintText.FlowDirection = System.Windows.FlowDirection.RightToLeft
             hintText.TextAlignment = TextAlignment.Left
             hintText.Background = Brushes.Transparent
             hintText.BorderBrush = Brushes.Transparent
-            hintText.FontSize = 18 * Escalation.scale.daccanvaswidthpercent
+            hintText.FontSize = 18 * ScreenScale.WidthRatio
             hintText.FontFamily = New FontFamily("IRANSans(FaNum) Bold")
             hintText.Focusable = False
             hintText.IsReadOnly = True
@@ -267,13 +266,13 @@ Partial Public Class MainWindow
             hintText.HorizontalAlignment = HorizontalAlignment.Left
             ' This is right-aligned with a 10-unit gap. For example, with a width of 1080 and a
             ' factor of 1, the left margin is 1080 - 300 - 10 = 770.
-            hintText.Margin = New Thickness((Escalation.ScreenWidth) - hintText.Width - 10 * Escalation.scale.daccanvaswidthpercent, 0, 0, 0)
+            hintText.Margin = New Thickness((ScreenWidth) - hintText.Width - 10 * ScreenScale.WidthRatio, 0, 0, 0)
             Dim glhmol As Integer = Me.TopCanvas.Children.Add(hintText)
             Panel.SetZIndex(hintText, 10)
             hintPriceText = hintText
         Catch ex As Exception
             ex.Source = "MainWIndow.xaml.vb => Class MainWindow -> ginaryar()"
-            WritetoEventLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 End Class

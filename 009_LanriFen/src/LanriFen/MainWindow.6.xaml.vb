@@ -13,7 +13,7 @@ Partial Public Class MainWindow
         Try
             ' Only one of the two events is wired. WPF promotes unhandled touch to mouse events,
             ' so wiring both could handle one tap twice.
-            If (ComputerIsTouchable) Then
+            If (IsTouchScreen) Then
                 AddHandler PreviewTouchDown, AddressOf MainWindow_Down
             Else
                 AddHandler PreviewMouseDown, AddressOf MainWindow_Down
@@ -35,7 +35,7 @@ Partial Public Class MainWindow
                 End If
 
                 clock = timeline.CreateClock()
-                WaitForPlayBack()
+                IniMediaElement()
             Else
                 opZoom = 1
                 Dim backgroundBrush As ImageBrush
@@ -51,7 +51,7 @@ Partial Public Class MainWindow
             Dim LinkImage As Image = New Image()
             LinkImage.[Name] = "LinkImage"
             Dim imageMap As BitmapImage = New BitmapImage()
-            imageMap = doRot("Pic" & "/LinkImage1.png", Rotation.Rotate0)
+            imageMap = LoadImage("Pic" & "/LinkImage1.png", Rotation.Rotate0)
             LinkImage.Source = imageMap
             LinkImage.Margin = New Thickness(0, 0, 0, 0)
             LinkImage.Width = ScreenWidth
@@ -94,7 +94,7 @@ Partial Public Class MainWindow
             ' All positions are sized from the first enabled line's image, so every button image
             ' must match its size.
             If (File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Pic" & "/line/" & strContent(0) & "/Volume.png")) Then
-                imageMap = doRot("Pic" & "/line/" & strContent(0) & "/Volume.png", Rotation.Rotate0)
+                imageMap = LoadImage("Pic" & "/line/" & strContent(0) & "/Volume.png", Rotation.Rotate0)
                 imageLock = New Image()
                 imageLock.Width = imageMap.PixelWidth
                 imageLock.Height = imageMap.PixelHeight
@@ -106,7 +106,7 @@ Partial Public Class MainWindow
             End If
 
             If (File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Pic" & "/line/" & strContent(0) & "/Volume1.png")) Then
-                imageMap = doRot("Pic" & "/line/" & strContent(0) & "/Volume1.png", Rotation.Rotate0)
+                imageMap = LoadImage("Pic" & "/line/" & strContent(0) & "/Volume1.png", Rotation.Rotate0)
                 imageLock = New Image()
                 ' The 1.5 factor must match the one used when the buttons are drawn, or the
                 ' buttons will not line up with these positions.
@@ -131,14 +131,14 @@ Partial Public Class MainWindow
                 ' Whether the first line has a Volume.png decides which layout family every button
                 ' uses.
                 If (File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Pic" & "/line/" & strContent(0) & "/Volume.png")) Then
-                    imageMap = doRot("Pic" & "/line/" & strContent(i) & "/Volume.png", Rotation.Rotate0)
+                    imageMap = LoadImage("Pic" & "/line/" & strContent(i) & "/Volume.png", Rotation.Rotate0)
                     imageLock.Source = imageMap
                     imageLock.Width = imageMap.PixelWidth
                     imageLock.Height = imageMap.PixelHeight
                     imageLock.Margin = New Thickness(pCol(iAct)(i).X, pCol(iAct)(i).Y, 0, 0)
                 Else
                     If (File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Pic" & "/line/" & strContent(i) & "/Volume1.png")) Then
-                        imageMap = doRot("Pic" & "/line/" & strContent(i) & "/Volume1.png", Rotation.Rotate0)
+                        imageMap = LoadImage("Pic" & "/line/" & strContent(i) & "/Volume1.png", Rotation.Rotate0)
                         imageLock.Source = imageMap
                         imageLock.Width = 1.5 * imageMap.PixelWidth
                         imageLock.Height = 1.5 * imageMap.PixelHeight
@@ -150,7 +150,7 @@ Partial Public Class MainWindow
                 MainCanvas.Children.Add(imageLock)
                 System.Windows.Controls.Panel.SetZIndex(imageLock, 10)
 
-                If (ComputerIsTouchable) Then
+                If (IsTouchScreen) Then
                     AddHandler imageLock.TouchDown, AddressOf OnImgPlayTouchDown
                 Else
                     AddHandler imageLock.MouseDown, AddressOf OnImgPlayMouseDown
@@ -169,7 +169,7 @@ Partial Public Class MainWindow
             imageLock.[Name] = "LnkkiAshkar"
 
             imageMap = New BitmapImage()
-            imageMap = doRot("Pic" & "/lnkAshkar4.png", Rotation.Rotate0)
+            imageMap = LoadImage("Pic" & "/lnkAshkar4.png", Rotation.Rotate0)
 
             ' Only this image is skipped when doRot returns Nothing.
             If imageMap IsNot Nothing Then
@@ -194,7 +194,7 @@ Partial Public Class MainWindow
                 imageLock.[Name] = "PrntIcon"
 
                 imageMap = New BitmapImage()
-                imageMap = doRot("Pic" & "/printIcon.png", Rotation.Rotate0)
+                imageMap = LoadImage("Pic" & "/printIcon.png", Rotation.Rotate0)
                 imageLock.Width = imageMap.PixelWidth
                 imageLock.Height = imageMap.PixelHeight
                 imageLock.Stretch = System.Windows.Media.Stretch.Fill
@@ -213,7 +213,7 @@ Partial Public Class MainWindow
                     imageLock.Visibility = Windows.Visibility.Hidden
                 End If
 
-                If (ComputerIsTouchable) Then
+                If (IsTouchScreen) Then
                     AddHandler imageLock.TouchDown, AddressOf OnItemHintTouchDown
                 Else
                     AddHandler imageLock.MouseDown, AddressOf OnItemHintMouseDown
@@ -224,7 +224,7 @@ Partial Public Class MainWindow
             hintImage = New Image()
 
             imageMap = New BitmapImage()
-            imageMap = doRot("Pic" & "/hint.png", Rotation.Rotate0)
+            imageMap = LoadImage("Pic" & "/hint.png", Rotation.Rotate0)
             hintImage.Width = imageMap.PixelWidth
             hintImage.Height = imageMap.PixelHeight
             hintImage.Source = imageMap
@@ -340,7 +340,7 @@ Partial Public Class MainWindow
             ' Any failure while building the screen is reported under this source label instead of
             ' propagating.
             ex.Source = "Main window.Loaded. Line"
-            handleException(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
     End Sub

@@ -14,7 +14,7 @@ Partial Public Class MainWindow
     ''' Runs on each timer tick. It picks a timeout stage from the current page and order state, and
     ''' the UI work for that stage goes through MyDispatcher.
     ''' </summary>
-    Private Sub tim_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
+    Private Sub tim_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tim.Elapsed
         Try
             ' Timer_Count stays in the range 1..10000. For example, 10000 becomes (10000 Mod
             ' 10000) + 1 = 1.
@@ -212,7 +212,7 @@ Partial Public Class MainWindow
             ' Exceptions are caught here so that one failed tick does not end the handler's work.
             ' Source is overwritten to mark the timer as the origin.
             ex.Source = "Timer_Elapsed"
-            ExceptionHandeler.HandleException(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

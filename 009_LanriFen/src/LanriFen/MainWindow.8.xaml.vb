@@ -218,7 +218,7 @@ Partial Public Class MainWindow
                     If Indx = TimerVal.mainpageHint Then
                         ' The height scales with the screen. A multiplier of 1.5 puts the hint at
                         ' y = 450. Unlike the other calls, the last argument here is 3.
-                        HintPlay(TheImage, CInt(ScreenWidth / 2 - TheImage.Width / 2), CInt(300 * ScreenScale.MainHeightMultiply), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 3)
+                        HintPlay(TheImage, CInt(ScreenWidth / 2 - TheImage.Width / 2), CInt(300 * ScreenScale.HeightRatio), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 3)
                     ElseIf Indx = TimerVal.mainpageExitMenueShow Then
                         Dim TheExiteIma As Image = New Image
                         TheExiteIma.Name = "ExitePic"
@@ -233,7 +233,7 @@ Partial Public Class MainWindow
             ' Tags the exception with this method's name before reporting, so ExceptionWind shows
             ' where it happened.
             ex.Source = "TheMain_Hint_MovingBackComplete"
-            ExceptionWind(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 End Class

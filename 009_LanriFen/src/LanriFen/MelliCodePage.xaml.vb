@@ -33,9 +33,9 @@ Public Class MelliCodePage
     Private Sub MelliCodePage_Loaded(sender As Object, e As RoutedEventArgs) Handles Me.Loaded
         Try
             '****اضافه شد
-            KSys_App.Main_Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New KSys_App.KTimer_Delegate(AddressOf KSys_App.KTimer01_Reset), KSys_App.KTimer01_Mode.PageLoad)
-            Me.Width = MainWindow.ScreenWidth
-            Me.Height = MainWindow.ScreenHeight
+            Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.VoiceName.PageLoad)
+            Me.Width = ScreenWidth
+            Me.Height = ScreenHeight
             Dim MainBrush As ImageBrush = New ImageBrush(New BitmapImage(New Uri(AppDomain.CurrentDomain.BaseDirectory + "Images\Elements.png")))
             Me.Background = MainBrush
 
@@ -47,41 +47,41 @@ Public Class MelliCodePage
             Me.MainGrid.Margin = New Thickness(0, 0, 0, 0)
             Dim TextBack As New Image
             Dim BitImage As New BitmapImage
-            BitImage = MainWindow.Get_Image_FileSource("Back_Texts", Rotation.Rotate0)
+            BitImage = LoadImage("Back_Texts", Rotation.Rotate0)
             TextBack.Width = BitImage.PixelWidth
             TextBack.Height = BitImage.PixelHeight
             TextBack.Source = BitImage
-            TextBack.Margin = New Thickness(0, 186 * MainWindow.ScreenScale.WidthScale, 0, 0)
+            TextBack.Margin = New Thickness(0, 186 * ScreenScale.WidthRatio, 0, 0)
             TextBack.VerticalAlignment = VerticalAlignment.Top
             TextBack.HorizontalAlignment = HorizontalAlignment.Center
             MainGrid.Children.Add(TextBack)
             ' Offsets are taken from the centre because the keys use HorizontalAlignment.Center,
             ' then scaled and stored as Integer.
-            Dim Numbers_Margin() As Integer = {-150 * MainWindow.ScreenScale.WidthHeightScale, 0, 150 * MainWindow.ScreenScale.WidthHeightScale}
-            Dim Numbers_MarginV() As Integer = {731 * MainWindow.ScreenScale.WidthScale, 509 * MainWindow.ScreenScale.WidthScale, 583 * MainWindow.ScreenScale.WidthScale, 657 * MainWindow.ScreenScale.WidthScale}
+            Dim Numbers_Margin() As Integer = {-150 * ScreenScale.HeightRatio, 0, 150 * ScreenScale.HeightRatio}
+            Dim Numbers_MarginV() As Integer = {731 * ScreenScale.WidthRatio, 509 * ScreenScale.WidthRatio, 583 * ScreenScale.WidthRatio, 657 * ScreenScale.WidthRatio}
             ' These four arrays are parallel: index i gives an image, its name and its offsets.
             ' Keep their order aligned, with Del last.
             Dim Numbers() As Image = {Ima3, Ima5, Ima7, Ima9, Ima1, Ima2, Ima4, Ima6, Ima8, Ima0, Ima_MelliCodeDel}
             ' The digit a key enters is its name minus "Ima_NationalCode", so each name must end
             ' in exactly that digit.
             Dim NumbersName() As String = {"Ima_NationalCode3", "Ima_NationalCode5", "Ima_NationalCode7", "Ima_NationalCode9", "Ima_NationalCode1", "Ima_NationalCode2", "Ima_NationalCode4", "Ima_NationalCode6", "Ima_NationalCode8", "Ima_NationalCode0", "Ima_NationalCodeDel"}
-            Dim Numbers_MarginH() As Integer = {Numbers_Margin(1), Numbers_Margin(0), Numbers_Margin(1), Numbers_Margin(2), Numbers_Margin(0), Numbers_Margin(1), Numbers_Margin(2), Numbers_Margin(0), Numbers_Margin(1), Numbers_Margin(2), 400 * MainWindow.ScreenScale.WidthHeightScale}
-            Dim Numbers_MarginT() As Integer = {Numbers_MarginV(0), Numbers_MarginV(1), Numbers_MarginV(1), Numbers_MarginV(1), Numbers_MarginV(2), Numbers_MarginV(2), Numbers_MarginV(2), Numbers_MarginV(3), Numbers_MarginV(3), Numbers_MarginV(3), 411 * MainWindow.ScreenScale.WidthScale}
+            Dim Numbers_MarginH() As Integer = {Numbers_Margin(1), Numbers_Margin(0), Numbers_Margin(1), Numbers_Margin(2), Numbers_Margin(0), Numbers_Margin(1), Numbers_Margin(2), Numbers_Margin(0), Numbers_Margin(1), Numbers_Margin(2), 400 * ScreenScale.HeightRatio}
+            Dim Numbers_MarginT() As Integer = {Numbers_MarginV(0), Numbers_MarginV(1), Numbers_MarginV(1), Numbers_MarginV(1), Numbers_MarginV(2), Numbers_MarginV(2), Numbers_MarginV(2), Numbers_MarginV(3), Numbers_MarginV(3), Numbers_MarginV(3), 411 * ScreenScale.WidthRatio}
             For i = 0 To Numbers.Length - 2 'To exclude Delete button
                 Numbers(i).Name = NumbersName(i)
                 Numbers(i).VerticalAlignment = VerticalAlignment.Top
                 Numbers(i).HorizontalAlignment = HorizontalAlignment.Center
-                Numbers(i).Width = 64 * MainWindow.ScreenScale.WidthHeightScale
-                Numbers(i).Height = 64 * MainWindow.ScreenScale.WidthScale
+                Numbers(i).Width = 64 * ScreenScale.HeightRatio
+                Numbers(i).Height = 64 * ScreenScale.WidthRatio
                 Dim NumBitImage As New BitmapImage
-                NumBitImage = MainWindow.Get_Image_FileSource("Back_Number", Rotation.Rotate0)
+                NumBitImage = LoadImage("Back_Number", Rotation.Rotate0)
                 Numbers(i).Source = NumBitImage
                 Numbers(i).Margin = New Thickness(Numbers_MarginH(i), Numbers_MarginT(i), 0, 0)
                 Try
                     ' A key that fails to add is logged and the others are still placed.
                     MainGrid.Children.Add(Numbers(i))
                 Catch ex As Exception
-                    MainWindow.WriteErrorLog(ex, False)
+                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 End Try
             Next
             '''''''For Delete button
@@ -89,20 +89,20 @@ Public Class MelliCodePage
             Numbers(Numbers.Length - 1).VerticalAlignment = VerticalAlignment.Top
             Numbers(Numbers.Length - 1).HorizontalAlignment = HorizontalAlignment.Center
             Dim NumBitImage1 As New BitmapImage
-            NumBitImage1 = MainWindow.Get_Image_FileSource("Back_Number_Del", Rotation.Rotate0)
+            NumBitImage1 = LoadImage("Back_Number_Del", Rotation.Rotate0)
             Numbers(Numbers.Length - 1).Source = NumBitImage1
-            Numbers(Numbers.Length - 1).Width = 64 * MainWindow.ScreenScale.WidthHeightScale
-            Numbers(Numbers.Length - 1).Height = 64 * MainWindow.ScreenScale.WidthScale
+            Numbers(Numbers.Length - 1).Width = 64 * ScreenScale.HeightRatio
+            Numbers(Numbers.Length - 1).Height = 64 * ScreenScale.WidthRatio
             Numbers(Numbers.Length - 1).Margin = New Thickness(Numbers_MarginH(Numbers.Length - 1), Numbers_MarginT(Numbers.Length - 1), 0, 0)
             MainGrid.Children.Add(Numbers(Numbers.Length - 1))
 
 
             Dim NumBitImage2 As New BitmapImage
-            NumBitImage2 = MainWindow.Get_Image_FileSource("Back_NationalCode", Rotation.Rotate0)
+            NumBitImage2 = LoadImage("Back_NationalCode", Rotation.Rotate0)
             NumBack.Width = NumBitImage2.PixelWidth
             NumBack.Height = NumBitImage2.PixelHeight
             NumBack.Source = NumBitImage2
-            NumBack.Margin = New Thickness(0, 525 * MainWindow.ScreenScale.WidthScale, 0, 0)
+            NumBack.Margin = New Thickness(0, 525 * ScreenScale.WidthRatio, 0, 0)
             NumBack.VerticalAlignment = VerticalAlignment.Top
             NumBack.HorizontalAlignment = HorizontalAlignment.Center
             ' Added after the keys, so it sits above them; turning off hit testing lets presses
@@ -113,37 +113,37 @@ Public Class MelliCodePage
 
             Dim BitImageApp As New BitmapImage
             Approve.Name = "ImaAcceptMelliCode"
-            BitImageApp = MainWindow.Get_Image_FileSource("Approve_Button", Rotation.Rotate0)
+            BitImageApp = LoadImage("Approve_Button", Rotation.Rotate0)
             Approve.Width = BitImageApp.PixelWidth
             Approve.Height = BitImageApp.PixelHeight
             Approve.Source = BitImageApp
-            Approve.Margin = New Thickness(680 * MainWindow.ScreenScale.WidthHeightScale, 598 * MainWindow.ScreenScale.WidthScale, 0, 0)
+            Approve.Margin = New Thickness(680 * ScreenScale.HeightRatio, 598 * ScreenScale.WidthRatio, 0, 0)
             Approve.VerticalAlignment = VerticalAlignment.Top
             Approve.HorizontalAlignment = HorizontalAlignment.Center
             MainGrid.Children.Add(Approve)
 
             Dim BitImageDen As New BitmapImage
             Deny.Name = "ImaDenyMelliCode"
-            BitImageDen = MainWindow.Get_Image_FileSource("Deny_Button", Rotation.Rotate0)
+            BitImageDen = LoadImage("Deny_Button", Rotation.Rotate0)
             Deny.Width = BitImageDen.PixelWidth
             Deny.Height = BitImageDen.PixelHeight
             Deny.Source = BitImageDen
-            Deny.Margin = New Thickness(-700 * MainWindow.ScreenScale.WidthHeightScale, 107 * MainWindow.ScreenScale.WidthScale, 0, 0)
+            Deny.Margin = New Thickness(-700 * ScreenScale.HeightRatio, 107 * ScreenScale.WidthRatio, 0, 0)
             Deny.VerticalAlignment = VerticalAlignment.Top
             Deny.HorizontalAlignment = HorizontalAlignment.Center
             MainGrid.Children.Add(Deny)
 
-            MelliCodeText.Width = 295 * MainWindow.ScreenScale.WidthHeightScale
-            MelliCodeText.Height = 64 * MainWindow.ScreenScale.WidthScale
+            MelliCodeText.Width = 295 * ScreenScale.HeightRatio
+            MelliCodeText.Height = 64 * ScreenScale.WidthRatio
             MelliCodeText.Background = Brushes.Transparent
-            If MainWindow.Language_Selector.Value = MainWindow.E_Language.En Then
-                MelliCodeText.Margin = New Thickness(0, 420 * MainWindow.ScreenScale.WidthScale, 0, 0)
-                MelliCodeText.FontFamily = New FontFamily(MainWindow.Language_Selector.FontName)
-                MelliCodeText.FontSize = 42 * MainWindow.ScreenScale.WidthHeightScale
+            If Config.Language = Languages.En Then
+                MelliCodeText.Margin = New Thickness(0, 420 * ScreenScale.WidthRatio, 0, 0)
+                MelliCodeText.FontFamily = New FontFamily(Config.FontName)
+                MelliCodeText.FontSize = 42 * ScreenScale.HeightRatio
             Else
-                MelliCodeText.Margin = New Thickness(0, 407 * MainWindow.ScreenScale.WidthScale, 0, 0)
+                MelliCodeText.Margin = New Thickness(0, 407 * ScreenScale.WidthRatio, 0, 0)
                 MelliCodeText.FontFamily = New FontFamily("B Mitra")
-                MelliCodeText.FontSize = 44 * MainWindow.ScreenScale.WidthHeightScale
+                MelliCodeText.FontSize = 44 * ScreenScale.HeightRatio
             End If
             MelliCodeText.BorderThickness = New Thickness(0)
             MelliCodeText.VerticalAlignment = VerticalAlignment.Top
@@ -160,7 +160,7 @@ Public Class MelliCodePage
 
             ' The input type is chosen once at load. VB relaxed delegate conversion lets the
             ' parameterless Confirm and Back methods serve as handlers.
-            If MainWindow.IsTouchCapable = True Then 'Normal Touch and 
+            If IsTouchScreen = True Then 'Normal Touch and 
                 AddHandler Approve.TouchUp, New EventHandler(Of TouchEventArgs)(AddressOf Ima_MelliCode_Confirm_Click)
                 AddHandler Deny.TouchUp, New EventHandler(Of TouchEventArgs)(AddressOf Ima_MelliCode_BackButton_Click)
                 ' Del is skipped here because it gets its own handlers below.
@@ -190,7 +190,7 @@ Public Class MelliCodePage
             End If
         Catch ex As Exception
             ex.Source = "MelliCode_KeyBoard"
-            MainWindow.WriteErrorLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub Ima_MelliCode_Del_Up(sender As Image, e As EventArgs)
@@ -199,16 +199,16 @@ Public Class MelliCodePage
         ' press only resets that image.
         If MelliCodeSelectedNum IsNot Nothing Then
             If MelliCodeSelectedNum.Name = "Ima_NationalCodeDel" Then
-                Img = MainWindow.Get_Image_FileSource("Back_Number_Del", Rotation.Rotate0)
+                Img = LoadImage("Back_Number_Del", Rotation.Rotate0)
             Else
-                Img = MainWindow.Get_Image_FileSource("Back_Number", Rotation.Rotate0)
+                Img = LoadImage("Back_Number", Rotation.Rotate0)
             End If
             MelliCodeSelectedNum.Source = Img
         End If
 
 
         Img = New BitmapImage
-        Img = MainWindow.Get_Image_FileSource("Back_Number_Del_Down", Rotation.Rotate0)
+        Img = LoadImage("Back_Number_Del_Down", Rotation.Rotate0)
         Ima_MelliCodeDel.Source = Img
 
         ' Records Del as the last key, so the next digit press gives it back its normal Del image.
@@ -228,21 +228,21 @@ Public Class MelliCodePage
     Private Sub Ima_MelliCode_Del_Down(sender As Image, e As EventArgs)
 
 
-        KSys_App.Main_Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New KSys_App.KTimer_Delegate(AddressOf KSys_App.KTimer02_Reset), KSys_App.KTimer02_Mode.DelDown)
+        Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.DelDown)
         Dim Img As New BitmapImage
 
 
-        Img = MainWindow.Get_Image_FileSource("Back_Number_Del_Down", Rotation.Rotate0)
+        Img = LoadImage("Back_Number_Del_Down", Rotation.Rotate0)
         Ima_MelliCodeDel.Source = Img
     End Sub
     Private Sub Ima_MelliCode_Down(sender As Image, e As EventArgs)
 
 
-        KSys_App.Main_Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New KSys_App.KTimer_Delegate(AddressOf KSys_App.KTimer02_Reset), KSys_App.KTimer02_Mode.NumDown)
+        Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.NumDown)
         Dim Img As New BitmapImage
 
 
-        Img = MainWindow.Get_Image_FileSource("Back_Number_Down", Rotation.Rotate0)
+        Img = LoadImage("Back_Number_Down", Rotation.Rotate0)
         sender.Source = Img
 
     End Sub
@@ -252,16 +252,16 @@ Public Class MelliCodePage
         ' "clicked" look.
         If MelliCodeSelectedNum IsNot Nothing Then
             If MelliCodeSelectedNum.Name = "Ima_NationalCodeDel" Then
-                Img = MainWindow.Get_Image_FileSource("Back_Number_Del", Rotation.Rotate0)
+                Img = LoadImage("Back_Number_Del", Rotation.Rotate0)
             Else
-                Img = MainWindow.Get_Image_FileSource("Back_Number_Click", Rotation.Rotate0)
+                Img = LoadImage("Back_Number_Click", Rotation.Rotate0)
             End If
             MelliCodeSelectedNum.Source = Img
         End If
 
 
         Img = New BitmapImage
-        Img = MainWindow.Get_Image_FileSource("Back_Number_Down", Rotation.Rotate0)
+        Img = LoadImage("Back_Number_Down", Rotation.Rotate0)
         ' The current key keeps the pressed image until another key is pressed.
         sender.Source = Img
 
@@ -280,7 +280,7 @@ Public Class MelliCodePage
         ' Full means no "_" is left, which takes 10 digits. While full, every digit press resets
         ' KTimer01 again.
         If (Not MelliCodeText.Text.Contains("_")) Then
-            KSys_App.Main_Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New KSys_App.KTimer_Delegate(AddressOf KSys_App.KTimer01_Reset), KSys_App.KTimer01_Mode.CodeComplete)
+            Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.VoiceName.CodeComplete)
             MelliCodeComplete = True
         Else
             MelliCodeComplete = False
@@ -291,18 +291,18 @@ Public Class MelliCodePage
         Try
 
             ' Both timers are stopped first. Only the invalid branch calls KTimer01_Reset again.
-            KSys_App.KTimer02.Stop()
-            KSys_App.KTimer01.Stop()
+            KTimer02.Stop()
+            KTimer01.Stop()
 
 
-            KSys_App.Main_Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New KSys_App.KTimer_Delegate(AddressOf KSys_App.KTimer02_Reset), KSys_App.KTimer02_Mode.ButtonClick)
+            Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.ButtonClick)
             ' The digits are rebuilt from the display, so MelliCodeNum always matches what the
             ' screen shows.
             MelliCodeNum = MelliCodeText.Text.Replace("_", "")
             ' An invalid code can raise ApproveDown(0) again and again; a full code raises
             ' ApproveDown(1) only once.
             If MelliCodeText.Text.Length < 10 Or MelliCodeText.Text.Contains("_") Then
-                KSys_App.Main_Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New KSys_App.KTimer_Delegate(AddressOf KSys_App.KTimer01_Reset), KSys_App.KTimer01_Mode.CodeInvalid)
+                Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.VoiceName.CodeInvalid)
                 RaiseEvent ApproveDown(0)
             Else
                 If LastClick = False Then
@@ -312,14 +312,14 @@ Public Class MelliCodePage
 
             End If
         Catch ex As Exception
-            MainWindow.WriteErrorLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub Ima_MelliCode_BackButton_Click()
-        KSys_App.KTimer02.Stop()
-        KSys_App.KTimer01.Stop()
+        KTimer02.Stop()
+        KTimer01.Stop()
 
-        KSys_App.Main_Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New KSys_App.KTimer_Delegate(AddressOf KSys_App.KTimer02_Reset), KSys_App.KTimer02_Mode.ButtonClick)
+        Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.ButtonClick)
 
         ' Back raises DenyDown only if no earlier accepted Confirm or Back has set LastClick.
         If LastClick = False Then

@@ -10,12 +10,12 @@ Partial Public Class PayBillPage
     ''' Row is ByRef and thePos_WaiteforAck passes the CourierRow field, so a handler can replace
     ''' CourierRow before later App events send it.
     ''' </summary>
-    Event WaitforAck(ByVal POSResponse As POS.POS.POSResponseData, ByRef Row As DataRow)
+    Event WaitforAck(ByVal POSResponse As POSResponseData, ByRef Row As DataRow)
     ''' <summary>
     ''' PayType is 1 for CashImg, 4 for POSImg and 2 for a successful terminal payment. Message
     ''' holds the RRN (empty unless paid by terminal) and BoneCode.
     ''' </summary>
-    Event App(ByVal PayType As Integer, ByVal Message() As String, ByVal Row As DataRow, ByVal POSResponse As POS.POS.POSResponseData)
+    Event App(ByVal PayType As Integer, ByVal Message() As String, ByVal Row As DataRow, ByVal POSResponse As POSResponseData)
     Event DenyDown()
     Public WithEvents thePos As POS.POS
     Public theTprice As ULong
@@ -48,30 +48,30 @@ Partial Public Class PayBillPage
     Private Sub PayBillPage_Loaded(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles Me.Loaded
         Try
             InvoiceTxt = thename1 & thename2 & CurInvoice.ToString
-            Me.Width = scwidth
-            Me.Height = scheight
+            Me.Width = ScreenWidth
+            Me.Height = ScreenHeight
             Dim imgbr As New ImageBrush(New BitmapImage(New Uri(AppDomain.CurrentDomain.BaseDirectory & payBillBackImg)))
             Me.Background = imgbr
             MainGrid.VerticalAlignment = Windows.VerticalAlignment.Top
             MainGrid.HorizontalAlignment = Windows.HorizontalAlignment.Center
-            ' This centres a 1024-unit design height vertically. For example, scheight 1080 with
+            ' This centres a 1024-unit design height vertically. For example, ScreenHeight 1080 with
             ' hightCoef 1 gives a top margin of 28.
-            MainGrid.Margin = New Thickness(0, (scheight - 1024 * ScreenCoef.hightCoef) / 2, 0, 0)
+            MainGrid.Margin = New Thickness(0, (ScreenHeight - 1024 * ScreenScale.HeightRatio) / 2, 0, 0)
             iconimg = New Image
             iconimg.Name = "img"
             iconimg.VerticalAlignment = Windows.VerticalAlignment.Top
             iconimg.HorizontalAlignment = Windows.HorizontalAlignment.Center
             Dim imagesource As New BitmapImage
-            If Setting.lr = lrt.fa Then
-                imagesource = cnvrtBmp(qRcodeLocation, Rotation.Rotate0)
+            If Config.Language = Languages.Fa Then
+                imagesource = LoadImage(qRcodeLocation, Rotation.Rotate0)
             Else
-                imagesource = cnvrtBmp(qRcodeLocationEN, Rotation.Rotate0)
+                imagesource = LoadImage(qRcodeLocationEN, Rotation.Rotate0)
             End If
             iconimg.Source = imagesource
             iconimg.Width = imagesource.PixelWidth
             iconimg.Height = imagesource.PixelHeight
             iconimg.Stretch = Stretch.Fill
-            iconimg.Margin = New Thickness(0, 189 * ScreenCoef.hightCoef, 0, 0)
+            iconimg.Margin = New Thickness(0, 189 * ScreenScale.HeightRatio, 0, 0)
             MainGrid.Children.Add(iconimg)
             ' Buttons shrink to 80% only when all three payment types are enabled.
             If BoneActive = True And CashActive = True And POSActive = True Then
@@ -82,45 +82,45 @@ Partial Public Class PayBillPage
             CashImg.VerticalAlignment = Windows.VerticalAlignment.Top
             CashImg.HorizontalAlignment = Windows.HorizontalAlignment.Center
             imagesource = New BitmapImage
-            imagesource = cnvrtBmp(cashBtnImg, System.Windows.Media.Imaging.Rotation.Rotate0)
+            imagesource = LoadImage(cashBtnImg, System.Windows.Media.Imaging.Rotation.Rotate0)
             CashImg.Source = imagesource
-            CashImg.Width = 260 * ScrennScaleH * ScreenCoef.contwidth
-            CashImg.Height = 304 * ScrennScaleH * ScreenCoef.hightCoef
+            CashImg.Width = 260 * ScrennScaleH * ScreenScale.WidthRatio
+            CashImg.Height = 304 * ScrennScaleH * ScreenScale.HeightRatio
             ' With centred alignment, opposite left margins place CashImg and BoneImg on either
             ' side of the centre, each a button width plus 40 in from the icon edge.
-            CashImg.Margin = New Thickness(-iconimg.Width + 40 * ScreenCoef.contwidth + CashImg.Width, 387 * ScreenCoef.hightCoef, 0, 0)
+            CashImg.Margin = New Thickness(-iconimg.Width + 40 * ScreenScale.WidthRatio + CashImg.Width, 387 * ScreenScale.HeightRatio, 0, 0)
             MainGrid.Children.Add(CashImg)
             BoneImg = New Image
             BoneImg.Name = "bone"
             BoneImg.VerticalAlignment = Windows.VerticalAlignment.Top
             BoneImg.HorizontalAlignment = Windows.HorizontalAlignment.Center
             imagesource = New BitmapImage
-            imagesource = cnvrtBmp(BoneBtnImg, Rotation.Rotate0)
+            imagesource = LoadImage(BoneBtnImg, Rotation.Rotate0)
             BoneImg.Source = imagesource
-            BoneImg.Width = 260 * ScrennScaleH * ScreenCoef.contwidth
-            BoneImg.Height = 304 * ScrennScaleH * ScreenCoef.hightCoef
-            BoneImg.Margin = New Thickness(iconimg.Width - 40 * ScreenCoef.contwidth - BoneImg.Width, 387 * ScreenCoef.hightCoef, 0, 0)
+            BoneImg.Width = 260 * ScrennScaleH * ScreenScale.WidthRatio
+            BoneImg.Height = 304 * ScrennScaleH * ScreenScale.HeightRatio
+            BoneImg.Margin = New Thickness(iconimg.Width - 40 * ScreenScale.WidthRatio - BoneImg.Width, 387 * ScreenScale.HeightRatio, 0, 0)
             MainGrid.Children.Add(BoneImg)
             POSImg = New Image
             POSImg.Name = "pos"
             POSImg.VerticalAlignment = Windows.VerticalAlignment.Top
             POSImg.HorizontalAlignment = Windows.HorizontalAlignment.Center
             imagesource = New BitmapImage
-            imagesource = cnvrtBmp(POSBtnImg, Rotation.Rotate0)
+            imagesource = LoadImage(POSBtnImg, Rotation.Rotate0)
             POSImg.Source = imagesource
-            POSImg.Width = 260 * ScrennScaleH * ScreenCoef.contwidth
-            POSImg.Height = 304 * ScrennScaleH * ScreenCoef.hightCoef
-            POSImg.Margin = New Thickness(iconimg.Width - 40 * ScreenCoef.contwidth - BoneImg.Width - POSImg.Width * 2, 387 * ScreenCoef.hightCoef, 0, 0)
+            POSImg.Width = 260 * ScrennScaleH * ScreenScale.WidthRatio
+            POSImg.Height = 304 * ScrennScaleH * ScreenScale.HeightRatio
+            POSImg.Margin = New Thickness(iconimg.Width - 40 * ScreenScale.WidthRatio - BoneImg.Width - POSImg.Width * 2, 387 * ScreenScale.HeightRatio, 0, 0)
             MainGrid.Children.Add(POSImg)
 
             WaitImg = New Image
             WaitImg.Name = "rahgiri"
             WaitImg.VerticalAlignment = Windows.VerticalAlignment.Top
             WaitImg.HorizontalAlignment = Windows.HorizontalAlignment.Center
-            imagesource = cnvrtBmp(wait, Rotation.Rotate0)
+            imagesource = LoadImage(wait, Rotation.Rotate0)
             WaitImg.Source = imagesource
-            WaitImg.Width = 177 * ScreenCoef.contwidth
-            WaitImg.Height = 58 * ScreenCoef.hightCoef
+            WaitImg.Width = 177 * ScreenScale.WidthRatio
+            WaitImg.Height = 58 * ScreenScale.HeightRatio
             ' WaitImg is centred under BoneImg and overlaps its bottom edge by half its own
             ' height.
             WaitImg.Margin = New Thickness(BoneImg.Margin.Left + (BoneImg.Width - WaitImg.Width) / 2, BoneImg.Margin.Top + BoneImg.Height - WaitImg.Height / 2, 0, 0)
@@ -129,11 +129,11 @@ Partial Public Class PayBillPage
             ResImg = New Image
             ResImg.Name = "ressp"
             imagesource = New BitmapImage
-            imagesource = cnvrtBmp(resbtnimg, Rotation.Rotate0)
+            imagesource = LoadImage(resbtnimg, Rotation.Rotate0)
             ResImg.Width = imagesource.PixelWidth
             ResImg.Height = imagesource.PixelHeight
             ResImg.Source = imagesource
-            ResImg.Margin = New Thickness(-iconimg.Width, 107 * ScreenCoef.hightCoef, 0, 0)
+            ResImg.Margin = New Thickness(-iconimg.Width, 107 * ScreenScale.HeightRatio, 0, 0)
             ResImg.VerticalAlignment = Windows.VerticalAlignment.Top
             ResImg.HorizontalAlignment = Windows.HorizontalAlignment.Center
             MainGrid.Children.Add(ResImg)
@@ -141,19 +141,19 @@ Partial Public Class PayBillPage
             PosMes = New TextBox
             PosMes.Name = "posMesaage"
             PosMes.Text = ""
-            PosMes.Width = 500 * ScreenCoef.contwidth
-            PosMes.Height = 60 * ScreenCoef.hightCoef
+            PosMes.Width = 500 * ScreenScale.WidthRatio
+            PosMes.Height = 60 * ScreenScale.HeightRatio
             PosMes.FontWeight = FontWeights.Normal
-            If Setting.lr = lrt.fa Then
-                PosMes.Margin = New Thickness(0, 470 * ScreenCoef.hightCoef, 0, 0)
+            If Config.Language = Languages.Fa Then
+                PosMes.Margin = New Thickness(0, 470 * ScreenScale.HeightRatio, 0, 0)
             Else
-                PosMes.Margin = New Thickness(0, 200 * ScreenCoef.hightCoef, 0, 0)
+                PosMes.Margin = New Thickness(0, 200 * ScreenScale.HeightRatio, 0, 0)
             End If
             ' VB names are case-insensitive, so this is the ScreentextTop field. It keeps the
             ' initial top so later moves of PosMes stay relative to it rather than adding up.
             screenTextTop = PosMes.Margin.Top
-            PosMes.FontSize = 28 * ScreenCoef.contwidth
-            PosMes.FontFamily = New Windows.Media.FontFamily(Setting.DEVANAGARI)
+            PosMes.FontSize = 28 * ScreenScale.WidthRatio
+            PosMes.FontFamily = New Windows.Media.FontFamily(Config.FontName)
             PosMes.Foreground = Brushes.Red
             PosMes.Background = Brushes.Transparent
             PosMes.VerticalAlignment = Windows.VerticalAlignment.Top
@@ -164,7 +164,7 @@ Partial Public Class PayBillPage
             PosMes.BorderThickness = New Thickness(1)
             MainGrid.Children.Add(PosMes)
             ' ResImg reacts on release while the payment buttons react on press.
-            If TouchEnabled Then
+            If IsTouchScreen Then
                 AddHandler POSImg.TouchDown, AddressOf Pay_Down
                 AddHandler BoneImg.TouchDown, AddressOf Pay_Down
                 AddHandler CashImg.TouchDown, AddressOf Pay_Down
@@ -196,14 +196,14 @@ Partial Public Class PayBillPage
             End If
         Catch ex As Exception
             ex.Source = "PayBillPage PayBillPage_Loaded"
-            UnhandledExceptionHandler(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     ''' <summary>
     ''' One handler serves all four buttons, which are told apart by their Name.
     ''' </summary>
     Private Sub Pay_Down(ByVal sender As Image, ByVal e As System.EventArgs)
-        Dim aplptr As POS.POS.POSResponseData
+        Dim aplptr As POSResponseData
         Try
             ' While a payment is running, no new payment starts. A press can only reset or close
             ' the terminal port, write the log, or arm the exit flag, and then the method returns.
@@ -237,7 +237,7 @@ Partial Public Class PayBillPage
                         streamWriter.Close()
                         fs.Close()
                     Catch ex As Exception
-                        UnhandledExceptionHandler(ex, False)
+                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                     End Try
                     thePos.PortClose("paybill posbusy")
                 ElseIf sender.Name = ResImg.Name Then
@@ -277,21 +277,21 @@ Partial Public Class PayBillPage
                 POSBusy = True
                 disp.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.SoundItem.InsertCard)
                 Dim resimagesource As New BitmapImage
-                resimagesource = cnvrtBmp(resend, System.Windows.Media.Imaging.Rotation.Rotate0)
+                resimagesource = LoadImage(resend, System.Windows.Media.Imaging.Rotation.Rotate0)
                 WaitImg.Source = resimagesource
-                If Setting.lr = lrt.fa Then
+                If Config.Language = Languages.Fa Then
                     resimagesource = New BitmapImage
-                    resimagesource = cnvrtBmp(qRcodeLocation2, Rotation.Rotate0)
+                    resimagesource = LoadImage(qRcodeLocation2, Rotation.Rotate0)
                     iconimg.Source = resimagesource
-                    WaitImg.Margin = New Thickness(iconimg.Width - 250 * ScreenCoef.contwidth, 580 * ScreenCoef.hightCoef, 0, 0)
+                    WaitImg.Margin = New Thickness(iconimg.Width - 250 * ScreenScale.WidthRatio, 580 * ScreenScale.HeightRatio, 0, 0)
                 Else
                     resimagesource = New BitmapImage
-                    resimagesource = cnvrtBmp(qRcodeLocation2EN, Rotation.Rotate0)
+                    resimagesource = LoadImage(qRcodeLocation2EN, Rotation.Rotate0)
                     iconimg.Source = resimagesource
-                    WaitImg.Margin = New Thickness(iconimg.Width - 250 * ScreenCoef.contwidth, 364 * ScreenCoef.hightCoef, 0, 0)
+                    WaitImg.Margin = New Thickness(iconimg.Width - 250 * ScreenScale.WidthRatio, 364 * ScreenScale.HeightRatio, 0, 0)
                 End If
-                WaitImg.Width = 406 * ScreenCoef.contwidth
-                WaitImg.Height = 266 * ScreenCoef.hightCoef
+                WaitImg.Width = 406 * ScreenScale.WidthRatio
+                WaitImg.Height = 266 * ScreenScale.HeightRatio
                 WaitImg.Visibility = Windows.Visibility.Visible
                 PosMes.Visibility = Windows.Visibility.Hidden
                 BoneImg.Visibility = Windows.Visibility.Hidden
@@ -359,16 +359,16 @@ Partial Public Class PayBillPage
                 ' InvoiceTxt accumulates the log line for this payment with no separator between
                 ' parts. It is rebuilt on every Loaded.
                 InvoiceTxt = InvoiceTxt & "POSConnecting," & theTprice
-                If Setting.Lang = Langs.En Then
+                If Config.Language = Languages.En Then
                     PosMes.Text = "Sending for POS Payment..."
                 Else
                     PosMes.Text = "در حال اتصال به دستگاه کارتخوان"
                 End If
                 PosMes.Foreground = Brushes.Yellow
-                If Setting.lr = lrt.fa Then
-                    PosMes.Margin = New Thickness(PosMes.Margin.Left, screenTextTop + 310 * ScreenCoef.hightCoef, 0, 0)
+                If Config.Language = Languages.Fa Then
+                    PosMes.Margin = New Thickness(PosMes.Margin.Left, screenTextTop + 310 * ScreenScale.HeightRatio, 0, 0)
                 Else
-                    PosMes.Margin = New Thickness(PosMes.Margin.Left, screenTextTop + 450 * ScreenCoef.hightCoef, 0, 0)
+                    PosMes.Margin = New Thickness(PosMes.Margin.Left, screenTextTop + 450 * ScreenScale.HeightRatio, 0, 0)
                 End If
                 ' The terminal call runs off the UI thread, so the screen stays responsive while
                 ' waiting. Results come back through thePos_OnDone.
@@ -380,7 +380,7 @@ Partial Public Class PayBillPage
             ' started.
             POSBusy = False
             ex.Source = "PayBillPage Pay_Down"
-            UnhandledExceptionHandler(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     ''' <summary>
@@ -388,7 +388,7 @@ Partial Public Class PayBillPage
     ''' updates go through disp.Invoke. Invoke waits for the UI callback to finish, and POSBusy is
     ''' cleared only after that, outside the Try, so it is reset even when handling throws.
     ''' </summary>
-    Private Sub thePos_OnDone(ByVal POSResponse As POS.POS.POSResponseData) Handles thePos.OnDone
+    Private Sub thePos_OnDone(ByVal POSResponse As POSResponseData) Handles thePos.OnDone
         Try
             If Not thePos Is Nothing Then
                 thePos.Count = 0
@@ -408,7 +408,7 @@ Partial Public Class PayBillPage
                 End If
                 ' The English text is used only when the language is English and ResponseEn is not
                 ' blank. Otherwise the Persian text is shown.
-                If Not Setting.Lang = Langs.En OrElse POSResponse.ResponseEn Is Nothing OrElse POSResponse.ResponseEn.Replace(" ", "") = "" Then
+                If Not Config.Language = Languages.En OrElse POSResponse.ResponseEn Is Nothing OrElse POSResponse.ResponseEn.Replace(" ", "") = "" Then
                     StatusFa = POSResponse.ResponseFa
                 Else
                     StatusFa = POSResponse.ResponseEn
@@ -417,44 +417,44 @@ Partial Public Class PayBillPage
             End If
         Catch ex As Exception
             ex.Source = "PayBillPage thePos_OnDone"
-            UnhandledExceptionHandler(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
         POSBusy = False
     End Sub
-    Private Sub PosSucceeded(ByVal POSResponse As POS.POS.POSResponseData)
+    Private Sub PosSucceeded(ByVal POSResponse As POSResponseData)
         Try
             RaiseEvent App(2, {strRsCode, BoneCode}, CourierRow, POSResponse)
         Catch ex As Exception
             ex.Source = "PayBillPage PosSucceeded"
-            UnhandledExceptionHandler(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub PosFailed()
         Try
             Dim img As New BitmapImage
-            img = cnvrtBmp(PosBoneClustr, Rotation.Rotate0)
+            img = LoadImage(PosBoneClustr, Rotation.Rotate0)
             BoneImg.Source = img
             img = New BitmapImage
-            img = cnvrtBmp(PosrDistortedClustr, Rotation.Rotate0)
+            img = LoadImage(PosrDistortedClustr, Rotation.Rotate0)
             CashImg.Source = img
             img = New BitmapImage
-            img = cnvrtBmp(PosDistortedClustr, Rotation.Rotate0)
+            img = LoadImage(PosDistortedClustr, Rotation.Rotate0)
             POSImg.Source = img
-            If Setting.lr = lrt.fa Then
+            If Config.Language = Languages.Fa Then
                 img = New BitmapImage
-                img = cnvrtBmp(PosIconImg, Rotation.Rotate0)
+                img = LoadImage(PosIconImg, Rotation.Rotate0)
                 iconimg.Source = img
             Else
                 img = New BitmapImage
-                img = cnvrtBmp(PosIconImgEN, Rotation.Rotate0)
+                img = LoadImage(PosIconImgEN, Rotation.Rotate0)
                 iconimg.Source = img
             End If
-            BoneImg.Margin = New Thickness(BoneImg.Margin.Left, 532 * ScreenCoef.hightCoef, 0, 0)
-            CashImg.Margin = New Thickness(CashImg.Margin.Left, 532 * ScreenCoef.hightCoef, 0, 0)
-            POSImg.Margin = New Thickness(POSImg.Margin.Left, 532 * ScreenCoef.hightCoef, 0, 0)
-            BoneImg.Height = 132 * ScreenCoef.hightCoef
-            CashImg.Height = 132 * ScreenCoef.hightCoef
-            POSImg.Height = 132 * ScreenCoef.hightCoef
+            BoneImg.Margin = New Thickness(BoneImg.Margin.Left, 532 * ScreenScale.HeightRatio, 0, 0)
+            CashImg.Margin = New Thickness(CashImg.Margin.Left, 532 * ScreenScale.HeightRatio, 0, 0)
+            POSImg.Margin = New Thickness(POSImg.Margin.Left, 532 * ScreenScale.HeightRatio, 0, 0)
+            BoneImg.Height = 132 * ScreenScale.HeightRatio
+            CashImg.Height = 132 * ScreenScale.HeightRatio
+            POSImg.Height = 132 * ScreenScale.HeightRatio
             ResImg.Visibility = Windows.Visibility.Visible
             ' After a failure in terminal-only mode, only BoneImg stays visible for a retry and is
             ' centred. Otherwise CashImg and POSImg are shown according to the CashActive and
@@ -462,7 +462,7 @@ Partial Public Class PayBillPage
             If CashActive = False And BoneActive = False And POSActive = True Then
                 CashImg.Visibility = Windows.Visibility.Hidden
                 POSImg.Visibility = Windows.Visibility.Hidden
-                BoneImg.Margin = New Thickness(0, 532 * ScreenCoef.hightCoef, 0, 0)
+                BoneImg.Margin = New Thickness(0, 532 * ScreenScale.HeightRatio, 0, 0)
                 disp.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.SoundItem.PaymentFailed)
             Else
                 If CashActive Then
@@ -476,16 +476,16 @@ Partial Public Class PayBillPage
             BoneImg.Visibility = Windows.Visibility.Visible
             PosMes.Visibility = Windows.Visibility.Visible
             PosMes.Foreground = Brushes.Red
-            If Setting.lr = lrt.fa Then
-                PosMes.Margin = New Thickness(PosMes.Margin.Left, screenTextTop + 220 * ScreenCoef.hightCoef, 0, 0)
+            If Config.Language = Languages.Fa Then
+                PosMes.Margin = New Thickness(PosMes.Margin.Left, screenTextTop + 220 * ScreenScale.HeightRatio, 0, 0)
             Else
-                PosMes.Margin = New Thickness(PosMes.Margin.Left, screenTextTop - 450 * ScreenCoef.hightCoef, 0, 0)
+                PosMes.Margin = New Thickness(PosMes.Margin.Left, screenTextTop - 450 * ScreenScale.HeightRatio, 0, 0)
             End If
             WaitImg.Visibility = Windows.Visibility.Hidden
             PosMes.Text = StatusFa
         Catch ex As Exception
             ex.Source = "PayBillPage PosFailed"
-            UnhandledExceptionHandler(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub DoPOSPayment()
@@ -493,7 +493,7 @@ Partial Public Class PayBillPage
             ' Without internet, a response with code 100 is built and fed through thePos_OnDone on
             ' this thread. It therefore follows the failure path and sets Invoice.Raised.
             If Not BOinternet() Then
-                Dim POSResp As New POS.POS.POSResponseData
+                Dim POSResp As New POSResponseData
                 POSResp.ResponseFa = "کتابخانه اینترنت در دسترس نمی‌باشد. لطفاً در ارسال پیام خطا تاییدکنید"
                 POSResp.ResponseCode = 100
                 thePos_OnDone(POSResp)
@@ -506,7 +506,7 @@ Partial Public Class PayBillPage
                     ' At most 6 detail lines are added, each contributing a payment id and a
                     ' description, after the fixed "Kiosk" and CourierNum entries. This happens
                     ' only when rahgiriCode is empty.
-                    For p As Integer = 0 To If(payBillDetail.Count > 6, 6, Invoice.payBillDetail.Count) - 1
+                    For p As Integer = 0 To If(Invoice.payBillDetail.Count > 6, 6, Invoice.payBillDetail.Count) - 1
                         StrPaymentID.Add(Invoice.payBillDetail(p).image)
                         strTozihat.Add(Invoice.payBillDetail(p).CourierNum & " شماره سفارش ")
                     Next
@@ -525,20 +525,20 @@ Partial Public Class PayBillPage
             End If
         Catch ex As Exception
             ex.Source = "PayBillPage DoPOSPayment"
-            UnhandledExceptionHandler(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     ''' <summary>
     ''' Forwards the terminal's acknowledgement request to the host together with the current
     ''' CourierRow.
     ''' </summary>
-    Private Sub thePos_WaiteforAck(ByVal POSResponse As POS.POS.POSResponseData) Handles thePos.WaiteforAck
+    Private Sub thePos_WaiteforAck(ByVal POSResponse As POSResponseData) Handles thePos.WaiteforAck
         RaiseEvent WaitforAck(POSResponse, CourierRow)
     End Sub
     ''' <summary>
     ''' Delegates used to run the UI callbacks through disp.Invoke.
     ''' </summary>
     Private Delegate Sub NoArgDelegate()
-    Private Delegate Sub PosResponseDelegate(ByVal POSResponse As POS.POS.POSResponseData)
+    Private Delegate Sub PosResponseDelegate(ByVal POSResponse As POSResponseData)
 End Class
 End Namespace

@@ -38,33 +38,33 @@ Public Class PhonePage
     Private Sub PhonePage_Loaded(sender As Object, e As System.Windows.RoutedEventArgs) Handles Me.Loaded
         Try
             ' Plays the enter-phone prompt each time the page loads.
-            _Dispatcher.Invoke(DispatcherPriority.Background, New SetPathDelegate(AddressOf SetVoicePath), VoicePath.EnterPhone)
-            Me.Width = ControlWidth
-            Me.Height = ControlHeight
+            Dispatcher.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.VoiceName.EnterPhone)
+            Me.Width = ScreenWidth
+            Me.Height = ScreenHeight
             Dim _Background As New ImageBrush(New BitmapImage(New Uri(AppDomain.CurrentDomain.BaseDirectory + "\Image\Phone\PhoneBackground.jpg")))
             Me.Background = _Background
 
             MainGrid.VerticalAlignment = VerticalAlignment.Top
             MainGrid.HorizontalAlignment = VerticalAlignment.Center
-            ' Centers a 1024-unit-tall layout vertically. With ControlHeight 1080 and AutoSize 1,
+            ' Centers a 1024-unit-tall layout vertically. With ScreenHeight 1080 and AutoSize 1,
             ' the top margin is (1080 - 1024) / 2 = 28.
-            MainGrid.Margin = New Thickness(0, (ControlHeight - 1024 * _Display.AutoSize) / 2, 0, 0)
+            MainGrid.Margin = New Thickness(0, (ScreenHeight - 1024 * ScreenScale.HeightRatio) / 2, 0, 0)
             Dim _LogoPhoneImage As New Image
 
             Dim _BitmapImage As New BitmapImage
-            _BitmapImage = BitmapToImageSource("_LogoPhone_png", Rotation.Rotate0)
+            _BitmapImage = LoadImage("_LogoPhone_png", Rotation.Rotate0)
             _LogoPhoneImage.Width = _BitmapImage.PixelWidth
             _LogoPhoneImage.Height = _BitmapImage.PixelHeight
             _LogoPhoneImage.Source = _BitmapImage
-            _LogoPhoneImage.Margin = New Thickness(0, 186 * _Display.AutoSize, 0, 0)
+            _LogoPhoneImage.Margin = New Thickness(0, 186 * ScreenScale.HeightRatio, 0, 0)
             _LogoPhoneImage.VerticalAlignment = VerticalAlignment.Top
             _LogoPhoneImage.HorizontalAlignment = VerticalAlignment.Center
             Dim _l As Integer = MainGrid.Children.Add(_LogoPhoneImage)
 
             ' Horizontal offsets from the center column. Each button's margin is taken from these
             ' plus the row heights below.
-            Dim _LeftX() As Integer = {-150 * _Display.AutoSize_X, 0, 150 * _Display.AutoSize_X}
-            Dim _TopY() As Integer = {731 * _Display.AutoSize, 509 * _Display.AutoSize, 583 * _Display.AutoSize, 657 * _Display.AutoSize}
+            Dim _LeftX() As Integer = {-150 * ScreenScale.WidthRatio, 0, 150 * ScreenScale.WidthRatio}
+            Dim _TopY() As Integer = {731 * ScreenScale.HeightRatio, 509 * ScreenScale.HeightRatio, 583 * ScreenScale.HeightRatio, 657 * ScreenScale.HeightRatio}
             Dim PhoneBtn() As Image = {Ima_Phone_1,
                                        Ima_Phone_2,
                                        Ima_Phone_3,
@@ -99,7 +99,7 @@ Public Class PhonePage
                                                _LeftX(0),
                 _LeftX(1),
                 _LeftX(2),
-                                               500 * _Display.AutoSize_X}
+                                               500 * ScreenScale.WidthRatio}
             Dim PhoneBtnTopY() As Integer = {_TopY(0),
                                              _TopY(1),
                                              _TopY(1),
@@ -110,7 +110,7 @@ Public Class PhonePage
                                              _TopY(3),
                                              _TopY(3),
                                              _TopY(3),
-                                             411 * _Display.AutoSize}
+                                             411 * ScreenScale.HeightRatio}
 
             ' Every button except the last gets the normal key look. The last is styled separately
             ' below as the delete key.
@@ -118,17 +118,17 @@ Public Class PhonePage
                 PhoneBtn(i).Name = PhoneBtnName(i)
                 PhoneBtn(i).VerticalAlignment = VerticalAlignment.Top
                 PhoneBtn(i).HorizontalAlignment = VerticalAlignment.Center
-                PhoneBtn(i).Width = 64 * _Display.AutoSize_X
-                PhoneBtn(i).Height = 64 * _Display.AutoSize
+                PhoneBtn(i).Width = 64 * ScreenScale.WidthRatio
+                PhoneBtn(i).Height = 64 * ScreenScale.HeightRatio
                 Dim _BitmapImageBtn As New BitmapImage
-                _BitmapImageBtn = BitmapToImageSource("PhoneKeyBackgroundNormal_PNG", Rotation.Rotate0)
+                _BitmapImageBtn = LoadImage("PhoneKeyBackgroundNormal_PNG", Rotation.Rotate0)
                 PhoneBtn(i).Source = _BitmapImageBtn
                 PhoneBtn(i).Margin = New Thickness(PhoneBtnLeftX(i), PhoneBtnTopY(i), 0, 0)
                 ' A failed Add is logged, and the remaining buttons are still placed.
                 Try
                     Dim _RegBtn As Integer = MainGrid.Children.Add(PhoneBtn(i))
                 Catch ex As Exception
-                    _ErrorSave(ex, False)
+                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 End Try
             Next
 
@@ -138,19 +138,19 @@ Public Class PhonePage
             PhoneBtn(PhoneBtn.Length - 1).VerticalAlignment = VerticalAlignment.Top
             PhoneBtn(PhoneBtn.Length - 1).HorizontalAlignment = VerticalAlignment.Center
             Dim _BitmapImageDelBtn As New BitmapImage
-            _BitmapImageDelBtn = BitmapToImageSource("PhoneKeyCallBackgroundSelected_PNG", Rotation.Rotate0)
+            _BitmapImageDelBtn = LoadImage("PhoneKeyCallBackgroundSelected_PNG", Rotation.Rotate0)
             PhoneBtn(PhoneBtn.Length - 1).Source = _BitmapImageDelBtn
-            PhoneBtn(PhoneBtn.Length - 1).Width = 64 * _Display.AutoSize_X
-            PhoneBtn(PhoneBtn.Length - 1).Height = 64 * _Display.AutoSize
+            PhoneBtn(PhoneBtn.Length - 1).Width = 64 * ScreenScale.WidthRatio
+            PhoneBtn(PhoneBtn.Length - 1).Height = 64 * ScreenScale.HeightRatio
             PhoneBtn(PhoneBtn.Length - 1).Margin = New Thickness(PhoneBtnLeftX(PhoneBtn.Length - 1), PhoneBtnTopY(PhoneBtn.Length - 1), 0, 0)
             Dim _r As Integer = MainGrid.Children.Add(PhoneBtn(PhoneBtn.Length - 1))
 
             Dim _BitmapImageBack As New BitmapImage
-            _BitmapImageBack = BitmapToImageSource("PhoneBackground_PNG", Rotation.Rotate0)
+            _BitmapImageBack = LoadImage("PhoneBackground_PNG", Rotation.Rotate0)
             NumBack.Width = _BitmapImageBack.PixelWidth
             NumBack.Height = _BitmapImageBack.PixelHeight
             NumBack.Source = _BitmapImageBack
-            NumBack.Margin = New Thickness(0, 525 * _Display.AutoSize, 0, 0)
+            NumBack.Margin = New Thickness(0, 525 * ScreenScale.HeightRatio, 0, 0)
             NumBack.VerticalAlignment = VerticalAlignment.Top
             NumBack.HorizontalAlignment = VerticalAlignment.Center
             ' NumBack is added after the keys, so it sits above them. Turning off hit testing
@@ -160,49 +160,49 @@ Public Class PhonePage
 
             Dim AppBandary As New BitmapImage
             Approve.Name = "PhoneButtonApprove"
-            AppBandary = BitmapToImageSource("PhoneButtonApprove_PNG", Rotation.Rotate0)
+            AppBandary = LoadImage("PhoneButtonApprove_PNG", Rotation.Rotate0)
             Approve.Width = AppBandary.PixelWidth
             Approve.Height = AppBandary.PixelHeight
             Approve.Source = AppBandary
-            Approve.Margin = New Thickness(680 * _Display.AutoSize_X, 598 * _Display.AutoSize, 0, 0)
+            Approve.Margin = New Thickness(680 * ScreenScale.WidthRatio, 598 * ScreenScale.HeightRatio, 0, 0)
             Approve.VerticalAlignment = VerticalAlignment.Top
             Approve.HorizontalAlignment = VerticalAlignment.Center
             Dim _RetApp As Integer = MainGrid.Children.Add(Approve)
 
             Dim _BitmapImageDo As New BitmapImage
             Ima_Phone_Eye.Name = "PhoneKeyBackgroundNormal"
-            _BitmapImageDo = BitmapToImageSource("BtnTopEyeClose_PNG", Rotation.Rotate0)
+            _BitmapImageDo = LoadImage("BtnTopEyeClose_PNG", Rotation.Rotate0)
             Ima_Phone_Eye.Width = _BitmapImageDo.PixelWidth
             Ima_Phone_Eye.Height = _BitmapImageDo.PixelHeight
             Ima_Phone_Eye.Source = _BitmapImageDo
-            Ima_Phone_Eye.Margin = New Thickness(375 * _Display.AutoSize_X, 415 * _Display.AutoSize, 0, 0)
+            Ima_Phone_Eye.Margin = New Thickness(375 * ScreenScale.WidthRatio, 415 * ScreenScale.HeightRatio, 0, 0)
             Ima_Phone_Eye.VerticalAlignment = VerticalAlignment.Top
             Ima_Phone_Eye.HorizontalAlignment = VerticalAlignment.Center
             Dim _RetDo As Integer = MainGrid.Children.Add(Ima_Phone_Eye)
             Dim _BitmapImageDeny As New BitmapImage
             Deny.Name = "PhoneButtonDeny"
-            _BitmapImageDeny = BitmapToImageSource("PhoneButtonDeny_PNG", Rotation.Rotate0)
+            _BitmapImageDeny = LoadImage("PhoneButtonDeny_PNG", Rotation.Rotate0)
             Deny.Width = _BitmapImageDeny.PixelWidth
             Deny.Height = _BitmapImageDeny.PixelHeight
             Deny.Source = _BitmapImageDeny
-            Deny.Margin = New Thickness(-700 * _Display.AutoSize_X, 107 * _Display.AutoSize, 0, 0)
+            Deny.Margin = New Thickness(-700 * ScreenScale.WidthRatio, 107 * ScreenScale.HeightRatio, 0, 0)
             Deny.VerticalAlignment = VerticalAlignment.Top
             Deny.HorizontalAlignment = VerticalAlignment.Center
             Dim _RetDeny As Integer = MainGrid.Children.Add(Deny)
 
-            PhoneText.Width = 245 * _Display.AutoSize_X
-            PhoneText.Height = 64 * _Display.AutoSize
+            PhoneText.Width = 245 * ScreenScale.WidthRatio
+            PhoneText.Height = 64 * ScreenScale.HeightRatio
             PhoneText.Background = Brushes.Transparent
             ' English uses the configured language font and a slightly different position and
             ' size. Other languages use Arial.
-            If _Setting.Language = LangType.En Then
-                PhoneText.Margin = New Thickness(20 * _Display.AutoSize_X, 420 * _Display.AutoSize, 0, 0)
-                PhoneText.FontFamily = New FontFamily(_Setting.LanguageFont)
-                PhoneText.FontSize = 42 * _Display.AutoSize_X
+            If Config.Language = Languages.En Then
+                PhoneText.Margin = New Thickness(20 * ScreenScale.WidthRatio, 420 * ScreenScale.HeightRatio, 0, 0)
+                PhoneText.FontFamily = New FontFamily(Config.FontName)
+                PhoneText.FontSize = 42 * ScreenScale.WidthRatio
             Else
-                PhoneText.Margin = New Thickness(20 * _Display.AutoSize_X, 407 * _Display.AutoSize, 0, 0)
+                PhoneText.Margin = New Thickness(20 * ScreenScale.WidthRatio, 407 * ScreenScale.HeightRatio, 0, 0)
                 PhoneText.FontFamily = New FontFamily("Arial")
-                PhoneText.FontSize = 44 * _Display.AutoSize_X
+                PhoneText.FontSize = 44 * ScreenScale.WidthRatio
             End If
             PhoneText.BorderThickness = New Thickness(0)
             PhoneText.VerticalAlignment = VerticalAlignment.Top
@@ -215,7 +215,7 @@ Public Class PhonePage
             ' EyeClick overwrites it.
             If PhoneText.Text = "" Then PhoneText.Text = "+98"
             ' Tablets get touch events and other machines get mouse events, never both.
-            If _Tablet Then
+            If IsTouchScreen Then
                 AddHandler Ima_Phone_Eye.TouchUp, AddressOf EyeClick
                 AddHandler Approve.TouchUp, AddressOf Approve_Up
                 AddHandler Deny.TouchUp, AddressOf Deny_Up
@@ -250,7 +250,7 @@ Public Class PhonePage
             If EyeStatuse = _Setting.PhoneEyeStatus Then EyeClick()
         Catch ex As Exception
             ex.Source = "Error In PhonePad Form-Loading Form Error : "
-            _ErrorSave(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     ''' <summary>
@@ -260,7 +260,7 @@ Public Class PhonePage
     Private Sub Deny_Up()
         _IdleTimer.Stop()
         _BackTimer.Stop()
-        _Dispatcher.Invoke(DispatcherPriority.Background, New SetPathDelegate(AddressOf SetPath), SoundPath.Button)
+        Dispatcher.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.Button)
         If LastClick = False Then
             LastClick = True
             RaiseEvent DenyDown()
@@ -270,13 +270,13 @@ Public Class PhonePage
         Try
             _IdleTimer.Stop()
             _BackTimer.Stop()
-            _Dispatcher.Invoke(DispatcherPriority.Background, New SetPathDelegate(AddressOf SetPath), SoundPath.Button)
+            Dispatcher.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.Button)
             ' Placeholders are stripped before counting, so masked and unmasked text give the same
             ' length. The initial "+98" counts as 3 and is refused.
             If PhoneText.Text.Replace(" √ ", "").Length < 9 Then
                 ' A short number does not set LastClick, so the customer can fix it and approve
                 ' again. ApproveDown(0) fires on every such attempt.
-                _Dispatcher.Invoke(DispatcherPriority.Background, New SetPathDelegate(AddressOf SetVoicePath), VoicePath.Incomplete)
+                Dispatcher.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.VoiceName.Incomplete)
                 RaiseEvent ApproveDown(0)
             Else
                 ' LastClick is shared with Deny_Up, so whichever of confirm or cancel comes first
@@ -288,7 +288,7 @@ Public Class PhonePage
             End If
         Catch ex As Exception
             ex.Source = "Error In PhoneForm-ApproveUp Form Error : "
-            _ErrorSave(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 #Region "Btn"
@@ -297,14 +297,14 @@ Public Class PhonePage
             Dim BitmapImageBackground As New BitmapImage
             If Not PhoneSelectedNum Is Nothing Then
                 If PhoneSelectedNum.Name = "Del_Down" Then
-                    BitmapImageBackground = BitmapToImageSource("PhoneKeyCallBackgroundSelected_PNG", Rotation.Rotate0)
+                    BitmapImageBackground = LoadImage("PhoneKeyCallBackgroundSelected_PNG", Rotation.Rotate0)
                 Else
-                    BitmapImageBackground = BitmapToImageSource("PhoneKeyBackgroundNormal_PNG", Rotation.Rotate0)
+                    BitmapImageBackground = LoadImage("PhoneKeyBackgroundNormal_PNG", Rotation.Rotate0)
                 End If
                 PhoneSelectedNum.Source = BitmapImageBackground
             End If
 
-            BitmapImageBackground = BitmapToImageSource("PhoneButtonSignBackgroundNormal_PNG", Rotation.Rotate0)
+            BitmapImageBackground = LoadImage("PhoneButtonSignBackgroundNormal_PNG", Rotation.Rotate0)
             Ima_Phone_Del.Source = BitmapImageBackground
 
             ' Remembering the delete key here makes the next key release restore it to the
@@ -331,23 +331,23 @@ Public Class PhonePage
             End If
         Catch ex As Exception
             ex.Source = "Error In PhoneForm-PhoneBtnUp Form Error : "
-            _ErrorSave(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub Ima_Phone_Del_Down(sender As Image, e As EventArgs)
 
-        _Dispatcher.Invoke(DispatcherPriority.Background, New SetPathDelegate(AddressOf SetPath), SoundPath.Delete)
+        Dispatcher.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.Delete)
 
         Dim BitmapImageBackground As New BitmapImage
-        BitmapImageBackground = BitmapToImageSource("PhoneButtonSignBackgroundNormal_PNG", Rotation.Rotate0)
+        BitmapImageBackground = LoadImage("PhoneButtonSignBackgroundNormal_PNG", Rotation.Rotate0)
         Ima_Phone_Del.Source = BitmapImageBackground
 
     End Sub
     Private Sub Ima_Phone_Down(sender As Image, e As EventArgs)
-        _Dispatcher.Invoke(DispatcherPriority.Background, New SetPathDelegate(AddressOf SetPath), SoundPath.Key)
+        Dispatcher.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.Key)
 
         Dim BitmapImageBackground As New BitmapImage
-        BitmapImageBackground = BitmapToImageSource("PhoneKeyBackgroundPress_PNG", Rotation.Rotate0)
+        BitmapImageBackground = LoadImage("PhoneKeyBackgroundPress_PNG", Rotation.Rotate0)
         sender.Source = BitmapImageBackground
     End Sub
     Private Sub Ima_Phone_Up(sender As Image, e As EventArgs)
@@ -358,14 +358,14 @@ Public Class PhonePage
             ' next one is released.
             If Not PhoneSelectedNum Is Nothing Then
                 If PhoneSelectedNum.Name = "Del_Down" Then
-                    BitmapImageBackground = BitmapToImageSource("PhoneKeyCallBackgroundSelected_PNG", Rotation.Rotate0)
+                    BitmapImageBackground = LoadImage("PhoneKeyCallBackgroundSelected_PNG", Rotation.Rotate0)
                 Else
-                    BitmapImageBackground = BitmapToImageSource("PhoneKeyBackgroundNormal_PNG", Rotation.Rotate0)
+                    BitmapImageBackground = LoadImage("PhoneKeyBackgroundNormal_PNG", Rotation.Rotate0)
                 End If
                 PhoneSelectedNum.Source = BitmapImageBackground
             End If
 
-            BitmapImageBackground = BitmapToImageSource("PhoneKeyBackgroundPress_PNG", Rotation.Rotate0)
+            BitmapImageBackground = LoadImage("PhoneKeyBackgroundPress_PNG", Rotation.Rotate0)
             sender.Source = BitmapImageBackground
 
             PhoneSelectedNum = sender
@@ -393,14 +393,14 @@ Public Class PhonePage
             ' The number is complete only when no placeholder is left. The Complete prompt plays
             ' again on every key release while it stays full.
             If PhoneText.Text.Contains(" √ ") = False Then
-                _Dispatcher.Invoke(DispatcherPriority.Background, New SetPathDelegate(AddressOf SetVoicePath), VoicePath.Complete)
+                Dispatcher.Invoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.VoiceName.Complete)
                 PhoneComplete = True
             Else
                 PhoneComplete = False
             End If
         Catch ex As Exception
             ex.Source = "Error In PhoneForm-PhoneBtnUp Form Error : "
-            _ErrorSave(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -413,12 +413,12 @@ Public Class PhonePage
         EyeStatuse = Not EyeStatuse 'Key Status = Not Eye Shod
         If EyeStatuse Then
             Dim BitmapImageBackground As New BitmapImage
-            BitmapImageBackground = BitmapToImageSource("BtnTopEyeClose_PNG", Rotation.Rotate0)
+            BitmapImageBackground = LoadImage("BtnTopEyeClose_PNG", Rotation.Rotate0)
             Ima_Phone_Eye.Source = BitmapImageBackground
         Else
 
             Dim BitmapImageBackground As New BitmapImage
-            BitmapImageBackground = BitmapToImageSource("BtnTopEye_PNG", Rotation.Rotate0)
+            BitmapImageBackground = LoadImage("BtnTopEye_PNG", Rotation.Rotate0)
             Ima_Phone_Eye.Source = BitmapImageBackground
         End If
         PhoneText.Text = PhoneNum

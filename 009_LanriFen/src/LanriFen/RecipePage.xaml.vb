@@ -41,9 +41,9 @@ Public Class RecipePage
             ' Only 2 selects Sarmayeh. Any other value, including the default 0, selects Meli.
             If thePayType = 2 Then
                 ' An exception here skips all the setup below, including the close handlers.
-                PcPosDispatcher.Invoke(DispatcherPriority.Background, New PcPosDelegate(AddressOf StartPcPos), PcPosBank.Sarmayeh)
+                Dispatcher.Invoke(DispatcherPriority.Background, New PcPosDelegate(AddressOf StartPcPos), PcPosBank.Sarmayeh)
             Else
-                PcPosDispatcher.Invoke(DispatcherPriority.Background, New PcPosDelegate(AddressOf StartPcPos), PcPosBank.Meli)
+                Dispatcher.Invoke(DispatcherPriority.Background, New PcPosDelegate(AddressOf StartPcPos), PcPosBank.Meli)
             End If
             Me.Width = ScreenWidth
             Me.Height = ScreenHeight
@@ -53,7 +53,7 @@ Public Class RecipePage
             MainGrid.HorizontalAlignment = Windows.HorizontalAlignment.Center
             ' Centers a 1024-unit-tall design vertically. For example, ScreenHeight 1080 with
             ' MonHeight 1 gives a top margin of (1080 - 1024) / 2 = 28.
-            MainGrid.Margin = New Thickness(0, (ScreenHeight - 1024 * ScreenScale.MonHeight) / 2, 0, 0)
+            MainGrid.Margin = New Thickness(0, (ScreenHeight - 1024 * ScreenScale.HeightRatio) / 2, 0, 0)
             MainGrid.Width = ScreenWidth
             If File.Exists(AppDomain.CurrentDomain.BaseDirectory & "menic\print.png") Then
                 ' When print.png is present, the layout starts at the top and the centering margin
@@ -78,7 +78,7 @@ Public Class RecipePage
                 player.Clock = clock
                 ' DrawingBrush stretches to fill by default, so this rect mainly fixes a 3:2 shape
                 ' rather than the on-screen size.
-                video.Rect = New Rect(0, 0, 300 * ScreenScale.MonWidth, 200 * ScreenScale.MonHeight)
+                video.Rect = New Rect(0, 0, 300 * ScreenScale.WidthRatio, 200 * ScreenScale.HeightRatio)
                 video.Player = player
                 Dim vidbrush As New DrawingBrush(video)
                 Me.Background = vidbrush
@@ -88,15 +88,15 @@ Public Class RecipePage
                 da1_Completed(Nothing, Nothing)
             End If
 
-            ' Only one input closes the page: touch when shadow_On is set, otherwise the mouse.
-            If shadow_On = True Then
+            ' Only one input closes the page: touch when IsTouchScreen is set, otherwise the mouse.
+            If IsTouchScreen = True Then
                 AddHandler Me.TouchDown, AddressOf tim_Elapsed
             Else
                 AddHandler Me.MouseDown, AddressOf tim_Elapsed
             End If
         Catch ex As Exception
             ex.Source = "RecipePage_Loaded"
-            handleEX(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     ''' <summary>
@@ -106,17 +106,17 @@ Public Class RecipePage
     ''' </summary>
     Private Sub AddMyImage(addMyLogo As Boolean)
         If addMyLogo Then
-            TrackingCode.Margin = New Thickness(0, 700 * ScreenScale.MonHeight, 0, 0)
-            TrackingCode.FontSize = 48 * ScreenScale.MonWidth
-            If AppSettings.F_LANG = LangType.En Then
-                TrackingCode.FontFamily = New FontFamily(AppSettings.typeface2)
-                TrackingCode.FontSize = 72 * ScreenScale.MonWidth
+            TrackingCode.Margin = New Thickness(0, 700 * ScreenScale.HeightRatio, 0, 0)
+            TrackingCode.FontSize = 48 * ScreenScale.WidthRatio
+            If Config.Language = Languages.En Then
+                TrackingCode.FontFamily = New FontFamily(Config.FontName)
+                TrackingCode.FontSize = 72 * ScreenScale.WidthRatio
 
                 TrackingCode.FlowDirection = FlowDirection.LeftToRight
 
             Else
-                TrackingCode.FontFamily = New FontFamily(AppSettings.typeface1)
-                TrackingCode.FontSize = 72 * ScreenScale.MonWidth
+                TrackingCode.FontFamily = New FontFamily(Config.FontName)
+                TrackingCode.FontSize = 72 * ScreenScale.WidthRatio
                 TrackingCode.FlowDirection = FlowDirection.RightToLeft
 
             End If
@@ -134,8 +134,8 @@ Public Class RecipePage
             TrackingCode.TextAlignment = TextAlignment.Center
             BorderDigit = New Border
             BorderDigit.Margin = New Thickness(0, 0, 0, 0)
-            BorderDigit.Width = 400 * ScreenScale.MonWidth
-            BorderDigit.Height = 600 * ScreenScale.MonHeight
+            BorderDigit.Width = 400 * ScreenScale.WidthRatio
+            BorderDigit.Height = 600 * ScreenScale.HeightRatio
             BorderDigit.BorderBrush = Brushes.Transparent
             BorderDigit.BorderThickness = New Thickness(1)
             BorderDigit.Margin = New Thickness(0, 0, 0, 0)
@@ -143,12 +143,12 @@ Public Class RecipePage
             BorderDigit.Child = imgqrcode
             imgqrcode.VerticalAlignment = Windows.VerticalAlignment.Top
             imgqrcode.HorizontalAlignment = Windows.HorizontalAlignment.Center
-            canvas.Margin = New Thickness(0, 850 * ScreenScale.MonHeight, 0, 0)
-            canvas.Width = 400 * ScreenScale.MonWidth
+            canvas.Margin = New Thickness(0, 850 * ScreenScale.HeightRatio, 0, 0)
+            canvas.Width = 400 * ScreenScale.WidthRatio
             canvas.VerticalAlignment = Windows.VerticalAlignment.Top
             canvas.HorizontalAlignment = Windows.HorizontalAlignment.Center
             Dim qrbitmap As New BitmapImage
-            qrbitmap = GetBitmapImage("menic\print.png", Windows.Media.Imaging.Rotation.Rotate0)
+            qrbitmap = LoadImage("menic\print.png", Windows.Media.Imaging.Rotation.Rotate0)
             ' Sizing to the bitmap's pixel dimensions means the QR image is not scaled by
             ' ScreenScale.
             imgqrcode.Width = qrbitmap.PixelWidth
@@ -160,17 +160,17 @@ Public Class RecipePage
             ' Here the canvas goes in before the receipt image, so the image draws over it. The
             ' other branch uses the opposite order.
             MainGrid.Children.Add(canvas)
-            image = GetMyImage(0, 450, 0, 0, "BlueRecipeCodeTransparent.png", "GreenRecipeCodeTransparent.png", True)
+            image = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, 450, 0, 0, "BlueRecipeCodeTransparent.png", "GreenRecipeCodeTransparent.png", True)
             MainGrid.Children.Add(image)
             MainGrid.Children.Add(TrackingCode)
         Else
             BorderDigit = New Border
             BorderDigit.Margin = New Thickness(0, 0, 0, 0)
-            BorderDigit.Width = 230 * ScreenScale.MonWidth
-            BorderDigit.Height = 500 * ScreenScale.MonHeight
+            BorderDigit.Width = 230 * ScreenScale.WidthRatio
+            BorderDigit.Height = 500 * ScreenScale.HeightRatio
             BorderDigit.BorderBrush = Brushes.Transparent
             BorderDigit.BorderThickness = New Thickness(1)
-            BorderDigit.Margin = New Thickness(-25 * ScreenScale.MonWidth, 0, 0, 0)
+            BorderDigit.Margin = New Thickness(-25 * ScreenScale.WidthRatio, 0, 0, 0)
             canvas.Children.Add(BorderDigit)
             BorderDigit.Child = imgqrcode
             imgqrcode.VerticalAlignment = Windows.VerticalAlignment.Top
@@ -178,48 +178,48 @@ Public Class RecipePage
             ' Blue places the QR at x = 506 design units and any other color at 686, both
             ' multiplied by MonWidth.
             If AppSettings.F_COLOR = ColorType.Blue Then
-                canvas.Margin = New Thickness(506 * ScreenScale.MonWidth, 450 * ScreenScale.MonHeight, 0, 0)
+                canvas.Margin = New Thickness(506 * ScreenScale.WidthRatio, 450 * ScreenScale.HeightRatio, 0, 0)
             Else
-                canvas.Margin = New Thickness(686 * ScreenScale.MonWidth, 450 * ScreenScale.MonHeight, 0, 0)
+                canvas.Margin = New Thickness(686 * ScreenScale.WidthRatio, 450 * ScreenScale.HeightRatio, 0, 0)
             End If
 
-            canvas.Width = 71 * ScreenScale.MonWidth
-            canvas.Height = 77 * ScreenScale.MonHeight
+            canvas.Width = 71 * ScreenScale.WidthRatio
+            canvas.Height = 77 * ScreenScale.HeightRatio
             canvas.VerticalAlignment = Windows.VerticalAlignment.Top
             canvas.HorizontalAlignment = Windows.HorizontalAlignment.Center
             Dim qrbitmap As New BitmapImage
-            qrbitmap = GetBitmapImage("menic\qrcode.bmp", Windows.Media.Imaging.Rotation.Rotate0)
+            qrbitmap = LoadImage("menic\qrcode.bmp", Windows.Media.Imaging.Rotation.Rotate0)
             imgqrcode.Width = qrbitmap.PixelWidth
             imgqrcode.Height = qrbitmap.PixelHeight
             imgqrcode.Source = qrbitmap
 
             Dim bit As BitmapImage = New BitmapImage()
             If AppSettings.F_COLOR = ColorType.Blue Then
-                bit = GetBitmapImage("menic\BlueRecipeCode.png", Windows.Media.Imaging.Rotation.Rotate0)
+                bit = LoadImage("menic\BlueRecipeCode.png", Windows.Media.Imaging.Rotation.Rotate0)
             Else
-                bit = GetBitmapImage("menic\GreenRecipeCode.png", Windows.Media.Imaging.Rotation.Rotate0)
+                bit = LoadImage("menic\GreenRecipeCode.png", Windows.Media.Imaging.Rotation.Rotate0)
             End If
             image.Width = bit.PixelWidth
             image.Height = bit.PixelHeight
             image.Source = bit
-            image.Margin = New Thickness(0, 202 * ScreenScale.MonHeight, 0, 0)
-            TextBox1.Width = 182 * ScreenScale.MonWidth
-            TextBox1.Height = 90 * ScreenScale.MonHeight
+            image.Margin = New Thickness(0, 202 * ScreenScale.HeightRatio, 0, 0)
+            TextBox1.Width = 182 * ScreenScale.WidthRatio
+            TextBox1.Height = 90 * ScreenScale.HeightRatio
             TextBox1.Background = Brushes.Transparent
             ' Any language other than En gets the right-to-left text with typeface1.
-            If AppSettings.F_LANG = LangType.En Then
-                TextBox1.Margin = New Thickness(-300 * ScreenScale.MonWidth, 520 * ScreenScale.MonHeight, 0, 0)
+            If Config.Language = Languages.En Then
+                TextBox1.Margin = New Thickness(-300 * ScreenScale.WidthRatio, 520 * ScreenScale.HeightRatio, 0, 0)
                 TextBox1.Text = "I have eaten my granted food"
-                TextBox1.FontFamily = New FontFamily(AppSettings.typeface2)
-                TextBox1.FontSize = 28 * ScreenScale.MonWidth
+                TextBox1.FontFamily = New FontFamily(Config.FontName)
+                TextBox1.FontSize = 28 * ScreenScale.WidthRatio
 
                 TextBox1.FlowDirection = FlowDirection.LeftToRight
                 TextBox1.TextAlignment = TextAlignment.Left
             Else
-                TextBox1.Margin = New Thickness(60 * ScreenScale.MonWidth, 536 * ScreenScale.MonHeight, 0, 0)
+                TextBox1.Margin = New Thickness(60 * ScreenScale.WidthRatio, 536 * ScreenScale.HeightRatio, 0, 0)
                 TextBox1.Text = "تغذیه ام را دریافت کرده ام"
-                TextBox1.FontFamily = New FontFamily(AppSettings.typeface1)
-                TextBox1.FontSize = 48 * ScreenScale.MonWidth
+                TextBox1.FontFamily = New FontFamily(Config.FontName)
+                TextBox1.FontSize = 48 * ScreenScale.WidthRatio
                 TextBox1.FlowDirection = FlowDirection.RightToLeft
                 TextBox1.TextAlignment = TextAlignment.Right
             End If
@@ -231,18 +231,18 @@ Public Class RecipePage
             TextBox1.IsHitTestVisible = False
             TextBox1.IsReadOnly = True
             TextBox1.Name = "TextBox1"
-            TrackingCode.Width = 182 * ScreenScale.MonWidth
-            TrackingCode.Height = 90 * ScreenScale.MonHeight
+            TrackingCode.Width = 182 * ScreenScale.WidthRatio
+            TrackingCode.Height = 90 * ScreenScale.HeightRatio
             TrackingCode.Background = Brushes.Transparent
-            If AppSettings.F_LANG = LangType.En Then
-                TrackingCode.Margin = New Thickness(-70 * ScreenScale.MonWidth, 550 * ScreenScale.MonHeight, 0, 0)
-                TrackingCode.FontFamily = New FontFamily(AppSettings.typeface2)
-                TrackingCode.FontSize = 72 * ScreenScale.MonWidth
+            If Config.Language = Languages.En Then
+                TrackingCode.Margin = New Thickness(-70 * ScreenScale.WidthRatio, 550 * ScreenScale.HeightRatio, 0, 0)
+                TrackingCode.FontFamily = New FontFamily(Config.FontName)
+                TrackingCode.FontSize = 72 * ScreenScale.WidthRatio
                 TrackingCode.FlowDirection = FlowDirection.LeftToRight
             Else
-                TrackingCode.Margin = New Thickness(-290 * ScreenScale.MonWidth, 526 * ScreenScale.MonHeight, 0, 0)
-                TrackingCode.FontFamily = New FontFamily(AppSettings.typeface1)
-                TrackingCode.FontSize = 72 * ScreenScale.MonWidth
+                TrackingCode.Margin = New Thickness(-290 * ScreenScale.WidthRatio, 526 * ScreenScale.HeightRatio, 0, 0)
+                TrackingCode.FontFamily = New FontFamily(Config.FontName)
+                TrackingCode.FontSize = 72 * ScreenScale.WidthRatio
                 TrackingCode.FlowDirection = FlowDirection.RightToLeft
             End If
             TrackingCode.BorderThickness = New Thickness(0)
@@ -302,7 +302,7 @@ Public Class RecipePage
             BorderDigit.BeginAnimation(HeightProperty, da1)
         Catch ex As Exception
             ex.Source = "da1_Completed"
-            handleEX(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 

@@ -9,8 +9,8 @@ Partial Friend Class SettingWindow
 
     ''' <summary>
     ''' Returns a Boolean in an Object. True only when the database opened, the Master table has a
-    ''' non-null first value and no exception occurred. Otherwise False, with TextOK, TextError and
-    ''' MSGBTN describing the failure.
+    ''' non-null first value and no exception occurred. Otherwise False, with the message title,
+    ''' text and style of the A module describing the failure.
     ''' </summary>
     Public Shared Function ReadSettingItems() As Object
         Try
@@ -35,11 +35,11 @@ Partial Friend Class SettingWindow
                     conSettings.Open()
                 Catch ex As Exception
                     ex.Source = "ReadSettingItems - Open"
-                    WriteToErrorLog(ex, False)
+                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
 
-                    TextOK = "Error"
-                    TextError = "Cannot connect to the settings database."
-                    MSGBTN = MsgBoxStyle.MsgBoxRtlReading
+                    c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = "Error"
+                    c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "Cannot connect to the settings database."
+                    c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.MsgBoxRtlReading
                     Success = True
                     Return False
                 End Try
@@ -50,9 +50,9 @@ Partial Friend Class SettingWindow
 
                 ' These texts are set whatever the Master check finds, so they are still set after
                 ' a True return.
-                TextError = "The kiosk settings are not valid."
-                MSGBTN = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
-                TextOK = "Error"
+                c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "The kiosk settings are not valid."
+                c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
+                c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = "Error"
                 ' Only the first column of the first row is read. A missing row or a null value
                 ' marks the read as failed, but the remaining settings are still loaded.
                 If (dta.Rows.Count > 0 AndAlso
@@ -87,8 +87,15 @@ Partial Friend Class SettingWindow
                         AutoResetMassag = row(0)
                     ElseIf (row(1) = "SelectSms") Then
                         If Not (row(0) Is DBNull.Value) Then
-                            SelectSms1 = row(0)
+                            Config.Sms.Provider = row(0)
                         End If
+                    ElseIf row(1) = "SmsUsername" AndAlso Not (row(0) Is DBNull.Value) Then
+                        ' The SMS panel's login and line (SendSms).
+                        Config.Sms.Username = row(0)
+                    ElseIf row(1) = "SmsPassword" AndAlso Not (row(0) Is DBNull.Value) Then
+                        Config.Sms.Password = row(0)
+                    ElseIf row(1) = "SmsSenderNumber" AndAlso Not (row(0) Is DBNull.Value) Then
+                        Config.Sms.SenderNumber = row(0)
                     ElseIf row(1) = "hamrahkart_username" Then
                         If Not (row(0) Is DBNull.Value) Then
 
@@ -305,9 +312,9 @@ Partial Friend Class SettingWindow
                         ' Only the exact text "English" selects English. Any other non-null text
                         ' selects Persian, and a null row leaves the language unchanged.
                         If row(0) = "English" Then
-                            SettingItems.KioskLanguage = Languages.English
+                            Config.Language = Languages.En
                         Else
-                            SettingItems.KioskLanguage = Languages.Persian
+                            Config.Language = Languages.Fa
                         End If
                     End If
                 Next
@@ -417,9 +424,9 @@ Partial Friend Class SettingWindow
                 ' PrinterNameSign as user, AutoReset as password.
                 ConnectionString = "Data Source=" & PrinterName & PrinterNameChip & ";Initial Catalog=" & AutoResetMassag & ";User ID=" & PrinterNameSign & ";Password=" & AutoReset & ";"
                 If ConnectionString = "" Then
-                    TextOK = "Error"
-                    TextError = "The server connection settings are empty."
-                    MSGBTN = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
+                    c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = "Error"
+                    c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "The server connection settings are empty."
+                    c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                 End If
 
                 ' The defaults below apply only when a key is missing from appSettings. A key that
@@ -467,7 +474,7 @@ Partial Friend Class SettingWindow
             Return True
         Catch ex As Exception
             ex.Source = "ReadSettingItems"
-            WriteToErrorLog(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
             Return False
         End Try
     End Function

@@ -39,8 +39,8 @@ Public Class TableNumberPage
 
     Private Sub TableNumberPage_Loaded(sender As Object, e As RoutedEventArgs) Handles Me.Loaded
         Try 'Fixing width and height
-            Me.Width = Tools.WidthSetting
-            Me.Height = Tools.HeightSetting
+            Me.Width = ScreenWidth
+            Me.Height = ScreenHeight
 
             Dim bk0 As ImageBrush = New ImageBrush(New BitmapImage(New Uri(AppDomain.CurrentDomain.BaseDirectory + "BK\table_number.png")))
             Me.Background = bk0
@@ -48,50 +48,50 @@ Public Class TableNumberPage
             MainGrid.HorizontalAlignment = HorizontalAlignment.Center
             ' Centers a 1024-unit design height vertically. With HeightSetting 1080 and Scale.Y 1,
             ' the top margin is (1080 - 1024) / 2 = 28.
-            MainGrid.Margin = New Thickness(0, Decimal.Divide(Convert.ToDecimal(Tools.HeightSetting) - (Convert.ToDecimal(1024) * Tools.Scale.Y), 2), 0, 0)
+            MainGrid.Margin = New Thickness(0, Decimal.Divide(Convert.ToDecimal(ScreenHeight) - (Convert.ToDecimal(1024) * ScreenScale.HeightRatio), 2), 0, 0)
 
             Dim TitleImage As Image = New Image()
             Dim bm As BitmapImage = New BitmapImage()
-            bm = Tools.ResizeImage("LANG\otch_title.png", Rotation.Rotate0)
+            bm = LoadImage("LANG\otch_title.png", Rotation.Rotate0)
             TitleImage.Width = bm.PixelWidth
             TitleImage.Height = bm.PixelHeight
             TitleImage.Source = bm
-            TitleImage.Margin = New Thickness(0, 186 * Tools.Scale.Y, 0, 0)
+            TitleImage.Margin = New Thickness(0, 186 * ScreenScale.HeightRatio, 0, 0)
             TitleImage.VerticalAlignment = VerticalAlignment.Top
             TitleImage.HorizontalAlignment = HorizontalAlignment.Center
             MainGrid.Children.Add(TitleImage)
 
             ' The values are stored as Integer, so scaled positions are rounded. Scale.X 1.5 gives
             ' -225, 0 and 225.
-            Dim ColumnX() As Integer = {-150 * Tools.Scale.X, 0, 150 * Tools.Scale.X}
+            Dim ColumnX() As Integer = {-150 * ScreenScale.WidthRatio, 0, 150 * ScreenScale.WidthRatio}
             ' RowY(0) is the bottom row, used only by digit 0. RowY(1) to RowY(3) hold 1-3, 4-6
             ' and 7-9.
-            Dim RowY() As Integer = {731 * Tools.Scale.Y, 509 * Tools.Scale.Y, 583 * Tools.Scale.Y, 657 * Tools.Scale.Y}
+            Dim RowY() As Integer = {731 * ScreenScale.HeightRatio, 509 * ScreenScale.HeightRatio, 583 * ScreenScale.HeightRatio, 657 * ScreenScale.HeightRatio}
 
             ' These four arrays must stay in the same order. Index i is digit i, and the last
             ' entry is the delete key, which the loop below skips.
             Dim Numbers() As Image = {Number0, Number1, Number2, Number3, Number4, Number5, Number6, Number7, Number8, Number9, NumberDel}  'Setting All variable to one Array
             Dim NumbersName() As String = {"Number0", "Number1", "Number2", "Number3", "Number4", "Number5", "Number6", "Number7", "Number8", "Number9", "NumberDel"}
-            Dim NumberMarginX() As Integer = {ColumnX(1), ColumnX(0), ColumnX(1), ColumnX(2), ColumnX(0), ColumnX(1), ColumnX(2), ColumnX(0), ColumnX(1), ColumnX(2), 300 * Tools.Scale.X}
-            Dim NumberMarginY() As Integer = {RowY(0), RowY(1), RowY(1), RowY(1), RowY(2), RowY(2), RowY(2), RowY(3), RowY(3), RowY(3), 411 * Tools.Scale.Y}
+            Dim NumberMarginX() As Integer = {ColumnX(1), ColumnX(0), ColumnX(1), ColumnX(2), ColumnX(0), ColumnX(1), ColumnX(2), ColumnX(0), ColumnX(1), ColumnX(2), 300 * ScreenScale.WidthRatio}
+            Dim NumberMarginY() As Integer = {RowY(0), RowY(1), RowY(1), RowY(1), RowY(2), RowY(2), RowY(2), RowY(3), RowY(3), RowY(3), 411 * ScreenScale.HeightRatio}
 
             'Set Different properties for Numbers
             For i = 0 To Numbers.Length - 2
                 Numbers(i).Name = NumbersName(i)
                 Numbers(i).VerticalAlignment = VerticalAlignment.Top
                 Numbers(i).HorizontalAlignment = HorizontalAlignment.Center
-                Numbers(i).Width = 64 * Tools.Scale.X
-                Numbers(i).Height = 64 * Tools.Scale.Y
+                Numbers(i).Width = 64 * ScreenScale.WidthRatio
+                Numbers(i).Height = 64 * ScreenScale.HeightRatio
                 Dim btm As BitmapImage = New BitmapImage()
 
-                btm = Tools.ResizeImage("LANG\otch_clnb.png", Rotation.Rotate0)
+                btm = LoadImage("LANG\otch_clnb.png", Rotation.Rotate0)
                 Numbers(i).Source = btm
                 Numbers(i).Margin = New Thickness(NumberMarginX(i), NumberMarginY(i), 0, 0)
                 ' If adding one key fails, it is reported and the remaining keys are still added.
                 Try
                     MainGrid.Children.Add(Numbers(i))
                 Catch ex As Exception
-                    Tools.ErrorReport(ex, False)
+                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 End Try
             Next
 
@@ -100,23 +100,23 @@ Public Class TableNumberPage
             Numbers(Numbers.Length - 1).VerticalAlignment = VerticalAlignment.Top
             Numbers(Numbers.Length - 1).HorizontalAlignment = HorizontalAlignment.Center
             bm = New BitmapImage()
-            bm = Tools.ResizeImage("ХТМЛь\returnback.png", Rotation.Rotate0)
+            bm = LoadImage("ХТМЛь\returnback.png", Rotation.Rotate0)
             Numbers(Numbers.Length - 1).Source = bm
 
-            Numbers(Numbers.Length - 1).Width = 64 * Tools.Scale.X
-            Numbers(Numbers.Length - 1).Height = 64 * Tools.Scale.Y
+            Numbers(Numbers.Length - 1).Width = 64 * ScreenScale.WidthRatio
+            Numbers(Numbers.Length - 1).Height = 64 * ScreenScale.HeightRatio
             Numbers(Numbers.Length - 1).Margin = New Thickness(NumberMarginX(Numbers.Length - 1), NumberMarginY(Numbers.Length - 1), 0, 0)
 
             Dim numManegor = MainGrid.Children.Add(Numbers(Numbers.Length - 1))
 
             'Setting Background of text box
             bm = New BitmapImage()
-            bm = Tools.ResizeImage("lang\otch_kl.png", Rotation.Rotate0)
+            bm = LoadImage("lang\otch_kl.png", Rotation.Rotate0)
 
             NumBack.Width = bm.PixelWidth
             NumBack.Height = bm.PixelHeight
             NumBack.Source = bm
-            NumBack.Margin = New Thickness(0, 525 * Tools.Scale.Y, 0, 0)
+            NumBack.Margin = New Thickness(0, 525 * ScreenScale.HeightRatio, 0, 0)
             NumBack.VerticalAlignment = VerticalAlignment.Top
             NumBack.HorizontalAlignment = HorizontalAlignment.Center
             ' NumBack is added after the keys, so it draws above them. With hit testing off,
@@ -128,11 +128,11 @@ Public Class TableNumberPage
             'Set Yes and No Button
             bm = New BitmapImage()
             Approve.Name = "Approve"
-            bm = Tools.ResizeImage("LANG\otch_soglas.png", Rotation.Rotate0)
+            bm = LoadImage("LANG\otch_soglas.png", Rotation.Rotate0)
             Approve.Width = bm.PixelWidth
             Approve.Height = bm.PixelHeight
             Approve.Source = bm
-            Approve.Margin = New Thickness(680 * Tools.Scale.X, 598 * Tools.Scale.Y, 0, 0)
+            Approve.Margin = New Thickness(680 * ScreenScale.WidthRatio, 598 * ScreenScale.HeightRatio, 0, 0)
             Approve.VerticalAlignment = VerticalAlignment.Top
             Approve.HorizontalAlignment = HorizontalAlignment.Center
             Dim apve = MainGrid.Children.Add(Approve)
@@ -140,28 +140,28 @@ Public Class TableNumberPage
 
             bm = New BitmapImage()
             Deny.Name = "Deny"
-            bm = Tools.ResizeImage("LANG\otch_cnv.png", Rotation.Rotate0)
+            bm = LoadImage("LANG\otch_cnv.png", Rotation.Rotate0)
             Deny.Width = bm.PixelWidth
             Deny.Height = bm.PixelHeight
             Deny.Source = bm
-            Deny.Margin = New Thickness(-700 * Tools.Scale.X, 107 * Tools.Scale.Y, 0, 0)
+            Deny.Margin = New Thickness(-700 * ScreenScale.WidthRatio, 107 * ScreenScale.HeightRatio, 0, 0)
             Deny.VerticalAlignment = VerticalAlignment.Top
             Deny.HorizontalAlignment = HorizontalAlignment.Center
 
             Dim de = MainGrid.Children.Add(Deny)
 
-            TableText.Width = 245 * Tools.Scale.X
-            TableText.Height = 64 * Tools.Scale.Y
+            TableText.Width = 245 * ScreenScale.WidthRatio
+            TableText.Height = 64 * ScreenScale.HeightRatio
             TableText.Background = Brushes.Transparent
 
-            If Tools.LangCulture.Culture = Tools.Languages.En Then
-                TableText.Margin = New Thickness(0, 420 * Tools.Scale.Y, 0, 0)
-                TableText.FontFamily = New FontFamily(Tools.LangCulture.AmountFont)
-                TableText.FontSize = 42 * Tools.Scale.X
+            If Config.Language = Languages.En Then
+                TableText.Margin = New Thickness(0, 420 * ScreenScale.HeightRatio, 0, 0)
+                TableText.FontFamily = New FontFamily(Config.FontName)
+                TableText.FontSize = 42 * ScreenScale.WidthRatio
             Else
-                TableText.Margin = New Thickness(-10, 405 * Tools.Scale.Y, 0, 0)
+                TableText.Margin = New Thickness(-10, 405 * ScreenScale.HeightRatio, 0, 0)
                 TableText.FontFamily = New FontFamily("Arial")
-                TableText.FontSize = 44 * Tools.Scale.X
+                TableText.FontSize = 44 * ScreenScale.WidthRatio
 
             End If
 
@@ -184,7 +184,7 @@ Public Class TableNumberPage
                 TableText.Text = "_"
             End If
             'Setting Events
-            If Tools.TouchScreen Then
+            If IsTouchScreen Then
                 AddHandler Approve.TouchUp, AddressOf Approve_Up
                 AddHandler Deny.TouchUp, AddressOf Deny_Up
 
@@ -218,7 +218,7 @@ Public Class TableNumberPage
         Catch ex As Exception
             ' The exception's Source is overwritten with a fixed tag before it is reported.
             ex.Source = "  2009  "
-            Tools.ErrorReport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -233,16 +233,16 @@ Public Class TableNumberPage
             ' The previously pressed key gets its normal image back first.
             If TableSelectedNum IsNot Nothing Then
                 If TableSelectedNum.Name = "NumberDel" Then
-                    bm = Tools.ResizeImage("ХТМЛь\returnback.png", Rotation.Rotate0)
+                    bm = LoadImage("ХТМЛь\returnback.png", Rotation.Rotate0)
                 Else
-                    bm = Tools.ResizeImage("LANG\otch_clnb.png", Rotation.Rotate0)
+                    bm = LoadImage("LANG\otch_clnb.png", Rotation.Rotate0)
                 End If
 
                 TableSelectedNum.Source = bm
             End If
 
             bm = New BitmapImage()
-            bm = Tools.ResizeImage("ХТМЛь\returnbackPre.png", Rotation.Rotate0)
+            bm = LoadImage("ХТМЛь\returnbackPre.png", Rotation.Rotate0)
             NumberDel.Source = bm
             TableSelectedNum = sender
 
@@ -264,27 +264,27 @@ Public Class TableNumberPage
 
         Catch ex As Exception
             ex.Source = "  1732  "
-            Tools.ErrorReport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
     Private Sub Ima_Phone_Del_Down(sender As Image, e As EventArgs)
         ' Notices are queued at Background priority, so they run after pending input and render
         ' work rather than inside this handler.
-        Xenticate.Dispatcher.BeginInvoke(DispatcherPriority.Background, New Xenticate.NoticeHandler(Sub(c)
-                                                                                                        Xenticate.MessageNotice(c)
-                                                                                                    End Sub), Xenticate.NoticeCodes.DeleteDown)
+        Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(Sub(c)
+                                                                                                        Sound.PlaySound(c)
+                                                                                                    End Sub), Sound.EffectName.DeleteDown)
         Dim bm = New BitmapImage()
-        bm = Tools.ResizeImage("ХТМЛь\returnbackPre.png", Rotation.Rotate0)
+        bm = LoadImage("ХТМЛь\returnbackPre.png", Rotation.Rotate0)
         NumberDel.Source = bm
     End Sub
 
     Private Sub Ima_Phone_Down(sender As Image, e As EventArgs)
-        Xenticate.Dispatcher.BeginInvoke(DispatcherPriority.Background, New Xenticate.NoticeHandler(Sub(c)
-                                                                                                        Xenticate.MessageNotice(c)
-                                                                                                    End Sub), Xenticate.NoticeCodes.NumberDown)
+        Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(Sub(c)
+                                                                                                        Sound.PlaySound(c)
+                                                                                                    End Sub), Sound.EffectName.NumberDown)
         Dim bm = New BitmapImage()
-        bm = Tools.ResizeImage("лань\otch_chr_prs.png", Rotation.Rotate0)
+        bm = LoadImage("лань\otch_chr_prs.png", Rotation.Rotate0)
         sender.Source = bm
     End Sub
 
@@ -297,16 +297,16 @@ Public Class TableNumberPage
             ' Restores the previously pressed key before the sender becomes the selected key.
             If TableSelectedNum IsNot Nothing Then
                 If TableSelectedNum.Name = "NumberDel" Then
-                    bm = Tools.ResizeImage("ХТМЛь\returnback.png", Rotation.Rotate0)
+                    bm = LoadImage("ХТМЛь\returnback.png", Rotation.Rotate0)
                 Else
-                    bm = Tools.ResizeImage("LANG\otch_chr.png", Rotation.Rotate0)
+                    bm = LoadImage("LANG\otch_chr.png", Rotation.Rotate0)
                 End If
 
                 TableSelectedNum.Source = bm
             End If
 
             bm = New BitmapImage()
-            bm = Tools.ResizeImage("лань\otch_chr_prs.png", Rotation.Rotate0)
+            bm = LoadImage("лань\otch_chr_prs.png", Rotation.Rotate0)
             sender.Source = bm
             TableSelectedNum = sender
 
@@ -327,9 +327,9 @@ Public Class TableNumberPage
             ' Complete means no "_" is shown, which, given the loop above, holds once at least one
             ' digit is present. The TableComplete alert is queued on every such press.
             If Not TableText.Text.Contains("_") Then
-                Xenticate.Dispatcher.BeginInvoke(DispatcherPriority.Background, New Xenticate.NoticeHandler(Sub(c)
-                                                                                                                Xenticate.MessageAlert(c)
-                                                                                                            End Sub), Xenticate.AlertCodes.TableComplete)
+                Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(Sub(c)
+                                                                                                                Sound.PlaySound(c)
+                                                                                                            End Sub), Sound.VoiceName.TableComplete)
                 TableComplete = True
             Else
                 TableComplete = False
@@ -337,7 +337,7 @@ Public Class TableNumberPage
             sender.Source = bm
         Catch ex As Exception
             ex.Source = "  1765  "
-            Tools.ErrorReport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -352,14 +352,14 @@ Public Class TableNumberPage
             ' set.
             TableTimer.Stop()
             GLobalTimers.Stop()
-            Xenticate.Dispatcher.BeginInvoke(DispatcherPriority.Background, New Xenticate.NoticeHandler(Sub(c)
-                                                                                                            Xenticate.MessageNotice(c)
-                                                                                                        End Sub), Xenticate.NoticeCodes.ButtonUp)
+            Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(Sub(c)
+                                                                                                            Sound.PlaySound(c)
+                                                                                                        End Sub), Sound.EffectName.ButtonUp)
             TableNum = TableText.Text.Replace("_", "")
             If TableNum = "" Then
-                Xenticate.Dispatcher.BeginInvoke(DispatcherPriority.Background, New Xenticate.NoticeHandler(Sub(c)
-                                                                                                                Xenticate.MessageAlert(c)
-                                                                                                            End Sub), Xenticate.AlertCodes.TableEmpty)
+                Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(Sub(c)
+                                                                                                                Sound.PlaySound(c)
+                                                                                                            End Sub), Sound.VoiceName.TableEmpty)
 
                 ' LastClick is shared with Deny_Up and set only by these two handlers. The first
                 ' confirm or cancel wins, and later presses raise nothing until the owner clears
@@ -378,7 +378,7 @@ Public Class TableNumberPage
 
         Catch ex As Exception
             ex.Source = "  1790  "
-            Tools.ErrorReport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
     Private Sub Deny_Up()
@@ -386,16 +386,16 @@ Public Class TableNumberPage
         Try
             TableTimer.Stop()
             GLobalTimers.Stop()
-            Xenticate.Dispatcher.BeginInvoke(DispatcherPriority.Background, New Xenticate.NoticeHandler(Sub(c)
-                                                                                                            Xenticate.MessageNotice(c)
-                                                                                                        End Sub), Xenticate.NoticeCodes.ButtonUp)
+            Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(Sub(c)
+                                                                                                            Sound.PlaySound(c)
+                                                                                                        End Sub), Sound.EffectName.ButtonUp)
             If Not LastClick Then
                 LastClick = True
                 RaiseEvent DenyDown()
             End If
         Catch ex As Exception
             ex.Source = "  1846  "
-            Tools.ErrorReport(ex, False)
+            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 End Class

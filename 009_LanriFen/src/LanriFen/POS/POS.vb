@@ -13,28 +13,6 @@ Public Class POS
         Public Amount As Long
         Public IBAN As String
     End Structure
-    ''' <summary>
-    ''' The result passed to OnDone and WaiteforAck. A locally ended wait fills only ResponseFa and
-    ''' ResponseCode.
-    ''' </summary>
-    Public Structure POSResponseData
-        Public Successful As Boolean
-        Public CardNumber As String
-        Public CardNumberFull As String
-        Public AffectedAmount As Integer
-        Public Amount As Integer
-        Public SNumber As String
-        Public TraceNumber As String
-        Public RRN As String
-        Public TerminalID As String
-        Public ResponseCode As Integer
-        Public ResponseFa As String
-        Public ResponseEn As String
-        Public DateAndTime As String
-        Public Date_Fa As String
-        Public [Date] As String
-        Public Time As String
-    End Structure
     Private PortType As String
     Private IPValorCOMName As String
     Private PortValorBoudrate As String
@@ -74,7 +52,7 @@ Public Class POS
             ' COM terminal is created.
             PortType = _PortType : IPValorCOMName = _IPValorCOMName : PortValorBoudrate = _PortValorBoudrate : BankName = _BankName : ProtocolType = _ProtocolType : NewVerification = _NewVerification : Line_QR = _Line_QR : PurchaseID = _PurchaseID : RegistrationID = _RegistrationID : SerialNo = _SerialNo : TerminalNo = _TerminalNo : AcceptorID = _AcceptorID
         Catch ex As Exception
-            ex.Source = "نمایه 6" : globals.SavesRR(ex, False)
+            ex.Source = "نمایه 6" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -90,7 +68,7 @@ Public Class POS
 
         Dim Show As Integer = 0
         Try
-            If globals.Read_Config.ShowLog Then
+            If SettingItems.IsLogEnabled Then
                 Try
                     ' start
                     If writer IsNot Nothing Then
@@ -126,7 +104,7 @@ Public Class POS
                     oFileStream.Close()
                     ' end
                 Catch ex As Exception
-                    ex.Source = "نمایه 7" : globals.SavesRR(ex, False)
+                    ex.Source = "نمایه 7" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 End Try
             End If
 
@@ -141,7 +119,7 @@ Public Class POS
 
             Show = Show + 1
 
-            If globals.Read_Config.PayOTestTariff Then
+            If SettingItems.IsTestModePcPos Then
                 If BankName = "Bank5" Then
                     ' Arrays are references, so the test tariff overwrites the caller's own Amount
                     ' array. Bank5 gets 10000 and any other bank 2000; if there is a second share,
@@ -196,7 +174,7 @@ Public Class POS
             Show = Show + 1
 
         Catch ex As Exception
-            ex.Source = "نمایه 8" & Show : globals.SavesRR(ex, False)
+            ex.Source = "نمایه 8" & Show : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -233,62 +211,57 @@ Public Class POS
                     ' waits 400 ms before a new instance is created on the same port name.
                     Dim ms = theSamanPOS.Port_Dispose : theSamanPOS.PortClose() : ms = theSamanPOS.Port_Dispose : Threading.Thread.Sleep(400)
                 End If
-                If PortType = "COM" Then
-                    theSamanPOS = New POSSaman(IPValorCOMName, CInt(PortValorBoudrate), PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
+                If PortType <> "IR" Then
+                    theSamanPOS = New POSSaman(IPValorCOMName, PurchaseID, NewVerification, BarcodeAmount_1, Line_QR, CInt(globals.DateFa), Now.Hour)
                     Call theSamanPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, IBANSList.ToArray, RegistrationID, PurchaseIDList.ToArray)
                 Else
-                    ' Any PortType other than "COM" takes this branch, and the address is passed
-                    ' with a "TCPIP-" prefix.
-                    theSamanPOS = New POSSaman("TCPIP-" & IPValorCOMName, PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
+                    ' "IR" is a terminal on the network: IPValorCOMName is its address and
+                    ' PortValorBoudrate its TCP port.
+                    theSamanPOS = New POSSaman(IPValorCOMName, CInt(PortValorBoudrate), PurchaseID, NewVerification, BarcodeAmount_1, Line_QR, CInt(globals.DateFa), Now.Hour)
                     Call theSamanPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, IBANSList.ToArray, RegistrationID, PurchaseIDList.ToArray)
                 End If
             ElseIf BankName = "Bank3" Then
-                If PortType = "COM" Then
-                    theMellatPOS = New POSMellat(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
-                    Call theMellatPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
-                Else
-                    theMellatPOS = New POSMellat("TCPIP-" & IPValorCOMName, NewVerification)
-                    Call theMellatPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
-                End If
+                theMellatPOS = New POSMellat(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
+                Call theMellatPOS.PayAmount(AmountsList.ToArray, New String() {}, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, False)
             ElseIf BankName = "Bank1" Then
-                If PortType = "COM" Then
-                    theParsianPOS = New POSParsian(IPValorCOMName, CInt(PortValorBoudrate), PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
+                If PortType <> "IR" Then
+                    theParsianPOS = New POSParsian(IPValorCOMName, PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
                     Call theParsianPOS.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, IBANSList.ToArray, RegistrationID, PurchaseIDList.ToArray)
                 Else
-                    theParsianPOS = New POSParsian("TCPIP-" & IPValorCOMName, PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
+                    theParsianPOS = New POSParsian(IPValorCOMName, CInt(PortValorBoudrate), PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
                     Call theParsianPOS.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, IBANSList.ToArray, RegistrationID, PurchaseIDList.ToArray)
                 End If
 
             ElseIf BankName = "Bank5" Then
-                If PortType = "COM" Then
-                    thePasargadPOS = New POSPasargad(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
+                If PortType <> "IR" Then
+                    thePasargadPOS = New POSPasargad(IPValorCOMName, NewVerification)
                     thePasargadPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 Else
-                    thePasargadPOS = New POSPasargad("TCPIP-" & IPValorCOMName, NewVerification)
+                    thePasargadPOS = New POSPasargad(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
                     thePasargadPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
 
             ElseIf BankName = "Bank6" Then
-                If PortType = "COM" Then
-                    theIranKishPOS = New POSIranKish(IPValorCOMName, CInt(PortValorBoudrate), NewVerification, SerialNo, AcceptorID, TerminalNo)
+                If PortType <> "IR" Then
+                    theIranKishPOS = New POSIranKish(IPValorCOMName, NewVerification, SerialNo, AcceptorID, TerminalNo)
                     Call theIranKishPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 Else
-                    theIranKishPOS = New POSIranKish("TCPIP-" & IPValorCOMName, NewVerification, SerialNo, AcceptorID, TerminalNo)
+                    theIranKishPOS = New POSIranKish(IPValorCOMName, CInt(PortValorBoudrate), NewVerification, SerialNo, AcceptorID, TerminalNo)
                     Call theIranKishPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
 
             ElseIf BankName = "Bank8" Then
-                If PortType = "COM" Then
-                    theOmidPay = New POSOmidPay(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
+                If PortType <> "IR" Then
+                    theOmidPay = New POSOmidPay(IPValorCOMName, NewVerification, SerialNo, AcceptorID, TerminalNo)
                     theOmidPay.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 Else
-                    theOmidPay = New POSOmidPay("TCPIP-" & IPValorCOMName, NewVerification, SerialNo, AcceptorID, TerminalNo)
+                    theOmidPay = New POSOmidPay(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
                     theOmidPay.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
             ElseIf BankName = "Bank9" Then
-                ' Bank9 is handled only over COM. With any other PortType, no terminal object is
-                ' created for it.
-                If PortType = "COM" Then
+                ' Bank9 is handled only on the network. With any other PortType, no terminal
+                ' object is created for it.
+                If PortType = "IR" Then
                     theSadad = New POSSadad(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
                     theSadad.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
@@ -298,16 +271,16 @@ Public Class POS
                     ' instance is created.
                     theNovinPOS.Port_Dispose() : theNovinPOS.Port_Dispose() : Threading.Thread.Sleep(400)
                 End If
-                If PortType = "COM" Then
-                    theNovinPOS = New POSNovin(IPValorCOMName, CInt(PortValorBoudrate), NewVerification, PurchaseID, Nothing, Nothing)
+                If PortType <> "IR" Then
+                    theNovinPOS = New POSNovin(IPValorCOMName, NewVerification, SerialNo, AcceptorID, TerminalNo)
                     theNovinPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 Else
-                    theNovinPOS = New POSNovin("TCPIP-" & IPValorCOMName, NewVerification, PurchaseID, Nothing, Nothing, Nothing)
+                    theNovinPOS = New POSNovin(IPValorCOMName, CInt(PortValorBoudrate), NewVerification, SerialNo, AcceptorID, TerminalNo)
                     theNovinPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
             End If
         Catch ex As Exception
-            ex.Source = "نمایه 9" : globals.SavesRR(ex, False)
+            ex.Source = "نمایه 9" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
     End Sub
@@ -353,7 +326,7 @@ Public Class POS
                     oFileStream.Close()
                     ' end
                 Catch ex As Exception
-                    ex.Source = "نمایه 7" : globals.SavesRR(ex, False)
+                    ex.Source = "نمایه 7" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 End Try
                 ' Ends the wait with the "ExitPOS" message. Because Elapsed runs on a thread-pool
                 ' thread, any OnDone raised from here arrives off the WPF UI thread.
@@ -362,7 +335,7 @@ Public Class POS
 
             End If
         Catch ex As Exception
-            ex.Source = "نمایه 11" : globals.SavesRR(ex, False)
+            ex.Source = "نمایه 11" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
@@ -398,7 +371,7 @@ Public Class POS
                 RaiseEvent OnDone(SamanData)
             End If
         Catch ex As Exception
-            ex.Source = "نمایه 12" : globals.SavesRR(ex, False)
+            ex.Source = "نمایه 12" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
 
     End Sub
@@ -447,7 +420,7 @@ Public Class POS
                 RaiseEvent OnDone(SamanData)
             End If
 
-            If globals.Read_Config.ShowLog Then
+            If SettingItems.IsLogEnabled Then
                 Try
                     ' start
                     If writer IsNot Nothing Then
@@ -479,11 +452,11 @@ Public Class POS
                     oFileStream.Close()
                     ' end
                 Catch ex As Exception
-                    ex.Source = "نمایه 7" : globals.SavesRR(ex, False)
+                    ex.Source = "نمایه 7" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
                 End Try
             End If
         Catch ex As Exception
-            ex.Source = "نمایه 14" : globals.SavesRR(ex, False)
+            ex.Source = "نمایه 14" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try
     End Sub
 
