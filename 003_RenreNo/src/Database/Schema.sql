@@ -1047,3 +1047,43 @@ GO
 -- in the insurance base.
 CREATE TABLE StaffCosts (CostName nvarchar(50) NOT NULL, PayOrDeduct nvarchar(20) NOT NULL)
 GO
+
+-- ---- 003_RenreNo touch order screen and payment (issue 5: TouchView, SetPayBill, SMSOrder, ...) ----
+
+-- The partner companies the payment dialog offers (SetPayBill: the 30 newest active ones).
+CREATE TABLE companies (
+    id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CompanyName nvarchar(200) NULL,
+    activem bit NOT NULL DEFAULT 1
+)
+GO
+
+-- The orders the order-ready text is sent for (SMSOrder): an order of a branch and its client, its
+-- days (yyyyMMdd numbers) and its receipt status (Ix_Printed: 1 printed, 2 delivered).
+CREATE TABLE OD_Orders (
+    Or_ID int NOT NULL PRIMARY KEY,
+    Cl_ID int NULL,
+    Br_ID int NULL,
+    Or_Status int NULL
+)
+GO
+
+CREATE TABLE RCPT_Customers (
+    Cl_ID int NOT NULL PRIMARY KEY,
+    Cust_Phone1 nvarchar(20) NULL,
+    Cust_FName nvarchar(100) NULL
+)
+GO
+
+CREATE TABLE OD_Dates (
+    Or_ID int NOT NULL,
+    Date_Date int NOT NULL,
+    Date_isOperated bit NULL
+)
+GO
+
+CREATE TABLE OD_ReceiptStatus (
+    Ix_Code int NOT NULL PRIMARY KEY,
+    Ix_Printed int NULL
+)
+GO

@@ -54,8 +54,9 @@ Public Class CancelPrint
                 Exit Sub
             End If
 
-            ' The first paper size the printer reports is always used.
-            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(0)
+            ' The first paper size the printer reports is used; a first size of no area (CUPS
+            ' queues list their custom size first, 0 x 0) gives way to the next one that has one.
+            PrintDoc.DefaultPageSettings.PaperSize = If(PrintDoc.PrinterSettings.PaperSizes.Cast(Of PaperSize)().FirstOrDefault(Function(p) p.Width > 0 AndAlso p.Height > 0), PrintDoc.PrinterSettings.PaperSizes(0))
 
             If FastPrint = False Then
                 ' The preview dialog does its own printing, so its result is not needed.

@@ -73,6 +73,15 @@ Namespace RenreNo
         Public Sub WriteToErrorLogFile(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
             CurrentLogger.LogException(ex, showMessage)
         End Sub
+        Public Sub MsgError(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            CurrentLogger.LogException(ex, showMessage)
+        End Sub
+        Public Sub MSG_OK_Data(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            CurrentLogger.LogException(ex, showMessage)
+        End Sub
+        Public Sub ErrorDialog(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            CurrentLogger.LogException(ex, showMessage)
+        End Sub
     End Module
 
     ''' <summary>The log as ErrHand.WriteErr.</summary>

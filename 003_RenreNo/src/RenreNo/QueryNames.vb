@@ -24,6 +24,138 @@ Namespace RenreNo
         Public Function R(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
             Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
         End Function
+        Public Function ExcSql(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function ExecuteTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function Get_DataTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function GetData_Permit(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function SelectFromDB(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function SqlQuery(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function LoadTableToDataTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function sqlGetDateTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function dbQueryMeat(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function DoDatabaseWork(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function table_read(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function table_readMain(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function DB3Public(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function GetPLCategoryTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function GetRow(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function ShowMessage(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
+            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        End Function
+        Public Function table_readOldApps(ByVal sqlText As String) As Object
+            Return A.ExecuteQuery(sqlText, True)
+        End Function
+        ''' <summary>The rows of a table by its name.</summary>
+        Public Function GetDataStructure(ByVal tableName As String, Optional ByVal returnTable As Boolean = True) As Object
+            Return A.ExecuteQuery("SELECT * FROM " & tableName, returnTable)
+        End Function
+
+        ' The last query's failure (message, box style and title) under the names the screens read it by.
+        Public ReadOnly Property AccessErrorEx As String
+            Get
+                Return A.DataAccess.ErrorMessage
+            End Get
+        End Property
+        Public ReadOnly Property ExpMsg As String
+            Get
+                Return A.DataAccess.ErrorMessage
+            End Get
+        End Property
+        Public ReadOnly Property db3Error As String
+            Get
+                Return A.DataAccess.ErrorMessage
+            End Get
+        End Property
+        Public ReadOnly Property ErrorText As String
+            Get
+                Return A.DataAccess.ErrorMessage
+            End Get
+        End Property
+        Public ReadOnly Property LocalDB As String
+            Get
+                Return A.DataAccess.ErrorMessage
+            End Get
+        End Property
+        Public ReadOnly Property ApplicationGeneralErrorMessage As String
+            Get
+                Return A.DataAccess.ErrorMessage
+            End Get
+        End Property
+        Public ReadOnly Property Verb As MsgBoxStyle
+            Get
+                Return A.DataAccess.ErrorStyle
+            End Get
+        End Property
+        Public ReadOnly Property db3ErrorStyle As MsgBoxStyle
+            Get
+                Return A.DataAccess.ErrorStyle
+            End Get
+        End Property
+        Public ReadOnly Property ErrMsgStyle As MsgBoxStyle
+            Get
+                Return A.DataAccess.ErrorStyle
+            End Get
+        End Property
+        Public ReadOnly Property ErrorMsgStyle As MsgBoxStyle
+            Get
+                Return A.DataAccess.ErrorStyle
+            End Get
+        End Property
+        Public ReadOnly Property MsgStyleCritical As MsgBoxStyle
+            Get
+                Return A.DataAccess.ErrorStyle
+            End Get
+        End Property
+        Public ReadOnly Property MsgTitle As String
+            Get
+                Return A.DataAccess.ErrorTitle
+            End Get
+        End Property
+        Public ReadOnly Property db3ErrorTitle As String
+            Get
+                Return A.DataAccess.ErrorTitle
+            End Get
+        End Property
+        Public ReadOnly Property ErrMsgTitle As String
+            Get
+                Return A.DataAccess.ErrorTitle
+            End Get
+        End Property
+        Public ReadOnly Property ApplicationGeneralError As String
+            Get
+                Return A.DataAccess.ErrorTitle
+            End Get
+        End Property
     End Module
 
     ''' <summary>The query as DBManager.ReadSQL, with the failure's message, style and title and the log.</summary>

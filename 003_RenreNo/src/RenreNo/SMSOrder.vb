@@ -67,7 +67,7 @@ Public Class SMSOrder
                     ' Ix_Printed is 0 when no status row matches, so such orders take the Sms2
                     ' branch.
                     If DR.Rows(0).Item("Ix_Printed") = PO.PrintStatus.Printed Or DR.Rows(0).Item("Ix_Printed") = PO.PrintStatus.Delivered Then
-                        If PO.sa.Branch.Sms2 = "" Then
+                        If PO.sa.Branch.Sms = "" Then
                             SMS_TXT = "تعذر العثور على هذا العميل ( " & OrderNumber & " )"
                         Else
                             ' Only the first row is read, so with several dates the first row's

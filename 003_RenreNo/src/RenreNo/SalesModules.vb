@@ -64,9 +64,9 @@ Namespace RenreNo
         End Sub
     End Class
 
-    ''' <summary>The folders of the program's pictures.</summary>
+    ''' <summary>The folders of the program's pictures, closed by the system's separator (GDI+ opens them).</summary>
     Public NotInheritable Class CstSystem
-        Public Const C_FOLDER_IMAGE As String = "Images\"
+        Public Shared ReadOnly C_FOLDER_IMAGE As String = "Images" & IO.Path.DirectorySeparatorChar
     End Class
 
     ''' <summary>The cancel slip's texts, named texts of the program's resources.</summary>
@@ -156,5 +156,11 @@ Namespace RenreNo
     ''' <summary>The fonts the dialogs' layouts name.</summary>
     Public NotInheritable Class Tahoma14
         Public Const ContentText As String = "Tahoma"
+    End Class
+
+    ' Lists SelectedOrder declares and no code fills or reads.
+    Public Class tblOrder_List_Class
+    End Class
+    Public Class C64AdviseCostomer
     End Class
 End Namespace

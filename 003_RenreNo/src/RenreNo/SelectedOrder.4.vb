@@ -277,7 +277,7 @@ Partial Public Class SelectedOrder
         Next
     End Sub
 
-    Private Sub SelectedOrder_DonError(sender As System.Windows.Forms.DataGridView, e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub SelectedOrder_DonError(sender As System.Windows.Forms.DataGridView, e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGVOrderArchive.DataError
         ' A bad PersonalID_KioskID value is replaced with 0, written to DGVOrderArchive whatever
         ' grid raised the error. Other errors are only shown.
         If sender.Columns(e.ColumnIndex).Name = PersonalID_KioskIDCol.Name Then

@@ -11,7 +11,7 @@ Namespace RenreNo
 Partial Public Class SetPayBill
     Inherits Form
 
-    Private Sub Pay_Butt_Click(sender As Button, e As EventArgs)
+    Private Sub Pay_Butt_Click(sender As Button, e As EventArgs) Handles PayBon.Click, PayCard.Click, PayComplex.Click, PayCredit.Click, SaveButt.Click
         Try
 
             ' While the terminal is busy, no payment is recorded on this click. The user can only

@@ -187,11 +187,11 @@ Partial Public Class SetPayBill
 
 #End Region
 
-    Private Sub SelectAllCB_GotFocus(ByVal sender As TextBox, ByVal e As EventArgs)
+    Private Sub SelectAllCB_GotFocus(ByVal sender As TextBox, ByVal e As EventArgs) Handles DiscountTxt.GotFocus
         sender.SelectAll()
     End Sub
 
-    Private Sub DiscountChanged(ByVal sender As TextBox, ByVal e As EventArgs)
+    Private Sub DiscountChanged(ByVal sender As TextBox, ByVal e As EventArgs) Handles DiscountTxt.TextChanged
         Try
             ' Blank text, or text made only of commas, leaves Discount unchanged.
             If sender.Text.Replace(",", "") <> "" Then

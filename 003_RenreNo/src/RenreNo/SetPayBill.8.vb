@@ -11,7 +11,7 @@ Namespace RenreNo
 Partial Public Class SetPayBill
     Inherits System.Windows.Forms.Form
 
-    Private Sub NUDCustomerCode_ValueChanged(sender As System.Windows.Forms.NumericUpDown, e As System.EventArgs)
+    Private Sub NUDCustomerCode_ValueChanged(sender As System.Windows.Forms.NumericUpDown, e As System.EventArgs) Handles DiscountPer.ValueChanged
         Try
             ' The NumericUpDown value is taken as a percent of price plus tax and rounded to a
             ' multiple of 250. Convert.ToInt32 on a Decimal rounds halves to even. For example,
@@ -84,7 +84,7 @@ Partial Public Class SetPayBill
         If SelectedCustomer.Phone.Replace(StringTable.GetText(9781), "")(0) = StringTable.GetText(20714) Then MobileTxt.Text = SelectedCustomer.Phone
     End Sub
 
-    Private Sub AddedValueTaxTxt_TextChanged(sender As System.Windows.Forms.TextBox, e As System.EventArgs)
+    Private Sub AddedValueTaxTxt_TextChanged(sender As System.Windows.Forms.TextBox, e As System.EventArgs) Handles AddedValueTaxTxt.TextChanged, CourierCostTxt.TextChanged
         If sender.Text = "" Then
             ' Setting Text raises TextChanged again and goes to the Else branch. Reformatting the
             ' same value produces identical text, so no further event fires.
@@ -121,7 +121,7 @@ Partial Public Class SetPayBill
         End If
     End Sub
 
-    Private Sub DiscountTxt_Leave(txtD As System.Windows.Forms.TextBox, e As System.EventArgs)
+    Private Sub DiscountTxt_Leave(txtD As System.Windows.Forms.TextBox, e As System.EventArgs) Handles DiscountTxt.LostFocus
         Try
             If txtD.Text <> "" Then
                 Try
@@ -162,14 +162,14 @@ Partial Public Class SetPayBill
         End Try
     End Sub
 
-    Private Sub NUDCustomerCode_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub NUDCustomerCode_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles NUDCustomerCode.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter saves directly, passing Nothing for both arguments.
             SaveButt_Click(Nothing, Nothing)
         End If
     End Sub
 
-    Private Sub CBSaloon_SelectedIndexChanged(sender As System.Windows.Forms.ComboBox, e As System.EventArgs)
+    Private Sub CBSaloon_SelectedIndexChanged(sender As System.Windows.Forms.ComboBox, e As System.EventArgs) Handles CBDeliveryType.SelectedIndexChanged
         ' When the value is not an Integer, the saloon box is hidden and not reset.
         If TypeOf sender.SelectedValue Is Integer Then
             ' Only Employ keeps seating and pager selectable. Every other type clears both to

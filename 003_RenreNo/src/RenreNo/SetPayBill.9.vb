@@ -108,7 +108,7 @@ Partial Public Class SetPayBill
     ''' Does nothing in factor mode. Choosing a company whose value is an Integer shows the credit
     ''' button. Otherwise the button is hidden unless the user may pay on credit.
     ''' </summary>
-    Private Sub CBCompany_Selected_Changed(sender As ComboBox, e As EventArgs)
+    Private Sub CBCompany_Selected_Changed(sender As ComboBox, e As EventArgs) Handles CBCompany.SelectedIndexChanged
         If GetOption.Settings.FactorMode = False Then
             If sender.Text <> "" AndAlso TypeOf sender.SelectedValue Is Integer Then
                 PayCredit.Text = Translate.Text(TrSetPayBillLblCustomerCredit)
@@ -125,7 +125,7 @@ Partial Public Class SetPayBill
     ''' <summary>
     ''' Same logic as CBCompany_Selected_Changed.
     ''' </summary>
-    Private Sub CBCompany_Selected_Changed_1(sender As ComboBox, e As EventArgs)
+    Private Sub CBCompany_Selected_Changed_1(sender As ComboBox, e As EventArgs) Handles CBCompany.Validating
         If GetOption.Settings.FactorMode = False Then
             If sender.Text <> "" AndAlso TypeOf sender.SelectedValue Is Integer Then
                 PayCredit.Text = Translate.Text(TrSetPayBillLblCustomerCredit)
@@ -144,7 +144,7 @@ Partial Public Class SetPayBill
     ''' second column is taken as the id. With neither, 0 is used, which lists only delivery types
     ''' whose SaloonID is 0.
     ''' </summary>
-    Private Sub CBCompany_Selected_Changed_2(sender As ComboBox, e As EventArgs)
+    Private Sub CBCompany_Selected_Changed_2(sender As ComboBox, e As EventArgs) Handles CBSaloon.SelectedIndexChanged
         If sender.SelectedValue IsNot Nothing AndAlso TypeOf sender.SelectedValue Is Integer Then
 
 

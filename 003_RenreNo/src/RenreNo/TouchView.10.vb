@@ -5,7 +5,7 @@ Partial Public Class TouchView
     Private ostad As Threading.Thread
 
 
-    Private Sub SearchNumber_KeyDown(sender As TextBox, e As KeyEventArgs)
+    Private Sub SearchNumber_KeyDown(sender As TextBox, e As KeyEventArgs) Handles SearchNumber.KeyDown
 
         If e.KeyCode = Keys.Enter Then
             Try

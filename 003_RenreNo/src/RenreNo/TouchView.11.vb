@@ -101,7 +101,7 @@ Partial Public Class TouchView
         End Try
     End Sub
 
-    Public Sub _Reset_Click()
+    Public Sub _Reset_Click() Handles Reset.Click
         ' BeginInvoke queues Reset_Click on the form's UI thread and returns without waiting.
         BeginInvoke(New SubDelegate(AddressOf Reset_Click))
     End Sub

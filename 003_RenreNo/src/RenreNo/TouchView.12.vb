@@ -17,7 +17,7 @@ Partial Public Class TouchView
 
     Private Bespokenlist As List(Of Bespokens)
 
-    Private Sub DGVSelectedGoods_CellContentClick(ByVal sender As DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVSelectedGoods_CellContentClick(ByVal sender As DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVSelectedGoods.CellClick
 
         Dim _discount As Decimal
 

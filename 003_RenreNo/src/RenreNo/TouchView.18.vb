@@ -172,7 +172,7 @@ Partial Public Class TouchView
         End If
     End Sub
 
-    Private Sub TB_PreveiwKeyDown(sender As TextBox, e As KeyEventArgs)
+    Private Sub TB_PreveiwKeyDown(sender As TextBox, e As KeyEventArgs) Handles ElseBespokenTxt.KeyDown
         If (e.KeyCode = Keys.Enter) Then
             e.Handled = False
             e.SuppressKeyPress = False

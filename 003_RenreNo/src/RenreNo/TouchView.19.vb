@@ -8,7 +8,7 @@ Partial Public Class TouchView
 
     Dim cd966780a35c3e84236e916c57f77f724 As Boolean
 #Region "Select Button"
-    Private Sub ActivateButton(sender As System.Windows.Forms.Button, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ActivateButton(sender As System.Windows.Forms.Button, e As System.Windows.Forms.MouseEventArgs) Handles ReporPriceButt.Click, ReportNumberButt.Click, ReportReciepcButt.Click
         If sender.Name = ReporPriceButt.Name Then
             ' Only the price report is gated. If ReportsList contains one code or equals another,
             ' it goes ahead. If it equals a third code, message 47 is shown. Any other non-empty
@@ -68,7 +68,7 @@ Partial Public Class TouchView
     ''' <summary>
     ''' Opens the screen that matches the pressed button's name. Any other button does nothing.
     ''' </summary>
-    Private Sub SendButtonDown(sender As System.Windows.Forms.Button, e As System.EventArgs)
+    Private Sub SendButtonDown(sender As System.Windows.Forms.Button, e As System.EventArgs) Handles ReportButt.Click, GoodsButt.Click, StoreSettingButt.Click, AccountingButt.Click, StoreButt.Click, CustomersButt.Click
         If sender.Name = ReportButt.Name Then
             My.Forms.MainForm.OpenForm(My.Forms.FormReports)
         ElseIf sender.Name = GoodsButt.Name Then
@@ -104,7 +104,7 @@ Partial Public Class TouchView
     ''' <summary>
     ''' Checked means today's orders, so the date combos and their labels are hidden.
     ''' </summary>
-    Private Sub CBNowDate_CheckChanged(sender As System.Windows.Forms.CheckBox, e As System.EventArgs)
+    Private Sub CBNowDate_CheckChanged(sender As System.Windows.Forms.CheckBox, e As System.EventArgs) Handles CBNowDate.CheckedChanged
         Try
             Dim Date_TODAY As Integer
             If sender.Checked = True Then

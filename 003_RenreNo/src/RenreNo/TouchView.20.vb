@@ -2,7 +2,7 @@ Namespace RenreNo
 Partial Public Class TouchView
     Inherits System.Windows.Forms.Form
 
-    Public Sub CustomOrder_Click(ByVal sender As Button, ByVal e As System.EventArgs)
+    Public Sub CustomOrder_Click(ByVal sender As Button, ByVal e As System.EventArgs) Handles CustomOrder0.Click, CustomOrder1.Click, CustomOrder2.Click, CustomOrder3.Click, CustomOrder4.Click
 
         If Not sender.Tag Is Nothing AndAlso sender.Tag.ToString.Contains(lngstr(892978)) Then
             Reset_Click()

@@ -3,7 +3,7 @@ Namespace RenreNo
 Partial Public Class TouchView
     Inherits System.Windows.Forms.Form
 
-    Private Sub SearchName_TextChanged(ByVal sender As TextBox, ByVal e As KeyEventArgs)
+    Private Sub SearchName_TextChanged(ByVal sender As TextBox, ByVal e As KeyEventArgs) Handles SearchName.KeyDown, SearchCode.KeyDown
 
         If e Is Nothing OrElse e.KeyCode = Keys.Enter Then
 
@@ -106,7 +106,7 @@ Partial Public Class TouchView
 
     End Sub
 
-    Private Sub DGVCustomer_KeyDown(sender As DataGridView, e As KeyEventArgs)
+    Private Sub DGVCustomer_KeyDown(sender As DataGridView, e As KeyEventArgs) Handles DGVOrders.KeyDown, DGVPayBillOrders.KeyDown, DGVCanceledOrders.KeyDown
 
         If sender.Rows.Count <= 1 Then Exit Sub
 
@@ -120,7 +120,7 @@ Partial Public Class TouchView
 
     End Sub
 
-    Private Sub DGVTelSlip_KeyDown(sender As DataGridView, e As KeyEventArgs)
+    Private Sub DGVTelSlip_KeyDown(sender As DataGridView, e As KeyEventArgs) Handles DGVSelectedGoods.KeyDown
 
         If sender.Rows.Count <= 1 Then Exit Sub
 

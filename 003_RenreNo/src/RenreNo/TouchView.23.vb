@@ -3,7 +3,6 @@ Imports BarcodeLib.Barcode.QRCode
 Imports System.Data.SqlClient
 Imports System.Drawing.Printing
 Imports RenreNo.MainSystem
-Imports System.Windows
 Imports System.Net.WebClient
 Imports OnBarcode.Barcode.BarcodeScanner
 

@@ -14,7 +14,7 @@ Namespace RenreNo
 Partial Public Class TouchView
     Inherits System.Windows.Forms.Form
 
-    Private Sub DoneBtn_Click(sender As Button, e As EventArgs)
+    Private Sub DoneBtn_Click(sender As Button, e As EventArgs) Handles PrintButt.Click
         If Not UserSettings.CanEdit Then Exit Sub
 
         'بررسی ثبت آیتمهای فاکتور و برگشت از ثبت اگر لیست سبد خالی باشد

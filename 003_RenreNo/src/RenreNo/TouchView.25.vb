@@ -8,12 +8,12 @@ Partial Public Class TouchView
     Inherits System.Windows.Forms.Form
 
     Dim Process As Process
-    Private Sub RjButton2_Click(sender As Button, e As EventArgs)
+    Private Sub RjButton2_Click(sender As Button, e As EventArgs) Handles OrderNumberTxt.Click
         ' ShowDialog fails on a form that is already shown, so it is closed first.
         NumberFormView.Close()
         NumberFormView.ShowDialog()
     End Sub
-    Private Sub RjButton3_Click(sender As Button, e As EventArgs)
+    Private Sub RjButton3_Click(sender As Button, e As EventArgs) Handles OfficialPrintButt.Click
         Try
             If TagPubForm.CashCash = 0 Then
                 If check_system.EnableSound = True Then MsgBox("Заплатите чеком", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MultiLanguage.Language.InfoFrame)

@@ -16,12 +16,12 @@ Partial Public Class TouchView
 #Region "Custom ToolTip"
     Private CustomToolTip As ToolTip
 
-    Private Sub TxtPrice_MouseEnter(sender As TextBox, e As System.EventArgs)
+    Private Sub TxtPrice_MouseEnter(sender As TextBox, e As System.EventArgs) Handles Price1.Click, Price1.MouseEnter
         Price1.BackColor = Color.Blue
         Price1.ForeColor = Color.White
     End Sub
 
-    Private Sub TxtPrice_MouseLeave(sender As TextBox, e As System.EventArgs)
+    Private Sub TxtPrice_MouseLeave(sender As TextBox, e As System.EventArgs) Handles Price1.LostFocus, Price1.MouseLeave
         Price1.BackColor = Color.FromArgb(255, 232, 232, 232)
         Price1.ForeColor = Color.Black
     End Sub
@@ -31,7 +31,7 @@ Partial Public Class TouchView
     ''' because that is more than 100 it goes through the format string, and otherwise the plain
     ''' number is shown.
     ''' </summary>
-    Private Sub Price(ByVal sender As TextBox, e As EventArgs)
+    Private Sub Price(ByVal sender As TextBox, e As EventArgs) Handles Price1.TextChanged
         Try
             Dim Price11 = CInt(Price1.Text)
             ' The text is converted to a number implicitly, so non-numeric text throws here and is
@@ -82,7 +82,7 @@ Partial Public Class TouchView
         End If
     End Sub
 
-    Private Sub CanceledOrderTxt_Toggle(sender As TextBox, e As EventArgs)
+    Private Sub CanceledOrderTxt_Toggle(sender As TextBox, e As EventArgs) Handles CanceledOrderTxt.Click
 
         ' Only CanceledOrderTxt is handled; any other sender changes nothing.
         If sender.Name = CanceledOrderTxt.Name Then
@@ -105,7 +105,7 @@ Partial Public Class TouchView
 
     End Sub
 
-    Private Sub SearchBoxes_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub SearchBoxes_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SearchTel.KeyDown
         ' This is an exact phone match. Single quotes are doubled so the typed text stays inside
         ' the SQL literal.
         Dim DT As DataTable = SelectFromDB("SELECT * FROM " & Setting.DBO_Customer & " WHERE CustomerTel='" & CStr(sender.Text).Replace("'", "''") & "'", True, True, True, 30UI, False, True)
@@ -179,7 +179,7 @@ Partial Public Class TouchView
         End If
     End Sub
 
-    Private Sub SearchBoxes_TextChanged(ByVal sender As TextBox, ByVal e As System.EventArgs)
+    Private Sub SearchBoxes_TextChanged(ByVal sender As TextBox, ByVal e As System.EventArgs) Handles SearchTel.TextChanged
         Dim i = 0
         Dim TheButtons As New List(Of Button)
         For Each ctrl As Control In Me.Controls

@@ -11,7 +11,7 @@ Partial Public Class TouchView
     Inherits System.Windows.Forms.Form
 
     Dim DGVSelectedItemsDT As DataTable
-    Private Sub DGVOrdersRoomsCell_Click(ByVal sender As DataGridView, ByVal e As DataGridViewCellEventArgs)
+    Private Sub DGVOrdersRoomsCell_Click(ByVal sender As DataGridView, ByVal e As DataGridViewCellEventArgs) Handles DGVOrders.CellClick, DGVPayBillOrders.CellClick, DGVCanceledOrders.CellClick
         ' A header click gives a row index of -1 and is ignored.
         If e.RowIndex > -1 Then
             Try

@@ -5,7 +5,7 @@ Partial Public Class TouchView
     ''' Finishes the current order from the selected goods grid. The clicked button decides the
     ''' delivery type, the discount display and whether the courier and pager rules apply.
     ''' </summary>
-    Private Sub FinalizeOrder_Click(ByVal sender As Button, ByVal e As EventArgs)
+    Private Sub FinalizeOrder_Click(ByVal sender As Button, ByVal e As EventArgs) Handles PayBillButt.Click, Courier.Click, SaloonButt.Click
         Try
             Dim showDeliveryTypeError As Boolean = True
 
@@ -212,7 +212,7 @@ Partial Public Class TouchView
                         End If
                     Catch ex3 As Exception
                         ex3.Source = StringPool.Value(883229)
-                        Globals.LogError(ex3, False)
+                        LogError(ex3, False)
                         MsgBox(StringPool.Value(883266) & row.Cells(StringPool.Value(232255)).Value & vbNewLine & StringPool.Value(883287) & row.Cells(StringPool.Value(232001)).Value & vbNewLine & StringPool.Value(883308) & row.Cells(StringPool.Value(232274)).Value & vbNewLine & StringPool.Value(883331) & row.Cells(StringPool.Value(231980)).Value)
                     End Try
                 Next
@@ -321,7 +321,7 @@ Partial Public Class TouchView
                                 Exit Sub
                             Else
                                 pagerStatus = CType(Globals.Pagers(pagerIndex).Status, PagerStatus)
-                                Globals.ExecuteQuery(StringPool.Value(883354) & Settings.CurrentOrder.PagerNumber, True, True, True, 30UI, False, True)
+                                ExecuteQuery(StringPool.Value(883354) & Settings.CurrentOrder.PagerNumber, True, True, True, 30UI, False, True)
                             End If
                         Else
                             If Config.IsRtl Then MsgBox(Language.Texts(80), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Language.Texts(102))
@@ -422,7 +422,7 @@ Partial Public Class TouchView
                             Exit Sub
                         ElseIf Settings.SelectedCustomer.Code <> 0 Then
                             Dim customerTable As DataTable
-                            customerTable = Globals.ExecuteQuery(StringPool.Value(883451) & Settings.SelectedCustomer.Code, True, True, True, 30UI, False, True)
+                            customerTable = ExecuteQuery(StringPool.Value(883451) & Settings.SelectedCustomer.Code, True, True, True, 30UI, False, True)
                             ' If the query fails with a message, it is shown and the customer
                             ' fields stay at their defaults. The order Description is still built
                             ' from them.
@@ -459,7 +459,7 @@ Partial Public Class TouchView
                         Dim payI = Settings.CurrentOrder.Payments.ToList.FindIndex(Function(p) p.RRN > 0)
                         If payI > -1 Then
                             Dim cardHolderText As String = ""
-                            Dim cardTable As DataTable = Globals.ExecuteQuery(StringPool.Value(854277) & CLng(Settings.CurrentOrder.Payments(payI).RRN) & StringPool.Value(3647), True, True, True, 30UI, False, True)
+                            Dim cardTable As DataTable = ExecuteQuery(StringPool.Value(854277) & CLng(Settings.CurrentOrder.Payments(payI).RRN) & StringPool.Value(3647), True, True, True, 30UI, False, True)
                             If cardTable IsNot Nothing AndAlso cardTable.Rows.Count > 0 Then
                                 cardHolderText = Language.Texts(153) & StringPool.Value(198637) & cardTable.Rows(0)(StringPool.Value(4394)) & vbNewLine
                             End If
@@ -474,7 +474,7 @@ Partial Public Class TouchView
                         ' redraws the tables. pagerStatus stays 0 unless the query for a new pager
                         ' order above ran.
                         If pagerStatus > 0 Then
-                            Globals.ExecuteQuery(StringPool.Value(883931) & pagerStatus & StringPool.Value(883996) & Settings.CurrentOrder.PagerNumber, True, True, True, 30UI, False, True)
+                            ExecuteQuery(StringPool.Value(883931) & pagerStatus & StringPool.Value(883996) & Settings.CurrentOrder.PagerNumber, True, True, True, 30UI, False, True)
                             pagerStatus = 0
                             Globals.LoadSaloons(True, True)
                             UpdateTables(Me.Last_SaloonID)
@@ -493,7 +493,7 @@ Partial Public Class TouchView
                 End If
             Catch ex As Exception
                 ex.Source = StringPool.Value(884027)
-                Globals.LogError(ex, True)
+                LogError(ex, True)
             End Try
             ' A courier order must get a courier from the list. 0 means none was picked, which
             ' resets the screen and reselects the first order row.
@@ -616,11 +616,11 @@ Partial Public Class TouchView
                 Next
             Catch ex As Exception
                 ex.Source = StringPool.Value(884064)
-                Globals.LogError(ex, True)
+                LogError(ex, True)
             End Try
         Catch ex As Exception
             ex.Source = StringPool.Value(884101)
-            Globals.LogError(ex, True)
+            LogError(ex, True)
         End Try
 
     End Sub

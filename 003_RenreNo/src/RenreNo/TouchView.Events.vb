@@ -23,7 +23,7 @@ Partial Public Class TouchView
         ' (e.g. 26 gives "1A") is used as both data source and catalog, and spliced between the
         ' two configured query parts.
         If Not DebugMode Then constr = "Data Source=" & Hex(CashInstancee.CashNumber) & ";Initial Catalog=" & Hex(CashInstancee.CashNumber) & ";"
-        DTGood = PosData.GetData(Config.objconfig.DT505SQLQUery & constr & Config.objconfig.DT505SQLQUeryEnd, True, True, True, 30, False, True)
+        DTGood = GetData(Config.objconfig.DT505SQLQUery & constr & Config.objconfig.DT505SQLQUeryEnd, True, True, True, 30, False, True)
         ' And does not short-circuit, so both sides are evaluated. The message shows only when
         ' nothing loaded and an error text exists. Layout continues either way, so DTGood may
         ' still be Nothing after this method.
