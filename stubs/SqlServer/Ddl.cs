@@ -23,6 +23,7 @@ sealed partial class Engine
     {
         var cx = new Ctx(f);
         var list = new List<string>();
+        (string name, List<Tok> sel) view = default;
         if (preset != null) list.Add(preset);
         else if (t[0].Is("CREATE"))
         {
@@ -50,6 +51,7 @@ sealed partial class Engine
                 while (!t[j].Is("AS")) j++;
                 list.Add("DROP VIEW IF EXISTS " + Q(name));
                 list.Add("CREATE VIEW " + Q(name) + cols + " AS " + Translator.Sql(t.Skip(j + 1).ToList(), cx, null));
+                view = (name, t.Skip(j + 1).ToList());
             }
             else if (t[i].Is("LOGIN") && i + 5 < t.Count && t[i + 2].Is("WITH") && t[i + 3].Is("PASSWORD") && t[i + 5].K == TK.Str)
             {
@@ -117,8 +119,45 @@ sealed partial class Engine
             var sql = s.Contains("sqlite_sequence") && !TableExists("sqlite_sequence") ? null : s;
             if (sql != null) Guard(sql, t, () => { Run(sql); return 0; });
         }
+        if (view.name != null) ViewTriggers(view.name, view.sel);
         Bump();
         Sync();
+    }
+
+    // A view of one table's columns, taken plainly or renamed, takes UPDATE, INSERT and DELETE as in SQL Server:
+    // SQLite INSTEAD OF triggers hand them on to the table (a view row is the table row whose columns it shows).
+    // Views with joins, expressions, aggregates, DISTINCT, TOP or UNION stay read-only.
+    void ViewTriggers(string name, List<Tok> sel)
+    {
+        int from = Depth0(sel, 1, "FROM");
+        if (!sel[0].Is("SELECT") || sel[1].Is("DISTINCT", "TOP") || from < 0 || !sel[from + 1].IsName) return;
+        var (table, k) = ObjName(sel, from + 1);
+        if (k < sel.Count && sel[k].Is("AS")) k++;
+        if (k < sel.Count && sel[k].IsName && !sel[k].Is("WHERE")) k++;
+        if (k < sel.Count && !sel[k].Is("WHERE") || Depth0(sel, k, "GROUP", "HAVING", "UNION", "EXCEPT", "INTERSECT") >= 0) return;
+        var cols = new List<(string view, string table)>();
+        if (SQLitePCL.raw.sqlite3_prepare_v2(conn.Handle, "SELECT * FROM " + Q(name), out var stmt) != 0) return;
+        for (int i = 0; i < SQLitePCL.raw.sqlite3_column_count(stmt); i++)
+            cols.Add((SQLitePCL.raw.sqlite3_column_name(stmt, i).utf8_to_string(), SQLitePCL.raw.sqlite3_column_table_name(stmt, i).utf8_to_string() is string tn
+                && tn.Equals(table, StringComparison.OrdinalIgnoreCase) ? SQLitePCL.raw.sqlite3_column_origin_name(stmt, i).utf8_to_string() : null));
+        SQLitePCL.raw.sqlite3_finalize(stmt);
+        if (cols.Any(c => c.table == null)) return;
+        var defaults = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+        using (var c = conn.CreateCommand())
+        {
+            c.CommandText = "SELECT name, dflt_value FROM pragma_table_info(@t) WHERE dflt_value IS NOT NULL";
+            c.Parameters.AddWithValue("@t", table);
+            using var r = c.ExecuteReader();
+            while (r.Read()) defaults[r.GetString(0)] = r.GetString(1);
+        }
+        cols = cols.GroupBy(c => c.table, StringComparer.OrdinalIgnoreCase).Select(g => g.First()).ToList();
+        string row = string.Join(" AND ", cols.Select(c => Q(c.table) + " IS OLD." + Q(c.view) + " COLLATE BINARY"));
+        string on = " ON " + Q(name) + " BEGIN ";
+        Run("CREATE TRIGGER " + Q(name + "__update") + " INSTEAD OF UPDATE" + on + "UPDATE " + Q(table) + " SET "
+            + string.Join(", ", cols.Select(c => Q(c.table) + " = NEW." + Q(c.view))) + " WHERE " + row + "; END");
+        Run("CREATE TRIGGER " + Q(name + "__insert") + " INSTEAD OF INSERT" + on + "INSERT INTO " + Q(table) + " (" + string.Join(", ", cols.Select(c => Q(c.table)))
+            + ") VALUES (" + string.Join(", ", cols.Select(c => defaults.TryGetValue(c.table, out var d) ? "coalesce(NEW." + Q(c.view) + ", " + d + ")" : "NEW." + Q(c.view))) + "); END");
+        Run("CREATE TRIGGER " + Q(name + "__delete") + " INSTEAD OF DELETE" + on + "DELETE FROM " + Q(table) + " WHERE " + row + "; END");
     }
 
     bool TableExists(string name)

@@ -577,6 +577,7 @@ sealed partial class Engine : IDisposable
         using (cmd)
             Guard(sql, toks, () =>
             {
+                int changes = SQLitePCL.raw.sqlite3_total_changes(conn.Handle);
                 using var r = cmd.ExecuteReader();
                 if (r.FieldCount > 0)
                 {
@@ -601,7 +602,7 @@ sealed partial class Engine : IDisposable
                 else
                 {
                     r.Close();
-                    rowcount = Math.Max(r.RecordsAffected, 0);
+                    rowcount = SQLitePCL.raw.sqlite3_total_changes(conn.Handle) - changes;   // with the rows a view's triggers change
                     string first = toks[0].Is("WITH") ? toks[Depth0(toks, 1, "INSERT", "UPDATE", "DELETE", "SELECT")].Up : toks[0].Up;
                     int code = first switch { "INSERT" => 0xC3, "DELETE" => 0xC4, "UPDATE" => 0xC5, _ => 0 };
                     if (code != 0) Done(f, code, rowcount);
