@@ -16,3 +16,4 @@ start socat pty,raw,echo=0,link=stubs/.ttyPOS1 pty,raw,echo=0,link=stubs/.ttyPOS
 start socat pty,raw,echo=0,link=stubs/.ttyPOS2 pty,raw,echo=0,link=stubs/.ttyPOS2.terminal
 start mono stubs/PosTerminal/bin/Debug/net48/PosTerminal.exe 18082 stubs/.PosTerminal.received stubs/.ttyPOS0.terminal stubs/.ttyPOS1.terminal stubs/.ttyPOS2.terminal
 start mono stubs/Sms/bin/Debug/net48/Sms.exe http://127.0.0.1:18081/ stubs/.sms
+start mono stubs/Smtp/bin/Debug/net48/Smtp.exe 2525 stubs/.smtp

@@ -138,10 +138,32 @@ Public Class PayrollTests
             before = PrintedPdfs()
             Answer(Sub() frm.PrintButt_Official.PerformClick(), print:=True)
             Assert.True(SpinWait.SpinUntil(Function() PrintedPdfs().Except(before).Any(Function(pdf) PdfText(pdf).Contains("حساب")), 60000))
-            ' The e-mail sends the official payslip's page pictures, which the print library keeps
-            ' none of (LanviRa's PrintDGVCopy.Images): it stops there, with nothing to send.
+        End Using
+    End Sub
+
+    ''' <summary>The messages the SMTP stand-in (stubs/Smtp, which the program's mail settings name) has kept.</summary>
+    Private Shared Function KeptMails() As String()
+        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not File.Exists(Path.Combine(root.FullName, "App.sln"))
+            root = root.Parent
+        End While
+        Dim folder As String = Path.Combine(root.FullName, "stubs", ".smtp")
+        Return If(Directory.Exists(folder), Directory.GetFiles(folder, "*.eml"), {})
+    End Function
+
+    <Fact>
+    Public Sub Payslip_email_reaches_the_mail_server_with_the_official_payslips_page_picture()
+        Using frm As AddWage = OpenWage(StaffWithContract())
+            frm.NUD_WorkHours.Value = 176
+            Answer(Sub() frm.CalculateWageButt.PerformClick())
+            Answer(Sub() frm.SaveButt.PerformClick())
+            Dim before As String() = KeptMails()
             Answer(Sub() frm.Butt_SendEmail.PerformClick())
-            Assert.Null(frm.PB_Image.Image)
+            ' The print library's picture of the official payslip's landscape page, sent to the staff member.
+            Assert.True(frm.PB_Image.Image.Width > frm.PB_Image.Image.Height)
+            Dim mail As String = File.ReadAllText(KeptMails().Except(before).Single())
+            Assert.Contains("X-Envelope-To: sara@example.org", mail)
+            Assert.Contains("content-type: image/jpeg", mail, StringComparison.OrdinalIgnoreCase)
         End Using
     End Sub
 

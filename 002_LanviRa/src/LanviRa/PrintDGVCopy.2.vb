@@ -3,6 +3,7 @@ Imports BarcodeImaging
 
 Namespace LanviRa
 Partial Public Class PrintDGVCopy
+    Private DrawingPicture As Boolean
 
     ''' <summary>
     ''' Draws one page of the copy grid Dgv: on the first page (every page with AllPage) the logo
@@ -14,6 +15,20 @@ Partial Public Class PrintDGVCopy
     ''' (ShowHand). DrawFooter closes each page when _DrawFooter is set.
     ''' </summary>
     Private Sub PrintDoc_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDoc.PrintPage
+        ' Each page is drawn once more on a picture of the page, kept in Images (the pages an e-mail sends).
+        If Not DrawingPicture Then
+            ' Mono gives a landscape page's bounds upright.
+            Dim size As Size = e.PageBounds.Size, at As Integer() = {RowPos, pOnePrintPre, PageNo}
+            If e.PageSettings.Landscape <> (size.Width > size.Height) Then size = New Size(size.Height, size.Width)
+            Dim picture As New Bitmap(size.Width, size.Height)
+            DrawingPicture = True
+            Using g As Graphics = Graphics.FromImage(picture)
+                g.Clear(Color.White)
+                PrintDoc_PrintPage(sender, New PrintPageEventArgs(g, e.MarginBounds, e.PageBounds, e.PageSettings))
+            End Using
+            DrawingPicture = False
+            Images.Add(picture) : RowPos = at(0) : pOnePrintPre = at(1) : PageNo = at(2)
+        End If
         PrintList = New List(Of PrintTex)
         Dim y As Integer = e.MarginBounds.Top
         Try

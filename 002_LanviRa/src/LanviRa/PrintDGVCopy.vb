@@ -404,6 +404,7 @@ Partial Public Class PrintDGVCopy
             MargineImage.Clear()
             SignMargineImage.Clear()
             FooterLeftMargineImage.Clear()
+            Images.Clear()
             ImageHeight = 0 : ImageWidth = 0
             txtPrintText = New TextBox
             btnPrint = New Button

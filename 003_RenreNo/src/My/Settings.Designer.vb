@@ -50,6 +50,60 @@ Namespace My
                 Return CType(Me("ConnectionString"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("renreno@localhost")>  _
+        Public ReadOnly Property ValtetecMail1() As String
+            Get
+                Return CType(Me("ValtetecMail1"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("renreno")>  _
+        Public ReadOnly Property ValtetecMailUser1() As String
+            Get
+                Return CType(Me("ValtetecMailUser1"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("renreno")>  _
+        Public ReadOnly Property ValtetecMailPass1() As String
+            Get
+                Return CType(Me("ValtetecMailPass1"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public ReadOnly Property ValtetecMailHost1() As String
+            Get
+                Return CType(Me("ValtetecMailHost1"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("2525")>  _
+        Public ReadOnly Property ValtetecMailPort1() As Integer
+            Get
+                Return CType(Me("ValtetecMailPort1"),Integer)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public ReadOnly Property ValtetecMailSsl1() As Boolean
+            Get
+                Return CType(Me("ValtetecMailSsl1"),Boolean)
+            End Get
+        End Property
     End Class
 End Namespace
 
