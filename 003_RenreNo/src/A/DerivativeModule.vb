@@ -36,16 +36,16 @@ Partial Module DerivativeModule
                     myConnection.Open()
                 Catch ex As Exception
                     ex.Source = My.Resources.Connect_Failed1
-                    catchError(ex, False)
+                    LogError(ex, False)
 
-                    InternetAvailable = False
+                    ActivationClass.IsConnected = False
                     messageBoxHeader = My.Resources.Connect_Failed
                     messageBoxMessage = My.Resources.Error_while_connecting_to_online_Connection_
                     messageBoxStyle = MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading
 
                     Return False
                 End Try
-                InternetAvailable = True
+                ActivationClass.IsConnected = True
 
                 myCommand.Parameters.Clear()
                 Dim torn_image_param As SqlParameter = myCommand.Parameters.Add(My.Resources.torn_image, SqlDbType.VarBinary)
@@ -213,7 +213,7 @@ Partial Module DerivativeModule
             Return True
         Catch ex As Exception
             ex.Source = My.Resources.item_module
-            catchError(ex, True)
+            LogError(ex, True)
             Return False
         End Try
 

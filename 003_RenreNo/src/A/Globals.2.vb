@@ -3,10 +3,6 @@ Imports TaxCollectData.Library
 
 Namespace A
 Partial Module Globals
-    Public ConnectionString As String = My.Settings.ConnectionString
-    Public MessageTitle As String
-    Public MessageText As String
-    Public MessageStyle As MsgBoxStyle
     Public Terminal As TerminalSettings
 
     ''' <summary>
@@ -94,14 +90,14 @@ Partial Module Globals
                 Catch ex As Exception
                     ex.Source = ""
                     LogError(ex, False)
-                    PayService.DbConnected = False
+                    ActivationClass.IsConnected = False
                     MessageTitle = ""
                     MessageText = ""
                     MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' Reached only after the connection opened.
-                PayService.DbConnected = True
+                ActivationClass.IsConnected = True
                 command.CommandTimeout = 60
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()

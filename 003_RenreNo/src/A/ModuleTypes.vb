@@ -368,5 +368,8 @@ Namespace RenreNo
         Public DueDate As Integer
         Public Description As String
         Public PayTypeID As Short
+        ' An occupant's payment (mdlUtama): when it was made and received.
+        Public TransDate As Integer
+        Public ReceivedDate As String
     End Class
 End Namespace

@@ -29,8 +29,8 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     conn.Open()
                 Catch ex As Exception
                     ex.Source = myPrgName & ": 326"
-                    myErrLog(ex, False)
-                    myOnline = False
+                    LogError(ex, False)
+                    ActivationClass.IsConnected = False
                     c820c38a5b4dac15146bdc167f751d2a8 = msgTitle
                     c54cb8bc00127ea3d2c4ba48fc09a9824 = msgNoConnection2
                     cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
@@ -38,7 +38,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     Return Nothing
                 End Try
                 ' myOnline becomes True only after a successful open.
-                myOnline = True
+                ActivationClass.IsConnected = True
                 ''----''
                 command.Parameters.Clear()
                 command.Parameters.Add("@Top", SqlDbType.Int)
@@ -108,7 +108,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Return table
         Catch ex As Exception
             ex.Source = myPrgName & ": 335"
-            myErrLog(ex, False)
+            LogError(ex, False)
             Return Nothing
         End Try
     End Function
@@ -133,14 +133,14 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     conn.Open()
                 Catch ex As Exception
                     ex.Source = myPrgName & ": 399"
-                    myErrLog(ex, False)
-                    myOnline = False
+                    LogError(ex, False)
+                    ActivationClass.IsConnected = False
                     c820c38a5b4dac15146bdc167f751d2a8 = msgTitle
                     c54cb8bc00127ea3d2c4ba48fc09a9824 = msgNoConnection2
                     cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
-                myOnline = True
+                ActivationClass.IsConnected = True
                 ''----''
                 command.Parameters.Clear()
                 Dim topParam As SqlParameter
@@ -180,7 +180,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Return table
         Catch ex As Exception
             ex.Source = myPrgName & ": 413"
-            myErrLog(ex, True)
+            LogError(ex, True)
             Return Nothing
         End Try
     End Function

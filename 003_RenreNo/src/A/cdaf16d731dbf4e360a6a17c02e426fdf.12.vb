@@ -17,7 +17,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     ''' this method never reads them itself.
     ''' </summary>
     Public Sub c59e434f6962f438822350d79662d7dbd(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
-        Dim dt As DataTable = c6594cf35bc6615903a9682f103a0e9ec(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(823457), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(823457), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
         ' When the call returns Nothing or no rows, the array is not touched. It keeps whatever an
         ' earlier load put there, or stays Nothing if no load has filled it yet.
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
@@ -48,7 +48,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     Public c417f6d9b619f3a477a6e33ca75925ae4() As c65870596bfb9a0e8966d547f8fdbdf91
     Public Sub c672de77bea0e6f758eb79f2794466389(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
 
-        Dim dt As DataTable = c6594cf35bc6615903a9682f103a0e9ec(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824363), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824363), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
             ReDim c417f6d9b619f3a477a6e33ca75925ae4(0 To dt.Rows.Count - 1)
             Dim i22 = 0
@@ -70,7 +70,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     Public ce7c2c520ff568652f00e898993a5d94d() As c8deeb8828e1a1a51a2c7c5e01f55be39
     Public Sub cdb870a7fe1d8af080e83d39ae53e051d(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
 
-        Dim dt As DataTable = c6594cf35bc6615903a9682f103a0e9ec(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824488), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824488), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
             ReDim ce7c2c520ff568652f00e898993a5d94d(0 To dt.Rows.Count - 1)
             Dim i22 = 0
@@ -86,7 +86,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     Public c3ecb8cf420142604eb46f7edeeaa02ad() As c02724073370150834a4a7fa9c5d3efac
     Public Sub cfb5bb372e5de15e959c735944dadd4dc(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
 
-        Dim dt As DataTable = c6594cf35bc6615903a9682f103a0e9ec(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824553), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824553), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
             ReDim c3ecb8cf420142604eb46f7edeeaa02ad(0 To dt.Rows.Count - 1)
             Dim i22 = 0
@@ -108,7 +108,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     Public c78677a9b47d9574e3c0f6ad5b8ead252() As ca325af99f1235b614350707ce0097186
     Public Sub c1860f3a6fed2219a26119db74809caf6(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
 
-        Dim dt As DataTable = c6594cf35bc6615903a9682f103a0e9ec(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824600), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824600), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
             ReDim c78677a9b47d9574e3c0f6ad5b8ead252(0 To dt.Rows.Count - 1)
             Dim i22 = 0

@@ -67,7 +67,7 @@ Namespace A
                     End If
                 End If
                 If mode = c84562023b87b16ba4df431bb0335b084.c50b388183e63ed67fd276a729970ed0f Then
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM SELLTRANS WHERE [DocuDate] in " & condition, True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM SELLTRANS WHERE [DocuDate] in " & condition, True, True, True, 30, False, True)
                     Dim suffix As String = "\ORDER BY SellTransID"
                     ' When a bill was chosen by Guid or number, no row limit is added. Otherwise
                     ' this mode returns at most 5 rows.
@@ -76,52 +76,52 @@ Namespace A
                     Else 'อย่างอื่น
                         condition += " LIMIT " & 5 & " OFFSET "
                     End If
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & sessionColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & sessionColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.cce0ac9281585ba7ebfb89a7016f48e70 Then
                     Dim suffix As String = "\"
                     ' The row limit differs by mode: 5, 6, 7 or 8. Each mode's query keeps its own
                     ' limit, so changing one affects only that mode.
                     condition += " LIMIT " & 5 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & transColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & transColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.cf74121f7371c382c6494635a276095e6 Then
                     Dim suffix As String = "\ORDER BY SellTransID"
                     condition += " LIMIT " & 6 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & sessionColumnQuoted.Replace("", "") & "" & condition & suffix & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & sessionColumnQuoted.Replace("", "") & "" & condition & suffix & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.c581a1a02c7dbf1ce9446189df5a3b91b Then
                     Dim suffix As String = "\"
                     condition += " LIMIT " & 6 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & transColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & transColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.c3411628c4873000b2ad9c208950c2d8b Then
                     Dim suffix As String = "ใบส่งของ"
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & creditColumn & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "\ = '00003'))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & creditColumn & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "\ = '00003'))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.cd1b568261aa6a8fe49e06245f6d714fd Then
                     condition += "" & 5 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & tableIdColumn & "" & condition & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & tableIdColumn & "" & condition & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.cb9e93960e2733d1b77e7181f90cdae18 Then
                     condition += "" & 6 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & tableIdColumn & "" & condition & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & tableIdColumn & "" & condition & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.c161769b3579faabd0cbeaa13b0dea754 Then
                     condition += "" & 5 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & tableNameColumn & "" & condition & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & tableNameColumn & "" & condition & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.c15b468be3a895a31459fba5b4c16930f Then
                     condition += "" & 6 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & tableNameColumn & "" & condition & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & tableNameColumn & "" & condition & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.ca9cedaa70cbde02b151a61da674d1cf0 Then
                     Dim suffix As String = ""
                     condition += " LIMIT " & 7 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & sessionColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & sessionColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.c7cf57ae3caf10e09fcbbf28d56ccfe3e Then
                     Dim suffix As String = ""
                     condition += "" & 8
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & sessionColumnQuoted.Replace("", "") & "" & condition & suffix & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & sessionColumnQuoted.Replace("", "") & "" & condition & suffix & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.c68cf8785917d0698ba00f94ad5c4cd6d Then
                     Dim suffix As String = "\"
                     condition += " LIMIT " & 7 & " OFFSET "
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & transColumnQuoted & "" & condition & suffix & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & transColumnQuoted & "" & condition & suffix & extra & "))", True, True, True, 30, False, True)
                 ElseIf mode = c84562023b87b16ba4df431bb0335b084.c8bd064ad4208a14a16e8b11dc603bbe1 Then
                     Dim suffix As String = ""
                     condition += "" & 8
-                    result = c6594cf35bc6615903a9682f103a0e9ec("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & transColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
+                    result = ExecuteQuery("SELECT * FROM ((SELECT * FROM SELLTRANS WHERE " & transColumnQuoted & " in (SELECT SellTransID FROM SELLTRANS WHERE [DocuDate] in " & condition & suffix & extra & "))", True, True, True, 30, False, True)
                 End If
                 ' An empty result counts as no match only when a bill Guid was given. In that case
                 ' the next mode is tried, up to 13. Mode must stay numeric for the increment to

@@ -21,7 +21,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     , ByVal flag1 As Boolean, ByVal payments() As Payment _
     , ByVal number1 As Integer, ByVal number2 As Integer _
     , ByVal number3 As Integer, ByVal number4 As Integer _
-    , ByVal billClient As c52080fed7a06549a293eb622e8e3a48a.Client, ByVal number5 As Integer _
+    , ByVal billClient As c52080fed7a06549a293eb622e8e3a48a.c1720d4dd64b5ac3397a22427c1e1f50b, ByVal number5 As Integer _
     , ByVal longValue1 As Long, ByVal number6 As Integer _
     , ByVal text5 As String, ByVal text6 As String _
     , ByVal text7 As String, ByVal text8 As String _
@@ -62,7 +62,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 ' logged with False as the second argument, the status flag is cleared, and a
                 ' right-to-left exclamation warning is staged in the module fields.
                 Try : connection.Open() : Catch ex As Exception
-                    ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778164) : ErrorHandle(ex, False) : c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False : c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478) : c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151) : cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation : Return Nothing : End Try
+                    ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778164) : LogError(ex, False) : c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False : c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478) : c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151) : cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation : Return Nothing : End Try
                 ' Set only after a successful open. It stays True even if the procedure call below
                 ' later fails.
                 c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
@@ -137,7 +137,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
         Catch ex As Exception
             ' Execution and packing errors are logged with True as the second argument and return
             ' Nothing. They do not touch the message fields or the status flag.
-            ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779079) : ErrorHandle(ex, True) : Return Nothing
+            ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779079) : LogError(ex, True) : Return Nothing
         End Try
     End Function
 

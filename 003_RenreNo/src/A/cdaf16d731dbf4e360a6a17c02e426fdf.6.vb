@@ -162,7 +162,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Dim data As Byte() = System.Text.Encoding.Unicode.GetBytes(Password)
             Dim md5 As New System.Security.Cryptography.MD5CryptoServiceProvider()
             Dim result As String = BitConverter.ToString(md5.ComputeHash(data)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(11942), "")
-            Dim DT As DataTable = DirectCast(c6594cf35bc6615903a9682f103a0e9ec(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780346) & result & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(13310), True, True, True, 30, False, True), DataTable)
+            Dim DT As DataTable = DirectCast(ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780346) & result & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(13310), True, True, True, 30, False, True), DataTable)
             If DT.Rows.Count > 0 Then
                 Throw New Exception(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780544))
             End If

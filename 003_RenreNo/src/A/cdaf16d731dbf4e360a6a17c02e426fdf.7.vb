@@ -365,7 +365,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                         ' The query text is the text for 781555, then the GUID, then the text for
                         ' 3647. A GUID's ToString holds only hex digits and hyphens. Only row 0 of
                         ' the result is read; extra rows are ignored.
-                        firstDetails = c6594cf35bc6615903a9682f103a0e9ec(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.cf03123dbbd2b4275a21e6ec61fd22c1f.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
+                        firstDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.cf03123dbbd2b4275a21e6ec61fd22c1f.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
                         ' When nothing matches, the new object keeps only its GUID, and all other
                         ' fields stay at their defaults.
                         If firstDetails.Rows.Count > 0 Then
@@ -407,7 +407,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                         Dim secondDetails As DataTable = New DataTable
                         ' This is the same lookup as for the first object, with the same
                         ' arguments, keyed by the second GUID.
-                        secondDetails = c6594cf35bc6615903a9682f103a0e9ec(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.cf03123dbbd2b4275a21e6ec61fd22c1f.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
+                        secondDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.cf03123dbbd2b4275a21e6ec61fd22c1f.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
                         If secondDetails.Rows.Count > 0 Then
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)) IsNot DBNull.Value Then
                                 c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.ce8a759cf59d8b2ec1a32b934d54c68ca = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)), String)

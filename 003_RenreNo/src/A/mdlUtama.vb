@@ -1,3 +1,4 @@
+Imports RenreNo
 Imports RenreNo.SVR
 Imports LanviRa
 Imports SergeUtils
@@ -126,13 +127,13 @@ Partial Module mdlUtama
                 Catch ex As Exception
                     ex.Source = ""
                     logError(ex, False)
-                    isOnline = False
+                    ActivationClass.IsConnected = False
                     ErrMsg = ""
                     ErrTitle = ""
                     ErrBtn = vbCritical + vbQuestion + vbMsgBoxRtlReading
                     Return Nothing
                 End Try
-                isOnline = True
+                ActivationClass.IsConnected = True
                 cm.CommandType = CommandType.StoredProcedure
                 cm.Parameters.Clear()
                 cm.Parameters.Add("@OccupantID", SqlDbType.UniqueIdentifier)

@@ -2,10 +2,6 @@ Namespace A
 Partial Module modDB
 #Region "DB Variables"
     'DataBase
-    Public ConnectionString As String = My.Settings.ConnectionString
-    Public MessageTitle As String
-    Public MessageText As String
-    Public MessageStyle As MsgBoxStyle
 
 #End Region
 #Region "DB Functions"
@@ -95,15 +91,15 @@ Partial Module modDB
                     cn.Open()
                 Catch ex As Exception
                     ex.Source = "563d39a8855feca1ee27a8e18db94b994"
-                    WriteErrorLog(ex, False)
-                    Sales.IsDBConnected = False
+                    LogError(ex, False)
+                    ActivationClass.IsConnected = False
                     MessageTitle = "Error"
                     MessageText = "Connection to the database failed."
                     MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' Set only after the open succeeds.
-                Sales.IsDBConnected = True
+                ActivationClass.IsConnected = True
 
                 cmd.CommandType = System.Data.CommandType.StoredProcedure
                 cmd.Parameters.Clear()
@@ -182,7 +178,7 @@ Partial Module modDB
             Return dt
         Catch ex As Exception
             ex.Source = "SetBillAmountOfSale"
-            WriteErrorLog(ex, True)
+            LogError(ex, True)
             Return Nothing
         End Try
 

@@ -18,14 +18,14 @@ Partial Module PageData
                     sqlcon.Open()
                 Catch ex As Exception
                     ex.Source = LocalizedText.GetText(801011)
-                    Call GerarEventLog(ex, False)
-                    InvoiceTables.connectionstatusOK = False
+                    Call LogError(ex, False)
+                    ActivationClass.IsConnected = False
                     ErrorTitle = "Erro servidor."
                     ErrorMessage = "Erro servidor."
                     ErrorStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
                     Return False
                 End Try
-                InvoiceTables.connectionstatusOK = True
+                ActivationClass.IsConnected = True
                 comando.Parameters.Clear()
                 comando.Parameters.Add(New SqlParameter("@configKey", SqlDbType.VarBinary))
                 comando.Parameters.Item("@configKey").Value = CriarChaveConfig(Permissions.Settings.Cpublicacod & "|" & Permissions.Settings.Cpublickey & "|" & Permissions.Settings.Cprivatecod & "|" & Permissions.Settings.Cprivatekey & "|" & Permissions.Settings.Cmarcacod)
@@ -129,7 +129,7 @@ Partial Module PageData
             Return True
         Catch ex As Exception
             ex.Source = LocalizedText.GetText(802144)
-            Call GerarEventLog(ex, True)
+            Call LogError(ex, True)
             Return False
         End Try
     End Function

@@ -1,0 +1,266 @@
+' The records, settings and shared state that the two hashed module families of A
+' (c52080fed7a06549a293eb622e8e3a48a: order tickets, subtotal slips, the caller-ID port;
+' cdaf16d731dbf4e360a6a17c02e426fdf: bills, receipts, loaders) name and no file of the project
+' holds, written from their callers with only the members they use. Their twins under plain names
+' guided the types: the caller-ID slot is InvoiceTables.SlotInfo, the ticket date StartUp's
+' TCalendar, an extra's packed "id + price * 1000000" Functions' order option.
+Namespace A
+    Partial Module c52080fed7a06549a293eb622e8e3a48a
+        ' Whether the database answered last time: the program's one connected flag.
+        Public Property c518fdda526f67d938754596dccdaff75 As Boolean
+            Get
+                Return ActivationClass.IsConnected
+            End Get
+            Set(ByVal value As Boolean)
+                ActivationClass.IsConnected = value
+            End Set
+        End Property
+
+        ' A customer as the caller-ID port finds it by phone (also a bill's client): phone, name,
+        ' address, credit, and the slot's state.
+        Public Class c1720d4dd64b5ac3397a22427c1e1f50b
+            Public cf03123dbbd2b4275a21e6ec61fd22c1f, cdcb14091666876c1281be5d1b75ef2f7 As Guid
+            Public ce8a759cf59d8b2ec1a32b934d54c68ca, ce810042d2f46e70a040a1ac90d2421a2, c1d40581b2c48f7d954a8add9f700003f As String
+            Public c094513ef5ad4af0db3d658b6a72cdddf, c8376e6650f1260ec9bf530e57ea8479a, c3779625c10403beb59e1954cb12bf562, c28e05b11bb5d0460d1d13dd67ef95c50, c8dd7045f94ee0e22e389eb6da6257b6f, ced7efc701aabf05f8cbebdebc040d1ac As String
+            Public c39217f1d69c8a2d4279178392f4f7660, c04693b0fb80a27cb0e76126b06173a21 As Integer
+            Public cdcd30363f00067fb1da8455305691ae0, c2d19a3da1c27fad2f6f1aab6d1d0a0d2, c53df07bf6c43fb454e357a6d7a987c89 As Boolean
+            Public c14691c1e7d8af2d16ffea2b1ca38c13d As c88a361625f5e9d6302d7467855ca1cad
+        End Class
+
+        ' What a caller-ID slot holds: a customer's phone, a cash sale or a printed ticket.
+        Public Enum c88a361625f5e9d6302d7467855ca1cad
+            c9a0131c76bfaed96fd1dae9d38471b8c = 1
+            c93f692780d89325997af1919d6b504a2
+            cdee28b10cbe489ec7cbc82c5b293e8e3
+        End Enum
+
+        ' The order tickets' switches (tblsystem's flag bytes, read by cdaf16's loader).
+        Public Structure c91db182500decd9cb2927e2cc4b3b68e
+            Public c094869df42091f085e457ce7663022d4, c0d542c926386fd6316725a5cc16d9a58, c111e0a67cd377b689f17237ea9cc34e9, c14dc864b17da4e2b8834d54389de0137, c1f10b131e4a8f8ccb5e621e3b2f33cb4, c20285b62030c33a2db06b0ab696ac437 As Boolean
+            Public c236afc3e85bbb9f67475625dda5f4835, c2b445146b05fd48e07d41ba32a629dd8, c2de34c182b4a5bbd2f61443517c76a11, c318355a5caa4dee25b603a12a1880a78, c37c5581fea278dc7f69b91c9eada5032, c3acb3a6d950f9d58e153f801144914e1 As Boolean
+            Public c3cb8d2cc903cfeeb4dd29a3bdccb9cb9, c40e3f2b71ebb5ab94080980a181985bb, c435b0aa4352ca537446be35794ccee6d, c43b4a71929e5f80b930f8fedde28eda4, c4496d816e7578a046ed78f6baf9eca2b, c482263a60d1b56a5b585d81bdafcd779 As Boolean
+            Public c5dd8ffc10387c93d7cce798dc4acf21a, c5de0eb3a0e4eebfc11caffa6f466efee, c654ad1abb72364fc1dd1f5957e9cc52e, c682282da1b174aed346532f32295a6fb, c6cae37ae3dad0a0a70d0ba602ac910ed, c6e00b9461422c2eff6ec86e725e17e09 As Boolean
+            Public c70b2f49e4b1f3e35c687f80f9a32fc37, c7b40e63f508290bcad53122935c5e30a, c7b6a8211fd260be772ca976433e2447a, c87b91c97eafb04304f86d35374a237fd, c8e442190a00a5e5e34230263d392a841, c8fee336cda39f96dfbe71a5a827322f5 As Boolean
+            Public c9b81df5f3406e0cc09be55ee619882a9, ca0e0435b513bb9fa926813c0e479d922, ca55de3d8ce1f65a39459707fc14e0053, caebf5bc4a6858845c03a68f8f6c93ec1, caf058806e887d27304fffefddc8c6007, cb1c3f74c0517065bc5a976f31c0902c7 As Boolean
+            Public cb9b950b69b4470cf3f96437d685b5ca8, cbb5d6733f4a23caf38ffc704a3d140ae, cbc4f036e448413f4d0a99bfef98a7f89, cbf11277a5db3f9dee2fd425384e4558c, cd3b6656f02903fbf50fb372cf06ef964, cd8f36d9c771d4ed9b4d0f8033d6cce03 As Boolean
+            Public cdc5e80eee06e82f7480f3ce8dde85b25, ced56be99ea7e41b8ec3c6cdb7cb11634, cedba1deead8a29c8884947e352e805a2 As Boolean
+        End Structure
+
+        ' The receipt's print switches (a second flag record of the same loader).
+        Public Structure ReceiptSwitches
+            Public c1d30f847e8a37d83a7d41302ad54c1fe, c22615b697522c73298e24732080ee814, c24f80ebfa17b1eb1b998c2fb20112f3c, c2f8aa28eef1bbf39825144e945a1e79b, c30bdaec7cc2d21f5863d3fe629ab9dd2, c3679ce7868d95960ac684dbe55d0cab9 As Boolean
+            Public c3865c5de369ca74cbfc33c4e79a0309e, c4ca28d53085396b6e74c9a06ee361c39, c4f714ff15db43497102daf17cbca84f2, c55925975fa8e261e0ffd42762a96617c, c6ad73ad59b79a942b69714dba986c7c9, c802f1660569e70c9d397a2bad8a40098 As Boolean
+            Public c841bc544051ea43aa4e3f391955b44dd, c86bc96b22127f34780b25f7d39929a3a, c950c582a549dc2b6890ca26a14a53189, cabb21de36ead71d08b75e3703ddb8a34, caeb0edb53ae25a7d63c45f81d1d823eb, cb5adf99825f7f2498854a5526cc26a45 As Boolean
+            Public ccce6386419360ea2d80e5b6441d325aa, cd040fccdf2411fa251511d7f50a81ef1, cd3cbe3e65b01ef199d4440d762c4d4bf, cd64817cc6d3e1c757b806d98d9ccd42c, ce8d269a929a98ed6b02b53084317b601, cf9325b72cd359cd36f08684fb7a3debd As Boolean
+        End Structure
+        Public ca250e6834006d72deb11775db2152d53 As ReceiptSwitches
+
+        ' An order as the kitchen tickets and subtotal slips print it (c52080.3).
+        Public Structure cc0bb1639df97648d2498228539abc8c1
+            Public cf4da581816d4330b9b67fe4b3d4fd6ec, c1c043cb512c7e2f259be468f71ec193c, c17c1f5964aadb8d6f921e3b93b6376ab, c35d6e6f3535e88aa00216cd4111b82cd, c915ef25497d65f39d81d339ff9d8822e, c27076f9df4a5c85e927b039f9a167721 As Integer
+            Public c0aa9f5401d894937c58916669841ec97 As cdaf16d731dbf4e360a6a17c02e426fdf.c41148d6ff14d4defc473532f5fc0bf7c
+            Public c2ab54befd977a9f893f17ef7cbfacdbe As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586()
+            Public cdff042bc6a26c8e3939967dde80fc5e1 As Global.RenreNo.Payment()
+            Public c4c410fac94efdb3fea79efd65a33cb7f, c9c19d03b026964261f47e454b1062863 As String
+            Public c723822c985c7a5eadcf81f37dc1a1f81 As Integer
+            Public caa00313cd65b27c1d9cc14814d2faf15 As Boolean
+        End Structure
+
+        ' An invoice or bill: its lines, payments, customer and the numbers the save gives back.
+        Public Class ca95e4302376d5c3619a650d64d1dc613
+            Public cf03123dbbd2b4275a21e6ec61fd22c1f As Guid
+            Public cbe0995a053c8d6206b92c2f3c2a34f4c As New List(Of cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586)
+            Public c95e0841ff1ec644df3f14e79b23bd706 As Global.RenreNo.Payment() = {}
+            Public c8ec87c8cdacc544d6ef6aac20730dca4 As c1720d4dd64b5ac3397a22427c1e1f50b
+            Public c83119401d76c7a3282d13337baf97b16, c86bf9c6366cc1833974872fbb02b199d, c147637827b14e2ce6df7d034b0d8fb70, c1a046b01f34b94c7caafdde28742eb6e, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
+            Public c2e456b3d1c0f62e7346a8229792c9a09, c41cdfaaeda3f811022c458f2591c32a4, c663ae979b42db207379d178f18d18ee3, c721d57809c068ed7895efed83fc39d3d, c80ee647f18721ab27c523db3dcba65f3, cdbcaa0f475ef0d1e1b50820b4b909d34 As Integer
+            Public c0344c2ae725b7972e46b7811672190c2, c6622ec5ba9ae80be86d98b0751782c5f, cb43d78025a4377333ef5849385b61ff6 As Integer
+            Public c40e3f2b71ebb5ab94080980a181985bb, c60eafca228dd6070b42e438bb03300d1, ce4495e6d9ed93da38d4388905cbda645, c5c2c81f763f82f0df4135063697901ef, cf804ee9922cc91be86c7dcfce86ec993, cb8039c511258e34f0d781abc9ac4a9b4 As Long
+            Public c07398caf0b2e1d589721f0c4c22a0093, c429bc811d113b07b05f5aa2cc2fe5776, c43d2e87164769332f719ec7d2abd5653 As Long
+            Public cd0f1ad69dbcd659d8ab7422ac9f6f7d9, c57f6f4a58927923209e5dd661080fba9 As Byte
+            Public c9a27f977b6c72490aa63f257ff987236, c492122916e71555a4cb39ac8976eb1dd, ccc4c140f42c921360d2b08c781f35d5a, cef0f6206c4cbf9e19dcf9d4bc0169847, c5a5c76a80dc1c61c2a2006cdb4c3d482, c8376e6650f1260ec9bf530e57ea8479a As String
+            Public c55f6758afcf656e2546f5a6b832c217d, c824e9c01bc38951cee8787bd4e8ec0e0, c465cca3bba501d4f47e290be5f86a8ed, c8f58ac8341c9c99d15f690537c22ddd7, cf6cadcdda270978562c1696b7d77247f, c7eb4c390db4be9abd38b9484bfaaa636, cfacb091bb702ad563191d99d0df049a7 As String
+            Public c7b2df992722c81c4be62eaaa86707be2, cf432154c52af8483f54e1ce6c604e0dc, ce843a901397a288511a02d4e95e9af81, c4464569a35a28c3867cc509b97f96905, c6acb895476c82e400f44ad8be8965a12, cadc2b48b1b7bf6c8a7a2d76e25a9a893 As Boolean
+            Public c5215a73d80bfae7375ab18fa2912589f, c71d3d59aa0768c23552bdb1ec2df3933 As Boolean
+        End Class
+
+        ' The printer whose lines take no subtotal slip.
+        Public c168ceba7111cbfba3cba815c30f6ca3c As Integer
+
+        ' What an order line's extras add to its amount.
+        Public Function c284ef4339bcf71aee8845626562f51f4(ByVal extras As cdaf16d731dbf4e360a6a17c02e426fdf.c02724073370150834a4a7fa9c5d3efac()) As Integer
+            Return extras.Sum(Function(extra) extra.c8012ba37c00135587bd4ed34b066ec53)
+        End Function
+
+        ' Matches a remainder of the 33-year leap cycle (c4db225bd6034739866c7356e64b2efe5).
+        Public Class cc51f278aadd92ee27ffbecbc84f66845
+            Public c0a605b652deb83418fcd86efc01dd914 As Integer
+
+            Public Function c8046831ca625f1f20e5f41b1e97243c0(ByVal remainder As Integer) As Boolean
+                Return remainder = c0a605b652deb83418fcd86efc01dd914
+            End Function
+        End Class
+
+        ' The invoice being recorded (its number and lines head the tickets).
+        Public cd9cab0af6ef6d2dac9a450c3d6b9e49f As New ca95e4302376d5c3619a650d64d1dc613
+    End Module
+
+    Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+        ' The program's error log under the name these modules call it by.
+        Public Sub ccd5c6d0ee66f41f660f8bff5b71d43a4(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+            LogError(ex, showMessage)
+        End Sub
+
+        ' A ticket's date (Persian year, month, day, names and serial), as StartUp's TCalendar.
+        Public Structure c41148d6ff14d4defc473532f5fc0bf7c
+            Public c2939aa244b723c09ae07d7ece6714541, c0b79f07e8178cb7dbbcc56a88a5c29b0, cde63af416994892ba2fad63db986f5e6, c70402292b4238c9c3b7accef20918780, c4e5367f1251ccb2b25e7c17bf895032b, c1db0ad824d733fe226a28c1a43912bbd, c2bb7e8e4eedc32d0dddf454d36950f45 As String
+            Public cf06c65870e124e8d55b03a619970d21d As Integer
+        End Structure
+
+        ' An order line: code, name, quantity (c8012ba3, raw), unit price (c83119401), discount
+        ' percent, its extras and the printers it goes to.
+        Public Class cbc0d9a2874d029e4ebea6f60b0db0586
+            Public c45db667cf78ba2e785500ef4edb23d51, cbfe1464694ce0d8380f4f9e8c1c696ec, cb6a2895faf46920d347b656a46a0037a, cb4264664ab406c40014f957f4358fe76, cb790b4a58caf5f7e93b265c74d4ac9dc, cb9535d08c14ab1c18cbea675552290fb, cf7ab7a87a53ca1e9d531e274dd74e8d6 As Integer
+            Public cf7a6366434bf996f0c01b7c276b8a1e1, c84dd4e2f2b5112cabc51192a47c2cf9f As Integer
+            Public c8012ba37c00135587bd4ed34b066ec53 As Long
+            Public c83119401d76c7a3282d13337baf97b16, ce5122452945ece573e2154fd5fda97f8 As Decimal
+            Public c21565bcf91979e43559d6cc23a794a38, c27662d0eae721fc0bec2b0ca331e77a6, cb4c955f666d3d6e299b6eb2113254f60, ccc897a05e559c6e9c349ba57accc34e7, cc7ce115fb498d6b9f8f53f7b91ded952 As String
+            Public cbddf63364e42966ba341ed1dd8e85d4c, caa05ac4c2841415921deebe6fb470072 As Boolean
+            Public c4fe38c36b4a34ee728fa4f177ee9a9f1 As List(Of c02724073370150834a4a7fa9c5d3efac)
+            Public c1c4ee7a4e46888c5ab8f4f54aa477cec As List(Of c6f04d9ca240fa99894caef3dab17263e)
+            Public c09a4a3515ba5880eb15aa820d439dc54 As List(Of String)
+            Public c43a7882a5cdefa829e6f415d6e82d306 As List(Of Integer)
+        End Class
+
+        ' An extra of an order line: id, name, catalog amount, and the price packed with its id.
+        Public Structure c02724073370150834a4a7fa9c5d3efac
+            Public cf03123dbbd2b4275a21e6ec61fd22c1f, c8012ba37c00135587bd4ed34b066ec53, c83119401d76c7a3282d13337baf97b16, cad8f06b4c37fe9fcc0ae8edea3b1e658 As Integer
+            Public c21565bcf91979e43559d6cc23a794a38 As String
+            Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+
+            Public ReadOnly Property Value As Integer
+                Get
+                    Return cf03123dbbd2b4275a21e6ec61fd22c1f
+                End Get
+            End Property
+        End Structure
+
+        ' A goods group: its code (Value), name, kind and the printers its lines go to.
+        Public Structure GoodsGroup
+            Public Value, cbfe1464694ce0d8380f4f9e8c1c696ec As Integer
+            Public c21565bcf91979e43559d6cc23a794a38 As String
+            Public c8d34c7671b2e166ba3e3d6310b641335 As Integer()
+
+            Public Function cc3da4c986cc2da7afe6047f09c5c43c3(ByVal item As cbc0d9a2874d029e4ebea6f60b0db0586) As Boolean
+                Return Value = item.c45db667cf78ba2e785500ef4edb23d51
+            End Function
+        End Structure
+
+        ' A good of the catalog, found by its code (Value).
+        Partial Public Structure cb93564a4843bbe97567f6c61ae2a5622
+            Public ReadOnly Property Value As Integer
+                Get
+                    Return cf03123dbbd2b4275a21e6ec61fd22c1f
+                End Get
+            End Property
+        End Structure
+
+        ' A printer, found by its id.
+        Partial Public Structure ca65dba4a873775e0d9b05d0f693eb87d
+            Public Function c5e71dcf13d95da2d44bfbf93ffdfddde(ByVal id As Integer) As Boolean
+                Return cf03123dbbd2b4275a21e6ec61fd22c1f = id
+            End Function
+        End Structure
+
+        ' A line's extra, found by the line's code.
+        Partial Public Structure c4a9c4f56713c9f7761ba80622e82ebb5
+            Public Function c0ba66d8e87b0cd54bc1b1fb07ab7f84a(ByVal item As cbc0d9a2874d029e4ebea6f60b0db0586) As Boolean
+                Return cf03123dbbd2b4275a21e6ec61fd22c1f = item.c45db667cf78ba2e785500ef4edb23d51
+            End Function
+        End Structure
+
+        ' The printers, goods groups and goods, today's date and time, and how raw quantities and
+        ' money are scaled for print.
+        Public ccd711d22562fb7f89f92963535cba7f7 As ca65dba4a873775e0d9b05d0f693eb87d() = {}
+        Public c08625d74978c9a11ba6b2c65ca362142 As GoodsGroup() = {}
+        Public c49216253918df7961a79d1d3c39b9633 As cb93564a4843bbe97567f6c61ae2a5622() = {}
+        Public c9404b9e5e738bec6ffd78b9ebd4d436f As c41148d6ff14d4defc473532f5fc0bf7c
+        Public cb98c47fcaca0cb22b26dc772d6fc2076 As Integer
+        Public c3b7aaeea35a96d421245afd9bc3df802 As Boolean
+        Public cb463beca1b2edf3c745ffcce5cd6fd6c As Decimal = 1
+
+        ' Appends a line to the tickets' print log.
+        Public Sub cfc5cdaa6c7e7dcc6489d7281c29edb9f(ByVal line As String)
+            IO.File.AppendAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print.log"), line & Environment.NewLine)
+        End Sub
+
+        ' The product-period queries' program name, messages and service switch, and the debug switch.
+        Public myPrgName As String = My.Application.Info.AssemblyName
+        Public msgNoConnection2 As String = "The database server can't be reached."
+        Public myServiceON, _DBG As Boolean
+
+        ' The payments in the order the occupant payment sorts them (mdlUtama): by due date, by
+        ' transaction date, and last by the date received.
+        Private Function cd2e9766242ace81bc055002b9113bc40(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
+            Return x.DueDate.CompareTo(y.DueDate)
+        End Function
+
+        Private Function cceaa6e69f63c94ad9841e00f9319ac82(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
+            Return x.TransDate.CompareTo(y.TransDate)
+        End Function
+
+        Private Function c13cea4ceebd0c841db9b7287f94db1c8(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
+            Return Comparer.Default.Compare(x.ReceivedDate, y.ReceivedDate)
+        End Function
+
+        ' The station's licence and activation checks, whose tests no file holds: they grant nothing.
+        Private Function cd80b15535a16ac00845477cae41434dd() As Boolean
+            Return False
+        End Function
+
+        Private Function c9fcf97eda4fdd301bc99fada7682fffa() As Boolean
+            Return False
+        End Function
+
+        ' Today's Persian date moved by a number of days: year and day of the year.
+        Private Function cf1548338b93801b117032a7d10212c56(ByVal dayOffset As Integer) As c41148d6ff14d4defc473532f5fc0bf7c
+            Dim calendar As New Globalization.PersianCalendar, day As Date = Now.AddDays(dayOffset)
+            Return New c41148d6ff14d4defc473532f5fc0bf7c With {.c2939aa244b723c09ae07d7ece6714541 = calendar.GetYear(day).ToString(), .cf06c65870e124e8d55b03a619970d21d = calendar.GetDayOfYear(day)}
+        End Function
+
+        ' The stock the product-period query sends as available.
+        Partial Public Structure cf358a6083fc2f78753f530a1849144e2
+            Public AvailableStock As Integer
+        End Structure
+
+        ' The settings record's unused kind.
+        Public Class c0b717e4c027da754239cbccee60011af
+        End Class
+    End Module
+
+    ' The main window, as these modules reach it (its cursor, its picture box).
+    Public Module c56cc403e9df808791aa2507d7deb4d73
+        Public Class FormsOfProgram
+            Public ReadOnly Property cd813224ffe2b4a2f3a6fee88353fa066 As Global.RenreNo.Main
+                Get
+                    Return My.Forms.Main
+                End Get
+            End Property
+
+            Public ReadOnly Property c8522b16164602bf2741ca0e03f9d7d01 As Global.RenreNo.Main
+                Get
+                    Return My.Forms.Main
+                End Get
+            End Property
+        End Class
+
+        Public ReadOnly cc8f6e0ce54692f324f7ed9c9ebf1b355 As New FormsOfProgram
+    End Module
+
+    Partial Module GlobalModule
+        ' What the caller-ID port sends goes to the order module's reader.
+        Private Sub theSP_DataRecieve1(ByVal data As String) Handles theSP.DataRecieve1
+            c52080fed7a06549a293eb622e8e3a48a.c5f40f91d85718ad3cd32195b5fef6a96(data)
+        End Sub
+    End Module
+End Namespace
