@@ -117,11 +117,9 @@ Namespace A
             Return IO.File.Exists(path)
         End Function
 
-        ''' <summary>The Persian day before a Persian date given as yyyyMMdd (14020101 gives 14011229).</summary>
+        ''' <summary>The Persian day before a Persian date given as yyyyMMdd (14020101 gives 14011229): the order module's own rule.</summary>
         Public Function GetPreviousDay(ByVal persianDate As Integer) As Integer
-            Dim calendar As New Globalization.PersianCalendar
-            Dim day As Date = calendar.ToDateTime(persianDate \ 10000, (persianDate \ 100) Mod 100, persianDate Mod 100, 0, 0, 0, 0).AddDays(-1)
-            Return calendar.GetYear(day) * 10000 + calendar.GetMonth(day) * 100 + calendar.GetDayOfMonth(day)
+            Return CInt(c52080fed7a06549a293eb622e8e3a48a.c68767d8bb4cc6138d8fd87b267d82437(persianDate))
         End Function
     End Module
     ' The price lists, meat points, groups and terminals that MainModule.2 loads, and the panel options
