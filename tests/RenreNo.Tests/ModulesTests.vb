@@ -25,4 +25,92 @@ Public Class ModulesTests
         End Using
         Assert.Equal("branch 1 register 2", cDatabase.GetBranchClosingBytes(year, 2, 1))
     End Sub
+
+    Private Shared Function Row(ByVal sql As String, ByVal id As Object) As DataRow
+        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString), da As New SqlDataAdapter(sql, cn)
+            da.SelectCommand.Parameters.AddWithValue("@Id", id)
+            Dim table As New DataTable
+            da.Fill(table)
+            Return table.Rows(0)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Order_total_takes_line_and_order_discounts_and_adds_tax_on_the_rest()
+        Dim line = Function(quantity As Long, price As Decimal, discount As Decimal) New cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 With {
+            .c8012ba37c00135587bd4ed34b066ec53 = quantity, .c83119401d76c7a3282d13337baf97b16 = price, .ce5122452945ece573e2154fd5fda97f8 = discount}
+        Dim lines = {line(2, 1000, 10), line(1, 500, 0)}
+        ' 2 x 1000 less 10% and 500, then 10% off the order: 2070; with 9% tax on that: 2070 + 186.
+        Assert.Equal(2070D, c52080fed7a06549a293eb622e8e3a48a.ceb2e34883dc6af3cd781b8ae564be5fe(lines, 10))
+        c52080fed7a06549a293eb622e8e3a48a.c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 = True
+        cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.c98c9811a3dfdde647d671c3be731791c = 9
+        Try
+            Dim tax As ULong
+            Assert.Equal(2256D, c52080fed7a06549a293eb622e8e3a48a.ceb2e34883dc6af3cd781b8ae564be5fe(lines, 10, tax))
+            Assert.Equal(186UL, tax)
+        Finally
+            c52080fed7a06549a293eb622e8e3a48a.c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Previous_Persian_day_steps_back_across_months_and_leap_years()
+        Assert.Equal(14020314, Utilities.GetPreviousDay(14020315))
+        Assert.Equal(14020131, Utilities.GetPreviousDay(14020201))
+        Assert.Equal(14020730, Utilities.GetPreviousDay(14020801))
+        Assert.Equal(14011229, Utilities.GetPreviousDay(14020101))
+        Assert.Equal(14031230, Utilities.GetPreviousDay(14040101))
+    End Sub
+
+    <Fact>
+    Public Sub An_item_is_saved_new_and_then_updated_by_its_record()
+        Dim code As Integer = New Random().Next(1, Integer.MaxValue)
+        Dim save = Function(name As String, record As Integer) DerivativeModule.saveItem("", "123", name, "", 1UL, 2UL, 5000UL, 7, code, Nothing, 3, 1, 1, 0, 0, Nothing, True, False, False, False, True, 1UL, 1UL, 4, 0, Nothing, "1403/01/01", Nothing, Nothing, Nothing, False, False, False, Nothing, 0, Nothing, -1, -1, 0, 1, record, "", "", "", -1, Nothing, Nothing, Nothing, Nothing)
+        Assert.True(save("Tea", 0))
+        Dim saved As DataRow = Row("SELECT * FROM Item WHERE item_code = @Id", code & "/3")
+        Assert.Equal("Tea", saved("itemName"))
+        Assert.Equal(4, saved("ig_id"))
+        Assert.True(save("Green tea", saved("record_id")))
+        Assert.Equal("Green tea", Row("SELECT * FROM Item WHERE record_id = @Id", saved("record_id"))("itemName"))
+    End Sub
+
+    <Fact>
+    Public Sub A_sale_s_bills_go_as_enclosed_lists_and_a_credit_payment_leaves_it_unpaid()
+        Dim sale As New Sales.SaleObject With {.ctBill_ID = Guid.NewGuid(), .Number = 6, .Description = "sale",
+            .Payments = {New Global.RenreNo.Payment With {.PayBillTypeID = 5, .Amount = 350, .RRN = "r1", .AccountID = 7}}}
+        sale.Bills.Add(New Sales.SaleBill With {.InvoiceNum = "A1", .Quantity = 1, .Amount = 100, .RRN = "x"})
+        sale.Bills.Add(New Sales.SaleBill With {.InvoiceNum = "A2", .Quantity = 2, .Amount = 250, .RRN = "y"})
+        Dim saved As DataRow = modDB.SetBillAmountOfSale(sale).Rows(0)
+        Assert.Equal("|A1|A2|", saved("InvoiceNum"))
+        Assert.Equal("|100|250|", saved("Amount"))
+        Assert.Equal("5,350,r1,7,0,,0", saved("Payments"))
+        Assert.False(CBool(saved("Paid")))
+    End Sub
+
+    <Fact>
+    Public Sub A_refund_s_bills_go_negated_with_their_pay_types_as_records()
+        Dim request As New PayService.PayRequest With {.TransID = Guid.NewGuid(), .Category = 6,
+            .BillTypes = {New Global.RenreNo.Payment With {.PayBillTypeID = 2, .Amount = 350, .RRN = "r", .AccountID = 7, .DueDate = 14030101}}}
+        request.Bills.Add(New cdaf16d731dbf4e360a6a17c02e426fdf.BillItem With {.PayType = 1, .Amount = 100, .BatchNo = 1})
+        request.Bills.Add(New cdaf16d731dbf4e360a6a17c02e426fdf.BillItem With {.PayType = 2, .Amount = 250, .BatchNo = 1})
+        Dim saved As DataRow = Globals.InsertPayTransBill(request).Rows(0)
+        Assert.Equal("1,2'", saved("PayType"))
+        Assert.Equal("-100,-250'", saved("InvoiceNo"))
+        Assert.Equal("2#350#r#7#14030101##0", saved("BillTypeID"))
+        Assert.True(IsDBNull(saved("PayTypeID")))
+    End Sub
+
+    <Fact>
+    Public Sub A_bill_s_payment_goes_with_its_lines_and_payments_listed()
+        Dim bill As New c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613 With {.c83119401d76c7a3282d13337baf97b16 = 350,
+            .c8ec87c8cdacc544d6ef6aac20730dca4 = New c52080fed7a06549a293eb622e8e3a48a.c1720d4dd64b5ac3397a22427c1e1f50b With {.c39217f1d69c8a2d4279178392f4f7660 = 9},
+            .c95e0841ff1ec644df3f14e79b23bd706 = {New Global.RenreNo.Payment With {.PayBillTypeID = 1, .Amount = 350, .RRN = "r", .AccountID = 7}}}
+        bill.cbe0995a053c8d6206b92c2f3c2a34f4c.Add(New cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 With {.c45db667cf78ba2e785500ef4edb23d51 = 11, .c83119401d76c7a3282d13337baf97b16 = 100, .c8012ba37c00135587bd4ed34b066ec53 = 1})
+        bill.cbe0995a053c8d6206b92c2f3c2a34f4c.Add(New cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 With {.c45db667cf78ba2e785500ef4edb23d51 = 12, .c83119401d76c7a3282d13337baf97b16 = 250, .c8012ba37c00135587bd4ed34b066ec53 = 1})
+        Dim saved As DataRow = cdaf16d731dbf4e360a6a17c02e426fdf.c38d255d908ebed848e2158b59d72fce6(bill).Rows(0)
+        Assert.Equal("11,12", saved("RRNs"))
+        Assert.Equal("100,250", saved("DueDates"))
+        Assert.Equal("1|350|r|7|0||0", saved("Payments"))
+        Assert.Equal(9, saved("UserID"))
+    End Sub
 End Class

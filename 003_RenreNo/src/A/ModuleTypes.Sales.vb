@@ -122,9 +122,9 @@ Namespace A
         End Class
     End Module
 
+    ' The pay types of a bill (ComplexPayBill: 1 cash, 2 card, 3 internet, 4 voucher, 5 credit, 6 cheque).
     Public Enum PayBillType
-        Cash = 1
-        Credit = 2
+        Credit = 5
     End Enum
 
     ' mdlUtama.OccupantMetrTransCommit: an occupant's payment transaction and its lines.

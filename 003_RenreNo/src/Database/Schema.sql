@@ -371,7 +371,8 @@ CREATE TABLE Objects (
 )
 GO
 
--- ---- 003_RenreNo modules (issue 4; A/cDatabase): the registers' closing vouchers ----
+-- ---- 003_RenreNo modules (issue 4; A/cDatabase, DerivativeModule, modDB, Globals.2, the order
+-- module's bill payment): the registers' closing vouchers, goods items, sale bills and paid bills ----
 
 -- One row a branch's register and year; SystemId is the voucher usp_GetVoucher returns.
 CREATE TABLE cSystem (
@@ -389,6 +390,130 @@ CREATE PROCEDURE usp_GetVoucher
     @LanguageId int
 AS
     SELECT Voucher FROM cSystem WHERE SystemId = @VoucherId
+GO
+
+-- The goods items DerivativeModule.saveItem saves (its statements are in My/Resources/
+-- Resources.Modules.vb): the item's pictures, names, kinds, store, prices and shelf; item_code is
+-- "item/store".
+CREATE TABLE Item (
+    record_id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    category_id int NULL, item_code nvarchar(50) NULL, ig_id int NULL,
+    torn_image varbinary(max) NULL, torn_image_right varbinary(max) NULL, torn_image_bottom int NULL,
+    parent_id nvarchar(50) NULL, barcode varchar(50) NULL, itemName nvarchar(200) NULL, item_name2 nvarchar(200) NULL,
+    isFood bit NULL, isDrink bit NULL, isExpense bit NULL, isifty bit NULL, is_active bit NULL,
+    isTaxFree bit NULL, need_count bit NULL, is_hidden bit NULL,
+    branch_code1 nvarchar(20) NULL, store_id1 nvarchar(20) NULL, default_in_bill_size int NULL,
+    createDate varbinary(max) NULL, product_id int NULL, createDate1 varchar(50) NULL, sys_date varchar(20) NULL,
+    sql_query nvarchar(max) NULL, image_path varchar(200) NULL, remark nvarchar(max) NULL,
+    barcode_id1 bigint NULL, sys_date_m bigint NULL, product_id1 bigint NULL, price1 decimal(18, 2) NULL,
+    units int NULL, size int NULL, color int NULL, sr_id1 int NULL, is_default varbinary(max) NULL,
+    need_draw int NULL, shelf_x int NULL, shelf_y int NULL, deep_level tinyint NULL,
+    buy_barcode varbinary(max) NULL, buy_qty varbinary(max) NULL, buy_from_date varbinary(max) NULL,
+    buy_to_date varbinary(max) NULL
+)
+GO
+
+-- A sale's bills as modDB.SetBillAmountOfSale sends them ("|"-enclosed lists, payments as records).
+CREATE TABLE SaleBills (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ctBill_ID uniqueidentifier NULL, InvoiceNum varchar(max) NULL, Amount varchar(max) NULL,
+    RRN varchar(max) NULL, CardNumber varchar(max) NULL, Description nvarchar(max) NULL,
+    DescriptionNo2 nvarchar(max) NULL, Referall bigint NULL, Number int NULL, Paid bit NULL,
+    SaleObjectID bigint NULL, SaleID int NULL, Payments varchar(max) NULL, RefTableUID int NULL,
+    RefTableRecID int NULL
+)
+GO
+
+-- Saves a sale's bills and returns them.
+CREATE PROCEDURE usp_xrm_SaveAndReturnBillsForSaleObject
+    @ctBill_ID uniqueidentifier, @InvoiceNum varchar(max), @Amount varchar(max), @RRN varchar(max),
+    @CardNumber varchar(max), @Description nvarchar(max), @DescriptionNo2 nvarchar(max), @Referall bigint,
+    @Number int, @Paid bit, @ID bigint, @SaleID int, @Payments varchar(max), @RefTableUID int,
+    @RefTableRecID int, @Spare varchar(max)
+AS
+BEGIN
+    INSERT INTO SaleBills (ctBill_ID, InvoiceNum, Amount, RRN, CardNumber, Description, DescriptionNo2,
+        Referall, Number, Paid, SaleObjectID, SaleID, Payments, RefTableUID, RefTableRecID)
+        VALUES (@ctBill_ID, @InvoiceNum, @Amount, @RRN, @CardNumber, @Description, @DescriptionNo2,
+        @Referall, @Number, @Paid, @ID, @SaleID, @Payments, @RefTableUID, @RefTableRecID);
+    SELECT * FROM SaleBills WHERE ctBill_ID = @ctBill_ID
+END
+GO
+
+-- A card transaction's bills as Globals.InsertPayTransBill sends them (comma lists closed by "'",
+-- bill types as "id#amount#rrn#account#due#description#paytype" records).
+CREATE TABLE PayTransBills (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TransID uniqueidentifier NULL, PayType varchar(max) NULL, Batch varchar(max) NULL,
+    InvoiceNo varchar(max) NULL, AcctId varchar(max) NULL, Category int NULL, Success bit NULL,
+    Refunded bit NULL, PayTypeID int NULL, Reffno bigint NULL, WSAPI int NULL, TerminalNo int NULL,
+    BillTypeID varchar(max) NULL, CardTypeID int NULL, ShowTrans bit NULL, DueDate varchar(max) NULL,
+    TraceNo bigint NULL, RRN varchar(max) NULL, BankCode varchar(max) NULL, Description varchar(max) NULL,
+    MerchantID int NULL, MerchantChannelID int NULL, BusinessTypeID int NULL, CardNo nvarchar(50) NULL,
+    PayDesc nvarchar(max) NULL, ApproveCode varchar(50) NULL, TerminalUsageTypeID int NULL
+)
+GO
+
+-- Records a card transaction's bills and returns the record.
+CREATE PROCEDURE InsertPayTransBill
+    @TransID uniqueidentifier, @PayType varchar(max), @Batch varchar(max), @InvoiceNo varchar(max),
+    @AcctId varchar(max), @Category int, @Success bit, @Refunded bit, @PayTypeID int, @Reffno bigint,
+    @WSAPI int, @TerminalNo int, @BillTypeID varchar(max), @CardTypeID int, @ShowTrans bit,
+    @DueDate varchar(max), @TraceNo bigint, @RRN varchar(max), @BankCode varchar(max),
+    @Description varchar(max), @MerchantID int, @MerchantChannelID int, @BusinessTypeID int,
+    @CardNo nvarchar(50), @PayDesc nvarchar(max), @ApproveCode varchar(50), @TerminalUsageTypeID int
+AS
+BEGIN
+    INSERT INTO PayTransBills (TransID, PayType, Batch, InvoiceNo, AcctId, Category, Success, Refunded,
+        PayTypeID, Reffno, WSAPI, TerminalNo, BillTypeID, CardTypeID, ShowTrans, DueDate, TraceNo, RRN,
+        BankCode, Description, MerchantID, MerchantChannelID, BusinessTypeID, CardNo, PayDesc,
+        ApproveCode, TerminalUsageTypeID)
+        VALUES (@TransID, @PayType, @Batch, @InvoiceNo, @AcctId, @Category, @Success, @Refunded,
+        @PayTypeID, @Reffno, @WSAPI, @TerminalNo, @BillTypeID, @CardTypeID, @ShowTrans, @DueDate, @TraceNo,
+        @RRN, @BankCode, @Description, @MerchantID, @MerchantChannelID, @BusinessTypeID, @CardNo, @PayDesc,
+        @ApproveCode, @TerminalUsageTypeID);
+    SELECT * FROM PayTransBills WHERE TransID = @TransID
+END
+GO
+
+-- A paid bill as the order module's bill payment (cdaf16….2, set_PaymentBill) sends it: its
+-- lines as comma lists, its payments as "type|amount|rrn|..." records.
+CREATE TABLE PaymentBills (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UnitId uniqueidentifier NULL, Amount int NULL, Barcode nvarchar(200) NULL, PayBillTypeID int NULL,
+    PayTypeID int NULL, ShPayTypeId int NULL, UserID int NULL, DueDates varchar(max) NULL,
+    RRNs varchar(max) NULL, Portion varchar(max) NULL, Account varchar(max) NULL,
+    Descriptions varchar(max) NULL, isPaid nvarchar(max) NULL, Is114 bit NULL, isHelper bit NULL,
+    DebtID bigint NULL, BarcodeIdentifier bigint NULL, FireInsTodayId bigint NULL,
+    OtherDebtType tinyint NULL, OtherDebtStatus tinyint NULL, YearNo tinyint NULL, AccountId int NULL,
+    Payments varchar(max) NULL, BillID nvarchar(200) NULL, PaymentID nvarchar(200) NULL,
+    MunicipalID nvarchar(200) NULL, PaymentID_Main bigint NULL, BarcodeOwner nvarchar(200) NULL,
+    BillInfoID bigint NULL, BillID_Main bigint NULL, PeyId nvarchar(200) NULL
+)
+GO
+
+-- Records a bill's payment and returns the record.
+CREATE PROCEDURE set_PaymentBill
+    @UnitId uniqueidentifier, @Amount int, @Barcode nvarchar(200), @PayBillTypeID int, @PayTypeID int,
+    @ShPayTypeId int, @UserID int, @DueDates varchar(max), @RRNs varchar(max), @Portion varchar(max),
+    @Account varchar(max), @Descriptions varchar(max), @isPaid nvarchar(max), @Is114 bit, @isHelper bit,
+    @DebtID bigint, @BarcodeIdentifier bigint, @FireInsTodayId bigint, @OtherDebtType tinyint,
+    @OtherDebtStatus tinyint, @YearNo tinyint, @AccountId int, @Payments varchar(max),
+    @BillID nvarchar(200), @PaymentID nvarchar(200), @MunicipalID nvarchar(200), @PaymentID_Main bigint,
+    @BarcodeOwner nvarchar(200), @BillInfoID bigint, @BillID_Main bigint, @PeyId nvarchar(200)
+AS
+BEGIN
+    INSERT INTO PaymentBills (UnitId, Amount, Barcode, PayBillTypeID, PayTypeID, ShPayTypeId, UserID,
+        DueDates, RRNs, Portion, Account, Descriptions, isPaid, Is114, isHelper, DebtID,
+        BarcodeIdentifier, FireInsTodayId, OtherDebtType, OtherDebtStatus, YearNo, AccountId, Payments,
+        BillID, PaymentID, MunicipalID, PaymentID_Main, BarcodeOwner, BillInfoID, BillID_Main, PeyId)
+        VALUES (@UnitId, @Amount, @Barcode, @PayBillTypeID, @PayTypeID, @ShPayTypeId, @UserID,
+        @DueDates, @RRNs, @Portion, @Account, @Descriptions, @isPaid, @Is114, @isHelper, @DebtID,
+        @BarcodeIdentifier, @FireInsTodayId, @OtherDebtType, @OtherDebtStatus, @YearNo, @AccountId,
+        @Payments, @BillID, @PaymentID, @MunicipalID, @PaymentID_Main, @BarcodeOwner, @BillInfoID,
+        @BillID_Main, @PeyId);
+    SELECT * FROM PaymentBills WHERE ID = SCOPE_IDENTITY()
+END
 GO
 
 -- ---- 003_RenreNo reports (issue 9; MenuReport): the places, goods, ledgers, members and orders the
