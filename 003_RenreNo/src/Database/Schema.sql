@@ -413,6 +413,15 @@ CREATE TABLE Item (
 )
 GO
 
+-- The users' identity cards whose signature, reader and printer the order module's settings update
+-- (cdaf16….9, by card data and id).
+CREATE TABLE users_ident (
+    id bigint NOT NULL PRIMARY KEY, card_data nvarchar(200) NULL, signature varbinary(max) NULL,
+    is_house bit NULL, watch_reader_id int NULL, code_reader_id int NULL, printer_id int NULL,
+    torebox_image varbinary(max) NULL
+)
+GO
+
 -- A sale's bills as modDB.SetBillAmountOfSale sends them ("|"-enclosed lists, payments as records).
 CREATE TABLE SaleBills (
     ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
