@@ -574,10 +574,26 @@ Namespace RenreNo
             End If
         End Sub
 
-        ''' <summary>A new detail account under the clicked one (the detail-account dialog); the tree reloads after it.</summary>
+        ''' <summary>
+        ''' A new detail account under the clicked one's group (the detail-account dialog, set up as the
+        ''' chart's own "new" item does: the groups and ledgers listed, the next code of the group); the
+        ''' tree reloads after it.
+        ''' </summary>
         Private Sub AddNewLineDetailAccount(ByVal sender As Object, ByVal e As EventArgs)
-            Dim dialog As Form = CType(My.Forms.GetType().GetProperty("AddDetailAccount")?.GetValue(My.Forms, Nothing), Form)
-            If dialog IsNot Nothing AndAlso dialog.ShowDialog() = DialogResult.OK Then
+            Dim group As Integer = Val(CStr(CType(sender, ToolStripItem).Tag).Substring(0, 1))
+            Dim dialog As AddDetailAccount = My.Forms.AddDetailAccount
+            dialog.Close()
+            dialog.DetailAccountID = 0
+            dialog.LevelID = 2
+            dialog.TopicTxt.Text = ""
+            dialog.CBParent.DisplayMember = "Topic" : dialog.CBParent.ValueMember = "DetailAccountID"
+            dialog.CBParent.DataSource = A.ExecuteQuery("SELECT DetailAccountID, Topic FROM DetailAccounts WHERE ParentID IS NULL ORDER BY DetailAccountID", True)
+            dialog.CBLedgerID.DisplayMember = "Topic" : dialog.CBLedgerID.ValueMember = "LedgerID"
+            dialog.CBLedgerID.DataSource = A.ExecuteQuery("SELECT LedgerID, Topic FROM Ledgers WHERE Active = 1 ORDER BY LedgerID", True)
+            dialog.CBParent.SelectedValue = group
+            Dim last As Object = A.ExecuteQuery("SELECT MAX(DetailAccountID) FROM DetailAccounts WHERE ParentID = @Group", True, True, True, 30UI, False, True, {New SqlClient.SqlParameter("@Group", group)})?.Rows(0)(0)
+            dialog.DetailAccountIDTxt.Text = If(last Is Nothing OrElse last Is DBNull.Value, group * 1000 + 1, CInt(last) + 1).ToString()
+            If dialog.ShowDialog() = DialogResult.OK Then
                 ReadDetailAccount()
                 Treeview2Databinding()
             End If
