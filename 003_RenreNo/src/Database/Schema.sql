@@ -1180,6 +1180,218 @@ GO
 -- The contract screen's cost kinds: PayOrDeduct 'sayli' counts CostName in the tax base, 'Sotooh'
 -- in the insurance base.
 CREATE TABLE StaffCosts (CostName nvarchar(50) NOT NULL, PayOrDeduct nvarchar(20) NOT NULL)
+
+-- ---- issue 6: invoices (FactureForm, SelectedFacture, SetPayBillFacture, ComplexPayBillFacture,
+-- SelectedFactureCost) ----
+
+-- Goods (an id in the screens' lists carries a last digit: StuffID * 10 for the base list),
+-- their groups (Type: the parent group, 0 at the top), the stores and units, and the stock.
+CREATE TABLE Stuffs (
+    StuffID int NOT NULL PRIMARY KEY,
+    Name nvarchar(200) NOT NULL,
+    Topic2 nvarchar(200) NULL,
+    Barcode nvarchar(50) NULL,
+    Price bigint NOT NULL DEFAULT 0,
+    UnitID int NULL,
+    Type int NULL,
+    TypeID int NULL,
+    UnitCost bigint NULL,
+    Active bit NOT NULL DEFAULT 1
+)
+GO
+CREATE TABLE StuffTypes (ID int NOT NULL PRIMARY KEY, Name nvarchar(100) NOT NULL, Type int NOT NULL DEFAULT 0)
+GO
+CREATE TABLE Stores (ID int NOT NULL PRIMARY KEY, Name nvarchar(100) NOT NULL)
+GO
+CREATE TABLE Units (UnitID int NOT NULL PRIMARY KEY, Name nvarchar(50) NOT NULL)
+GO
+CREATE TABLE StuffStores (
+    StuffID int NOT NULL,
+    StoreID int NOT NULL,
+    Quantity decimal(18, 3) NOT NULL DEFAULT 0,
+    ValueID uniqueidentifier NULL,
+    InventoryCode nvarchar(50) NULL
+)
+GO
+
+-- The detail accounts an invoice is issued to or paid from (the lists carry ID * 10). Type 1 is a
+-- cash box, 2 a party (customer or supplier), 3 a bank account; ids 1 and 2 stand for the
+-- delivery and the tax rows of a bill and aren't offered for payment.
+CREATE TABLE DetailAccounts (
+    ID int NOT NULL PRIMARY KEY,
+    Name nvarchar(200) NOT NULL,
+    LedgerID int NULL,
+    Type int NOT NULL DEFAULT 2,
+    Address nvarchar(400) NULL,
+    City nvarchar(100) NULL,
+    PostalCode nvarchar(20) NULL,
+    EconomicCode nvarchar(20) NULL,
+    Phone nvarchar(30) NULL,
+    Mobile nvarchar(30) NULL,
+    Email nvarchar(100) NULL
+)
+GO
+-- The pay types of a bill's rows (1 cash, 2 card or document, 5 credit, 6 cheque...);
+-- DocumentTypeID marks those a split payment may use.
+CREATE TABLE PayBillTypes (PayBillTypeID int NOT NULL PRIMARY KEY, Name nvarchar(50) NOT NULL, DocumentTypeID bit NOT NULL DEFAULT 1)
+GO
+-- The cash boxes and bank accounts of two kinds (DetailAccounts.Type) the pay dialog offers.
+CREATE PROCEDURE FillAccountsComboBox_1
+    @Kind1 int,
+    @Kind2 int
+AS
+    SELECT ID AS DataID, Name AS DataDisplayMember, CAST(0 AS bit) AS IsParent, CAST(0 AS bit) AS IsDefault,
+        0 AS Barcode, ID AS PersID, Type AS DataTypeID
+    FROM DetailAccounts WHERE Type IN (@Kind1, @Kind2) ORDER BY ID
+GO
+
+-- The invoices the editor registers: the number in its year and side (fct_type 0 goods out, 1
+-- goods in), the kind (FactoreTypeID) and topic, Persian date yyyyMMdd and time HHmm, the
+-- account (with its list digit), the totals (goods before discount, discount, the invoice's
+-- tax, all taxes, delivery, payable, what is left unpaid), the payments as text
+-- (PayBillTypeID:Amount:RRN:AccountID:DueDate:Description:PayTypeID, comma separated),
+-- base_type 5 forward or 6 return and base_status 5/8 (sales) or 2/3 (purchases).
+CREATE TABLE Factures (
+    FactureID uniqueidentifier NOT NULL PRIMARY KEY,
+    FacNumber int NOT NULL,
+    R_id uniqueidentifier NULL,
+    FactoreTypeID int NOT NULL DEFAULT 0,
+    FactureTopicID int NULL,
+    fct_type int NOT NULL DEFAULT 0,
+    FacDate int NOT NULL,
+    FacTime int NULL,
+    AccountDetailID int NULL,
+    ConsumerID int NULL,
+    BuyerCode int NULL,
+    MarketerCode int NULL,
+    MarketerShare bigint NULL,
+    TotalCost bigint NOT NULL DEFAULT 0,
+    AfterDis bigint NOT NULL DEFAULT 0,
+    Tax bigint NOT NULL DEFAULT 0,
+    TotalTaxed bigint NOT NULL DEFAULT 0,
+    CourierCost bigint NOT NULL DEFAULT 0,
+    TKllfaFac bigint NOT NULL DEFAULT 0,
+    RestCost bigint NOT NULL DEFAULT 0,
+    PayBillTypeID int NULL,
+    FactureDetails nvarchar(max) NULL,
+    Description nvarchar(max) NULL,
+    Address nvarchar(max) NULL,
+    CustomerName nvarchar(200) NULL,
+    base_type int NOT NULL DEFAULT 5,
+    base_status int NOT NULL DEFAULT 5,
+    fct_isreturn int NOT NULL DEFAULT 0,
+    finished int NOT NULL DEFAULT 0,
+    Lending bit NOT NULL DEFAULT 0,
+    Official bit NOT NULL DEFAULT 0,
+    OfficialNumber nvarchar(50) NULL,
+    Cancel bit NOT NULL DEFAULT 0,
+    Delivered bit NOT NULL DEFAULT 0,
+    DeliveryDate int NULL,
+    SaleInvoiceNo int NULL,
+    CostCenterID int NULL,
+    LedgerID int NULL,
+    UserID int NULL
+)
+GO
+-- An invoice's rows as the editor's grid shows them.
+CREATE TABLE FactureItems (
+    FactureID uniqueidentifier NOT NULL,
+    Radif int NOT NULL,
+    StuffID int NOT NULL,
+    StoreID int NULL,
+    UnitID int NULL,
+    Number decimal(18, 3) NOT NULL DEFAULT 0,
+    Price decimal(18, 2) NOT NULL DEFAULT 0,
+    TotalPrice decimal(18, 2) NULL,
+    Des nvarchar(max) NULL,
+    BespokenIDs nvarchar(max) NULL,
+    ExpDate nvarchar(20) NULL,
+    HideUnitCost bit NULL,
+    ConsumerCode int NULL
+)
+GO
+-- The invoice list's rows (FactureForm, SelectedFacture's ro): the columns in the order the
+-- editor reads some of them by position, then the names the list and the editor read.
+CREATE VIEW FactureRows AS
+SELECT FactureID, FacNumber, R_id, FactoreTypeID, FactureTopicID, FacDate, FacTime, AccountDetailID, ConsumerID,
+    BuyerCode, MarketerCode, MarketerShare, TotalCost, AfterDis, Tax, TotalTaxed, CourierCost, TKllfaFac,
+    CAST(NULL AS bit) AS R_ConveringFacture, RestCost, PayBillTypeID, FactureDetails, Description,
+    CAST(NULL AS uniqueidentifier) AS ConsumerAccount, Address, Official, OfficialNumber, CostCenterID, LedgerID, Cancel,
+    Delivered, CustomerName, fct_type, base_type, Lending, fct_isreturn, finished,
+    FactureID AS fct_id, FacNumber AS fct_num, FacDate AS fct_day, FacTime AS fct_hour, AccountDetailID AS account_ID,
+    FacNumber AS FID, FacDate / 100 % 100 AS Month, CAST(NULL AS int) AS Serial, FactureID AS InventoryCode,
+    CAST(NULL AS uniqueidentifier) AS ID, CAST(NULL AS bit) AS Reg_Doc_Facture, CAST(NULL AS bit) AS PaymentTypeID,
+    CAST(NULL AS bit) AS Reg_Doc_Treasury, CAST(NULL AS uniqueidentifier) AS ContractStuffID,
+    Cancel AS Cancled, CAST(NULL AS bit) AS CheckUsed, CAST(NULL AS uniqueidentifier) AS PO_PostID,
+    CAST(NULL AS nvarchar(max)) AS GoneTable, CAST(NULL AS nvarchar(max)) AS GoneCode, CAST(NULL AS nvarchar(max)) AS GoneValue,
+    TKllfaFac AS PayBillCost, CAST(0 AS bigint) AS OtherCost, TotalTaxed AS TTax, CAST(NULL AS bigint) AS TotalAllFacture,
+    CAST(NULL AS nvarchar(50)) AS PayBillCode, CAST(NULL AS bit) AS AccountDetailKesm,
+    FactureID AS Fi_29_FactureId, OfficialNumber AS Fi_148_OfficialNumber, CAST(NULL AS int) AS Fi_148_OfficialDate,
+    CAST(NULL AS nvarchar(50)) AS Fi_9_TrackingCode, CAST(NULL AS bit) AS Fi_196_AccountingTrakingCode,
+    CAST(NULL AS nvarchar(max)) AS Fi_197_CommentText, CAST(NULL AS bit) AS Fi_205_Tracking_transform,
+    CAST(NULL AS int) AS Fi_207_TransformTypeId, CAST(NULL AS uniqueidentifier) AS Fi_209_OldFactureId,
+    CAST(NULL AS nvarchar(50)) AS Fi_210_OldFactureTrackingCode, CAST(NULL AS uniqueidentifier) AS Fi_211_OldFactureDeatailId,
+    CAST(NULL AS uniqueidentifier) AS Fi_212_OldFactureReceiptId, CAST(NULL AS nvarchar(50)) AS Fi_213_OldFactureReceiptTrackingCode,
+    CAST(NULL AS int) AS Fi_214_OldFactureTransformTypeId, CAST(NULL AS uniqueidentifier) AS Fi_215_MainFactureId,
+    CAST(NULL AS nvarchar(50)) AS Fi_219_VAT_No, CAST(NULL AS nvarchar(50)) AS Fi_220_CustomerVat
+FROM Factures
+GO
+-- The list's kinds: goods out (sales), goods in (purchases), consignments and wastage; the
+-- detail side holds each invoice's status.
+CREATE VIEW tblFactureMainType AS SELECT * FROM FactureRows WHERE fct_type = 0 AND Lending = 0
+GO
+CREATE VIEW tblFacturePurchaseType AS SELECT * FROM FactureRows WHERE fct_type = 1
+GO
+CREATE VIEW tblFactureOrderType AS SELECT * FROM FactureRows WHERE fct_type = 0 AND Lending = 1
+GO
+CREATE VIEW tblFactureDetailType AS SELECT FactureID AS det_fct_id, base_status FROM Factures WHERE fct_type = 0
+GO
+CREATE VIEW tblFacturePurchaseDetailType AS SELECT FactureID AS det_fct_id, base_status FROM Factures WHERE fct_type = 1
+GO
+CREATE VIEW tblFactureWastageType AS
+SELECT *, FacNumber AS wst_num, FacDate AS wst_day, FacTime AS wst_hour FROM FactureRows WHERE FactoreTypeID = 5
+GO
+-- The invoice and its settlement (SaleInvoiceNo), as the list's delete checks them.
+CREATE VIEW Facture_Header AS SELECT * FROM Factures
+GO
+CREATE VIEW Facture_Detail_Header AS SELECT FactureID AS FatcureID, SaleInvoiceNo FROM Factures
+GO
+-- The invoices by their year and number and by the contract number they name (EmergencyStatus
+-- is not kept: none), as the editor checks an entered invoice or contract number.
+CREATE VIEW FactureContracts AS
+SELECT CAST(NULL AS uniqueidentifier) AS ID, MarketerCode AS Code, CAST(NULL AS nvarchar(200)) AS Contractor,
+    CAST(NULL AS int) AS NumberofContract, FacDate / 10000 AS InvoiceYear, FacNumber AS InvoiceNumber,
+    FactureID AS InvoiceID, CASE WHEN RestCost = 0 THEN 1 ELSE 0 END AS Paid, Official AS L2
+FROM Factures
+GO
+CREATE TABLE Buyers (BuyerID int NOT NULL PRIMARY KEY, BuyerCode int NOT NULL)
+GO
+-- The signatures a printed invoice may carry (the accounting settings keep them).
+CREATE TABLE Signs (Signeture int NOT NULL PRIMARY KEY, Name nvarchar(100) NULL, Ima varbinary(max) NULL)
+GO
+CREATE TABLE Bespokens (ID int NOT NULL PRIMARY KEY, Name nvarchar(100) NOT NULL)
+GO
+-- The journal entries an invoice's delivery is linked to.
+CREATE TABLE HQ_Info (FacID uniqueidentifier NOT NULL)
+GO
+CREATE TABLE Huq_pro_dat (PID uniqueidentifier NOT NULL)
+GO
+-- The ingredients an invoice took from the stores (its cost, SelectedFactureCost); Topic is the
+-- ingredient's name as it was taken.
+CREATE TABLE Inventory_Ingredient (ID int NOT NULL PRIMARY KEY, Topic nvarchar(200) NOT NULL, CustomID int NULL)
+GO
+CREATE TABLE Withdrawal_Ingredient (
+    ID int NOT NULL PRIMARY KEY,
+    FactureID uniqueidentifier NOT NULL,
+    IngredientID int NOT NULL,
+    Topic nvarchar(200) NULL,
+    SN nvarchar(50) NULL,
+    Price decimal(18, 2) NOT NULL,
+    Quantity decimal(18, 3) NOT NULL,
+    TPrice decimal(18, 2) NOT NULL,
+    RecieveDate_Farsi int NULL,
+    TopicEnd nvarchar(200) NULL
+)
 GO
 
 -- ---- 003_RenreNo touch order screen and payment (issue 5: TouchView, SetPayBill, SMSOrder, ...) ----

@@ -17,7 +17,7 @@ Partial Public Class FactureForm
     ''' costs, moves costs into TotalAllFacture and PayBillCost, and binds the grid. If no kind is
     ''' checked, the grid gets an empty table.
     ''' </summary>
-    Private Sub ViewBTN_Click(sender As System.Windows.Forms.Button, e As System.EventArgs)
+    Private Sub ViewBTN_Click(sender As System.Windows.Forms.Button, e As System.EventArgs) Handles SearchFactureButt.Click
         Try
             ' With no detail account chosen, the main account combo is cleared to DBNull.
             If CBDetailAccountFacture.SelectedValue Is Nothing Then

@@ -89,7 +89,7 @@ Partial Public Class FactureForm
                 FactureEditorForm.TTaxTxt.Text = CInt(sender.Rows(e.RowIndex).Cells(TaxCol.Name).Value).ToString("N0")
                 If FactureEditorForm.TDiscountTxt.Text = "" Then FactureEditorForm.TDiscountTxt.Text = 0
                 ' The list is reloaded only when the editor confirms with OK.
-                If FactureEditorForm.ShowDialog = DialogResult.OK Then SearchFactureButt_Click(Nothing, Nothing)
+                If FactureEditorForm.ShowDialog = DialogResult.OK Then ViewBTN_Click(SearchFactureButt, Nothing)
             ElseIf sender.Columns(e.ColumnIndex).Name = DelCol.Name Then
                 Dim Ans As DialogResult = MsgBox("ایا حذف فاکتور را تایید میکنید.", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxRight, "!!! تایید")
                 If Ans = DialogResult.Yes Then
@@ -108,7 +108,7 @@ Partial Public Class FactureForm
                     ' settlement first.
                     If IsValid Then
                         MsgBox("این فاکتور دارای یک ویرایش تصفیه‌حسابی درج‌شده است. جهت حذف فاکتور، ابتدا ویرایش تصفیه‌حسابی پیوسته را حذف کنید. " + vbNewLine + " ضمنا تصفیه انجام شده از طریق قسمت تصفیه حساب قابل مشاهده می باشد", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "پیام")
-                        SearchFactureButt_Click(Nothing, Nothing)
+                        ViewBTN_Click(SearchFactureButt, Nothing)
                     Else
                         ' An unsettled invoice gets a second confirmation before deletion.
                         Dim Ans1 As MsgBoxResult = MsgBox("این فاکتور فاقد تصفیه حساب است، آیا مایل به حذف آن هستید؟", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight, "هشدار")

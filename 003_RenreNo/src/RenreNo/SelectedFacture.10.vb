@@ -19,19 +19,19 @@ Partial Public Class SelectedFacture
                 Continue For
             End If
             ' Nulls are written back into the table itself, not only treated as zero here.
-            If row.Item("Count") Is DBNull.Value Then row.Item("Count") = 0
+            If row.Item("Number") Is DBNull.Value Then row.Item("Number") = 0
             If row.Item("Price") Is DBNull.Value = True Then row.Item("Price") = 0
-            If row.Item("DisscountPercent") Is DBNull.Value Then row.Item("DisscountPercent") = 0
+            If row.Item("DiscountPer") Is DBNull.Value Then row.Item("DiscountPer") = 0
             ' This is a whole number of discounted units, not money; 4 units at 10% gives 0.4,
             ' stored as 0.
-            Dim DisscountVal As Long = (row.Item("Count") * row.Item("DisscountPercent")) / 100
+            Dim DisscountVal As Long = (row.Item("Number") * row.Item("DiscountPer")) / 100
             totalDiscount += (row.Item("Price") * DisscountVal)
             ' Tax applies only to the undiscounted units, and rows with null Tax add none.
-            If Not row.Item("Tax") Is DBNull.Value Then totalTax += ((row.Item("Price") * (row.Item("Count") - DisscountVal)) * row.Item("Tax")) / 100
-            totalSellPrice += (row.Item("Count") * row.Item("Price"))
+            If Not row.Item("Tax") Is DBNull.Value Then totalTax += ((row.Item("Price") * (row.Item("Number") - DisscountVal)) * row.Item("Tax")) / 100
+            totalSellPrice += (row.Item("Number") * row.Item("Price"))
             If row.Item("Type") IsNot DBNull.Value Then
                 If row.Item("Type") = 1 Then
-                    totalItem += row.Item("Count")
+                    totalItem += row.Item("Number")
                 Else
                     totalItem += 1
                 End If

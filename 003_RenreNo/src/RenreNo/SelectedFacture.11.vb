@@ -2,7 +2,7 @@ Namespace RenreNo
 Partial Public Class SelectedFacture
     Inherits Form
 
-    Private Sub DGVLogCurAction(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGVLogCurAction(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGV_SelectedStuffs.CellClick
         Dim BespokenDataReceive As String
         Dim BespokenResult As Integer
         ' Header clicks come in with RowIndex -1 and do nothing.

@@ -8,7 +8,7 @@ Partial Public Class SelectedFacture
     ''' Validates an edited invoice-line cell before it is committed; any failed check reverts the
     ''' cell with CancelEdit.
     ''' </summary>
-    Private Sub DataGridView1_CellValidating(DataGridView1 As DataGridView, e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+    Private Sub DataGridView1_CellValidating(DataGridView1 As DataGridView, e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DGV_SelectedStuffs.CellValidating
         ' Stock checks run only for these invoice type IDs. For any other type, the quantity,
         ' store and linked-ID columns get only the numeric check.
         Dim HaveStoreCount As Boolean = (FactoreTypeID = 2 Or FactoreTypeID = 3 Or FactoreTypeID = 5 Or FactoreTypeID = 7 Or FactoreTypeID = 8 Or FactoreTypeID = 12 Or FactoreTypeID = 11)

@@ -12,7 +12,7 @@ Partial Public Class SelectedFacture
     ''' Recalculates one grid line after an edit, then its stock cost. Writing a cell here raises
     ''' this event again for that cell.
     ''' </summary>
-    Private Sub FactorDtgr_CellValueChanged(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub FactorDtgr_CellValueChanged(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGV_SelectedStuffs.CellValueChanged
         If (e.RowIndex > -1) Then
             If (sender.Columns(e.ColumnIndex).Name = DiscountValueCol.Name Or sender.Columns(e.ColumnIndex).Name = NumberCol.Name Or
                 sender.Columns(e.ColumnIndex).Name = DiscountPerCol.Name Or sender.Columns(e.ColumnIndex).Name = TaxCol.Name Or sender.Columns(e.ColumnIndex).Name = PriceCol.Name) Then

@@ -41,7 +41,7 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub DGV_SelectedStuffs_DataError(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub DGV_SelectedStuffs_DataError(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGV_SelectedStuffs.DataError
         ' These two messages get one generic dialog, and the cell value is left unchanged.
         If e.Exception.Message = "مشخصه های مورد نظر وارد نشده اند." Or e.Exception.Message = "مشخصه های وارد شده از قبل در سیستم وجود دارند." Then
             Dim Action As MsgBoxResult = MsgBox("امکان انجام عملیات وجود ندارد.", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question, "خطای سیستمی")
@@ -58,7 +58,7 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub Numbers_KeyPress(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Numbers_KeyPress(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CourierTxt.KeyPress, FactureNumberTxt.KeyPress, TDiscountTxt.KeyPress, TPriceTxt.KeyPress, TTaxTxt.KeyPress, Txt_ContractNumber.KeyPress, Txt_InvoiceNumber.KeyPress, Txt_OfficialNumberPrim.KeyPress
         ' Control characters such as Backspace still pass, so deleting digits keeps working.
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False Then
             e.Handled = True
@@ -68,9 +68,9 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub PriceBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs)
+    Private Sub PriceBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs) Handles DiscountTxt.TextChanged, PriceTxt.TextChanged, TaxTxt.TextChanged
         Try
-            If FirstTime = True Then
+            If FirstTime OrElse NoEvent Then
                 Exit Sub
             End If
 

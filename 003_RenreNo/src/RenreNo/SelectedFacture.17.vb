@@ -8,7 +8,7 @@ Partial Public Class SelectedFacture
 
     Dim DataEdited, FromPayment As Boolean
     Dim UD1, UD2, Ud3, UD6 As ULong
-    Public Sub Txt_TextChanged(sender As TextBox, e As EventArgs)
+    Public Sub Txt_TextChanged(sender As TextBox, e As EventArgs) Handles CourierTxt.TextChanged, TDiscountTxt.TextChanged, TPriceTxt.TextChanged, TTaxTxt.TextChanged
         Try
             Dim TotalValue, TaxValue, DiscountValue, CourierValue As Long
             If DataEdited AndAlso Not FromPayment Then
@@ -101,7 +101,7 @@ Partial Public Class SelectedFacture
             AsliManam.MyLogger.Log(ex, True)
         End Try
     End Sub
-    Private Sub DGV_EditingControlShowing(DGV As DataGridView, e As DataGridViewEditingControlShowingEventArgs)
+    Private Sub DGV_EditingControlShowing(DGV As DataGridView, e As DataGridViewEditingControlShowingEventArgs) Handles DGV_SelectedStuffs.EditingControlShowing
         ' Cells whose NullValue is "12345" skip the digit filter. The handler is removed for them
         ' because the grid reuses its editing controls.
         If e.CellStyle.NullValue <> "12345" Then
@@ -140,7 +140,7 @@ Partial Public Class SelectedFacture
             End If
         End If
     End Sub
-    Private Sub NUDTax_ValueChanged(sender As NumericUpDown, e As EventArgs)
+    Private Sub NUDTax_ValueChanged(sender As NumericUpDown, e As EventArgs) Handles NUDDiscountPer.ValueChanged, NUDTax.ValueChanged
         Dim PriceTotal As Long
         If sender.Name = NUDDiscountPer.Name Then
             If sender.Focused Then

@@ -127,7 +127,7 @@ Partial Public Class SelectedFacture
             If FactoreTypeID = 2 Then
                 For i As Integer = 0 To DT_SelectedStuffs.Rows.Count - 1
                     Dim eee As New DataGridViewCellEventArgs(DGV_SelectedStuffs.Columns(StoreIDCol.Name).Index, i)
-                    DGV_SelectedStuffs_CellEndEdit(DGV_SelectedStuffs, eee)
+                    FactorDtgr_CellValueChanged(DGV_SelectedStuffs, eee)
                 Next
             End If
 

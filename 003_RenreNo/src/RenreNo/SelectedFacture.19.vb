@@ -119,7 +119,7 @@ Partial Public Class SelectedFacture
     ''' Dates are handled as yyyymmdd integers. For example, FactureDate \ 10000 takes the year from
     ''' 14450312 as 1445.
     ''' </summary>
-    Private Sub Controls_Change_Text(sender As TextBox, e As EventArgs)
+    Private Sub Controls_Change_Text(sender As TextBox, e As EventArgs) Handles Txt_EstablishmentDate.Click, Txt_EstablishmentDatePredection.Click, Txt_FactureDate.Click, Txt_SendDatePredection.Click
         theInputBox.Close()
         With theInputBox
             If FactoreTypeID = 16 Then .CB_Initial_Year.Items.Add(.CB_Initial_Year.Items(.CB_Initial_Year.Items().Count - 1) + 1)

@@ -167,7 +167,7 @@ Partial Public Class SelectedFacture
 
         'Date of Today
         Print_TestP3.Text = PrintOfficialDate.ToString(LabelsDic!DayFormat.AText)
-        Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+        Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
         Print_TestP3.Direction = PrintDGVCopy.RTLDirection.LTR
         Print_TestP3.Font = New Drawing.Font(LabelsDic!Font_Official.AText, 11, FontStyle.Regular)
         Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 35, Tax_Place.Y + 75, 150, Tax_Rowheight)
@@ -179,7 +179,7 @@ Partial Public Class SelectedFacture
         ' This prints the saved setting, not Ch1. After a cancelled note dialog, the previous note
         ' still shows here while the bottom line stays empty.
         Print_TestP3.Text = My.Settings.PrintOfficialtext
-        Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterCenter
+        Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
         Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
         Print_TestP3.Font = New Drawing.Font(LabelsDic!Font_Official.AText, 11, FontStyle.Regular)
         Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 680, Tax_Place.Y + 260, 300, Tax_Rowheight)
@@ -191,7 +191,7 @@ Partial Public Class SelectedFacture
         If FactureNb IsNot Nothing AndAlso IsNumeric(FactureNb) Then
             Print_TestP3 = New PrintDGVCopy.Print_Text
             Print_TestP3.Text = Convert.ToUInt64(FactureNb).ToString(LabelsDic!FormatTTC.AText)
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.LeftTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Left
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.LTR
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 16, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 378, Tax_Place.Y + 255, 220, Tax_Rowheight + 20)
@@ -205,7 +205,7 @@ Partial Public Class SelectedFacture
         If CustomerTerm1 IsNot Nothing AndAlso IsNumeric(CustomerTerm1) Then
             Print_TestP3 = New PrintDGVCopy.Print_Text
             Print_TestP3.Text = Convert.ToUInt64(CustomerTerm1).ToString(LabelsDic!FormatTTCTxt.AText)
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.LeftTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Left
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.LTR
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 19, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 382, Tax_Place.Y + 280, 220, Tax_Rowheight + 20)
@@ -216,7 +216,7 @@ Partial Public Class SelectedFacture
         If TelCustumber IsNot Nothing AndAlso IsNumeric(TelCustumber) Then
             Print_TestP3 = New PrintDGVCopy.Print_Text
             Print_TestP3.Text = Convert.ToUInt64(TelCustumber).ToString(LabelsDic!FormatTelB.AText)
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterCenter
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.LTR
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 17, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 135, Tax_Place.Y + 255, 146, Tax_Rowheight + 20)
@@ -227,7 +227,7 @@ Partial Public Class SelectedFacture
         If FaxCustumber IsNot Nothing AndAlso IsNumeric(FaxCustumber) Then
             Print_TestP3 = New PrintDGVCopy.Print_Text
             Print_TestP3.Text = Convert.ToUInt64(FaxCustumber).ToString(LabelsDic!FormatFaxB.AText)
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.LeftTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Left
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.LTR
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 18, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 72, Tax_Place.Y + 280, 220, Tax_Rowheight + 20)
@@ -240,7 +240,7 @@ Partial Public Class SelectedFacture
         If AdressCustumber IsNot Nothing Then
             Print_TestP3 = New PrintDGVCopy.Print_Text
             Print_TestP3.Text = AdressCustumber
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 12, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 930, Tax_Place.Y + 285, 100, Tax_Rowheight)
@@ -259,7 +259,7 @@ Partial Public Class SelectedFacture
                 Print_TestP3 = New PrintDGVCopy.Print_Text
                 Print_TestP3.Text = CustumberName.Split("_"c)(0)
                 PP = Print_TestP3.Text & LabelsDic!Fy.AText
-                Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+                Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
                 Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
                 Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 12, FontStyle.Regular)
                 Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 790, Tax_Place.Y + 285, 100, Tax_Rowheight)
@@ -273,7 +273,7 @@ Partial Public Class SelectedFacture
                 ' Replace removes every occurrence of PP, not only the leading one.
                 Print_TestP3.Text = CustumberName.Replace(PP, "")
             End If
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterCenter
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 10, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 370, Tax_Place.Y + 311, 715, Tax_Rowheight + 10)
@@ -306,7 +306,7 @@ Partial Public Class SelectedFacture
             If DataGV_AllStuffs(i_).ItemNumber IsNot Nothing Then
                 Print_TestP3 = New PrintDGVCopy.Print_Text
                 Print_TestP3.Text = DataGV_AllStuffs(i_).ItemNumber
-                Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+                Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
                 Print_TestP3.Direction = PrintDGVCopy.RTLDirection.LTR
                 Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 10, FontStyle.Regular)
                 Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 1060, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 45, Tax_Rowheight)
@@ -319,7 +319,7 @@ Partial Public Class SelectedFacture
             ' JustDescription picks DevicePreName over DeviceName. The description is appended
             ' only when DesCol is wider than 5.
             Print_TestP3.Text = (If(JustDescription, DataGV_AllStuffs(i_).DevicePreName, DataGV_AllStuffs(i_).DeviceName)) & LabelsDic!Fy.AText & If(DGV_SelectedStuffs.Columns(DesCol.Name).Width > 5 AndAlso DataGV_AllStuffs(i_).Description IsNot Nothing, DataGV_AllStuffs(i_).Description, "")
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterCenter
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 10, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 760, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 290, Tax_Rowheight)
@@ -331,7 +331,7 @@ Partial Public Class SelectedFacture
             'Unit Quantity
             Print_TestP3 = New PrintDGVCopy.Print_Text
             Print_TestP3.Text = DataGV_AllStuffs(i_).Unit_Quantity.ToString(LabelsDic!FormatN0.AText)
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 710, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 46, Tax_Rowheight)
@@ -343,7 +343,7 @@ Partial Public Class SelectedFacture
 
             Print_TestP3.Text = LabelsDic!UnitQu.AText
 
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 670, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 37, Tax_Rowheight)
@@ -359,7 +359,7 @@ Partial Public Class SelectedFacture
             Else
                 Print_TestP3.Text = DataGV_AllStuffs(i_).Unit_Price.ToString(LabelsDic!FormatN0.AText)
             End If
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 590, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 77, Tax_Rowheight)
@@ -371,7 +371,7 @@ Partial Public Class SelectedFacture
             ' Worked example for one line: price 1000, quantity 3, discount 10 and tax 19 give
             ' gross 3000, discount 300, net 2700, tax 513 and total 3213.
             Print_TestP3.Text = (DataGV_AllStuffs(i_).Unit_Price * DataGV_AllStuffs(i_).Unit_Quantity).ToString(LabelsDic!FormatN0.AText)
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 495, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 92, Tax_Rowheight)
@@ -382,7 +382,7 @@ Partial Public Class SelectedFacture
             Print_TestP3 = New PrintDGVCopy.Print_Text
             Print_TestP3.Text =
                 ((((DataGV_AllStuffs(i_).Unit_Price * DataGV_AllStuffs(i_).Unit_Quantity) * DataGV_AllStuffs(i_).Discount_Per) / 100).ToString(LabelsDic!FormatN0.AText))
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 435, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 63, Tax_Rowheight)
@@ -394,7 +394,7 @@ Partial Public Class SelectedFacture
             ' Net equals gross times (1 - discount/100), so a discount of 100 prints 0.
             Print_TestP3.Text =
                 (((DataGV_AllStuffs(i_).Unit_Price * DataGV_AllStuffs(i_).Unit_Quantity) * (1 - (DataGV_AllStuffs(i_).Discount_Per / 100))).ToString(LabelsDic!FormatN0.AText))
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 317, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 115, Tax_Rowheight)
@@ -405,7 +405,7 @@ Partial Public Class SelectedFacture
             Print_TestP3 = New PrintDGVCopy.Print_Text
             Print_TestP3.Text =
                (((((DataGV_AllStuffs(i_).Unit_Price * DataGV_AllStuffs(i_).Unit_Quantity) * (1 - (DataGV_AllStuffs(i_).Discount_Per / 100))) * DataGV_AllStuffs(i_).Tax_Per) / 100).ToString(LabelsDic!FormatN0.AText))
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 200, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 115, Tax_Rowheight)
@@ -419,7 +419,7 @@ Partial Public Class SelectedFacture
             ' from the total by one unit.
             Print_TestP3.Text =
                ((((DataGV_AllStuffs(i_).Unit_Price * DataGV_AllStuffs(i_).Unit_Quantity) * (1 - (DataGV_AllStuffs(i_).Discount_Per / 100))) * (1 + (DataGV_AllStuffs(i_).Tax_Per / 100))).ToString(LabelsDic!FormatN0.AText))
-            Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+            Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
             Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
             Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
             Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 65, Tax_Place.Y + TableStY + (i_ * (Tax_Rowheight + TableSpac)), 132, Tax_Rowheight)
@@ -430,7 +430,7 @@ Partial Public Class SelectedFacture
         'total
         Print_TestP3 = New PrintDGVCopy.Print_Text
         Print_TestP3.Text = PriceTxt.Text
-        Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterCenter
+        Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
         Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
         Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
         ' Column positions match the item columns so the totals sit directly under them.
@@ -445,7 +445,7 @@ Partial Public Class SelectedFacture
         ' A box that is not numeric counts as 0.
         Print_TestP3.Text = (Convert.ToInt64(If(IsNumeric(DiscountTxt.Text.Replace(LabelsDic!Currency.AText, "")), DiscountTxt.Text.Replace(LabelsDic!Currency.AText, ""), 0)) + Convert.ToInt64(If(IsNumeric(TDiscountTxt.Text.Replace(LabelsDic!Currency.AText, "")), TDiscountTxt.Text.Replace(LabelsDic!Currency.AText, ""), 0)) _
             ).ToString(LabelsDic!FormatN0.AText)
-        Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+        Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
         Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
         Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
         Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 435, Tax_Place.Y + TableStY + (7 * (Tax_Rowheight + TableSpac)), 63, Tax_Rowheight)
@@ -457,7 +457,7 @@ Partial Public Class SelectedFacture
         ' TDiscountTxt as well.
         Print_TestP3.Text = Convert.ToInt64(If(IsNumeric(PriceTxt.Text.Replace(LabelsDic!Currency.AText, "")), PriceTxt.Text.Replace(LabelsDic!Currency.AText, ""), 0) - If(IsNumeric(DiscountTxt.Text.Replace(LabelsDic!Currency.AText, "")), DiscountTxt.Text.Replace(LabelsDic!Currency.AText, ""), 0) _
         ).ToString(LabelsDic!FormatN0.AText)
-        Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+        Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
         Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
         Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
         Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 317, Tax_Place.Y + TableStY + (7 * (Tax_Rowheight + TableSpac)), 115, Tax_Rowheight)
@@ -469,7 +469,7 @@ Partial Public Class SelectedFacture
         ' There is no IsNumeric fallback here. Both tax boxes must hold whole numbers once the
         ' currency label is removed.
         Print_TestP3.Text = (Convert.ToInt64(TaxTxt.Text.Replace(LabelsDic!Currency.AText, "")) + Convert.ToInt64(TTaxTxt.Text.Replace(LabelsDic!Currency.AText, ""))).ToString(LabelsDic!FormatN0.AText)
-        Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+        Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
         Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
         Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
         Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 200, Tax_Place.Y + TableStY + (7 * (Tax_Rowheight + TableSpac)), 115, Tax_Rowheight)
@@ -479,7 +479,7 @@ Partial Public Class SelectedFacture
 
         Print_TestP3 = New PrintDGVCopy.Print_Text
         Print_TestP3.Text = TotalPriceTxt.Text
-        Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+        Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
         Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
         Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
         Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 65, Tax_Place.Y + TableStY + (7 * (Tax_Rowheight + TableSpac)), 132, Tax_Rowheight)
@@ -489,7 +489,7 @@ Partial Public Class SelectedFacture
         Print_TestP3 = New PrintDGVCopy.Print_Text
         ' The note from the second dialog goes on one 440-wide line below the totals.
         Print_TestP3.Text = Ch1
-        Print_TestP3.Alignment = PrintDGVCopy.Alignment.CenterTop
+        Print_TestP3.Alignment = PrintDGVCopy.Alignment.Center
         Print_TestP3.Direction = PrintDGVCopy.RTLDirection.RTL
         Print_TestP3.Font = New Drawing.Font(LabelsDic!Facile_Import.AText, 11, FontStyle.Regular)
         Print_TestP3.RectAngle = New Rectangle(Tax_Place.X + 65, Tax_Place.Y + TableStY + (8 * (Tax_Rowheight + TableSpac)) + 10, 440, Tax_Rowheight)

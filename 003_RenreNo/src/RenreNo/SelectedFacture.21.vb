@@ -7,7 +7,7 @@ Namespace RenreNo
 Partial Public Class SelectedFacture
     Inherits Form
 
-    Public Sub PrintButt_Click(sender As Button, e As EventArgs)
+    Public Sub PrintButt_Click(sender As Button, e As EventArgs) Handles Butt_Print.Click, Butt_ReceiptInfo.Click
 
 
         Try
@@ -350,7 +350,7 @@ Partial Public Class SelectedFacture
                     Dim PrintTextLeft_Copy As String = CStr(FID) & vbCrLf & mmm.ToString("0000") & vbCrLf & If(CB_Attachment.Checked, "الحاقیه", "اصلی") & vbCrLf & If(ConID > 0, ConID, "")
 
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = True
                     Print_Text_Obj.Fill_Rect = True
                     Print_Text_Obj.Col = SelectedBrush
@@ -369,7 +369,7 @@ Partial Public Class SelectedFacture
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj = New PrintDGVCopy.Print_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     ' Types 14 and 16 name the party from the consumer list, the others from the
                     ' detail account list. ConsumerAccount chooses the seller's company details
@@ -395,7 +395,7 @@ Partial Public Class SelectedFacture
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj = New PrintDGVCopy.Print_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     If Dataaccess.GetAcc_Access.ConsumerAccount Then
                         Print_Text_Obj.Text = "برای فروشنده/مشتری: " & If(Mrdama1, DetailAccountInfo.City & "-" & DetailAccountInfo.Address,
@@ -408,7 +408,7 @@ Partial Public Class SelectedFacture
 
                     Print_Obj.Text_Right = Print_Text_Obj
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     If Dataaccess.GetAcc_Access.ConsumerAccount Then
                         Print_Text_Obj.Text = "جواز: " & If(Mrdama1, DetailAccountInfo.PostalCode, CompanyInfo.Seller.ZipCode)
@@ -426,7 +426,7 @@ Partial Public Class SelectedFacture
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj = New PrintDGVCopy.Print_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     If Dataaccess.GetAcc_Access.ConsumerAccount Then
                         Print_Text_Obj.Text = If(Mrdama1, DetailAccountInfo.Address, CompanyInfo.Seller.Address)
@@ -435,7 +435,7 @@ Partial Public Class SelectedFacture
                     End If
                     Print_Obj.Text_Right = Print_Text_Obj
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     If Dataaccess.GetAcc_Access.ConsumerAccount Then
                         Print_Text_Obj.Text = "شماره اقتصادی: " & If(Mrdama1, DetailAccountInfo.EconomicCode, CompanyInfo.Seller.EconomicCode)
@@ -451,17 +451,17 @@ Partial Public Class SelectedFacture
                         Print_Obj = New PrintDGVCopy.Print_Full_Text
                         Print_Text_Obj = New PrintDGVCopy.Print_Text
                         Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                         Print_Text_Obj.Rect = False
                         Print_Text_Obj.Text = "مد: " & If(Mrdama1, DetailAccountInfo.Phone, CompanyInfo.Seller.Phone)
                         Print_Obj.Text_Right = Print_Text_Obj
                         Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                         Print_Text_Obj.Rect = False
                         Print_Text_Obj.Text = "مدت: " & If(Mrdama1, DetailAccountInfo.Mobile, CompanyInfo.Seller.Mobile)
                         Print_Obj.Text_Center = Print_Text_Obj
                         Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                         Print_Text_Obj.Rect = False
                         Print_Text_Obj.Text = "لیمت: " & If(Mrdama1, DetailAccountInfo.Email, CompanyInfo.Seller.WebSite)
                         Print_Obj.Text_Left = Print_Text_Obj
@@ -475,12 +475,12 @@ Partial Public Class SelectedFacture
                             Print_Obj = New PrintDGVCopy.Print_Full_Text
                             Print_Text_Obj = New PrintDGVCopy.Print_Text
                             Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                            Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                            Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                             Print_Text_Obj.Rect = False
                             Print_Text_Obj.Text = "کفیل: " & CompanyInfo.Seller.Guarantor
                             Print_Obj.Text_Right = Print_Text_Obj
                             Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                            Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                            Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                             Print_Text_Obj.Rect = False
                             Print_Text_Obj.Text = "کود وظیفوی: " & CompanyInfo.Seller.GuarantorCode
                             Print_Obj.Text_Left = Print_Text_Obj
@@ -494,7 +494,7 @@ Partial Public Class SelectedFacture
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj = New PrintDGVCopy.Print_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Fill_Rect = True
                     Print_Text_Obj.Rect = True
                     Print_Text_Obj.Col = SelectedBrush
@@ -520,7 +520,7 @@ Partial Public Class SelectedFacture
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj = New PrintDGVCopy.Print_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     Dim coNEL As String
                     If Mrdama1 Then
@@ -577,7 +577,7 @@ Partial Public Class SelectedFacture
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj = New PrintDGVCopy.Print_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     coNEL = ""
                     For t As Integer = 0 To Add.Length - 1
@@ -599,7 +599,7 @@ Partial Public Class SelectedFacture
                     If (sender.Name = Butt_ReceiptInfo.Name AndAlso PayMethodVisible) Or Print_Text_Obj.Text = "برای فروشنده/مشتری: " Then Print_Text_Obj.Text = "برای فروشنده/مشتری: بدون آدرس"
                     Print_Obj.Text_Right = Print_Text_Obj
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     If Dataaccess.GetAcc_Access.ConsumerAccount Then
                         coNEL = If(Not Mrdama1, If(PayMethodVisible, ReceiptAccountInfo.PostalCode, DetailAccountInfo.PostalCode), CompanyInfo.Seller.ZipCode)
@@ -650,7 +650,7 @@ Partial Public Class SelectedFacture
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj = New PrintDGVCopy.Print_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     If Dataaccess.GetAcc_Access.ConsumerAccount Then
                         coNEL = If(Not Mrdama1, If(PayMethodVisible, ReceiptAccountInfo.Address, DetailAccountInfo.Address), CompanyInfo.Seller.Address)
@@ -692,7 +692,7 @@ Partial Public Class SelectedFacture
                     Print_Text_Obj.Text = coNEL
                     Print_Obj.Text_Right = Print_Text_Obj
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = False
                     If Dataaccess.GetAcc_Access.ConsumerAccount Then
                         coNEL = If(Not Mrdama1, If(PayMethodVisible, ReceiptAccountInfo.EconomicCode, DetailAccountInfo.EconomicCode), CompanyInfo.Seller.EconomicCode)
@@ -742,17 +742,17 @@ Partial Public Class SelectedFacture
                         Print_Obj = New PrintDGVCopy.Print_Full_Text
                         Print_Text_Obj = New PrintDGVCopy.Print_Text
                         Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                         Print_Text_Obj.Rect = False
                         Print_Text_Obj.Text = "مد: " & If(Not Mrdama1, If(PayMethodVisible, ReceiptAccountInfo.Phone, DetailAccountInfo.Phone), "")
                         Print_Obj.Text_Right = Print_Text_Obj
                         Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                         Print_Text_Obj.Rect = False
                         Print_Text_Obj.Text = "مدت: " & If(Not Mrdama1, If(PayMethodVisible, ReceiptAccountInfo.Mobile, DetailAccountInfo.Mobile), "")
                         Print_Obj.Text_Center = Print_Text_Obj
                         Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                        Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                         Print_Text_Obj.Rect = False
                         Print_Text_Obj.Text = "لیمت: " & If(Not Mrdama1, If(PayMethodVisible, ReceiptAccountInfo.Email, DetailAccountInfo.Email), "")
                         Print_Obj.Text_Left = Print_Text_Obj
@@ -765,7 +765,7 @@ Partial Public Class SelectedFacture
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj = New PrintDGVCopy.Print_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Center
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Col = SelectedBrush
                     Print_Text_Obj.Text = "آدرس"
                     Print_Text_Obj.Font = New Font("B Titre", 14, FontStyle.Bold)
@@ -786,7 +786,7 @@ Partial Public Class SelectedFacture
                             For f As Integer = 0 To FooterLine.Length - 1
                                 Print_Obj = New PrintDGVCopy.Print_Full_Text
                                 Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                                Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                                Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                                 Print_Text_Obj.Rect = False
                                 If FooterLine(f).Contains("متن اول صفحه") Then
                                     Print_Text_Obj.Font = New Font("B Titre", 10, FontStyle.Bold)
@@ -814,7 +814,7 @@ Partial Public Class SelectedFacture
 
                     Print_Obj = New PrintDGVCopy.Print_Full_Text
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = True
                     If AmountAccess Then
                         Print_Text_Obj.Font = New Font("B Titre", 14, FontStyle.Regular)
@@ -1007,7 +1007,7 @@ Partial Public Class SelectedFacture
                     End If
                     Print_Obj.Text_Left = Print_Text_Obj
                     Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
-                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.Right
+                    Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                     Print_Text_Obj.Rect = True
                     If AmountAccess Then
                         Print_Text_Obj.Text = "احترقات فسرده"

@@ -15,7 +15,7 @@ Partial Public Class SelectedFacture
         Dim ress As MsgBoxResult = MsgBox(myStr)
     End Sub
 
-    Private Sub DefaultValidationHandling(Txt As TextBox, e As System.ComponentModel.CancelEventArgs)
+    Private Sub DefaultValidationHandling(Txt As TextBox, e As System.ComponentModel.CancelEventArgs) Handles Txt_ContractNumber.Validating, Txt_InvoiceNumber.Validating
         ' Tag is cleared first so it holds a contract ID only after a successful check.
         Txt.Tag = Nothing
         ' Type 16 skips the contract lookup; empty text and 0 count as no contract.
@@ -185,9 +185,9 @@ Partial Public Class SelectedFacture
 
     End Sub
 
-    Private Sub CB_Search_KeyDown(sender As ComboBox, e As KeyEventArgs)
+    Private Sub CB_Search_KeyDown(sender As ComboBox, e As KeyEventArgs) Handles CBDetailAccountFacture.KeyDown, CB_ConsumerID.KeyDown
         If e.KeyCode = Keys.Return Then
-            LB_Search_Click(LB_Search, Nothing)
+            LB_ConsumerID_SelectedValueChanged(LB_Search, Nothing)
         ElseIf e.KeyCode = Keys.Down Then
             ' Moves no further than the last item; Handled stops the combo from changing its own
             ' selection.
@@ -199,7 +199,7 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub CB_Search_TextChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CB_Search_TextChanged(sender As ComboBox, e As EventArgs) Handles CBDetailAccountFacture.TextChanged, CB_ConsumerID.TextChanged
         ' loadFact keeps the list closed while the form loads; "System.Data.DataRowView" is what a
         ' bound combo shows before its display member applies, and blank text hides the list.
         If loadFact AndAlso sender.Text IsNot Nothing AndAlso sender.Text <> "System.Data.DataRowView" AndAlso sender.Text.Replace(" ", "") <> "" Then

@@ -32,7 +32,7 @@ Partial Public Class SelectedFacture
         FiveInputTxt.FooterTxt.RightToLeft = RightToLeft.Yes
         FiveInputTxt.FooterTxt.TextAlign = HorizontalAlignment.Left
         FiveInputTxt.FooterTxt.MaxLength = 10000
-        FiveInputTxt.Type = Input_Type.Description
+        FiveInputTxt.Type = PrintText.Input_Type.Description
         If FiveInputTxt.ShowDialog() = DialogResult.OK Then
             Txt_SupportDes.Text = _
                 If(FiveInputTxt.TitleTxt.Text Is Nothing OrElse FiveInputTxt.TitleTxt.Text.Replace(space, "") = "", "",
@@ -44,7 +44,7 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub Butt_ClearDate(sender As Button, e As EventArgs)
+    Private Sub Butt_ClearDate(sender As Button, e As EventArgs) Handles Butt_ClearEstablishmentDate.Click, Butt_ClearEstablishmentDatePredection.Click, Butt_ClearPSP.Click, Butt_ClearSendDate.Click, Butt_ClearSendDatePredection.Click, Butt_ClearSupportStatus.Click
         If sender.Name = Butt_ClearEstablishmentDate.Name Then
             Txt_EstablishmentDate.Text = 0
         ElseIf sender.Name = Butt_ClearEstablishmentDatePredection.Name Then
@@ -60,16 +60,16 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub cb_Enter_Event(sender As ComboBox, e As EventArgs)
+    Private Sub cb_Enter_Event(sender As ComboBox, e As EventArgs) Handles CBDetailAccountFacture.GotFocus, CB_ConsumerID.GotFocus
         If sender.Enabled AndAlso LoadFinished And TT.Name <> sender.Name Then
             TT.Name = sender.Name
             TT.DataSource = sender.DataSource
-            cb_ShowList(sender, Nothing)
+            CB_Search_TextChanged(sender, Nothing)
 
         End If
     End Sub
 
-    Private Sub LB_SelectedValueChanged(sender As ListBox, e As EventArgs)
+    Private Sub LB_SelectedValueChanged(sender As ListBox, e As EventArgs) Handles LB_Search.SelectedValueChanged
         If sender.SelectedValue IsNot Nothing AndAlso sender.Focused AndAlso Not _onClick Then
 
             LB_ConsumerID_SelectedValueChanged(sender, Nothing)
@@ -77,7 +77,7 @@ Partial Public Class SelectedFacture
         _onClick = False
     End Sub
 
-    Private Sub LB_ConsumerID_SelectedValueChanged(sender As ListBox, e As EventArgs)
+    Private Sub LB_ConsumerID_SelectedValueChanged(sender As ListBox, e As EventArgs) Handles LB_Search.Click
         If sender.SelectedValue IsNot Nothing And TT.DataSource IsNot Nothing Then
             Dim D As DataTable = TT.DataSource
             Dim Dd As Integer = D.Select(EstablishmentIDName & "=" & If(TypeOf sender.SelectedValue Is DataRowView, sender.SelectedValue(0), sender.SelectedValue)).Length
@@ -123,7 +123,7 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub NUDDiscount_Enter(sender As NumericUpDown, e As EventArgs)
+    Private Sub NUDDiscount_Enter(sender As NumericUpDown, e As EventArgs) Handles NUDDiscountPer.GotFocus, NUDTax.GotFocus
         If sender.Name = NUDDiscountPer.Name Then
             _onoffDis = True
         ElseIf sender.Name = NUDDiscountPer.Name Then
@@ -131,15 +131,12 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub TDTxt__Enter(sender As TextBox, e As EventArgs) Handles TTaxTxt.GotFocus
+    Private Sub TDTxt__Enter(sender As TextBox, e As EventArgs) Handles TTaxTxt.GotFocus, TDiscountTxt.GotFocus
         If sender.Name = TDiscountTxt.Name Then
             _onoffDis = True
         ElseIf sender.Name = TTaxTxt.Name Then
             _onoffTax = True
         End If
-    End Sub
-
-    Private Sub SearchStuffTxt_KeyDown(sender As Object, e As KeyEventArgs) Handles SearchStuffTxt.KeyDown
     End Sub
 
     Private Sub Click_ucList_Item_selected(ByVal Selected_ID As Int32, ByVal Selected_Guid As Guid)
@@ -167,7 +164,7 @@ Partial Public Class SelectedFacture
         End If
     End Sub
 
-    Private Sub Txt_Param2_Leave(sender As TextBox, e As CancelEventArgs)
+    Private Sub Txt_Param2_Leave(sender As TextBox, e As CancelEventArgs) Handles Txt_Param2.Validating
         If Not Txt_Param2.Text = "" Then
             Dim Dda As DataTable =
                     SqlQuery(

@@ -12,7 +12,7 @@ Partial Public Class SelectedFacture
     ''' returns. Type 14 validates, and every other case falls through to resetting the row for a
     ''' new record.
     ''' </summary>
-    Private Sub Butt_CopyOrTransform_Click(sender As Button, e As EventArgs)
+    Private Sub Butt_CopyOrTransform_Click(sender As Button, e As EventArgs) Handles Butt_Copy.Click, Butt_Transform.Click
 
         ' ro is cleared at the end, so a second click does nothing until another invoice row is
         ' loaded.

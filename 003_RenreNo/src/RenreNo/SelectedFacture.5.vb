@@ -7,7 +7,7 @@ Partial Public Class SelectedFacture
     Dim IsSender As Boolean
 
 
-    Private Sub CBType_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CBType_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBParentType.SelectedValueChanged, CBType.SelectedValueChanged
         ' Runs only after the first load. A DataRowView value means the list is still binding, and
         ' DBNull or Nothing means the blank entry; those cases fall to the clearing branch.
         If firstload = True AndAlso sender.Text <> "" AndAlso TypeOf sender.SelectedValue IsNot DataRowView AndAlso sender.SelectedValue IsNot DBNull.Value AndAlso sender.SelectedValue IsNot Nothing Then
@@ -48,7 +48,7 @@ Partial Public Class SelectedFacture
         ElseIf IsSender And ListArticles IsNot Nothing Then
 
             SearchStuffTxt.Text = ""
-            SearchStuffTxt_KeyUp(SearchStuffTxt, Nothing)
+            SearchStuffTxt_KeyDown(SearchStuffTxt, Nothing)
             ' The search is reset only once until a new selection sets the flag again.
             IsSender = False
         End If

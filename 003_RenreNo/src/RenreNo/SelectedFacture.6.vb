@@ -7,7 +7,7 @@ Partial Public Class SelectedFacture
 
     Private HasDateBeenModified As Boolean
 
-    Private Sub DeliveryButt_Click(ByVal sender As Button, ByVal e As System.EventArgs)
+    Private Sub DeliveryButt_Click(ByVal sender As Button, ByVal e As System.EventArgs) Handles DeliveryButt.Click
 
         If ro Is Nothing Then
             MsgBox("لا يمكن التسليم قبل تحديد الفاتورة", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question + MsgBoxStyle.Critical, "خطأ")

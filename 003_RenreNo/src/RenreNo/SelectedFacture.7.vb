@@ -10,7 +10,7 @@ Partial Public Class SelectedFacture
     ''' the customer check, then registration by FactoreTypeID. Every failed check leaves through
     ''' Exit Sub with the form still open.
     ''' </summary>
-    Private Sub CButt_Click(sender As Button, e As EventArgs)
+    Private Sub CButt_Click(sender As Button, e As EventArgs) Handles Butt_SaveFacture.Click
         Try
 
             ' An empty grid stops the save before anything is copied.
@@ -59,24 +59,24 @@ Partial Public Class SelectedFacture
                         ' checked: 1 uses Sel_CusOps1 and 0 uses Sel_CusOps0. The flag is set when
                         ' that table holds any entry whose FactureID is not 1 and this row has no
                         ' NumOfCusID. The flag drives the confirmation after the loop.
-                        If (row.Cells("Col_ID").Value Mod 10 = 1 And Sel_CusOps1.Select("FactureID <> 1").Length > 0) Or _
-                            (row.Cells("Col_ID").Value Mod 10 = 0 And Sel_CusOps0.Select("FactureID <> 1").Length > 0) Then
-                            If row.Cells("Col_NumOfCusID").Value Is DBNull.Value OrElse row.Cells("Col_NumOfCusID").Value = 0 Then
+                        If (row.Cells(StuffIDCol.Name).Value Mod 10 = 1 And Sel_CusOps1.Select("FactureID <> 1").Length > 0) Or _
+                            (row.Cells(StuffIDCol.Name).Value Mod 10 = 0 And Sel_CusOps0.Select("FactureID <> 1").Length > 0) Then
+                            If row.Cells(StoreIDCol.Name).Value Is DBNull.Value OrElse row.Cells(StoreIDCol.Name).Value = 0 Then
                                 Add_OverCommition = True
                             End If
                         End If
                         ' A serial that is blank after removing quotes gives MellatID 0. A
                         ' non-numeric or negative serial makes CULng throw, and the row's Catch
                         ' reports it.
-                        If row.Cells("Col_SerialNumber").Value IsNot DBNull.Value AndAlso row.Cells("Col_SerialNumber").Value.ToString.Replace("'", "") <> "" Then
-                            Selected_Cus_Op.MellatID = CULng(row.Cells("Col_SerialNumber").Value)
+                        If row.Cells(BespokenIDsCol.Name).Value IsNot DBNull.Value AndAlso row.Cells(BespokenIDsCol.Name).Value.ToString.Replace("'", "") <> "" Then
+                            Selected_Cus_Op.MellatID = CULng(row.Cells(BespokenIDsCol.Name).Value)
                         Else
                             Selected_Cus_Op.MellatID = 0
                         End If
                         ' Code takes the cell's formatted text, while StuffID takes its raw value.
-                        If row.Cells("Col_ID").Value IsNot DBNull.Value Then Selected_Cus_Op.Code = row.Cells("Col_ID").FormattedValue
-                        If row.Cells("Col_NCount").Value IsNot DBNull.Value Then Selected_Cus_Op.Count = row.Cells("Col_NCount").Value
-                        If row.Cells("Col_ID").Value IsNot DBNull.Value Then Selected_Cus_Op.StuffID = row.Cells("Col_ID").Value
+                        If row.Cells(StuffIDCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.Code = row.Cells(StuffIDCol.Name).FormattedValue
+                        If row.Cells(NumberCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.Count = row.Cells(NumberCol.Name).Value
+                        If row.Cells(StuffIDCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.StuffID = row.Cells(StuffIDCol.Name).Value
                         ' Only last digits 0 and 1 are accepted. Any other digit ends the whole
                         ' save here, because Exit Sub leaves the method, not just this row.
                         If Selected_Cus_Op.StuffID Mod 10 > 1 Then
@@ -85,16 +85,16 @@ Partial Public Class SelectedFacture
                             MoneyBox(CountError, False)
                             Exit Sub
                         End If
-                        If row.Cells("Col_NUnitPrice").Value IsNot DBNull.Value Then Selected_Cus_Op.UnitPrice = row.Cells("Col_NUnitPrice").Value
-                        If row.Cells("Col_NumOfCusID").Value IsNot DBNull.Value Then Selected_Cus_Op.NumOfCusID = row.Cells("Col_NumOfCusID").Value
-                        If row.Cells("Col_FUnitPrice").Value IsNot DBNull.Value Then Selected_Cus_Op.FUnitPrice = row.Cells("Col_FUnitPrice").Value
+                        If row.Cells(PriceCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.UnitPrice = row.Cells(PriceCol.Name).Value
+                        If row.Cells(StoreIDCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.NumOfCusID = row.Cells(StoreIDCol.Name).Value
+                        If row.Cells(TotalPriceCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.FUnitPrice = row.Cells(TotalPriceCol.Name).Value
                         If row.Cells(DesCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.Descriptions = row.Cells(DesCol.Name).Value
                         If row.Cells(Col_HideUnitCost.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.HideCost = row.Cells(Col_HideUnitCost.Name).Value
                         If row.Cells(Col_ConsumerCode.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.ConsumerCode = row.Cells(Col_ConsumerCode.Name).Value
-                        If row.Cells("Col_ReserveID").Value IsNot DBNull.Value Then
+                        If row.Cells(BespokenIDsCol.Name).Value IsNot DBNull.Value Then
                             ' Reserved serials are joined with a backtick. Non-numeric pieces, and
                             ' serials not found in Mellat_List, are skipped without notice.
-                            Dim SerialNumbers As String() = row.Cells("Col_ReserveID").Value.ToString.Split("`"c)
+                            Dim SerialNumbers As String() = row.Cells(BespokenIDsCol.Name).Value.ToString.Split("`"c)
                             Selected_Cus_Op.Mellats = New List(Of Cus_OPMellat)
                             For i As Integer = 0 To SerialNumbers.Length - 1
                                 If IsNumeric(SerialNumbers(i)) Then
@@ -111,7 +111,7 @@ Partial Public Class SelectedFacture
                                 End If
                             Next
                         End If
-                        If row.Cells("Col_NUnitPrice").Value IsNot DBNull.Value Then Selected_Cus_Op.UnitPrice = row.Cells("Col_NUnitPrice").Value
+                        If row.Cells(PriceCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.UnitPrice = row.Cells(PriceCol.Name).Value
                         If row.Cells(ExpDateCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.ExpirationDate = row.Cells(ExpDateCol.Name).Value
                         If row.Cells(UnitIDCol.Name).Value IsNot DBNull.Value Then Selected_Cus_Op.UnitID = row.Cells(UnitIDCol.Name).Value
                         If FactoreTypeID = 2 Or FactoreTypeID = 8 Or FactoreTypeID = 7 Or FactoreTypeID = 8 Or FactoreTypeID = 11 Or FactoreTypeID = 12 Or FactoreTypeID = 5 Then

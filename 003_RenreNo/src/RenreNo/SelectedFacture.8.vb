@@ -12,7 +12,7 @@ Partial Public Class SelectedFacture
             If DGV_SelectedStuffs.Rows.Count > 0 Then
                 EditingDT = True
                 For Each DTR As DataRow In DGV.DataSource.Rows
-                    DGV.DataSource.Rows(i).Item(RadifCol.Name) = i + 1
+                    DGV.DataSource.Rows(i).Item(RadifCol.DataPropertyName) = i + 1
                     i += 1
 
                 Next
@@ -130,7 +130,7 @@ Partial Public Class SelectedFacture
                 If FactoreTypeID = 2 Then
                     For i As Integer = 0 To DTPurchase.Rows.Count - 1
                         Dim arg = New DataGridViewCellEventArgs(DGV_SelectedStuffs.Columns(StoreIDCol.Name).Index, i)
-                        DGV_SelectedStuffs_CellValueChanged(DGV_SelectedStuffs, arg)
+                        FactorDtgr_CellValueChanged(DGV_SelectedStuffs, arg)
                     Next
                 End If
                 CalFacture(0)

@@ -24,7 +24,7 @@ Partial Public Class SelectedFacture
     Dim SelectedStuffs As DataTable
     Dim DiffrentSalesInSTore As Boolean
 
-    Private Sub AddSelectedStuff(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub AddSelectedStuff(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVStuff.CellClick
         Dim StuffName As String
         Dim bn As String
         ' Clicking a header row gives RowIndex -1, which adds nothing.
@@ -231,7 +231,7 @@ Partial Public Class SelectedFacture
             If FactoreTypeID = 2 Then
                 For i As Integer = 0 To SelectedStuffs.Rows.Count - 1
                     Dim ev As New DataGridViewCellEventArgs(DGV_SelectedStuffs.Columns(StoreIDCol.Name).Index, i)
-                    DGV_SelectedStuffs_CellEndEdit(DGV_SelectedStuffs, ev)
+                    FactorDtgr_CellValueChanged(DGV_SelectedStuffs, ev)
                 Next
             End If
 
