@@ -114,6 +114,21 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub A_roles_rights_ticked_in_the_tree_are_saved_after_a_managers_login()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim managerRole As Integer = AddRoleAndUser("manager " & tag, "1,13")
+        Dim role As Integer = AddRoleAndUser("other " & tag, "13")
+        Dim right As Integer = CInt(CustomersTests.Scalar("INSERT INTO RoleAccess (LName, ParentTag) VALUES (@p0, 2); SELECT CAST(SCOPE_IDENTITY() AS int)", "right " & tag))
+        Answer(Sub() OpenTab(frm.TabControl_Main, frm.TabUserMeneger))
+        frm.CBRoll.SelectedValue = role
+        frm.TriStateTreeView1.Nodes(1).Nodes.Cast(Of TreeNode)().Single(Function(n) CInt(n.Tag) = right).Checked = True
+
+        Answer(Sub() Press(frm.SaveRollAccess), managerRole, "manager " & tag)
+
+        Assert.Equal("," & right & ",", CustomersTests.Scalar("SELECT AccessIDList FROM Roles WHERE RollID = @p0", role))
+    End Sub
+
+    <Fact>
     Public Sub A_saloon_and_its_tables_are_saved()
         Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
         ' The tab's load stops after its lists, where the saloon picker filters the tables by a hidden statement.

@@ -242,6 +242,7 @@ Partial Public Class MainSetting
 
         ElseIf TabControl_Main.SelectedTab.Name = TabUserMeneger.Name Then
             DTRole = SQLQuery("Select * From Role", True, True, True, 30, False, True)
+            TabBlesAccess = DTRole
             RollIDCol.DataSource = DTRole
             RollIDCol.DisplayMember = "LName"
             RollIDCol.ValueMember = "ID"

@@ -300,7 +300,7 @@ Namespace RenreNo
             Me.CBIDay.Items.AddRange(New Object() {"01", "02", "03", "04", "05", "06", "07", "08", "09", "10", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20", "21", "22", "23", "24", "25", "26", "27", "28", "29", "30", "31"})
             Me.CBDDay.Items.AddRange(New Object() {"01", "02", "03", "04", "05", "06", "07", "08", "09", "10", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20", "21", "22", "23", "24", "25", "26", "27", "28", "29", "30", "31"})
             Me.DGVUserManager.Columns.AddRange(New DataGridViewColumn() {Me.PersonalIDCol, Me.RollIDCol, Me.PassWordCol, Me.Col_Pages, Me.EditCol, Me.DelCol})
-            Me.DGVAccess.Columns.AddRange(New DataGridViewColumn() {Me.AccessOfRoll})
+            Me.DGVAccess.Columns.AddRange(New DataGridViewColumn() {Me.AccessOfRoll, New DataGridViewCheckBoxColumn With {.Name = "IsActive", .HeaderText = "IsActive"}, New DataGridViewTextBoxColumn With {.Name = "AccessID", .DataPropertyName = "ID", .HeaderText = "ID"}})
             Me.DGVPrinter.Columns.AddRange(New DataGridViewColumn() {Me.PrinterNameCol, Me.PrinterTypeIDCol, Me.GoodTypeIDCol, Me.PrinterIPCol})
             Me.DGVSaloon.Columns.AddRange(New DataGridViewColumn() {Me.ImaColSaloon, Me.DelColSaloon})
             Me.DGVTable.Columns.AddRange(New DataGridViewColumn() {Me.SaloonIDColTable, Me.DelColTable})
