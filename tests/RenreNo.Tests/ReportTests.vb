@@ -59,4 +59,33 @@ Public Class ReportTests
             frm.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub A_customer_named_in_the_report_is_picked_from_the_customer_list()
+        Dim name As String = "report" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim code As Integer = CInt(Execute("INSERT INTO Customer (FullName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", name))
+        Dim frm As New MenuReport
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            ' The messages of the menu's start are handled first, as the running program's loop does.
+            Application.DoEvents()
+            frm.CustomerNameTxt.Text = name
+            Using picker As New Timer With {.Interval = 100}
+                AddHandler picker.Tick,
+                    Sub()
+                        Dim list As SelectCustomer = Application.OpenForms.OfType(Of SelectCustomer)().FirstOrDefault()
+                        If list Is Nothing OrElse list.DGVCustomer.Rows.Count = 0 Then Return
+                        picker.Stop()
+                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list.DGVCustomer, {New DataGridViewCellEventArgs(0, 0)})
+                    End Sub
+                picker.Start()
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.CustomerNameTxt, {New KeyEventArgs(Keys.Return)})
+            End Using
+
+            Assert.Equal(code, CInt(frm.CustomerCodeVal.Value))
+            Assert.Equal(name, frm.CustomerNameTxt.Text)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
 End Class

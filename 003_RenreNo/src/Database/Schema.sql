@@ -525,7 +525,7 @@ BEGIN
 END
 GO
 
--- ---- 003_RenreNo reports (issue 9; MenuReport): the places, goods, ledgers, members and orders the
+-- ---- 003_RenreNo reports (issue 9; MenuReport): the places, goods, ledgers and orders the
 -- report menu reads ----
 
 -- The program's kinds of things by ShortTitle (order types 'Order', pay types 'PayBill', goods
@@ -552,12 +552,6 @@ CREATE TABLE Ledger (
     Id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Topic nvarchar(100) NULL,
     Deleted bit NOT NULL DEFAULT 0
-)
-GO
-
-CREATE TABLE Members (
-    Id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    FullName nvarchar(100) NULL
 )
 GO
 
@@ -1432,4 +1426,13 @@ CREATE TABLE OD_ReceiptStatus (
     Ix_Code int NOT NULL PRIMARY KEY,
     Ix_Printed int NULL
 )
+GO
+
+-- ---- 003_RenreNo reports (issue 9): the customers as the report lists them and names one by its
+-- code (the name first), an order's customer (code and id) by the order's AutoNum, as the orders
+-- grid looks it up ----
+CREATE VIEW Members AS SELECT FullName, CustomerCode, CustomerCode AS Id FROM Customer
+GO
+
+CREATE VIEW OrderCustomer AS SELECT ID AS AutoNum, CustomerCode AS fascia_cliente_fatt, CustomerID AS fascia_cliente_consegna FROM Orders
 GO

@@ -23,9 +23,9 @@ Partial Public Class MenuReport
     Private Function SQLStringWithOutTran(ByVal sqlText As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
         Return ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
     End Function
-    ''' <summary>All rows of a table (a name, with its WHERE clause when one follows).</summary>
+    ''' <summary>All rows of a table (a name, with its WHERE clause when one follows), or a whole SELECT statement's rows.</summary>
     Private Function fillCombo(ByVal tableName As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
-        Return ExecuteQuery("SELECT * FROM " & tableName, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
+        Return ExecuteQuery(If(tableName.StartsWith("SELECT ", StringComparison.OrdinalIgnoreCase), tableName, "SELECT * FROM " & tableName), returnTable, openConnection, closeConnection, timeout, extraOption, showError)
     End Function
     Private Function ReadFromTable(ByVal tableName As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
         Return fillCombo(tableName, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
@@ -624,6 +624,46 @@ Partial Public Class MenuReport
     ' The tables the specific-good and customer filters read (all their rows).
     Private Const MANAGER_TBLITEM_GOOD_TABLENAME As String = "TblItemGood", MANAGER_TBLITEM_INGREDIENT_TABLENAME As String = "TblItemIngredient"
     Private Const MANAGER_TBLCUSTOMER_TABLENAME As String = "Members"
+#End Region
+
+#Region "The order grid's look-ups and the customer search (MenuReport.10)"
+    ''' <summary>While the order grid sets the filters from a row, the searches it starts (no event) wait.</summary>
+    Private Property AutoSelected As Boolean
+        Get
+            Return IsMultipleSearchClick
+        End Get
+        Set(ByVal value As Boolean)
+            IsMultipleSearchClick = value
+        End Set
+    End Property
+    Private Sub Search_Click(ByVal sender As Button, ByVal e As EventArgs)
+        SearchButton_Click(sender, e)
+    End Sub
+    ''' <summary>The customer of the order last looked up from the orders grid.</summary>
+    Private CustomerIDrunning As Object = 0
+    ' An order's customer by the order's AutoNum (Database/Schema.sql); the statement names the columns
+    ' by the table's name less its last character, here a space. The order keeps its customer itself.
+    Private Const INFARTCUST As Boolean = False
+    Private Const MANAGER_TBLORDER_TABLENAME As String = "OrderCustomer ", MANAGER_TBLORDER_INFARTCUST_TABLENAME As String = MANAGER_TBLORDER_TABLENAME
+    Private Shared Function IsNullValue(ByVal value As Object) As Boolean
+        Return value Is Nothing OrElse value Is DBNull.Value
+    End Function
+    ''' <summary>The program's languages (MC.Language); it has no Italian.</summary>
+    Private Enum LANGUAGES
+        Fa
+        En
+        Ar
+        Tu
+        Kr
+        Italian
+    End Enum
+    Private NotInheritable Class CurrentSettings
+        Public Shared ReadOnly Property WINDOW_LANGUAGE As LANGUAGES
+            Get
+                Return CType(Sys.Lang, LANGUAGES)
+            End Get
+        End Property
+    End Class
 #End Region
 End Class
 End Namespace
