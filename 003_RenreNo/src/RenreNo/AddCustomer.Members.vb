@@ -134,10 +134,10 @@ Namespace RenreNo
             End Function
         End Class
 
-        ''' <summary>The customer picker of the order screen (its own issue); Nothing while it is not in the build.</summary>
-        Private ReadOnly Property SearchCustomer As Object
+        ''' <summary>The customer picker of the order screen.</summary>
+        Private ReadOnly Property SearchCustomer As SelectCustomer
             Get
-                Return ProgramForm("SelectCustomer")
+                Return My.Forms.SelectCustomer
             End Get
         End Property
 

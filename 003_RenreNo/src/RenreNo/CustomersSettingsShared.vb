@@ -3,15 +3,6 @@ Imports System.Runtime.CompilerServices
 ' What the customer and store-setting screens (MenuCustomers, MainSetting and their dialogs) share.
 Namespace RenreNo
     Public Module CustomersSettingsShared
-        ''' <summary>
-        ''' The program's form of this name (the instance My.Forms keeps, like FormsNames opens the
-        ''' menus), or Nothing while that screen is not in the build.
-        ''' </summary>
-        Public Function ProgramForm(ByVal name As String) As Object
-            Dim formProperty = My.Forms.GetType().GetProperty(name)
-            Return If(formProperty Is Nothing, Nothing, formProperty.GetValue(My.Forms, Nothing))
-        End Function
-
         ''' <summary>Switches the keyboard to the first installed layout of this language (fa: Persian, en: English), if there is one.</summary>
         Public Sub SelectInputLanguage(ByVal language As String)
             For Each layout As InputLanguage In InputLanguage.InstalledInputLanguages

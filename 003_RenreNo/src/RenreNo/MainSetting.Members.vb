@@ -782,16 +782,10 @@ Namespace RenreNo
                 Return My.Forms.FirstPage
             End Get
         End Property
-        ' Dialogs of the order screen (its own issue): each is the program's form of that name once
-        ' it is in the build, and Nothing before.
+        ' A dialog of the order screen under the name this form calls it by.
         Private ReadOnly Property MainUserManagment As SelectPermission
             Get
                 Return My.Forms.SelectPermission
-            End Get
-        End Property
-        Private ReadOnly Property SelectCustomer As Object
-            Get
-                Return ProgramForm("SelectCustomer")
             End Get
         End Property
 #End Region

@@ -612,44 +612,38 @@ Namespace RenreNo
                 Return My.Forms.theInputBox
             End Get
         End Property
-        ' Dialogs of the order screen (its own issue): each is the program's form of that name
-        ' once it is in the build, and Nothing before.
-        Private ReadOnly Property Mesa As Object
+        ' Dialogs of the order screen under the names this form calls them by.
+        Private ReadOnly Property Mesa As TouchView
             Get
-                Return ProgramForm("TouchView")
+                Return My.Forms.TouchView
             End Get
         End Property
-        Private ReadOnly Property SelectCustomer As Object
+        Private ReadOnly Property MenuCustomerOrders As CustomerOrders
             Get
-                Return ProgramForm("SelectCustomer")
+                Return My.Forms.CustomerOrders
             End Get
         End Property
-        Private ReadOnly Property MenuCustomerOrders As Object
+        Private ReadOnly Property CourierForm As SetPayBill
             Get
-                Return ProgramForm("CustomerOrders")
-            End Get
-        End Property
-        Private ReadOnly Property CourierForm As Object
-            Get
-                Return ProgramForm("SetPayBill")
+                Return My.Forms.SetPayBill
             End Get
         End Property
         ''' <summary>The order screen's dialogs this form opens (its order, its call and message history).</summary>
         Private Class MDL
             Public Class MDIParentForm
-                Public Shared ReadOnly Property pcuSelectedOrder As Object
+                Public Shared ReadOnly Property pcuSelectedOrder As SelectedOrder
                     Get
-                        Return ProgramForm("SelectedOrder")
+                        Return My.Forms.SelectedOrder
                     End Get
                 End Property
-                Public Shared ReadOnly Property pcuPhoneCallHistory As Object
+                Public Shared ReadOnly Property pcuPhoneCallHistory As CustomerOrders
                     Get
-                        Return ProgramForm("CustomerOrders")
+                        Return My.Forms.CustomerOrders
                     End Get
                 End Property
-                Public Shared ReadOnly Property pcuPhoneMessageHistory As Object
+                Public Shared ReadOnly Property pcuPhoneMessageHistory As CustomerOrders
                     Get
-                        Return ProgramForm("SMSOrder")
+                        Return My.Forms.CustomerOrders
                     End Get
                 End Property
             End Class
