@@ -1,5 +1,5 @@
-' Layout of the settings-file tools (ChangeAppset.4 to .7): their buttons and fields, created
-' after InitializeComponent in one flow panel below the settings.
+' Layout of the settings-file tools (ChangeAppset.4 to .7) and of the load's fields (ChangeAppset_Main):
+' their buttons and fields, created after InitializeComponent in one flow panel below the settings.
 Partial Public Class ChangeAppset
     Inherits System.Windows.Forms.Form
 
@@ -16,6 +16,12 @@ Partial Public Class ChangeAppset
     Friend WithEvents c1cfdf0ac8f38f323005cd19b83fecae9 As System.Windows.Forms.Button
     Friend WithEvents c5caf8ca1e3c31005110d59db327e769a As System.Windows.Forms.Button
     Friend WithEvents FileToolsPanel As System.Windows.Forms.FlowLayoutPanel
+    ' The fields of the settings file that the load (ChangeAppset_Main) reads, and its path.
+    Friend txtAppsetFullPathFile_p1, txtBONAME_p1, txtBusUnitName_p1, txtBusUnitPC_p1, txtCompanyNatID_p1, txtCompanyRegID_p1, txtCountryCode_p1, txtFamilyName1_p1, txtFirstName1_p1, txtFiscaloffco_p1, txtFiscalofficode_p1, txtFormMonth_p1, txtFormYear_p1, txtFromDay_p1, txtMainActivity_p1, txtNationalID_p1, txtSSIdentity_p1, txtTaxDay_p1, txtTaxMonth_p1, txtTaxOfficeCo_p1, txtTaxOfficeCode_p1, txtTaxYear_p1 As New TextBox
+    Friend numACTDay_p1, numACTMonth_p1, numACTYear_p1, numBusUnitID_p1, numBusinessSector_p1, numBusinessSide_p1, numEffeciveDay_p1, numEffeciveMonth_p1, numEffeciveYear_p1, numFCaltype_p1, numPerioddata_day_p1, numPerioddata_month_p1, numPerioddata_year_p1, numReportDay, numReportMonth_p1, numReportYear_p1, numTaxPayerStatus, numTaxPayerType_p1, numTaxReturnType_p1, numZCaltype_p1 As New NumericUpDown
+    Friend Label1_p1, Label2_p1, Label3_p1, Label4_p1, Label5_p1, Label6_p1, Label7_p1, Label8_p1, Label9_p1 As New Label
+    Friend RadioAccess2003Or64bit_Edit_p1 As New RadioButton
+    Dim AppsetFullPathFile As String
 
     Private Sub InitializeFileTools()
         Me.FileToolsPanel = New System.Windows.Forms.FlowLayoutPanel()
@@ -88,18 +94,18 @@ Partial Public Class ChangeAppset
         Me.cf5a1e2827336ec8422c4cc9d8db07665.Name = "cf5a1e2827336ec8422c4cc9d8db07665"
         Me.c99d9ad4659d83b8500b3fc614d602f27.Name = "c99d9ad4659d83b8500b3fc614d602f27"
         Me.FileToolsPanel.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button4, Me.Button5, Me.Button8, Me.Button11, Me.Button12, Me.Button13, Me.Button14, Me.Button31, Me.cmdSave, Me.cmdLocal, Me.c1cfdf0ac8f38f323005cd19b83fecae9, Me.c5caf8ca1e3c31005110d59db327e769a, Me.TextBox2, Me.TextBox3, Me.TextBox4, Me.CheckBox62, Me.TextBox54, Me.NumericUpDown15, Me.NumericUpDown16, Me.NumericUpDown17, Me.SysConf_New_TypeDS, Me.SysConf_New_BP_Code, Me.SysConf_New_DS_ID, Me.SysConf_New_Price_ID, Me.cd1b21f4a608b8910f7c3cf61180c573c, Me.cf5a1e2827336ec8422c4cc9d8db07665, Me.c99d9ad4659d83b8500b3fc614d602f27})
+        Me.FileToolsPanel.Controls.AddRange(New System.Windows.Forms.Control() {RadioAccess2003Or64bit_Edit_p1, txtAppsetFullPathFile_p1, txtBONAME_p1, txtBusUnitName_p1, txtBusUnitPC_p1, txtCompanyNatID_p1, txtCompanyRegID_p1, txtCountryCode_p1, txtFamilyName1_p1, txtFirstName1_p1, txtFiscaloffco_p1, txtFiscalofficode_p1, txtFormMonth_p1, txtFormYear_p1, txtFromDay_p1, txtMainActivity_p1, txtNationalID_p1, txtSSIdentity_p1, txtTaxDay_p1, txtTaxMonth_p1, txtTaxOfficeCo_p1, txtTaxOfficeCode_p1, txtTaxYear_p1, numACTDay_p1, numACTMonth_p1, numACTYear_p1, numBusUnitID_p1, numBusinessSector_p1, numBusinessSide_p1, numEffeciveDay_p1, numEffeciveMonth_p1, numEffeciveYear_p1, numFCaltype_p1, numPerioddata_day_p1, numPerioddata_month_p1, numPerioddata_year_p1, numReportDay, numReportMonth_p1, numReportYear_p1, numTaxPayerStatus, numTaxPayerType_p1, numTaxReturnType_p1, numZCaltype_p1, Label1_p1, Label2_p1, Label3_p1, Label4_p1, Label5_p1, Label6_p1, Label7_p1, Label8_p1, Label9_p1})
         Me.FileToolsPanel.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.FileToolsPanel.AutoSize = True
         Me.Controls.Add(Me.FileToolsPanel)
     End Sub
 
-    ' The file the tools work on is the one chosen in the form's own dialog.
+    ' The load (ChangeAppset_Main) asks for the settings file and reads it; the tools work on that file.
     Private Sub ChangeAppset_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        If ImageOpenFileDialog.ShowDialog() = DialogResult.OK Then
-            DirectoryName = ImageOpenFileDialog.FileName
-            FileAddress = DirectoryName
-            strFileName = DirectoryName
-            c85bd41754f539970bbbb5e57fd468240 = DirectoryName
-        End If
+        Button7_Click()
+        DirectoryName = AppsetFullPathFile
+        FileAddress = DirectoryName
+        strFileName = DirectoryName
+        c85bd41754f539970bbbb5e57fd468240 = DirectoryName
     End Sub
 End Class

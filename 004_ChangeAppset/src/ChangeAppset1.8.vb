@@ -7,6 +7,7 @@ Partial Public Class ChangeAppset1
     Enum LoginRoll
         Admin
         SEP
+        TELBEBEX
     End Enum
 
 End Class

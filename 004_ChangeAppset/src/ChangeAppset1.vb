@@ -227,5 +227,6 @@ Partial Public Class ChangeAppset1
     Public Sub New()
         InitializeComponent()
         InitializeExportTools()
+        InitializeConstantValuesAndCombos()
     End Sub
 End Class

@@ -94,10 +94,9 @@ Partial Public Class ChangeAppset
                             aConn.Open()
                         Catch ex As Exception
                             Dim ar As MsgBoxResult = MsgBox("خطا ! کلمه عبور اشتباه است", vbMsgBoxRtlReading, "خطای کلمه عبور")
-                            ' This check reads the field through the form's type name, not Me. If
-                            ' that field is empty the whole application ends; otherwise only this
-                            ' handler returns.
-                            If ChangeAppset.txtAppsetFullPathFile_p1.Text = "" Then
+                            ' If that field is empty the whole application ends; otherwise only
+                            ' this handler returns.
+                            If Me.txtAppsetFullPathFile_p1.Text = "" Then
                                 End
                             Else
                                 Exit Sub
@@ -272,7 +271,7 @@ Partial Public Class ChangeAppset
                 Else
 
                     ' Cancelling before any file has been loaded ends the application.
-                    If ChangeAppset.txtAppsetFullPathFile_p1.Text = "" Then
+                    If Me.txtAppsetFullPathFile_p1.Text = "" Then
                         End
 
                     End If
