@@ -1436,3 +1436,256 @@ GO
 
 CREATE VIEW OrderCustomer AS SELECT ID AS AutoNum, CustomerCode AS fascia_cliente_fatt, CustomerID AS fascia_cliente_consegna FROM Orders
 GO
+
+-- ---- 003_RenreNo warehousing and goods (issue 8; MenuGoodSetting, MenuWarehousing): categories,
+-- goods, ingredients and their types, recipes, layouts, the stores' kinds, scoops, packings, packages,
+-- bespoke items, the stock movements and the store requests ----
+
+-- The categories as the goods screen lists them (GoodTypeName; CStorage_Name, IGood_Type_ID and Pic
+-- are the names and picture its category buttons read).
+CREATE TABLE GoodType (
+    GoodTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GoodTypeName nvarchar(100) NULL,
+    barcode nvarchar(50) NULL,
+    PrinterName nvarchar(100) NULL,
+    GoodOrderNumber int NULL,
+    JobsellPrint bit NULL,
+    IsDiscount bit NULL,
+    IsTypeofGood bit NULL,
+    TakeAway bit NULL,
+    GoodTypeImage varbinary(max) NULL,
+    StatusID int NULL,
+    Status int NOT NULL DEFAULT 1,
+    SortNo int NOT NULL DEFAULT 0,
+    GoodTypeIsPackage int NOT NULL DEFAULT 0,
+    belongCo int NULL,
+    LayOutID int NULL,
+    CategoryID int NULL,
+    PrinterID int NULL,
+    KioskPrinterID int NULL,
+    Color varbinary(4) NULL,
+    Active bit NULL DEFAULT 1,
+    Price decimal(18,2) NULL,
+    IGood_Type_ID int NULL,
+    CStorage_Name nvarchar(100) NULL,
+    Pic varbinary(max) NULL
+)
+GO
+
+-- The goods of the goods screen: prices with tax (Price_Co_Tax), on the menu (PriceMenu).
+CREATE TABLE Good (
+    GoodID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GoodName nvarchar(200) NULL,
+    Barcode nvarchar(50) NULL,
+    Price_Co_Tax decimal(18,2) NULL,
+    Tax decimal(18,2) NULL,
+    PriceMenu decimal(18,2) NULL,
+    Picture nvarchar(200) NULL,
+    StatusID int NULL,
+    Status int NOT NULL DEFAULT 1,
+    GoodImage varbinary(max) NULL,
+    IsPastProduct int NOT NULL DEFAULT 0,
+    GoodTypeID int NULL,
+    Count int NULL,
+    GoodIsPackage int NOT NULL DEFAULT 0
+)
+GO
+
+-- The goods and categories a POS card may sell.
+CREATE TABLE GoodByPOS (GoodID int NOT NULL, CardID int NOT NULL)
+GO
+CREATE TABLE GoodTypeByPOS (GoodTypeID int NOT NULL, CardID int NOT NULL)
+GO
+CREATE TABLE IngredientByPOS (IngredientID int NOT NULL, CardID int NOT NULL)
+GO
+
+-- Ingredients (the price comes first: an ingredient's own price is the first column the recipe reads).
+CREATE TABLE Ingredient (
+    PricePerUnit decimal(18,2) NULL,
+    IngredientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NAME nvarchar(200) NULL,
+    CODE nvarchar(50) NULL,
+    ParentTypeIngredientID int NULL,
+    StoreID int NULL,
+    BespokenID int NULL,
+    Photo varbinary(max) NULL,
+    Active bit NULL DEFAULT 1
+)
+GO
+
+CREATE TABLE TypeIngredient (
+    TypeIngredientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TypeIngredientName nvarchar(100) NULL,
+    ParentTypeIngredientID int NULL
+)
+GO
+
+-- Recipe lines: the ingredient (BespokenID) and its quantity in a good.
+CREATE TABLE GoodIngredient (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GoodID int NULL,
+    BespokenID int NULL,
+    BespokenName nvarchar(200) NULL,
+    Purchasingvalue decimal(18,2) NULL,
+    UnitID int NULL,
+    Quantity decimal(18,3) NULL
+)
+GO
+
+-- The dishes (Food) and their ingredient lines (FoodDet) the recipe tab totals.
+CREATE TABLE Food (
+    FoodID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FoodTypeID int NULL,
+    FoodTypeName nvarchar(100) NULL,
+    FoodName nvarchar(200) NULL,
+    Name nvarchar(200) NULL,
+    Price decimal(18,2) NULL,
+    CompanyID int NULL
+)
+GO
+
+CREATE TABLE FoodDet (
+    FoodDetID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FoodID int NULL,
+    GoodID int NULL,
+    BespokenID int NULL,
+    BespokenName nvarchar(200) NULL,
+    Purchasingvalue decimal(18,2) NULL,
+    UnitID int NULL,
+    Quantity decimal(18,3) NULL,
+    UnitPrice decimal(18,2) NULL,
+    FreeQuantity decimal(18,3) NULL,
+    Fee int NULL
+)
+GO
+
+CREATE TABLE AfterSalesService (FoodID int NOT NULL, FoodTypeID int NULL)
+GO
+
+-- The packages with their goods, numbers, prices and discounts (each a list separated by '|').
+CREATE TABLE POSUser (
+    UserID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Name nvarchar(100) NULL,
+    Price decimal(18,2) NULL,
+    Foods nvarchar(max) NULL,
+    Counts nvarchar(max) NULL,
+    Prices nvarchar(max) NULL,
+    OffPercents nvarchar(max) NULL,
+    packageTypeID int NULL,
+    PassWord nvarchar(50) NULL
+)
+GO
+
+-- The program's printers: the Printer table of the store settings (above).
+
+CREATE TABLE LayOut (LayOutLocalID int IDENTITY(1,1) NOT NULL PRIMARY KEY, LayOutName nvarchar(100) NULL)
+GO
+CREATE TABLE Category (CategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY, CategoryName nvarchar(100) NULL)
+GO
+
+-- The stores (of the invoices, above): StoreType 2 keeps goods, any other ingredients.
+ALTER TABLE Stores ADD StoreType int NOT NULL DEFAULT 1, UserID int NULL, CheckMinimum int NULL, Active bit NOT NULL DEFAULT 1
+GO
+
+CREATE TABLE Scoop (ScoopID int IDENTITY(1,1) NOT NULL PRIMARY KEY, ScoopName nvarchar(100) NULL, Image varbinary(max) NULL, Active bit NULL, UserID int NULL, FruitImage varbinary(max) NULL)
+GO
+CREATE TABLE Packing (PackingID int IDENTITY(1,1) NOT NULL PRIMARY KEY, PackingName nvarchar(100) NULL, Image varbinary(max) NULL, Weight decimal(18,3) NULL, MinValue decimal(18,3) NULL, MaxValue decimal(18,3) NULL, Active bit NULL, UserID int NULL)
+GO
+CREATE TABLE Package (PackageID int IDENTITY(1,1) NOT NULL PRIMARY KEY, PackageName nvarchar(100) NULL, Price_Co_Tax decimal(18,2) NULL, Tax decimal(18,2) NULL, Discount decimal(18,2) NULL, Topping nvarchar(100) NULL, Service decimal(18,2) NULL, PriceMenu decimal(18,2) NULL, StatusID int NULL)
+GO
+CREATE TABLE Bespoken (BespokenID int IDENTITY(1,1) NOT NULL PRIMARY KEY, BespokenSize nvarchar(100) NULL, Price_Co_Tax decimal(18,2) NULL, Tax decimal(18,2) NULL, Discount decimal(18,2) NULL, Topping nvarchar(100) NULL, Service decimal(18,2) NULL, PriceMenu decimal(18,2) NULL)
+GO
+
+-- A name without its tone marks, as the lists search it: the names here are written without them.
+CREATE FUNCTION dbo.unsignstring (@s nvarchar(max))
+RETURNS nvarchar(max)
+AS
+BEGIN
+    RETURN @s
+END
+GO
+
+-- The recipe tab's lists: goods, bespoke items, ingredients, and the recipe lines (of a good, or all).
+CREATE PROCEDURE SP_GET_GOOD
+AS
+    SELECT GoodID AS ID, GoodName AS Name FROM Good WHERE IsPastProduct = 0
+GO
+CREATE PROCEDURE SP_GET_BESPOKEN_GOOD
+AS
+    SELECT BespokenID AS ID, BespokenSize AS Name FROM Bespoken
+GO
+CREATE PROCEDURE SP_GET_INGREDIENT
+AS
+    SELECT IngredientID AS ID, NAME AS Name, IngredientID AS BespokenID, NAME AS BespokenName, PricePerUnit AS Purchasingvalue FROM Ingredient
+GO
+CREATE PROCEDURE SP_GET_GOOD_INGREDIENT @GoodID int = 0, @a int = 0, @b int = 0, @c int = 0, @d int = 0
+AS
+    SELECT * FROM GoodIngredient WHERE @GoodID = 0 OR GoodID = @GoodID
+GO
+
+-- Stock: the stuffs and their units, the movements (quan in, or out when USED is 1, on moveDate) and
+-- the stock of each stuff in each store that follows from them (q0: today's quantity).
+CREATE TABLE unit (id int IDENTITY(1,1) NOT NULL PRIMARY KEY, name nvarchar(50) NULL)
+GO
+CREATE TABLE stuff (
+    id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    name nvarchar(200) NULL,
+    barcode nvarchar(50) NULL,
+    mincode nvarchar(50) NULL,
+    unitid int NULL,
+    isactive bit NOT NULL DEFAULT 1,
+    alarmvalue decimal(18,3) NOT NULL DEFAULT 0,
+    snoption int NOT NULL DEFAULT 0
+)
+GO
+CREATE TABLE Quexry_Total_Inventory (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProductID int NOT NULL,
+    StoreID int NOT NULL,
+    USED bit NOT NULL DEFAULT 0,
+    quan decimal(18,3) NOT NULL,
+    moveDate int NULL,
+    ShelfCode nvarchar(50) NULL
+)
+GO
+CREATE VIEW stocked_quantity_with_shelfcode_and_mincode_with_min_quantity AS
+    SELECT ProductID AS stuffid, StoreID AS storeid, SUM(CASE USED WHEN 1 THEN -quan ELSE quan END) AS q0, MAX(ShelfCode) AS shelfcode, NULL AS mincode, CAST(NULL AS decimal(18,3)) AS min_quantity
+    FROM Quexry_Total_Inventory GROUP BY ProductID, StoreID
+GO
+
+-- The requests between stores: the request's head (the two stores, when and by whom) and its lines.
+CREATE TABLE Warehousing_Relation (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Store_FromID int NULL,
+    Store_ToID int NULL,
+    Date_Relation int NULL,
+    Time_Relation int NULL,
+    UserID int NULL
+)
+GO
+CREATE TABLE request_stuff (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PurchaseOrderID int NULL,
+    FromStoreID int NULL,
+    ToStoreID int NULL,
+    IngredientID int NULL,
+    Topic nvarchar(200) NULL,
+    Quantity decimal(18,3) NULL,
+    Register int NULL,
+    ReceiveID int NULL
+)
+GO
+
+-- What each store asks for (the requests tab lists a receiving store's lines by ID_toStore_Request).
+CREATE TABLE Store_Request (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ID_toStore_Request int NULL,
+    ID_Store int NULL,
+    IngredientID int NULL,
+    Topic nvarchar(200) NULL,
+    Barcode nvarchar(50) NULL,
+    UnitID int NULL,
+    Price decimal(18,2) NULL,
+    Quantity decimal(18,3) NULL
+)
+GO

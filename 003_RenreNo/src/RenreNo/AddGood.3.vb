@@ -9,7 +9,7 @@ Partial Public Class AddGood
     ''' lists. Combos and default values are set only when GoodIDTxt is empty, which means a new
     ''' item.
     ''' </summary>
-    Private Sub AddGood_Load()
+    Private Sub AddGood_Load() Handles MyBase.Load
         Try
             Me.KeyPreview = True
 
@@ -249,7 +249,7 @@ Partial Public Class AddGood
     ''' Shared handler for AttachM and AttachL. The buttons are told apart by Name, so both need
     ''' distinct names.
     ''' </summary>
-    Private Sub AttachImages_Click(sender As Button, e As EventArgs)
+    Private Sub AttachImages_Click(sender As Button, e As EventArgs) Handles AttachM.Click, AttachL.Click
 
         Dim OpenFileDialog1 As New OpenFileDialog()
         OpenFileDialog1.Filter = "Picture Files(*.bmp;*.jpg;*.gif)|*.*"

@@ -152,7 +152,7 @@ Partial Public Class AddGood
                     Exit Sub
                 End If
             Else
-                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic, SharedModule.General_Error_Message_English, SharedModule.General_Error_Message_Title)
+                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic & vbCrLf & SharedModule.General_Error_Message_English, MsgBoxStyle.Critical, SharedModule.General_Error_Message_Title)
             End If
 
         Else
@@ -167,13 +167,13 @@ Partial Public Class AddGood
                 Me.Close()
                 Exit Sub
             Else
-                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic, SharedModule.General_Error_Message_English, SharedModule.General_Error_Message_Title)
+                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic & vbCrLf & SharedModule.General_Error_Message_English, MsgBoxStyle.Critical, SharedModule.General_Error_Message_Title)
             End If
 
         End If
     End Sub
 
-    Private Sub TaxTxt_TextChanged(sender As TextBox, e As EventArgs)
+    Private Sub TaxTxt_TextChanged(sender As TextBox, e As EventArgs) Handles TaxTxt.TextChanged
         ' A single character is left unchecked.
         If sender.TextLength > 1 Then
             Try
@@ -191,7 +191,7 @@ Partial Public Class AddGood
         End If
     End Sub
 
-    Private Sub PriceNumberTxt_TextChanged(sender As TextBox, e As EventArgs)
+    Private Sub PriceNumberTxt_TextChanged(sender As TextBox, e As EventArgs) Handles PriceTxt.TextChanged, OldPriceTxt.TextChanged, PriceKioskTxt.TextChanged
         If sender.TextLength > 1 Then
             Dim Num As Integer
             Try

@@ -1,4 +1,4 @@
-Namespace RenreNo
+﻿Namespace RenreNo
 Partial Public Class AddGoodType
     Inherits System.Windows.Forms.Form
 
@@ -165,10 +165,10 @@ Partial Public Class AddGoodType
 
     End Sub
     ''' <summary>
-    ''' There is no Handles clause, and the action is chosen by sender.Name. The method must be
-    ''' wired to AttachM, AttachGif, DelM and DelGif, and any other sender does nothing.
+    ''' The action is chosen by sender.Name: AttachM (through AttachM_Clicked), AttachGif, DelM and
+    ''' DelGif; any other sender does nothing.
     ''' </summary>
-    Private Sub AttachM_Click(sender As Button, e As System.EventArgs)
+    Private Sub AttachM_Click(sender As Button, e As System.EventArgs) Handles AttachGif.Click, DelM.Click, DelGif.Click
         If sender.Name = AttachM.Name Then
 
 

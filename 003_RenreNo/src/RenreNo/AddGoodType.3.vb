@@ -108,7 +108,7 @@ Partial Public Class AddGoodType
         Process.Start("osk")
     End Sub
 
-    Private Sub ColorButt_Click(sender As Button, e As EventArgs)
+    Private Sub ColorButt_Click(sender As Button, e As EventArgs) Handles ColorSelectButt.Click
         Dim MyColorDialog As New ColorDialog()
         If MyColorDialog.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
         ' The colour is kept as four bytes in A, R, G, B order.
@@ -116,7 +116,7 @@ Partial Public Class AddGoodType
         sender.BackColor = MyColorDialog.Color
     End Sub
 
-    Private Sub ButtAttachments_Click(sender As Button, e As EventArgs)
+    Private Sub ButtAttachments_Click(sender As Button, e As EventArgs) Handles ButtSelectKiosk.Click, ButtPagesManagement.Click, ButtOfferManagement.Click
         If sender.Name = ButtSelectKiosk.Name Then
             ' ShowDialog throws on a form that is already visible, so any open instance is closed
             ' first.
@@ -145,7 +145,7 @@ Partial Public Class AddGoodType
         End If
     End Sub
 
-    Private Sub AddWordToMessage_Click(sender As Button, e As EventArgs)
+    Private Sub AddWordToMessage_Click(sender As Button, e As EventArgs) Handles Butt_AddAmount.Click, Butt_AddCenterName.Click, Butt_AddDate.Click, Butt_AddFatherName.Click, Butt_AddFullName.Click, Butt_AddGoodTypeTopic.Click, Butt_AddImmitation.Click, Butt_AddKioskName.Click, Butt_AddMelliCode.Click, Butt_AddMobile.Click, Butt_AddNumber.Click, Butt_AddOrderNumber.Click, Butt_AddTopic.Click, Butt_Bespoken.Click, Butt_CardNo.Click, Butt_OfferNumber.Click, Butt_ReffNum.Click
         If sender.Name = Butt_AddGoodTypeTopic.Name Then
             ' Each token goes at the end of the text, preceded by two spaces and marked with "**".
             Txt_Msg.Text &= "  **گروه کالا"

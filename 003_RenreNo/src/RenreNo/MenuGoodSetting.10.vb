@@ -12,7 +12,7 @@ Partial Public Class MenuGoodSetting
 
 #Region "Events"
 
-    Private Sub DGVAllUserControl_CellClick(ByVal sender As DataGridView, ByVal e As DataGridViewCellEventArgs)
+    Private Sub DGVAllUserControl_CellClick(ByVal sender As DataGridView, ByVal e As DataGridViewCellEventArgs) Handles DGVBespoken.CellContentDoubleClick, DGVGood.CellContentDoubleClick, DGVGoodType.CellContentDoubleClick, DGVIngredient.CellContentDoubleClick, DGVPackage.CellContentDoubleClick, DGVPackings.CellContentDoubleClick, DGVScoops.CellContentDoubleClick
         Try
             ' Read-only columns and header clicks open no dialog.
             If sender.Columns(e.ColumnIndex).ReadOnly = True OrElse e.RowIndex = -1 Then Exit Sub
@@ -73,7 +73,7 @@ Partial Public Class MenuGoodSetting
         End Try
     End Sub
 
-    Private Sub DGV_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs)
+    Private Sub DGV_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs) Handles DGVBespoken.DataError, DGVGood.DataError, DGVGood_Ingredient.DataError, DGVIngredient.DataError, DGVIngredientType.DataError, DGVPackageGood.DataError
         ' Only the printer column of the goods grid is handled: the bad value is shown, then the
         ' cell is cleared to DBNull.
         If sender.Name = DGVGood.Name And sender.Columns(e.ColumnIndex).Name = PrinterIDsCol3.Name Then
@@ -86,7 +86,7 @@ Partial Public Class MenuGoodSetting
     Dim _isPaste As Boolean
     Dim _isLastKeyDown As Boolean
     Dim _cellChangeFlag As Boolean
-    Private Shadows Sub DGVAllUserControl_CellValueChanged(ByVal sender As DataGridView, ByVal e As DataGridViewCellEventArgs)
+    Private Shadows Sub DGVAllUserControl_CellValueChanged(ByVal sender As DataGridView, ByVal e As DataGridViewCellEventArgs) Handles DGVBespoken.CellValueChanged, DGVGood.CellValueChanged, DGVGoodType.CellValueChanged, DGVGood_Ingredient.CellValueChanged, DGVIngredient.CellValueChanged, DGVPackage.CellValueChanged, DGVPackageGood.CellValueChanged, DGVPackings.CellValueChanged, DGVScoops.CellValueChanged
         Try
 
             ' Changes during a paste or key-down are not marked, and e.RowIndex > -1 excludes the
@@ -149,7 +149,7 @@ Partial Public Class MenuGoodSetting
         Next
     End Sub
 
-    Private Sub DGVSorted_Event(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.EventArgs)
+    Private Sub DGVSorted_Event(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.EventArgs) Handles DGVGood.Sorted
         SortedColumneSender = sender.SortedColumn
         SortedOrder = sender.SortOrder
     End Sub

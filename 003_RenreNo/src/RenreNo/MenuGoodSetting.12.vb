@@ -14,7 +14,7 @@ Partial Public Class MenuGoodSetting
     Private LayoutButt() As Button
     Private IndexSettingChange As Boolean
 
-    Private Sub AddButt_Click(sender As Button, e As EventArgs)
+    Private Sub AddButt_Click(sender As Button, e As EventArgs) Handles AddButt.Click, AddBuut.Click
         ' A reset sets ResetButtFlag, so changes made while it runs are not flagged as unsaved
         ' edits. Any other add marks the settings as changed.
         If Not ResetButtFlag Then
@@ -121,7 +121,7 @@ Partial Public Class MenuGoodSetting
         End If
     End Sub
 
-    Private Sub RemovePackageRowBut_Click(sender As Button, e As EventArgs)
+    Private Sub RemovePackageRowBut_Click(sender As Button, e As EventArgs) Handles RemoveButt.Click
         If Not ResetButtFlag Then
             IndexSettingChange = True
         End If
@@ -242,7 +242,7 @@ Partial Public Class MenuGoodSetting
 
     End Sub
 
-    Private Sub ButtonCollection_Click(sender As Button, e As EventArgs)
+    Private Sub ButtonCollection_Click(sender As Button, e As EventArgs) Handles ResetButt.Click, ResetButtGoodIngredient.Click
         If sender.Name = ResetButt.Name Then
             ' The sender argument picks which reset runs. Nothing resets the good type tab, and
             ' TabGoodIngredient resets the ingredient tab.

@@ -12,7 +12,7 @@ Partial Public Class MenuGoodSetting
     ''' fills the ingredient list and the CBGood combo, then loads the full ingredient grid for that
     ''' mode.
     ''' </summary>
-    Private Sub RBRadioBut_ChangePageData(sender As RadioButton, e As EventArgs)
+    Private Sub RBRadioBut_ChangePageData(sender As RadioButton, e As EventArgs) Handles RBBespoken.CheckedChanged, RBGood.CheckedChanged, RBIngredient.CheckedChanged
         Try
             ' CheckedChanged fires on both the button losing the check and the one gaining it.
             ' Only the newly checked one goes on, so the page loads once per switch.
@@ -123,7 +123,7 @@ Partial Public Class MenuGoodSetting
     ''' matched by Name, so each must keep a unique name. A button not listed here is highlighted
     ''' but changes no tab.
     ''' </summary>
-    Private Sub ChangeValue(sender As Button, e As EventArgs)
+    Private Sub ChangeValue(sender As Button, e As EventArgs) Handles BespokenButt.Click, GoodIngredientButt.Click, GoodTypesButt.Click, GoodsButt.Click, IngredientsButt.Click, PackageButt.Click, PackageGoodButt.Click, PackingsButt.Click, ScoopsButt.Click
         Dim arrGenData As Button() = New Button() {
         GoodTypesButt, GoodsButt, IngredientsButt, GoodIngredientButt, ScoopsButt, PackingsButt, BespokenButt, PackageButt, PackageGoodButt
         }
@@ -160,7 +160,7 @@ Partial Public Class MenuGoodSetting
     ''' Writes the chosen grid as tab-separated text in UTF-16 (Encoding.Unicode), even though the
     ''' file filter says csv.
     ''' </summary>
-    Private Sub ExportToExcelOrderReport(sender As Button, e As EventArgs)
+    Private Sub ExportToExcelOrderReport(sender As Button, e As EventArgs) Handles Butt_ExportExcel_Ingredient.Click, ExportOrderReportButt.Click
         Dim STR As String
         Dim strHearder As String = ""
         ' Only ExportOrderReportButt and Butt_ExportExcel_Ingredient set DGV. Any other sender

@@ -118,7 +118,7 @@ Partial Public Class MenuGoodSetting
         End If
     End Sub
 
-    Private Sub CBIngredient_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CBIngredient_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBIngredient.SelectedIndexChanged
         If sender.Enabled Then
             SearchTxtIngredient_TextChanged(SearchTxtIngredient, Nothing)
         End If
@@ -127,7 +127,7 @@ Partial Public Class MenuGoodSetting
     Private EventIngredientSelectedIndexChanged As Boolean
     Private SelectedIngredient As ComboBox
     Private SelectIng As Boolean
-    Private Sub CB_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CB_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBGood.GotFocus, CBIngredient.GotFocus
         ' SelectedIngredient is not placed on the form. It carries the active picker's data source
         ' and name, which LB_Search_Click reads.
         SelectedIngredient.DataSource = sender.DataSource
@@ -139,7 +139,7 @@ Partial Public Class MenuGoodSetting
         End If
     End Sub
 
-    Private Sub SearchTxtIngredient_KeyDown(sender As ComboBox, e As KeyEventArgs)
+    Private Sub SearchTxtIngredient_KeyDown(sender As ComboBox, e As KeyEventArgs) Handles CBGood.KeyDown, CBIngredient.KeyDown
         If e.KeyCode = Keys.Enter Then
             '###############################################################################################################
             'Enter Text to SearchText1
@@ -171,7 +171,7 @@ Partial Public Class MenuGoodSetting
         End If
     End Sub
 
-    Private Sub SearchTxt_Leave(sender As ComboBox, e As EventArgs)
+    Private Sub SearchTxt_Leave(sender As ComboBox, e As EventArgs) Handles CBGood.LostFocus, CBIngredient.LostFocus
         '###############################################################################################################
         'Leave mouse select Something
         '###############################################################################################################
@@ -182,7 +182,7 @@ Partial Public Class MenuGoodSetting
         End If
     End Sub
 
-    Private Sub SearchTxt_TextChanged(sender As ComboBox, e As EventArgs)
+    Private Sub SearchTxt_TextChanged(sender As ComboBox, e As EventArgs) Handles CBGood.TextChanged, CBIngredient.TextChanged
         If Not EventIngredientSelectedIndexChanged Then
             If Not sender.Text Is Nothing Then
                 ' The placeholder text and whitespace-only text hide the list instead of
@@ -233,7 +233,7 @@ Partial Public Class MenuGoodSetting
         End If
     End Sub
 
-    Private Sub LB_Search_SelectedIndexChanged(sender As ListBox, e As EventArgs)
+    Private Sub LB_Search_SelectedIndexChanged(sender As ListBox, e As EventArgs) Handles LB_Search.SelectedValueChanged
         ' Only changes made while the list has focus count. This excludes the change raised when
         ' its DataSource is reassigned.
         If Not sender.SelectedValue Is Nothing AndAlso sender.Focused Then
@@ -246,7 +246,7 @@ Partial Public Class MenuGoodSetting
         SelectIng = True
     End Sub
 
-    Private Sub LB_Search_Click(sender As ListBox, e As EventArgs)
+    Private Sub LB_Search_Click(sender As ListBox, e As EventArgs) Handles LB_Search.Click
         If Not sender.SelectedValue Is Nothing Then
             Dim DT As DataTable = SelectedIngredient.DataSource
             If Not DT Is Nothing Then

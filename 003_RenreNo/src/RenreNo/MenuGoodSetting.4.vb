@@ -10,8 +10,8 @@ Partial Public Class MenuGoodSetting
 
     Private TabSelectedName As String
     Private HaveInputData As Boolean
-    Private IngredientIDData As String
-    Private MenuDetailIDData As String
+    Private IngredientIDData As String = "g"
+    Private MenuDetailIDData As String = "t"
 
     ''' <summary>
     ''' Handles both TabIndexChanged and SelectedIndexChanged, so one switch can run this twice.
@@ -258,7 +258,7 @@ Partial Public Class MenuGoodSetting
 
                 ' Only active package types are offered: GoodTypeIsPackage = 1 and Status is not
                 ' 3.
-                dtb = LoadNoChooseCompany(_Tablenoncompany.tb_GoodsType & "GoodTypeIsPackage = 1 and Status <> 3 ", True, True, True, 30, False, True)
+                dtb = LoadNoChooseCompany(_Tablenoncompany.tb_GoodsType & "and GoodTypeIsPackage = 1 and Status <> 3 ", True, True, True, 30, False, True)
 
                 CBPackage.DataSource = dtb
                 CBPackage.DisplayMember = "GoodName"

@@ -69,7 +69,7 @@ Namespace RenreNo
         ''' Picks the dialog by the name of the button that was clicked. Each dialog is closed
         ''' first, because ShowDialog fails on a form that is already visible.
         ''' </summary>
-        Private Sub Add_Butt_Click(sender As Button, e As EventArgs)
+        Private Sub Add_Butt_Click(sender As Button, e As EventArgs) Handles AddButtBespoken.Click, AddButtGood.Click, AddButtGoodType.Click, AddButtIngredient.Click, AddButtPackage.Click, AddButtPacking.Click, AddButtScoop.Click, AddIngredientTypeButt.Click
             If sender.Name = AddButtGoodType.Name Then
                 GoodTypeMenu.Close()
                 If lo._Logined_Users.lo_USER_Name = eStaff_Level.system Then

@@ -5,7 +5,7 @@ Namespace RenreNo
 Partial Public Class MenuGoodSetting
     Inherits Form
 
-    Private Sub ConfirmDataButt_Click(sender As Button, e As EventArgs)
+    Private Sub ConfirmDataButt_Click(sender As Button, e As EventArgs) Handles SaveBespoken.Click, SaveGood.Click, SaveGoodType.Click, SaveGood_Ingredient.Click, SaveIngredientButt.Click, SaveIngredientTypeButt.Click, SavePackage.Click, SavePackage_Good.Click, SavePacking.Click, SaveScoop.Click
         Me.Cursor = Cursors.WaitCursor
         If sender.Name = SaveGoodType.Name Then
             For Each item As DataGridViewRow In DGVGoodType.Rows

@@ -7,13 +7,13 @@ Partial Public Class MenuGoodSetting
     Dim _takeSearchNumber As Boolean
     Dim SortCol As DataGridViewColumn
     Dim SortColOder As SortOrder
-    Dim mySearchSub As String
+    Dim mySearchSub As String = "Ingredient"
     Dim Gctx As String
     Dim _IsPluginImage As Boolean
 
 #Region "Search"
 
-    Private Sub Txt_Ingredient_KeyDown(sender As TextBox, e As KeyEventArgs)
+    Private Sub Txt_Ingredient_KeyDown(sender As TextBox, e As KeyEventArgs) Handles SearchTxtBespoken.KeyDown, SearchTxtGood.KeyDown, SearchTxtGoodType.KeyDown, SearchTxtIngredient.KeyDown, SearchTxtIngredient1.KeyDown, SearchTxtPackage.KeyDown, SearchTxtPacking.KeyDown, SearchTxtScoop.KeyDown
         If e.KeyCode = Keys.Enter Then
             CType(sender, TextBox).Tag = 1
             Search(sender, Nothing)

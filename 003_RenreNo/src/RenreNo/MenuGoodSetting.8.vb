@@ -6,7 +6,7 @@ Partial Class MenuGoodSetting
     Inherits System.Windows.Forms.Form
 
     'کامبو کالای موجود در منو
-    Private Sub CBGoodTypePackage_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CBGoodTypePackage_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBGood.SelectedIndexChanged, CBGoodType.SelectedIndexChanged, CBGoodTypePackage.SelectedIndexChanged, CBPackage.SelectedIndexChanged
         Try
             ' This one handler serves several combo boxes and branches on the sender's name. A
             ' DataRowView value appears while a combo's binding is still being set up, so those

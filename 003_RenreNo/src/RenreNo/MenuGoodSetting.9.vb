@@ -15,7 +15,7 @@ Partial Public Class MenuGoodSetting
     ''' on the clicked column's name. Columns that exist in only some grids are checked with
     ''' Columns.Contains before the update date is stamped.
     ''' </summary>
-    Private Sub GridCellClick(ByVal grid As DataGridView, ByVal e As DataGridViewCellEventArgs)
+    Private Sub GridCellClick(ByVal grid As DataGridView, ByVal e As DataGridViewCellEventArgs) Handles DGVGood.CellClick, DGVGoodType.CellClick, DGVIngredient.CellClick, DGVIngredientType.CellClick, DGVPackageGood.CellClick
         ' RowIndex is -1 for header clicks, and those are ignored.
         If e.RowIndex > -1 Then
             If grid.Columns(e.ColumnIndex).Name = DelCol.Name Then

@@ -17,7 +17,7 @@ Namespace RenreNo
 Partial Public Class MenuWarehousing
     Inherits System.Windows.Forms.Form
 
-    Private Sub SearchButtons_Click(Btn As System.Windows.Forms.Button, e As System.EventArgs)
+    Private Sub SearchButtons_Click(Btn As System.Windows.Forms.Button, e As System.EventArgs) Handles Search.Click, SearchFactureButt.Click, SearchPurchase.Click
         Try
             If Btn.Name = SearchFactureButt.Name Then
                 Try

@@ -24,7 +24,7 @@ Partial Public Class MenuWarehousing
             DataModule.ShowEx(ex, True)
         End Try
     End Sub
-    Private Sub SaveRowInvoice(ByVal sender As Button, ByVal e As System.EventArgs)
+    Private Sub SaveRowInvoice(ByVal sender As Button, ByVal e As System.EventArgs) Handles Save.Click, SavePurchase.Click, SaveStoreButt.Click, SaveStoreGood.Click, SaveStoreIngredient.Click
         Try
             If sender.Name = Save.Name Then
                 'ذخیره فاکتور ثبت رسید کالا و ذخیره قطعی کاﻻ
@@ -166,7 +166,7 @@ Partial Public Class MenuWarehousing
     ''' Checking this hides Save and the single-item filters. Unchecking shows Save only when the
     ''' user holds at least one of the listed permissions.
     ''' </summary>
-    Private Sub SaveAllRowInvoice(ByVal sender As CheckBox, ByVal e As System.EventArgs)
+    Private Sub SaveAllRowInvoice(ByVal sender As CheckBox, ByVal e As System.EventArgs) Handles GoodGroup.CheckedChanged
         If sender.Checked = True Then
             Save.Visible = False
             SpecificGood.Enabled = False
@@ -188,7 +188,7 @@ Partial Public Class MenuWarehousing
     ''' Both states clear SerialTxt, so a serial typed earlier never carries over. Unchecking also
     ''' hides LB_Search.
     ''' </summary>
-    Private Sub SpecificGoodsInvoice(ByVal sender As CheckBox, ByVal e As System.EventArgs)
+    Private Sub SpecificGoodsInvoice(ByVal sender As CheckBox, ByVal e As System.EventArgs) Handles SpecificGood.CheckedChanged
         If sender.Checked Then
             CBSpecificStuff.Enabled = True
             SerialTxt.Enabled = True

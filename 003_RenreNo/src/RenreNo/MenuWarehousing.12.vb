@@ -46,7 +46,7 @@ Partial Public Class MenuWarehousing
             End If
         End If
     End Sub
-    Private Sub CB_fromStore_Request_SelectedIndexChanged(sender As ComboBox, e As EventArgs)
+    Private Sub CB_fromStore_Request_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBStuffID_AddPage.SelectedIndexChanged
         ' Skips the moments when SelectedValue is not yet an Integer or the combo shows no text.
         If Not _allowToChangetab AndAlso TypeOf sender.SelectedValue Is Integer AndAlso sender.Text <> "" Then
             ' Transfer mode looks up items in the destination store; otherwise it uses CBStore.
@@ -59,7 +59,7 @@ Partial Public Class MenuWarehousing
 
 #End Region
 
-    Private Sub BarcodeText_KeyDown(sender As TextBox, e As KeyEventArgs)
+    Private Sub BarcodeText_KeyDown(sender As TextBox, e As KeyEventArgs) Handles BarcodeText.KeyDown
         If e.KeyCode = 13 Then
             ' Input made only of "@" characters is ignored.
             If BarcodeText.Text.Replace("@", "") = "" Then Exit Sub
@@ -133,7 +133,7 @@ Partial Public Class MenuWarehousing
         If Tbl2.Rows.Count > 0 And CB_Teammate.Visible = True Then CB_Teammate.Checked = True Else CB_Teammate.Checked = False
 
     End Sub
-    Private Sub tblRequests_CellContentDoubleClick(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub tblRequests_CellContentDoubleClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVPurchase.CellClick, DGVPurchaseOrder.CellClick, DGV_PurchaseOrder.CellClick
         If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 Then
             If sender.Columns(e.ColumnIndex).Name = Col_DueDate_Request.Name Then
                 ' theInputBox is a shared instance, so it is closed and reconfigured before each

@@ -16,7 +16,7 @@ Partial Public Class MenuWarehousing
     Dim changingColor_InDGV As Boolean
     Dim aggiorna_GS_DGV As Boolean
 
-    Private Sub ComboBox_Changed_Index(ByVal combobox As ComboBox, ByVal e As EventArgs)
+    Private Sub ComboBox_Changed_Index(ByVal combobox As ComboBox, ByVal e As EventArgs) Handles CBSpecificStuff.SelectedValueChanged, CBSpecificStuffInventory.SelectedValueChanged, CBStore.SelectedValueChanged, CBStoreInventory.SelectedValueChanged, CBStoreReport.SelectedValueChanged, CBStoreTo.SelectedValueChanged, CB_toStore_Request.SelectedValueChanged
         ' Only numeric selections go on. A DataRowView, which a bound ComboBox can report while
         ' its DataSource is set before its ValueMember, fails both tests and is skipped.
         If (TypeOf combobox.SelectedValue Is Integer Or IsNumeric(combobox.SelectedValue)) Then

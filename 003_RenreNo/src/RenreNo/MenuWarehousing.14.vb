@@ -12,7 +12,7 @@ Partial Public Class MenuWarehousing
     Dim OldLocationIngredientStoresInTransfer As Point
     Dim OldLocationGoodStoresInTransfer As Point
 
-    Private Sub RBStuffType_CheckedChanged(sender As RadioButton, e As EventArgs)
+    Private Sub RBStuffType_CheckedChanged(sender As RadioButton, e As EventArgs) Handles RBGood.CheckedChanged, RBGood1.CheckedChanged, RBGood2.CheckedChanged, RBIngredient.CheckedChanged, RBIngredient1.CheckedChanged, RBIngredient2.CheckedChanged
         Dim UserStores As DataTable = Nothing
         If sender.Name = "" Then
         Else
@@ -201,7 +201,7 @@ Partial Public Class MenuWarehousing
         End If
     End Sub
 
-    Private Sub RBOperation_CheckedChanged(sender As RadioButton, e As EventArgs)
+    Private Sub RBOperation_CheckedChanged(sender As RadioButton, e As EventArgs) Handles RBFacture.CheckedChanged, RB_Return.CheckedChanged, RB_Transfer.CheckedChanged
         If sender.Checked AndAlso sender.Name <> "" Then
             If sender.Name = RBFacture.Name Then
                 Panel5.Visible = True
@@ -247,7 +247,7 @@ Partial Public Class MenuWarehousing
         TimerCBStore.Enabled = False
     End Sub
 
-    Private Sub DGVQuantity_CellEndEdit(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGVQuantity_CellEndEdit(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVPurchase.CellEndEdit
         If e.RowIndex > -1 Then
             If sender.Columns(e.ColumnIndex).Name = QuantityCol2.Name Then
                 If sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot DBNull.Value Then
@@ -268,7 +268,7 @@ Partial Public Class MenuWarehousing
     ''' Customer cells report the bad value and are cleared to DBNull. Status cells fall back to 0.
     ''' Any other column just cancels the edit.
     ''' </summary>
-    Private Sub DGV_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs)
+    Private Sub DGV_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs) Handles DGVFacture_.DataError, DGVPurchase.DataError, DGV_Inventory.DataError, DGV_PurchaseOrder.DataError
         If sender.Columns(e.ColumnIndex).Name = CustomerNameCol.Name Then
             MsgBox(sender.Columns(e.ColumnIndex).Name & "" & e.Exception.Message & sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString(), MsgBoxStyle.OkOnly)
             sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = DBNull.Value

@@ -8,7 +8,7 @@ Partial Public Class MenuWarehousing
     '***************************************************************************************************************
     '###############################################################################################################
 
-    Private Sub Tbl_Enter_Validating(ByVal Table As DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+    Private Sub Tbl_Enter_Validating(ByVal Table As DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DGVRecieveGood.CellValidating, DGV_Inventory.CellValidating
 
         ' The header row has index -1 and the new row holds no data yet, so both skip the checks.
         If e.RowIndex > -1 AndAlso

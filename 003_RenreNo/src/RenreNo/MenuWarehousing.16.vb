@@ -2,7 +2,7 @@ Namespace RenreNo
 Partial Public Class MenuWarehousing
     Inherits System.Windows.Forms.Form
 
-    Private Sub DGV_CellContentClick(dgv As Global.System.Windows.Forms.DataGridView, e As Global.System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGV_CellContentClick(dgv As Global.System.Windows.Forms.DataGridView, e As Global.System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVRecieveGood.CellClick, DGV_Inventory.CellClick
         Dim discountSum As Long
         If e.ColumnIndex > -1 AndAlso e.RowIndex > -1 AndAlso Not dgv.Rows(e.RowIndex).IsNewRow Then
 

@@ -11,7 +11,7 @@ Namespace RenreNo
 Partial Public Class MenuWarehousing
     Inherits Form
 
-    Private Sub DGVFactures_CellContentDoubleClick(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGVFactures_CellContentDoubleClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVFacture_.CellClick, DGVStoreGood.CellClick, DGVStoreIngredient.CellClick
         Dim DGV = sender
         ' The header row reports index -1 and is ignored.
         If e.RowIndex > -1 Then

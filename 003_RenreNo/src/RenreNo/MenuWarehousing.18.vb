@@ -3,8 +3,8 @@ Namespace RenreNo
         Inherits System.Windows.Forms.Form
 
         Private IsCurrentYear As Boolean
-        Private GoodsStoresTable As DataTable
-        Private DgvRowsToAdd As DataTable
+        Private GoodsStoresTable As DataTable = StoresOf(True)
+        Private DgvRowsToAdd As DataTable = StoresOf(False)
         Private UpdatingSNS As Boolean
         Private CopiedComboBox As ComboBox
 
@@ -30,7 +30,7 @@ Namespace RenreNo
 
         End Sub
 
-        Private Sub FilterFactureByDate(ByVal sender As ComboBox, ByVal e As System.EventArgs)
+        Private Sub FilterFactureByDate(ByVal sender As ComboBox, ByVal e As System.EventArgs) Handles DAYCOMBOS_.SelectedIndexChanged, MONTHCOMBOS_.SelectedIndexChanged, YEARCOMBOS_.SelectedIndexChanged
 
             ' If any part of the date is blank, the checkbox is left as it is.
             If YEARCOMBOS_.Text = "" Or MONTHCOMBOS_.Text = "" Or DAYCOMBOS_.Text = "" Then
@@ -57,7 +57,7 @@ Namespace RenreNo
         End Sub
 
 
-        Private Sub FilterFactureBySerch(ByVal sender As TextBox, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Private Sub FilterFactureBySerch(ByVal sender As TextBox, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FactureNumberTxt.KeyDown
             If e.KeyCode = Keys.Enter Then
                 Search_Click(SearchFactureButt, Nothing)
             End If
@@ -150,7 +150,7 @@ Namespace RenreNo
             End If
         End Sub
 
-        Private Sub Butt_Export_Excel_Click(ByVal sender As Button, ByVal e As System.EventArgs)
+        Private Sub Butt_Export_Excel_Click(ByVal sender As Button, ByVal e As System.EventArgs) Handles Butt_Excel_Facture.Click, Butt_Export_Excel.Click, Butt_Export_Excel_Purchase.Click, Butt_Export_Excel_Recieve.Click
             Dim cellText As String
             Dim line As String = ""
             Dim grid As DataGridView = Nothing
@@ -253,7 +253,7 @@ Namespace RenreNo
             End If
         End Sub
 
-        Private Sub ComboBox_Search_TextChanged_1(ByVal sender As ComboBox, ByVal e As System.EventArgs)
+        Private Sub ComboBox_Search_TextChanged_1(ByVal sender As ComboBox, ByVal e As System.EventArgs) Handles CBDetailAccountFacture.TextChanged, CBDetailAccountFacture_.TextChanged, CBSpecificStuff.TextChanged, CBSpecificStuffInventory.TextChanged, CBStuffID_AddPage.TextChanged
 
             ' The name and data source of the combo being typed in are recorded before the shared
             ' search runs.
@@ -265,14 +265,14 @@ Namespace RenreNo
 
         End Sub
 
-        Private Sub ComboBox_Search_Leave_1(ByVal sender As ComboBox, ByVal e As System.EventArgs)
+        Private Sub ComboBox_Search_Leave_1(ByVal sender As ComboBox, ByVal e As System.EventArgs) Handles CBDetailAccountFacture.LostFocus, CBDetailAccountFacture_.LostFocus, CBSpecificStuff.LostFocus, CBSpecificStuffInventory.LostFocus, CBStuffID_AddPage.LostFocus
             ' The list stays open when focus moved into it, so clicking a suggestion still works.
             If Not LB_Search.Focused Then
                 LB_Search.Visible = False
             End If
         End Sub
 
-        Private Sub ComboBox_Search_KeyDown(ByVal sender As ComboBox, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Private Sub ComboBox_Search_KeyDown(ByVal sender As ComboBox, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CBDetailAccountFacture.KeyDown, CBDetailAccountFacture_.KeyDown, CBSpecificStuff.KeyDown, CBSpecificStuffInventory.KeyDown, CBStuffID_AddPage.KeyDown
             If e.KeyCode = Keys.Enter Then
                 LB_Search_Click(LB_Search, Nothing)
             ElseIf e.KeyCode = Keys.Down Then

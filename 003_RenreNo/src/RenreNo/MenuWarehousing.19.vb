@@ -100,7 +100,7 @@ Partial Public Class MenuWarehousing
         DGV_Inventory.Columns(Col_ShelfCode.Name).HeaderText = "ShelfCode"
         DGV_Inventory.DataSource = DTInventory
     End Sub
-    Private Sub ButtCol_AddPageReset_Click(sender As System.Windows.Forms.Button, e As System.EventArgs)
+    Private Sub ButtCol_AddPageReset_Click(sender As System.Windows.Forms.Button, e As System.EventArgs) Handles Butt_ColumnSelect.Click
 
         Col_Select.Close()
 
@@ -120,7 +120,7 @@ Partial Public Class MenuWarehousing
             End If
         End If
     End Sub
-    Private Sub ComboBoxEnter(sender As System.Windows.Forms.ComboBox, e As System.EventArgs)
+    Private Sub ComboBoxEnter(sender As System.Windows.Forms.ComboBox, e As System.EventArgs) Handles CBStuffID_AddPage.GotFocus
         ' The text "System.Data.DataRowView" is what a bound combo shows before its display member
         ' resolves, so no list is opened for it.
         If sender.Enabled AndAlso sender.Text IsNot Nothing AndAlso sender.Text <> "" AndAlso sender.Text <> "System.Data.DataRowView" Then
@@ -157,7 +157,7 @@ Partial Public Class MenuWarehousing
             LB_Search.Visible = False
         End If
     End Sub
-    Private Sub LB_SotuffSale_Enter(sender As System.Windows.Forms.ListBox, e As System.EventArgs)
+    Private Sub LB_SotuffSale_Enter(sender As System.Windows.Forms.ListBox, e As System.EventArgs) Handles LB_Search.SelectedValueChanged
         ' selectIndexSelected stops a selection that was just applied by a click from being
         ' applied again. It is cleared on every entry.
         If sender.SelectedValue IsNot Nothing AndAlso sender.Focused AndAlso Not selectIndexSelected Then
@@ -165,7 +165,7 @@ Partial Public Class MenuWarehousing
         End If
         selectIndexSelected = False
     End Sub
-    Private Sub LB_Search_Click(sender As System.Windows.Forms.ListBox, e As System.EventArgs)
+    Private Sub LB_Search_Click(sender As System.Windows.Forms.ListBox, e As System.EventArgs) Handles LB_Search.Click
         If sender.SelectedValue IsNot Nothing And ComboLoadReference.DataSource IsNot Nothing Then
             Dim DT As DataTable = ComboLoadReference.DataSource
             ' When the list has no value member, SelectedValue is a DataRowView, and its first
@@ -242,7 +242,7 @@ Partial Public Class MenuWarehousing
         Next
     End Sub
 
-    Private Sub DGV_CellMouseClick(ByVal Sender As DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DGV_CellMouseClick(ByVal Sender As DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DGVRecieveGood.ColumnHeaderMouseClick
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             ' The grid name is kept so UCSearch_Exit knows which grid's header to restore.
             LastMouseCombo = Sender.Name

@@ -137,7 +137,7 @@ Partial Public Class MenuWarehousing
         SearchComboIndex = Nothing
     End Sub
 
-    Private Sub DGVRecieveGood_CellValueChanged(sender As DataGridView, e As DataGridViewCellEventArgs)
+    Private Sub DGVRecieveGood_CellValueChanged(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVRecieveGood.CellValueChanged
         ' Skips logging while Starting is set, so values loaded into the grid are not recorded as
         ' user changes.
         If Not Starting Then
@@ -172,7 +172,7 @@ Partial Public Class MenuWarehousing
         End If
     End Sub
 
-    Private Sub DGVRecieveGood_DataSourceChanged(sender As DataGridView, e As EventArgs)
+    Private Sub DGVRecieveGood_DataSourceChanged(sender As DataGridView, e As EventArgs) Handles DGVRecieveGood.DataSourceChanged
         'show hide columns
         If Not Current_User_Permissions Is Nothing Then
             For Index As Integer = 0 To DGVRecieveGood.Columns.Count - 1
@@ -247,11 +247,11 @@ Partial Public Class MenuWarehousing
         End If
     End Sub
 
-    Private Sub DGVRecieveGood_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs)
+    Private Sub DGVRecieveGood_DataError(sender As DataGridView, e As DataGridViewDataErrorEventArgs) Handles DGVRecieveGood.DataError
         Dim a As MsgBoxResult = MsgBox(e.Exception.Message)
     End Sub
 
-    Private Sub DGVRecieveGood_UserDeletingRow(sender As DataGridView, e As DataGridViewRowCancelEventArgs)
+    Private Sub DGVRecieveGood_UserDeletingRow(sender As DataGridView, e As DataGridViewRowCancelEventArgs) Handles DGVRecieveGood.UserDeletingRow
         Dim RowID As Long
         Dim RowIDText As String = "NULL"
         ' Only a parsed integer goes into the SQL text. A non-numeric ID becomes NULL, and "like

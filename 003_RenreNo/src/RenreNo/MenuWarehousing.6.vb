@@ -2,7 +2,7 @@ Namespace RenreNo
 Partial Public Class MenuWarehousing
     Inherits System.Windows.Forms.Form
 
-    Dim _AddNumber As Boolean
+    Dim _AddNumber As Boolean = True
     Dim _IsGoodBeLoaded As Boolean
     Dim _StoreTypeCorr As Boolean
     Dim _IsIngredientBeLoaded As Boolean
@@ -10,7 +10,7 @@ Partial Public Class MenuWarehousing
     Dim dtGoodStore As DataTable
     Dim dtCorrectionStore As DataTable
     Dim dtIngredientStore As DataTable
-    Dim _granted() As Boolean
+    Dim _granted(2) As Boolean
 
     Private Sub MenuWarehousing_DrawItem(sender As Object, e As DrawItemEventArgs) Handles TabControl1.DrawItem
         Dim g As Graphics

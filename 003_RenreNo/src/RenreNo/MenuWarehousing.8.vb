@@ -3,7 +3,6 @@ Partial Public Class MenuWarehousing
     Inherits System.Windows.Forms.Form
 
 #Disable Warning IDE1006 ' Naming Styles
-    Public Declare Function SetActiveWindow Lib "user32" (ByVal hwnd As Long) As Long
 #Enable Warning IDE1006 ' Naming Styles
     Dim DailyOrMonthly As Boolean
     Dim CheckOnce As Boolean
@@ -76,7 +75,7 @@ Partial Public Class MenuWarehousing
     ''' <summary>
     ''' One handler serves both print buttons. The branch is chosen by comparing sender.Name.
     ''' </summary>
-    Private Sub PrintButt_Click(sender As Button, e As EventArgs)
+    Private Sub PrintButt_Click(sender As Button, e As EventArgs) Handles PrintButt.Click, PrintPurchase.Click
         Try
             ' The main form stays hidden while printing and is brought back at the end of the Try
             ' block. If printing throws, the Catch runs and this does not happen.
@@ -171,7 +170,7 @@ Partial Public Class MenuWarehousing
             AddQuantity_Click(Nothing, Nothing)
         End If
     End Sub
-    Private Sub AddedQuantityTxt_LostFocus(sender As TextBox, e As EventArgs)
+    Private Sub AddedQuantityTxt_LostFocus(sender As TextBox, e As EventArgs) Handles AddedQuantityTxt.TextChanged
         ' Single characters are left as typed. Only longer text is reformatted.
         If sender.TextLength > 1 Then
             Dim cur As Integer = sender.SelectionStart
@@ -263,7 +262,7 @@ Partial Public Class MenuWarehousing
         ' visible.
         For i = 0 To DGV_Inventory.Rows.Count - 1
             If DGV_Inventory.Rows(i).Cells(BarcodeCol_.Name).Value IsNot DBNull.Value AndAlso DGV_Inventory.Rows(i).Cells(BarImageCol_.Name).Visible AndAlso Not DGV_Inventory.Rows(i).Cells(BarcodeCol_.Name).Value Is DBNull.Value AndAlso DGV_Inventory.Rows(i).Cells(BarcodeCol_.Name).Value.ToString <> "" Then
-                DGV_Inventory.Rows(i).Cells("BarImageCol").Value = GenerateBarcodeImage(DGV_Inventory.Rows(i).Cells(BarcodeCol_.Name).Value)
+                DGV_Inventory.Rows(i).Cells(BarImageCol_.Name).Value = GenerateBarcodeImage(DGV_Inventory.Rows(i).Cells(BarcodeCol_.Name).Value)
             End If
         Next
     End Sub

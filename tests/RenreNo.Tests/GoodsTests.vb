@@ -1,0 +1,136 @@
+Imports System.Data.SqlClient
+Imports RenreNo
+
+''' <summary>
+''' The goods screen (MenuGoodSetting) and the warehousing screen (MenuWarehousing), issue 8, through
+''' the SQL Server stand-in, signed in as a user with every right (access level 0), behind the licence
+''' check (no licence: its features stay off).
+''' </summary>
+Public Class GoodsTests
+
+    Public Sub New()
+        MessageBoxes.Answer(Sub() Sys.Lang = MC.Language.Fa)
+        GB.CurrentUser = New GB.UserInfo With {.UserName = "manager", .UserP = "all", .AccessLevel = 0, .PersonalID = 7}
+        GB.LoginOK = True
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String, ParamArray values As Object()) As Object
+        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
+            cn.Open()
+            Dim cmd As New SqlCommand(sql, cn)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>The form of a name out of My.Forms, as FirstPage's buttons open them (FormsNames).</summary>
+    Private Shared Function DefaultForm(ByVal name As String) As Form
+        Dim forms As Object = GetType(MenuGoodSetting).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty(name).GetValue(forms), Form)
+    End Function
+
+    <Fact>
+    Public Sub Home_menu_names_open_the_goods_and_the_warehousing_menus()
+        ' FirstPage's GoodsButt and StoreButt open FormsNames.GoodsForm and FormsNames.StoreWareHouse.
+        Dim goods As Form = DefaultForm(FormsNames.GoodsForm)
+        Dim store As Form = DefaultForm(FormsNames.StoreWareHouse)
+        Try
+            Assert.IsType(Of MenuGoodSetting)(goods)
+            Assert.IsType(Of MenuWarehousing)(store)
+            Assert.Contains(CType(store, MenuWarehousing).TabStore, CType(store, MenuWarehousing).TabControl1.TabPages.Cast(Of TabPage)())
+        Finally
+            MessageBoxes.Answer(Sub()
+                                    goods.Dispose()
+                                    store.Dispose()
+                                End Sub)
+        End Try
+    End Sub
+
+    ''' <summary>Opens a tab of the goods screen by its button (another tab first, so the tab loads).</summary>
+    Private Shared Sub OpenTab(ByVal frm As MenuGoodSetting, ByVal button As Button)
+        Dim other As Button = If(button Is frm.GoodsButt, frm.GoodTypesButt, frm.GoodsButt)
+        MessageBoxes.Answer(Sub() other.PerformClick())
+        MessageBoxes.Answer(Sub() button.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub GoodSetting_adds_a_category_from_its_grid()
+        Dim name As String = "Drinks " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim frm As New MenuGoodSetting
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            OpenTab(frm, frm.GoodTypesButt)
+            Dim table As DataTable = frm.DGVGoodType.DataSource
+            Dim row As DataRow = table.NewRow()
+            row("GoodName") = name
+            table.Rows.Add(row)
+            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() frm.SaveGoodType.PerformClick())
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM GoodType WHERE GoodTypeName = @p0", name)))
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GoodSetting_saves_goods_with_prices_and_refuses_a_good_without_a_name()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim frm As New MenuGoodSetting
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            OpenTab(frm, frm.GoodsButt)
+            Dim table As DataTable = frm.DGVGood.DataSource
+            table.Rows.Add(table.NewRow())
+            table.Rows(table.Rows.Count - 1)("Price_Co_Tax") = 12000
+            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() frm.SaveGood.PerformClick())
+            Assert.Single(shown)
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Good WHERE Price_Co_Tax = 12000")))
+
+            table.Rows(table.Rows.Count - 1)("GoodName") = "Tea " & tag
+            Dim coffee As DataRow = table.NewRow()
+            coffee("GoodName") = "Coffee " & tag
+            coffee("Price_Co_Tax") = 45000
+            table.Rows.Add(coffee)
+            MessageBoxes.Answer(Sub() frm.SaveGood.PerformClick())
+            Assert.Equal(12000D, CDec(Scalar("SELECT Price_Co_Tax FROM Good WHERE GoodName = @p0", "Tea " & tag)))
+            Assert.Equal(45000D, CDec(Scalar("SELECT Price_Co_Tax FROM Good WHERE GoodName = @p0", "Coffee " & tag)))
+            ' The list is read again after the save and shows them.
+            Assert.Contains(CType(frm.DGVGood.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CStr(r("GoodName")) = "Coffee " & tag)
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GoodSetting_adds_an_ingredient_and_a_recipe_line()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim goodID As Integer = CInt(Scalar("INSERT INTO Good (GoodName, Price_Co_Tax) VALUES (@p0, 30000); SELECT CAST(SCOPE_IDENTITY() AS int)", "Cake " & tag))
+        Dim frm As New MenuGoodSetting
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            OpenTab(frm, frm.IngredientsButt)
+            Dim ingredients As DataTable = frm.DGVIngredient.DataSource
+            Dim sugar As DataRow = ingredients.NewRow()
+            sugar("NAME") = "Sugar " & tag
+            sugar("PricePerUnit") = 500
+            ingredients.Rows.Add(sugar)
+            MessageBoxes.Answer(Sub() frm.SaveIngredientButt.PerformClick())
+            Dim sugarID As Integer = CInt(Scalar("SELECT IngredientID FROM Ingredient WHERE NAME = @p0", "Sugar " & tag))
+
+            OpenTab(frm, frm.GoodIngredientButt)
+            MessageBoxes.Answer(Sub() frm.CBGood.SelectedValue = goodID)
+            ' A line typed into the recipe grid: the ingredient and its quantity in the chosen good.
+            Dim lines As DataTable = frm.DGVGood_Ingredient.DataSource
+            Dim line As DataRow = lines.NewRow()
+            line("GoodID") = goodID
+            line("BespokenID") = sugarID
+            line("Quantity") = 2
+            lines.Rows.Add(line)
+            MessageBoxes.Answer(Sub() frm.SaveGood_Ingredient.PerformClick())
+            Assert.Equal(2D, CDec(Scalar("SELECT Quantity FROM FoodDet WHERE GoodID = @p0 AND BespokenID = @p1", goodID, sugarID)))
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+End Class

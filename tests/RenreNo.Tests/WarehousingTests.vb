@@ -1,0 +1,171 @@
+Imports System.Data.SqlClient
+Imports RenreNo
+
+''' <summary>
+''' The warehousing screen (MenuWarehousing), issue 8, through the SQL Server stand-in and the printer
+''' stand-in, signed in as a user with every right (access level 0), behind the licence check.
+''' </summary>
+Public Class WarehousingTests
+
+    Public Sub New()
+        MessageBoxes.Answer(Sub() Sys.Lang = MC.Language.Fa)
+        GB.CurrentUser = New GB.UserInfo With {.UserName = "manager", .UserP = "all", .AccessLevel = 0, .PersonalID = 7}
+        GB.LoginOK = True
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String, ParamArray values As Object()) As Object
+        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
+            cn.Open()
+            Dim cmd As New SqlCommand(sql, cn)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function AddStore(ByVal name As String, ByVal goods As Boolean) As Integer
+        Return CInt(Scalar("INSERT INTO Stores (ID, Name, StoreType) SELECT COALESCE(MAX(ID), 0) + 1, @p0, @p1 FROM Stores; SELECT MAX(ID) FROM Stores", name, If(goods, 2, 1)))
+    End Function
+
+    <Fact>
+    Public Sub Stock_list_shows_what_follows_a_receipt_and_a_transfer_is_exported_and_prints_with_barcodes()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim main As Integer = AddStore("Main " & tag, False)
+        Dim bar As Integer = AddStore("Bar " & tag, False)
+        Dim kg As Integer = CInt(Scalar("INSERT INTO unit (name) VALUES ('kg'); SELECT CAST(SCOPE_IDENTITY() AS int)"))
+        Dim rice As Integer = CInt(Scalar("INSERT INTO stuff (name, barcode, unitid) VALUES (@p0, '626001', @p1); SELECT CAST(SCOPE_IDENTITY() AS int)", "Rice " & tag, kg))
+        ' Received 10 into the main store, then 4 moved on to the bar.
+        Scalar("INSERT INTO Quexry_Total_Inventory (ProductID, StoreID, USED, quan) VALUES (@p0, @p1, 0, 10), (@p0, @p1, 1, 4), (@p0, @p2, 0, 4)", rice, main, bar)
+        Dim frm As New MenuWarehousing
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            ' The stock tab's store list (its own filling reads emptied column names).
+            frm.CBStoreInventory.DisplayMember = "StoreName"
+            frm.CBStoreInventory.ValueMember = "Id"
+            frm.CBStoreInventory.DataSource = GoodsData.Query("SELECT ID AS Id, Name AS StoreName FROM Stores")
+            MessageBoxes.Answer(Sub() frm.TabControl1.SelectedTab = frm.TabStore)
+            Application.DoEvents()
+            For Each store As Integer In {main, bar}
+                MessageBoxes.Answer(Sub() frm.CBStoreInventory.SelectedValue = store)
+                MessageBoxes.Answer(Sub() frm.Butt_Search_Inventory.PerformClick())
+                Dim row As DataRow = CType(frm.DGV_Inventory.DataSource, DataTable).Rows.Cast(Of DataRow).Single(Function(r) CStr(r("Col_Name")) = "Rice " & tag)
+                Assert.Equal(If(store = main, 6D, 4D), CDec(row("RealQuantity")))
+            Next
+            Assert.IsType(Of Drawing.Bitmap)(frm.DGV_Inventory.Rows(0).Cells(frm.BarImageCol_.Name).Value)
+
+            ' The list's export: tab-separated UTF-16 text under the name given in the save dialog.
+            Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "stock-" & tag & ".xls")
+            SaveAs(file, Sub() MessageBoxes.Answer(Sub() frm.Butt_Export_Excel.PerformClick()))
+            Dim exported As String() = IO.File.ReadAllLines(file, Text.Encoding.Unicode)
+            IO.File.Delete(file)
+            Assert.Contains(frm.RealQuantityCol.HeaderText, exported(0).Split(ControlChars.Tab))
+            Dim fields As String() = exported.Single(Function(l) l.Contains("Rice " & tag)).Split(ControlChars.Tab)
+            Assert.Equal("4", fields(Array.IndexOf(exported(0).Split(ControlChars.Tab), frm.RealQuantityCol.HeaderText)))
+
+            Interaction.SaveSetting("RenreNo", "Settings", "FastPrint", "True")
+            Dim before As HashSet(Of String) = Pdfs()
+            ' Printed as a user without both price rights sees it (the Load hides the row headers
+            ' then): with row headers, LanviRa's PrintDGVCopy takes an image column's pictures from
+            ' the column beside it (its list of columns has the row number first), and stops.
+            frm.DGV_Inventory.RowHeadersVisible = False
+            ' Its one question (change the printer's settings?) is answered no: straight to the printer.
+            Assert.Single(MessageBoxes.Answer(Sub() frm.PrintButt.PerformClick()))
+            ' The list comes out under its title (a storage note).
+            Assert.NotNull(NewPdf(before, "مذكرة تخزين"))
+        Finally
+            Interaction.SaveSetting("RenreNo", "Settings", "FastPrint", "False")
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Request_to_move_stock_between_two_stores_is_saved_with_both_stores()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim kitchen As Integer = AddStore("Kitchen " & tag, False)
+        Dim shop As Integer = AddStore("Shop " & tag, True)
+        Dim frm As New MenuWarehousing
+        Try
+            MessageBoxes.Answer(Sub()
+                                    frm.Show()
+                                    frm.TabControl1.SelectedTab = frm.TabPurchase
+                                    Application.DoEvents()
+                                End Sub)
+            ' The requests' store lists: the screen reads them on a tab change that comes before the
+            ' window's first paint (which turns that reading off), here the painted window's own.
+            For Each box As ComboBox In {frm.CB_fromStore_Request, frm.CB_toStore_Request}
+                box.BindingContext = New BindingContext()
+                box.ValueMember = "Value"
+                box.DisplayMember = "Report"
+                Dim list As DataTable = GoodsData.Query("SELECT ID AS Value, Name AS Report FROM Stores")
+                Assert.Empty(MessageBoxes.Answer(Sub() box.DataSource = list))
+            Next
+            frm.CB_fromStore_Request.SelectedValue = kitchen
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.CB_toStore_Request.SelectedValue = shop))
+            MessageBoxes.Answer(Sub() frm.Butt_Reset_Request.PerformClick())
+            Dim lines As DataTable = frm.DGV_PurchaseOrder.DataSource
+            Dim line As DataRow = lines.NewRow()
+            line("IngredientID") = 42
+            line("Quantity") = 4
+            lines.Rows.Add(line)
+            MessageBoxes.Answer(Sub() frm.SavePurchase.PerformClick())
+            Dim request As Integer = CInt(Scalar("SELECT ID FROM Warehousing_Relation WHERE Store_FromID = @p0 AND Store_ToID = @p1", kitchen, shop))
+            Assert.Equal(4D, CDec(Scalar("SELECT Quantity FROM request_stuff WHERE PurchaseOrderID = @p0 AND FromStoreID = @p1 AND ToStoreID = @p2", request, kitchen, shop)))
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+
+    ''' <summary>Runs a step that asks for a file name in a save dialog, and gives it this one.</summary>
+    Private Shared Sub SaveAs(ByVal file As String, ByVal action As Action)
+        Using filler As New Timer With {.Interval = 200}
+            AddHandler filler.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        Dim controls As New List(Of Control)
+                        Dim pending As New Stack(Of Control)({f})
+                        While pending.Count > 0
+                            Dim c As Control = pending.Pop()
+                            controls.Add(c)
+                            For Each child As Control In c.Controls
+                                pending.Push(child)
+                            Next
+                        End While
+                        Dim save As Button = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+                        Dim name As ComboBox = controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                        If save IsNot Nothing AndAlso name IsNot Nothing Then
+                            name.Text = file
+                            save.PerformClick()
+                        End If
+                    Next
+                End Sub
+            filler.Start()
+            action()
+            filler.Stop()
+        End Using
+    End Sub
+
+    ' The PDFs the printer stand-in (CUPS' queue PDF) has made.
+    Private Shared Function Pdfs() As HashSet(Of String)
+        Dim found As New HashSet(Of String)
+        For Each folder As String In {"/var/spool/cups-pdf/ANONYMOUS", Environment.GetEnvironmentVariable("HOME") & "/PDF"}
+            If IO.Directory.Exists(folder) Then found.UnionWith(IO.Directory.GetFiles(folder, "*.pdf"))
+        Next
+        Return found
+    End Function
+
+    ' The first new PDF whose text holds the words (other programs may print to the same queue).
+    Private Shared Function NewPdf(ByVal before As HashSet(Of String), ByVal words As String) As String
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
+        Do
+            For Each made As String In Pdfs().Except(before).Where(Function(f) New IO.FileInfo(f).Length > 0)
+                Using text As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & made & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    If text.StandardOutput.ReadToEnd().Contains(words) Then Return made
+                End Using
+            Next
+            Threading.Thread.Sleep(500)
+        Loop While DateTime.Now < deadline
+        Return Nothing
+    End Function
+End Class
+
