@@ -170,14 +170,14 @@ Namespace A
                     ' When nothing is returned, the stored error is shown and cleared, and nothing
                     ' is printed or sent to the kitchen.
                     If myOrderInfo Is Nothing Then
-                        MsgBox(Common.LastError, Common.MsgStyle, Common.AppTitle)
+                        MsgBox(Common.LastError, ModUtils.MsgStyle, Common.AppTitle)
                         Common.LastError = ""
                         Exit Sub
                     End If
                     ' A one-column result carries only a message. It is shown and the method
                     ' carries on with the values passed in.
                     If myOrderInfo.Columns.Count = 1 Then
-                        Dim rst = MsgBox(myOrderInfo.Rows(0).Item(0), Common.MsgStyle, Common.AppTitle)
+                        Dim rst = MsgBox(myOrderInfo.Rows(0).Item(0), ModUtils.MsgStyle, Common.AppTitle)
                     Else
                         ' Columns are read by position: 0 order number, 1 table, 2 order Guid, 4
                         ' orderHallID, 5 hall, 6 serial, 7 saloon, 8 parent. With several rows,
@@ -237,7 +237,7 @@ Namespace A
                     orderDate.Month = orderHallID.ToString.Substring(4, 2)
                     orderDate.Day = orderHallID.ToString.Substring(6, 2)
                     ' MonthNames is zero-based, so month 1 uses index 0.
-                    orderDate.MonthName = Common.MonthNames(orderDate.Month - 1)
+                    orderDate.MonthName = Functions.MonthNames(orderDate.Month - 1)
                     orderDate.Description = CStr(orderHallID) & tableID.ToString(Texts.GTL(65327))
                     Dim p As New Globalization.PersianCalendar
                     ' Year, month and day are taken as Persian calendar values here. A day that

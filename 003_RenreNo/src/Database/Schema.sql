@@ -1688,4 +1688,19 @@ CREATE TABLE Store_Request (
     Price decimal(18,2) NULL,
     Quantity decimal(18,3) NULL
 )
+-- ---- 003_RenreNo order module (issues 4 and 5: A/OrderFunctions' AddToOrder and RefreshOrders,
+-- the touch order screen's orders) ----
+
+-- The touch order screen saves its orders in the reports' Orders table (ViewOrders): an order's ID,
+-- store, branch and station, its table, saloon, serial, parent order and persons, whether its kitchen
+-- tickets are printed and whether it is deleted, and its lines as AddToOrder makes them, one entry a
+-- line in each (prices, codes, names, counts, remarks, goods added, extras, kitchen printers,
+-- discounts, taxes).
+ALTER TABLE Orders ADD OrderID uniqueidentifier NULL, StoreID int NOT NULL DEFAULT 1,
+    BranchID int NOT NULL DEFAULT 1, StationID int NULL, TableID int NULL, SaloonID int NULL,
+    Serial bigint NULL, ParentNo int NULL, Persons int NULL, Printed bit NOT NULL DEFAULT 0,
+    IsDeleted bit NOT NULL DEFAULT 0, Prices nvarchar(max) NULL, Codes nvarchar(max) NULL,
+    Names nvarchar(max) NULL, Counts nvarchar(max) NULL, Remarks nvarchar(max) NULL,
+    SubItems nvarchar(max) NULL, Options nvarchar(max) NULL, Printers nvarchar(max) NULL,
+    Discounts nvarchar(max) NULL, Taxes nvarchar(max) NULL
 GO

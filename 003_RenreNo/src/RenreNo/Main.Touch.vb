@@ -58,12 +58,12 @@ Namespace RenreNo
 
         ''' <summary>While the order screen is shown, the timer refreshes its order lists.</summary>
         Private Sub WV_Method()
-            CallModule("A.OrderFunctions", "RefreshOrders", False, True, My.Forms.TouchView.Selected_Order_Type, 0)
+            OrderFunctions.RefreshOrders(False, True, My.Forms.TouchView.Selected_Order_Type)
         End Sub
 
         ''' <summary>A new day of invoice numbers refreshes the order lists.</summary>
         Private Sub UpdateRealFactorChanged(ByVal day As Integer)
-            CallModule("A.OrderFunctions", "RefreshOrders", True, False, My.Forms.TouchView.Selected_Order_Type, 0)
+            OrderFunctions.RefreshOrders(True, False, My.Forms.TouchView.Selected_Order_Type)
         End Sub
     End Class
 End Namespace

@@ -657,9 +657,9 @@ Namespace RenreNo
                 Public UseInnerItemAction As Object
             End Class
             ''' <summary>Saves the bill through the modules' OrderFunctions.AddToOrder.</summary>
-            Public Shared Function InsertPaybillSendToPanel(ParamArray args As Object()) As Object
-                Return CallModule("A.OrderFunctions", "AddToOrder", args)
-            End Function
+            Public Shared Sub InsertPaybillSendToPanel(ByVal id As Object, ParamArray details As Object())
+                OrderFunctions.AddToOrder(If(id, Guid.Empty), details)
+            End Sub
         End Class
         Partial Public Class LoginInfo
             Public Shared SelectedPOSIndex As Object

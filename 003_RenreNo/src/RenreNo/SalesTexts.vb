@@ -18,6 +18,10 @@ Namespace RenreNo
         Public Function Titles(ByVal index As Integer) As String
             Return A.Str_Language_Txt(index)
         End Function
+
+        Public Function Items(ByVal index As Integer) As String
+            Return A.Str_Language_Txt(index)
+        End Function
     End Class
 
     ''' <summary>The language table and the hidden strings as Language.Texts/Messages/GetTxt.</summary>

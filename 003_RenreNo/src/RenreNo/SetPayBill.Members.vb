@@ -84,7 +84,7 @@ Namespace RenreNo
 
         ''' <summary>Saves the bill through the modules' OrderFunctions.AddToOrder.</summary>
         Private Sub SaveInvoice(ByVal id As Guid, ParamArray details As Object())
-            CallModule("A.OrderFunctions", "AddToOrder", {id}.Concat(details).ToArray())
+            OrderFunctions.AddToOrder(id, details)
         End Sub
     End Class
 

@@ -315,9 +315,9 @@ Namespace RenreNo
 #End Region
 
 #Region "The order lists: the modules' OrderFunctions.RefreshOrders under the names the screen calls it by"
-        ''' <summary>Refreshes the order lists (A.OrderFunctions.RefreshOrders; nothing while that module is not in this build).</summary>
+        ''' <summary>Refreshes the order lists (A.OrderFunctions.RefreshOrders).</summary>
         Private Sub RefreshOrders(ByVal forceReload As Boolean, ByVal directPrint As Boolean, ByVal orderTypes As Boolean())
-            CallModule("A.OrderFunctions", "RefreshOrders", forceReload, directPrint, orderTypes, 0)
+            OrderFunctions.RefreshOrders(forceReload, directPrint, orderTypes)
         End Sub
 
         ''' <summary>Loads an order row of a list into the basket (A.Reports.PrintBarcode; Nothing while that module is not in this build).</summary>
@@ -835,13 +835,14 @@ Namespace RenreNo
         End Function
     End Class
 
-    ''' <summary>Prints a text, line by line at the left margin, on the default printer.</summary>
+    ''' <summary>Prints a text, line by line at the left margin, on the default printer or the one named.</summary>
     Public NotInheritable Class ReceiptText
-        Public Shared Sub Print(ByVal text As String)
+        Public Shared Sub Print(ByVal text As String, Optional ByVal printerName As String = Nothing)
             If String.IsNullOrEmpty(text) Then Exit Sub
             Dim lines() As String = text.Replace(vbCr, "").Split(ControlChars.Lf)
             Using doc As New Drawing.Printing.PrintDocument
                 doc.DocumentName = "Receipt"
+                If Not String.IsNullOrEmpty(printerName) Then doc.PrinterSettings.PrinterName = printerName
                 AddHandler doc.PrintPage,
                     Sub(sender As Object, e As Drawing.Printing.PrintPageEventArgs)
                         Using font As New Font(SystemFonts.DefaultFont.FontFamily, 10)
@@ -960,14 +961,14 @@ Namespace RenreNo
             ''' <summary>Saves the order through the modules' OrderFunctions.AddToOrder and keeps it as the last saved one.</summary>
             Public Shared Sub SaveOrder(ByVal id As Guid, ParamArray details As Object())
                 If id = Guid.Empty Then id = Guid.NewGuid()
-                CallModule("A.OrderFunctions", "AddToOrder", {id}.Concat(details).ToArray())
+                OrderFunctions.AddToOrder(id, details)
                 LastSavedOrder = New SavedOrder With {.ID = id, .Number = CurrentOrder.Number, .CustomerCode = SelectedCustomer.Code}
             End Sub
         End Class
 
         ''' <summary>Sends the order to the order list (the modules' OrderFunctions.AddToOrder).</summary>
         Private Sub SendOrder(ByVal id As Guid, ParamArray details As Object())
-            CallModule("A.OrderFunctions", "AddToOrder", {id}.Concat(details).ToArray())
+            OrderFunctions.AddToOrder(id, details)
         End Sub
 
         ''' <summary>Saves the done button's order as SendOrder sends it.</summary>
@@ -1061,7 +1062,7 @@ Namespace A
 
         ''' <summary>The order lists of a day (the modules' OrderFunctions.RefreshOrders).</summary>
         Public Sub SearchControl(ByVal forceReload As Boolean, ByVal directPrint As Boolean, ByVal orderTypes As Boolean(), ByVal dateNumber As Integer)
-            Global.RenreNo.CallModule("A.OrderFunctions", "RefreshOrders", forceReload, directPrint, orderTypes, 0)
+            OrderFunctions.RefreshOrders(forceReload, directPrint, orderTypes)
         End Sub
 
         ''' <summary>The day before a yyyyMMdd date.</summary>
