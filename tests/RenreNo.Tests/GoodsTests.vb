@@ -133,4 +133,32 @@ Public Class GoodsTests
             MessageBoxes.Answer(Sub() frm.Dispose())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub GoodSetting_category_parent_is_picked_from_the_other_categories()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim parent As Integer = CInt(Scalar("INSERT INTO GoodType (GoodTypeName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Hot " & tag))
+        Scalar("INSERT INTO GoodType (GoodTypeName) VALUES (@p0)", "Tea " & tag)
+        Dim frm As New MenuGoodSetting
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            OpenTab(frm, frm.GoodTypesButt)
+            Dim row As Integer = frm.DGVGoodType.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(frm.TopicCol1.Name).FormattedValue) = "Tea " & tag).Index
+            Using picker As New Timer With {.Interval = 100}
+                AddHandler picker.Tick,
+                    Sub()
+                        Dim list As SelectParent = Application.OpenForms.OfType(Of SelectParent)().FirstOrDefault()
+                        If list Is Nothing OrElse list.DGVGoodType.Rows.Count = 0 Then Return
+                        picker.Stop()
+                        Dim pick As DataGridViewRow = list.DGVGoodType.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(list.TopicCol.Name).Value) = "Hot " & tag)
+                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list.DGVGoodType, {New DataGridViewCellEventArgs(0, pick.Index)})
+                    End Sub
+                picker.Start()
+                GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.DGVGoodType, {New DataGridViewCellEventArgs(frm.ParentIDCol.Index, row)})
+            End Using
+            Assert.Equal(parent, CInt(frm.DGVGoodType.Rows(row).Cells(frm.ParentIDCol.Name).Value))
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
 End Class

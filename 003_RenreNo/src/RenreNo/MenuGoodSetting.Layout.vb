@@ -35,7 +35,8 @@ Namespace RenreNo
                     column.HeaderText = name
                     Dim given As String = fields.FirstOrDefault(Function(s) s.StartsWith(name & "="))
                     column.DataPropertyName = If(given IsNot Nothing, given.Substring(name.Length + 1), System.Text.RegularExpressions.Regex.Replace(name, "^Col_|Col(_Bes|Package|IngredientType|\d)?$|\d$", ""))
-                    If TypeOf column Is DataGridViewButtonColumn Then CType(column, DataGridViewButtonColumn).UseColumnTextForButtonValue = True : CType(column, DataGridViewButtonColumn).Text = name
+                    ' A button that only acts (edit, delete, print) shows its name; the others hold the ids or colour they pick.
+                    If TypeOf column Is DataGridViewButtonColumn Then CType(column, DataGridViewButtonColumn).UseColumnTextForButtonValue = System.Text.RegularExpressions.Regex.IsMatch(name, "^(X?Del|Edit|Print)Col") : CType(column, DataGridViewButtonColumn).Text = name
                 End If
                 GetType(MenuGoodSetting).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(Me, item)
             Next

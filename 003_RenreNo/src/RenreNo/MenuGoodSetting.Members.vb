@@ -125,7 +125,7 @@ Namespace RenreNo
         Private Const GetPrinters As String = "SELECT ID AS IDCol, PrinterName AS TopicCol2, ID AS IDCol3, PrinterName AS TopicCol3 FROM Printer"
         Private Const GetStores As String = "SELECT ID AS IDCol2, Name AS TopicCol2 FROM Stores"
         ''' <summary>The categories a category may hang under: all but itself (the caller adds its number).</summary>
-        Private Const GetGoodType As String = "SELECT GoodTypeID, GoodTypeName FROM GoodType WHERE GoodTypeID <> "
+        Private Const GetGoodType As String = "SELECT GoodTypeID AS ID, GoodTypeName AS Name FROM GoodType WHERE GoodTypeID <> "
 
         ''' <summary>The units of a good (Units), as TopicCol2 and ValueUnitCol.</summary>
         Private NotInheritable Class UnitLists

@@ -208,7 +208,8 @@ Public Class SelectSN
 
                 If HasRepairedItems Then
                     If Not sender.Columns(SNCol.Name).Visible OrElse sender.Rows(e.RowIndex).Cells(SNCol.Name).Value IsNot DBNull.Value Then
-                        SelectItem.Close()
+                        SelectChildSN.Close()
+                        Dim SelectItem As SelectChildSN = SelectChildSN
                         SelectItem.New_Method = New_Method
                         SelectItem.OnlyTran = OnlyTran
                         SelectItem.FactureID = FactureID
