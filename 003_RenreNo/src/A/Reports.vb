@@ -177,7 +177,7 @@ Partial Module Reports
                 Dim discount As Decimal
                 Dim roundUnit As Decimal = 10
                 If CurrentOrder.Items IsNot Nothing Then
-                    For Each item As MainModule.OrderItem In CurrentOrder.Items
+                    For Each item As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 In CurrentOrder.Items
                         ' For each item, the discount is taken on the gross amount and tax on the
                         ' net amount. For example, count 2, price 1000, 10% discount and 9% tax
                         ' give a discount of 200, a net of 1800 and a tax of 162.
@@ -201,21 +201,21 @@ Partial Module Reports
                 total = roundUnit * CLng(total / roundUnit)
                 total += tax
                 ' With the "#,##" format a zero amount shows as an empty string rather than "0".
-                taxText.Text = CLng(tax / MainModule.CurrencyDivisor).ToString("#,##")
-                discountText.Text = CLng(discount / MainModule.CurrencyDivisor).ToString("#,##")
-                totalText.Text = CLng(total / MainModule.CurrencyDivisor).ToString("#,##")
+                taxText.Text = CLng(tax / Common.CurrencyDivisor).ToString("#,##")
+                discountText.Text = CLng(discount / Common.CurrencyDivisor).ToString("#,##")
+                totalText.Text = CLng(total / Common.CurrencyDivisor).ToString("#,##")
             Catch ex As Exception
                 ' This Source text sets failures in the totals apart from failures in the whole
                 ' function.
                 ex.Source = "Reports-Module PrintBarcode-Function : Data Detail for Barcode."
-                MainModule.LogError(ex, True)
+                LogError(ex, True)
             End Try
             ' The result is Nothing when the order has no items.
             Dim dt = If(CurrentOrder.Items Is Nothing, Nothing, ItemsToTable(CurrentOrder.Items.ToArray, True))
             Return dt
         Catch ex As Exception
             ex.Source = "Reports-Module PrintBarcode-Function"
-            MainModule.LogError(ex, True)
+            LogError(ex, True)
             Return Nothing
         End Try
     End Function

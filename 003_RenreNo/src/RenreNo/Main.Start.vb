@@ -13,7 +13,6 @@ Namespace RenreNo
         Private TimeInt2 As Integer
         Private TimeStrings As String
         Private ClientSocket As SocketClient.ClientClass
-        Private theSP As SerialPort
 
         ''' <summary>Opens a screen inside Main (the MDI window) and keeps it as the current one.</summary>
         Public Sub OpenForm(ByVal frm As Form)

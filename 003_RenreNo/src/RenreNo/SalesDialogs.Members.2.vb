@@ -9,9 +9,9 @@ Namespace RenreNo
             DGVOrderArchive_CellClick(sender, e)
         End Sub
 
-        ''' <summary>The goods of an order row (the modules' Reports.PrintBarcode; Nothing while it is not in this build).</summary>
+        ''' <summary>The goods of an order row (the modules' Reports.PrintBarcode).</summary>
         Private Function GetOrderItems(ByVal gridName As String, ByVal row As DataGridViewRow, ByVal grid As DataGridView, ByVal statusText As TextBox, ByVal totalText As TextBox, ByVal discountText As TextBox, ByVal orderText As TextBox, ByVal taxText As TextBox, Optional ByVal extra As Boolean = False) As DataTable
-            Return CType(CallModule("A.Reports", "PrintBarcode", gridName, row, grid, statusText, totalText, discountText, orderText, taxText), DataTable)
+            Return A.Reports.PrintBarcode(gridName, row, grid, statusText, totalText, discountText, orderText, taxText)
         End Function
 
         ''' <summary>A good of an invoice row.</summary>

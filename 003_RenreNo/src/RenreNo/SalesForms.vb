@@ -12,19 +12,6 @@ Namespace RenreNo
             Return CType(formProperty.GetValue(My.Forms, Nothing), Form)
         End Function
 
-        ''' <summary>Runs a function of one of the program's modules by name, or Nothing while the build has no such module.</summary>
-        Public Function CallModule(ByVal typeName As String, ByVal method As String, ParamArray args As Object()) As Object
-            Dim moduleType As Type = GetType(SalesForms).Assembly.GetType(typeName)
-            Dim target As MethodInfo = If(moduleType Is Nothing, Nothing, moduleType.GetMethod(method))
-            If target Is Nothing Then Return Nothing
-            Dim parameters() As ParameterInfo = target.GetParameters()
-            Dim values(parameters.Length - 1) As Object
-            For i As Integer = 0 To parameters.Length - 1
-                values(i) = If(i < args.Length AndAlso args(i) IsNot Nothing, CTypeDynamic(args(i), parameters(i).ParameterType), If(parameters(i).IsOptional, parameters(i).DefaultValue, Nothing))
-            Next
-            Return target.Invoke(Nothing, values)
-        End Function
-
         ' The touch order screen, as Main's phone-line slots and the order lists name it.
         Public ReadOnly Property MenuForm As TouchView
             Get

@@ -320,9 +320,9 @@ Namespace RenreNo
             OrderFunctions.RefreshOrders(forceReload, directPrint, orderTypes)
         End Sub
 
-        ''' <summary>Loads an order row of a list into the basket (A.Reports.PrintBarcode; Nothing while that module is not in this build).</summary>
+        ''' <summary>Loads an order row of a list into the basket (A.Reports.PrintBarcode).</summary>
         Private Function OrderRowToBasket(ByVal gridName As String, ByVal row As DataGridViewRow, ByVal grid As DataGridView, ByVal statusText As TextBox, ByVal totalText As TextBox, ByVal discountText As TextBox, ByVal orderText As TextBox, ByVal taxText As TextBox) As Object
-            Return CallModule("A.Reports", "PrintBarcode", gridName, row, grid, statusText, totalText, discountText, orderText, taxText)
+            Return A.Reports.PrintBarcode(gridName, row, grid, statusText, totalText, discountText, orderText, taxText)
         End Function
         Private Sub FillDGVOrders(ByVal forceReload As Boolean, ByVal directPrint As Boolean, ByVal orderTypes As Boolean(), ByVal dateNumber As Integer)
             RefreshOrders(forceReload, directPrint, orderTypes)
