@@ -14,15 +14,15 @@ Partial Public Class MainWindow
 
 #Region "get order"
 
-    Private WithEvents thePhonePage As PhonePage
-    Private WithEvents theRecipePage As RecipePage
-    Private WithEvents theConfirmPage As ConfirmPage
-    Private WithEvents thePayBillPage As PayBillPage
-    Private WithEvents theDeliveryPage As DeliveryPage
-    Private WithEvents theMelliCodePage As MelliCodePage
-    Private WithEvents theBoneCodePage As BoneCodePage
-    Private WithEvents theGuestNumberPage As GuestNumberPage
-    Private WithEvents theTableNumberPage As TableNumberPage
+    Private WithEvents thePhonePage As New PhonePage
+    Private WithEvents theRecipePage As New RecipePage
+    Private WithEvents theConfirmPage As New ConfirmPage
+    Private WithEvents thePayBillPage As New PayBillPage
+    Private WithEvents theDeliveryPage As New DeliveryPage
+    Private WithEvents theMelliCodePage As New MelliCodePage
+    Private WithEvents theBoneCodePage As New BoneCodePage
+    Private WithEvents theGuestNumberPage As New GuestNumberPage
+    Private WithEvents theTableNumberPage As New TableNumberPage
 
 
 #End Region

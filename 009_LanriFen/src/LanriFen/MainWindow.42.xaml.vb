@@ -33,45 +33,6 @@ Partial Public Class MainWindow
 
     Private Delegate Sub TimerHandlerDelegate(ByVal _TimerValue As Integer, ByVal _Page As Page)
 
-    ''' <summary>
-    ''' Runs on the window's thread when a wait of TimerSet.txt has passed on the page shown: a
-    ''' page left alone goes back as its Deny would, the main page shows its exit menu and then
-    ''' starts over.
-    ''' </summary>
-    Private Sub TimerHandler(ByVal _TimerValue As Integer, ByVal _Page As Page)
-        Try
-            Select Case _Page
-                Case Page.Main
-                    If _TimerValue = TimerVal.mainpageExitMenueShow Then
-                        ExiteIma_Down(New Image With {.Name = "Exite_Free1"}, Nothing)
-                    ElseIf _TimerValue = TimerVal.mainpageExit OrElse _TimerValue = TimerVal.AutoExitUp OrElse _TimerValue = TimerVal.UserExitRemove Then
-                        ExiteIma_Down(New Image With {.Name = "ImgYes_a"}, Nothing)
-                    End If
-                Case Page.PhonePage
-                    If _TimerValue = TimerVal.thePhonePageRemove Then DenyDown_Page_7_1()
-                Case Page.MelliCodePage
-                    If _TimerValue = TimerVal.thePhonePageRemove Then theMelliCodePage_DenyDown()
-                Case Page.BoneCodePage
-                    If _TimerValue = TimerVal.thePhonePageRemove Then theBoneCodePage_DenyDown()
-                Case Page.TableNumberPage
-                    If _TimerValue = TimerVal.thePhonePageRemove Then theTableNumberPage_DenyDown()
-                Case Page.GuestNumberPage
-                    theGuestNumberPage_DenyDown()
-                Case Page.DeliveryPage
-                    DenyDown_Page_7()
-                Case Page.ConfirmPage
-                    theConfirmPage_DenyDown()
-                Case Page.PayBillPage
-                    thePayBillPage_DenyDown()
-                Case Page.RecipePage
-                    theRecipePage_Close()
-            End Select
-        Catch ex As Exception
-            ex.Source = "TimerHandler"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
-        End Try
-    End Sub
-
     Private Delegate Sub BtnDelegate(ByVal _State As Integer)
 
     Private Enum YesBtnState

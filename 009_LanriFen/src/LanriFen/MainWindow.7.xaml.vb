@@ -42,60 +42,60 @@ Partial Public Class MainWindow
 
                         Select Case Timer_i
                             Case TimerVal.NumberRemove
-                                ' Invoke is synchronous, so this thread waits until TimerHandler
+                                ' Invoke is synchronous, so this thread waits until TheMain_Hint_MovingBackComplete
                                 ' has run on the dispatcher. Each call passes the stage and the
                                 ' page that was current when it was chosen.
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.NumberRemove, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.NumberRemove, CurrentPage)
                                 Timer_i = 0
                         End Select
 
                     ElseIf isMainOrderPos Then
                         Select Case Timer_i
                             Case TimerVal.NumberBasketRemove
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.NumberBasketRemove, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.NumberBasketRemove, CurrentPage)
                                 Timer_i = 0
                         End Select
                     ElseIf isMainOrderDescPos Then
                         Select Case Timer_i
                             Case TimerVal.BespokenRemove
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.BespokenRemove, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.BespokenRemove, CurrentPage)
                             ' No reset follows, so the count runs on to SelectedGoodRemove. Both
                             ' cases fire only if BespokenRemove is the smaller value.
                             Case TimerVal.SelectedGoodRemove
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.SelectedGoodRemove, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.SelectedGoodRemove, CurrentPage)
                                 Timer_i = 0
                         End Select
                     ElseIf isUserExit Then
                         Select Case Timer_i
                             Case TimerVal.UserExitRemove
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.UserExitRemove, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.UserExitRemove, CurrentPage)
                                 Timer_i = 0
                         End Select
                     ElseIf isGoodAdded AndAlso AddedGoodsCount > 1 Then
                         Select Case Timer_i
                             Case TimerVal.GoodCanRemove
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.GoodCanRemove, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.GoodCanRemove, CurrentPage)
                                 Timer_i = 0
                         End Select
 
                     ElseIf isAutoExit Then
                         Select Case Timer_i
                             Case TimerVal.AutoExitUp
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.AutoExitUp, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.AutoExitUp, CurrentPage)
                                 Timer_i = 0
                         End Select
                     ElseIf thenoMainOrders And Timer_i = TimerVal.mainpageHint Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.mainpageHint, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.mainpageHint, CurrentPage)
 
                     Else
                         Select Case Timer_i
                             Case TimerVal.mainpageExitMenueShow
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.mainpageExitMenueShow, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.mainpageExitMenueShow, CurrentPage)
                                 Timer_i = 0
                             ' No reset follows here. The count keeps rising until it wraps at 100
                             ' or mainpageExitMenueShow returns it to 0.
                             Case TimerVal.mainpageExit
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.mainpageExit, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.mainpageExit, CurrentPage)
                         End Select
                     End If
                 ElseIf CurrentPage = Page.MelliCodePage Then
@@ -105,35 +105,35 @@ Partial Public Class MainWindow
                     ' when the count matches.
                     If Timer_i = TimerVal.thePhonePageNumberComplete And _
                                 theMelliCodePage.MelliCodeComplete Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageNumberComplete, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageNumberComplete, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageResetButtImage And _
                                 theMelliCodePage.MelliCodeSelectedNum IsNot Nothing Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageResetButtImage, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageResetButtImage, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageFirstHint And _
                                             Not theMelliCodePage.MelliCodeComplete Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageFirstHint, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageFirstHint, CurrentPage)
 
                     ElseIf Timer_i = TimerVal.thePhonePageSecondHint Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageSecondHint, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageSecondHint, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageRemove Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageRemove, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageRemove, CurrentPage)
                         Timer_i = 0
                     End If
                 ElseIf CurrentPage = Page.PhonePage Then
                     If Timer_i = TimerVal.thePhonePageNumberComplete And _
                                 thePhonePage.PhoneComplete Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageNumberComplete, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageNumberComplete, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageResetButtImage And _
                                 thePhonePage.PhoneSelectedNum IsNot Nothing Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageResetButtImage, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageResetButtImage, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageFirstHint And _
                                             Not thePhonePage.PhoneComplete Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageFirstHint, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageFirstHint, CurrentPage)
 
                     ElseIf Timer_i = TimerVal.thePhonePageSecondHint Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageSecondHint, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageSecondHint, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageRemove Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageRemove, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageRemove, CurrentPage)
                         Timer_i = 0
                     End If
                 ElseIf CurrentPage = Page.BoneCodePage Then
@@ -141,11 +141,11 @@ Partial Public Class MainWindow
                     ' the second hint and the timeout.
                     If Timer_i = TimerVal.thePhonePageResetButtImage And _
                                 theBoneCodePage.BoneCodeSelectedNum IsNot Nothing Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageResetButtImage, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageResetButtImage, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageSecondHint Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageSecondHint, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageSecondHint, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageRemove Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageRemove, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageRemove, CurrentPage)
                         Timer_i = 0
                     End If
 
@@ -153,7 +153,7 @@ Partial Public Class MainWindow
                     If thePayBillPage.POSBusy = False Then
                         Select Case Timer_i
                             Case TimerVal.thePayBillPageRemove
-                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePayBillPageRemove, CurrentPage)
+                                MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePayBillPageRemove, CurrentPage)
                                 Timer_i = 0
                         End Select
                     Else
@@ -165,43 +165,43 @@ Partial Public Class MainWindow
                 ElseIf CurrentPage = Page.RecipePage Then
                     Select Case Timer_i
                         Case TimerVal.theRecipePageRemove
-                            MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.theRecipePageRemove, CurrentPage)
+                            MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.theRecipePageRemove, CurrentPage)
                             Timer_i = 0
                     End Select
                 ElseIf CurrentPage = Page.DeliveryPage Then
                     Select Case Timer_i
                         Case TimerVal.theDeliveryPageRemove
-                            MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.theDeliveryPageRemove, CurrentPage)
+                            MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.theDeliveryPageRemove, CurrentPage)
                             Timer_i = 0
                     End Select
                 ElseIf CurrentPage = Page.GuestNumberPage Then
                     Select Case Timer_i
                         Case TimerVal.theGuestNumberPageRemove
-                            MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.theGuestNumberPageRemove, CurrentPage)
+                            MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.theGuestNumberPageRemove, CurrentPage)
                             Timer_i = 0
                     End Select
                 ElseIf CurrentPage = Page.ConfirmPage Then
                     Select Case Timer_i
                         Case TimerVal.theConfirmPageRemove
-                            MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.theConfirmPageRemove, CurrentPage)
+                            MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.theConfirmPageRemove, CurrentPage)
                             Timer_i = 0
                     End Select
                 ElseIf CurrentPage = Page.TableNumberPage Then
                     If Timer_i = TimerVal.thePhonePageNumberComplete And _
                                 theTableNumberPage.TableComplete Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageNumberComplete, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageNumberComplete, CurrentPage)
 
                     ElseIf Timer_i = TimerVal.thePhonePageResetButtImage And _
                                  theTableNumberPage.TableSelectedNum IsNot Nothing Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageResetButtImage, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageResetButtImage, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageFirstHint And _
                                             Not theTableNumberPage.TableComplete Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageFirstHint, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageFirstHint, CurrentPage)
 
                     ElseIf Timer_i = TimerVal.thePhonePageSecondHint Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageSecondHint, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageSecondHint, CurrentPage)
                     ElseIf Timer_i = TimerVal.thePhonePageRemove Then
-                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TimerHandler), TimerVal.thePhonePageRemove, CurrentPage)
+                        MyDispatcher.Invoke(DispatcherPriority.Background, New TimerHandlerDelegate(AddressOf TheMain_Hint_MovingBackComplete), TimerVal.thePhonePageRemove, CurrentPage)
                         Timer_i = 0
                     End If
                 End If

@@ -18,11 +18,11 @@ Partial Public Class MainWindow
 
             If PageValue = Page.ConfirmPage Then
 
-                TheConfirmPage_Hint_MovingBackComplete()
+                theConfirmPage_DenyDown()
             ElseIf PageValue = Page.DeliveryPage Then
-                TheDeliveryPage_Hint_MovingBackComplete()
+                DenyDown_Page_7()
             ElseIf PageValue = Page.GuestNumberPage Then
-                TheGuestNumberPage_Hint_MovingBackComplete()
+                theGuestNumberPage_DenyDown()
             ElseIf PageValue = Page.TableNumberPage Then
 
                 ' The table page reuses the thePhonePage* timer values. The approve hint plays
@@ -31,7 +31,7 @@ Partial Public Class MainWindow
                     ' Centres the hint under Approve. With Approve left 100, grid left 50, Approve
                     ' width 80 and image width 40, x = 100 + 50 + 40 - 20 = 170. Top is Approve's
                     ' bottom edge.
-                    HintPlay(TheImage, CInt(theTableNumberPage.Approve.Margin.Left + theTableNumberPage.MainGrid.Margin.Left + theTableNumberPage.Approve.Width / 2 - TheImage.Width / 2), CInt(theTableNumberPage.Approve.Margin.Top + theTableNumberPage.MainGrid.Margin.Top + theTableNumberPage.Approve.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                    HintPlay(HintImage, CInt(theTableNumberPage.Approve.Margin.Left + theTableNumberPage.MainGrid.Margin.Left + theTableNumberPage.Approve.Width / 2 - HintImage.Width / 2), CInt(theTableNumberPage.Approve.Margin.Top + theTableNumberPage.MainGrid.Margin.Top + theTableNumberPage.Approve.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
                 End If
 
                 If Indx = TimerVal.thePhonePageResetButtImage Then
@@ -40,9 +40,9 @@ Partial Public Class MainWindow
                     ' Only the element named Phone60 gets the PhoneIcon64x image. Every other key
                     ' gets PhoneIcon64.
                     If theTableNumberPage.TableSelectedNum.Name = "Phone60" Then
-                        tmp = Get_Image("onvan/PhoneIcon64x.png", Rotation.Rotate0)
+                        tmp = LoadImage("onvan/PhoneIcon64x.png", Rotation.Rotate0)
                     Else
-                        tmp = Get_Image("onvan/PhoneIcon64.png", Rotation.Rotate0)
+                        tmp = LoadImage("onvan/PhoneIcon64.png", Rotation.Rotate0)
                     End If
                     theTableNumberPage.TableSelectedNum.Source = tmp
                 ElseIf Indx = TimerVal.thePhonePageFirstHint Then
@@ -54,9 +54,9 @@ Partial Public Class MainWindow
                     ' 1080 and an image width of 40, it is centred at x = 520, just below the text
                     ' box.
                     MyDispatcher.Invoke(DispatcherPriority.Background, New HintDelegate(AddressOf TableHint), HintStep.Second)
-                    HintPlay(TheImage, CInt(ScreenWidth / 2 - TheImage.Width / 2), CInt(theTableNumberPage.TableText.Margin.Top + theTableNumberPage.MainGrid.Margin.Top + theTableNumberPage.TableText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                    HintPlay(HintImage, CInt(ScreenWidth / 2 - HintImage.Width / 2), CInt(theTableNumberPage.TableText.Margin.Top + theTableNumberPage.MainGrid.Margin.Top + theTableNumberPage.TableText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
                 ElseIf Indx = TimerVal.thePhonePageRemove Then
-                    TableNumberPage_Remove()
+                    theTableNumberPage_DenyDown()
                 End If
             ElseIf PageValue = Page.RecipePage Then
                 ' Passes a new Image named ExitePic as the sender, with no event args. This runs
@@ -65,21 +65,21 @@ Partial Public Class MainWindow
                 TheExiteIma.Name = "ExitePic"
                 ExiteIma_Down(TheExiteIma, Nothing)
             ElseIf PageValue = Page.PayBillPage Then
-                PayBillPage_Remove()
+                thePayBillPage_DenyDown()
 
             ElseIf PageValue = Page.MelliCodePage Then
                 ' Same flow as the table page, but for the national code entry.
                 If Indx = TimerVal.thePhonePageNumberComplete And theMelliCodePage.MelliCodeComplete Then
-                    HintPlay(TheImage, CInt(theMelliCodePage.Approve.Margin.Left + theMelliCodePage.MainGrid.Margin.Left + theMelliCodePage.Approve.Width / 2 - TheImage.Width / 2), CInt(theMelliCodePage.Approve.Margin.Top + theMelliCodePage.MainGrid.Margin.Top + theMelliCodePage.Approve.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                    HintPlay(HintImage, CInt(theMelliCodePage.Approve.Margin.Left + theMelliCodePage.MainGrid.Margin.Left + theMelliCodePage.Approve.Width / 2 - HintImage.Width / 2), CInt(theMelliCodePage.Approve.Margin.Top + theMelliCodePage.MainGrid.Margin.Top + theMelliCodePage.Approve.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
                 End If
 
                 If Indx = TimerVal.thePhonePageResetButtImage Then
                     Dim tmp As New BitmapImage
 
                     If theMelliCodePage.MelliCodeSelectedNum.Name = "Phone60" Then
-                        tmp = Get_Image("onvan/PhoneIcon64x.png", Rotation.Rotate0)
+                        tmp = LoadImage("onvan/PhoneIcon64x.png", Rotation.Rotate0)
                     Else
-                        tmp = Get_Image("onvan/PhoneIcon64.png", Rotation.Rotate0)
+                        tmp = LoadImage("onvan/PhoneIcon64.png", Rotation.Rotate0)
                     End If
                     theMelliCodePage.MelliCodeSelectedNum.Source = tmp
                 ElseIf Indx = TimerVal.thePhonePageFirstHint Then
@@ -87,33 +87,33 @@ Partial Public Class MainWindow
                     MyDispatcher.Invoke(DispatcherPriority.Background, New HintDelegate(AddressOf MelliCodeFirstHint), HintStep.MelliCodeFirst)
                 ElseIf Indx = TimerVal.thePhonePageSecondHint Then
                     MyDispatcher.Invoke(DispatcherPriority.Background, New HintDelegate(AddressOf MelliCodeHint), HintStep.Second)
-                    HintPlay(TheImage, CInt(ScreenWidth / 2 - TheImage.Width / 2), CInt(theMelliCodePage.MelliCodeText.Margin.Top + theMelliCodePage.MainGrid.Margin.Top + theMelliCodePage.MelliCodeText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                    HintPlay(HintImage, CInt(ScreenWidth / 2 - HintImage.Width / 2), CInt(theMelliCodePage.MelliCodeText.Margin.Top + theMelliCodePage.MainGrid.Margin.Top + theMelliCodePage.MelliCodeText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
                 ElseIf Indx = TimerVal.thePhonePageRemove Then
-                    MelliCodePage_Remove()
+                    theMelliCodePage_DenyDown()
                 End If
 
 
             ElseIf PageValue = Page.PhonePage Then
                 If Indx = TimerVal.thePhonePageNumberComplete And thePhonePage.PhoneComplete Then
-                    HintPlay(TheImage, CInt(thePhonePage.Approve.Margin.Left + thePhonePage.MainGrid.Margin.Left + thePhonePage.Approve.Width / 2 - TheImage.Width / 2), CInt(thePhonePage.Approve.Margin.Top + thePhonePage.MainGrid.Margin.Top + thePhonePage.Approve.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                    HintPlay(HintImage, CInt(thePhonePage.Approve.Margin.Left + thePhonePage.MainGrid.Margin.Left + thePhonePage.Approve.Width / 2 - HintImage.Width / 2), CInt(thePhonePage.Approve.Margin.Top + thePhonePage.MainGrid.Margin.Top + thePhonePage.Approve.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
                 End If
 
                 If Indx = TimerVal.thePhonePageResetButtImage Then
                     Dim tmp As New BitmapImage
 
                     If thePhonePage.PhoneSelectedNum.Name = "Phone60" Then
-                        tmp = Get_Image("onvan/PhoneIcon64x.png", Rotation.Rotate0)
+                        tmp = LoadImage("onvan/PhoneIcon64x.png", Rotation.Rotate0)
                     Else
-                        tmp = Get_Image("onvan/PhoneIcon64.png", Rotation.Rotate0)
+                        tmp = LoadImage("onvan/PhoneIcon64.png", Rotation.Rotate0)
                     End If
                     thePhonePage.PhoneSelectedNum.Source = tmp
                 ElseIf Indx = TimerVal.thePhonePageFirstHint Then
                     MyDispatcher.Invoke(DispatcherPriority.Background, New HintDelegate(AddressOf PhoneFirstHint), HintStep.First)
                 ElseIf Indx = TimerVal.thePhonePageSecondHint Then
                     MyDispatcher.Invoke(DispatcherPriority.Background, New HintDelegate(AddressOf PhoneHint), HintStep.Second)
-                    HintPlay(TheImage, CInt(ScreenWidth / 2 - TheImage.Width / 2), CInt(thePhonePage.PhoneText.Margin.Top + thePhonePage.MainGrid.Margin.Top + thePhonePage.PhoneText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                    HintPlay(HintImage, CInt(ScreenWidth / 2 - HintImage.Width / 2), CInt(thePhonePage.PhoneText.Margin.Top + thePhonePage.MainGrid.Margin.Top + thePhonePage.PhoneText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
                 ElseIf Indx = TimerVal.thePhonePageRemove Then
-                    PhonePage_Remove()
+                    DenyDown_Page_7_1()
                 End If
 
             ElseIf PageValue = Page.BoneCodePage Then
@@ -123,18 +123,18 @@ Partial Public Class MainWindow
                     Dim tmp As New BitmapImage
 
                     If theBoneCodePage.BoneCodeSelectedNum.Name = "Phone60" Then
-                        tmp = Get_Image("onvan/PhoneIcon64x.png", Rotation.Rotate0)
+                        tmp = LoadImage("onvan/PhoneIcon64x.png", Rotation.Rotate0)
                     Else
-                        tmp = Get_Image("onvan/PhoneIcon64.png", Rotation.Rotate0)
+                        tmp = LoadImage("onvan/PhoneIcon64.png", Rotation.Rotate0)
                     End If
                     theBoneCodePage.BoneCodeSelectedNum.Source = tmp
                 ElseIf Indx = TimerVal.thePhonePageFirstHint Then
                     MyDispatcher.Invoke(DispatcherPriority.Background, New HintDelegate(AddressOf BoneCodeFirstHint), HintStep.First)
                 ElseIf Indx = TimerVal.thePhonePageSecondHint Then
                     MyDispatcher.Invoke(DispatcherPriority.Background, New HintDelegate(AddressOf BoneCodeHint), HintStep.Second)
-                    HintPlay(TheImage, CInt(ScreenWidth / 2 - TheImage.Width / 2), CInt(theBoneCodePage.BoneCodeText.Margin.Top + theBoneCodePage.MainGrid.Margin.Top + theBoneCodePage.BoneCodeText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                    HintPlay(HintImage, CInt(ScreenWidth / 2 - HintImage.Width / 2), CInt(theBoneCodePage.BoneCodeText.Margin.Top + theBoneCodePage.MainGrid.Margin.Top + theBoneCodePage.BoneCodeText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
                 ElseIf Indx = TimerVal.thePhonePageRemove Then
-                    BoneCodePage_Remove()
+                    theBoneCodePage_DenyDown()
                 End If
             ElseIf PageValue = Page.Main Then
                 ' On the main page the branches are checked in order, and only the first match
@@ -161,7 +161,7 @@ Partial Public Class MainWindow
                     ' While the non-member menu is showing, only these two timer events do
                     ' anything.
                     If Indx = TimerVal.BespokenRemove Then
-                        HintPlay(TheImage, CInt(BespokenToNotMember.Margin.Left + (BespokenToNotMember.Width / 2) - TheImage.Width / 2), CInt(BespokenToNotMember.Margin.Top + BespokenToNotMember.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
+                        HintPlay(HintImage, CInt(BespokenToNotMember.Margin.Left + (BespokenToNotMember.Width / 2) - HintImage.Width / 2), CInt(BespokenToNotMember.Margin.Top + BespokenToNotMember.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
                         BespokenToNotMemberExist = False
 
                         MainCanvas.Children.Remove(NotExistedBespokenTextTB)
@@ -218,7 +218,7 @@ Partial Public Class MainWindow
                     If Indx = TimerVal.mainpageHint Then
                         ' The height scales with the screen. A multiplier of 1.5 puts the hint at
                         ' y = 450. Unlike the other calls, the last argument here is 3.
-                        HintPlay(TheImage, CInt(ScreenWidth / 2 - TheImage.Width / 2), CInt(300 * ScreenScale.HeightRatio), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 3)
+                        HintPlay(HintImage, CInt(ScreenWidth / 2 - HintImage.Width / 2), CInt(300 * ScreenScale.HeightRatio), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 3)
                     ElseIf Indx = TimerVal.mainpageExitMenueShow Then
                         Dim TheExiteIma As Image = New Image
                         TheExiteIma.Name = "ExitePic"
