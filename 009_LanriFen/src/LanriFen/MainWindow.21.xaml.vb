@@ -14,7 +14,7 @@ Partial Public Class MainWindow
     Private TakhfifOffImage As Image
     Private Sub PrepareTakhfif()
         Try
-            TakhfifGrid = New Grid With {.Width = KioskW}
+            TakhfifGrid = New Grid With {.Width = ScreenWidth}
 
             Dim Takhfif = New Image
 
@@ -27,8 +27,8 @@ Partial Public Class MainWindow
 
             Takhfif = New Image() With {.Name = "ListtakhfifOff"}
             Dim TakhfifOffBitMap = LoadImage("listofferannouncmentOff", System.Windows.Media.Imaging.Rotation.Rotate0)
-            Takhfif.Width = KioskW
-            Takhfif.Height = KioskH
+            Takhfif.Width = ScreenWidth
+            Takhfif.Height = ScreenHeight
             ' Fill stretches the backdrop to the full kiosk size and ignores its aspect ratio.
             Takhfif.Stretch = Stretch.Fill
             Takhfif.Source = TakhfifOffBitMap
@@ -47,7 +47,7 @@ Partial Public Class MainWindow
 
             ' Only one input event is wired, so a touch does not also fire the mouse handler
             ' through promoted mouse events.
-            If ViewModel.IsOnTouchScreen Then
+            If IsTouchScreen Then
                 AddHandler Takhfif.TouchDown, AddressOf TakhfifImage_TouchDown
             Else
                 AddHandler Takhfif.MouseDown, AddressOf TakhfifImage_MouseDown
@@ -79,13 +79,13 @@ Partial Public Class MainWindow
             ' leaves a partly built panel on screen.
             Me.OfferHostCanvas.Children.Add(Me.TakhfifCanvas)
             Dim inspayBlock = New TextBox()
-            If Config.Language = clang.En Then
+            If Config.Language = Languages.En Then
                 inspayBlock.Style = TryCast(FindResource("DefaultTextBlock"), Style)
-                inspayBlock.FontFamily = New System.Windows.Media.FontFamily(AppConfig.DefaultFont)
+                inspayBlock.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
                 inspayBlock.FontSize = 38
             Else
                 inspayBlock.Style = TryCast(FindResource("textResult"), Style)
-                inspayBlock.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PersianFont)
+                inspayBlock.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
                 inspayBlock.FontSize = 47.49
             End If
             inspayBlock.Text = selectedofferst.ShowMsg
@@ -114,7 +114,7 @@ Partial Public Class MainWindow
                 kalaImage.Margin = New Thickness(30, 100 + i * 65, 0, 0)
                 Me.TakhfifCanvas.Children.Add(kalaImage)
 
-                If ViewModel.IsOnTouchScreen Then
+                If IsTouchScreen Then
                     AddHandler kalaImage.TouchDown, AddressOf Mycode_Click
                 Else
                     AddHandler kalaImage.MouseDown, AddressOf OnMouseDown
@@ -123,13 +123,13 @@ Partial Public Class MainWindow
 
                 inspayBlock = New TextBox()
 
-                If Config.Language = clang.En Then
+                If Config.Language = Languages.En Then
                     inspayBlock.Style = TryCast(FindResource("DefaultTextBlock"), Style)
-                    inspayBlock.FontFamily = New System.Windows.Media.FontFamily(AppConfig.DefaultFont)
+                    inspayBlock.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
                     inspayBlock.FontSize = 22
                 Else
                     inspayBlock.Style = TryCast(FindResource("textResult"), Style)
-                    inspayBlock.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PersianFont)
+                    inspayBlock.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
                     inspayBlock.FontSize = 34
                     inspayBlock.FlowDirection = System.Windows.FlowDirection.RightToLeft
                 End If

@@ -78,6 +78,43 @@ Partial Public Class MainWindow
 
 #End Region
 
+#Region "The offers (PrepareTakhfif, ShowTakhfif)"
+
+    ''' <summary>
+    ''' The offers the announcement opens, and the one the customer took.
+    ''' </summary>
+    Dim TakhfifOffers As New TakhfifGroup
+    Dim ChosenOffer As TakhfifOffer
+
+    ''' <summary>
+    ''' The announcement's button opens the offers' panel over the main canvas where it was
+    ''' touched.
+    ''' </summary>
+    Private Sub TakhfifImage_TouchDown(ByVal sender As Object, ByVal e As TouchEventArgs)
+        OfferHostCanvas = MainCanvas
+        ShowTakhfif(TakhfifOffers, e.GetTouchPoint(MainCanvas).Position)
+    End Sub
+
+    Private Sub TakhfifImage_MouseDown(ByVal sender As Object, ByVal e As MouseButtonEventArgs)
+        OfferHostCanvas = MainCanvas
+        ShowTakhfif(TakhfifOffers, e.GetPosition(MainCanvas))
+    End Sub
+
+    ''' <summary>
+    ''' An offer's row (Tag: its row, text and value) is taken, and the panel closes.
+    ''' </summary>
+    Private Sub Mycode_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim row As Integer = CInt(CStr(CType(sender, Image).Tag).Split(","c)(0))
+        ChosenOffer = TakhfifOffers.Offers(row)
+        OfferHostCanvas.Children.Remove(TakhfifCanvas)
+    End Sub
+
+    Private Overloads Sub OnMouseDown(ByVal sender As Object, ByVal e As MouseButtonEventArgs)
+        Mycode_Click(sender, e)
+    End Sub
+
+#End Region
+
 #Region "The good groups' list (Good_Load)"
 
     ''' <summary>
