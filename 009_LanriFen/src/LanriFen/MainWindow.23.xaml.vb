@@ -8,13 +8,8 @@ Namespace LanriFen
 Partial Public Class MainWindow
     Inherits Window
 
-    Private Canvas_ChoosGood As Canvas
-    Private ImgChoosScroll As Image
-    Private ImgChoosScrollBar As Image
-    Private ImgChoosScrollSelect As Image
     Private StoreResearch As String
     Private KeabordIsActive As Boolean
-    Private TexBox_StoreId As TextBox
 
     ''' <summary>
     ''' Maps a tap on the number strip to a quantity row from 1 to 9 and slides the selection marker
@@ -25,67 +20,67 @@ Partial Public Class MainWindow
             Dim clickpoint As Double = Mouse.GetPosition(Canvas_ChoosGood).Y
             ' Fixed offset added to every row threshold. With ProRat = 1, a tap at Y = 150 is
             ' below 75 + 120 = 195, so it picks row 1.
-            Dim Distance As Integer = (120 * ScreenSize.ProRat)
+            Dim Distance As Integer = (120 * ScreenScale.HeightRatio)
             Dim scrolltopitem As Integer = 0
             Dim Scrolltotop As Integer = 0
             Dim MoveDistance As Integer = 0
             If sender.Name = "ImgChoosScroll" Then
                 ' The first image holds rows 1 to 4. A tap below its last band reveals the second
                 ' image instead of choosing a row.
-                scrolltopitem = (174 * ScreenSize.RatMinX)
-                If clickpoint < (75 * ScreenSize.ProRat) + Distance Then
+                scrolltopitem = (174 * ScreenScale.WidthRatio)
+                If clickpoint < (75 * ScreenScale.HeightRatio) + Distance Then
                     Scrolltotop = 1
-                    MoveDistance = (108 * ScreenSize.ProRat)
+                    MoveDistance = (108 * ScreenScale.HeightRatio)
 
-                ElseIf clickpoint < (155 * ScreenSize.ProRat) + Distance Then
+                ElseIf clickpoint < (155 * ScreenScale.HeightRatio) + Distance Then
                     Scrolltotop = 2
-                    MoveDistance = (187 * ScreenSize.ProRat)
+                    MoveDistance = (187 * ScreenScale.HeightRatio)
 
-                ElseIf clickpoint < (235 * ScreenSize.ProRat) + Distance Then
+                ElseIf clickpoint < (235 * ScreenScale.HeightRatio) + Distance Then
                     Scrolltotop = 3
-                    MoveDistance = (266 * ScreenSize.ProRat)
+                    MoveDistance = (266 * ScreenScale.HeightRatio)
 
-                ElseIf clickpoint < (310 * ScreenSize.ProRat) + Distance Then
+                ElseIf clickpoint < (310 * ScreenScale.HeightRatio) + Distance Then
                     Scrolltotop = 4
-                    MoveDistance = (345 * ScreenSize.ProRat)
+                    MoveDistance = (345 * ScreenScale.HeightRatio)
                 Else
                     If ImgChoosScroll.Visibility = Windows.Visibility.Hidden Then
                         ImgChoosScroll.Visibility = Windows.Visibility.Visible
-                        CustomAnimation(ImgChoosScroll, ImgChoosScroll.Margin.Left, ImgChoosScroll.Margin.Top, 1, (70 * ScreenSize.RatMinX), 0, 0.2,
-                                        Canvas.LeftProperty)
-                        CustomAnimation(ImgChoosScrollBar, ImgChoosScrollBar.Margin.Left, ImgChoosScrollBar.Margin.Top, 1, (70 * ScreenSize.RatMinX), 0, 0.2,
-                                        Canvas.LeftProperty)
+                        CustomAnimation(ImgChoosScroll, ImgChoosScroll.Margin.Left, ImgChoosScroll.Margin.Top, 1, (70 * ScreenScale.WidthRatio), 0, 0.2,
+                                        Canvas.LeftProperty, False)
+                        CustomAnimation(ImgChoosScrollBar, ImgChoosScrollBar.Margin.Left, ImgChoosScrollBar.Margin.Top, 1, (70 * ScreenScale.WidthRatio), 0, 0.2,
+                                        Canvas.LeftProperty, False)
                     End If
                     ' Revealing the second image leaves GoodNumber and the marker unchanged.
                     Exit Sub
                 End If
             ElseIf sender.Name = "ImgChoosScrollBar" Then
 
-                scrolltopitem = (47 * ScreenSize.RatMinX)
-                If clickpoint < (75 * ScreenSize.RatMinX) + Distance Then
+                scrolltopitem = (47 * ScreenScale.WidthRatio)
+                If clickpoint < (75 * ScreenScale.WidthRatio) + Distance Then
                     Scrolltotop = 5
                     ' Rows sit 79 units apart (108, 187, 266, 345, 424), the same on both images.
-                    MoveDistance = (108 * ScreenSize.ProRat)
-                ElseIf clickpoint < (155 * ScreenSize.ProRat) + Distance Then
+                    MoveDistance = (108 * ScreenScale.HeightRatio)
+                ElseIf clickpoint < (155 * ScreenScale.HeightRatio) + Distance Then
                     Scrolltotop = 6
-                    MoveDistance = (187 * ScreenSize.ProRat)
-                ElseIf clickpoint < (235 * ScreenSize.ProRat) + Distance Then
+                    MoveDistance = (187 * ScreenScale.HeightRatio)
+                ElseIf clickpoint < (235 * ScreenScale.HeightRatio) + Distance Then
                     Scrolltotop = 7
-                    MoveDistance = (266 * ScreenSize.ProRat)
-                ElseIf clickpoint < (310 * ScreenSize.ProRat) + Distance Then
+                    MoveDistance = (266 * ScreenScale.HeightRatio)
+                ElseIf clickpoint < (310 * ScreenScale.HeightRatio) + Distance Then
                     Scrolltotop = 8
-                    MoveDistance = (345 * ScreenSize.ProRat)
+                    MoveDistance = (345 * ScreenScale.HeightRatio)
                 Else
                     Scrolltotop = 9
-                    MoveDistance = (424 * ScreenSize.ProRat)
+                    MoveDistance = (424 * ScreenScale.HeightRatio)
                 End If
 
             End If
             ImgChoosScrollSelect.Name = "moved"
-            CurrentOrder.GoodNumber = New Decimal(Scrolltotop)
+            DataOrder.Quantity = New Decimal(Scrolltotop)
 
             ' scrolltopitem sets which image column the marker lines up with.
-            CustomAnimation(ImgChoosScrollSelect, scrolltopitem, MoveDistance, 1, -MoveDistance + ImgChoosScrollSelect.Margin.Top, 0, 0.5, Canvas.TopProperty)
+            CustomAnimation(ImgChoosScrollSelect, scrolltopitem, MoveDistance, 1, -MoveDistance + ImgChoosScrollSelect.Margin.Top, 0, 0.5, Canvas.TopProperty, False)
         Catch ex As Exception
             ex.Source = "LanriFen."
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
@@ -129,7 +124,7 @@ Partial Public Class MainWindow
                 Else
                     MyDispatcher.invoke(DispatcherPriority.Background, Sub()
                                                                        End Sub)
-                    CurrentOrder.GoodNumber = CDec(StoreResearch)
+                    DataOrder.Quantity = CDec(StoreResearch)
                     GoToDuringPurchaseFunc()
                 End If
             Else

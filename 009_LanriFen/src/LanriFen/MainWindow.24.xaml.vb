@@ -24,14 +24,10 @@ Namespace LanriFen
 Partial Public Class MainWindow
     Inherits Window
 
-    Private windowContent As Canvas
-    Private GoodNumberImage As Controls.Image
-    Private GoodNumberShadow As Controls.Image
-    Private SelectedNumberMarker As Controls.Image
 
     ''' <summary>
     ''' Maps the tap's height on one of two number pickers to a slot. The _kg picker uses
-    ''' TempNumberName(0–3) and the _Kiso picker uses (4–8), so TempNumberName needs at least nine
+    ''' WeightSteps(0–3) and the _Kiso picker uses (4–8), so WeightSteps needs at least nine
     ''' entries.
     ''' </summary>
     Private Sub GoodSelecteNumber_kg_Down(ByVal sender As Controls.Image, ByVal e As EventArgs)
@@ -42,25 +38,25 @@ Partial Public Class MainWindow
             Dim st As Double
             ' Bands are offset by top_Add. At Ratio 1, the slots end at Y 195, 275, 355 and 430.
             st = Mouse.GetPosition(windowContent).Y
-            Dim top_Add As Integer = 120 * DisplaySettings.Ratio
+            Dim top_Add As Integer = 120 * ScreenScale.HeightRatio
 
             If sender.Name = "GoodSelecteNumber_kg" Then
                 ' Horizontal column for the marker, scaled by RatioWidth. Vertical positions are
                 ' scaled by Ratio instead.
-                margin_Number = 174 * DisplaySettings.RatioWidth
-                If st < 75 * DisplaySettings.Ratio + top_Add Then
-                    NumberSelecteName = TempNumberName(0)
+                margin_Number = 174 * ScreenScale.WidthRatio
+                If st < 75 * ScreenScale.HeightRatio + top_Add Then
+                    NumberSelecteName = WeightSteps(0)
                     ' Marker tops step by 79 per slot: 108, 187, 266, 345, 424.
-                    margin_Name = 108 * DisplaySettings.Ratio
-                ElseIf st < 155 * DisplaySettings.Ratio + top_Add Then
-                    NumberSelecteName = TempNumberName(1)
-                    margin_Name = 187 * DisplaySettings.Ratio
-                ElseIf st < 235 * DisplaySettings.Ratio + top_Add Then
-                    NumberSelecteName = TempNumberName(2)
-                    margin_Name = 266 * DisplaySettings.Ratio
-                ElseIf st < 310 * DisplaySettings.Ratio + top_Add Then
-                    NumberSelecteName = TempNumberName(3)
-                    margin_Name = 345 * DisplaySettings.Ratio
+                    margin_Name = 108 * ScreenScale.HeightRatio
+                ElseIf st < 155 * ScreenScale.HeightRatio + top_Add Then
+                    NumberSelecteName = WeightSteps(1)
+                    margin_Name = 187 * ScreenScale.HeightRatio
+                ElseIf st < 235 * ScreenScale.HeightRatio + top_Add Then
+                    NumberSelecteName = WeightSteps(2)
+                    margin_Name = 266 * ScreenScale.HeightRatio
+                ElseIf st < 310 * ScreenScale.HeightRatio + top_Add Then
+                    NumberSelecteName = WeightSteps(3)
+                    margin_Name = 345 * ScreenScale.HeightRatio
                 Else
                     ' A tap below the fourth _kg band picks no number. It only reveals
                     ' GoodNumberImage, once, and exits before any order change.
@@ -73,23 +69,23 @@ Partial Public Class MainWindow
                 End If
 
             ElseIf sender.Name = "GoodSelecteNumber_Kiso" Then
-                margin_Number = 47 * DisplaySettings.RatioWidth
-                If st < 75 * DisplaySettings.Ratio + top_Add Then
-                    NumberSelecteName = TempNumberName(4)
-                    margin_Name = 108 * DisplaySettings.Ratio
-                ElseIf st < 155 * DisplaySettings.Ratio + top_Add Then
-                    NumberSelecteName = TempNumberName(5)
-                    margin_Name = 187 * DisplaySettings.Ratio
-                ElseIf st < 235 * DisplaySettings.Ratio + top_Add Then
-                    NumberSelecteName = TempNumberName(6)
-                    margin_Name = 266 * DisplaySettings.Ratio
-                ElseIf st < 310 * DisplaySettings.Ratio + top_Add Then
-                    NumberSelecteName = TempNumberName(7)
-                    margin_Name = 345 * DisplaySettings.Ratio
+                margin_Number = 47 * ScreenScale.WidthRatio
+                If st < 75 * ScreenScale.HeightRatio + top_Add Then
+                    NumberSelecteName = WeightSteps(4)
+                    margin_Name = 108 * ScreenScale.HeightRatio
+                ElseIf st < 155 * ScreenScale.HeightRatio + top_Add Then
+                    NumberSelecteName = WeightSteps(5)
+                    margin_Name = 187 * ScreenScale.HeightRatio
+                ElseIf st < 235 * ScreenScale.HeightRatio + top_Add Then
+                    NumberSelecteName = WeightSteps(6)
+                    margin_Name = 266 * ScreenScale.HeightRatio
+                ElseIf st < 310 * ScreenScale.HeightRatio + top_Add Then
+                    NumberSelecteName = WeightSteps(7)
+                    margin_Name = 345 * ScreenScale.HeightRatio
                 Else
                     ' Everything past the fourth band on _Kiso counts as the fifth slot.
-                    NumberSelecteName = TempNumberName(8)
-                    margin_Name = 424 * DisplaySettings.Ratio
+                    NumberSelecteName = WeightSteps(8)
+                    margin_Name = 424 * ScreenScale.HeightRatio
                 End If
             End If
             ' Invoke waits for each call, so the gift combo and the first row exist before NumSeat
@@ -99,7 +95,7 @@ Partial Public Class MainWindow
                 MyDispatcher.Invoke(DispatcherPriority.Background, New MakeWorkingClick(AddressOf addNewRow_ToList), RowListState.Initial)
             End If
             SelectedNumberMarker.Name = "number_One"
-            OrderInfo.NumSeat = NumberSelecteName
+            TempItem.WeightAmount = NumberSelecteName
             CustomAnimation(SelectedNumberMarker, margin_Number, margin_Name, 1, -margin_Name + SelectedNumberMarker.Margin.Top, 0, 0.5, Canvas.TopProperty, False, Nothing, 0D, -1, -1.0, True)
         Catch ex As Exception
             ' Tags the event log entry with this handler.

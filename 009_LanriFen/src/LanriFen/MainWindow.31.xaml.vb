@@ -13,9 +13,6 @@ Namespace LanriFen
 
         Dim changeNumberBasketHand As Boolean
 
-        Dim Totalbasket As Canvas
-        Dim inputbasket As Canvas
-        Dim menunumberbasket As Canvas
 
         Dim numberbasketTOP As Integer
         Dim countpaint As Integer
@@ -27,7 +24,6 @@ Namespace LanriFen
 
         Dim corectnumberbasket As Boolean
 
-        Dim textboxButtonSefareshi As TextBox
 
         Private Sub NumberBasketGreate_Down(sender As Rectangle, e As EventArgs)
             Try
@@ -63,13 +59,13 @@ Namespace LanriFen
 
                         ' Only a basket that has at least one ordered item and whose Tagcanvas
                         ' equals the entered number can match; -1 skips the relabel and layout.
-                        Dim index As Integer = ListOrder.FindIndex(Function(xx) xx.ListitemOrdered.Count > 0 AndAlso xx.Tagcanvas = numberBasket_CheckedWithCode)
+                        Dim index As Integer = theFoodCart.FindIndex(Function(xx) xx.ListitemOrdered.Count > 0 AndAlso xx.Tagcanvas = numberBasket_CheckedWithCode)
                         ' A bascketLength of zero disables the maximum check; a rejected number
                         ' returns with the keypad still open.
                         If SelectedBasket.bascketLength > 0 AndAlso numberBasket_CheckedWithCode > SelectedBasket.bascketLength Then
-                            If KioskSetting.currentLanguage = Languages.Ar Then
+                            If Config.Language = Languages.Ar Then
                                 MsgShow("شماره سبد کالا غلط است", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "اعلان")
-                            ElseIf KioskSetting.currentLanguage = Languages.En Then
+                            ElseIf Config.Language = Languages.En Then
                                 MsgShow("این شماره سبد لغو شده است", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Attension")
                             Else
                                 MsgShow("سبد کالا خالی است", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "اعلان")
@@ -77,11 +73,11 @@ Namespace LanriFen
                             Return
                         End If
                         If index <> -1 Then
-                            Dim basketOrder As OrderBasket = ListOrder(index)
+                            Dim basketOrder As OrderBasket = theFoodCart(index)
                             basketOrder.Tagcanvas = numberBasket_CheckedWithCode
                             ' Written back into the list so the new Tagcanvas is kept even if
                             ' OrderBasket is a value type.
-                            ListOrder(index) = basketOrder
+                            theFoodCart(index) = basketOrder
                             For Each child As Canvas In menunumberbasket.Children.OfType(Of Canvas)()
                                 ' Compares the tile's tag with the key's tag minus its
                                 ' "NumberClear;" field, so only the tile linked to this keypad is
@@ -93,21 +89,21 @@ Namespace LanriFen
                                             ' "#,###" groups thousands (12500 gives "12,500"), and
                                             ' a price of 0 gives an empty string.
                                             Dim Fragment As Run = New Run With {
-                        .Text = ListOrder(index).PriceOrder.ToString("#,###")
+                        .Text = theFoodCart(index).PriceOrder.ToString("#,###")
                         }
 
 
                                             Dim deletFrag As Run = New Run
-                                            If KioskSetting.currentLanguage = Languages.En Then
+                                            If Config.Language = Languages.En Then
 
-                                                deletFrag.Text = CurrencyEn
-                                                deletFrag.FontSize = 22 * ScreenRatio.sizeratioConves
-                                                Fragment.FontSize = 22 * ScreenRatio.sizeratioConves
+                                                deletFrag.Text = MoneyUnitShortName
+                                                deletFrag.FontSize = 22 * ScreenScale.WidthRatio
+                                                Fragment.FontSize = 22 * ScreenScale.WidthRatio
 
                                             Else
-                                                deletFrag.Text = CurrencyFa
-                                                deletFrag.FontSize = 14.11 * ScreenRatio.sizeratioConves
-                                                Fragment.FontSize = 17.64 * ScreenRatio.sizeratioConves
+                                                deletFrag.Text = MoneyUnitName
+                                                deletFrag.FontSize = 14.11 * ScreenScale.WidthRatio
+                                                Fragment.FontSize = 17.64 * ScreenScale.WidthRatio
 
                                             End If
 
@@ -116,20 +112,20 @@ Namespace LanriFen
                                         ElseIf DeleteNumber.Name = "NumberBasket" Then
                                             DeleteNumber.Inlines.Clear()
                                             Dim Fragment As Run = New Run
-                                            Fragment.Text = ListOrder(index).Tagcanvas
+                                            Fragment.Text = theFoodCart(index).Tagcanvas
                                             Dim deletFrag As Run = New Run
-                                            If KioskSetting.currentLanguage = Languages.En Then
+                                            If Config.Language = Languages.En Then
                                                 deletFrag.Text = "Basket:"
-                                                deletFrag.FontSize = 17 * ScreenRatio.sizeratioConves
-                                                Fragment.FontSize = 28 * ScreenRatio.sizeratioConves
+                                                deletFrag.FontSize = 17 * ScreenScale.WidthRatio
+                                                Fragment.FontSize = 28 * ScreenScale.WidthRatio
                                                 ' In English the label comes before the number;
                                                 ' otherwise the number run is added first.
                                                 DeleteNumber.Inlines.Add(deletFrag)
                                                 DeleteNumber.Inlines.Add(Fragment)
                                             Else
                                                 deletFrag.Text = "سبد"
-                                                deletFrag.FontSize = 17 * ScreenRatio.sizeratioConves
-                                                Fragment.FontSize = 28 * ScreenRatio.sizeratioConves
+                                                deletFrag.FontSize = 17 * ScreenScale.WidthRatio
+                                                Fragment.FontSize = 28 * ScreenScale.WidthRatio
                                                 DeleteNumber.Inlines.Add(Fragment)
                                                 DeleteNumber.Inlines.Add(deletFrag)
                                             End If
@@ -146,16 +142,16 @@ Namespace LanriFen
 
                             numberbasketTOP = Convert.ToInt32(totalwidthbascket)
 
-                            ' Counts down from ListOrder.Count, so the first child gets the
+                            ' Counts down from theFoodCart.Count, so the first child gets the
                             ' highest index and the offset furthest from totalwidthbascket.
-                            Dim numberbasket As Integer = ListOrder.Count
+                            Dim numberbasket As Integer = theFoodCart.Count
                             For Each child As Canvas In menunumberbasket.Children.OfType(Of Canvas)()
 
-                                If KioskSetting.DisplayOrientation = OrientationType.Horizontal Then
+                                If ShopData.BasketScroll = ScrollType.Horizontal Then
                                     ' Two rows: total 1000, step 150, n=3 gives left
                                     ' 1000-2*150=700 and top (50+100)*ratio; n=2 gives left 850
                                     ' and top 50*ratio.
-                                    child.Margin = New Thickness((totalwidthbascket - Math.Ceiling(numberbasket / 2) * changewidthbasket), (50 * ScreenRatio.sizeratioHeight) + (((100 * (numberbasket Mod 2)) * ScreenRatio.sizeratioHeight)), 0, 0)
+                                    child.Margin = New Thickness((totalwidthbascket - Math.Ceiling(numberbasket / 2) * changewidthbasket), (50 * ScreenScale.HeightRatio) + (((100 * (numberbasket Mod 2)) * ScreenScale.HeightRatio)), 0, 0)
                                     If totalwidthbascket - Math.Ceiling(numberbasket / 2) * changewidthbasket < numberbasketTOP Then
                                         numberbasketTOP = totalwidthbascket - Math.Ceiling(numberbasket / 2) * changewidthbasket
                                     End If
@@ -176,10 +172,10 @@ Namespace LanriFen
                                 End If
                                 numberbasket = numberbasket - 1
                             Next
-                            Dim ArrayNumberBasketOrderByNumber As OrderBasket() = ListOrder.ToArray
+                            Dim ArrayNumberBasketOrderByNumber As OrderBasket() = theFoodCart.ToArray
                             ' The total payment is rebuilt from every basket after the relabel.
-                            PriceAllPayment = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(ArrayNumberBasketOrderByNumber, KioskSetting.CalculationMode, 0, 0, 0, 0, 0, 0, 0)
-                            UpdatePricePayment(PriceAllPayment)
+                            Current_Price = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(ArrayNumberBasketOrderByNumber, theSecuritySettings.TaxPercent, 0, 0, 0, 0, 0, 0, 0)
+                            ShowTotalPrice(Current_Price)
                         End If
                         ' SelectedBasket takes the number even when no basket matched.
                         SelectedBasket.Tagcanvas = numberBasket_CheckedWithCode

@@ -7,9 +7,6 @@ Namespace LanriFen
 Partial Public Class MainWindow
     Inherits Window
 
-    Dim GridNumberBasket As Canvas
-    Dim NumberBasket_card, NumberBasket_credit, NumberBasket_10b As Image
-    Dim GridTotalBasketAnimate As Canvas
     Dim GridGoodsInBasket_Current_y, GridGoodsInBasket_Current_x As Integer
     Dim GridGoodsInBasket_Space_y, GridGoodsInBasket_Space_x, GridGoodsInBasket_Width_Space As Decimal
 
@@ -17,34 +14,34 @@ Partial Public Class MainWindow
         Try
             Dim X As Double = Mouse.GetPosition(GridNumberBasket).X
 
-            Dim Y As Integer = Convert.ToInt32(9 * DY)
+            Dim Y As Integer = Convert.ToInt32(9 * ScreenScale.HeightRatio)
             Dim W As Integer
             Dim Qstep As Decimal
             If sender.Name = "NumberBasket_kg" Then
                 ' Cases are tested from the highest threshold down, and the first true one wins,
-                ' so each X lands in exactly one band. For example, X between 253*DX and 333*DX
+                ' so each X lands in exactly one band. For example, X between 253*ScreenScale.WidthRatio and 333*ScreenScale.WidthRatio
                 ' picks step index 1.
                 Select Case True
-                    Case X > Convert.ToDouble(333 * DX)
-                        Qstep = NumberBasket_Q_step(0)
-                        W = Convert.ToInt32(333 * DX)
-                    Case X > Convert.ToDouble(253 * DX)
-                        Qstep = NumberBasket_Q_step(1)
-                        W = Convert.ToInt32(253 * DX)
-                    Case X > Convert.ToDouble(172 * DX)
-                        Qstep = NumberBasket_Q_step(2)
-                        W = Convert.ToInt32(172 * DX)
-                    Case X > Convert.ToDouble(92 * DX)
-                        Qstep = NumberBasket_Q_step(3)
-                        W = Convert.ToInt32(92 * DX)
+                    Case X > Convert.ToDouble(333 * ScreenScale.WidthRatio)
+                        Qstep = WeightSteps(0)
+                        W = Convert.ToInt32(333 * ScreenScale.WidthRatio)
+                    Case X > Convert.ToDouble(253 * ScreenScale.WidthRatio)
+                        Qstep = WeightSteps(1)
+                        W = Convert.ToInt32(253 * ScreenScale.WidthRatio)
+                    Case X > Convert.ToDouble(172 * ScreenScale.WidthRatio)
+                        Qstep = WeightSteps(2)
+                        W = Convert.ToInt32(172 * ScreenScale.WidthRatio)
+                    Case X > Convert.ToDouble(92 * ScreenScale.WidthRatio)
+                        Qstep = WeightSteps(3)
+                        W = Convert.ToInt32(92 * ScreenScale.WidthRatio)
                     Case Else
                         ' The leftmost band of the kg row picks no step. The first tap reveals the
                         ' card and credit images, and later taps do nothing. Both paths exit
                         ' before the quantity, total or Q_Current change.
                         If NumberBasket_card.Visibility = Visibility.Hidden Then
                             NumberBasket_card.Visibility = Visibility.Visible
-                            CustomAnimation(NumberBasket_card, NumberBasket_card.Margin.Left, NumberBasket_card.Margin.Top, 1, Convert.ToInt32(-70 * DY), 0, 0.2, Canvas.TopProperty, False, Nothing, 0D, -1, -1.0, True)
-                            CustomAnimation(NumberBasket_credit, NumberBasket_credit.Margin.Left, NumberBasket_credit.Margin.Top, 1, Convert.ToInt32(-70 * DY), 0, 0.2, Canvas.TopProperty, False, Nothing, 0D, -1, -1.0, True)
+                            CustomAnimation(NumberBasket_card, NumberBasket_card.Margin.Left, NumberBasket_card.Margin.Top, 1, Convert.ToInt32(-70 * ScreenScale.HeightRatio), 0, 0.2, Canvas.TopProperty, False, Nothing, 0D, -1, -1.0, True)
+                            CustomAnimation(NumberBasket_credit, NumberBasket_credit.Margin.Left, NumberBasket_credit.Margin.Top, 1, Convert.ToInt32(-70 * ScreenScale.HeightRatio), 0, 0.2, Canvas.TopProperty, False, Nothing, 0D, -1, -1.0, True)
 
                         Else
                             Exit Sub
@@ -53,25 +50,25 @@ Partial Public Class MainWindow
                 End Select
 
             Else
-                ' This row uses step indices 4 to 8 and Y = 79*DY, while the kg row uses indices 0
-                ' to 3 and Y = 9*DY.
-                Y = Convert.ToInt32(79 * DY)
+                ' This row uses step indices 4 to 8 and Y = 79*ScreenScale.HeightRatio, while the kg row uses indices 0
+                ' to 3 and Y = 9*ScreenScale.HeightRatio.
+                Y = Convert.ToInt32(79 * ScreenScale.HeightRatio)
                 Select Case True
-                    Case X > Convert.ToDouble(333 * DX)
-                        Qstep = NumberBasket_Q_step(4)
-                        W = Convert.ToInt32(333 * DX)
-                    Case X > Convert.ToDouble(253 * DX)
-                        Qstep = NumberBasket_Q_step(5)
-                        W = Convert.ToInt32(253 * DX)
-                    Case X > Convert.ToDouble(172 * DX)
-                        Qstep = NumberBasket_Q_step(6)
-                        W = Convert.ToInt32(172 * DX)
-                    Case X > Convert.ToDouble(92 * DX)
-                        Qstep = NumberBasket_Q_step(7)
-                        W = Convert.ToInt32(92 * DX)
+                    Case X > Convert.ToDouble(333 * ScreenScale.WidthRatio)
+                        Qstep = WeightSteps(4)
+                        W = Convert.ToInt32(333 * ScreenScale.WidthRatio)
+                    Case X > Convert.ToDouble(253 * ScreenScale.WidthRatio)
+                        Qstep = WeightSteps(5)
+                        W = Convert.ToInt32(253 * ScreenScale.WidthRatio)
+                    Case X > Convert.ToDouble(172 * ScreenScale.WidthRatio)
+                        Qstep = WeightSteps(6)
+                        W = Convert.ToInt32(172 * ScreenScale.WidthRatio)
+                    Case X > Convert.ToDouble(92 * ScreenScale.WidthRatio)
+                        Qstep = WeightSteps(7)
+                        W = Convert.ToInt32(92 * ScreenScale.WidthRatio)
                     Case Else
-                        Qstep = NumberBasket_Q_step(8)
-                        W = Convert.ToInt32(9 * DX)
+                        Qstep = WeightSteps(8)
+                        W = Convert.ToInt32(9 * ScreenScale.WidthRatio)
                 End Select
             End If
             NumberBasket_10b.Name = "NumberBasket_10b"
@@ -79,14 +76,14 @@ Partial Public Class MainWindow
 
             ' FindIndex returns -1 when no basket item's Name matches the tapped image's Tag. The
             ' update block is then skipped, but Q_Current is still set below.
-            Dim idxBasketItemSelected As Integer = listBasketItemSelected.FindIndex(Function(itm) itm.Name = sender.Tag)
+            Dim idxBasketItemSelected As Integer = theFoodCart.FindIndex(Function(itm) itm.Name = sender.Tag)
 
             ' A Q_Max of zero or less means there is no limit. A step above the limit warns and
             ' exits before anything changes, so Q_Current keeps its previous value.
-            If NumberBasket_10.Q_Max > 0 AndAlso Qstep > NumberBasket_10.Q_Max Then
-                If MainSetting.Language = Languages.Ar Then
+            If Select_Item.BasketItemCounter > 0 AndAlso Qstep > Select_Item.BasketItemCounter Then
+                If Config.Language = Languages.Ar Then
                     MsgShow("", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "")
-                ElseIf MainSetting.Language = Languages.En Then
+                ElseIf Config.Language = Languages.En Then
                     MsgShow("", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "")
                 Else
                     MsgShow("", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "")
@@ -94,11 +91,11 @@ Partial Public Class MainWindow
                 Exit Sub
             End If
             If idxBasketItemSelected > -1 Then
-                Dim BasketItemSelected = listBasketItemSelected(idxBasketItemSelected)
+                Dim BasketItemSelected = theFoodCart(idxBasketItemSelected)
                 BasketItemSelected.Quantity = Qstep
                 ' Writing the item back keeps the list entry current even if the item type is a
                 ' value type.
-                listBasketItemSelected(idxBasketItemSelected) = BasketItemSelected
+                theFoodCart(idxBasketItemSelected) = BasketItemSelected
                 For Each gridin In GridTotalBasketAnimate.Children.OfType(Of Canvas)()
                     If gridin.Name = "GridGoodsInBasket" And gridin.Tag = sender.Tag Then
                         For Each txtb In gridin.Children.OfType(Of TextBlock)()
@@ -108,24 +105,24 @@ Partial Public Class MainWindow
                                 Dim intTempPriceAfterScaleFood_number As Integer
                                 ' A Nothing or empty listImage_Trash adds nothing to the unit
                                 ' price.
-                                If listBasketItemSelected(idxBasketItemSelected).listImage_Trash IsNot Nothing AndAlso listBasketItemSelected(idxBasketItemSelected).listImage_Trash.Count <> 0 Then
-                                    intTempPriceAfterScaleFood_number = SumPriceAfterScale(listBasketItemSelected(idxBasketItemSelected).listImage_Trash.ToArray)
+                                If theFoodCart(idxBasketItemSelected).listImage_Trash IsNot Nothing AndAlso theFoodCart(idxBasketItemSelected).listImage_Trash.Count <> 0 Then
+                                    intTempPriceAfterScaleFood_number = c37305d5e78dc1217ff6dc7284aa61855.ca99ddf8b1b67cf63b98d6d23f756f09b(theFoodCart(idxBasketItemSelected).listImage_Trash.ToArray)
                                 Else
                                     intTempPriceAfterScaleFood_number = 0
                                 End If
                                 ' Price is Quantity * (PricePurchase * (1 - PercentDiscount/100) +
                                 ' scale extra) / CurncyFactor. For example, 2 * (1000 * 0.9 + 0) /
                                 ' 100 gives 18.00.
-                                run11.Text = (Convert.ToDouble(listBasketItemSelected(idxBasketItemSelected).Quantity) * (listBasketItemSelected(idxBasketItemSelected).PricePurchase * (1 - (listBasketItemSelected(idxBasketItemSelected).PercentDiscount / 100)) + intTempPriceAfterScaleFood_number) / CurncyFactor).ToString("N")
+                                run11.Text = (Convert.ToDouble(theFoodCart(idxBasketItemSelected).Quantity) * (theFoodCart(idxBasketItemSelected).PricePurchase * (1 - (theFoodCart(idxBasketItemSelected).PercentDiscount / 100)) + intTempPriceAfterScaleFood_number) / MoneyUnitDivider).ToString("N")
                                 Dim run12 As Run = New Run
-                                If MainSetting.Language = Languages.En Then
-                                    run12.Text = CurncyString
-                                    run12.FontSize = Convert.ToDouble(22 * DX)
-                                    run11.FontSize = Convert.ToDouble(22 * DX)
+                                If Config.Language = Languages.En Then
+                                    run12.Text = MoneyUnitShortName
+                                    run12.FontSize = Convert.ToDouble(22 * ScreenScale.WidthRatio)
+                                    run11.FontSize = Convert.ToDouble(22 * ScreenScale.WidthRatio)
                                 Else
-                                    run12.Text = CurncyStringRight
-                                    run12.FontSize = 14.11 * Convert.ToDouble(DX)
-                                    run11.FontSize = 17.64 * Convert.ToDouble(DX)
+                                    run12.Text = MoneyUnitName
+                                    run12.FontSize = 14.11 * Convert.ToDouble(ScreenScale.WidthRatio)
+                                    run11.FontSize = 17.64 * Convert.ToDouble(ScreenScale.WidthRatio)
                                 End If
                                 txtb.Inlines.Add(run11)
                                 txtb.Inlines.Add(run12)
@@ -133,19 +130,19 @@ Partial Public Class MainWindow
                                 txtb.Inlines.Clear()
 
                                 Dim run22 = New Run
-                                run22.Text = listBasketItemSelected(idxBasketItemSelected).Quantity
+                                run22.Text = theFoodCart(idxBasketItemSelected).Quantity
                                 Dim run21 = New Run
-                                If MainSetting.Language = Languages.En Then
+                                If Config.Language = Languages.En Then
                                     run21.Text = " Kg"
-                                    run21.FontSize = Convert.ToDouble(14 * DX)
-                                    run22.FontSize = Convert.ToDouble(28 * DX)
+                                    run21.FontSize = Convert.ToDouble(14 * ScreenScale.WidthRatio)
+                                    run22.FontSize = Convert.ToDouble(28 * ScreenScale.WidthRatio)
                                     txtb.Inlines.Add(run22)
                                     txtb.Inlines.Add(run21)
 
                                 Else
                                     run21.Text = "KG"
-                                    run21.FontSize = Convert.ToDouble(12 * DX)
-                                    run22.FontSize = Convert.ToDouble(24 * DX)
+                                    run21.FontSize = Convert.ToDouble(12 * ScreenScale.WidthRatio)
+                                    run22.FontSize = Convert.ToDouble(24 * ScreenScale.WidthRatio)
                                     txtb.Inlines.Add(run22)
                                     txtb.Inlines.Add(run21)
 
@@ -160,13 +157,13 @@ Partial Public Class MainWindow
                 GridGoodsInBasket_Current_y = Convert.ToInt32(GridGoodsInBasket_Space_y)
                 ' count starts at the item total and drops by one per tile, so the first tile gets
                 ' the largest offset.
-                Dim count As Integer = listBasketItemSelected.Count
+                Dim count As Integer = theFoodCart.Count
                 For Each gridin As Canvas In GridTotalBasketAnimate.Children.OfType(Of Canvas)
-                    If MainSetting.ShopScrollDirection = ScrollDirection.Vertical Then
+                    If ShopData.BasketScroll = ScrollType.Vertical Then
                         ' Vertically, the offset is Space_y - ceil(count/2) * Width_Space, and the
-                        ' top alternates between 150*DY for odd count and 50*DY for even. For
-                        ' example, count 3 gives Space_y - 2*Width_Space at 150*DY.
-                        gridin.Margin = New Thickness(Convert.ToDouble(GridGoodsInBasket_Space_y) - (Math.Ceiling(count / 2) * Convert.ToDouble(GridGoodsInBasket_Width_Space)), Convert.ToDouble((50 * DY) + (100 * (count Mod 2) * DY)), 0, 0)
+                        ' top alternates between 150*ScreenScale.HeightRatio for odd count and 50*ScreenScale.HeightRatio for even. For
+                        ' example, count 3 gives Space_y - 2*Width_Space at 150*ScreenScale.HeightRatio.
+                        gridin.Margin = New Thickness(Convert.ToDouble(GridGoodsInBasket_Space_y) - (Math.Ceiling(count / 2) * Convert.ToDouble(GridGoodsInBasket_Width_Space)), Convert.ToDouble((50 * ScreenScale.HeightRatio) + (100 * (count Mod 2) * ScreenScale.HeightRatio)), 0, 0)
                         If Convert.ToDouble(GridGoodsInBasket_Space_y) - (Math.Ceiling(count / 2) * Convert.ToDouble(GridGoodsInBasket_Width_Space)) < GridGoodsInBasket_Current_y Then
                             GridGoodsInBasket_Current_y = Convert.ToDouble(GridGoodsInBasket_Space_y) - (Math.Ceiling(count / 2) * Convert.ToDouble(GridGoodsInBasket_Width_Space))
                         End If
@@ -186,16 +183,16 @@ Partial Public Class MainWindow
                     End If
                     count -= 1
                 Next
-                Dim tempTotalCalcin() = listBasketItemSelected.ToArray()
+                Dim tempTotalCalcin() = theFoodCart.ToArray()
                 ' The total is recalculated from a snapshot of the whole basket. A negative or
                 ' out-of-range result makes CULng throw OverflowException, which the Catch below
                 ' logs.
-                TotalPayment = CULng(CalculateTotalPaymentAsync(tempTotalCalcin, MainSetting.TotalTax, 0, 0, 0, 0, 0, 0, 0))
-                UpdateTotalPayment(TotalPayment)
+                Current_Price = CULng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(tempTotalCalcin, theSecuritySettings.TaxPercent, 0, 0, 0, 0, 0, 0, 0))
+                ShowTotalPrice(Current_Price)
             End If
             ' This runs whether or not a basket item matched, so the panel remembers the step even
             ' if no item was updated.
-            NumberBasket_10.Q_Current = Qstep
+            Select_Item.Numbered = Qstep
         Catch ex As Exception
             ex.Source = "MainWindow.xaml.vb | Function: DetectClickBasketNumberPage "
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)

@@ -94,6 +94,10 @@ Partial Public Class MainWindow
     ''' </summary>
     Private NotInheritable Class ShopData
         Public Shared LocalReadKiosklayout As Kiosklayout = Kiosklayout.Portrait
+        ''' <summary>
+        ''' Whether the basket's lines run across or down the screen.
+        ''' </summary>
+        Public Shared BasketScroll As ScrollType = ScrollType.Horizontal
     End Class
 
     Private NotInheritable Class DispatcherHelper

@@ -115,6 +115,90 @@ Partial Public Class MainWindow
 
 #End Region
 
+#Region "The basket's number pickers (NumberBasket*_Down)"
+
+    Private Enum ScrollType
+        Horizontal
+        Vertical
+    End Enum
+
+    ''' <summary>
+    ''' The basket line the number picker is open for, and the order's total as it last counted
+    ''' it.
+    ''' </summary>
+    Dim Select_Item As Flags
+    Dim SelectedBasket As OrderBasket
+    Dim Current_Price As Decimal
+
+    ''' <summary>
+    ''' The names of a basket's card in menunumberbasket, and the prefix of a digit key's Tag
+    ''' on the basket-number keypad (NumberKey1;...).
+    ''' </summary>
+    Private Const NameofCanvasNumberBasket As String = "NumberBasketCanvas"
+    Private Const NameofCanvas_Click_Keyboard As String = "NumberKey"
+
+    ''' <summary>
+    ''' Queued on the window's thread so that what was queued before it (the screen's updates)
+    ''' has run when Invoke returns.
+    ''' </summary>
+    Private Sub MethodDoNothing()
+    End Sub
+
+    ''' <summary>
+    ''' The name of the method that calls it, for the error log's source.
+    ''' </summary>
+    Private Function NameOfFunction(<System.Runtime.CompilerServices.CallerMemberName> Optional ByVal _Name As String = "") As String
+        Return _Name
+    End Function
+
+    ''' <summary>
+    ''' Shows the order's total in the top bar's price box.
+    ''' </summary>
+    Private Sub ShowTotalPrice(ByVal _Total As Decimal)
+        HintPrice = _Total.ToString("N0")
+        If hintPriceText IsNot Nothing Then hintPriceText.Text = HintPrice
+    End Sub
+
+#End Region
+
+#Region "The good's number pickers (GoodSelecteNumber*_Down)"
+
+    ''' <summary>
+    ''' The count typed on the good's keypad is taken: the good goes into the basket with it and
+    ''' the options chosen for it.
+    ''' </summary>
+    Private Sub GoToDuringPurchaseFunc()
+        AddToBasket(TempItem.ItemCode, TempItem.ItemName, TempItem.ItemPrice, DataOrder.Quantity, TempItem.WeightItem, 0D, TempItem.VatItem, DataOrder.SelectedOptions)
+    End Sub
+
+    Private Delegate Sub MakeWorkingClick(ByVal _State As Object)
+
+    Private Enum GiftComboState
+        Initial
+    End Enum
+
+    Private Enum RowListState
+        Initial
+    End Enum
+
+    ''' <summary>
+    ''' The weight picker's rows (the weights chosen so far) and the gift chooser that opens with
+    ''' its first row.
+    ''' </summary>
+    Dim mldatanew As New List(Of Decimal)
+    Dim GiftCombo As ComboBox
+
+    Private Sub ComboID_Gift(ByVal _State As Object)
+        GiftCombo = New ComboBox With {.Name = "ComboID_Gift", .Visibility = Visibility.Hidden}
+        windowContent.Children.Add(GiftCombo)
+    End Sub
+
+    Private Sub addNewRow_ToList(ByVal _State As Object)
+        mldatanew.Add(TempItem.WeightAmount)
+    End Sub
+
+#End Region
+
 #Region "The good groups' list (Good_Load)"
 
     ''' <summary>
