@@ -679,22 +679,9 @@ Namespace RenreNo
         Private Const ConstVAnd As String = "{"
         Private Const ConstVBnd As String = "}"
 
-        ''' <summary>The items (rows of OrderItems) of an order row.</summary>
-        Private Shared Function GetOrderItems(ByVal orderRow As DataRow, ByVal allItems As Boolean) As List(Of DataRow)
-            Dim items As DataTable = ExecuteQuery("SELECT * FROM OrderItems WHERE OrderID = @OrderID", True, True, True, 30UI, False, True, {New SqlParameter("@OrderID", orderRow("OrderID"))})
-            Return If(items Is Nothing, New List(Of DataRow), items.Rows.Cast(Of DataRow)().ToList())
-        End Function
-
-        ''' <summary>The price of these items: quantity times price, less each item's discount and the order's.</summary>
-        Private Shared Function SellPrice(ByVal items As DataRow(), ByVal discount As Long, ByRef itemsCount As Integer, ByRef quantity As Integer, ByVal a As Long, ByVal b As Long, ByVal c As Long, ByVal d As Long, ByVal f As Long) As Long
-            Dim total As Long
-            itemsCount = items.Length
-            quantity = 0
-            For Each item As DataRow In items
-                total += CLng(item("Quantity")) * CLng(item("Price")) - CLng(If(item("Discount") Is DBNull.Value, 0, item("Discount")))
-                quantity += CInt(item("Quantity"))
-            Next
-            Return total - discount
+        ''' <summary>The price of an order row's goods (GetOrderItems: the order module's lines): the order module's price total.</summary>
+        Private Shared Function SellPrice(ByVal items As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586(), ByVal discount As Short, ByRef tax As ULong, ByRef discountAmount As ULong, ByVal a As Integer, ByVal b As Integer, ByVal c As Integer, ByVal d As Integer, ByVal f As Integer) As Object
+            Return c52080fed7a06549a293eb622e8e3a48a.ceb2e34883dc6af3cd781b8ae564be5fe(items, discount, tax, discountAmount, a, b, c, d, f)
         End Function
 
         ''' <summary>The customer's row into the customer form (GeneralMethods.FillCustomerForm).</summary>
