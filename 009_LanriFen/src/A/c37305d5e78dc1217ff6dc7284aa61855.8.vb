@@ -153,6 +153,46 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 cc2d9e2ad302417bb3e44b196bb7406dc = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' The names MainWindow.28 (the basket bar's arrows) reads the line by: its name, whether
+        ''' it is active, its count and price.
+        ''' </summary>
+        Public Property Groupname As String
+            Get
+                Return c582e13d3c77db126587dbb5a136882e5
+            End Get
+            Set(value As String)
+                c582e13d3c77db126587dbb5a136882e5 = value
+            End Set
+        End Property
+
+        Public Property LGroupEnabled As Boolean
+            Get
+                Return c18240382118f04116ba99a3f31a8f698
+            End Get
+            Set(value As Boolean)
+                c18240382118f04116ba99a3f31a8f698 = value
+            End Set
+        End Property
+
+        Public Property LGroupCount As Decimal
+            Get
+                Return c17b864043a3cd167d3bc1fa445a33460
+            End Get
+            Set(value As Decimal)
+                c17b864043a3cd167d3bc1fa445a33460 = value
+            End Set
+        End Property
+
+        Public Property LGroupPriceInventoty As ULong
+            Get
+                Return c3fc189dfdee798c01dc55d4925f9b58a
+            End Get
+            Set(value As ULong)
+                c3fc189dfdee798c01dc55d4925f9b58a = value
+            End Set
+        End Property
     End Structure
 
 End Module

@@ -24,13 +24,13 @@ Partial Public Class MainWindow
                 ' Both sides are rounded with CInt so a scaled Double height still matches. A
                 ' height of 43 * YRes means the arrow is collapsed: the first tap raises it and
                 ' any later tap removes the group.
-                If CInt(Sender.Height) = CInt(43 * Resolution.YRes) Then
+                If CInt(Sender.Height) = CInt(43 * ScreenScale.HeightRatio) Then
                     ' Uses the collapsed height before it is replaced below, so the order matters:
                     ' with a Height of 43 * YRes this moves the arrow up by 61 * YRes (86 - 25),
                     ' or 61 px at YRes 1.
-                    Sender.Margin = New Thickness(Sender.Margin.Left, Sender.Margin.Top - (Sender.Height * 2) + (25 * Resolution.YRes), 0, 0)
+                    Sender.Margin = New Thickness(Sender.Margin.Left, Sender.Margin.Top - (Sender.Height * 2) + (25 * ScreenScale.HeightRatio), 0, 0)
                     Dim BimRank As New BitmapImage
-                    BimRank = LoadImageDeviceIndependent("\design\Basket (arrow up).png", Rotation.Rotate0)
+                    BimRank = LoadImage("\design\Basket (arrow up).png", Rotation.Rotate0)
                     Sender.Width = BimRank.PixelWidth + 2
                     Sender.Height = BimRank.PixelHeight
                     Sender.Source = BimRank
@@ -38,17 +38,17 @@ Partial Public Class MainWindow
                     ' panel.
                     Panel.SetZIndex(Sender, 3)
 
-                    CustomAnimation(Sender, Sender.Margin.Left, Sender.Margin.Top, 1, 76 * Resolution.XRes, BimRank.PixelWidth, 0.5, Image.WidthProperty, False, Nothing, 0, -1, -1, True)
-                    CustomAnimation(Sender, Sender.Margin.Left, Sender.Margin.Top, 1, 43 * Resolution.YRes, BimRank.PixelHeight, 0.5, Image.HeightProperty, False, Nothing, 0, -1, -1, True)
-                    CustomAnimation(Sender, Sender.Margin.Left, Sender.Margin.Top, 1, 63 * Resolution.YRes, 0, 0.2, Window.TopProperty, False, Nothing, 0, -1, -1, True)
+                    CustomAnimation(Sender, Sender.Margin.Left, Sender.Margin.Top, 1, 76 * ScreenScale.WidthRatio, BimRank.PixelWidth, 0.5, Image.WidthProperty, False, Nothing, 0, -1, -1, True)
+                    CustomAnimation(Sender, Sender.Margin.Left, Sender.Margin.Top, 1, 43 * ScreenScale.HeightRatio, BimRank.PixelHeight, 0.5, Image.HeightProperty, False, Nothing, 0, -1, -1, True)
+                    CustomAnimation(Sender, Sender.Margin.Left, Sender.Margin.Top, 1, 63 * ScreenScale.HeightRatio, 0, 0.2, Window.TopProperty, False, Nothing, 0, -1, -1, True)
                     ' Remembers the raised arrow. The removal branch clears it.
                     Basket_Arrow_Selected = Sender
                 Else
                     Basket_Arrow_Selected = Nothing
 
-                    Dim i As Integer = GroupsSPList.FindIndex(Function(x) x.Groupname = Sender.Tag)
+                    Dim i As Integer = theFoodCart.FindIndex(Function(x) x.Groupname = Sender.Tag)
                     If i <> -1 Then
-                        GroupsSPList.RemoveAt(i)
+                        theFoodCart.RemoveAt(i)
                         ' If no tile matches, this empty canvas stays the reference and its
                         ' margins are all 0.
                         Dim Canvas_Buffer As New Canvas
@@ -62,7 +62,7 @@ Partial Public Class MainWindow
                             End If
                         Next
 
-                        If GroupsSPList.Count > 0 Then
+                        If theFoodCart.Count > 0 Then
                             ' Captured before the next lines reset Made_Right_Brush. It decides
                             ' which tiles close the gap: at or below ProductCenter -
                             ' ProductMiddle, tiles before the removed one move forward; otherwise
@@ -72,7 +72,7 @@ Partial Public Class MainWindow
 
                             Made_Right_Brush = ProductStart
                             Made_Left_Brush = ProductCenter
-                            Dim GroupCount As Integer = GroupsSPList.Count
+                            Dim GroupCount As Integer = theFoodCart.Count
                             Dim Brush_New As Int32
 
                             For Each item In Canvas_contain_Tip_Productbuttons.Children.OfType(Of Canvas)()
@@ -111,7 +111,7 @@ Partial Public Class MainWindow
                                     ' and even counts in the upper row. Example with ProductCenter
                                     ' 1000, ProductMiddle 200, YRes 1: counts 3, 2, 1 give (600,
                                     ' 150), (800, 50), (800, 150).
-                                    item.Margin = New Thickness((ProductCenter) - (Math.Ceiling(CType(GroupCount, Double) / 2) * ProductMiddle), (50 * Resolution.YRes) + (100 * (GroupCount Mod 2) * Resolution.YRes), 0, 0)
+                                    item.Margin = New Thickness((ProductCenter) - (Math.Ceiling(CType(GroupCount, Double) / 2) * ProductMiddle), (50 * ScreenScale.HeightRatio) + (100 * (GroupCount Mod 2) * ScreenScale.HeightRatio), 0, 0)
                                     If (ProductCenter) - (Math.Ceiling(CType(GroupCount, Double) / 2) * ProductMiddle) < Made_Left_Brush Then Made_Left_Brush = CType((ProductCenter) - (Math.Ceiling(CType(GroupCount, Double) / 2) * ProductMiddle), Int32)
                                     If (ProductCenter) - (Math.Ceiling(CType(GroupCount, Double) / 2) * ProductMiddle) > Made_Right_Brush Then Made_Right_Brush = CType((ProductCenter) - (Math.Ceiling(CType(GroupCount, Double) / 2) * ProductMiddle), Int32)
                                 End If
@@ -126,19 +126,19 @@ Partial Public Class MainWindow
 
                         End If
                     End If
-                    If GroupsSPList.Count = 0 Then
+                    If theFoodCart.Count = 0 Then
                         If ManageType.Type = ManagTyps.LeftRight Then
                             CustomAnimation(BasketArrow_Delete_Under_Basket, BasketArrow_Delete_Under_Basket.Margin.Left, BasketArrow_Delete_Under_Basket.Margin.Top + Basket_button_Y_Cor, 1, -Basket_button_Y_Cor, 0, 1, Canvas.TopProperty, False, Nothing, 0, -1, -1, True)
                         Else
                             Dim CountBasket As Integer
                             If Basket.Visibility = Visibility.Visible Then
-                                CountBasket = Edit_Forms_List(CType(Basket.Tag, Integer)).Count
+                                CountBasket = Data.Good(CType(Basket.Tag, Integer)).Count
                             Else
-                                CountBasket = Edit_Forms_List(CType(BasketArrow_Up.Tag, Integer)).Count
+                                CountBasket = Data.Good(CType(BasketArrow_Up.Tag, Integer)).Count
                             End If
-                            ' A basket holding more than twice Home_Minumum_Forms forms is
+                            ' A basket holding more than twice FirstProductCount forms is
                             ' scrolled back by one left-arrow step.
-                            If CountBasket > 2 * Home_Minumum_Forms Then ArrowKey_Down(Image_Left_Arrow, Nothing)
+                            If CountBasket > 2 * FirstProductCount Then ArrowKey_Down(Ibtn_Next, Nothing)
                             ' The enclosing branch is every layout except LeftRight, so this
                             ' second check limits the slide to TopBottom only.
                             If ManageType.Type = ManagTyps.TopBottom Then
@@ -149,20 +149,20 @@ Partial Public Class MainWindow
                             End If
 
                             Dim BimRank As New BitmapImage
-                            BimRank = LoadImageDeviceIndependent("\design\Basket (arrow down selected).png", Rotation.Rotate0)
+                            BimRank = LoadImage("\design\Basket (arrow down selected).png", Rotation.Rotate0)
                             BasketArrow_Delete.Width = BimRank.PixelWidth
                             BasketArrow_Delete.Height = BimRank.PixelHeight
                             BasketArrow_Delete.Source = BimRank
                             ' The right edge of the delete arrow is aligned to Start_X. This needs
                             ' the width set above, so the line must stay after it.
                             BasketArrow_Delete.Margin = New Thickness(Start_X - BasketArrow_Delete.Width, BasketArrow_Delete_Y, 0, 0)
-                            Basket_button_Texture.Margin = New Thickness(Start_X - (80 * Resolution.XRes), 582 * Resolution.YRes, 0, 0)
+                            Basket_button_Texture.Margin = New Thickness(Start_X - (80 * ScreenScale.WidthRatio), 582 * ScreenScale.HeightRatio, 0, 0)
                             CustomAnimation(BasketArrow_Delete_Under_Basket, BasketArrow_Delete_Under_Basket.Margin.Left + Basket_button_Y_Cor, BasketArrow_Delete_Under_Basket.Margin.Top, 1, -Basket_button_Y_Cor, 0, 1, Canvas.LeftProperty, False, Nothing, 0, -1, -1, True)
                             Load_Edit_Cart(False)
                         End If
 
                     Else
-                        Dim lst = GroupsSPList.ToArray
+                        Dim lst = theFoodCart.ToArray
                         Dim SpName = ManageType.Store_Code
                         ' Every accumulator starts at zero, so the count reflects only the
                         ' remaining groups. A negative result makes CULng throw OverflowException,
@@ -175,19 +175,19 @@ Partial Public Class MainWindow
                         Dim counter As Integer = 0
                         Dim l As Long = 0
 
-                        Product_Count = CULng(ProductFairsenctemp(lst, SpName, mymax, mycount, sadsad, Bucket, InBucketCount, counter, l))
-                        Put_Amount_In_Basket_Number(Product_Count)
+                        Current_Price = CULng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(lst, SpName, mymax, mycount, sadsad, Bucket, InBucketCount, counter, l))
+                        ShowTotalPrice(Current_Price)
                     End If
                     ' Runs after every removal, whether groups remain or not, but never on the
                     ' first tap.
-                    Data_Inventory()
+                    GoodItem_LoadAllQty(False)
                 End If
 
             ElseIf Sender.Name = "arrow_down" Then
-                ' If no group has this tag, i is -1 and GroupsSPList(i) throws. The Catch below
+                ' If no group has this tag, i is -1 and theFoodCart(i) throws. The Catch below
                 ' then reports it.
-                Dim i As Integer = GroupsSPList.FindIndex(Function(x) x.Groupname = Sender.Tag)
-                If GroupsSPList(i).LGroupEnabled Then
+                Dim i As Integer = theFoodCart.FindIndex(Function(x) x.Groupname = Sender.Tag)
+                If theFoodCart(i).LGroupEnabled Then
                     ' Cleared while the panel is rebuilt and set again only after the loading
                     ' calls. An exception in between leaves it False.
                     LoadingHasharSHitService = False
@@ -199,7 +199,7 @@ Partial Public Class MainWindow
                     MyDispatcher.Invoke(DispatcherPriority.Background, New DispatchHelper.LoadDelegate(AddressOf Loading_Begin), DispatchHelper.LoadPart.Groups)
                     ' A group with a single product ends loading with LoadMode.One. Any other
                     ' count uses the group loader.
-                    If GroupsSPList(i).LGroupCount = 1 Then
+                    If theFoodCart(i).LGroupCount = 1 Then
                         MyDispatcher.Invoke(DispatcherPriority.Background, New DispatchHelper.LoadDelegate(AddressOf Loading_End), DispatchHelper.LoadMode.One)
                     Else
                         MyDispatcher.Invoke(DispatcherPriority.Background, New DispatchHelper.LoadDelegate(AddressOf Loading_End_Group), DispatchHelper.LoadMode.Many)
@@ -208,21 +208,21 @@ Partial Public Class MainWindow
                         If ManageType.Pool_Type = 2 Then
                             ' Offsets are scaled by the resolution factors, so the panel keeps its
                             ' place relative to the touch on any screen.
-                            GP_Action(Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X - (20 * Resolution.XRes), Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (405 * Resolution.YRes), CType(Sender.Tag, String), GroupsSPList(i).LGroupPriceInventoty)
-                        ElseIf Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X > LeftArrowDegital.Margin.Left - (200 * Resolution.XRes) Then
-                            Productbuttons_Canvas_MouseDown1(Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X - (320 * Resolution.XRes), Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * Resolution.YRes), CType(Sender.Tag, String), GroupsSPList(i).LGroupPriceInventoty, GroupsSPList(i).LGroupCount)
-                        ElseIf Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X > LeftArrowDegital.Margin.Left - (500 * Resolution.XRes) Then
-                            Productbuttons_Canvas_MouseDown1(Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X - (150 * Resolution.XRes), Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * Resolution.YRes), CType(Sender.Tag, String), GroupsSPList(i).LGroupPriceInventoty, GroupsSPList(i).LGroupCount)
+                            GP_Action(Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X - (20 * ScreenScale.WidthRatio), Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (405 * ScreenScale.HeightRatio), CType(Sender.Tag, String), theFoodCart(i).LGroupPriceInventoty)
+                        ElseIf Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X > LeftArrowDegital.Margin.Left - (200 * ScreenScale.WidthRatio) Then
+                            Productbuttons_Canvas_MouseDown1(Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X - (320 * ScreenScale.WidthRatio), Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * ScreenScale.HeightRatio), CType(Sender.Tag, String), theFoodCart(i).LGroupPriceInventoty, theFoodCart(i).LGroupCount)
+                        ElseIf Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X > LeftArrowDegital.Margin.Left - (500 * ScreenScale.WidthRatio) Then
+                            Productbuttons_Canvas_MouseDown1(Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X - (150 * ScreenScale.WidthRatio), Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * ScreenScale.HeightRatio), CType(Sender.Tag, String), theFoodCart(i).LGroupPriceInventoty, theFoodCart(i).LGroupCount)
                         Else
-                            Productbuttons_Canvas_MouseDown1(Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X - (30 * Resolution.XRes), Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * Resolution.YRes), CType(Sender.Tag, String), GroupsSPList(i).LGroupPriceInventoty, GroupsSPList(i).LGroupCount)
+                            Productbuttons_Canvas_MouseDown1(Mouse.GetPosition(BasketArrow_Delete_Under_Basket).X - (30 * ScreenScale.WidthRatio), Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * ScreenScale.HeightRatio), CType(Sender.Tag, String), theFoodCart(i).LGroupPriceInventoty, theFoodCart(i).LGroupCount)
                         End If
                     Else
                         ' In the other layout only Y follows the touch, and X is fixed at -398 *
                         ' XRes.
                         If ManageType.Pool_Type = 2 Then
-                            GP_Action(-398 * Resolution.XRes, Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * Resolution.YRes), CType(Sender.Tag, String), GroupsSPList(i).LGroupPriceInventoty)
+                            GP_Action(-398 * ScreenScale.WidthRatio, Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * ScreenScale.HeightRatio), CType(Sender.Tag, String), theFoodCart(i).LGroupPriceInventoty)
                         Else
-                            Productbuttons_Canvas_MouseDown1(-398 * Resolution.XRes, Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * Resolution.YRes), CType(Sender.Tag, String), GroupsSPList(i).LGroupPriceInventoty, GroupsSPList(i).LGroupCount)
+                            Productbuttons_Canvas_MouseDown1(-398 * ScreenScale.WidthRatio, Mouse.GetPosition(BasketArrow_Delete_Under_Basket).Y - (50 * ScreenScale.HeightRatio), CType(Sender.Tag, String), theFoodCart(i).LGroupPriceInventoty, theFoodCart(i).LGroupCount)
                         End If
                     End If
                     LoadingHasharSHitService = True
@@ -231,16 +231,16 @@ Partial Public Class MainWindow
                     ' above 0.4 for Pool_Type 1, above 2 for Pool_Type 0. Other pool types never
                     ' show the arrows here. This method only ever makes them visible and never
                     ' hides them.
-                    If GroupsSPList(i).LGroupCount = 1 Then
-                        If GroupsSPList(i).LGroupPriceInventoty > 4 Then
+                    If theFoodCart(i).LGroupCount = 1 Then
+                        If theFoodCart(i).LGroupPriceInventoty > 4 Then
                             arrow_up.Visibility = Visibility.Visible
                             arrow_down.Visibility = Visibility.Visible
                         End If
                     Else
-                        If ManageType.Pool_Type = 1 AndAlso GroupsSPList(i).LGroupPriceInventoty > 0.4 Then
+                        If ManageType.Pool_Type = 1 AndAlso theFoodCart(i).LGroupPriceInventoty > 0.4 Then
                             arrow_up.Visibility = Visibility.Visible
                             arrow_down.Visibility = Visibility.Visible
-                        ElseIf ManageType.Pool_Type = 0 AndAlso GroupsSPList(i).LGroupPriceInventoty > 2 Then
+                        ElseIf ManageType.Pool_Type = 0 AndAlso theFoodCart(i).LGroupPriceInventoty > 2 Then
                             arrow_up.Visibility = Visibility.Visible
                             arrow_down.Visibility = Visibility.Visible
                         End If
