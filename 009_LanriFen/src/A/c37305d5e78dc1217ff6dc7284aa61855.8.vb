@@ -193,6 +193,109 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 c3fc189dfdee798c01dc55d4925f9b58a = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' The names MainWindow.25 (adding the good to the basket) and .27 (its line's card) read
+        ''' the line by.
+        ''' </summary>
+        Public Property nGoodId As Integer
+            Get
+                Return c8670b084c6dfd1937fb27275c4a5c5e7
+            End Get
+            Set(value As Integer)
+                c8670b084c6dfd1937fb27275c4a5c5e7 = value
+            End Set
+        End Property
+
+        Public Property Good As Integer
+            Get
+                Return c8670b084c6dfd1937fb27275c4a5c5e7
+            End Get
+            Set(value As Integer)
+                c8670b084c6dfd1937fb27275c4a5c5e7 = value
+            End Set
+        End Property
+
+        Public Property SetID As Integer
+            Get
+                Return c8670b084c6dfd1937fb27275c4a5c5e7
+            End Get
+            Set(value As Integer)
+                c8670b084c6dfd1937fb27275c4a5c5e7 = value
+            End Set
+        End Property
+
+        Public Property dcCount As Decimal
+            Get
+                Return c17b864043a3cd167d3bc1fa445a33460
+            End Get
+            Set(value As Decimal)
+                c17b864043a3cd167d3bc1fa445a33460 = value
+            End Set
+        End Property
+
+        Public Property SetName As String
+            Get
+                Return c582e13d3c77db126587dbb5a136882e5
+            End Get
+            Set(value As String)
+                c582e13d3c77db126587dbb5a136882e5 = value
+            End Set
+        End Property
+
+        Public Property SetCount As Decimal
+            Get
+                Return c17b864043a3cd167d3bc1fa445a33460
+            End Get
+            Set(value As Decimal)
+                c17b864043a3cd167d3bc1fa445a33460 = value
+            End Set
+        End Property
+
+        Public Property SetPrice As ULong
+            Get
+                Return c3fc189dfdee798c01dc55d4925f9b58a
+            End Get
+            Set(value As ULong)
+                c3fc189dfdee798c01dc55d4925f9b58a = value
+            End Set
+        End Property
+
+        Public Property SetDiscount As Short
+            Get
+                Return c9f74ae424541aa3534825799ea83723a
+            End Get
+            Set(value As Short)
+                c9f74ae424541aa3534825799ea83723a = value
+            End Set
+        End Property
+
+        Public Property lstOptions As List(Of c6ed0e2505af5371bc22b21aae59f94d3)
+            Get
+                Return cc2d9e2ad302417bb3e44b196bb7406dc
+            End Get
+            Set(value As List(Of c6ed0e2505af5371bc22b21aae59f94d3))
+                cc2d9e2ad302417bb3e44b196bb7406dc = value
+            End Set
+        End Property
+
+        Public Property GiftHistory As List(Of c6ed0e2505af5371bc22b21aae59f94d3)
+            Get
+                Return cc2d9e2ad302417bb3e44b196bb7406dc
+            End Get
+            Set(value As List(Of c6ed0e2505af5371bc22b21aae59f94d3))
+                cc2d9e2ad302417bb3e44b196bb7406dc = value
+            End Set
+        End Property
+
+        Public Property nMaxCount As Decimal
+            Get
+                Return MaxCount
+            End Get
+            Set(value As Decimal)
+                MaxCount = value
+            End Set
+        End Property
     End Structure
 
 End Module

@@ -88,6 +88,10 @@ Public Module Globals
         ''' How a voucher payment is booked (its PayFaVal.PayType).
         ''' </summary>
         Public PayType As Integer = 1
+        ''' <summary>
+        ''' Whether a basket line shows the gift card its good earns.
+        ''' </summary>
+        Public GiftCardEnabled As Boolean
     End Class
 
     ''' <summary>

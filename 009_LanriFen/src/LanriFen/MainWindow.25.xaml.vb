@@ -35,17 +35,17 @@ Partial Public Class MainWindow
             ' of the order the customer picked them. The tag comparison when a line is merged
             ' depends on this.
             stCurrentGood.lstOptions.Sort(AddressOf CompareGoodOption)
-            nBasketIndex = lstBasket.FindIndex(AddressOf IsSameBasketGood)
+            nBasketIndex = theFoodCart.FindIndex(AddressOf IsSameBasketGood)
 
             If Not (nBasketIndex = -1) Then
                 ' A repeat of the same good takes over the existing line's quantity, so the
                 ' maximum check below applies to the combined total. For example, 2 already in the
                 ' basket plus 3 more against a maximum of 4 gives 5, which is rejected.
-                stCurrentGood.dcCount = lstBasket(nBasketIndex).dcCount + stCurrentGood.dcCount
+                stCurrentGood.dcCount = theFoodCart(nBasketIndex).dcCount + stCurrentGood.dcCount
             End If
 
             ' An nMaxCount of zero or less means there is no limit. On rejection the sub exits
-            ' before the server call and before lstBasket changes. The detail dialogs closed above
+            ' before the server call and before theFoodCart changes. The detail dialogs closed above
             ' stay closed.
             If stCurrentGood.nMaxCount > 0 AndAlso stCurrentGood.dcCount > stCurrentGood.nMaxCount Then
                 If Config.Language = Languages.Ar Then
@@ -80,7 +80,7 @@ Partial Public Class MainWindow
             ' These two refreshes run only for the first item. They are queued at Background
             ' priority, so they run after the current work on the dispatcher rather than inside
             ' this call.
-            If lstBasket.Count = 0 Then
+            If theFoodCart.Count = 0 Then
                 MyDispatcher.BeginInvoke(System.Windows.Threading.DispatcherPriority.Background, New OneArgDelegate(AddressOf RefreshGoodPanel), enGoodPanelState.Closed)
                 MyDispatcher.BeginInvoke(System.Windows.Threading.DispatcherPriority.Background, New OneArgDelegate(AddressOf RefreshBasketPanel), enBasketPanelState.Opened)
             End If
@@ -91,18 +91,18 @@ Partial Public Class MainWindow
             ' The panel, its images and scvCBasketGoodColl are built only when the first item is
             ' added. Later adds reuse them, and the unit code further down needs
             ' scvCBasketGoodColl to exist.
-            If lstBasket.Count = 0 Then
+            If theFoodCart.Count = 0 Then
                 nFirstItem = 1
                 scvCBasketGoodShow = New Canvas
-                scvCBasketGoodShow.Width = nScreenWidth
-                scvCBasketGoodShow.Height = nScreenHeight
+                scvCBasketGoodShow.Width = ScreenWidth
+                scvCBasketGoodShow.Height = ScreenHeight
                 scvCBasketGoodShow.Name = "scvCBasketGoodShow"
                 scvCBasketGoodShow.HorizontalAlignment = HorizontalAlignment.Left
                 If clsSetting.BasketSide = enBasketSide.Bottom Then
-                    dcBasketGoodWidth = 370 * clsScreenRatio.dcHorizontal
-                    dcFoodNameGapWith = 220 * clsScreenRatio.dcHorizontal
+                    dcBasketGoodWidth = 370 * ScreenScale.WidthRatio
+                    dcFoodNameGapWith = 220 * ScreenScale.WidthRatio
                     Panel.SetZIndex(scvCBasketGoodShow, 4)
-                    scvBasketAllWidth = 660 * clsScreenRatio.dcHorizontal
+                    scvBasketAllWidth = 660 * ScreenScale.WidthRatio
                     Dim nShowIndex As Integer = MainCanvas.Children.Add(scvCBasketGoodShow)
 
                     tMoodyImage = New Image
@@ -122,7 +122,7 @@ Partial Public Class MainWindow
                     Dim nSlideIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
                     ' This places the panel so the bottom of the slide image lines up with the
                     ' bottom of the screen.
-                    scvCBasketGoodShow.Margin = New Thickness(0, nScreenHeight - tMoodyImage.Height, 0, 0)
+                    scvCBasketGoodShow.Margin = New Thickness(0, ScreenHeight - tMoodyImage.Height, 0, 0)
 
                     tMoodyImage = New Image
                     tMoodyImage.Name = "imgBasketEnLine"
@@ -132,7 +132,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Height = tBMI.PixelHeight
                     tMoodyImage.Stretch = Stretch.Fill
                     tMoodyImage.Source = tBMI
-                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(710 * clsScreenRatio.dcHorizontal), Convert.ToDouble(20 * clsScreenRatio.dcVertical), 0, 0)
+                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(710 * ScreenScale.WidthRatio), Convert.ToDouble(20 * ScreenScale.HeightRatio), 0, 0)
 
                     Dim nEnLineIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
 
@@ -151,7 +151,7 @@ Partial Public Class MainWindow
                         tMoodyImage.Height = tBMI.PixelHeight
                         tMoodyImage.Stretch = Stretch.Fill
                         tMoodyImage.Source = tBMI
-                        tMoodyImage.Margin = New Thickness(Convert.ToDouble(10 * clsScreenRatio.dcHorizontal), Convert.ToDouble(20 * clsScreenRatio.dcVertical), 0, 0)
+                        tMoodyImage.Margin = New Thickness(Convert.ToDouble(10 * ScreenScale.WidthRatio), Convert.ToDouble(20 * ScreenScale.HeightRatio), 0, 0)
 
                         scvCBasketGoodShow.Children.Add(tMoodyImage)
                         If IsTouchScreen Then
@@ -169,7 +169,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Height = tBMI.PixelHeight
                     tMoodyImage.Source = tBMI
 
-                    tMoodyImage.Margin = New Thickness(0, Convert.ToDouble(4 * clsScreenRatio.dcVertical), 0, 0)
+                    tMoodyImage.Margin = New Thickness(0, Convert.ToDouble(4 * ScreenScale.HeightRatio), 0, 0)
 
                     Panel.SetZIndex(tMoodyImage, 4)
                     scvCBasketGoodShow.Children.Add(tMoodyImage)
@@ -190,7 +190,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Height = tBMI.PixelHeight
                     tMoodyImage.Source = tBMI
 
-                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(575 * clsScreenRatio.dcHorizontal), Convert.ToDouble(4 * clsScreenRatio.dcVertical), 0, 0)
+                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(575 * ScreenScale.WidthRatio), Convert.ToDouble(4 * ScreenScale.HeightRatio), 0, 0)
 
                     Panel.SetZIndex(tMoodyImage, 4)
                     Dim nCrossIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
@@ -207,20 +207,20 @@ Partial Public Class MainWindow
 
                     If Config.Language = Languages.En Then
                         tbInBasket.Style = TryCast(FindResource("Aa"), Style)
-                        tbInBasket.FontFamily = New FontFamily(clsSetting.EnglishFont)
+                        tbInBasket.FontFamily = New FontFamily(Config.FontName)
                     Else
                         tbInBasket.Style = TryCast(FindResource("Ab"), Style)
-                        tbInBasket.FontFamily = New FontFamily(clsSetting.PersianFont)
+                        tbInBasket.FontFamily = New FontFamily(Config.FontName)
                     End If
 
                     tbInBasket.Foreground = Brushes.Black
-                    tbInBasket.Width = Convert.ToDouble(200 * clsScreenRatio.dcHorizontal)
+                    tbInBasket.Width = Convert.ToDouble(200 * ScreenScale.WidthRatio)
                     tbInBasket.TextAlignment = TextAlignment.Center
 
                     If Config.Language = Languages.En Then
-                        tbInBasket.Margin = New Thickness(Convert.ToDouble(690 * clsScreenRatio.dcHorizontal), Convert.ToDouble(220 * clsScreenRatio.dcVertical), 0, 0)
+                        tbInBasket.Margin = New Thickness(Convert.ToDouble(690 * ScreenScale.WidthRatio), Convert.ToDouble(220 * ScreenScale.HeightRatio), 0, 0)
                     Else
-                        tbInBasket.Margin = New Thickness(Convert.ToDouble(690 * clsScreenRatio.dcHorizontal), Convert.ToDouble(210 * clsScreenRatio.dcVertical), 0, 0)
+                        tbInBasket.Margin = New Thickness(Convert.ToDouble(690 * ScreenScale.WidthRatio), Convert.ToDouble(210 * ScreenScale.HeightRatio), 0, 0)
 
                     End If
                     ' The text sits over the basket images and must not catch touches or clicks
@@ -233,7 +233,7 @@ Partial Public Class MainWindow
                     mimgSecondGroundBorder = New Border
                     mimgSecondGroundBorder.Margin = New Thickness(0, 0, 0, 0)
                     mimgSecondGroundBorder.Width = Convert.ToDouble(scvBasketAllWidth)
-                    mimgSecondGroundBorder.Height = Convert.ToDouble(300 * clsScreenRatio.dcVertical)
+                    mimgSecondGroundBorder.Height = Convert.ToDouble(300 * ScreenScale.HeightRatio)
                     mimgSecondGroundBorder.BorderBrush = Brushes.Transparent
                     mimgSecondGroundBorder.BorderThickness = New Thickness(1)
 
@@ -241,7 +241,7 @@ Partial Public Class MainWindow
                     scvCBasketGoodColl = New Canvas
                     scvCBasketGoodColl.Margin = New Thickness(0, 0, 0, 0)
                     scvCBasketGoodColl.Width = Convert.ToDouble(scvBasketAllWidth)
-                    scvCBasketGoodColl.Height = Convert.ToDouble(300 * clsScreenRatio.dcVertical)
+                    scvCBasketGoodColl.Height = Convert.ToDouble(300 * ScreenScale.HeightRatio)
                     ' Units that move outside the collection area are clipped instead of being
                     ' drawn over the rest of the screen.
                     scvCBasketGoodColl.ClipToBounds = True
@@ -253,18 +253,18 @@ Partial Public Class MainWindow
                     If clsSetting.BasketSide = enBasketSide.Right Then
                         ' The right-hand basket is anchored 230 scaled units from the right edge
                         ' of the screen.
-                        scvCBasketGoodShow.Margin = New Thickness(Convert.ToDouble(nScreenWidth - 230 * clsScreenRatio.dcHorizontal), Convert.ToDouble(30 * clsScreenRatio.dcVertical), 0, 0)
+                        scvCBasketGoodShow.Margin = New Thickness(Convert.ToDouble(ScreenWidth - 230 * ScreenScale.WidthRatio), Convert.ToDouble(30 * ScreenScale.HeightRatio), 0, 0)
                         Panel.SetZIndex(scvCBasketGoodShow, 4)
-                        scvBasketAllWidth = 630 * clsScreenRatio.dcHorizontal
+                        scvBasketAllWidth = 630 * ScreenScale.WidthRatio
                     Else
-                        scvCBasketGoodShow.Margin = New Thickness(Convert.ToDouble(1053 * clsScreenRatio.dcHorizontal), nBasketTop, 0, 0)
+                        scvCBasketGoodShow.Margin = New Thickness(Convert.ToDouble(1053 * ScreenScale.WidthRatio), nBasketTop, 0, 0)
                         Panel.SetZIndex(scvCBasketGoodShow, 2)
 
                         ' Screens with more than eight goods per line get a narrower side basket.
                         If stFoodNumberEachLine > 8 Then
-                            scvBasketAllWidth = 475 * clsScreenRatio.dcHorizontal
+                            scvBasketAllWidth = 475 * ScreenScale.WidthRatio
                         Else
-                            scvBasketAllWidth = 500 * clsScreenRatio.dcHorizontal
+                            scvBasketAllWidth = 500 * ScreenScale.WidthRatio
                         End If
                     End If
 
@@ -278,13 +278,13 @@ Partial Public Class MainWindow
 
 
                     If clsSetting.BasketSide = enBasketSide.Right And stFoodNumberEachLine <= 8 Then
-                        imgBasketShow.Height = Convert.ToDouble(tBMI.PixelHeight + 124 * clsScreenRatio.dcVertical) ' on Maximum 8 food On a line 
+                        imgBasketShow.Height = Convert.ToDouble(tBMI.PixelHeight + 124 * ScreenScale.HeightRatio) ' on Maximum 8 food On a line 
                     End If
                     imgBasketShow.Source = tBMI
 
                     ' imgBasketShow is aligned to the right edge of the screen at nBasketTop.
-                    imgBasketShow.Margin = New Thickness(nScreenWidth - imgBasketShow.Width, nBasketTop, 0, 0)
-                    imgEnLine.Margin = New Thickness(scvCBasketGoodShow.Margin.Left - Convert.ToDouble(80 * clsScreenRatio.dcHorizontal), imgEnLine.Margin.Top, 0, 0)
+                    imgBasketShow.Margin = New Thickness(ScreenWidth - imgBasketShow.Width, nBasketTop, 0, 0)
+                    imgEnLine.Margin = New Thickness(scvCBasketGoodShow.Margin.Left - Convert.ToDouble(80 * ScreenScale.WidthRatio), imgEnLine.Margin.Top, 0, 0)
                     ImageMoveBasket(True)
 
 
@@ -327,7 +327,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Height = tBMI.PixelHeight
 
                     tMoodyImage.Source = tBMI
-                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(40 * clsScreenRatio.dcHorizontal), Convert.ToDouble(nMinTop + 75 * clsScreenRatio.dcVertical), 0, 0)
+                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(40 * ScreenScale.WidthRatio), Convert.ToDouble(nMinTop + 75 * ScreenScale.HeightRatio), 0, 0)
                     Dim nEnLineIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
 
                     If IsTouchScreen Then
@@ -345,7 +345,7 @@ Partial Public Class MainWindow
 
 
                     tMoodyImage.Source = tBMI
-                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(14 * clsScreenRatio.dcHorizontal), 0, 0, 0)
+                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(14 * ScreenScale.WidthRatio), 0, 0, 0)
                     Panel.SetZIndex(tMoodyImage, 4)
                     Dim nGroundIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
                     mimgGround = tMoodyImage
@@ -364,7 +364,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Height = tBMI.PixelHeight
 
                     tMoodyImage.Source = tBMI
-                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(14 * clsScreenRatio.dcHorizontal), Convert.ToDouble(nMinTop - 48 * clsScreenRatio.dcVertical), 0, 0)
+                    tMoodyImage.Margin = New Thickness(Convert.ToDouble(14 * ScreenScale.WidthRatio), Convert.ToDouble(nMinTop - 48 * ScreenScale.HeightRatio), 0, 0)
                     Panel.SetZIndex(tMoodyImage, 4)
                     Dim nCrossIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
                     mimgCross = tMoodyImage
@@ -379,19 +379,19 @@ Partial Public Class MainWindow
                     tbInBasket.Name = "tbInBasket"
                     If Config.Language = Languages.En Then
                         tbInBasket.Style = TryCast(FindResource("Aa"), Style)
-                        tbInBasket.FontFamily = New FontFamily(clsSetting.EnglishFont)
+                        tbInBasket.FontFamily = New FontFamily(Config.FontName)
                     Else
                         tbInBasket.Style = TryCast(FindResource("Ab"), Style)
-                        tbInBasket.FontFamily = New FontFamily(clsSetting.PersianFont)
+                        tbInBasket.FontFamily = New FontFamily(Config.FontName)
                     End If
 
                     tbInBasket.Foreground = Brushes.Black
-                    tbInBasket.Width = Convert.ToDouble(230 * clsScreenRatio.dcHorizontal)
+                    tbInBasket.Width = Convert.ToDouble(230 * ScreenScale.WidthRatio)
                     tbInBasket.TextAlignment = TextAlignment.Center
                     If Config.Language = Languages.En Then
-                        tbInBasket.Margin = New Thickness(0, Convert.ToDouble(nMinTop + (38 * clsScreenRatio.dcVertical)), 0, 0)
+                        tbInBasket.Margin = New Thickness(0, Convert.ToDouble(nMinTop + (38 * ScreenScale.HeightRatio)), 0, 0)
                     Else
-                        tbInBasket.Margin = New Thickness(0, Convert.ToDouble(nMinTop + (30 * clsScreenRatio.dcVertical)), 0, 0)
+                        tbInBasket.Margin = New Thickness(0, Convert.ToDouble(nMinTop + (30 * ScreenScale.HeightRatio)), 0, 0)
                     End If
                     tbInBasket.IsHitTestVisible = False
                     scvCBasketGoodShow.Children.Add(tbInBasket)
@@ -399,7 +399,7 @@ Partial Public Class MainWindow
 
                     mimgSecondGroundBorder = New Border
                     mimgSecondGroundBorder.Margin = New Thickness(0, 0, 0, 0)
-                    mimgSecondGroundBorder.Width = Convert.ToDouble(230 * clsScreenRatio.dcHorizontal)
+                    mimgSecondGroundBorder.Width = Convert.ToDouble(230 * ScreenScale.WidthRatio)
                     mimgSecondGroundBorder.Height = Convert.ToDouble(scvBasketAllWidth)
                     mimgSecondGroundBorder.BorderBrush = Brushes.Transparent
                     mimgSecondGroundBorder.BorderThickness = New Thickness(1)
@@ -407,21 +407,21 @@ Partial Public Class MainWindow
                     scvCBasketGoodShow.Children.Add(mimgSecondGroundBorder)
                     scvCBasketGoodColl = New Canvas
                     scvCBasketGoodColl.Margin = New Thickness(0, 0, 0, 0)
-                    scvCBasketGoodColl.Width = Convert.ToDouble(230 * clsScreenRatio.dcHorizontal)
+                    scvCBasketGoodColl.Width = Convert.ToDouble(230 * ScreenScale.WidthRatio)
                     scvCBasketGoodColl.Height = Convert.ToDouble(scvBasketAllWidth)
                     scvCBasketGoodColl.ClipToBounds = True
                     mimgSecondGroundBorder.Child = scvCBasketGoodColl
 
                     Dim nGroupGoodsCount As Integer
                     If mimgFirstSegment.Visibility = Visibility.Visible Then
-                        nGroupGoodsCount = stlFilterGroupGoods(CInt(mimgFirstSegment.Tag)).Count
+                        nGroupGoodsCount = Data.Good(CInt(mimgFirstSegment.Tag)).Count
                     Else
-                        nGroupGoodsCount = stlFilterGroupGoods(CInt(mimgFirstSegmentBoard.Tag)).Count
+                        nGroupGoodsCount = Data.Good(CInt(mimgFirstSegmentBoard.Tag)).Count
                     End If
 
                     ' The arrow-down handler is triggered only when the current group holds more
                     ' goods than two columns can show.
-                    If nGroupGoodsCount > stGoodsInColumn * 2 Then
+                    If nGroupGoodsCount > FirstProductCount * 2 Then
                         ArrowKey_Down(imgBasketShow, Nothing)
                     End If
 
@@ -438,12 +438,12 @@ Partial Public Class MainWindow
                 End If
             End If
 
-            ' A merged line is replaced at its existing position in lstBasket, so the order of the
+            ' A merged line is replaced at its existing position in theFoodCart, so the order of the
             ' basket lines does not change.
             If nBasketIndex = -1 Then
-                lstBasket.Add(stCurrentGood)
+                theFoodCart.Add(stCurrentGood)
             Else
-                lstBasket(nBasketIndex) = stCurrentGood
+                theFoodCart(nBasketIndex) = stCurrentGood
 
                 For Each tCystal As Canvas In scvCBasketGoodColl.Children.OfType(Of Canvas)()
                     ' The tag holds the good id and the joined options, split on ";". This removes
@@ -466,8 +466,8 @@ Partial Public Class MainWindow
             ' Totals are recalculated over the whole basket each time. Only the return value is
             ' used here; the ByRef subtotal, discount, tax and count values are not read
             ' afterwards.
-            nTotalPrice = CULng(CalcBasketTotal(lstBasket.ToArray, clsSetting.OrderType, nSubTotal, nDiscount, nTax, nItemCount, nLineCount, 0, nTotalPoint))
-            ShowTotalPrice(CDec(nTotalPrice))
+            Current_Price = CULng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray, theSecuritySettings.TaxPercent, nSubTotal, nDiscount, nTax, nItemCount, nLineCount, 0, nTotalPoint))
+            ShowTotalPrice(CDec(Current_Price))
 
             stTempFoodWidth = Convert.ToInt32(dcBasketStartWidth)
             stBasketSlideInWidth = Convert.ToInt32(scvBasketAllWidth)
@@ -482,7 +482,7 @@ Partial Public Class MainWindow
             If clsSetting.BasketSide = enBasketSide.Bottom Then
                 ' A new unit starts one gap in from the far edge before the loop below repositions
                 ' every unit.
-                scvNewBasket.Margin = New Thickness(Convert.ToDouble(scvBasketAllWidth - dcFoodNameGapWith), Convert.ToDouble(50 * clsScreenRatio.dcVertical), 0, 0)
+                scvNewBasket.Margin = New Thickness(Convert.ToDouble(scvBasketAllWidth - dcFoodNameGapWith), Convert.ToDouble(50 * ScreenScale.HeightRatio), 0, 0)
             Else
                 scvNewBasket.Margin = New Thickness(0, Convert.ToDouble(scvBasketAllWidth - dcFoodNameGapWith), 0, 0)
             End If
@@ -491,17 +491,17 @@ Partial Public Class MainWindow
 
             ' The counter has to match the number of unit canvases in scvCBasketGoodColl. This
             ' holds only while each basket line has exactly one unit canvas.
-            nIndexForScrollBasket = lstBasket.Count
+            nIndexForScrollBasket = theFoodCart.Count
 
             For Each tCystal As Canvas In scvCBasketGoodColl.Children.OfType(Of Canvas)()
                 If clsSetting.BasketSide = enBasketSide.Bottom Then
                     ' The bottom basket lays units out in two rows, filled from the right. The
-                    ' counter n runs from lstBasket.Count down to 1 in child order, so the oldest
+                    ' counter n runs from theFoodCart.Count down to 1 in child order, so the oldest
                     ' unit gets the highest n. The column is Ceiling(n/2) and the row is n Mod 2.
                     ' For example, with a ratio of 1 (width 660, gap 220) and three items: n=3
                     ' gives left 220, top 150; n=2 gives left 440, top 50; n=1 gives left 440, top
                     ' 150.
-                    tCystal.Margin = New Thickness(scvBasketAllWidth - Math.Ceiling(nIndexForScrollBasket / 2) * dcFoodNameGapWith, Convert.ToDouble(50 * clsScreenRatio.dcVertical + 100 * (nIndexForScrollBasket Mod 2) * clsScreenRatio.dcVertical), 0, 0)
+                    tCystal.Margin = New Thickness(scvBasketAllWidth - Math.Ceiling(nIndexForScrollBasket / 2) * dcFoodNameGapWith, Convert.ToDouble(50 * ScreenScale.HeightRatio + 100 * (nIndexForScrollBasket Mod 2) * ScreenScale.HeightRatio), 0, 0)
                     ' stBasketSlideInWidth ends as the smallest unit offset and stTempFoodWidth as
                     ' the largest. Both start from the widths set just before the loop.
                     If (scvBasketAllWidth - Math.Ceiling(nIndexForScrollBasket / 2) * dcFoodNameGapWith) < stBasketSlideInWidth Then
@@ -544,7 +544,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ' Exceptions are logged and not rethrown. Steps that ran before the failure, such as
-            ' the server call or changes to lstBasket, are not undone.
+            ' the server call or changes to theFoodCart, are not undone.
             ex.Source = "MainWindow.AddCurrentGoodToBasket"
             c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
         End Try

@@ -34,10 +34,10 @@ Partial Public Class MainWindow
 
             ' The tag is SetID, a backslash, then the GiftHistory items joined with no separator.
             ' Entries with the same set and the same gift history get equal tags.
-            _BorderImage.Tag = currentOrder.SetID & "\" & String.Join("", currentOrder.GiftHistory)
+            _BorderImage.Tag = stCurrentGood.SetID & "\" & String.Join("", stCurrentGood.GiftHistory)
             _BorderImage.Name = "BorderImage"
             _BorderImageBitmap = New BitmapImage
-            _BorderImageBitmap = ReadBitmapImage("\OrderPage\Border.png", Rotation.Rotate0)
+            _BorderImageBitmap = LoadImage("\OrderPage\Border.png", Rotation.Rotate0)
             ' The frame takes the bitmap's own pixel size, so it is not scaled by ScreenScale.
             _BorderImage.Width = _BorderImageBitmap.PixelWidth
             _BorderImage.Height = _BorderImageBitmap.PixelHeight
@@ -47,9 +47,9 @@ Partial Public Class MainWindow
             _BorderImage.Margin = New Thickness(13 * ScreenScale.WidthRatio, 1, 0, 0)
             _BasketGoodCanvas.Children.Add(_BorderImage)
 
-            ' Only one event type is wired, chosen by IS_TOUCH. On a touch build, mouse presses on
+            ' Only one event type is wired, chosen by IsTouchScreen. On a touch build, mouse presses on
             ' the frame are not handled here.
-            If IS_TOUCH Then
+            If IsTouchScreen Then
                 AddHandler _BorderImage.TouchDown, AddressOf BasketSelectUnit
             Else
                 AddHandler _BorderImage.MouseDown, AddressOf BasketSelectUnit
@@ -63,16 +63,16 @@ Partial Public Class MainWindow
             _BorderImage.VerticalAlignment = Windows.VerticalAlignment.Top
             _BorderImage.HorizontalAlignment = Windows.HorizontalAlignment.Left
             _BorderImage.Name = "UnitSelectImage"
-            _BorderImage.Tag = currentOrder.SetID & "\" & String.Join("", currentOrder.GiftHistory)
+            _BorderImage.Tag = stCurrentGood.SetID & "\" & String.Join("", stCurrentGood.GiftHistory)
             _BorderImageBitmap = New BitmapImage
-            _BorderImageBitmap = ReadBitmapImage("\OrderPage\UnitSelect.png", Rotation.Rotate0)
+            _BorderImageBitmap = LoadImage("\OrderPage\UnitSelect.png", Rotation.Rotate0)
             _BorderImage.Width = 76 * ScreenScale.WidthRatio
             _BorderImage.Height = 43 * ScreenScale.HeightRatio
             _BorderImage.Source = _BorderImageBitmap
             _BorderImage.Margin = New Thickness(13 * ScreenScale.WidthRatio, 63 * ScreenScale.HeightRatio, 0, 0)
             _BasketGoodCanvas.Children.Add(_BorderImage)
 
-            If IS_TOUCH Then
+            If IsTouchScreen Then
                 AddHandler _BorderImage.TouchDown, AddressOf ReduceSelectedUnitCount
             Else
                 AddHandler _BorderImage.MouseDown, AddressOf ReduceSelectedUnitCount
@@ -82,7 +82,7 @@ Partial Public Class MainWindow
             _BorderImage = New Image
 
             _BorderImageBitmap = New BitmapImage
-            _BorderImageBitmap = ReadBitmapImage("\OrderPage\UnitSelectAdd.png", Rotation.Rotate0)
+            _BorderImageBitmap = LoadImage("\OrderPage\UnitSelectAdd.png", Rotation.Rotate0)
             _BorderImage.Width = _BorderImageBitmap.PixelWidth
             _BorderImage.Height = _BorderImageBitmap.PixelHeight
             _BorderImage.Source = _BorderImageBitmap
@@ -92,7 +92,7 @@ Partial Public Class MainWindow
             _BorderImage = New Image
 
             _BorderImageBitmap = New BitmapImage
-            _BorderImageBitmap = ReadBitmapImage("\OrderPage\LocationTrash.png", Rotation.Rotate0)
+            _BorderImageBitmap = LoadImage("\OrderPage\LocationTrash.png", Rotation.Rotate0)
             _BorderImage.Width = _BorderImageBitmap.PixelWidth
             _BorderImage.Height = _BorderImageBitmap.PixelHeight
             _BorderImage.Source = _BorderImageBitmap
@@ -103,7 +103,7 @@ Partial Public Class MainWindow
 
             ' The gift card image and its lookup are only done when the kiosk has gift cards
             ' enabled.
-            If currentKioskInfo.GiftCardEnabled Then
+            If KioskConfig.GiftCardEnabled Then
 
                 _BorderImage = New Image()
                 _BorderImageBitmap = New BitmapImage()
@@ -135,9 +135,9 @@ Partial Public Class MainWindow
                         ' A Fix gift type shows the card rotated 90 degrees, and every other type
                         ' shows it unrotated. The image size set below is the same in both cases.
                         If _GiftList.GiftType = GateGiftType.Fix Then
-                            _BorderImageBitmap = ReadBitmapImage("\Images\" & currentOrder.SetID & "\OrderPage\GiftCard.png", Rotation.Rotate90)
+                            _BorderImageBitmap = LoadImage("\Images\" & stCurrentGood.SetID & "\OrderPage\GiftCard.png", Rotation.Rotate90)
                         Else
-                            _BorderImageBitmap = ReadBitmapImage("\Images\" & currentOrder.SetID & "\OrderPage\GiftCard.png", Rotation.Rotate0)
+                            _BorderImageBitmap = LoadImage("\Images\" & stCurrentGood.SetID & "\OrderPage\GiftCard.png", Rotation.Rotate0)
                         End If
 
                     End If
@@ -145,9 +145,9 @@ Partial Public Class MainWindow
                 Else
                     _GiftList = currentGiftList(t_size)(t_index)
                     If _GiftList.GiftType = GateGiftType.Fix Then
-                        _BorderImageBitmap = ReadBitmapImage("\Images\" & currentOrder.SetID & "\OrderPage\GiftCard.png", Rotation.Rotate90)
+                        _BorderImageBitmap = LoadImage("\Images\" & stCurrentGood.SetID & "\OrderPage\GiftCard.png", Rotation.Rotate90)
                     Else
-                        _BorderImageBitmap = ReadBitmapImage("\Images\" & currentOrder.SetID & "\OrderPage\GiftCard.png", Rotation.Rotate0)
+                        _BorderImageBitmap = LoadImage("\Images\" & stCurrentGood.SetID & "\OrderPage\GiftCard.png", Rotation.Rotate0)
                     End If
 
                 End If
@@ -162,14 +162,14 @@ Partial Public Class MainWindow
 
 
             _GoodTextBox = New TextBox
-            If currentKioskInfo.LanguageMode = LanguageModes.En Then
+            If Config.Language = Languages.En Then
                 _GoodTextBox.Style = TryCast(Me.FindResource("BasketNameStyleEn"), Style)
-                _GoodTextBox.FontFamily = New FontFamily(currentKioskInfo.P01FontFamilyEn)
+                _GoodTextBox.FontFamily = New FontFamily(Config.FontName)
                 _GoodTextBox.Width = 150 * ScreenScale.WidthRatio
                 _GoodTextBox.Margin = New Thickness(68 * ScreenScale.WidthRatio, 5 * ScreenScale.HeightRatio, 0, 0)
             Else
                 _GoodTextBox.Style = TryCast(Me.FindResource("BasketNameStyle"), Style)
-                _GoodTextBox.FontFamily = New FontFamily(currentKioskInfo.P01FontFamily)
+                _GoodTextBox.FontFamily = New FontFamily(Config.FontName)
                 _GoodTextBox.Width = 150 * ScreenScale.WidthRatio
                 _GoodTextBox.Margin = New Thickness(68 * ScreenScale.WidthRatio, 0, 0, 0)
             End If
@@ -179,7 +179,7 @@ Partial Public Class MainWindow
             _GoodTextBox.TextWrapping = TextWrapping.NoWrap
             _GoodTextBox.TextAlignment = TextAlignment.Center
             _GoodTextBox.VerticalContentAlignment = Windows.VerticalAlignment.Center
-            _GoodTextBox.Text = currentOrder.SetName
+            _GoodTextBox.Text = stCurrentGood.SetName
             ' Canvas children added later sit on top of earlier ones. Turning off hit testing lets
             ' presses on the text pass through to the frame underneath.
             _GoodTextBox.IsHitTestVisible = False
@@ -188,13 +188,13 @@ Partial Public Class MainWindow
             _GoodTextBlock = New TextBlock
             _GoodTextBlock.Name = "GoodCountTextBlock"
 
-            If currentKioskInfo.LanguageMode = LanguageModes.En Then
+            If Config.Language = Languages.En Then
                 _GoodTextBlock.Style = TryCast(Me.FindResource("BasketUnitStyleEn"), Style)
-                _GoodTextBlock.FontFamily = New FontFamily(currentKioskInfo.P01BasketFontFamilyEn)
+                _GoodTextBlock.FontFamily = New FontFamily(Config.FontName)
 
             Else
                 _GoodTextBlock.Style = TryCast(Me.FindResource("BasketUnitStyleFa"), Style)
-                _GoodTextBlock.FontFamily = New FontFamily(currentKioskInfo.P01BasketFontFamily)
+                _GoodTextBlock.FontFamily = New FontFamily(Config.FontName)
 
             End If
 
@@ -209,16 +209,16 @@ Partial Public Class MainWindow
 
             ' A missing or empty gift history counts as 0 instead of being passed to
             ' SumGiftHistoryCount.
-            _cc = If((currentOrder.GiftHistory Is Nothing OrElse currentOrder.GiftHistory.Count = 0), 0, SumGiftHistoryCount(currentOrder.GiftHistory.ToArray()))
+            _cc = If((stCurrentGood.GiftHistory Is Nothing OrElse stCurrentGood.GiftHistory.Count = 0), 0, c37305d5e78dc1217ff6dc7284aa61855.ca99ddf8b1b67cf63b98d6d23f756f09b(stCurrentGood.GiftHistory.ToArray()))
             ' VB's / divides as floating point, so an integer SetDiscount is not truncated. The
             ' gift sum _cc is added per unit, so it is multiplied by SetCount too. For example,
-            ' count 2, price 50000, discount 10, _cc 0 and currentOneCoin 10 give 2 * 45000 / 10 =
+            ' count 2, price 50000, discount 10, _cc 0 and MoneyUnitDivider 10 give 2 * 45000 / 10 =
             ' 9000, shown as "9,000" because N0 rounds to no decimals.
-            _Text.Text = ((CDbl(currentOrder.SetCount) * (currentOrder.SetPrice * (1 - currentOrder.SetDiscount / 100) + _cc)) / currentOneCoin).ToString("N0")
+            _Text.Text = ((CDbl(stCurrentGood.SetCount) * (stCurrentGood.SetPrice * (1 - stCurrentGood.SetDiscount / 100) + _cc)) / MoneyUnitDivider).ToString("N0")
 
             _Text2 = New Run
 
-            If currentKioskInfo.LanguageMode = LanguageModes.En Then
+            If Config.Language = Languages.En Then
                 _GoodTextBlock.Margin = New Thickness(50 * ScreenScale.WidthRatio, 30 * ScreenScale.HeightRatio, 0, 0)
 
                 _Text2.Text = BasketUnitTextEn
@@ -244,14 +244,14 @@ Partial Public Class MainWindow
             _GoodTextBlock = New TextBlock
             _GoodTextBlock.Name = "GoodCodeTextBlock"
 
-            If currentKioskInfo.LanguageMode = LanguageModes.En Then
+            If Config.Language = Languages.En Then
                 _GoodTextBlock.Style = TryCast(Me.FindResource("BasketUnitStyleEn"), Style)
                 _GoodTextBlock.FontWeight = FontWeights.Bold
-                _GoodTextBlock.FontFamily = New FontFamily(currentKioskInfo.P01BasketFontFamilyEn)
+                _GoodTextBlock.FontFamily = New FontFamily(Config.FontName)
 
             Else
                 _GoodTextBlock.Style = TryCast(Me.FindResource("BasketUnitStyleFa"), Style)
-                _GoodTextBlock.FontFamily = New FontFamily(currentKioskInfo.P01BasketFontFamily)
+                _GoodTextBlock.FontFamily = New FontFamily(Config.FontName)
 
             End If
 
@@ -263,14 +263,14 @@ Partial Public Class MainWindow
             _GoodTextBlock.Inlines.Clear()
             _Text = New Run
             ' SetCount is converted to text implicitly.
-            _Text.Text = currentOrder.SetCount
+            _Text.Text = stCurrentGood.SetCount
 
             _Text2 = New Run
 
             ' Unit 1 in English puts the label before the count. Every other case puts the count
             ' first. Any _UnitID other than 1 is labelled as unit 2.
             If _UnitID = 1 Then
-                If currentKioskInfo.LanguageMode = LanguageModes.En Then
+                If Config.Language = Languages.En Then
                     _Text2.Text = "(1) "
                     _Text.FontSize = 24 * ScreenScale.WidthRatio
                     _Text2.FontSize = 17 * ScreenScale.WidthRatio
@@ -288,7 +288,7 @@ Partial Public Class MainWindow
                 End If
 
             Else
-                If currentKioskInfo.LanguageMode = LanguageModes.En Then
+                If Config.Language = Languages.En Then
                     _Text2.Text = "(2) "
                     _Text.FontSize = 24 * ScreenScale.WidthRatio
                     _Text2.FontSize = 14 * ScreenScale.WidthRatio
@@ -310,11 +310,11 @@ Partial Public Class MainWindow
 
             ' The gift icon appears only when there is a gift history, using the same null or
             ' empty test as the price sum.
-            If currentOrder.GiftHistory IsNot Nothing AndAlso currentOrder.GiftHistory.Count > 0 Then
+            If stCurrentGood.GiftHistory IsNot Nothing AndAlso stCurrentGood.GiftHistory.Count > 0 Then
 
                 _BorderImage = New Image()
                 _BorderImageBitmap = New BitmapImage()
-                _BorderImageBitmap = ReadBitmapImage("\OrderPage\Gift.png", Rotation.Rotate0)
+                _BorderImageBitmap = LoadImage("\OrderPage\Gift.png", Rotation.Rotate0)
                 _BorderImage.Width = 50 * ScreenScale.WidthRatio
                 _BorderImage.Height = 40 * ScreenScale.HeightRatio
                 _BorderImage.Source = _BorderImageBitmap

@@ -188,8 +188,8 @@ Partial Public Class MainWindow
     End Sub
 
     ''' <summary>
-    ''' Adds a line to the basket: the good's code, name, price, count (kilos for a weight item),
-    ''' discount, tax and the options chosen with their prices.
+    ''' Adds a line to the basket (AddCurrentGoodToBasket): the good's code, name, price, count
+    ''' (kilos for a weight item), discount, tax and the options chosen with their prices.
     ''' </summary>
     Private Sub AddToBasket(ByVal _Code As Integer, ByVal _Name As String, ByVal _Price As Decimal, ByVal _Count As Decimal, ByVal _ByWeight As Boolean, ByVal _Discount As Decimal, ByVal _Tax As Decimal, ByVal _Options As List(Of ItemOption))
         Dim line As New c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee
@@ -202,7 +202,8 @@ Partial Public Class MainWindow
         line.c9f74ae424541aa3534825799ea83723a = CShort(_Discount)
         line.ce142246fe283a06cf1618ec38599fd46 = _Tax
         line.cc2d9e2ad302417bb3e44b196bb7406dc = _Options.Select(Function(o) New c37305d5e78dc1217ff6dc7284aa61855.c6ed0e2505af5371bc22b21aae59f94d3 With {.c4e3f06bec5137c3af0f78b1779474818 = o.ID, .c582e13d3c77db126587dbb5a136882e5 = o.Title, .c3fc189dfdee798c01dc55d4925f9b58a = CStr(o.Price)}).ToList()
-        theFoodCart.Add(line)
+        stCurrentGood = line
+        AddCurrentGoodToBasket()
         isGoodAdded = True
         AddedGoodsCount = theFoodCart.Count
         HintTitle = _Name
