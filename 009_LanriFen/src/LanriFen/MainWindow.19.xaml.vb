@@ -116,7 +116,7 @@ Partial Public Class MainWindow
 
                 ' Each cell gets either a touch handler or a mouse handler, never both, depending
                 ' on this flag.
-                If A.c37305d5e78dc1217ff6dc7284aa61855.c338e27458eb3e63025f8f1e2c278c1e8 Then
+                If IsTouchScreen Then
                     AddHandler buttonRect.TouchDown, AddressOf bn
                 Else
                     AddHandler buttonRect.MouseDown, AddressOf bo
@@ -229,13 +229,13 @@ Partial Public Class MainWindow
             ' Only the retry image and the again image receive input handlers here. The close
             ' image gets none.
             If errorType = 1 Then
-                If A.c37305d5e78dc1217ff6dc7284aa61855.c338e27458eb3e63025f8f1e2c278c1e8 Then
+                If IsTouchScreen Then
                     AddHandler img.TouchDown, AddressOf bp
                 Else
                     AddHandler img.MouseDown, AddressOf bq
                 End If
             Else
-                If A.c37305d5e78dc1217ff6dc7284aa61855.c338e27458eb3e63025f8f1e2c278c1e8 Then
+                If IsTouchScreen Then
                     AddHandler img.TouchDown, AddressOf br
                 Else
                     AddHandler img.MouseDown, AddressOf bs
@@ -273,13 +273,13 @@ Partial Public Class MainWindow
             img.Margin = New Thickness(173 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
             Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
             If errorType = 1 Then
-                If A.c37305d5e78dc1217ff6dc7284aa61855.c338e27458eb3e63025f8f1e2c278c1e8 Then
+                If IsTouchScreen Then
                     AddHandler img.TouchDown, AddressOf bt
                 Else
                     AddHandler img.MouseDown, AddressOf bu
                 End If
             Else
-                If A.c37305d5e78dc1217ff6dc7284aa61855.c338e27458eb3e63025f8f1e2c278c1e8 Then
+                If IsTouchScreen Then
                     AddHandler img.TouchDown, AddressOf bv
                 Else
                     AddHandler img.MouseDown, AddressOf bw
