@@ -92,6 +92,10 @@ Public Module Globals
         ''' Whether a basket line shows the gift card its good earns.
         ''' </summary>
         Public GiftCardEnabled As Boolean
+        ''' <summary>
+        ''' Whether the nested categories' menu shows each category's shadow picture.
+        ''' </summary>
+        Public Kaleed_Active As Boolean
     End Class
 
     ''' <summary>

@@ -28,19 +28,19 @@ Partial Public Class MainWindow
             ' the whole panel.
             MarginTop = DefaultMarginTop
             If AppConfig.Layout = LayoutModes.Portrait Then
-                MarginTop = Convert.ToInt32(475 * ZoomRatio.Y)
+                MarginTop = Convert.ToInt32(475 * ScreenScale.HeightRatio)
             End If
 
             MainGrid = New Grid()
-            MainGrid.Width = PageWidth
-            MainGrid.Height = PageHeight
+            MainGrid.Width = ScreenWidth
+            MainGrid.Height = ScreenHeight
             Dim Banner1 As Image = New Image()
 
-            If AppConfig.Layout = LayoutModes.Landscape Then logoWidth = Convert.ToInt32(70 * ZoomRatio.X)
-            If AppConfig.Layout = LayoutModes.Portrait Then logoHeight = Convert.ToInt32(150 * ZoomRatio.X)
+            If AppConfig.Layout = LayoutModes.Landscape Then logoWidth = Convert.ToInt32(70 * ScreenScale.WidthRatio)
+            If AppConfig.Layout = LayoutModes.Portrait Then logoHeight = Convert.ToInt32(150 * ScreenScale.WidthRatio)
             MainGrid.VerticalAlignment = Windows.VerticalAlignment.Top
             MainGrid.HorizontalAlignment = Windows.HorizontalAlignment.Center
-            MainGrid.Margin = New Thickness(30 * ZoomRatio.X, 0, 0, 0)
+            MainGrid.Margin = New Thickness(30 * ScreenScale.WidthRatio, 0, 0, 0)
 
             MainCanvas.Children.Remove(MainGrid)
             Dim s As Integer = MainCanvas.Children.Add(MainGrid)
@@ -48,8 +48,8 @@ Partial Public Class MainWindow
             Banner1 = New Image()
             Banner1.Name = "Banner"
             Dim bitmapImage1 As BitmapImage = LoadImage("resources\BoardBG.png", 0)
-            Banner1.Width = PageWidth
-            Banner1.Height = PageHeight
+            Banner1.Width = ScreenWidth
+            Banner1.Height = ScreenHeight
             Banner1.Stretch = System.Windows.Media.Stretch.Fill
             Banner1.Source = bitmapImage1
             Banner1.Margin = New Thickness(0, 0, 0, 0)
@@ -77,7 +77,7 @@ Partial Public Class MainWindow
             Logo.Width = bitmapImage1.PixelWidth : PixelWidth2 = Logo.Width
             Logo.Height = bitmapImage1.PixelHeight
             Logo.Source = bitmapImage1
-            Logo.Margin = New Thickness(0, MarginTop + 27 * ZoomRatio.Y, 0, 0)
+            Logo.Margin = New Thickness(0, MarginTop + 27 * ScreenScale.HeightRatio, 0, 0)
 
             Dim Logo2 As Image = New Image()
             bitmapImage1 = LoadImage("resources\NewPriceBox.png", 0)
@@ -87,10 +87,10 @@ Partial Public Class MainWindow
             Logo2.Height = bitmapImage1.PixelHeight
             Logo2.Source = bitmapImage1
             Logo2.VerticalAlignment = Windows.VerticalAlignment.Top
-            ' The left margin is negated. With ZoomRatio.X = 1, PageWidth = 1080, icon 600 and box
+            ' The left margin is negated. With ScreenScale.WidthRatio = 1, ScreenWidth = 1080, icon 600 and box
             ' 400: 1000 is not above 1130, so the left margin is -(600 + 55) = -655. With icon 800
             ' the sum of 1200 is above 1130, so the box is pinned at -(1080 - 400 + 50) = -730.
-            Logo2.Margin = New Thickness(-If(PixelWidth2 + Logo2.Width > PageWidth + 50 * ZoomRatio.X, PageWidth - Logo2.Width + 50 * ZoomRatio.X, PixelWidth2 + 55 * ZoomRatio.X), MarginTop + 70 * ZoomRatio.Y, 0, 0)
+            Logo2.Margin = New Thickness(-If(PixelWidth2 + Logo2.Width > ScreenWidth + 50 * ScreenScale.WidthRatio, ScreenWidth - Logo2.Width + 50 * ScreenScale.WidthRatio, PixelWidth2 + 55 * ScreenScale.WidthRatio), MarginTop + 70 * ScreenScale.HeightRatio, 0, 0)
 
             MainGrid.Children.Add(Logo2)
 
@@ -99,7 +99,7 @@ Partial Public Class MainWindow
 
             ' When EN is set only touch input is wired, otherwise only mouse input. This pattern
             ' repeats for every interactive element.
-            If EN Then
+            If IsTouchScreen Then
                 AddHandler Logo2.TouchDown, AddressOf PriceBox_TouchDown
             Else
                 AddHandler Logo2.MouseDown, AddressOf PriceBox_MouseDown
@@ -119,13 +119,13 @@ Partial Public Class MainWindow
                     ' PicsCountType.One gets a tall 200x475 frame at MarginTop. Any other value
                     ' gets a wide 493x300 frame lowered by 175.
                     If goods(orderId)(ctr).PicsCount = PicsCountType.One Then
-                        videoDesign.Width = 200 * ZoomRatio.X
-                        videoDesign.Height = 475 * ZoomRatio.Y
+                        videoDesign.Width = 200 * ScreenScale.WidthRatio
+                        videoDesign.Height = 475 * ScreenScale.HeightRatio
                         videoDesign.Margin = New Thickness(0, MarginTop + 3 + 0, 0, 0)
                     Else
-                        videoDesign.Width = 493 * ZoomRatio.X
-                        videoDesign.Height = 300 * ZoomRatio.Y
-                        videoDesign.Margin = New Thickness(0, MarginTop + 3 + 175 * ZoomRatio.Y, 0, 0)
+                        videoDesign.Width = 493 * ScreenScale.WidthRatio
+                        videoDesign.Height = 300 * ScreenScale.HeightRatio
+                        videoDesign.Margin = New Thickness(0, MarginTop + 3 + 175 * ScreenScale.HeightRatio, 0, 0)
                     End If
                     Dim animScr As Integer = MainGrid.Children.Add(videoDesign)
                     CorrectRatio = 0.01D
@@ -145,7 +145,7 @@ Partial Public Class MainWindow
                         'Load media from timeline into player
                         player.Clock = mediaClock
                         'Create videoDrawing and assign play to it
-                        videoDrawing.Rect = New Rect(0, 0, 300 * ZoomRatio.X, 200 * ZoomRatio.Y)
+                        videoDrawing.Rect = New Rect(0, 0, 300 * ScreenScale.WidthRatio, 200 * ScreenScale.HeightRatio)
                         videoDrawing.Player = player
 
                         Dim vidBrush As DrawingBrush = New DrawingBrush(videoDrawing)
@@ -159,8 +159,8 @@ Partial Public Class MainWindow
                     mediaClock.Controller.Begin()
                 Else
                     Dim ScreenShot As Image = New Image()
-                    ScreenShot.Width = 613 * ZoomRatio.X
-                    ScreenShot.Height = 475 * ZoomRatio.Y
+                    ScreenShot.Width = 613 * ScreenScale.WidthRatio
+                    ScreenShot.Height = 475 * ScreenScale.HeightRatio
 
                     If File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Advertises\" & item & "\ScreenShot.jpg") Then
                         bitmapImage1 = LoadImage("Advertises\" & item & "\ScreenShot.jpg", 0)
@@ -170,13 +170,13 @@ Partial Public Class MainWindow
                     ScreenShot.Source = bitmapImage1
 
                     If goods(orderId)(ctr).PicsCount = PicsCountType.One Then
-                        ScreenShot.Width = 200 * ZoomRatio.X
-                        ScreenShot.Height = 475 * ZoomRatio.Y
+                        ScreenShot.Width = 200 * ScreenScale.WidthRatio
+                        ScreenShot.Height = 475 * ScreenScale.HeightRatio
                         ScreenShot.Margin = New Thickness(0, MarginTop + 3 + 0, 0, 0)
                     Else
-                        ScreenShot.Width = 493 * ZoomRatio.X
-                        ScreenShot.Height = 300 * ZoomRatio.Y
-                        ScreenShot.Margin = New Thickness(0, MarginTop + 3 + 175 * ZoomRatio.Y, 0, 0)
+                        ScreenShot.Width = 493 * ScreenScale.WidthRatio
+                        ScreenShot.Height = 300 * ScreenScale.HeightRatio
+                        ScreenShot.Margin = New Thickness(0, MarginTop + 3 + 175 * ScreenScale.HeightRatio, 0, 0)
                     End If
                     ScreenShot.VerticalAlignment = Windows.VerticalAlignment.Top
                     ' The screenshot passes taps through to whatever lies beneath it.
@@ -195,14 +195,14 @@ Partial Public Class MainWindow
             Banner2.Source = bitmapImage1
             Banner2.VerticalAlignment = Windows.VerticalAlignment.Top
             ' Unlike the price box, this left margin is positive and uses unscaled 30 and -40.
-            ' Icon 600, tag 300 and PageWidth 1080 give 560. Icon 900 gives 1200 > 1110, so 1080 -
+            ' Icon 600, tag 300 and ScreenWidth 1080 give 560. Icon 900 gives 1200 > 1110, so 1080 -
             ' 300 + 30 = 810.
-            Banner2.Margin = New Thickness(If((Banner2.Width + PixelWidth2 > PageWidth + 30), PageWidth - Banner2.Width + 30, PixelWidth2 - 40), MarginTop + 80 * ZoomRatio.Y, 0, 0)
+            Banner2.Margin = New Thickness(If((Banner2.Width + PixelWidth2 > ScreenWidth + 30), ScreenWidth - Banner2.Width + 30, PixelWidth2 - 40), MarginTop + 80 * ScreenScale.HeightRatio, 0, 0)
             Dim animV As Integer = MainGrid.Children.Add(Banner2)
 
             CustomAnimation(Banner2, Banner2.Margin.Left, Banner2.Margin.Top, 1, 0, 1, 0.5, Image.OpacityProperty, False, Nothing, 0.2D, -1, 0, True)
 
-            If EN Then
+            If IsTouchScreen Then
                 AddHandler Banner2.TouchDown, AddressOf PriceTag_TouchDown
             Else
                 AddHandler Banner2.MouseDown, AddressOf PriceTag_MouseDown
@@ -221,11 +221,11 @@ Partial Public Class MainWindow
                 PriceKolFar.Width = bitmapImage1.PixelWidth
                 PriceKolFar.Height = bitmapImage1.PixelHeight + 3
                 PriceKolFar.Source = bitmapImage1
-                PriceKolFar.Margin = New Thickness(-Me.Width * 0.5, MarginTop + 400 * ZoomRatio.Y, 0, 0)
+                PriceKolFar.Margin = New Thickness(-Me.Width * 0.5, MarginTop + 400 * ScreenScale.HeightRatio, 0, 0)
                 PriceKolFar.VerticalAlignment = Windows.VerticalAlignment.Top
                 PriceKolFar.HorizontalAlignment = Windows.HorizontalAlignment.Center
                 Dim animKfar As Integer = MainGrid.Children.Add(PriceKolFar)
-                If EN Then
+                If IsTouchScreen Then
                     AddHandler PriceKolFar.TouchDown, AddressOf PriceKolFar_TouchDown
                 Else
                     AddHandler PriceKolFar.MouseDown, AddressOf PriceKolFar_MouseDown
@@ -241,11 +241,11 @@ Partial Public Class MainWindow
             ProductName = New TextBox()
             ProductName.TextWrapping = TextWrapping.NoWrap
             ProductName.Text = CurrentGood.Name
-            ProductName.Width = 750 * ZoomRatio.X
+            ProductName.Width = 750 * ScreenScale.WidthRatio
             If Config.Language = Languages.En Then
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyleTitle"), Style)
-                ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFont)
-                ProductName.FontSize = 38 * ZoomRatio.X
+                ProductName.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
+                ProductName.FontSize = 38 * ScreenScale.WidthRatio
                 ' The bitmap exists only to get a System.Drawing Graphics for measuring. Its 2200
                 ' height plays no part.
                 Dim bmp As New System.Drawing.Bitmap(CInt(ProductName.Width), 2200)
@@ -272,8 +272,8 @@ Partial Public Class MainWindow
 
             Else
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyle"), Style)
-                ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFontFarsi)
-                ProductName.FontSize = 47.49 * ZoomRatio.X
+                ProductName.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
+                ProductName.FontSize = 47.49 * ScreenScale.WidthRatio
                 Dim bmp As New System.Drawing.Bitmap(CInt(ProductName.Width), 2200)
                 Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
                 Dim font As System.Drawing.Font
@@ -294,7 +294,7 @@ Partial Public Class MainWindow
             End If
             ProductName.TextAlignment = TextAlignment.Center
             ProductName.HorizontalAlignment = Windows.HorizontalAlignment.Center
-            ProductName.Margin = New Thickness(0, MarginTop + 46 * ZoomRatio.Y, 0, 0)
+            ProductName.Margin = New Thickness(0, MarginTop + 46 * ScreenScale.HeightRatio, 0, 0)
             ProductName.IsHitTestVisible = False
             Dim animpn As Integer = MainGrid.Children.Add(ProductName)
 
@@ -303,27 +303,27 @@ Partial Public Class MainWindow
             ProductName = New TextBox()
             If Config.Language = Languages.En Then
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyleTitle"), Style)
-                ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFont)
+                ProductName.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
 
                 If Not CurrentGood.DescEN Is Nothing AndAlso CurrentGood.DescEN.Replace(" ", "") <> "" Then
                     ProductName.Text = ""
                 Else
                     ProductName.Text = ""
                 End If
-                ProductName.FontSize = 28 * ZoomRatio.X
-                ProductName.Margin = New Thickness(0, MarginTop + 421 * ZoomRatio.Y, 0, 0)
+                ProductName.FontSize = 28 * ScreenScale.WidthRatio
+                ProductName.Margin = New Thickness(0, MarginTop + 421 * ScreenScale.HeightRatio, 0, 0)
             Else
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyle"), Style)
-                ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFontFarsi)
+                ProductName.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
                 If Not CurrentGood.DescEN Is Nothing AndAlso CurrentGood.DescEN.Replace(" ", "") <> "" Then
                     ProductName.Text = ""
                 ElseIf CurrentGood.InventoryDetails.Length > 0 Then
                     ProductName.Text = "رایگان"
                 End If
-                ProductName.FontSize = 38 * ZoomRatio.X
-                ProductName.Margin = New Thickness(0, MarginTop + 465 * ZoomRatio.Y, 0, 0)
+                ProductName.FontSize = 38 * ScreenScale.WidthRatio
+                ProductName.Margin = New Thickness(0, MarginTop + 465 * ScreenScale.HeightRatio, 0, 0)
             End If
-            ProductName.Width = 590 * ZoomRatio.X
+            ProductName.Width = 590 * ScreenScale.WidthRatio
             ProductName.TextAlignment = TextAlignment.Left
             ProductName.TextWrapping = TextWrapping.Wrap
             ProductName.IsHitTestVisible = False
@@ -332,13 +332,13 @@ Partial Public Class MainWindow
             ProductName = New TextBox()
             If Config.Language = Languages.En Then
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyleTitle"), Style)
-                ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFont)
-                ProductName.FontSize = 18 * ZoomRatio.X
+                ProductName.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
+                ProductName.FontSize = 18 * ScreenScale.WidthRatio
 
             Else
                 ProductName.Style = TryCast(Me.FindResource("TxtBoxStyle"), Style)
-                ProductName.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFontFarsi)
-                ProductName.FontSize = 20 * ZoomRatio.X
+                ProductName.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
+                ProductName.FontSize = 20 * ScreenScale.WidthRatio
             End If
 
             ' Either the description or the contents are shown, never both. Contents are joined
@@ -354,19 +354,19 @@ Partial Public Class MainWindow
                 Next
 
                 ' iconWidth is only set in the contents branch. It narrows the box by 150 *
-                ' ZoomRatio.X so it clears the old-price box.
+                ' ScreenScale.WidthRatio so it clears the old-price box.
                 If Not CurrentGood.Price2 Is Nothing AndAlso CurrentGood.Price2.Length <> 0 Then
-                    iconWidth = Convert.ToInt32(150 * ZoomRatio.X)
+                    iconWidth = Convert.ToInt32(150 * ScreenScale.WidthRatio)
                 End If
             End If
-            ProductName.Width = 590 * ZoomRatio.X - iconWidth
-            ProductName.Height = 200 * ZoomRatio.Y
+            ProductName.Width = 590 * ScreenScale.WidthRatio - iconWidth
+            ProductName.Height = 200 * ScreenScale.HeightRatio
 
             ' The height is fixed at 200, so longer text scrolls instead of growing the panel.
             ProductName.VerticalScrollBarVisibility = ScrollBarVisibility.Auto
 
             ProductName.VerticalAlignment = Windows.VerticalAlignment.Top
-            ProductName.Margin = New Thickness(0, MarginTop + 515 * ZoomRatio.Y, 0, 0)
+            ProductName.Margin = New Thickness(0, MarginTop + 515 * ScreenScale.HeightRatio, 0, 0)
             ProductName.TextAlignment = TextAlignment.Left
             ProductName.TextWrapping = TextWrapping.Wrap
             ProductName.IsHitTestVisible = False
@@ -376,39 +376,39 @@ Partial Public Class MainWindow
             ProductPrice = New TextBlock()
             If Config.Language = Languages.En Then
                 ProductPrice.Style = TryCast(Me.FindResource("TxtbckLockStyleEn"), Style)
-                ProductPrice.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFontEn)
+                ProductPrice.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
             Else
                 ProductPrice.Style = TryCast(Me.FindResource("TxtbckLockStyle"), Style)
-                ProductPrice.FontFamily = New System.Windows.Media.FontFamily(AppConfig.PerFontPrice)
+                ProductPrice.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
             End If
             Dim TumanRun As Documents.Run = New Documents.Run()
             ' Price 1,250,000 with DamanatRate 20 and TomanCoefficient 10 gives 1,250,000 * 0.8 /
             ' 10 = 100,000, shown as "100,000". "#,#" rounds away fractions, and a zero result
             ' shows no digits.
-            TumanRun.Text = (CurrentGood.Price * (1 - CurrentGood.DamanatRate / 100) / TomanCoefficient).ToString("#,#")
+            TumanRun.Text = (CurrentGood.Price * (1 - CurrentGood.DamanatRate / 100) / MoneyUnitDivider).ToString("#,#")
 
 
             Dim Tuman As Documents.Run = New Documents.Run()
             If Config.Language = Languages.En Then
-                Tuman.Text = CurrencyTitleEn
-                TumanRun.FontSize = 35.84 * ZoomRatio.X
-                Tuman.FontSize = 28.78 * ZoomRatio.X
+                Tuman.Text = MoneyUnitShortName
+                TumanRun.FontSize = 35.84 * ScreenScale.WidthRatio
+                Tuman.FontSize = 28.78 * ScreenScale.WidthRatio
             Else
-                Tuman.Text = CurrencyTitle
-                TumanRun.FontSize = 35.84 * ZoomRatio.X
-                Tuman.FontSize = 28.78 * ZoomRatio.X
+                Tuman.Text = MoneyUnitName
+                TumanRun.FontSize = 35.84 * ScreenScale.WidthRatio
+                Tuman.FontSize = 28.78 * ScreenScale.WidthRatio
             End If
             ProductPrice.Inlines.Add(TumanRun)
             ProductPrice.Inlines.Add(Tuman)
 
-            ProductPrice.Width = 674 * ZoomRatio.X
+            ProductPrice.Width = 674 * ScreenScale.WidthRatio
             ProductPrice.TextAlignment = TextAlignment.Center
             ProductPrice.HorizontalAlignment = Windows.HorizontalAlignment.Center
 
             If Config.Language = Languages.En Then
-                ProductPrice.Margin = New Thickness(0, MarginTop + 128 * ZoomRatio.X, 0, 0)
+                ProductPrice.Margin = New Thickness(0, MarginTop + 128 * ScreenScale.WidthRatio, 0, 0)
             Else
-                ProductPrice.Margin = New Thickness(0, MarginTop + 114 * ZoomRatio.X, 0, 0)
+                ProductPrice.Margin = New Thickness(0, MarginTop + 114 * ScreenScale.WidthRatio, 0, 0)
 
             End If
 

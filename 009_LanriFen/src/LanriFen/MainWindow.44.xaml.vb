@@ -7,6 +7,10 @@ Partial Public Class MainWindow
     ''' </summary>
     Private Class CanGroupings
         Public Categories As String()
+        ''' <summary>
+        ''' The group's own name, which its categories' names begin with.
+        ''' </summary>
+        Public cFarsiName As String
     End Class
 
     ''' <summary>

@@ -199,6 +199,34 @@ Partial Public Class MainWindow
 
 #End Region
 
+#Region "The nested categories' menu (CreateGoodMenu)"
+
+    ''' <summary>
+    ''' The categories that hold nested ones, and each one's nested categories (parallel to
+    ''' them): its code, Persian name, price and discount, and whether its button is pressed.
+    ''' </summary>
+    Private Enum ListenerStates
+        Released
+        Pressed
+    End Enum
+
+    Private Structure NestedCategory
+        Public Name As String
+    End Structure
+
+    Private Structure NestedGroup
+        Public cNestedCode As String
+        Public cFarsiName As String
+        Public fPrice As Decimal
+        Public fDisount As Decimal
+        Public ListenerState As ListenerStates
+    End Structure
+
+    Dim AllTheCategories_CAN As NestedCategory() = New NestedCategory() {}
+    Dim AllTheNested_CAN As NestedGroup()() = New NestedGroup()() {}
+
+#End Region
+
 #Region "The good groups' list (Good_Load)"
 
     ''' <summary>
