@@ -32,10 +32,10 @@ Partial Public Class MainWindow
         Try
 
             Dim ObjImageSource1 As New BitmapImage()
-            If (CountRowGroup > 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa) Or (CountRowGroup <= 8 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Ar) Or (CountRowGroup > 8 And Not GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa) Then
-                ObjImageSource1 = ConvertImageBitmap2ImageSourcePic(GetFileImageApplicationFromMemory(ListImageApplication, 17805), Rotation.Rotate0)
+            If (CountRowGroup > 6 And Config.Language = Languages.Fa) Or (CountRowGroup <= 8 And Config.Language = Languages.Ar) Or (CountRowGroup > 8 And Not Config.Language = Languages.Fa) Then
+                ObjImageSource1 = LoadImage(GetFileImageApplicationFromMemory(ListImageApplication, 17805), Rotation.Rotate0)
             Else
-                ObjImageSource1 = ConvertImageBitmap2ImageSourcePic(GetFileImageApplicationFromMemory(ListImageApplication, 17850), Rotation.Rotate0)
+                ObjImageSource1 = LoadImage(GetFileImageApplicationFromMemory(ListImageApplication, 17850), Rotation.Rotate0)
             End If
 
             Dim img As New Image()
@@ -50,7 +50,7 @@ Partial Public Class MainWindow
 
             ' Only Farsi caps the first row, at 6 tiles. Tiles past the cap go to a second row. In
             ' other languages every tile shares one row.
-            If GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa Then
+            If Config.Language = Languages.Fa Then
                 If CountRowInPage > 6 Then
                     CountRowInPage = 6
                 End If
@@ -63,7 +63,7 @@ Partial Public Class MainWindow
             CanvasSelectedBook.Name = "CanvasSelectedBook"
             CanvasSelectedBook.VerticalAlignment = Windows.VerticalAlignment.Top
             CanvasSelectedBook.HorizontalAlignment = HorizontalAlignment.Left
-            If GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Ar AndAlso ListMenuBarItems.Count > 0 Then
+            If Config.Language = Languages.Ar AndAlso ListMenuBarItems.Count > 0 Then
                 CanvasSelectedBook.Margin = New Thickness(-OffsetLeftCanvas / 2, 0, 0, 0)
             Else
                 CanvasSelectedBook.Margin = New Thickness(0, 0, 0, 0)
@@ -74,11 +74,11 @@ Partial Public Class MainWindow
             img = New Image()
             img.Name = "imgRight"
             ObjImageSource3 = New BitmapImage()
-            ObjImageSource3 = ConvertImageBitmap2ImageSourcePic(GetImageInTextPath() & Convert.ToChar(7) & "6.png", Rotation.Rotate0)
+            ObjImageSource3 = LoadImage(GetImageInTextPath() & Convert.ToChar(7) & "6.png", Rotation.Rotate0)
 
             'General Style Image
             img.Stretch = Stretch.Fill
-            img.Width = AppWidth
+            img.Width = ScreenWidth
             ' رکتانگلی
             img.Height = ObjImageSource3.PixelHeight
             img.Source = ObjImageSource3
@@ -96,14 +96,14 @@ Partial Public Class MainWindow
                 txt.Text = StructImageSelectBookFavorite(GroupIndex)(key).Name
 
                 ''Gradient Text Box hame
-                If GetTicketsCurrentStyleTickets.TicketsLanguage = EnTicketsLanguage.En Then
+                If Config.Language = Languages.En Then
                     txt.Style = TryCast(FindResource("ButtonTextBoxEn2"), Style)
-                    txt.FontFamily = New System.Windows.Media.FontFamily(GetTicketsCurrentStyleTickets.FontNameEn)
-                    txt.FontSize = 22 * MainWindowBorderPadding.CoefficientWidth
+                    txt.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
+                    txt.FontSize = 22 * ScreenScale.WidthRatio
                 Else
                     txt.Style = TryCast(FindResource("ButtonTextBox"), Style)
-                    txt.FontFamily = New System.Windows.Media.FontFamily(GetTicketsCurrentStyleTickets.FontName)
-                    txt.FontSize = 22 * MainWindowBorderPadding.CoefficientWidth
+                    txt.FontFamily = New System.Windows.Media.FontFamily(Config.FontName)
+                    txt.FontSize = 22 * ScreenScale.WidthRatio
                 End If
 
                 txt.VerticalAlignment = Windows.VerticalAlignment.Top
@@ -146,25 +146,25 @@ Partial Public Class MainWindow
                 imgEn.Name = "imgBought_" + CStr(key)
                 ObjImageSource3 = New BitmapImage
 
-                ObjImageSource3 = ConvertImageBitmap2ImageSourcePic(GetImageInTextPath() & Convert.ToChar(7) & StructImageSelectBookFavorite(GroupIndex)(key).ImageNameCategoryGroup, Rotation.Rotate0)
+                ObjImageSource3 = LoadImage(GetImageInTextPath() & Convert.ToChar(7) & StructImageSelectBookFavorite(GroupIndex)(key).ImageNameCategoryGroup, Rotation.Rotate0)
 
                 ' Tile width depends on tile count and language. With CoefficientWidth 1: 170
                 ' gives a 170x170 tile, 151 gives 151x151, and 134 gives 134x100.5 (3:4).
-                If (CountRowGroup <= 5 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa) Or (CountRowGroup <= 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.En) Then
-                    txt.Width = 170 * MainWindowBorderPadding.CoefficientWidth
-                    img.Width = 170 * MainWindowBorderPadding.CoefficientWidth
+                If (CountRowGroup <= 5 And Config.Language = Languages.Fa) Or (CountRowGroup <= 6 And Config.Language = Languages.En) Then
+                    txt.Width = 170 * ScreenScale.WidthRatio
+                    img.Width = 170 * ScreenScale.WidthRatio
                     img.Height = img.Width
-                ElseIf ((CountRowGroup <= 6 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa) OrElse (CountRowGroup <= 8 And GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.En)) Then
-                    txt.Width = 134 * MainWindowBorderPadding.CoefficientWidth
-                    img.Width = 134 * MainWindowBorderPadding.CoefficientWidth
+                ElseIf ((CountRowGroup <= 6 And Config.Language = Languages.Fa) OrElse (CountRowGroup <= 8 And Config.Language = Languages.En)) Then
+                    txt.Width = 134 * ScreenScale.WidthRatio
+                    img.Width = 134 * ScreenScale.WidthRatio
                     img.Height = (img.Width * 3) / 4
-                ElseIf CountRowGroup <= 12 And Not GetTicketsCurrentStyleTickets.CurrentLanguage = Languages.Fa Then
-                    txt.Width = 151 * MainWindowBorderPadding.CoefficientWidth
-                    img.Width = 151 * MainWindowBorderPadding.CoefficientWidth
+                ElseIf CountRowGroup <= 12 And Not Config.Language = Languages.Fa Then
+                    txt.Width = 151 * ScreenScale.WidthRatio
+                    img.Width = 151 * ScreenScale.WidthRatio
                     img.Height = img.Width
                 Else
-                    txt.Width = 134 * MainWindowBorderPadding.CoefficientWidth
-                    img.Width = 134 * MainWindowBorderPadding.CoefficientWidth
+                    txt.Width = 134 * ScreenScale.WidthRatio
+                    img.Width = 134 * ScreenScale.WidthRatio
                     img.Height = (img.Width * 3) / 4
                 End If
 
@@ -187,7 +187,7 @@ Partial Public Class MainWindow
                     UserImage.Height = UserImage.Height / 2
                     img.Height = img.Height / 2
 
-                    imgEn.Source = ConvertImageBitmap2ImageSourcePic(GetImageInTextPath() & Convert.ToChar(7) & "20.png", Rotation.Rotate0)
+                    imgEn.Source = LoadImage(GetImageInTextPath() & Convert.ToChar(7) & "20.png", Rotation.Rotate0)
                     imgEn.Opacity = 0
                     imgEn.Stretch = Stretch.UniformToFill
                 End If
@@ -195,10 +195,10 @@ Partial Public Class MainWindow
                 If key > CountRowInPage - 1 Then
 
                     ' spaceTop is used as the left margin. The row is centred and filled from the
-                    ' right. Example: AppWidth 1920, 6 tiles 170 wide, separators 20 wide. The row
+                    ' right. Example: ScreenWidth 1920, 6 tiles 170 wide, separators 20 wide. The row
                     ' is 6*170+5*20 = 1120, so its right edge is (1920+1120)/2 = 1520. Key 0 sits
                     ' at 1350 and key 1 at 1160.
-                    Dim spaceTop As Integer = CInt(((AppWidth) + ((CountRowInGroup - CountRowInPage) * img.Width) + (((CountRowInGroup - CountRowInPage) - 1) * UserImage.Width)) / 2 - ((((key - CountRowInPage) + 1) * img.Width) + ((key - CountRowInPage) * UserImage.Width)))
+                    Dim spaceTop As Integer = CInt(((ScreenWidth) + ((CountRowInGroup - CountRowInPage) * img.Width) + (((CountRowInGroup - CountRowInPage) - 1) * UserImage.Width)) / 2 - ((((key - CountRowInPage) + 1) * img.Width) + ((key - CountRowInPage) * UserImage.Width)))
 
                     ' The image bottom lines up 5 below the separator bottom. The text starts at
                     ' the separator top.
@@ -212,7 +212,7 @@ Partial Public Class MainWindow
                     End If
                 Else
 
-                    Dim spaceTop As Integer = CInt(((AppWidth) + (CountRowInPage * img.Width) + ((CountRowInPage - 1) * UserImage.Width)) / 2 - ((((key) + 1) * img.Width) + (key * UserImage.Width)))
+                    Dim spaceTop As Integer = CInt(((ScreenWidth) + (CountRowInPage * img.Width) + ((CountRowInPage - 1) * UserImage.Width)) / 2 - ((((key) + 1) * img.Width) + (key * UserImage.Width)))
                     ' Top = spaceFirstRow + UserImage.Height - img.Height + 5, so images of
                     ' different heights share one bottom edge.
                     img.Margin = New Thickness(spaceTop, spaceFirstRow + UserImage.Height - img.Height + 5 + UpperSpaceTickets, 0, 0)
@@ -240,7 +240,7 @@ Partial Public Class MainWindow
 
                 ' Tag carries the ProductID. Touch screens listen for TouchDown only, other
                 ' screens for MouseDown only.
-                If EnableTouch = True Then
+                If IsTouchScreen Then
                     AddHandler img.TouchDown, AddressOf OpenSelectedBook
                     AddHandler imgEn.TouchDown, AddressOf OpenSelectedBook
 

@@ -56,7 +56,7 @@ Partial Public Class MainWindow
             LinkImage.Margin = New Thickness(0, 0, 0, 0)
             LinkImage.Width = ScreenWidth
             LinkImage.Stretch = System.Windows.Media.Stretch.Fill
-            LinkImage.Height = 50 * screenScale.cbDefaultHeight
+            LinkImage.Height = 50 * ScreenScale.HeightRatio
             LinkImage.VerticalAlignment = VerticalAlignment.Top
             LinkImage.HorizontalAlignment = HorizontalAlignment.Left
             LinkImage.Visibility = Windows.Visibility.Visible
@@ -202,7 +202,7 @@ Partial Public Class MainWindow
                 ' The icon's top sits 1.5 icon heights below centre, less 40 scaled units. On a
                 ' 1080-pixel screen with a 100-pixel icon at scale 1, that is 540 + 150 - 40 =
                 ' 650.
-                imageLock.Margin = New Thickness(((ScreenWidth / 2) - (imageLock.Width / 2)), ((ScreenHeight / 2) + ((3 * imageLock.Height) / 2)) - (40 * screenScale.cbDefaultHeight), 0, 0)
+                imageLock.Margin = New Thickness(((ScreenWidth / 2) - (imageLock.Width / 2)), ((ScreenHeight / 2) + ((3 * imageLock.Height) / 2)) - (40 * ScreenScale.HeightRatio), 0, 0)
                 MainCanvas.Children.Add(imageLock)
                 imageLock.Visibility = Windows.Visibility.Visible
                 System.Windows.Controls.Panel.SetZIndex(imageLock, 10)
@@ -238,8 +238,8 @@ Partial Public Class MainWindow
 
             Dim hintText1 As TextBox = New TextBox()
             hintText1.[Name] = "hintText1"
-            hintText1.Width = 300 * screenScale.cbDefaultWidth
-            hintText1.Height = 40 * screenScale.cbDefaultHeight
+            hintText1.Width = 300 * ScreenScale.WidthRatio
+            hintText1.Height = 40 * ScreenScale.HeightRatio
             ' When language.languageList is set, this caption is empty and sits 5 scaled units
             ' lower than the Persian one.
             If (language.languageList) Then
@@ -254,7 +254,7 @@ Partial Public Class MainWindow
             hintText1.TextAlignment = TextAlignment.Right
             hintText1.Background = Brushes.Transparent
             hintText1.BorderBrush = Brushes.Transparent
-            hintText1.FontSize = 18 * screenScale.cbDefaultWidth
+            hintText1.FontSize = 18 * ScreenScale.WidthRatio
             hintText1.FontFamily = New FontFamily(language.font0)
             hintText1.Focusable = False
             hintText1.IsReadOnly = True
@@ -265,9 +265,9 @@ Partial Public Class MainWindow
 
             hintText1.Foreground = Brushes.Black
             If (language.languageList) Then
-                hintText1.Margin = New Thickness(3 * screenScale.cbDefaultWidth, 0, 0, 0)
+                hintText1.Margin = New Thickness(3 * ScreenScale.WidthRatio, 0, 0, 0)
             Else
-                hintText1.Margin = New Thickness(3 * screenScale.cbDefaultWidth, -5 * screenScale.cbDefaultHeight, 0, 0)
+                hintText1.Margin = New Thickness(3 * ScreenScale.WidthRatio, -5 * ScreenScale.HeightRatio, 0, 0)
             End If
 
             Dim listindex7 = TopCanvas.Children.Add(hintText1)
@@ -275,18 +275,18 @@ Partial Public Class MainWindow
 
             ' The caption boxes are kept in fields so their text can be changed after the screen
             ' is built.
-            Me.hintText = hintText1
+            Me.hintBoldText = hintText1
 
             hintText1 = New TextBox()
             hintText1.[Name] = "hintText"
-            hintText1.Width = 300 * screenScale.cbDefaultWidth
-            hintText1.Height = 40 * screenScale.cbDefaultHeight
+            hintText1.Width = 300 * ScreenScale.WidthRatio
+            hintText1.Height = 40 * ScreenScale.HeightRatio
             hintText1.Text = "پیام فیلم"
             hintText1.FlowDirection = FlowDirection.RightToLeft
             hintText1.TextAlignment = TextAlignment.Center
             hintText1.Background = Brushes.Transparent
             hintText1.BorderBrush = Brushes.Transparent
-            hintText1.FontSize = 20 * screenScale.cbDefaultWidth
+            hintText1.FontSize = 20 * ScreenScale.WidthRatio
             hintText1.FontFamily = New FontFamily("MS Sans Serif")
             hintText1.Focusable = False
             hintText1.IsReadOnly = True
@@ -296,7 +296,7 @@ Partial Public Class MainWindow
             hintText1.Foreground = Brushes.Black
             hintText1.VerticalAlignment = VerticalAlignment.Top
             hintText1.HorizontalAlignment = HorizontalAlignment.Left
-            hintText1.Margin = New Thickness((ScreenWidth / 2) - (hintText1.Width / 2), -5 * screenScale.cbDefaultHeight, 0, 0)
+            hintText1.Margin = New Thickness((ScreenWidth / 2) - (hintText1.Width / 2), -5 * ScreenScale.HeightRatio, 0, 0)
             Dim listindex8 = TopCanvas.Children.Add(hintText1)
             System.Windows.Controls.Panel.SetZIndex(hintText1, 10)
             hintTextHint = hintText1
@@ -310,14 +310,14 @@ Partial Public Class MainWindow
 
             hintText1 = New TextBox()
             hintText1.[Name] = "hintText"
-            hintText1.Width = 300 * screenScale.cbDefaultWidth
-            hintText1.Height = 40 * screenScale.cbDefaultHeight
+            hintText1.Width = 300 * ScreenScale.WidthRatio
+            hintText1.Height = 40 * ScreenScale.HeightRatio
             hintText1.Text = language.VideoNameVar
             hintText1.FlowDirection = FlowDirection.RightToLeft
             hintText1.TextAlignment = TextAlignment.Left
             hintText1.Background = Brushes.Transparent
             hintText1.BorderBrush = Brushes.Transparent
-            hintText1.FontSize = 18 * screenScale.cbDefaultWidth
+            hintText1.FontSize = 18 * ScreenScale.WidthRatio
             hintText1.FontFamily = New FontFamily(language.font0)
             hintText1.Focusable = False
             hintText1.IsReadOnly = True
@@ -330,7 +330,7 @@ Partial Public Class MainWindow
 
             ' This box is right-aligned with a 10-unit margin. At width 1920 and scale 1, its left
             ' edge is 1920 - 300 - 10 = 1610.
-            hintText1.Margin = New Thickness(ScreenWidth - hintText1.Width - (10 * screenScale.cbDefaultWidth), 0, 0, 0)
+            hintText1.Margin = New Thickness(ScreenWidth - hintText1.Width - (10 * ScreenScale.WidthRatio), 0, 0, 0)
 
             Dim listindex9 = TopCanvas.Children.Add(hintText1)
             System.Windows.Controls.Panel.SetZIndex(hintText1, 10)
