@@ -34,13 +34,13 @@ Partial Public Class MainWindow
                 ' Catch and leaves both buttons as they were. In GeneralFood mode items count in
                 ' pairs. For example, 7 items give Ceiling(3.5) = 4, and 10 / 3 gives Floor(3.33)
                 ' = 3, so 4 > 3 shows the button.
-                If Math.Ceiling(MenuItems.Count / 2) > Math.Floor(SelectFoodItemsCount / MaxVisibleMenuFoodlist) Then
+                If Math.Ceiling(Data.GoodType.Length / 2) > Math.Floor(SelectFoodItemsCount / MaxVisibleMenuFoodlist) Then
                     LeftState = Visibility.Visible
                 Else
                     LeftState = Visibility.Hidden
                 End If
             Else
-                If MenuItems.Count > Math.Floor(SelectFoodItemsCount / MaxVisibleMenuFoodlist) Then
+                If Data.GoodType.Length > Math.Floor(SelectFoodItemsCount / MaxVisibleMenuFoodlist) Then
                     LeftState = Visibility.Visible
                 Else
                     LeftState = Visibility.Hidden
@@ -88,13 +88,13 @@ Partial Public Class MainWindow
             ''''''''''''''''''''''''''''''''''''''''''''''''Setting Canvas'''''''''''''''''''''''''''''''''''''''''''''''''''''''
             MenuFoodList.Margin = New Thickness(Index_X, Index_Y, 0, 0)
             ''''''''''''''''''''''''''''''''''''''''''Setting Left Image Controls'''''''''''''''''''''''''''''''''''''''''''''''''
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_Menu & "background.png", Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_Menu & "background.png", Rotation.Rotate0)
             ' The image is sized from the bitmap's pixel dimensions and not scaled by sizer, while
             ' the margins below are scaled.
             MapFoodlistImageLeft.Width = Map_Food_List_Image_Left_Img.PixelWidth
             MapFoodlistImageLeft.Height = Map_Food_List_Image_Left_Img.PixelHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
-            MapFoodlistImageLeft.Margin = New Thickness(0, (70 * sizer.Y), 0, 0)
+            MapFoodlistImageLeft.Margin = New Thickness(0, (70 * ScreenScale.HeightRatio), 0, 0)
             MenuFoodList.Children.Add(MapFoodlistImageLeft)
             ' A Hidden element takes no part in hit testing, so this background receives no input
             ' until it is shown.
@@ -109,11 +109,11 @@ Partial Public Class MainWindow
             MapFoodlistImageLeft.Name = "content"
 
             Map_Food_List_Image_Left_Img = New BitmapImage
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_Menu & FirstMapFoodImgName & ".png", Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_Menu & FirstMapFoodImgName & ".png", Rotation.Rotate0)
             MapFoodlistImageLeft.Width = Map_Food_List_Image_Left_Img.PixelWidth
             MapFoodlistImageLeft.Height = Map_Food_List_Image_Left_Img.PixelHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
-            MapFoodlistImageLeft.Margin = New Thickness((10 * sizer.X), (75 * sizer.Y), 0, 0)
+            MapFoodlistImageLeft.Margin = New Thickness((10 * ScreenScale.WidthRatio), (75 * ScreenScale.HeightRatio), 0, 0)
             ' While hidden, this image does not receive the TouchDown or MouseDown handlers
             ' attached below.
             MapFoodlistImageLeft.Visibility = Visibility.Hidden
@@ -141,7 +141,7 @@ Partial Public Class MainWindow
 
             MapFoodlistImageLeft = New Windows.Controls.Image
             Map_Food_List_Image_Left_Img = New BitmapImage
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_Menu & "frame.png", Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_Menu & "frame.png", Rotation.Rotate0)
             MapFoodlistImageLeft.Width = Map_Food_List_Image_Left_Img.PixelWidth
             MapFoodlistImageLeft.Height = Map_Food_List_Image_Left_Img.PixelHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
@@ -154,7 +154,7 @@ Partial Public Class MainWindow
             MapFoodlistImageLeft = New Windows.Controls.Image
             Map_Food_List_Image_Left_Img = New BitmapImage
 
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_select, Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_select, Rotation.Rotate0)
             MapFoodlistImageLeft.Width = Map_Food_List_Image_Left_Img.PixelWidth
             MapFoodlistImageLeft.Height = Map_Food_List_Image_Left_Img.PixelHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
@@ -179,11 +179,11 @@ Partial Public Class MainWindow
             MapFoodlistImageLeft.Name = "content"
 
             Map_Food_List_Image_Left_Img = New BitmapImage
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_Menu & FirstMapFoodImgName & ".png", Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_Menu & FirstMapFoodImgName & ".png", Rotation.Rotate0)
             MapFoodlistImageLeft.Width = Map_Food_List_Image_Left_Img.PixelWidth
             MapFoodlistImageLeft.Height = Map_Food_List_Image_Left_Img.PixelHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
-            MapFoodlistImageLeft.Margin = New Thickness((10 * sizer.X), (9 * sizer.Y), 0, 0)
+            MapFoodlistImageLeft.Margin = New Thickness((10 * ScreenScale.WidthRatio), (9 * ScreenScale.HeightRatio), 0, 0)
             MenuFoodList.Children.Add(MapFoodlistImageLeft)
             If type = 1 Then
                 If IsTouchScreen Then
@@ -221,10 +221,10 @@ Partial Public Class MainWindow
 
             Dim FastFoodImageHeight As Integer
             Dim FastFoodImageWidth As Integer
-            ' The product is converted to Integer by rounding, so with sizer.X = 1.5, 61 × 1.5 =
+            ' The product is converted to Integer by rounding, so with ScreenScale.WidthRatio = 1.5, 61 × 1.5 =
             ' 91.5 becomes 92.
-            FastFoodImageWidth = (61 * sizer.X)
-            FastFoodImageHeight = (61 * sizer.Y)
+            FastFoodImageWidth = (61 * ScreenScale.WidthRatio)
+            FastFoodImageHeight = (61 * ScreenScale.HeightRatio)
 
             ' MyDispatcher has no declared type, so these calls bind late at run time. Invoke
             ' returns only after the food panel is hidden and the menu panel is shown, and this
@@ -237,7 +237,7 @@ Partial Public Class MainWindow
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''Setting Image Controls '''''''''''''''''''''''''''''''''''''''''''''''''''''
             MapFoodlistImageLeft = New Windows.Controls.Image
             Map_Food_List_Image_Left_Img = New BitmapImage
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_Menu + "FastFood.png", Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_Menu + "FastFood.png", Rotation.Rotate0)
             MapFoodlistImageLeft.Width = Map_Food_List_Image_Left_Img.PixelWidth
             MapFoodlistImageLeft.Height = Map_Food_List_Image_Left_Img.PixelHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
@@ -250,7 +250,7 @@ Partial Public Class MainWindow
             ' out one of them.
             MapFoodlistImageLeft.Name = "header"
             Map_Food_List_Image_Left_Img = New BitmapImage
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_Menu + "FastFood-Header.png", Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_Menu + "FastFood-Header.png", Rotation.Rotate0)
             MapFoodlistImageLeft.Width = Map_Food_List_Image_Left_Img.PixelWidth
             MapFoodlistImageLeft.Height = Map_Food_List_Image_Left_Img.PixelHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
@@ -259,7 +259,7 @@ Partial Public Class MainWindow
 
             MapFoodlistImageLeft = New Windows.Controls.Image
             Map_Food_List_Image_Left_Img = New BitmapImage
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_Menu + "FastFood-Text.png", Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_Menu + "FastFood-Text.png", Rotation.Rotate0)
             MapFoodlistImageLeft.Width = (FastFoodImageWidth * 2)
             MapFoodlistImageLeft.Height = FastFoodImageHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
@@ -268,7 +268,7 @@ Partial Public Class MainWindow
 
             MapFoodlistImageLeft = New Windows.Controls.Image
             Map_Food_List_Image_Left_Img = New BitmapImage
-            Map_Food_List_Image_Left_Img = ConvertImage(ImageFolder.c_Menu + "FastFood.png", Rotation.Rotate0)
+            Map_Food_List_Image_Left_Img = LoadImage(ImageFolder.c_Menu + "FastFood.png", Rotation.Rotate0)
             MapFoodlistImageLeft.Width = FastFoodImageWidth
             MapFoodlistImageLeft.Height = FastFoodImageHeight
             MapFoodlistImageLeft.Source = Map_Food_List_Image_Left_Img
@@ -321,18 +321,18 @@ Partial Public Class MainWindow
             ' Tmp_TextBox and Tmp_Text always refer to the counter from the most recent call.
             Tmp_TextBox = New TextBox
             Tmp_TextBox.Width = FastFoodImageWidth * 2
-            Tmp_TextBox.Height = 64 * sizer.Y
+            Tmp_TextBox.Height = 64 * ScreenScale.HeightRatio
             Tmp_TextBox.Background = Brushes.Transparent
 
             ' Both branches use the same margin, and only the font and size differ.
-            If ClientSetting.CultureCode = CultureCode.En Then
+            If Config.Language = Languages.En Then
                 Tmp_TextBox.Margin = New Thickness(0, FastFoodImageHeight, 0, 0)
-                Tmp_TextBox.FontFamily = New FontFamily(ClientSetting.Font)
-                Tmp_TextBox.FontSize = 42 * sizer.Y
+                Tmp_TextBox.FontFamily = New FontFamily(Config.FontName)
+                Tmp_TextBox.FontSize = 42 * ScreenScale.HeightRatio
             Else
                 Tmp_TextBox.Margin = New Thickness(0, FastFoodImageHeight, 0, 0)
                 Tmp_TextBox.FontFamily = New FontFamily("IRANYekan")
-                Tmp_TextBox.FontSize = 44 * sizer.Y
+                Tmp_TextBox.FontSize = 44 * ScreenScale.HeightRatio
             End If
 
             Tmp_TextBox.BorderThickness = New Thickness(0)
