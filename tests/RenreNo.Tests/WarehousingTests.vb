@@ -116,6 +116,36 @@ Public Class WarehousingTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Stock_list_serial_cell_opens_the_receipts_report_of_that_serial()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim store As Integer = AddStore("Hall " & tag, False)
+        Dim piece As Integer = CInt(Scalar("INSERT INTO unit (name) VALUES ('pc'); SELECT CAST(SCOPE_IDENTITY() AS int)"))
+        Dim lamp As Integer = CInt(Scalar("INSERT INTO stuff (name, barcode, unitid) VALUES (@p0, '626002', @p1); SELECT CAST(SCOPE_IDENTITY() AS int)", "Lamp " & tag, piece))
+        Scalar("INSERT INTO Quexry_Total_Inventory (ProductID, StoreID, USED, quan) VALUES (@p0, @p1, 0, 2)", lamp, store)
+        Dim frm As New MenuWarehousing
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            frm.CBStoreInventory.DisplayMember = "StoreName"
+            frm.CBStoreInventory.ValueMember = "Id"
+            frm.CBStoreInventory.DataSource = GoodsData.Query("SELECT ID AS Id, Name AS StoreName FROM Stores")
+            ' The report tab was seen before (its first opening sets its own filters).
+            MessageBoxes.Answer(Sub() frm.TabControl1.SelectedTab = frm.TabReport)
+            MessageBoxes.Answer(Sub() frm.TabControl1.SelectedTab = frm.TabStore)
+            Application.DoEvents()
+            MessageBoxes.Answer(Sub() frm.CBStoreInventory.SelectedValue = store)
+            MessageBoxes.Answer(Sub() frm.Butt_Search_Inventory.PerformClick())
+            Dim row As DataGridViewRow = frm.DGV_Inventory.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(frm.TopicCol_.Name).Value) = "Lamp " & tag)
+            row.Cells(frm.Col_SN_Inventory.Name).Value = "SN-" & tag
+            MessageBoxes.Answer(Sub() GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.DGV_Inventory, {New DataGridViewCellEventArgs(frm.Col_SN_Inventory.Index, row.Index)}))
+            Assert.Same(frm.TabReport, frm.TabControl1.SelectedTab)
+            Assert.Equal("SN-" & tag, frm.SerialTxt.Text)
+            Assert.True(frm.CBSN.Checked AndAlso frm.SpecificGood.Checked)
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+
     ''' <summary>Runs a step that asks for a file name in a save dialog, and gives it this one.</summary>
     Private Shared Sub SaveAs(ByVal file As String, ByVal action As Action)
         Using filler As New Timer With {.Interval = 200}

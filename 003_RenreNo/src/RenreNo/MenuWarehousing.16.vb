@@ -181,7 +181,7 @@ Partial Public Class MenuWarehousing
 
                 ElseIf dgv.Columns(e.ColumnIndex).Name = DateCol.Name Then
                     My.Forms.SelectedFacture.Close()
-                    My.Forms.SelectedFacture.Widths = FactureWidths
+                    My.Forms.SelectedFacture.Widths = Widths
                     My.Forms.SelectedFacture.Convert_Facture = True
                     My.Forms.SelectedFacture.Convert_Detail = False
                     My.Forms.SelectedFacture.Butt_SaveFacture.Visible = False
@@ -360,7 +360,7 @@ Partial Public Class MenuWarehousing
                         If My.Forms.SelectedFacture.TDiscountTxt.Text = "" Then My.Forms.SelectedFacture.TDiscountTxt.Text = 0
 
                         If My.Forms.SelectedFacture.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                            FactureWidths = My.Forms.SelectedFacture.Widths
+                            Widths = My.Forms.SelectedFacture.Widths
                         End If
                     End If
 
@@ -431,7 +431,7 @@ Partial Public Class MenuWarehousing
                         DGVRecieveGood.Rows(e.RowIndex).Cells(DesCol.Name).Value = If(My.Forms.PrintText.TitleTxt.Text Is Nothing OrElse My.Forms.PrintText.TitleTxt.Text.Replace(TextStore.GetText(3402), "") = "", "", My.Forms.PrintText.TitleTxt.Text & TextStore.GetText(61103)) & PublicModule.CurrentUser.UserName & TextStore.GetText(120148) & DBModule.FromDate.ToString(TextStore.GetText(8171)) & TextStore.GetText(11942) & DBModule.ToDate.ToString(TextStore.GetText(223074)) & TextStore.GetText(223085) & My.Forms.PrintText.FooterTxt.Text
                         Save.Focus()
                         System.Windows.Forms.Application.DoEvents()
-                        Save_Click(Save, Nothing)
+                        SaveRowInvoice(Save, Nothing)
 
                     End If
 

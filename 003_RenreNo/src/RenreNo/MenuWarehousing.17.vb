@@ -265,7 +265,7 @@ Partial Public Class MenuWarehousing
 
                     Widths = factureWin.Widths
 
-                    SearchFactureButt_Click(SearchFactureButt, Nothing)
+                    SearchButtons_Click(SearchFactureButt, Nothing)
                 End If
             End If
         End If

@@ -31,7 +31,8 @@ Namespace RenreNo
                     column.HeaderText = name
                     Dim given As String = ColumnFields.Split(","c).FirstOrDefault(Function(s) s.StartsWith(name & "="))
                     column.DataPropertyName = If(given IsNot Nothing, given.Substring(name.Length + 1), System.Text.RegularExpressions.Regex.Replace(name, "^Col_|_Col$|Col_?\d?$|_SN$", ""))
-                    If TypeOf column Is DataGridViewButtonColumn Then CType(column, DataGridViewButtonColumn).UseColumnTextForButtonValue = True : CType(column, DataGridViewButtonColumn).Text = name
+                    ' A button that only acts shows its name; those of ids (users, bespoke items) hold the ids they pick.
+                    If TypeOf column Is DataGridViewButtonColumn Then CType(column, DataGridViewButtonColumn).UseColumnTextForButtonValue = Not name.Contains("IDs") : CType(column, DataGridViewButtonColumn).Text = name
                 End If
                 GetType(MenuWarehousing).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(Me, item)
             Next
