@@ -161,4 +161,16 @@ Public Class GoodsTests
             MessageBoxes.Answer(Sub() frm.Dispose())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Printer_settings_offer_the_categories_of_the_goods_screen()
+        Dim name As String = "Grill " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim id As Integer = CInt(Scalar("INSERT INTO GoodType (GoodTypeName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", name))
+        Using frm As New MainSetting
+            MakeWindows(frm)
+            MessageBoxes.Answer(Sub() Buttons.OpenTab(frm.TabControl_Main, frm.TabPrinterManager))
+            Dim listed As DataTable = CType(frm.GoodTypeIDCol.DataSource, DataTable)
+            Assert.Equal(name, CStr(listed.Select("ID = " & id).Single()("LName")))
+        End Using
+    End Sub
 End Class

@@ -1442,10 +1442,12 @@ GO
 -- bespoke items, the stock movements and the store requests ----
 
 -- The categories as the goods screen lists them (GoodTypeName; CStorage_Name, IGood_Type_ID and Pic
--- are the names and picture its category buttons read).
+-- are the names and picture its category buttons read), and as the printer settings pick one (ID, LName).
 CREATE TABLE GoodType (
     GoodTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     GoodTypeName nvarchar(100) NULL,
+    ID AS GoodTypeID,
+    LName AS GoodTypeName,
     barcode nvarchar(50) NULL,
     PrinterName nvarchar(100) NULL,
     GoodOrderNumber int NULL,
