@@ -97,14 +97,14 @@ Namespace RenreNo
                 Return FormByName("AddCustomer")
             End Get
         End Property
-        Public ReadOnly Property GoodEditor As Object
+        Public ReadOnly Property GoodEditor As AddGood
             Get
-                Return FormByName("AddGood")
+                Return My.Forms.AddGood
             End Get
         End Property
-        Public ReadOnly Property LoadForm As Object
+        Public ReadOnly Property LoadForm As AddGoodType
             Get
-                Return FormByName("AddGoodType")
+                Return My.Forms.AddGoodType
             End Get
         End Property
         Public ReadOnly Property FBillDetails As Object
@@ -112,9 +112,9 @@ Namespace RenreNo
                 Return FormByName("MenuCustomers")
             End Get
         End Property
-        Public ReadOnly Property CustomerCAT As Form
+        Public ReadOnly Property CustomerCAT As SetPayBillFacture
             Get
-                Return FormByName("SetPayBillFacture")
+                Return My.Forms.SetPayBillFacture
             End Get
         End Property
     End Module
