@@ -92,9 +92,9 @@ Namespace RenreNo
 
         ' Screens of other issues: the customer editor, the goods and category editors, the customers
         ' menu, and the invoice payment dialog that also owns the split payment.
-        Public ReadOnly Property CustomerFrm As Object
+        Public ReadOnly Property CustomerFrm As AddCustomer
             Get
-                Return FormByName("AddCustomer")
+                Return My.Forms.AddCustomer
             End Get
         End Property
         Public ReadOnly Property GoodEditor As AddGood
@@ -107,9 +107,9 @@ Namespace RenreNo
                 Return My.Forms.AddGoodType
             End Get
         End Property
-        Public ReadOnly Property FBillDetails As Object
+        Public ReadOnly Property FBillDetails As MenuCustomers
             Get
-                Return FormByName("MenuCustomers")
+                Return My.Forms.MenuCustomers
             End Get
         End Property
         Public ReadOnly Property CustomerCAT As SetPayBillFacture
@@ -121,9 +121,9 @@ Namespace RenreNo
 
     ''' <summary>The customer screens as ControlPanel.ControlPanel (the editor) and ControlPanel.frmCustomer (the pick list).</summary>
     Public NotInheritable Class ControlPanel
-        Public Shared ReadOnly Property ControlPanel As Object
+        Public Shared ReadOnly Property ControlPanel As AddCustomer
             Get
-                Return FormByName("AddCustomer")
+                Return My.Forms.AddCustomer
             End Get
         End Property
         Public Shared ReadOnly Property frmCustomer As SelectCustomer
