@@ -92,4 +92,42 @@ Public Class AccountingTests
             dialog.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Detail_chart_adds_an_account_under_its_group_with_the_next_code_and_refuses_another_group_s_code()
+        ' The detail tree's "Add new sub account" item on a cost centre (group 6), with an active ledger to put it under.
+        Dim topic As String = "centre " & Guid.NewGuid().ToString("N")
+        Query("DELETE FROM Ledgers WHERE LedgerID = 99901; INSERT INTO Ledgers (LedgerID, Topic) VALUES (99901, @Topic)", New SqlParameter("@Topic", "ledger"))
+        Dim menu As New MenuAccounting
+        Dim code As String = Nothing
+        Dim filler As New Timer With {.Interval = 200}
+        AddHandler filler.Tick,
+            Sub()
+                Dim dialog As AddDetailAccount = Application.OpenForms.OfType(Of AddDetailAccount)().FirstOrDefault()
+                If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                filler.Stop()
+                code = dialog.DetailAccountIDTxt.Text
+                dialog.TopicTxt.Text = topic
+                dialog.DetailAccountIDTxt.Text = "5" & code.Substring(1)
+                dialog.SaveButt.PerformClick()
+                dialog.DetailAccountIDTxt.Text = code
+                dialog.SaveButt.PerformClick()
+                If dialog.DialogResult <> DialogResult.OK Then dialog.Close()
+            End Sub
+        Try
+            filler.Start()
+            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() GetType(MenuAccounting).GetMethod("AddNewLineDetailAccount", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu, {New ToolStripMenuItem With {.Tag = "6"}, EventArgs.Empty}))
+            Assert.Equal({"اولین عدد شناسه حساب با نوع حساب همخوانی ندارد", "شناسه حساب در سرفصل اصلی ثبت گردید"}, shown.Take(2))
+            Assert.StartsWith("6", code)
+            Dim saved As DataTable = Query("SELECT ID, Name, Type, ParentID, LevelID, LedgerID FROM DetailAccounts WHERE Topic = @Topic", New SqlParameter("@Topic", topic))
+            Assert.Equal(1, saved.Rows.Count)
+            Assert.Equal(CInt(code), CInt(saved.Rows(0)("ID")))
+            Assert.Equal(topic, saved.Rows(0)("Name"))
+            Assert.Equal({2, 6, 2}, {CInt(saved.Rows(0)("Type")), CInt(saved.Rows(0)("ParentID")), CInt(saved.Rows(0)("LevelID"))})
+            Assert.False(IsDBNull(saved.Rows(0)("LedgerID")))
+        Finally
+            filler.Dispose()
+            menu.Dispose()
+        End Try
+    End Sub
 End Class

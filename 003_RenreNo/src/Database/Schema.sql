@@ -1706,3 +1706,43 @@ ALTER TABLE Orders ADD OrderID uniqueidentifier NULL, StoreID int NOT NULL DEFAU
     SubItems nvarchar(max) NULL, Options nvarchar(max) NULL, Printers nvarchar(max) NULL,
     Discounts nvarchar(max) NULL, Taxes nvarchar(max) NULL
 GO
+
+-- ---- 003_RenreNo accounting (issue 7), continued after the invoices' DetailAccounts: the detail
+-- chart (AddDetailAccount, the menu's detail tree) keeps its code, topic, group (ParentID, one of
+-- the eight first-level groups below), level, related record, active flag, specifications and
+-- balance on the same rows; a detail account it adds is an invoice account as well (ID, Name;
+-- Type 1 under the cash boxes, 3 under the banks, 2 otherwise) ----
+ALTER TABLE DetailAccounts ADD DetailAccountID int NULL, Topic nvarchar(200) NULL, ParentID int NULL,
+    LevelID int NULL, RelatedID int NULL, Active bit NOT NULL DEFAULT 1, Specifications int NULL, Balance bigint NULL
+GO
+-- The first-level groups (MenuAccounting.ParentDetailAccount), which no invoice lists (Type 0).
+INSERT INTO DetailAccounts (ID, Name, Type, DetailAccountID, Topic, LevelID) VALUES
+    (1, N'صندوق‌ها', 0, 1, N'صندوق‌ها', 1), (2, N'حساب‌های بانکی', 0, 2, N'حساب‌های بانکی', 1),
+    (3, N'شرکت‌ها', 0, 3, N'شرکت‌ها', 1), (4, N'مشتریان', 0, 4, N'مشتریان', 1),
+    (5, N'کارکنان', 0, 5, N'کارکنان', 1), (6, N'مراکز هزینه', 0, 6, N'مراکز هزینه', 1),
+    (7, N'انبارها', 0, 7, N'انبارها', 1), (8, N'کالاها', 0, 8, N'کالاها', 1)
+GO
+-- Adds a detail account (its code, topic, level, group, ledger, related record, active,
+-- specifications in this order) or, given @DetailAccount2ID (its code) and @DetailAccount1ID (its
+-- level), edits it.
+CREATE PROCEDURE SPAddDetailAccount
+    @DetailAccountID int = NULL, @Topic nvarchar(200) = NULL, @LevelID int = NULL, @ParentID int = NULL,
+    @LedgerID int = NULL, @RelatedID int = NULL, @Active bit = 1, @Specifications int = NULL,
+    @DetailAccount1ID int = NULL, @DetailAccount2ID int = NULL
+AS
+    IF @DetailAccount2ID IS NOT NULL
+        UPDATE DetailAccounts SET Topic = @Topic, Name = @Topic, LevelID = @DetailAccount1ID, ParentID = @ParentID,
+            LedgerID = @LedgerID, RelatedID = @RelatedID, Active = @Active, Specifications = @Specifications
+        WHERE DetailAccountID = @DetailAccount2ID
+    ELSE
+        INSERT INTO DetailAccounts (ID, Name, Type, DetailAccountID, Topic, LevelID, ParentID, LedgerID, RelatedID, Active, Specifications)
+        VALUES (@DetailAccountID, @Topic, CASE @ParentID WHEN 1 THEN 1 WHEN 2 THEN 3 ELSE 2 END, @DetailAccountID, @Topic,
+            @LevelID, @ParentID, @LedgerID, @RelatedID, @Active, @Specifications)
+GO
+-- The detail accounts as the chart reads them back (MenuAccounting.ReadDetailAccount): code, number,
+-- type, related record, topic, group, active flag and level (as text; its first character is kept).
+CREATE VIEW DetailAccountCodes AS
+    SELECT DetailAccountID AS Code, ID AS Num, Type AS DataType, RelatedID AS RefID, Topic AS Name, ParentID AS MainCode,
+        Active AS IsActive, CAST(LevelID AS nvarchar(10)) AS Level
+    FROM DetailAccounts WHERE DetailAccountID IS NOT NULL
+GO

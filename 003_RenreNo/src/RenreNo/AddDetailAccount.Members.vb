@@ -32,7 +32,7 @@ Namespace RenreNo
 
             ''' <summary>Reads the detail accounts (table DetailAccounts).</summary>
             Public Shared Sub LoadDetailAccounts()
-                Dim table As DataTable = A.ExecuteQuery("SELECT DetailAccountID, RelatedID FROM DetailAccounts", True)
+                Dim table As DataTable = A.ExecuteQuery("SELECT DetailAccountID, RelatedID FROM DetailAccounts WHERE DetailAccountID IS NOT NULL", True)
                 If table Is Nothing Then Return
                 DetailAccounts = table.Rows.Cast(Of DataRow)().Select(Function(r) New DetailAccount With {.DetailAccountID = CInt(r("DetailAccountID")), .RelatedID = If(r("RelatedID") Is DBNull.Value, 0, CInt(r("RelatedID")))}).ToArray()
             End Sub

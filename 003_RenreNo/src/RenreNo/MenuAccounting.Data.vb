@@ -200,7 +200,7 @@ Namespace RenreNo
         Private Const TblNameCoding_Ledger As String = "Coding WHERE ParentCode = 4"
         Private Const TblName_Bank As String = "Banks"
         Private Const TblNameBankChartAccount As String = "BankAccounts"
-        Private Const TblNameDetailAccount As String = "DetailAccounts"
+        Private Const TblNameDetailAccount As String = "DetailAccountCodes"
         Private Const TblName_Ledger As String = "Ledgers"
         Private Const TblName_Personal As String = "Personnel"
         Private Const PersonelID As String = "PersonelID"

@@ -581,22 +581,22 @@ Namespace RenreNo
         ''' </summary>
         Private Sub AddNewLineDetailAccount(ByVal sender As Object, ByVal e As EventArgs)
             Dim group As Integer = Val(CStr(CType(sender, ToolStripItem).Tag).Substring(0, 1))
-            Dim dialog As AddDetailAccount = My.Forms.AddDetailAccount
-            dialog.Close()
-            dialog.DetailAccountID = 0
-            dialog.LevelID = 2
-            dialog.TopicTxt.Text = ""
-            dialog.CBParent.DisplayMember = "Topic" : dialog.CBParent.ValueMember = "DetailAccountID"
-            dialog.CBParent.DataSource = A.ExecuteQuery("SELECT DetailAccountID, Topic FROM DetailAccounts WHERE ParentID IS NULL ORDER BY DetailAccountID", True)
-            dialog.CBLedgerID.DisplayMember = "Topic" : dialog.CBLedgerID.ValueMember = "LedgerID"
-            dialog.CBLedgerID.DataSource = A.ExecuteQuery("SELECT LedgerID, Topic FROM Ledgers WHERE Active = 1 ORDER BY LedgerID", True)
-            dialog.CBParent.SelectedValue = group
-            Dim last As Object = A.ExecuteQuery("SELECT MAX(DetailAccountID) FROM DetailAccounts WHERE ParentID = @Group", True, True, True, 30UI, False, True, {New SqlClient.SqlParameter("@Group", group)})?.Rows(0)(0)
-            dialog.DetailAccountIDTxt.Text = If(last Is Nothing OrElse last Is DBNull.Value, group * 1000 + 1, CInt(last) + 1).ToString()
-            If dialog.ShowDialog() = DialogResult.OK Then
-                ReadDetailAccount()
-                Treeview2Databinding()
-            End If
+            Using dialog As New AddDetailAccount
+                dialog.DetailAccountID = 0
+                dialog.LevelID = 2
+                dialog.TopicTxt.Text = ""
+                dialog.CBParent.DisplayMember = "Topic" : dialog.CBParent.ValueMember = "DetailAccountID"
+                dialog.CBParent.DataSource = A.ExecuteQuery("SELECT DetailAccountID, Topic FROM DetailAccounts WHERE ParentID IS NULL ORDER BY DetailAccountID", True)
+                dialog.CBLedgerID.DisplayMember = "Topic" : dialog.CBLedgerID.ValueMember = "LedgerID"
+                dialog.CBLedgerID.DataSource = A.ExecuteQuery("SELECT LedgerID, Topic FROM Ledgers WHERE Active = 1 ORDER BY LedgerID", True)
+                dialog.CBParent.SelectedValue = group
+                Dim last As Object = A.ExecuteQuery("SELECT MAX(DetailAccountID) FROM DetailAccounts WHERE ParentID = @Group", True, True, True, 30UI, False, True, {New SqlClient.SqlParameter("@Group", group)})?.Rows(0)(0)
+                dialog.DetailAccountIDTxt.Text = If(last Is Nothing OrElse last Is DBNull.Value, group * 1000 + 1, CInt(last) + 1).ToString()
+                If dialog.ShowDialog() = DialogResult.OK Then
+                    ReadDetailAccount()
+                    Treeview2Databinding()
+                End If
+            End Using
         End Sub
 
         ''' <summary>Asks a new balance for the clicked ledger or detail account and keeps it.</summary>
