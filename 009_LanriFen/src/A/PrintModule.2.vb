@@ -74,7 +74,7 @@ Namespace A
             barcode.AutoResize = True
             barcode.Rotate = Rotate.Rotate0
             barcode.ShowText = True
-            barcode.TextFont = New Font(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(40789), 8.0F, FontStyle.Regular)
+            barcode.TextFont = New Font(StringTable.GetString(40789), 8.0F, FontStyle.Regular)
             barcode.TextMargin = 6.0F
             barcode.Format = ImageFormat.Gif
 
@@ -163,8 +163,8 @@ Namespace A
         Public Class TextOption
             Private optionText As String
 
-            Public Shared ReadOnly Primary As TextOption = New TextOption(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(41919))
-            Public Shared ReadOnly Secondary As TextOption = New TextOption(c6af8ae033e93ddbd7cff61d1f8fa7cb3.c8a76d8a17a9e83cbed914ce74681eccc(41972))
+            Public Shared ReadOnly Primary As TextOption = New TextOption(StringTable.GetString(41919))
+            Public Shared ReadOnly Secondary As TextOption = New TextOption(StringTable.GetString(41972))
 
             ''' <summary>
             ''' The constructor is private, so Primary and Secondary are the only instances, and

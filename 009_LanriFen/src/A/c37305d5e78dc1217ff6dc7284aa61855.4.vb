@@ -21,7 +21,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 
             ' Without a printer name there is nowhere to send the job, so the method stops here,
             ' before any table is built.
-            If c913f7d1f07f1219814a6e5e793dfddda = "" Then
+            If PrinterName = "" Then
                 Return False
             End If
 
@@ -68,7 +68,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                     dr_OrderProduct("نام‌کالا") &= vbNewLine
 
                     For index = 0 To PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc.Count - 1
-                        dr_OrderProduct("نام‌کالا") &= PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c582e13d3c77db126587dbb5a136882e5 & (If(PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c3fc189dfdee798c01dc55d4925f9b58a <> 0, vbTab & (PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c3fc189dfdee798c01dc55d4925f9b58a * 1 / LargeUnit).ToString("") & MsgTermMoney, ""))
+                        dr_OrderProduct("نام‌کالا") &= PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c582e13d3c77db126587dbb5a136882e5 & (If(PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c3fc189dfdee798c01dc55d4925f9b58a <> 0, vbTab & (PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c3fc189dfdee798c01dc55d4925f9b58a * 1 / PrintMoneyUnitDivider).ToString("") & PrintMoneyUnitName, ""))
                         If index <> PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc.Count - 1 Then dr_OrderProduct("نام‌کالا") &= vbNewLine
                     Next
                 End If
@@ -76,7 +76,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 ' ExtraCharg is always 0 here. It is still added to the quantity in every formula
                 ' below, so those formulas stay in step if it ever changes.
                 Dim ExtraCharg = 0
-                dr_OrderProduct("تعداد") = ((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) / LargeUnit).ToString("")
+                dr_OrderProduct("تعداد") = ((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) / PrintMoneyUnitDivider).ToString("")
 
                 ' Spreads the packing amount over the quantity. Example: fee 1000, packing 200,
                 ' quantity 4 gives a unit price of 1050. The quantity > 0 check stops a division
@@ -87,12 +87,12 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                     dr_OrderProduct("فی") = PrintedProduct.c17b864043a3cd167d3bc1fa445a33460
                 End If
                 ' Despite the column name, this holds the discount amount, not the percentage.
-                ' Example: quantity 2, fee 500, 10% gives 100 before division by LargeUnit.
-                If hasdiscount Then dr_OrderProduct("درصد تخفیف") = (Convert.ToDouble((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) * PrintedProduct.c17b864043a3cd167d3bc1fa445a33460) * (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100) / LargeUnit).ToString("")
-                If PackingDis Then dr_OrderProduct("تخفیف بسته‌بندی") = (Convert.ToDouble(PrintedProduct.c0ec2a1be5c4ecf31192c8d6e9819151f) * (1 - (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100)) / LargeUnit).ToString("")
+                ' Example: quantity 2, fee 500, 10% gives 100 before division by PrintMoneyUnitDivider.
+                If hasdiscount Then dr_OrderProduct("درصد تخفیف") = (Convert.ToDouble((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) * PrintedProduct.c17b864043a3cd167d3bc1fa445a33460) * (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100) / PrintMoneyUnitDivider).ToString("")
+                If PackingDis Then dr_OrderProduct("تخفیف بسته‌بندی") = (Convert.ToDouble(PrintedProduct.c0ec2a1be5c4ecf31192c8d6e9819151f) * (1 - (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100)) / PrintMoneyUnitDivider).ToString("")
                 ' Line total after the percentage discount. Example: 2 × 500 × (1 − 0.10) = 900
-                ' before division by LargeUnit.
-                dr_OrderProduct("مبلغ کل") = (Convert.ToDouble((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) * PrintedProduct.c17b864043a3cd167d3bc1fa445a33460) * (1 - (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100)) / LargeUnit).ToString("")
+                ' before division by PrintMoneyUnitDivider.
+                dr_OrderProduct("مبلغ کل") = (Convert.ToDouble((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) * PrintedProduct.c17b864043a3cd167d3bc1fa445a33460) * (1 - (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100)) / PrintMoneyUnitDivider).ToString("")
                 ' The parameter is ByVal, so this running discount total stays local. Each
                 ' addition is converted back to Integer, and the total feeds the discount summary
                 ' row and the final amount.
@@ -276,10 +276,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 
                 PrintDGV_En.FillRect_BorderRect = c8acaaaed7e1a4e729d86e5c64774a16a.cac118f5ea5839406998d208db1109d92
 
-                PrintDGV_En.NewFontHeader = New Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 12, FontStyle.Bold)
-                PrintDGV_En.NewFontRows = New Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 10, FontStyle.Regular)
-                Dim _datagridview As New DataGridView()
-                Dim temproatformhide As New Form
+                PrintDGV_En.NewFontHeader = New System.Drawing.Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 12, System.Drawing.FontStyle.Bold)
+                PrintDGV_En.NewFontRows = New System.Drawing.Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 10, System.Drawing.FontStyle.Regular)
+                Dim _datagridview As New System.Windows.Forms.DataGridView()
+                Dim temproatformhide As New System.Windows.Forms.Form
                 ' Adding the grid to a form gives it a BindingContext. Binding dt_Order then
                 ' creates its columns. Without a parent, Columns stays empty and the header setup
                 ' below does nothing.
@@ -288,7 +288,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 ' Each column is checked first because the packing and discount columns exist only
                 ' when their flags were set.
                 If _datagridview.Columns.Contains("نام‌کالا") Then _datagridview.Columns("نام‌کالا").HeaderText = "نام‌کالا" : _datagridview.Columns("نام‌کالا").Width = 100
-                If _datagridview.Columns.Contains("فی") Then _datagridview.Columns("فی").HeaderText = "فی" & "(" & MsgTermMoney & ")" : _datagridview.Columns("فی").Width = 50
+                If _datagridview.Columns.Contains("فی") Then _datagridview.Columns("فی").HeaderText = "فی" & "(" & PrintMoneyUnitName & ")" : _datagridview.Columns("فی").Width = 50
                 If _datagridview.Columns.Contains("تعداد") Then _datagridview.Columns("تعداد").HeaderText = "تعداد" : _datagridview.Columns("تعداد").Width = 60
                 If _datagridview.Columns.Contains("درصد تخفیف") Then _datagridview.Columns("درصد تخفیف").HeaderText = "درصد تخفیف" : _datagridview.Columns("درصد تخفیف").Width = 60
                 If _datagridview.Columns.Contains("تخفیف بسته‌بندی") Then _datagridview.Columns("تخفیف بسته‌بندی").HeaderText = "تخفیف بسته‌بندی" : _datagridview.Columns("تخفیف بسته‌بندی").Width = 60
@@ -333,9 +333,9 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 End If
 
                 PrintDGV_En.ColumnCount = dt_Order.Columns.Count - 1
-                PrintDGV_En._PrinterName = c913f7d1f07f1219814a6e5e793dfddda
+                PrintDGV_En.PrinterName = PrinterName
 
-                PrintDGV_En.margins = c2fbbc45f1bd096131dcac54c21f51274
+                PrintDGV_En.margins = MarginPrinter
                 PrintDGV_En.PagerNumber = o
 
                 ' In this mode an item with no wait prints an empty number. Otherwise the other
@@ -357,9 +357,9 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 ' 905 gives "9:05".
                 PrintDGV_En.PrintTime = Math.Floor(c798e41946f772ad2058c1652b8872585 / 100) & ":" & (c798e41946f772ad2058c1652b8872585 Mod 100 + 100).ToString.Substring(1)
 
-                PrintDGV_En.TotalPrice = TotalPriceWithFactorString(c49a637bef79c9a6c00e3f5a2a158395f, cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a, 0, 0, 0, 0, 0, 0, 0) / LargeUnit
+                PrintDGV_En.TotalPrice = c88e0e7a1fa87afaf48cb31547123e00b(c49a637bef79c9a6c00e3f5a2a158395f, cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a, 0, 0, 0, 0, 0, 0, 0) / PrintMoneyUnitDivider
 
-                PrintDGV_En.FastPrint = c1b6acb074bbf672161c99bb3d4989ecc
+                PrintDGV_En.FastPrint = SettingItems.AutoPrinter
                 PrintDGV_En.HeaderText = heading
                 PrintDGV_En.OfficialPrint = cd924cc23ad6056a9fd04c7c2cf24d590
                 PrintDGV_En.Logo = cf2c726005d70f0d41903b7308749b340.cc7011ad685baf3b989f30aa6ef3a47b6
@@ -385,7 +385,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 ' The order text is appended, in a larger 14-point font, only for type 3, when the
                 ' flag is set, or when an item carries the flag checked here.
                 If c9b72afeab81f97a2838ff636870404d3 <> "" And (cd1306f6556da0dc516b21541f6fd4138 = 3 Or c0ac79750c9bb08e99216a3073b2b5976.cc27b354aeaeb5745c0bd13fdf073b656 Or (c2551cd685322109d5d01d3352fa954da IsNot Nothing AndAlso c2551cd685322109d5d01d3352fa954da.ToList.FindIndex(Function(q) q.cb5dac7a082ba5e1a082af46259ce79cc) > -1)) Then
-                    PrintDGV_En.NewFontFooter1 = New Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 14, FontStyle.Regular)
+                    PrintDGV_En.NewFontFooter1 = New System.Drawing.Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 14, System.Drawing.FontStyle.Regular)
                     PrintDGV_En.PrintFooter = PrintDGV_En.PrintFooter & c9b72afeab81f97a2838ff636870404d3 & " , "
                 End If
 
@@ -445,30 +445,30 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 End If
                 If cdae587313ba8c5fad277be13506dedde > 0 Then
                     ' The label depends on the currency setting, and the amount is divided by
-                    ' LargeUnit like every other money cell.
-                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = If(cf2c726005d70f0d41903b7308749b340.c61fac007d9e055d2a19762ac506023ce = c07a4d898900da44bd63df966f3500144.cefab7cb6942a5ce2b9d067d6e3796867, vbTab & " " & MsgTermMoney & "مجموع قیمت کالا ها", vbTab & vbTab & " معادل دلاری" & "مجموع قیمت کالا ها") : drRow("مبلغ کل") = (cdae587313ba8c5fad277be13506dedde / LargeUnit).ToString("") : dt_Order.Rows.Add(drRow)
+                    ' PrintMoneyUnitDivider like every other money cell.
+                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = If(cf2c726005d70f0d41903b7308749b340.c61fac007d9e055d2a19762ac506023ce = c07a4d898900da44bd63df966f3500144.cefab7cb6942a5ce2b9d067d6e3796867, vbTab & " " & PrintMoneyUnitName & "مجموع قیمت کالا ها", vbTab & vbTab & " معادل دلاری" & "مجموع قیمت کالا ها") : drRow("مبلغ کل") = (cdae587313ba8c5fad277be13506dedde / PrintMoneyUnitDivider).ToString("") : dt_Order.Rows.Add(drRow)
                 End If
 
                 ' This subtotal is gross item value plus packing. It is shown only when VAT or
                 ' packing is present.
                 If (cb46a7cdba26ecfc249091da6e0f51ab1 > 0 Or packingPRice > 0) Then
-                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "جمع مبلغ کالا های تخفیف نخور" : drRow("مبلغ کل") = ((SumOFFactorPrice + packingPRice) / LargeUnit).ToString("") : dt_Order.Rows.Add(drRow)
+                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "جمع مبلغ کالا های تخفیف نخور" : drRow("مبلغ کل") = ((SumOFFactorPrice + packingPRice) / PrintMoneyUnitDivider).ToString("") : dt_Order.Rows.Add(drRow)
                 End If
                 If packingPRice > 0 Then
                     ' PackingDisCount is set again here, matching the packingPRice check above.
-                    PrintDGV_En.TitleRowCount += 1 : PrintDGV_En.PackingDisCount = True : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "تخفیف بسته‌بندی" : drRow("مبلغ کل") = (packingPRice / LargeUnit).ToString("") : dt_Order.Rows.Add(drRow)
+                    PrintDGV_En.TitleRowCount += 1 : PrintDGV_En.PackingDisCount = True : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "تخفیف بسته‌بندی" : drRow("مبلغ کل") = (packingPRice / PrintMoneyUnitDivider).ToString("") : dt_Order.Rows.Add(drRow)
                 End If
                 If c38e4fb80749ccf44f0e25018c6c3fc1d > 0 Then
-                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "درصد تخفیف" : drRow("مبلغ کل") = (c38e4fb80749ccf44f0e25018c6c3fc1d / LargeUnit).ToString("") : dt_Order.Rows.Add(drRow)
+                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "درصد تخفیف" : drRow("مبلغ کل") = (c38e4fb80749ccf44f0e25018c6c3fc1d / PrintMoneyUnitDivider).ToString("") : dt_Order.Rows.Add(drRow)
                 End If
                 If c50ae8302be3faa0f2e41135768fd4be6 > 0 Then
-                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "مجموع مالیات و عوارض" : drRow("مبلغ کل") = (c50ae8302be3faa0f2e41135768fd4be6 / LargeUnit).ToString("") : dt_Order.Rows.Add(drRow)
+                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "مجموع مالیات و عوارض" : drRow("مبلغ کل") = (c50ae8302be3faa0f2e41135768fd4be6 / PrintMoneyUnitDivider).ToString("") : dt_Order.Rows.Add(drRow)
                 End If
                 If (cb46a7cdba26ecfc249091da6e0f51ab1 > 0) Then
-                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "ارزش افزوده" : drRow("مبلغ کل") = (cb46a7cdba26ecfc249091da6e0f51ab1 / LargeUnit).ToString("") : dt_Order.Rows.Add(drRow)
+                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "ارزش افزوده" : drRow("مبلغ کل") = (cb46a7cdba26ecfc249091da6e0f51ab1 / PrintMoneyUnitDivider).ToString("") : dt_Order.Rows.Add(drRow)
                 End If
 
-                drRow = dt_Order.NewRow : drRow("نام‌کالا") = "مبلغ نهایی (" & MsgTermMoney & " ) "
+                drRow = dt_Order.NewRow : drRow("نام‌کالا") = "مبلغ نهایی (" & PrintMoneyUnitName & " ) "
                 Dim nameofprice As String = "مبلغ کل"
                 ' In one currency mode the final amount goes into the quantity column instead of
                 ' the total column.
@@ -476,8 +476,8 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 ' Final amount = gross + cdae587313ba8c5fad277be13506dedde +
                 ' cb46a7cdba26ecfc249091da6e0f51ab1 − discount −
                 ' c50ae8302be3faa0f2e41135768fd4be6. Example: 10000 + 0 + 900 − 1000 − 0 = 9900,
-                ' then divided by LargeUnit.
-                drRow(nameofprice) = (((SumOFFactorPrice + cdae587313ba8c5fad277be13506dedde + cb46a7cdba26ecfc249091da6e0f51ab1 - c38e4fb80749ccf44f0e25018c6c3fc1d) - c50ae8302be3faa0f2e41135768fd4be6) / LargeUnit).ToString("")
+                ' then divided by PrintMoneyUnitDivider.
+                drRow(nameofprice) = (((SumOFFactorPrice + cdae587313ba8c5fad277be13506dedde + cb46a7cdba26ecfc249091da6e0f51ab1 - c38e4fb80749ccf44f0e25018c6c3fc1d) - c50ae8302be3faa0f2e41135768fd4be6) / PrintMoneyUnitDivider).ToString("")
                 dt_Order.Rows.Add(drRow)
 
                 _datagridview.DataSource = dt_Order
@@ -494,7 +494,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             ' Source is cleared before logging. Every failure is reported to the caller only as
             ' False.
             ex.Source = ""
-            seterrorlog(ex, True)
+            c61ba90f001b3b84b800ed40e2c389895(ex, True)
             Return False
         End Try
     End Function

@@ -23,6 +23,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     Public Enum c07a4d898900da44bd63df966f3500144
         None = 0
         cefab7cb6942a5ce2b9d067d6e3796867 = 1
+        c749cf8ea5426d031d0a0e3017b33bf78 = 2
     End Enum
 
     ''' <summary>

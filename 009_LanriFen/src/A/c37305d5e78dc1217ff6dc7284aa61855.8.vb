@@ -8,6 +8,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' </summary>
     Partial Public Structure cc3043767e7723d33b021cb7e628b39ee
         Public MaxCount As Decimal
+        ''' <summary>
+        ''' Whether the line is served in a dish of its own (the receipt's heading says so).
+        ''' </summary>
+        Public c2222fbe0d3de49b26eb0c83d8e5e8352 As Boolean
 
         ''' <summary>
         ''' The names MainWindow.30 (the count picker) reads the line by.

@@ -210,6 +210,12 @@ Public Sub _OrderSaved(DTRow As DataRow)
                 payloadlist = New List(Of PayLoad)
             End If
 
+            ' The receipt on the receipt printer: the basket's lines, the order's number and kind,
+            ' the day, its tax and guests.
+            Dim receiptTax As ULong
+            c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, receiptTax)
+            c37305d5e78dc1217ff6dc7284aa61855.cf30ed602100c62facc88a6c952e31aa3(TotalPayment, SaadatDarkhast.PersonelPlace, c37305d5e78dc1217ff6dc7284aa61855.c4728029a9b67890b5a64b41811646d71, CInt(Now.ToString("HHmm")), "", Nothing, theFoodCart.ToArray(), 0, "", 0, 0, False, "", 0, False, False, 0, "", 0, receiptTax, 0, theIOSaves.theGuestCount, TotalPayment)
+
             theRecipePage = New RecipePage
             thelogstr &= DateTime.Now.TimeOfDay.ToString
 
