@@ -130,4 +130,64 @@ Public Class AccountingTests
             menu.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Stores_stock_double_click_opens_that_store_s_goods()
+        Dim menu As New MenuAccounting
+        Try
+            Dim stores As New DataTable
+            stores.Columns.Add("ID", GetType(Integer)) : stores.Columns.Add("Name")
+            stores.Rows.Add(1, "first") : stores.Rows.Add(3, "third")
+            menu.CBStoreInventory.DisplayMember = "Name" : menu.CBStoreInventory.ValueMember = "ID"
+            menu.CBStoreInventory.DataSource = stores
+            Dim stock As New DataTable
+            stock.Columns.Add(menu.StoreIDCol.DataPropertyName, GetType(Integer))
+            stock.Rows.Add(1) : stock.Rows.Add(3)
+            menu.DGV_MainInventory.DataSource = stock
+            Dim raise As Reflection.MethodInfo = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            MessageBoxes.Answer(Sub() raise.Invoke(menu.DGV_MainInventory, {New DataGridViewCellEventArgs(0, 1)}))
+            Assert.Equal(3, menu.CBStoreInventory.SelectedValue)
+            Assert.Equal(1, menu.CBStoreInventory.Tag)
+        Finally
+            menu.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Chart_print_sends_the_ledgers_to_the_printer()
+        Dim topic As String = "pl" & New Random().Next(100000, 999999)
+        Query("DELETE FROM Ledgers WHERE LedgerID = 1; INSERT INTO Ledgers (LedgerID, Topic) VALUES (1, @Topic)", New SqlParameter("@Topic", topic))
+        Dim pdfs As Func(Of String()) = Function() {"/var/spool/cups-pdf/ANONYMOUS", Environment.GetEnvironmentVariable("HOME") & "/PDF"}.Where(AddressOf IO.Directory.Exists).SelectMany(Function(d) IO.Directory.GetFiles(d, "*.pdf")).ToArray()
+        Dim before As String() = pdfs()
+        Dim menu As New MenuAccounting
+        ' The print's preview: printed as .NET's print button does (Mono's does nothing), then closed.
+        Dim printer As New Timer With {.Interval = 200}
+        AddHandler printer.Tick,
+            Sub()
+                For Each preview As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog)().Where(Function(f) f.Visible).ToList()
+                    preview.Document.PrintController = New Drawing.Printing.StandardPrintController()
+                    preview.Document.Print()
+                    preview.Close()
+                Next
+            End Sub
+        Try
+            printer.Start()
+            MessageBoxes.Answer(Sub() GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu.PrintCodingButt, {EventArgs.Empty}))
+            ' The first ledger's topic is in the PDF's text (other programs may print to the same queue).
+            Dim deadline As DateTime = Now.AddSeconds(60)
+            Dim printed As Boolean
+            Do
+                For Each pdf As String In pdfs().Except(before).Where(Function(f) New IO.FileInfo(f).Length > 0)
+                    Using text As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                        printed = printed OrElse text.StandardOutput.ReadToEnd().Contains(topic)
+                    End Using
+                Next
+                Threading.Thread.Sleep(500)
+            Loop Until printed OrElse Now > deadline
+            Assert.True(printed)
+        Finally
+            printer.Dispose()
+            menu.Dispose()
+        End Try
+    End Sub
 End Class

@@ -11,7 +11,7 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
-    Private Sub DGV_Facture_CellDoubleClick(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGV_Facture_CellDoubleClick(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV_MainInventory.CellDoubleClick, DGV_Inventory.CellDoubleClick, DGV_Stuff.CellDoubleClick
         ' Header-row clicks arrive with RowIndex -1 and are ignored.
         If e.RowIndex > -1 Then
             If sender.Name = DGV_MainInventory.Name Then

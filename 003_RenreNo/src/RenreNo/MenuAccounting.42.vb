@@ -68,7 +68,7 @@ Partial Public Class MenuAccounting
 
     End Sub
 
-    Private Sub Butt_Print_Inventory_Click(sender As Button, e As EventArgs) Handles Butt_Print_Inventory.Click
+    Private Sub Butt_Print_Inventory_Click(sender As Button, e As EventArgs) Handles Butt_Print_Inventory.Click, PrintCodingButt.Click, PrintDetailAccountButt.Click
 
         If sender.Name = Butt_Print_Inventory.Name Then
             ' F is passed as TitleRowCount. Every grid uses 1 except DGV_Stuff, which uses 0.

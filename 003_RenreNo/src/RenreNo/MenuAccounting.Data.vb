@@ -349,61 +349,12 @@ Namespace RenreNo
 #End Region
 
 #Region "Company, settings and the signed-in user"
-        ''' <summary>A customer the company is known as (its own, its official one).</summary>
-        Private Class CustomerRef
-            Public ID As Guid
-        End Class
-        ''' <summary>The company's logos, signatures and own customers (kept while the program runs).</summary>
-        Private NotInheritable Class CompanyInfo
-            Public Shared FactureImage, FactureImageOff, SignImage, SignImageOff, CeoSignImage As Image
-            Public Shared MyCustomer As New CustomerRef
-            Public Shared MyOfficialCustomer As New CustomerRef
-            Public Shared Property s_Facture_Ima As Image
-                Get
-                    Return FactureImage
-                End Get
-                Set(value As Image)
-                    FactureImage = value
-                End Set
-            End Property
-            Public Shared Property s_Facture_Ima_Off As Image
-                Get
-                    Return FactureImageOff
-                End Get
-                Set(value As Image)
-                    FactureImageOff = value
-                End Set
-            End Property
-            Public Shared Property s_Sign_Ima As Image
-                Get
-                    Return SignImage
-                End Get
-                Set(value As Image)
-                    SignImage = value
-                End Set
-            End Property
-            Public Shared Property s_Sign_off As Image
-                Get
-                    Return SignImageOff
-                End Get
-                Set(value As Image)
-                    SignImageOff = value
-                End Set
-            End Property
-            Public Shared Property s_Sign_Ima_Bourse_ceo As Image
-                Get
-                    Return CeoSignImage
-                End Get
-                Set(value As Image)
-                    CeoSignImage = value
-                End Set
-            End Property
-        End Class
+        ' The company's logos, signatures and own customers are the shared CompanyInfo (RenreNo/CompanyInfo.vb).
         ''' <summary>The same logos under the names the prints read them by.</summary>
         Private NotInheritable Class MyCompany
             Public Shared ReadOnly Property CompanyLogo As Image
                 Get
-                    Return CompanyInfo.FactureImage
+                    Return CompanyInfo.Logo
                 End Get
             End Property
             Public Shared ReadOnly Property Facture_Ima As Image
@@ -420,7 +371,7 @@ Namespace RenreNo
         Private NotInheritable Class Company_Info
             Public Shared ReadOnly Property Logo As Image
                 Get
-                    Return CompanyInfo.FactureImage
+                    Return CompanyInfo.Logo
                 End Get
             End Property
             Public Shared ReadOnly Property Facture_Image As Image
@@ -436,7 +387,7 @@ Namespace RenreNo
         End Class
         Private ReadOnly Property Logo As Image
             Get
-                Return CompanyInfo.FactureImage
+                Return CompanyInfo.Logo
             End Get
         End Property
         Private ReadOnly Property Facture_Ima As Image

@@ -551,6 +551,10 @@ Namespace RenreNo
             Col_StatusID = AddCol(Of DataGridViewTextBoxColumn)(Nothing, "Col_StatusID", "StatusID")
             Col_UnitSymbole = AddCol(Of DataGridViewTextBoxColumn)(Nothing, "Col_UnitSymbole", "UnitSymbole")
             Coldescription = AddCol(Of DataGridViewTextBoxColumn)(Nothing, "Coldescription", "Coldescription")
+            ' The hidden row-number column each grid's binding looks up by the grid's name (the invoice grid's is Col_).
+            For Each grid As DataGridView In {DGV_Facture, DGV_Inventory, DGV_Stuff, DGV_MainInventory, DGV_Treasury, DGVDoc_Doc, DGV_Report}
+                AddCol(Of DataGridViewTextBoxColumn)(grid, grid.Name.Replace(NameOf(DGV_Facture), "Col_"), Nothing)
+            Next
             ResumeLayout(False)
         End Sub
 

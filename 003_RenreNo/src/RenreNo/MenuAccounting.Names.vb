@@ -275,7 +275,7 @@ Namespace RenreNo
         Private Const Recorder_Query As String = "SELECT PersonalID AS ID, ColX AS Name FROM Users"
         Private Const _Tran_Price_Factor As String = "SELECT * FROM PriceFactors"
         Private Const _Print_AcTabel As String = "SELECT LedgerID, Topic FROM Ledgers ORDER BY LedgerID"
-        Private Const _Print_Tafsili As String = "SELECT DetailAccountID, Topic FROM DetailAccounts ORDER BY DetailAccountID"
+        Private Const _Print_Tafsili As String = "SELECT DetailAccountID, Topic FROM DetailAccounts WHERE DetailAccountID IS NOT NULL ORDER BY DetailAccountID"
         Private Const _CodingColumnName As String = "کد"
         Private Const _PrintSetting_YearDefault As String = "SELECT * FROM FiscalYears WHERE FiscalYear = "
         Private Const _PrintSetting_Insert_YearDefault As String = "INSERT INTO FiscalYears (FiscalYear, StartMonth) VALUES ("
