@@ -105,6 +105,29 @@ Public Class PrintJobTests
     End Sub
 
     <Fact>
+    Public Sub KitchenSlip_PrintsItsPageToThePrinter()
+        Dim slip As New Print_SubTotal
+        slip.PrintDate = "Sat 1403/01/01"
+        slip.PrintTime = "14:5"
+        slip.FastPrint = True
+        slip.PrintNumber = "417"
+        slip.PagerNumber = "0"
+        slip.MyName = "Store"
+        slip.PrinterName = PdfPrinter.QueueName
+        slip.GroupScopeStructList = {New Print_SubTotal.GroupScopeStruct With {.Name = "Kebab", .Number = 2}}
+        slip.HeaderText = "Grill"
+        Dim before As HashSet(Of String) = PdfPrinter.Existing()
+        slip.Print_Goods()
+
+        Dim pdf As String = PdfPrinter.PrintedPdf(before)
+        Assert.NotNull(pdf)
+        ' Only the header's text reaches the PDF: libgdiplus loses the item, number and date lines' DrawString in their boxes.
+        Assert.Contains("Grill", PdfPrinter.PdfText(pdf))
+        ' The header's, the number's and the item's boxes.
+        Assert.True(PdfPrinter.InkedPixels(pdf) > 200)
+    End Sub
+
+    <Fact>
     Public Sub BarcodeLabel_StopsAtItsHiddenStrings()
         PrintBarcode.PrinterName = PdfPrinter.QueueName
         PrintBarcode.margins = New Drawing.Printing.Margins(0, 0, 0, 0)

@@ -28,10 +28,11 @@ Public Class Print_SubTotal
     Public Logo As Image
     ''' <summary>
     ''' The images load when the object is created. If either file is missing, Image.FromFile throws
-    ''' and construction fails.
+    ''' and construction fails. The path is joined by Path.Combine: under Mono the picture loader
+    ''' takes a backslash as part of the file's name.
     ''' </summary>
-    Dim uLogo As Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory + "Resource\Valtetec.png")
-    Dim Pager As Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory + "Resource\Page.png")
+    Dim uLogo As Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resource", "Valtetec.png"))
+    Dim Pager As Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resource", "Page.png"))
 
     Public Structure PrintType
         Public QR As Boolean
