@@ -14,8 +14,10 @@
 ' Refusals are answered as each panel's reply says "not sent": KaveNegar status 401 (no account),
 ' 411 (number) or 418 (credit) with no ids; Nornemex 20; Razpayamak, NegareshPayamak and FaraPayamak
 ' the codes 0 (no account), 2 (credit) and 11 (number) where an id would stand (an id is at least
-' 7 digits); SMSNegin and SMSAtiyePardaz -1, -2 and -11; NikSMS InvalidUserNameOrPass,
-' InsufficientCredit and ReceptionNumberIsIncorrect.
+' 7 digits), except that NegareshPayamak's SendSimpleSMS2 and FaraPayamak's SendSmartSMS, whose
+' callers take a reply with markup ("<", "<string") as not sent, give that code as the text
+' <string xmlns="http://tempuri.org/">11</string>; SMSNegin and SMSAtiyePardaz -1, -2 and -11;
+' NikSMS InvalidUserNameOrPass, InsufficientCredit and ReceptionNumberIsIncorrect.
 '   Sms.exe [prefix] [data folder]    (default http://127.0.0.1:18081/ and ./sms-data)
 Module Sms
     Private ReadOnly SoapNs As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
@@ -211,7 +213,13 @@ Module Sms
         Return If(refused = Refusal.None, id, codes(refused - 1))
     End Function
 
-    ''' <summary>Razpayamak and NegareshPayamak (SendSoap, tempuri.org): an id, or a short code, each.</summary>
+    ''' <summary>An id as text, or a refusal's code (0, 2, 11) as the text of a string element of the reply's namespace.</summary>
+    Private Function MarkedCode(ByVal ns As XNamespace, ByVal id As Long, ByVal refused As Refusal) As String
+        If refused = Refusal.None Then Return id.ToString()
+        Return New XElement(ns + "string", Code(id, refused, 0, 2, 11)).ToString(SaveOptions.DisableFormatting)
+    End Function
+
+    ''' <summary>Razpayamak and NegareshPayamak (SendSoap, tempuri.org): an id, or a short code (NegareshPayamak's SendSimpleSMS2: marked), each.</summary>
     Private Function SendSoap(ByVal panel As String, ByVal r As XElement) As XElement
         Dim ns As XNamespace = r.Name.Namespace
         Dim op As String = r.Name.LocalName
@@ -220,7 +228,8 @@ Module Sms
         Select Case op
             Case "SendSimpleSMS2"
                 Dim id As Long = Send(panel, op, account, F(r, "from"), F(r, "to"), F(r, "text"), refused)
-                Return New XElement(ns + "SendSimpleSMS2Response", New XElement(ns + "SendSimpleSMS2Result", Code(id, refused, 0, 2, 11)))
+                ' Razpayamak's callers read a short reply as a code; NegareshPayamak's, a reply with "<" as refused.
+                Return New XElement(ns + "SendSimpleSMS2Response", New XElement(ns + "SendSimpleSMS2Result", If(panel = "negareshpayamak", MarkedCode(ns, id, refused), CStr(Code(id, refused, 0, 2, 11)))))
             Case "SendSimpleSMS"
                 Dim replies As New List(Of Long)
                 For Each number In L(r, "to")
@@ -250,7 +259,7 @@ Module Sms
         Return Nothing
     End Function
 
-    ''' <summary>FaraPayamak (SmartSmsSoap, tempuri.org): an id, or a short code, each.</summary>
+    ''' <summary>FaraPayamak (SmartSmsSoap, tempuri.org): an id, or a short code (SendSmartSMS: marked), each.</summary>
     Private Function FaraPayamak(ByVal r As XElement) As XElement
         Dim ns As XNamespace = r.Name.Namespace
         Dim account As String = F(r, "username")
@@ -258,7 +267,8 @@ Module Sms
         Select Case r.Name.LocalName
             Case "SendSmartSMS"
                 Dim id As Long = Send("farapayamak", "SendSmartSMS", account, F(r, "from"), F(r, "to"), F(r, "text"), refused)
-                Return New XElement(ns + "SendSmartSMSResponse", New XElement(ns + "SendSmartSMSResult", Code(id, refused, 0, 2, 11)))
+                ' Its caller takes a reply with "<string" as refused.
+                Return New XElement(ns + "SendSmartSMSResponse", New XElement(ns + "SendSmartSMSResult", MarkedCode(ns, id, refused)))
             Case "SendMultipleSmartSMS"
                 Dim numbers As List(Of String) = L(r, "to")
                 Dim texts As List(Of String) = L(r, "text")

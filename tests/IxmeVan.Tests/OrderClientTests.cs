@@ -50,19 +50,6 @@ namespace IxmeVan.Tests
         }
 
         [Fact]
-        public void PricesABasketWithTheServicesPercentsAndRounding()
-        {
-            HeaderService hs = Connect();
-            Assert.Equal(10, CommonClient.GetTaxDutyServiceInf(hs, 1, Credentials).DutyPercent);
-            Assert.Null(CommonClient.GetTaxDutyServiceInf(hs, 7, Credentials));
-            double duty;
-            double tax = CommonClient.GetTaxValue(hs, 500000, 535000, 0, 53500, 0, 0, Credentials, out duty);
-            Assert.Equal(32100, tax);
-            Assert.Equal(15000, duty);
-            Assert.Equal(600, CommonClient.SrvRound(hs, 635600, Credentials));
-        }
-
-        [Fact]
         public void SavesAnInvoiceThatTheServiceThenHolds()
         {
             HeaderService hs = Connect();

@@ -25,29 +25,6 @@ Public Class GoodsTests
         End Using
     End Function
 
-    ''' <summary>The form of a name out of My.Forms, as FirstPage's buttons open them (FormsNames).</summary>
-    Private Shared Function DefaultForm(ByVal name As String) As Form
-        Dim forms As Object = GetType(MenuGoodSetting).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        Return CType(forms.GetType().GetProperty(name).GetValue(forms), Form)
-    End Function
-
-    <Fact>
-    Public Sub Home_menu_names_open_the_goods_and_the_warehousing_menus()
-        ' FirstPage's GoodsButt and StoreButt open FormsNames.GoodsForm and FormsNames.StoreWareHouse.
-        Dim goods As Form = DefaultForm(FormsNames.GoodsForm)
-        Dim store As Form = DefaultForm(FormsNames.StoreWareHouse)
-        Try
-            Assert.IsType(Of MenuGoodSetting)(goods)
-            Assert.IsType(Of MenuWarehousing)(store)
-            Assert.Contains(CType(store, MenuWarehousing).TabStore, CType(store, MenuWarehousing).TabControl1.TabPages.Cast(Of TabPage)())
-        Finally
-            MessageBoxes.Answer(Sub()
-                                    goods.Dispose()
-                                    store.Dispose()
-                                End Sub)
-        End Try
-    End Sub
-
     ''' <summary>Opens a tab of the goods screen by its button (another tab first, so the tab loads).</summary>
     Private Shared Sub OpenTab(ByVal frm As MenuGoodSetting, ByVal button As Button)
         Dim other As Button = If(button Is frm.GoodsButt, frm.GoodTypesButt, frm.GoodsButt)

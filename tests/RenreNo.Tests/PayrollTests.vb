@@ -166,12 +166,4 @@ Public Class PayrollTests
             Assert.Contains("content-type: image/jpeg", mail, StringComparison.OrdinalIgnoreCase)
         End Using
     End Sub
-
-    <Fact>
-    Public Sub Payroll_menu_and_contract_screen_stop_at_their_layouts_hidden_strings()
-        ' The menu's layout reads its fonts and names from the hidden strings, the contract's its
-        ' save button's picture from the program's resources, whose name is hidden.
-        Assert.Throws(Of TypeInitializationException)(Function() New MenuPayroll())
-        Assert.Throws(Of TypeInitializationException)(Function() New AddContract())
-    End Sub
 End Class

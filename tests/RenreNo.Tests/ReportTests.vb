@@ -88,4 +88,19 @@ Public Class ReportTests
             frm.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Goods_tab_paints_the_goods_report_grid()
+        Dim frm As New MenuReport
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            MessageBoxes.Answer(Sub() frm.TabControl2.SelectedTab = frm.TabGood)
+            ' The grid is painted from the window's messages, as the running program's loop does.
+            Assert.Empty(MessageBoxes.Answer(Sub() Application.DoEvents()))
+            Assert.True(frm.DGVReport.Visible)
+            Assert.Contains(frm, Application.OpenForms.Cast(Of Form)())
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
 End Class

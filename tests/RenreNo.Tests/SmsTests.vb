@@ -87,10 +87,13 @@ Public Class SmsTests
         If provider <> ServiceProvider.SMSAtiyePardaz Then Assert.Equal({Str_Language_Txt(62)}, shown)
     End Sub
 
-    <Fact>
-    Public Sub SendSMS_to_an_empty_number_is_refused_by_the_panel_and_says_so()
+    <Theory>
+    <InlineData(ServiceProvider.KavehNegar)>
+    <InlineData(ServiceProvider.Negaresh)>
+    <InlineData(ServiceProvider.FaraPayamak)>
+    Public Sub SendSMS_to_an_empty_number_is_refused_by_the_panel_and_says_so(ByVal provider As ServiceProvider)
         Dim account As String = NewAccount()
-        Globals.CurrentDatabaseConfiguration = New DatabaseConfiguration With {.SMSServiceProvider = ServiceProvider.KavehNegar, .SMSUsername = account, .SMSPassword = "secret", .SMSLogin = "3000"}
+        Globals.CurrentDatabaseConfiguration = New DatabaseConfiguration With {.SMSServiceProvider = provider, .SMSUsername = account, .SMSPassword = "secret", .SMSLogin = "3000"}
 
         Dim shown As List(Of String) = Run(Sub() A.modAPI.SendSMS(",Your order is ready"))
 

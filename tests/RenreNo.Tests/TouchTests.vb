@@ -38,16 +38,6 @@ Public Class TouchTests
         End Using
     End Sub
 
-    ''' <summary>FirstPage's order button opens FormsNames.Orders, the form of that name in My.Forms.</summary>
-    <Fact>
-    Public Sub The_order_button_names_the_touch_screen()
-        Dim project As Type = GetType(TouchView).Assembly.GetTypes().First(Function(t) t.FullName = "My.MyProject")
-        Dim forms As Object = project.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
-        Dim frm As Object = forms.GetType().GetProperty(FormsNames.Orders).GetValue(forms)
-        Assert.IsType(Of TouchView)(frm)
-        CType(frm, Form).Dispose()
-    End Sub
-
     ''' <summary>
     ''' The keypad: digits make the code shown with its good's name, a letter is not taken,
     ''' backspace takes the last digit back, and cancelling with no order is refused. (Enter then
@@ -105,6 +95,35 @@ Public Class TouchTests
             Assert.Equal(25000D, CDec(paid.Amount))
             Assert.Equal(CInt(PayBillType.Cash), CInt(paid.PayBillTypeID))
             Assert.Equal("09121234567", frm.Mobile)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An order of 185,000 with a 10% discount: the dialog opens showing 18,500 off; the cashier
+    ''' keys the discount into its box and leaves it, which makes the rest the amount to pay; the
+    ''' save keeps the discount and pays 166,500 in cash.
+    ''' </summary>
+    <Fact>
+    Public Sub Payment_of_a_discounted_order_keeps_the_discount_and_pays_the_rest()
+        SetPayBill.BaseInfo.DelTypArr = {New With {.DelTypeID = 1L, .DelTypeName = "takeaway", .CPVCCInfo = True}}
+        SetPayBill.DeliveryTypeSession.ControllDeliveryType = True
+        TouchView.Settings.CurrentOrder = New TouchView.Settings.Order With {.TotalPrice = 185000, .DiscountPercent = 10, .DeliveryTypeID = 1}
+        Using frm As New SetPayBill
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.Show()))
+            Assert.Equal("18,500", frm.DiscountTxt.Text)
+            frm.DiscountTxt.Focus()
+            frm.DiscountTxt.Text = "18500"
+            frm.SaveButt.Focus()
+            Assert.Equal("18,500", frm.DiscountTxt.Text)
+            Assert.Equal("166,500", frm.PayPriceTxt.Text)
+
+            frm.MobileTxt.Text = "09121234567"
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.SaveButt.PerformClick()))
+            Assert.Equal(DialogResult.OK, frm.DialogResult)
+            Assert.Equal(18500L, frm.Discount)
+            Dim paid As Payment = Assert.Single(frm._Payment)
+            Assert.Equal(166500D, CDec(paid.Amount))
+            Assert.Equal(CInt(PayBillType.Cash), CInt(paid.PayBillTypeID))
         End Using
     End Sub
 

@@ -24,8 +24,14 @@ Public Class WarehousingTests
         End Using
     End Function
 
+    ''' <summary>A new store; its number reads the same in hex, as the requests tab puts a receiving store's number in its SQL (Hex, MenuWarehousing.13).</summary>
     Private Shared Function AddStore(ByVal name As String, ByVal goods As Boolean) As Integer
-        Return CInt(Scalar("INSERT INTO Stores (ID, Name, StoreType) SELECT COALESCE(MAX(ID), 0) + 1, @p0, @p1 FROM Stores; SELECT MAX(ID) FROM Stores", name, If(goods, 2, 1)))
+        Dim id As Integer = CInt(Scalar("SELECT COALESCE(MAX(ID), 0) + 1 FROM Stores"))
+        While Hex(id).Any(AddressOf Char.IsLetter)
+            id += 1
+        End While
+        Scalar("INSERT INTO Stores (ID, Name, StoreType) VALUES (@p0, @p1, @p2)", id, name, If(goods, 2, 1))
+        Return id
     End Function
 
     <Fact>
@@ -79,11 +85,8 @@ Public Class WarehousingTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub Request_to_move_stock_between_two_stores_is_saved_with_both_stores()
-        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
-        Dim kitchen As Integer = AddStore("Kitchen " & tag, False)
-        Dim shop As Integer = AddStore("Shop " & tag, True)
+    ''' <summary>Saves a request of 4 of a stuff from one store to another through the purchase tab; returns the request.</summary>
+    Private Shared Function SaveRequest(ByVal fromStore As Integer, ByVal toStore As Integer) As Integer
         Dim frm As New MenuWarehousing
         Try
             MessageBoxes.Answer(Sub()
@@ -100,8 +103,8 @@ Public Class WarehousingTests
                 Dim list As DataTable = GoodsData.Query("SELECT ID AS Value, Name AS Report FROM Stores")
                 Assert.Empty(MessageBoxes.Answer(Sub() box.DataSource = list))
             Next
-            frm.CB_fromStore_Request.SelectedValue = kitchen
-            Assert.Empty(MessageBoxes.Answer(Sub() frm.CB_toStore_Request.SelectedValue = shop))
+            frm.CB_fromStore_Request.SelectedValue = fromStore
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.CB_toStore_Request.SelectedValue = toStore))
             MessageBoxes.Answer(Sub() frm.Butt_Reset_Request.PerformClick())
             Dim lines As DataTable = frm.DGV_PurchaseOrder.DataSource
             Dim line As DataRow = lines.NewRow()
@@ -109,11 +112,28 @@ Public Class WarehousingTests
             line("Quantity") = 4
             lines.Rows.Add(line)
             MessageBoxes.Answer(Sub() frm.SavePurchase.PerformClick())
-            Dim request As Integer = CInt(Scalar("SELECT ID FROM Warehousing_Relation WHERE Store_FromID = @p0 AND Store_ToID = @p1", kitchen, shop))
-            Assert.Equal(4D, CDec(Scalar("SELECT Quantity FROM request_stuff WHERE PurchaseOrderID = @p0 AND FromStoreID = @p1 AND ToStoreID = @p2", request, kitchen, shop)))
+            Return CInt(Scalar("SELECT ID FROM Warehousing_Relation WHERE Store_FromID = @p0 AND Store_ToID = @p1", fromStore, toStore))
         Finally
             MessageBoxes.Answer(Sub() frm.Dispose())
         End Try
+    End Function
+
+    <Fact>
+    Public Sub Request_to_move_stock_between_two_stores_is_saved_with_both_stores()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim kitchen As Integer = AddStore("Kitchen " & tag, False)
+        Dim shop As Integer = AddStore("Shop " & tag, True)
+        Dim request As Integer = SaveRequest(kitchen, shop)
+        Assert.Equal(4D, CDec(Scalar("SELECT Quantity FROM request_stuff WHERE PurchaseOrderID = @p0 AND FromStoreID = @p1 AND ToStoreID = @p2", request, kitchen, shop)))
+    End Sub
+
+    <Fact>
+    Public Sub Request_between_two_stores_is_saved_with_its_time()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim before As Integer = Now.Hour * 100 + Now.Minute
+        Dim request As Integer = SaveRequest(AddStore("Cellar " & tag, False), AddStore("Counter " & tag, True))
+        ' The time as HHmm, the day apart in Date_Relation.
+        Assert.InRange(CInt(Scalar("SELECT Time_Relation FROM Warehousing_Relation WHERE ID = @p0", request)), before, Now.Hour * 100 + Now.Minute)
     End Sub
 
     <Fact>

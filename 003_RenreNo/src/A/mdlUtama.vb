@@ -1,4 +1,3 @@
-Imports RenreNo
 Imports RenreNo.SVR
 Imports LanviRa
 Imports SergeUtils
@@ -19,6 +18,15 @@ Imports System.ComponentModel
 Namespace A
 Partial Module mdlUtama
     Public cst As String = My.Settings.ConnectionString
+    ' Whether the database answered last time: the program's one connected flag.
+    Public Property isOnline As Boolean
+        Get
+            Return ActivationClass.IsConnected
+        End Get
+        Set(ByVal value As Boolean)
+            ActivationClass.IsConnected = value
+        End Set
+    End Property
 
     Public Function OccupantMetrTransCommit(ByVal pData As InputMetrans) As DataTable
         Try
@@ -127,13 +135,13 @@ Partial Module mdlUtama
                 Catch ex As Exception
                     ex.Source = ""
                     logError(ex, False)
-                    ActivationClass.IsConnected = False
+                    isOnline = False
                     ErrMsg = ""
                     ErrTitle = ""
                     ErrBtn = vbCritical + vbQuestion + vbMsgBoxRtlReading
                     Return Nothing
                 End Try
-                ActivationClass.IsConnected = True
+                isOnline = True
                 cm.CommandType = CommandType.StoredProcedure
                 cm.Parameters.Clear()
                 cm.Parameters.Add("@OccupantID", SqlDbType.UniqueIdentifier)

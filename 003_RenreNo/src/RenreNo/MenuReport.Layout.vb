@@ -86,7 +86,7 @@ Partial Public Class MenuReport
         DGVOrders = New DataGridView With {.Name = "DGVOrders"}
         DGVTotalReport = New DataGridView With {.Name = "DGVTotalReport"}
         DGVReportByDay = New DataGridView With {.Name = "DGVReportByDay"}
-        DGVReport = New DataGridView With {.Name = "DGVReport"}
+        DGVReport = New DataGridView With {.Name = "DGVReport", .RowHeadersVisible = False}
         VirtualKeyboardButt = New Button With {.Name = "VirtualKeyboardButt", .Text = "VirtualKeyboardButt", .AutoSize = True}
         RBAllGoods = New RadioButton With {.Name = "RBAllGoods", .Text = "RBAllGoods", .AutoSize = True}
         RBActiveGoods = New RadioButton With {.Name = "RBActiveGoods", .Text = "RBActiveGoods", .AutoSize = True}

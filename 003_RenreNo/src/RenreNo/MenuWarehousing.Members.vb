@@ -100,7 +100,7 @@ Namespace RenreNo
             End Property
             Public ReadOnly Property CurrentTime As Integer
                 Get
-                    Return Functions.TimeNow
+                    Return Functions.NowTime
                 End Get
             End Property
         End Class

@@ -515,9 +515,6 @@ Namespace RenreNo
         End Class
     End Class
 
-    Public Module SalesState
-        Public CurrencyFactor As Object
-    End Module
     Partial Public Class CurrentBill
         Public Shared Payments As Object() = {}
     End Class
@@ -534,11 +531,11 @@ Namespace RenreNo
 
     Partial Public Class SetPayBill
         Private CurrencySign As Object
-        Private MoneyDivision As Object = 1
+        Private MoneyDivision As Decimal = 1
         Private MoneyUnit As Object = ""
         Private SellPriceAmount As Object
-        Private TomanConvert As Object = 1
-        Private UnitDivision As Object = 1
+        Private TomanConvert As Decimal = 1
+        Private UnitDivision As Decimal = 1
         Private gInvoice As Object
         Private gNowDate As Object
         Private gNowTime As Object
