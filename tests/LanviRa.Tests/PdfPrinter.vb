@@ -45,17 +45,19 @@ Public Module PdfPrinter
     End Function
 
     ''' <summary>
-    ''' The first complete PDF the queue wrote that is not among before, or Nothing after the
+    ''' The first complete PDF the queue wrote that is not among before (and whose text holds
+    ''' containing, when given: other programs may print to the same queue), or Nothing after the
     ''' timeout.
     ''' </summary>
-    Public Function PrintedPdf(ByVal before As HashSet(Of String), Optional ByVal timeoutSeconds As Integer = 60) As String
+    Public Function PrintedPdf(ByVal before As HashSet(Of String), Optional ByVal timeoutSeconds As Integer = 60, Optional ByVal containing As String = Nothing) As String
         Dim deadline As DateTime = DateTime.Now.AddSeconds(timeoutSeconds)
         Do
             For Each folder As String In OutFolders()
                 If Not Directory.Exists(folder) Then Continue For
                 For Each pdf As String In Directory.GetFiles(folder, "*.pdf")
                     If before.Contains(pdf) Then Continue For
-                    If Run("pdfinfo", """" & pdf & """").Contains("Pages:") Then Return pdf
+                    If Not Run("pdfinfo", """" & pdf & """").Contains("Pages:") Then Continue For
+                    If containing Is Nothing OrElse PdfText(pdf).Contains(containing) Then Return pdf
                 Next
             Next
             Threading.Thread.Sleep(500)

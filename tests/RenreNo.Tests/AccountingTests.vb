@@ -1,20 +1,7 @@
-Imports System.Data.SqlClient
 Imports RenreNo
 
 ''' <summary>The accounting screens (issue 7): the menu and the ledger dialog.</summary>
 Public Class AccountingTests
-
-    Private Shared Function Query(ByVal sqlText As String, ParamArray parameters As SqlParameter()) As DataTable
-        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
-            Dim cmd As New SqlCommand(sqlText, cn)
-            cmd.Parameters.AddRange(parameters)
-            Dim table As New DataTable
-            Using adapter As New SqlDataAdapter(cmd)
-                adapter.Fill(table)
-            End Using
-            Return table
-        End Using
-    End Function
 
     ''' <summary>The program's own instance of a form by its name, as My.Forms hands it out.</summary>
     Private Shared Function DefaultForm(ByVal name As String) As Form
@@ -73,7 +60,7 @@ Public Class AccountingTests
             Dim shown As List(Of String) = MessageBoxes.Answer(Sub() dialog.SaveButt.PerformClick())
             Assert.Equal({"با موفقیت ذخیره شد"}, shown)
             Assert.Equal(DialogResult.OK, dialog.DialogResult)
-            Dim saved As DataTable = Query("SELECT LedgerID, CategoryID, ParentID, TypeID, Active FROM Ledgers WHERE Topic = @Topic", New SqlParameter("@Topic", topic))
+            Dim saved As DataTable = ReadTable("SELECT LedgerID, CategoryID, ParentID, TypeID, Active FROM Ledgers WHERE Topic = @p0", topic)
             Assert.Equal(group * 100 + 1, CInt(saved.Rows(0)("LedgerID")))
             Assert.Equal(group, CInt(saved.Rows(0)("ParentID")))
             Assert.Equal(1, CInt(saved.Rows(0)("TypeID")))
@@ -87,7 +74,7 @@ Public Class AccountingTests
             Dim shown As List(Of String) = MessageBoxes.Answer(Sub() dialog.SaveButt.PerformClick())
             Assert.Equal({"شماره حساب انتخابی با گروه حساب هم خوانی ندارد"}, shown)
             Assert.False(dialog.IsDisposed)
-            Assert.Equal(0, Query("SELECT LedgerID FROM Ledgers WHERE Topic = @Topic", New SqlParameter("@Topic", topic)).Rows.Count)
+            Assert.Equal(0, ReadTable("SELECT LedgerID FROM Ledgers WHERE Topic = @p0", topic).Rows.Count)
         Finally
             dialog.Dispose()
         End Try
@@ -97,7 +84,7 @@ Public Class AccountingTests
     Public Sub Detail_chart_adds_an_account_under_its_group_with_the_next_code_and_refuses_another_group_s_code()
         ' The detail tree's "Add new sub account" item on a cost centre (group 6), with an active ledger to put it under.
         Dim topic As String = "centre " & Guid.NewGuid().ToString("N")
-        Query("DELETE FROM Ledgers WHERE LedgerID = 99901; INSERT INTO Ledgers (LedgerID, Topic) VALUES (99901, @Topic)", New SqlParameter("@Topic", "ledger"))
+        Scalar("DELETE FROM Ledgers WHERE LedgerID = 99901; INSERT INTO Ledgers (LedgerID, Topic) VALUES (99901, @p0)", "ledger")
         Dim menu As New MenuAccounting
         Dim code As String = Nothing
         Dim filler As New Timer With {.Interval = 200}
@@ -119,7 +106,7 @@ Public Class AccountingTests
             Dim shown As List(Of String) = MessageBoxes.Answer(Sub() GetType(MenuAccounting).GetMethod("AddNewLineDetailAccount", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu, {New ToolStripMenuItem With {.Tag = "6"}, EventArgs.Empty}))
             Assert.Equal({"اولین عدد شناسه حساب با نوع حساب همخوانی ندارد", "شناسه حساب در سرفصل اصلی ثبت گردید"}, shown.Take(2))
             Assert.StartsWith("6", code)
-            Dim saved As DataTable = Query("SELECT ID, Name, Type, ParentID, LevelID, LedgerID FROM DetailAccounts WHERE Topic = @Topic", New SqlParameter("@Topic", topic))
+            Dim saved As DataTable = ReadTable("SELECT ID, Name, Type, ParentID, LevelID, LedgerID FROM DetailAccounts WHERE Topic = @p0", topic)
             Assert.Equal(1, saved.Rows.Count)
             Assert.Equal(CInt(code), CInt(saved.Rows(0)("ID")))
             Assert.Equal(topic, saved.Rows(0)("Name"))
@@ -156,37 +143,15 @@ Public Class AccountingTests
     <Fact>
     Public Sub Chart_print_sends_the_ledgers_to_the_printer()
         Dim topic As String = "pl" & New Random().Next(100000, 999999)
-        Query("DELETE FROM Ledgers WHERE LedgerID = 1; INSERT INTO Ledgers (LedgerID, Topic) VALUES (1, @Topic)", New SqlParameter("@Topic", topic))
-        Dim pdfs As Func(Of String()) = Function() {"/var/spool/cups-pdf/ANONYMOUS", Environment.GetEnvironmentVariable("HOME") & "/PDF"}.Where(AddressOf IO.Directory.Exists).SelectMany(Function(d) IO.Directory.GetFiles(d, "*.pdf")).ToArray()
-        Dim before As String() = pdfs()
+        Scalar("DELETE FROM Ledgers WHERE LedgerID = 1; INSERT INTO Ledgers (LedgerID, Topic) VALUES (1, @p0)", topic)
+        Dim before As HashSet(Of String) = PdfPrinter.Existing()
         Dim menu As New MenuAccounting
-        ' The print's preview: printed as .NET's print button does (Mono's does nothing), then closed.
-        Dim printer As New Timer With {.Interval = 200}
-        AddHandler printer.Tick,
-            Sub()
-                For Each preview As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog)().Where(Function(f) f.Visible).ToList()
-                    preview.Document.PrintController = New Drawing.Printing.StandardPrintController()
-                    preview.Document.Print()
-                    preview.Close()
-                Next
-            End Sub
         Try
-            printer.Start()
-            MessageBoxes.Answer(Sub() GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu.PrintCodingButt, {EventArgs.Empty}))
-            ' The first ledger's topic is in the PDF's text (other programs may print to the same queue).
-            Dim deadline As DateTime = Now.AddSeconds(60)
-            Dim printed As Boolean
-            Do
-                For Each pdf As String In pdfs().Except(before).Where(Function(f) New IO.FileInfo(f).Length > 0)
-                    Using text As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                        printed = printed OrElse text.StandardOutput.ReadToEnd().Contains(topic)
-                    End Using
-                Next
-                Threading.Thread.Sleep(500)
-            Loop Until printed OrElse Now > deadline
-            Assert.True(printed)
+            ' The print's preview: printed as .NET's print button does (Mono's does nothing), then closed.
+            Answering(Nothing, Sub() Press(menu.PrintCodingButt))
+            ' The first ledger's topic is in the PDF's text.
+            Assert.NotNull(PdfPrinter.PrintedPdf(before, containing:=topic))
         Finally
-            printer.Dispose()
             menu.Dispose()
         End Try
     End Sub

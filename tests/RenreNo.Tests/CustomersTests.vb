@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.Reflection
 Imports RenreNo
 
@@ -24,17 +23,6 @@ Public Class CustomersTests
         GB.CurrentUser = Nothing
         GB.LoginOK = False
     End Sub
-
-    Friend Shared Function Scalar(ByVal sql As String, ParamArray values As Object()) As Object
-        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
-            cn.Open()
-            Dim cmd As New SqlCommand(sql, cn)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     ''' <summary>Searches the customers as the user does: the day range, the text, the search button.</summary>
     Private Sub Search(ByVal text As String)
@@ -111,6 +99,11 @@ End Class
 Public Module Buttons
     Public Sub Press(ByVal button As Button)
         GetType(Button).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Clicks a cell of a grid, as the user's click raises it.</summary>
+    Public Sub ClickCell(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(column, row)})
     End Sub
 
     ''' <summary>Makes the windows of a form's controls (without its Load), as showing it would.</summary>

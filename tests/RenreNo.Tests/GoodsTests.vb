@@ -1,10 +1,9 @@
-Imports System.Data.SqlClient
 Imports RenreNo
 
 ''' <summary>
-''' The goods screen (MenuGoodSetting) and the warehousing screen (MenuWarehousing), issue 8, through
-''' the SQL Server stand-in, signed in as a user with every right (access level 0), behind the licence
-''' check (no licence: its features stay off).
+''' The goods screen (MenuGoodSetting), issue 8, and the categories it keeps as the printer settings
+''' list them, through the SQL Server stand-in, signed in as a user with every right (access level 0),
+''' behind the licence check (no licence: its features stay off).
 ''' </summary>
 Public Class GoodsTests
 
@@ -13,17 +12,6 @@ Public Class GoodsTests
         GB.CurrentUser = New GB.UserInfo With {.UserName = "manager", .UserP = "all", .AccessLevel = 0, .PersonalID = 7}
         GB.LoginOK = True
     End Sub
-
-    Private Shared Function Scalar(ByVal sql As String, ParamArray values As Object()) As Object
-        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
-            cn.Open()
-            Dim cmd As New SqlCommand(sql, cn)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     ''' <summary>Opens a tab of the goods screen by its button (another tab first, so the tab loads).</summary>
     Private Shared Sub OpenTab(ByVal frm As MenuGoodSetting, ByVal button As Button)
@@ -43,7 +31,7 @@ Public Class GoodsTests
             Dim row As DataRow = table.NewRow()
             row("GoodName") = name
             table.Rows.Add(row)
-            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() frm.SaveGoodType.PerformClick())
+            MessageBoxes.Answer(Sub() frm.SaveGoodType.PerformClick())
             Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM GoodType WHERE GoodTypeName = @p0", name)))
         Finally
             MessageBoxes.Answer(Sub() frm.Dispose())
@@ -128,10 +116,10 @@ Public Class GoodsTests
                         If list Is Nothing OrElse list.DGVGoodType.Rows.Count = 0 Then Return
                         picker.Stop()
                         Dim pick As DataGridViewRow = list.DGVGoodType.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(list.TopicCol.Name).Value) = "Hot " & tag)
-                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list.DGVGoodType, {New DataGridViewCellEventArgs(0, pick.Index)})
+                        ClickCell(list.DGVGoodType, 0, pick.Index)
                     End Sub
                 picker.Start()
-                GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.DGVGoodType, {New DataGridViewCellEventArgs(frm.ParentIDCol.Index, row)})
+                ClickCell(frm.DGVGoodType, frm.ParentIDCol.Index, row)
             End Using
             Assert.Equal(parent, CInt(frm.DGVGoodType.Rows(row).Cells(frm.ParentIDCol.Name).Value))
         Finally

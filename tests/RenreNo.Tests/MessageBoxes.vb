@@ -23,4 +23,37 @@ Public Module MessageBoxes
         End Using
         Return texts
     End Function
+
+    ''' <summary>
+    ''' Runs a step and answers what it opens: message boxes are closed, a print preview prints its
+    ''' page (its print button), a save dialog (the one with a file name box) saves
+    ''' as file.
+    ''' </summary>
+    Public Sub Answering(ByVal file As String, ByVal action As Action)
+        Using answer As New Timer With {.Interval = 300}
+            AddHandler answer.Tick, Sub()
+                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                            If TypeOf f Is PrintPreviewDialog Then
+                                                answer.Stop()
+                                                With CType(f, PrintPreviewDialog).Document
+                                                    .PrintController = New Drawing.Printing.StandardPrintController
+                                                    .Print()
+                                                End With
+                                                f.Close() : answer.Start()
+                                            ElseIf f.GetType().Name.Contains("MessageBox") Then
+                                                f.Close()
+                                            ElseIf f.Modal AndAlso ControlsWithin(f).OfType(Of ComboBox)().Any(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown) Then
+                                                ControlsWithin(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                                f.AcceptButton.PerformClick()
+                                            End If
+                                        Next
+                                    End Sub
+            answer.Start()
+            action()
+        End Using
+    End Sub
+
+    Private Function ControlsWithin(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(ControlsWithin(c)))
+    End Function
 End Module

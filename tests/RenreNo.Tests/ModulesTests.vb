@@ -26,15 +26,6 @@ Public Class ModulesTests
         Assert.Equal("branch 1 register 2", cDatabase.GetBranchClosingBytes(year, 2, 1))
     End Sub
 
-    Private Shared Function Row(ByVal sql As String, ByVal id As Object) As DataRow
-        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString), da As New SqlDataAdapter(sql, cn)
-            da.SelectCommand.Parameters.AddWithValue("@Id", id)
-            Dim table As New DataTable
-            da.Fill(table)
-            Return table.Rows(0)
-        End Using
-    End Function
-
     <Fact>
     Public Sub Order_total_takes_line_and_order_discounts_and_adds_tax_on_the_rest()
         Dim line = Function(quantity As Long, price As Decimal, discount As Decimal) New cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 With {
@@ -67,11 +58,11 @@ Public Class ModulesTests
         Dim code As Integer = New Random().Next(1, Integer.MaxValue)
         Dim save = Function(name As String, record As Integer) DerivativeModule.saveItem("", "123", name, "", 1UL, 2UL, 5000UL, 7, code, Nothing, 3, 1, 1, 0, 0, Nothing, True, False, False, False, True, 1UL, 1UL, 4, 0, Nothing, "1403/01/01", Nothing, Nothing, Nothing, False, False, False, Nothing, 0, Nothing, -1, -1, 0, 1, record, "", "", "", -1, Nothing, Nothing, Nothing, Nothing)
         Assert.True(save("Tea", 0))
-        Dim saved As DataRow = Row("SELECT * FROM Item WHERE item_code = @Id", code & "/3")
+        Dim saved As DataRow = ReadTable("SELECT * FROM Item WHERE item_code = @p0", code & "/3").Rows(0)
         Assert.Equal("Tea", saved("itemName"))
         Assert.Equal(4, saved("ig_id"))
         Assert.True(save("Green tea", saved("record_id")))
-        Assert.Equal("Green tea", Row("SELECT * FROM Item WHERE record_id = @Id", saved("record_id"))("itemName"))
+        Assert.Equal("Green tea", ReadTable("SELECT * FROM Item WHERE record_id = @p0", saved("record_id")).Rows(0)("itemName"))
     End Sub
 
     <Fact>

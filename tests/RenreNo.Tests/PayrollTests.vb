@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Reflection
 Imports System.Threading
@@ -16,17 +15,6 @@ Public Class PayrollTests
         GB.CurrentUser = New GB.UserInfo With {.UserName = "manager", .UserP = "Expenses", .AccessLevel = 0}
     End Sub
 
-    Private Shared Function Execute(ByVal sql As String, ParamArray values As Object()) As Object
-        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
-            cn.Open()
-            Dim cmd As New SqlCommand(sql, cn)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>
     ''' A staff member with a contract for Mehr 1403, as the contract screen saves it: 200,000,000 a
     ''' month, 1,000,000 an hour, overtime at 1.4, Saturday to Wednesday 9:00 to 17:00; every day of the
@@ -34,15 +22,15 @@ Public Class PayrollTests
     ''' </summary>
     Private Shared Function StaffWithContract() As Integer
         Dim staff As Integer = New Random().Next(1, Integer.MaxValue)
-        Execute("INSERT INTO Staff (Number, FullName, Email) VALUES (@p0, N'Sara', 'sara@example.org')", staff)
-        Execute("DELETE FROM WorkDays WHERE FiscalYear = @p0; INSERT INTO WorkDays (FiscalYear, Number) VALUES (@p0, @p1)", Year, Enumerable.Repeat(CByte(255), 48).ToArray())
-        Execute("DELETE FROM TotalTaxes; INSERT INTO TotalTaxes (EmployerIncomeTaxWage, EmployeeIncomeTaxWage) VALUES (1, 1)")
+        Scalar("INSERT INTO Staff (Number, FullName, Email) VALUES (@p0, N'Sara', 'sara@example.org')", staff)
+        Scalar("DELETE FROM WorkDays WHERE FiscalYear = @p0; INSERT INTO WorkDays (FiscalYear, Number) VALUES (@p0, @p1)", Year, Enumerable.Repeat(CByte(255), 48).ToArray())
+        Scalar("DELETE FROM TotalTaxes; INSERT INTO TotalTaxes (EmployerIncomeTaxWage, EmployeeIncomeTaxWage) VALUES (1, 1)")
         Dim plan(35) As Byte
         plan(0) = 31
         For d As Integer = 0 To 6
             plan(1 + d) = 90 : plan(8 + d) = 170
         Next
-        Execute("INSERT INTO Contract (ID, StaffCode, EffectiveYear, EffectiveMonth, DueYear, DueMonth, EffectiveDate, DueDate, MonthlySalary, HourlyWages, BasicYears, OvertimeFactor, WorkPlan)" &
+        Scalar("INSERT INTO Contract (ID, StaffCode, EffectiveYear, EffectiveMonth, DueYear, DueMonth, EffectiveDate, DueDate, MonthlySalary, HourlyWages, BasicYears, OvertimeFactor, WorkPlan)" &
                 " VALUES (@p0, @p1, @p2, 1, @p2, 12, @p3, @p4, 200000000, 1000000, 1000000, 14, @p5)", Guid.NewGuid(), staff, Year, Year * 100 + 1, Year * 100 + 12, plan)
         Return staff
     End Function
@@ -119,8 +107,8 @@ Public Class PayrollTests
             Assert.Equal(190417000.ToString("N0"), frm.Txt_NetPay.Text)
 
             Answer(Sub() frm.SaveButt.PerformClick())
-            Assert.Equal(190417000L, CLng(Execute("SELECT NetPay FROM Wage WHERE StaffCode = @p0 AND Year = @p1 AND Month = @p2", staff, Year, Month)))
-            Assert.Equal(100D, CDec(Execute("SELECT OvertimeHours FROM Wage WHERE StaffCode = @p0", staff)))
+            Assert.Equal(190417000L, CLng(Scalar("SELECT NetPay FROM Wage WHERE StaffCode = @p0 AND Year = @p1 AND Month = @p2", staff, Year, Month)))
+            Assert.Equal(100D, CDec(Scalar("SELECT OvertimeHours FROM Wage WHERE StaffCode = @p0", staff)))
         End Using
     End Sub
 

@@ -1,29 +1,17 @@
-Imports System.Data.SqlClient
 Imports RenreNo
 
 ''' <summary>The report menu (MenuReport) behind the licence check: no licence code is kept, so no feature is granted.</summary>
 Public Class ReportTests
 
-    Private Shared Function Execute(ByVal sql As String, ParamArray values As Object()) As Object
-        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
-            cn.Open()
-            Dim cmd As New SqlCommand(sql, cn)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>The one order type of the report, and a day of its own with two orders; returns the day (Persian yyyyMMdd).</summary>
     Private Shared Function DayWithTwoOrders() As Integer
-        Dim orderType As Object = Execute("SELECT MIN(ID) FROM Place WHERE ShortTitle = 'Order'")
-        If orderType Is DBNull.Value Then orderType = Execute("INSERT INTO Place (Topic, Title, ShortTitle) VALUES (N'بیرون بر', N'بیرون بر', 'Order'); SELECT CAST(SCOPE_IDENTITY() AS int)")
+        Dim orderType As Object = Scalar("SELECT MIN(ID) FROM Place WHERE ShortTitle = 'Order'")
+        If orderType Is DBNull.Value Then orderType = Scalar("INSERT INTO Place (Topic, Title, ShortTitle) VALUES (N'بیرون بر', N'بیرون بر', 'Order'); SELECT CAST(SCOPE_IDENTITY() AS int)")
         Dim rnd As New Random()
         Dim day As Integer = (1300 + rnd.Next(0, 90)) * 10000 + rnd.Next(1, 13) * 100 + rnd.Next(1, 29)
         Const insert As String = "INSERT INTO Orders (Date, WorkDate, FirstEvent, FirstTime, OrderType, Total, Discount, Tax, CourierCost, IsPaid) VALUES (@p0, @p0, @p0, @p1, @p2, @p3, @p4, @p5, @p6, 1)"
-        Execute(insert, day, 1230, orderType & ",", 120000, 0, 10000, 0)
-        Execute(insert, day, 1315, orderType & ",", 80000, 20000, 0, 5000)
+        Scalar(insert, day, 1230, orderType & ",", 120000, 0, 10000, 0)
+        Scalar(insert, day, 1315, orderType & ",", 80000, 20000, 0, 5000)
         Return day
     End Function
 
@@ -63,7 +51,7 @@ Public Class ReportTests
     <Fact>
     Public Sub A_customer_named_in_the_report_is_picked_from_the_customer_list()
         Dim name As String = "report" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim code As Integer = CInt(Execute("INSERT INTO Customer (FullName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", name))
+        Dim code As Integer = CInt(Scalar("INSERT INTO Customer (FullName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", name))
         Dim frm As New MenuReport
         Try
             MessageBoxes.Answer(Sub() frm.Show())
@@ -76,7 +64,7 @@ Public Class ReportTests
                         Dim list As SelectCustomer = Application.OpenForms.OfType(Of SelectCustomer)().FirstOrDefault()
                         If list Is Nothing OrElse list.DGVCustomer.Rows.Count = 0 Then Return
                         picker.Stop()
-                        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list.DGVCustomer, {New DataGridViewCellEventArgs(0, 0)})
+                        ClickCell(list.DGVCustomer, 0, 0)
                     End Sub
                 picker.Start()
                 GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.CustomerNameTxt, {New KeyEventArgs(Keys.Return)})

@@ -29,8 +29,8 @@ Public Class SettingsTests
 
     ''' <summary>Adds a role and a user of it with these rights; returns the role's id.</summary>
     Private Shared Function AddRoleAndUser(ByVal password As String, ByVal rights As String) As Integer
-        Dim roleId As Integer = CInt(CustomersTests.Scalar("INSERT INTO Roles (RollName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "role " & password))
-        CustomersTests.Scalar("INSERT INTO Users (PersonalID, RollID, PassWord, ColX, ColAJ, [אלאייווה]) VALUES (1, @p0, @p1, @p1, 1, @p2)", roleId, password, rights)
+        Dim roleId As Integer = CInt(Scalar("INSERT INTO Roles (RollName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "role " & password))
+        Scalar("INSERT INTO Users (PersonalID, RollID, PassWord, ColX, ColAJ, [אלאייווה]) VALUES (1, @p0, @p1, @p1, 1, @p2)", roleId, password, rights)
         Return roleId
     End Function
 
@@ -118,14 +118,14 @@ Public Class SettingsTests
         Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim managerRole As Integer = AddRoleAndUser("manager " & tag, "1,13")
         Dim role As Integer = AddRoleAndUser("other " & tag, "13")
-        Dim right As Integer = CInt(CustomersTests.Scalar("INSERT INTO RoleAccess (LName, ParentTag) VALUES (@p0, 2); SELECT CAST(SCOPE_IDENTITY() AS int)", "right " & tag))
+        Dim right As Integer = CInt(Scalar("INSERT INTO RoleAccess (LName, ParentTag) VALUES (@p0, 2); SELECT CAST(SCOPE_IDENTITY() AS int)", "right " & tag))
         Answer(Sub() OpenTab(frm.TabControl_Main, frm.TabUserMeneger))
         frm.CBRoll.SelectedValue = role
         frm.TriStateTreeView1.Nodes(1).Nodes.Cast(Of TreeNode)().Single(Function(n) CInt(n.Tag) = right).Checked = True
 
         Answer(Sub() Press(frm.SaveRollAccess), managerRole, "manager " & tag)
 
-        Assert.Equal("," & right & ",", CustomersTests.Scalar("SELECT AccessIDList FROM Roles WHERE RollID = @p0", role))
+        Assert.Equal("," & right & ",", Scalar("SELECT AccessIDList FROM Roles WHERE RollID = @p0", role))
     End Sub
 
     <Fact>
@@ -135,13 +135,13 @@ Public Class SettingsTests
         Assert.Throws(Of TypeInitializationException)(Sub() Answer(Sub() OpenTab(frm.TabControl_Main, frm.TabSaloon)))
         AddRows(frm.DGVSaloon, New Dictionary(Of String, Object) From {{"LNSH", "hall " & tag}, {"del", False}, {"Active", True}})
         Answer(Sub() Press(frm.SaveSaloon))
-        Dim saloonId As Integer = CInt(CustomersTests.Scalar("SELECT ID FROM Saloon WHERE LNSH = @p0", "hall " & tag))
+        Dim saloonId As Integer = CInt(Scalar("SELECT ID FROM Saloon WHERE LNSH = @p0", "hall " & tag))
 
         AddRows(frm.DGVTable, New Dictionary(Of String, Object) From {{"NameTA", "A " & tag}, {"SaloonID", saloonId}},
                               New Dictionary(Of String, Object) From {{"NameTA", "B " & tag}, {"SaloonID", saloonId}})
         Answer(Sub() Press(frm.SaveTable))
 
-        Assert.Equal(2, CInt(CustomersTests.Scalar("SELECT COUNT(*) FROM [Table] WHERE SaloonID = @p0", saloonId)))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM [Table] WHERE SaloonID = @p0", saloonId)))
     End Sub
 
     <Fact>
@@ -149,15 +149,15 @@ Public Class SettingsTests
         Dim folder As String = Path.Combine(Path.GetTempPath(), "backup-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim before As String = "before " & folder
-        CustomersTests.Scalar("INSERT INTO Customer (FullName) VALUES (@p0)", before)
+        Scalar("INSERT INTO Customer (FullName) VALUES (@p0)", before)
 
         Answer(Sub() Press(frm.BackupBut), path:=folder)
         Dim backup As String = Directory.GetFiles(folder, "*_Backup.bak").Single()
-        CustomersTests.Scalar("DELETE FROM Customer WHERE FullName = @p0", before)
+        Scalar("DELETE FROM Customer WHERE FullName = @p0", before)
 
         Answer(Sub() Press(frm.RestoreBut), path:=backup)
 
-        Assert.Equal(1, CInt(CustomersTests.Scalar("SELECT COUNT(*) FROM Customer WHERE FullName = @p0", before)))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Customer WHERE FullName = @p0", before)))
     End Sub
 
     <Fact>
@@ -170,7 +170,7 @@ Public Class SettingsTests
         frm.SMSCode.Text = "3000"
         frm.SMSReadyTxt.Text = "ready " & account
         Answer(Sub() Press(frm.SaveSMS))
-        Assert.Equal("ready " & account, CustomersTests.Scalar("SELECT SMSReady FROM Store"))
+        Assert.Equal("ready " & account, Scalar("SELECT SMSReady FROM Store"))
 
         SynchronizationContext.SetSynchronizationContext(Nothing)
         Answer(Sub() Press(frm.CreditButt))

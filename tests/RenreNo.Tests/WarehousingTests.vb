@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports RenreNo
 
 ''' <summary>
@@ -12,17 +11,6 @@ Public Class WarehousingTests
         GB.CurrentUser = New GB.UserInfo With {.UserName = "manager", .UserP = "all", .AccessLevel = 0, .PersonalID = 7}
         GB.LoginOK = True
     End Sub
-
-    Private Shared Function Scalar(ByVal sql As String, ParamArray values As Object()) As Object
-        Using cn As New SqlConnection(Global.My.MySettings.Default.ConnectionString)
-            cn.Open()
-            Dim cmd As New SqlCommand(sql, cn)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     ''' <summary>A new store; its number reads the same in hex, as the requests tab puts a receiving store's number in its SQL (Hex, MenuWarehousing.13).</summary>
     Private Shared Function AddStore(ByVal name As String, ByVal goods As Boolean) As Integer
@@ -62,7 +50,7 @@ Public Class WarehousingTests
 
             ' The list's export: tab-separated UTF-16 text under the name given in the save dialog.
             Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "stock-" & tag & ".xls")
-            SaveAs(file, Sub() MessageBoxes.Answer(Sub() frm.Butt_Export_Excel.PerformClick()))
+            Answering(file, Sub() frm.Butt_Export_Excel.PerformClick())
             Dim exported As String() = IO.File.ReadAllLines(file, Text.Encoding.Unicode)
             IO.File.Delete(file)
             Assert.Contains(frm.RealQuantityCol.HeaderText, exported(0).Split(ControlChars.Tab))
@@ -70,7 +58,7 @@ Public Class WarehousingTests
             Assert.Equal("4", fields(Array.IndexOf(exported(0).Split(ControlChars.Tab), frm.RealQuantityCol.HeaderText)))
 
             Interaction.SaveSetting("RenreNo", "Settings", "FastPrint", "True")
-            Dim before As HashSet(Of String) = Pdfs()
+            Dim before As HashSet(Of String) = PdfPrinter.Existing()
             ' Printed as a user without both price rights sees it (the Load hides the row headers
             ' then): with row headers, LanviRa's PrintDGVCopy takes an image column's pictures from
             ' the column beside it (its list of columns has the row number first), and stops.
@@ -78,7 +66,7 @@ Public Class WarehousingTests
             ' Its one question (change the printer's settings?) is answered no: straight to the printer.
             Assert.Single(MessageBoxes.Answer(Sub() frm.PrintButt.PerformClick()))
             ' The list comes out under its title (a storage note).
-            Assert.NotNull(NewPdf(before, "مذكرة تخزين"))
+            Assert.NotNull(PdfPrinter.PrintedPdf(before, containing:="مذكرة تخزين"))
         Finally
             Interaction.SaveSetting("RenreNo", "Settings", "FastPrint", "False")
             MessageBoxes.Answer(Sub() frm.Dispose())
@@ -157,7 +145,7 @@ Public Class WarehousingTests
             MessageBoxes.Answer(Sub() frm.Butt_Search_Inventory.PerformClick())
             Dim row As DataGridViewRow = frm.DGV_Inventory.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(frm.TopicCol_.Name).Value) = "Lamp " & tag)
             row.Cells(frm.Col_SN_Inventory.Name).Value = "SN-" & tag
-            MessageBoxes.Answer(Sub() GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.DGV_Inventory, {New DataGridViewCellEventArgs(frm.Col_SN_Inventory.Index, row.Index)}))
+            MessageBoxes.Answer(Sub() ClickCell(frm.DGV_Inventory, frm.Col_SN_Inventory.Index, row.Index))
             Assert.Same(frm.TabReport, frm.TabControl1.SelectedTab)
             Assert.Equal("SN-" & tag, frm.SerialTxt.Text)
             Assert.True(frm.CBSN.Checked AndAlso frm.SpecificGood.Checked)
@@ -165,57 +153,5 @@ Public Class WarehousingTests
             MessageBoxes.Answer(Sub() frm.Dispose())
         End Try
     End Sub
-
-    ''' <summary>Runs a step that asks for a file name in a save dialog, and gives it this one.</summary>
-    Private Shared Sub SaveAs(ByVal file As String, ByVal action As Action)
-        Using filler As New Timer With {.Interval = 200}
-            AddHandler filler.Tick,
-                Sub()
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        Dim controls As New List(Of Control)
-                        Dim pending As New Stack(Of Control)({f})
-                        While pending.Count > 0
-                            Dim c As Control = pending.Pop()
-                            controls.Add(c)
-                            For Each child As Control In c.Controls
-                                pending.Push(child)
-                            Next
-                        End While
-                        Dim save As Button = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
-                        Dim name As ComboBox = controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
-                        If save IsNot Nothing AndAlso name IsNot Nothing Then
-                            name.Text = file
-                            save.PerformClick()
-                        End If
-                    Next
-                End Sub
-            filler.Start()
-            action()
-            filler.Stop()
-        End Using
-    End Sub
-
-    ' The PDFs the printer stand-in (CUPS' queue PDF) has made.
-    Private Shared Function Pdfs() As HashSet(Of String)
-        Dim found As New HashSet(Of String)
-        For Each folder As String In {"/var/spool/cups-pdf/ANONYMOUS", Environment.GetEnvironmentVariable("HOME") & "/PDF"}
-            If IO.Directory.Exists(folder) Then found.UnionWith(IO.Directory.GetFiles(folder, "*.pdf"))
-        Next
-        Return found
-    End Function
-
-    ' The first new PDF whose text holds the words (other programs may print to the same queue).
-    Private Shared Function NewPdf(ByVal before As HashSet(Of String), ByVal words As String) As String
-        Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
-        Do
-            For Each made As String In Pdfs().Except(before).Where(Function(f) New IO.FileInfo(f).Length > 0)
-                Using text As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & made & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                    If text.StandardOutput.ReadToEnd().Contains(words) Then Return made
-                End Using
-            Next
-            Threading.Thread.Sleep(500)
-        Loop While DateTime.Now < deadline
-        Return Nothing
-    End Function
 End Class
 

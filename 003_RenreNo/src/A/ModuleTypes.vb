@@ -36,7 +36,7 @@ Namespace A
     End Module
     ''' <summary>
     ''' The program's start-up options that MainModule.LoadSettings reads from tblsystem (codes m6, p18,
-    ''' p72 ... p321), and the mail account that extp.SendMail sends from.
+    ''' p72 ... p321), and the mail account that extp.SendMail sends from (the program's settings).
     ''' </summary>
     Public Module SystemSettings
         Public DbExistence As Integer
@@ -56,7 +56,7 @@ Namespace A
         Public IsRightToLeft As Boolean
         Public ExtrasEnabled As Boolean
         Public ShowMSG As Boolean
-        Public ValtetecMail1, ValtetecMailUser1, ValtetecMailPass1, ValtetecMailHost1 As String
+        Public ValtetecMail1 As String = My.Settings.ValtetecMail1, ValtetecMailUser1 As String = My.Settings.ValtetecMailUser1, ValtetecMailPass1 As String = My.Settings.ValtetecMailPass1, ValtetecMailHost1 As String = My.Settings.ValtetecMailHost1
     End Module
 
     ' The values of tblsystem's p122, p224 and p291 codes.

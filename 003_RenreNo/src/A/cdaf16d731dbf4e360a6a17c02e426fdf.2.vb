@@ -86,7 +86,7 @@ Namespace A
                 ' The timeout text is appended directly, so the stored connection string must
                 ' already end with ";". This 1000-second limit covers opening only; the command
                 ' has its own 60-second limit.
-                Using connection As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & ";Connection Timeout=1000;")
+                Using connection As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & "Connection Timeout=1000;")
 
                     Dim command As New SqlCommand
                     command.Connection = connection

@@ -156,10 +156,10 @@ Partial Module extp
     <System.Runtime.CompilerServices.Extension()>
     Public Function SendMail(ByVal My_Subject As String, ByVal My_MailFrom As String, ByVal My_body As String, ByVal AttachFile As String, ByVal image() As Image)
         Try
-            SystemSettings.ValtetecMail1 = My.Settings.ValtetecMail1
-            SystemSettings.ValtetecMailUser1 = My.Settings.ValtetecMailUser1
-            SystemSettings.ValtetecMailPass1 = My.Settings.ValtetecMailPass1
-            SystemSettings.ValtetecMailHost1 = My.Settings.ValtetecMailHost1
+            SystemSettings.ValtetecMail1 = SystemSettings.ValtetecMail1
+            SystemSettings.ValtetecMailUser1 = SystemSettings.ValtetecMailUser1
+            SystemSettings.ValtetecMailPass1 = SystemSettings.ValtetecMailPass1
+            SystemSettings.ValtetecMailHost1 = SystemSettings.ValtetecMailHost1
             ' With no recipient given, the mail goes to the configured sender address.
             If My_MailFrom Is Nothing Then
                 My_MailFrom = SystemSettings.ValtetecMail1

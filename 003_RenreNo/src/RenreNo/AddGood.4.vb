@@ -152,7 +152,7 @@ Partial Public Class AddGood
                     Exit Sub
                 End If
             Else
-                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic & vbCrLf & SharedModule.General_Error_Message_English, MsgBoxStyle.Critical, SharedModule.General_Error_Message_Title)
+                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic, SharedModule.General_Error_Message_English, SharedModule.General_Error_Message_Title)
             End If
 
         Else
@@ -167,7 +167,7 @@ Partial Public Class AddGood
                 Me.Close()
                 Exit Sub
             Else
-                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic & vbCrLf & SharedModule.General_Error_Message_English, MsgBoxStyle.Critical, SharedModule.General_Error_Message_Title)
+                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic, SharedModule.General_Error_Message_English, SharedModule.General_Error_Message_Title)
             End If
 
         End If

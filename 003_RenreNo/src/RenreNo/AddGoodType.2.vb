@@ -1,4 +1,4 @@
-﻿Namespace RenreNo
+Namespace RenreNo
 Partial Public Class AddGoodType
     Inherits System.Windows.Forms.Form
 

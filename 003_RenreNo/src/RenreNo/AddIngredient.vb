@@ -75,7 +75,7 @@ Public Class AddIngredient
                         Me.Close()
                     End If
                 Else
-                    Dim aMsg = MsgBox(DB.ErrMsg, DB.ErrIcon, DB.ErrTitle)
+                    Dim aMsg = MsgBox(DB.ErrMsg, DB.ErrTitle, DB.ErrIcon)
                 End If
 
             End If

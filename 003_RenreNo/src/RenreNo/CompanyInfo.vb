@@ -1,5 +1,3 @@
-Imports System.IO
-
 Namespace RenreNo
     ''' <summary>
     ''' The company the invoices are issued by, as the invoice prints and the accounting settings read
@@ -29,16 +27,13 @@ Namespace RenreNo
 
         Public ReadOnly Property Name As String
             Get
-                Dim t As DataTable = A.ExecuteQuery("SELECT StoreName FROM Store", True, True, True, 30UI, False, False)
-                Return If(t Is Nothing OrElse t.Rows.Count = 0 OrElse t.Rows(0)(0) Is DBNull.Value, "", t.Rows(0)(0).ToString)
+                Return StoreInfo.Current.StoreName
             End Get
         End Property
 
         Public ReadOnly Property Logo As Image
             Get
-                Dim t As DataTable = A.ExecuteQuery("SELECT StoreLogo FROM Store", True, True, True, 30UI, False, False)
-                If t Is Nothing OrElse t.Rows.Count = 0 OrElse t.Rows(0)(0) Is DBNull.Value Then Return Nothing
-                Return Image.FromStream(New MemoryStream(CType(t.Rows(0)(0), Byte())))
+                Return StoreInfo.Current.Logo
             End Get
         End Property
 

@@ -4,7 +4,7 @@ Namespace RenreNo
     ''' <summary>
     ''' What the warehousing and goods screens (issue 8) do under the many names their files call it
     ''' by: the program's query (A.ExecuteQuery), saving a grid's table back to the table it was read
-    ''' from, the failure's message, the price unit, the signed-in user, and the keyboard's language.
+    ''' from, the failure's message, the price unit, and the keyboard's language.
     ''' </summary>
     Friend NotInheritable Class GoodsData
         ''' <summary>
@@ -75,13 +75,6 @@ Namespace RenreNo
         ''' screens multiply a typed price by to store it, and divide a stored one by to show it.
         ''' </summary>
         Public Const PriceUnit As Integer = 1
-
-        ''' <summary>The signed-in user's number.</summary>
-        Public Shared ReadOnly Property UserID As Integer
-            Get
-                Return GB.CurrentUser.PersonalID
-            End Get
-        End Property
 
         ''' <summary>This moment as yyyyMMddHHmmss, the stamp kept with a changed picture.</summary>
         Public Shared ReadOnly Property Stamp As ULong

@@ -58,14 +58,15 @@ Namespace RenreNo
                     Return GoodsData.ErrorText
                 End Get
             End Property
-            Public ReadOnly Property ErrTitle As String
-                Get
-                    Return GoodsData.ErrorTitle
-                End Get
-            End Property
-            Public ReadOnly Property ErrIcon As MsgBoxStyle
+            ''' <summary>The failure's style and title, in the order the dialog's MsgBox takes them (ErrTitle, then ErrIcon).</summary>
+            Public ReadOnly Property ErrTitle As MsgBoxStyle
                 Get
                     Return GoodsData.ErrorStyle
+                End Get
+            End Property
+            Public ReadOnly Property ErrIcon As String
+                Get
+                    Return GoodsData.ErrorTitle
                 End Get
             End Property
         End Class
@@ -166,7 +167,7 @@ Namespace RenreNo
 
         Private ReadOnly Property UserId As Integer
             Get
-                Return GoodsData.UserID
+                Return GB.CurrentUser.PersonalID
             End Get
         End Property
 
@@ -200,25 +201,15 @@ Namespace RenreNo
         ''' <summary>The packings there are (Packing), read on load and again after a save.</summary>
         Private PackingTypeList As List(Of PackingEntry)
 
-        Private Sub GetData(ByVal refresh As Boolean, ByVal showError As Boolean)
+        Private Sub GetData(Optional ByVal refresh As Boolean = True, Optional ByVal showError As Boolean = True)
             Dim table As DataTable = GoodsData.Query("SELECT PackingName FROM Packing", True, True, True, 30UI, False, showError)
             PackingTypeList = If(table Is Nothing, Nothing, table.Rows.Cast(Of DataRow).Select(Function(r) New PackingEntry With {.PackingType = r("PackingName").ToString()}).ToList())
         End Sub
 
-        ''' <summary>The packing list's loader, as Api_Blxx.GetData.</summary>
-        Private NotInheritable Class PackingLoader
-            Private ReadOnly Owner As AddPacking
-            Public Sub New(ByVal owner As AddPacking)
-                Me.Owner = owner
-            End Sub
-            Public Sub GetData()
-                Owner.GetData(True, True)
-            End Sub
-        End Class
-
-        Private ReadOnly Property Api_Blxx As PackingLoader
+        ''' <summary>The packing list's loader (Api_Blxx.GetData): this dialog's GetData.</summary>
+        Private ReadOnly Property Api_Blxx As AddPacking
             Get
-                Return New PackingLoader(Me)
+                Return Me
             End Get
         End Property
 
@@ -233,7 +224,7 @@ Namespace RenreNo
 
         Private ReadOnly Property varManager As Integer
             Get
-                Return GoodsData.UserID
+                Return GB.CurrentUser.PersonalID
             End Get
         End Property
 
@@ -301,7 +292,7 @@ Namespace RenreNo
 
         Private ReadOnly Property UserID As Integer
             Get
-                Return GoodsData.UserID
+                Return GB.CurrentUser.PersonalID
             End Get
         End Property
 
@@ -678,7 +669,7 @@ Namespace RenreNo
 
         Private ReadOnly Property UserID As Integer
             Get
-                Return GoodsData.UserID
+                Return GB.CurrentUser.PersonalID
             End Get
         End Property
 
@@ -710,13 +701,14 @@ Namespace RenreNo
             Next
         End Sub
 
+        ''' <summary>A failed save's message, style and title, in the order the dialog's MsgBox takes them.</summary>
         Private NotInheritable Class SaveFailure
             Public Shared ReadOnly Property General_Error_Message_Arabic As String
                 Get
-                    Return GoodsData.ErrorText
+                    Return GoodsData.ErrorText & vbCrLf & "The good was not saved."
                 End Get
             End Property
-            Public Const General_Error_Message_English As String = "The good was not saved."
+            Public Const General_Error_Message_English As MsgBoxStyle = MsgBoxStyle.Critical
             Public Shared ReadOnly Property General_Error_Message_Title As String
                 Get
                     Return GoodsData.ErrorTitle

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Globalization
 
 ' What the invoice screens (FactureForm, SelectedFacture, SetPayBillFacture, ComplexPayBillFacture,
 ' SelectedFactureCost) call and no file of the project holds, written from their callers.
@@ -128,26 +127,20 @@ Namespace RenreNo
             End Get
         End Property
 
-        ''' <summary>Dates are Persian (solar) yyyyMMdd numbers and times HHmm.</summary>
+        ''' <summary>Dates are Persian (solar) yyyyMMdd numbers and times HHmm (A.Functions; TodayDate is A.CustomerSearch's).</summary>
         Public ReadOnly Property PersianDateNow As Integer
             Get
-                Dim pc As New PersianCalendar
-                Return pc.GetYear(Now) * 10000 + pc.GetMonth(Now) * 100 + pc.GetDayOfMonth(Now)
-            End Get
-        End Property
-        Public ReadOnly Property TodayDate As Integer
-            Get
-                Return PersianDateNow
+                Return TimeNow
             End Get
         End Property
         Public ReadOnly Property My_Date As Integer
             Get
-                Return PersianDateNow
+                Return TimeNow
             End Get
         End Property
         Public ReadOnly Property My_Time As Integer
             Get
-                Return Now.Hour * 100 + Now.Minute
+                Return NowTime
             End Get
         End Property
         Public ReadOnly Property WorkYear As Integer

@@ -10,8 +10,8 @@ Partial Public Class MenuGoodSetting
 
     Private TabSelectedName As String
     Private HaveInputData As Boolean
-    Private IngredientIDData As String = "g"
-    Private MenuDetailIDData As String = "t"
+    Private IngredientIDData As String
+    Private MenuDetailIDData As String
 
     ''' <summary>
     ''' Handles both TabIndexChanged and SelectedIndexChanged, so one switch can run this twice.

@@ -7,7 +7,7 @@ Partial Public Class MenuGoodSetting
     Dim _takeSearchNumber As Boolean
     Dim SortCol As DataGridViewColumn
     Dim SortColOder As SortOrder
-    Dim mySearchSub As String = "Ingredient"
+    Dim mySearchSub As String
     Dim Gctx As String
     Dim _IsPluginImage As Boolean
 

@@ -241,27 +241,20 @@ Namespace RenreNo
                 Public ReadOnly POSID As Integer
             End Class
             Public ReadOnly ReadedCardInfo As New CardInfo
+            ''' <summary>The lists are limited to the goods of the POS card only while a card is read (isListen False).</summary>
+            Public ReadOnly Property isListen As Boolean
+                Get
+                    Return ReadedCardInfo.CardID = 0 AndAlso ReadedCardInfo.POSID = 0
+                End Get
+            End Property
             Public Function GetListTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
                 Return GoodsData.Query(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
             End Function
         End Class
         Private ReadOnly TMt As New CardReader
-
-        ''' <summary>The lists are limited to the goods of the POS card only while a card is read (none here).</summary>
-        Private NotInheritable Class CardListening
-            Private ReadOnly Reader As CardReader
-            Public Sub New(ByVal reader As CardReader)
-                Me.Reader = reader
-            End Sub
-            Public ReadOnly Property isListen As Boolean
-                Get
-                    Return Reader.ReadedCardInfo.CardID = 0 AndAlso Reader.ReadedCardInfo.POSID = 0
-                End Get
-            End Property
-        End Class
-        Private ReadOnly Property GlobalsTaxCollectProject As CardListening
+        Private ReadOnly Property GlobalsTaxCollectProject As CardReader
             Get
-                Return New CardListening(TMt)
+                Return TMt
             End Get
         End Property
 

@@ -540,21 +540,6 @@ Namespace RenreNo
             CustomerNameCol.DisplayMember = "DetailAccountName"
         End Sub
 
-        ''' <summary>A control shown below another, in its own drop-down window (the store list, a column search).</summary>
-        Private NotInheritable Class Popup
-            Inherits ToolStripDropDown
-            Public Enum ePlacement
-                BottomLeft
-            End Enum
-            Private ReadOnly Anchor As Control
-            Public Sub New(ByVal content As Control, ByVal anchor As Control, ByVal placement As ePlacement, ByVal offset As Integer)
-                Me.Anchor = anchor
-                Items.Add(New ToolStripControlHost(content) With {.AutoSize = True})
-            End Sub
-            Public Shadows Sub Show()
-                MyBase.Show(Anchor, New Point(0, Anchor.Height))
-            End Sub
-        End Class
         ''' <summary>
         ''' The program's services as the screen's load reads them (Common): its hidden texts, its query
         ''' and settings, the session's user, rights, stores and column layout, and the account lists.

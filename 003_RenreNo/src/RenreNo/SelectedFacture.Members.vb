@@ -123,6 +123,8 @@ Partial Public Class SelectedFacture
         Catch ex As Exception
             CurrentLogger.LogException(ex, True)
         End Try
+        ' From here the account and consumer lists search as they are typed in.
+        loadFact = True
     End Sub
 
     ''' <summary>Fills the grid with the rows saved for this invoice.</summary>
@@ -729,17 +731,14 @@ Partial Public Class SelectedFacture
         End Get
     End Property
 
-    ' The program's query (A.ExecuteQuery) under the names these files call it by.
-    Private Function SqlQuery(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
-        Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
-    End Function
+    ' The program's query (A.ExecuteQuery) under the names these files call it by (SqlQuery is QueryNames').
     Private Function cms(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
         Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
     End Function
     Private Function UpNewSalFactor(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
         Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
     End Function
-    Private NotInheritable Class DB
+    Private Class DB
         Public Const DateBeginningOfTime As Integer = 0
         ''' <summary>The stores (ValueID, TypeID 1) and the goods' units (Comp, CompID, RCode) the row menus list.</summary>
         Public Shared ReadOnly Property StuffStores As DataTable
@@ -761,16 +760,9 @@ Partial Public Class SelectedFacture
             Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
         End Function
     End Class
-    Private NotInheritable Class DbSql
-        Public Shared Function GetDataTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
-            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
-        End Function
-    End Class
-    Private NotInheritable Class gcnrep
-        Public Shared Function GetDataTable(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
-            Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
-        End Function
-    End Class
+    ' DbSql.GetDataTable and gcnrep.GetDataTable are DB's.
+    Private NotInheritable Class DbSql : Inherits DB : End Class
+    Private NotInheritable Class gcnrep : Inherits DB : End Class
     Private NotInheritable Class Database
         Public Shared Function ExecuteQuery(ByVal sqlText As String, Optional ByVal returnTable As Boolean = True, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True) As Object
             Return A.ExecuteQuery(sqlText, returnTable, openConnection, closeConnection, timeout, extraOption, showError)
@@ -873,9 +865,5 @@ Partial Public Class SelectedFacture
             Return My.Forms.SetPorsant
         End Get
     End Property
-    ''' <summary>The account and consumer lists search as they are typed in once the form is loaded.</summary>
-    Private Sub SelectedFacture_Loaded(sender As Object, e As EventArgs) Handles Me.Load
-        loadFact = True
-    End Sub
 End Class
 End Namespace

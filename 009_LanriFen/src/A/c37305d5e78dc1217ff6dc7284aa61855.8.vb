@@ -4,10 +4,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' <summary>
     ''' A line of the basket (struct AH) under the names the basket's number pickers give its
     ''' fields: the good's code, its count (kilos for a weight item), unit price, discount percent
-    ''' and options; MaxCount is the most the line may hold (0: no limit).
+    ''' and options; nMaxCount is the most the line may hold (0: no limit).
     ''' </summary>
     Partial Public Structure cc3043767e7723d33b021cb7e628b39ee
-        Public MaxCount As Decimal
+        Public nMaxCount As Decimal
         ''' <summary>
         ''' Whether the line is served in a dish of its own (the receipt's heading says so).
         ''' </summary>
@@ -63,10 +63,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 
         Public Property BasketItemCounter As Decimal
             Get
-                Return MaxCount
+                Return nMaxCount
             End Get
             Set(value As Decimal)
-                MaxCount = value
+                nMaxCount = value
             End Set
         End Property
 
@@ -103,10 +103,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 
         Public Property bascketLength As Decimal
             Get
-                Return MaxCount
+                Return nMaxCount
             End Get
             Set(value As Decimal)
-                MaxCount = value
+                nMaxCount = value
             End Set
         End Property
 
@@ -289,15 +289,6 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             End Get
             Set(value As List(Of c6ed0e2505af5371bc22b21aae59f94d3))
                 cc2d9e2ad302417bb3e44b196bb7406dc = value
-            End Set
-        End Property
-
-        Public Property nMaxCount As Decimal
-            Get
-                Return MaxCount
-            End Get
-            Set(value As Decimal)
-                MaxCount = value
             End Set
         End Property
     End Structure

@@ -281,7 +281,7 @@ Partial Public Class MainWindow
         Else
             theFoodCart(index) = reduced
         End If
-        Current_Price = CDec(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent))
+        Current_Price = POSTotalPrice
         ShowTotalPrice(Current_Price)
     End Sub
 

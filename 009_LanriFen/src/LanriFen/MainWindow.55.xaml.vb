@@ -203,13 +203,8 @@ Partial Public Class MainWindow
     ''' </summary>
     Private Sub OpenSelectedBook(ByVal sender As Object, ByVal e As EventArgs)
         Dim code As Integer = CInt(CType(sender, Image).Tag)
-        For Each category As List(Of IxmeVan.Model.Good) In Data.Good
-            Dim good As IxmeVan.Model.Good = category.FirstOrDefault(Function(g) g.GoodCode = code)
-            If good IsNot Nothing Then
-                HideCanvas(New Point(), ToProductDetail(good))
-                Exit Sub
-            End If
-        Next
+        Dim good As IxmeVan.Model.Good = Data.Good.SelectMany(Function(category) category).FirstOrDefault(Function(g) g.GoodCode = code)
+        If good IsNot Nothing Then HideCanvas(New Point(), ToProductDetail(good))
     End Sub
 
 #End Region

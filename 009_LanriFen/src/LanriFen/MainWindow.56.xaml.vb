@@ -149,8 +149,7 @@ Partial Public Class MainWindow
     End Sub
 
     Private Sub Menu_FastFood_Touch(ByVal sender As Object, ByVal e As TouchEventArgs)
-        Dim cell As FrameworkElement = CType(sender, FrameworkElement)
-        GoodType_Down(New Image With {.Tag = CStr(cell.Tag).Split(","c).Last()}, e)
+        Menu_FastFood_MouseDown(sender, Nothing)
     End Sub
 
 #End Region

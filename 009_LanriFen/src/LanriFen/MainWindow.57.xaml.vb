@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace LanriFen
 Partial Public Class MainWindow
     Inherits System.Windows.Window
@@ -174,19 +172,10 @@ Partial Public Class MainWindow
     Dim Printers As PrinterInfo() = New PrinterInfo() {}
 
     ''' <summary>
-    ''' Whether the shop's database answers (the settings' connection).
+    ''' Whether the shop's database answers (the settings' connection), by the kiosk's own check.
     ''' </summary>
     Private Function IsServerConnected() As Boolean
-        Try
-            Using connection As New SqlConnection(ConnectionString)
-                connection.Open()
-                Return True
-            End Using
-        Catch ex As Exception
-            ex.Source = "IsServerConnected"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
-            Return False
-        End Try
+        Return c970b951298d0419956a933a95e307966.c15ac333c9ec021249c230280701f524a()
     End Function
 
     ''' <summary>
