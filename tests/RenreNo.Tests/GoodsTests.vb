@@ -41,6 +41,7 @@ Public Class GoodsTests
     <Fact>
     Public Sub GoodSetting_saves_goods_with_prices_and_refuses_a_good_without_a_name()
         Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim saved As Integer = CInt(Scalar("SELECT COUNT(*) FROM Good WHERE Price_Co_Tax = 12000"))
         Dim frm As New MenuGoodSetting
         Try
             MessageBoxes.Answer(Sub() frm.Show())
@@ -50,7 +51,7 @@ Public Class GoodsTests
             table.Rows(table.Rows.Count - 1)("Price_Co_Tax") = 12000
             Dim shown As List(Of String) = MessageBoxes.Answer(Sub() frm.SaveGood.PerformClick())
             Assert.Single(shown)
-            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Good WHERE Price_Co_Tax = 12000")))
+            Assert.Equal(saved, CInt(Scalar("SELECT COUNT(*) FROM Good WHERE Price_Co_Tax = 12000")))
 
             table.Rows(table.Rows.Count - 1)("GoodName") = "Tea " & tag
             Dim coffee As DataRow = table.NewRow()
