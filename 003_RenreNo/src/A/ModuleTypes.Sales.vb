@@ -161,6 +161,16 @@ Namespace A
     Partial Module mdlUtama
         Public CurrentMetrans As New InputMetrans
         Public ErrMsg, ErrTitle As String, ErrBtn As MsgBoxStyle
+        Public cst As String = My.Settings.ConnectionString
+        ' Whether the database answered last time: the program's one connected flag.
+        Public Property isOnline As Boolean
+            Get
+                Return ActivationClass.IsConnected
+            End Get
+            Set(ByVal value As Boolean)
+                ActivationClass.IsConnected = value
+            End Set
+        End Property
 
         ' Orders two payment dates (Persian yyyyMMdd numbers or dates).
         Private Function CompareDateConf(ByVal x As Object, ByVal y As Object) As Integer

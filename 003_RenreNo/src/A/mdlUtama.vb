@@ -17,16 +17,6 @@ Imports System.ComponentModel
 
 Namespace A
 Partial Module mdlUtama
-    Public cst As String = My.Settings.ConnectionString
-    ' Whether the database answered last time: the program's one connected flag.
-    Public Property isOnline As Boolean
-        Get
-            Return ActivationClass.IsConnected
-        End Get
-        Set(ByVal value As Boolean)
-            ActivationClass.IsConnected = value
-        End Set
-    End Property
 
     Public Function OccupantMetrTransCommit(ByVal pData As InputMetrans) As DataTable
         Try
