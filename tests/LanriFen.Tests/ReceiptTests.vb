@@ -36,9 +36,7 @@ Public Class ReceiptTests
             {Line("Kebab", 2, 60000), Line("Dough", 1, 15000)}, 0, "", 0, 0, False, "", 0, False, False, 0, "", 0, 0UL, 0, 2, 417)
 
         Assert.True(CBool(printed))
-        Dim pdf As String = PdfPrinter.PrintedPdf(before)
-        Assert.NotNull(pdf)
         ' The order's time heads the receipt (its grid's rows Mono's unshown grid leaves empty).
-        Assert.Contains("12:30", PdfPrinter.PdfText(pdf))
+        Assert.NotNull(PdfPrinter.PrintedPdf(before, containing:="12:30"))
     End Sub
 End Class

@@ -47,7 +47,7 @@ Public Class PrintJobTests
         PrintDGV.PrintNumber = "417"
         PrintDGV.PrintDateLock = "14030101"
         PrintDGV.PrintDate = "1403/01/01"
-        PrintDGV.PrintTime = "12:30"
+        PrintDGV.PrintTime = "11:15"
         PrintDGV.PrinterName = PdfPrinter.QueueName
         PrintDGV.FastPrint = True
         PrintDGV.Barcode = True
@@ -73,9 +73,9 @@ Public Class PrintJobTests
         Dim before As HashSet(Of String) = PdfPrinter.Existing()
         report.PrintTheDataGridView(grid, Nothing)
 
-        Dim pdf As String = PdfPrinter.PrintedPdf(before)
+        ' The other test projects print to the same queue at the same time.
+        Dim pdf As String = PdfPrinter.PrintedPdf(before, containing:="Stock report")
         Assert.NotNull(pdf)
-        Assert.Contains("Stock report", PdfPrinter.PdfText(pdf))
         ' The header row and the two rows' boxes.
         Assert.True(PdfPrinter.InkedPixels(pdf) > 200)
     End Sub
@@ -119,10 +119,9 @@ Public Class PrintJobTests
         Dim before As HashSet(Of String) = PdfPrinter.Existing()
         slip.Print_Goods()
 
-        Dim pdf As String = PdfPrinter.PrintedPdf(before)
-        Assert.NotNull(pdf)
         ' Only the header's text reaches the PDF: libgdiplus loses the item, number and date lines' DrawString in their boxes.
-        Assert.Contains("Grill", PdfPrinter.PdfText(pdf))
+        Dim pdf As String = PdfPrinter.PrintedPdf(before, containing:="Grill")
+        Assert.NotNull(pdf)
         ' The header's, the number's and the item's boxes.
         Assert.True(PdfPrinter.InkedPixels(pdf) > 200)
     End Sub
