@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Threading
 Imports RenreNo
 
 ''' <summary>
@@ -72,17 +71,6 @@ Public Class PayrollTests
         Return texts
     End Function
 
-    ''' <summary>The PDFs the printer stand-in (cups-pdf, Out ~/PDF) has made.</summary>
-    Private Shared Function PrintedPdfs() As String()
-        Dim folder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
-        Return If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf"), {})
-    End Function
-    Private Shared Function PdfText(ByVal pdf As String) As String
-        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Return p.StandardOutput.ReadToEnd()
-        End Using
-    End Function
-
     <Fact>
     Public Sub Month_wage_is_calculated_from_the_contract_refusing_more_mission_than_duty_hours_and_saved()
         Dim staff As Integer = StaffWithContract()
@@ -119,13 +107,13 @@ Public Class PayrollTests
             frm.NUD_WorkHours.Value = 176
             Answer(Sub() frm.CalculateWageButt.PerformClick())
             Answer(Sub() frm.SaveButt.PerformClick())
-            Dim before As String() = PrintedPdfs()
+            Dim before As HashSet(Of String) = PdfPrinter.Existing()
             Answer(Sub() frm.PrintButt.PerformClick(), print:=True)
             ' The payslips' titles are drawn at a point, so they are in the PDFs' text.
-            Assert.True(SpinWait.SpinUntil(Function() PrintedPdfs().Except(before).Any(Function(pdf) PdfText(pdf).Contains("titlepaymentpay")), 60000))
-            before = PrintedPdfs()
+            Assert.NotNull(PdfPrinter.PrintedPdf(before, containing:="titlepaymentpay"))
+            before = PdfPrinter.Existing()
             Answer(Sub() frm.PrintButt_Official.PerformClick(), print:=True)
-            Assert.True(SpinWait.SpinUntil(Function() PrintedPdfs().Except(before).Any(Function(pdf) PdfText(pdf).Contains("حساب")), 60000))
+            Assert.NotNull(PdfPrinter.PrintedPdf(before, containing:="حساب"))
         End Using
     End Sub
 

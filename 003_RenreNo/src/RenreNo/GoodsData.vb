@@ -4,7 +4,7 @@ Namespace RenreNo
     ''' <summary>
     ''' What the warehousing and goods screens (issue 8) do under the many names their files call it
     ''' by: the program's query (A.ExecuteQuery), saving a grid's table back to the table it was read
-    ''' from, the failure's message, the price unit, and the keyboard's language.
+    ''' from, the failure's message and the price unit.
     ''' </summary>
     Friend NotInheritable Class GoodsData
         ''' <summary>
@@ -25,36 +25,21 @@ Namespace RenreNo
         ''' saved; a failure is logged, shown, and left in ErrorText.
         ''' </summary>
         Public Shared Function Save(ByVal table As DataTable, ByVal tableOrSelect As String) As Boolean
-            LastError = ""
-            Try
-                If table Is Nothing Then Return False
-                If String.IsNullOrEmpty(tableOrSelect) Then tableOrSelect = CStr(table.ExtendedProperties("Select"))
-                Dim selectText As String = If(tableOrSelect.Trim().Contains(" "), tableOrSelect, "SELECT * FROM " & tableOrSelect)
-                ' Rows read through a join are written to the join's first table.
-                Dim joined = Text.RegularExpressions.Regex.Match(selectText, "\bFROM\s+([\w\[\].]+)(?=.*\bJOIN\b)", Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline)
-                If joined.Success Then selectText = "SELECT * FROM " & joined.Groups(1).Value
-                Using connection As New SqlConnection(A.DataAccess.ConnectionString)
-                    Using adapter As New SqlDataAdapter(selectText, connection)
-                        Using builder As New SqlCommandBuilder(adapter)
-                            adapter.Update(table)
-                        End Using
-                    End Using
-                End Using
-                Return True
-            Catch ex As Exception
-                LastError = ex.Message
-                CurrentLogger.LogException(ex, True)
+            If table Is Nothing Then
+                DataTableSave.LastError = ""
                 Return False
-            End Try
+            End If
+            If String.IsNullOrEmpty(tableOrSelect) Then tableOrSelect = CStr(table.ExtendedProperties("Select"))
+            ' Rows read through a join are written to the join's first table.
+            Dim joined = Text.RegularExpressions.Regex.Match(If(tableOrSelect, ""), "\bFROM\s+([\w\[\].]+)(?=.*\bJOIN\b)", Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline)
+            If joined.Success Then tableOrSelect = joined.Groups(1).Value
+            Return SaveDataTable(table, tableOrSelect)
         End Function
-
-        ''' <summary>The last save's failure (empty when it worked).</summary>
-        Public Shared LastError As String = ""
 
         ''' <summary>The last query's failure, its title and its message box style.</summary>
         Public Shared ReadOnly Property ErrorText As String
             Get
-                Return If(A.DataAccess.ErrorMessage <> "", A.DataAccess.ErrorMessage, LastError)
+                Return If(A.DataAccess.ErrorMessage <> "", A.DataAccess.ErrorMessage, DataTableSave.LastError)
             End Get
         End Property
 
@@ -82,20 +67,6 @@ Namespace RenreNo
                 Return CULng(Now.ToString("yyyyMMddHHmmss"))
             End Get
         End Property
-
-        ''' <summary>Switches typing to the first installed input language of this culture (fa, en, ar), if any.</summary>
-        Public Shared Sub Keyboard(ByVal culture As String)
-            Try
-                For Each lang As InputLanguage In InputLanguage.InstalledInputLanguages
-                    If lang.Culture.TwoLetterISOLanguageName = culture Then
-                        InputLanguage.CurrentInputLanguage = lang
-                        Exit Sub
-                    End If
-                Next
-            Catch ex As Exception
-                CurrentLogger.LogException(ex)
-            End Try
-        End Sub
 
         ''' <summary>A picture as the bytes kept in an image column (PNG), or DBNull without one.</summary>
         Public Shared Function ImageBytes(ByVal picture As Image) As Object

@@ -34,12 +34,12 @@ Namespace RenreNo
 
         ''' <summary>Typing in the program's language (Persian).</summary>
         Public Sub InitialKeyboard()
-            GoodsData.Keyboard("fa")
+            SetInputLanguage("fa")
         End Sub
 
         ''' <summary>Typing in English.</summary>
         Public Sub DefaultKeyboard()
-            GoodsData.Keyboard("en")
+            SetInputLanguage("en")
         End Sub
     End Class
 
@@ -140,7 +140,7 @@ Namespace RenreNo
 
     Partial Public Class AddPackage
         Private Sub SetKeyboardLanguage()
-            GoodsData.Keyboard("fa")
+            SetInputLanguage("fa")
         End Sub
 
         ''' <summary>The name of the money unit that prices are shown in.</summary>
@@ -315,11 +315,11 @@ Namespace RenreNo
 
     Partial Public Class AddBespoken
         Private Sub SetEnglishKeyBoard()
-            GoodsData.Keyboard("en")
+            SetInputLanguage("en")
         End Sub
 
         Private Sub SetArabicKeyBoard()
-            GoodsData.Keyboard("ar")
+            SetInputLanguage("ar")
         End Sub
 
         Private ReadOnly Property MoneyStringAlternat As String
@@ -431,10 +431,10 @@ Namespace RenreNo
             ''' <summary>The zero-width non-joiner, which counts as nothing in a typed value.</summary>
             Public ReadOnly NZW As String = ChrW(&H200C)
             Public Sub SaveButt_Click()
-                GoodsData.Keyboard("fa")
+                SetInputLanguage("fa")
             End Sub
             Public Sub BarCodeDGV_DoubleClick()
-                GoodsData.Keyboard("en")
+                SetInputLanguage("en")
             End Sub
         End Class
 
@@ -750,11 +750,11 @@ Namespace RenreNo
         End Property
 
         Private Sub SetKeyboardEnglish()
-            GoodsData.Keyboard("en")
+            SetInputLanguage("en")
         End Sub
 
         Private Sub SetKeyboardArabic()
-            GoodsData.Keyboard("ar")
+            SetInputLanguage("ar")
         End Sub
     End Class
 

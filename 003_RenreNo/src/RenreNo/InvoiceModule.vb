@@ -439,117 +439,117 @@ Namespace My.Resources
     Partial Friend Module Resources
         Friend ReadOnly Property Alert() As String
             Get
-                Return ResourceManager.GetString("Alert", resourceCulture)
+                Return Text("Alert")
             End Get
         End Property
         Friend ReadOnly Property Bes_ID() As String
             Get
-                Return ResourceManager.GetString("Bes_ID", resourceCulture)
+                Return Text("Bes_ID")
             End Get
         End Property
         Friend ReadOnly Property Bes_Ingredient_ID() As String
             Get
-                Return ResourceManager.GetString("Bes_Ingredient_ID", resourceCulture)
+                Return Text("Bes_Ingredient_ID")
             End Get
         End Property
         Friend ReadOnly Property CaptionError() As String
             Get
-                Return ResourceManager.GetString("CaptionError", resourceCulture)
+                Return Text("CaptionError")
             End Get
         End Property
         Friend ReadOnly Property CommaSeparate() As String
             Get
-                Return ResourceManager.GetString("CommaSeparate", resourceCulture)
+                Return Text("CommaSeparate")
             End Get
         End Property
         Friend ReadOnly Property EndParantez() As String
             Get
-                Return ResourceManager.GetString("EndParantez", resourceCulture)
+                Return Text("EndParantez")
             End Get
         End Property
         Friend ReadOnly Property GetStuffName() As String
             Get
-                Return ResourceManager.GetString("GetStuffName", resourceCulture)
+                Return Text("GetStuffName")
             End Get
         End Property
         Friend ReadOnly Property ID() As String
             Get
-                Return ResourceManager.GetString("ID", resourceCulture)
+                Return Text("ID")
             End Get
         End Property
         Friend ReadOnly Property LoadStuffsSn_Error() As String
             Get
-                Return ResourceManager.GetString("LoadStuffsSn_Error", resourceCulture)
+                Return Text("LoadStuffsSn_Error")
             End Get
         End Property
         Friend ReadOnly Property MainStuffID_NotNullToRelaod() As String
             Get
-                Return ResourceManager.GetString("MainStuffID_NotNullToRelaod", resourceCulture)
+                Return Text("MainStuffID_NotNullToRelaod")
             End Get
         End Property
         Friend ReadOnly Property MainStuffID_Not_Null() As String
             Get
-                Return ResourceManager.GetString("MainStuffID_Not_Null", resourceCulture)
+                Return Text("MainStuffID_Not_Null")
             End Get
         End Property
         Friend ReadOnly Property Number() As String
             Get
-                Return ResourceManager.GetString("Number", resourceCulture)
+                Return Text("Number")
             End Get
         End Property
         Friend ReadOnly Property OrOrderNotZero() As String
             Get
-                Return ResourceManager.GetString("OrOrderNotZero", resourceCulture)
+                Return Text("OrOrderNotZero")
             End Get
         End Property
         Friend ReadOnly Property OrderByasc() As String
             Get
-                Return ResourceManager.GetString("OrderByasc", resourceCulture)
+                Return Text("OrderByasc")
             End Get
         End Property
         Friend ReadOnly Property QueueNumber() As String
             Get
-                Return ResourceManager.GetString("QueueNumber", resourceCulture)
+                Return Text("QueueNumber")
             End Get
         End Property
         Friend ReadOnly Property StoreID() As String
             Get
-                Return ResourceManager.GetString("StoreID", resourceCulture)
+                Return Text("StoreID")
             End Get
         End Property
         Friend ReadOnly Property StuffID() As String
             Get
-                Return ResourceManager.GetString("StuffID", resourceCulture)
+                Return Text("StuffID")
             End Get
         End Property
         Friend ReadOnly Property StuffName() As String
             Get
-                Return ResourceManager.GetString("StuffName", resourceCulture)
+                Return Text("StuffName")
             End Get
         End Property
         Friend ReadOnly Property Utf8Check() As String
             Get
-                Return ResourceManager.GetString("Utf8Check", resourceCulture)
+                Return Text("Utf8Check")
             End Get
         End Property
         Friend ReadOnly Property ValtetecToTakeSn() As String
             Get
-                Return ResourceManager.GetString("ValtetecToTakeSn", resourceCulture)
+                Return Text("ValtetecToTakeSn")
             End Get
         End Property
         Friend ReadOnly Property ValtetecToTakeSn2() As String
             Get
-                Return ResourceManager.GetString("ValtetecToTakeSn2", resourceCulture)
+                Return Text("ValtetecToTakeSn2")
             End Get
         End Property
         Friend ReadOnly Property ValtetecToTakeSn_From_Recieve() As String
             Get
-                Return ResourceManager.GetString("ValtetecToTakeSn_From_Recieve", resourceCulture)
+                Return Text("ValtetecToTakeSn_From_Recieve")
             End Get
         End Property
         Friend ReadOnly Property ValtetecToTakeSn_From_Recieve2() As String
             Get
-                Return ResourceManager.GetString("ValtetecToTakeSn_From_Recieve2", resourceCulture)
+                Return Text("ValtetecToTakeSn_From_Recieve2")
             End Get
         End Property
         Friend ReadOnly Property Facile_Logo() As System.Drawing.Bitmap

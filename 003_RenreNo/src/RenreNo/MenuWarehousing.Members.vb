@@ -95,7 +95,7 @@ Namespace RenreNo
             End Sub
             Public ReadOnly Property TodayDate As Integer
                 Get
-                    Return Functions.ToPersian(Today)
+                    Return Functions.TimeNow
                 End Get
             End Property
             Public ReadOnly Property CurrentTime As Integer
@@ -217,7 +217,7 @@ Namespace RenreNo
         ' Today and the fiscal year (Persian yyyyMMdd).
         Private ReadOnly Property TodayNumber As Integer
             Get
-                Return Functions.ToPersian(Today)
+                Return Functions.TimeNow
             End Get
         End Property
         Private ReadOnly Property Todaysdate As Integer
@@ -256,7 +256,7 @@ Namespace RenreNo
         Private NotInheritable Class FiscalYear
             Public ReadOnly Property EndYearMonth As Integer
                 Get
-                    Return (Functions.ToPersian(Today) \ 10000) * 100 + 12
+                    Return (Functions.TimeNow \ 10000) * 100 + 12
                 End Get
             End Property
         End Class

@@ -22,7 +22,7 @@ Namespace RenreNo
         Public gIsVeldeLioTC As Boolean
 
         ''' <summary>Switches typing to the first installed input language of this culture, when there is one.</summary>
-        Private Sub SetInputLanguage(ByVal culture As String)
+        Public Sub SetInputLanguage(ByVal culture As String)
             Try
                 For Each lang As InputLanguage In InputLanguage.InstalledInputLanguages
                     If lang.Culture.TwoLetterISOLanguageName = culture Then

@@ -92,7 +92,7 @@ Partial Public Class SelectedFacture
                 CBDetailAccountFacture.SelectedValue = DBNull.Value
             End If
             CB_ConsumerID.DisplayMember = "Name" : CB_ConsumerID.ValueMember = "ID"
-            CB_ConsumerID.DataSource = InvoiceLists.DetailAccounts.Copy()
+            CB_ConsumerID.DataSource = InvoiceLists.DetailAccounts
             CB_ConsumerID.SelectedValue = DBNull.Value
             SelectedStuffs = New DataTable
             For Each col As DataGridViewColumn In DGV_SelectedStuffs.Columns
@@ -137,12 +137,10 @@ Partial Public Class SelectedFacture
             For Each col As DataColumn In SelectedStuffs.Columns
                 If lines.Columns.Contains(col.ColumnName) Then r(col.ColumnName) = line(col.ColumnName)
             Next
-            SelectedStuffs.Rows.Add(r)
-        Next
-        For i As Integer = 0 To SelectedStuffs.Rows.Count - 1
             For Each c As String In {DiscountPerCol.DataPropertyName, TaxCol.DataPropertyName}
-                If SelectedStuffs.Rows(i)(c) Is DBNull.Value Then SelectedStuffs.Rows(i)(c) = 0
+                If r(c) Is DBNull.Value Then r(c) = 0
             Next
+            SelectedStuffs.Rows.Add(r)
         Next
     End Sub
 
