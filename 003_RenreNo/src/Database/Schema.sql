@@ -1690,6 +1690,7 @@ CREATE TABLE Store_Request (
     Price decimal(18,2) NULL,
     Quantity decimal(18,3) NULL
 )
+GO
 -- ---- 003_RenreNo order module (issues 4 and 5: A/OrderFunctions' AddToOrder and RefreshOrders,
 -- the touch order screen's orders) ----
 

@@ -436,7 +436,7 @@ Namespace RenreNo
         ''' <summary>Today (Persian yyyyMMdd), stamped on a changed row.</summary>
         Private ReadOnly Property CashDayDate As Integer
             Get
-                Return Functions.ToPersian(Today)
+                Return Functions.TimeNow
             End Get
         End Property
         ''' <summary>The mark a changed picture or row carries.</summary>

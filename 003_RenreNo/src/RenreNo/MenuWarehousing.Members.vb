@@ -533,9 +533,9 @@ Namespace RenreNo
             Add_Butt.PerformClick()
         End Sub
 
-        ''' <summary>The account columns of the invoice list, read when the user may see accounts: the detail accounts.</summary>
+        ''' <summary>The account columns of the invoice list, read when the user may see accounts: the detail accounts just read (ReadDetailAccount).</summary>
         Private Sub AddColumnCoding()
-            CustomerNameCol.DataSource = GoodsData.Query("SELECT IDDetailAccount, DetailAccountName FROM DetailAccount")
+            CustomerNameCol.DataSource = Common.Accounting.Readers.AccountReader.DetailAccounts
             CustomerNameCol.ValueMember = "IDDetailAccount"
             CustomerNameCol.DisplayMember = "DetailAccountName"
         End Sub

@@ -207,9 +207,7 @@ Partial Public Class MainWindow
         isGoodAdded = True
         AddedGoodsCount = theFoodCart.Count
         HintTitle = _Name
-        HintPrice = POSTotalPrice.ToString("N0")
         If hintThinText IsNot Nothing Then hintThinText.Text = HintTitle
-        If hintPriceText IsNot Nothing Then hintPriceText.Text = HintPrice
     End Sub
 
 #End Region

@@ -12,8 +12,8 @@ Namespace My.Resources
             Friend Sub New(ByVal name As String)
                 Me.Name = name
             End Sub
-            Public Shared Widening Operator CType(ByVal text As HiddenText) As String
-                Return ResourceManager.GetString(text.Name, resourceCulture)
+            Public Shared Widening Operator CType(ByVal hidden As HiddenText) As String
+                Return Text(hidden.Name)
             End Operator
         End Class
         Friend ReadOnly Text9 As New HiddenText("Text9")
