@@ -1607,18 +1607,19 @@ BEGIN
 END
 GO
 
--- The recipe tab's lists: goods, bespoke items, ingredients, and the recipe lines (of a good, or all).
+-- The recipe tab's lists: goods, bespoke items, ingredients (by IngredientCode and IngredientName, as its
+-- pickers' search reads them), and the recipe lines (of a good, or all).
 CREATE PROCEDURE SP_GET_GOOD
 AS
-    SELECT GoodID AS ID, GoodName AS Name FROM Good WHERE IsPastProduct = 0
+    SELECT GoodID AS IngredientCode, GoodName AS IngredientName FROM Good WHERE IsPastProduct = 0
 GO
 CREATE PROCEDURE SP_GET_BESPOKEN_GOOD
 AS
-    SELECT BespokenID AS ID, BespokenSize AS Name FROM Bespoken
+    SELECT BespokenID AS IngredientCode, BespokenSize AS IngredientName FROM Bespoken
 GO
 CREATE PROCEDURE SP_GET_INGREDIENT
 AS
-    SELECT IngredientID AS ID, NAME AS Name, IngredientID AS BespokenID, NAME AS BespokenName, PricePerUnit AS Purchasingvalue FROM Ingredient
+    SELECT IngredientID AS IngredientCode, NAME AS IngredientName, IngredientID AS BespokenID, NAME AS BespokenName, PricePerUnit AS Purchasingvalue FROM Ingredient
 GO
 CREATE PROCEDURE SP_GET_GOOD_INGREDIENT @GoodID int = 0, @a int = 0, @b int = 0, @c int = 0, @d int = 0
 AS

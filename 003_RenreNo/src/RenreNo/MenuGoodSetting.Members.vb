@@ -159,8 +159,8 @@ Namespace RenreNo
         End Class
         Private ReadOnly SPCmdName As New Procedures
         Private Const STR_Object As String = "|"
-        Private Const STR_Name As String = "Name"
-        Private Const STR_ID As String = "ID"
+        Private Const STR_Name As String = "IngredientName"
+        Private Const STR_ID As String = "IngredientCode"
         Private Const STR_KH_Good As String = "Good"
         Private Const STR_EN_Good As String = "Good"
         Private Const STR_KH_Ingredient As String = "Ingredient"

@@ -512,10 +512,9 @@ Namespace RenreNo
                 table.DefaultView.RowFilter = "CONVERT([" & column & "], 'System.String') LIKE '%" & text.Replace("'", "''").Replace("[", "[[]") & "%'"
             End If
         End Sub
+        ''' <summary>The column search closes: UCSearch hands on its column's index as text.</summary>
         Private Sub DataGridViewCBColumn_Exit(ByVal column As String)
-            For Each c As DataGridViewColumn In DGVRecieveGood.Columns
-                If c.DataPropertyName = column Then UCSearch_Exit(c.Index)
-            Next
+            UCSearch_Exit(CInt(column))
         End Sub
         ''' <summary>The number pad types its digits (or a backspace) into the focused box.</summary>
         Private Sub Num_button_Click(ByVal sender As Object, ByVal e As EventArgs)
