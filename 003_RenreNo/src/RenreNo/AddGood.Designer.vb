@@ -997,7 +997,7 @@ Partial Class AddGood
         '
         'SaveButt
         '
-        Me.SaveButt.BackgroundImage = My.Resources.Resources.ImageSave
+        Me.SaveButt.BackgroundImage = My.Resources.ImageSave
         Me.SaveButt.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
         Me.SaveButt.Font = New System.Drawing.Font(My.Resources.Text9, 12.0!)
         Me.SaveButt.Location = New System.Drawing.Point(77, 576)

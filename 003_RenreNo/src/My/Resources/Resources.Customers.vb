@@ -169,21 +169,21 @@ Namespace My.Resources
     End Module
 
     ' The same pictures and font under the names AddCustomer and AddTablet read them by.
-    Friend Module My_Image
-        Friend ReadOnly Property ImageSave As System.Drawing.Bitmap
+    Friend NotInheritable Class My_Image
+        Friend Shared ReadOnly Property ImageSave As System.Drawing.Bitmap
             Get
                 Return Resources.ImageSave
             End Get
         End Property
-    End Module
+    End Class
 
-    Friend Module Images
-        Friend ReadOnly Property ImageSave As System.Drawing.Bitmap
+    Friend NotInheritable Class Images
+        Friend Shared ReadOnly Property ImageSave As System.Drawing.Bitmap
             Get
                 Return Resources.ImageSave
             End Get
         End Property
-    End Module
+    End Class
 
     Friend Module GlobalStrings
         Friend ReadOnly Property Font As String
