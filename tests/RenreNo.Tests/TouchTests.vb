@@ -127,6 +127,25 @@ Public Class TouchTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The same order saved at once, the discount box never left: the amount to pay is still
+    ''' empty, so the dialog asks for it and records no payment.
+    ''' </summary>
+    <Fact>
+    Public Sub Payment_of_a_discounted_order_saved_at_once_asks_for_the_amount()
+        SetPayBill.BaseInfo.DelTypArr = {New With {.DelTypeID = 1L, .DelTypeName = "takeaway", .CPVCCInfo = True}}
+        SetPayBill.DeliveryTypeSession.ControllDeliveryType = True
+        TouchView.Settings.CurrentOrder = New TouchView.Settings.Order With {.TotalPrice = 185000, .DiscountPercent = 10, .DeliveryTypeID = 1}
+        Using frm As New SetPayBill
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.Show()))
+            frm.MobileTxt.Text = "09121234567"
+            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() frm.SaveButt.PerformClick())
+            Assert.Equal({"لطفا مقدار پرداخت را وارد کنید!"}, shown)
+            Assert.Equal(DialogResult.None, frm.DialogResult)
+            Assert.Empty(frm._Payment)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Payment_without_a_delivery_type_is_refused()
         Using frm As SetPayBill = OpenPayment({})

@@ -100,7 +100,8 @@ Partial Public Class SetPayBill
 
     Private Sub pricechange()
         ' The amount box and the card and mixed buttons are hidden only when the box is disabled
-        ' and holds zero.
+        ' and holds zero. An empty box, not filled in yet, leaves them as they are.
+        If PayPriceTxt.Text = "" Then Return
         If Not PayPriceTxt.Enabled AndAlso CDbl(PayPriceTxt.Text) = 0 Then
             PayPriceTxt.Visible = False
             SaveButt.Text = "ثبت"

@@ -192,7 +192,6 @@ Partial Class SetPayBill
         Me.PayPriceTxt.Size = New System.Drawing.Size(137, 36)
         Me.PayPriceTxt.TabIndex = 15
         Me.PayPriceTxt.TabStop = False
-        Me.PayPriceTxt.Text = "0"
         Me.PayPriceTxt.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Lb_Pager
