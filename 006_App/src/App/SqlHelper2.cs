@@ -436,19 +436,21 @@ namespace App
 						transaction = connection.BeginTransaction();
 						command.Transaction = transaction;
 						// The reader is still open when Commit runs. SqlClient rejects commit
-						// while a reader is open on the connection, so this call throws and takes
-						// the rollback path.
+						// while a reader is open on the connection, so this call throws, and closing
+						// the reader then closes the connection and ends the transaction with it.
 						reader = command.ExecuteReader(CommandBehavior.CloseConnection);
 						transaction.Commit();
                 }
                 catch (SqlException ex)
                 {
-                    if (transaction != null) transaction.Rollback();
+                    if (reader != null) reader.Close();
+                    else if (transaction != null) transaction.Rollback();
                     throw ex;
                 }
 				catch (Exception ex)
                 {
-                    if (transaction != null) transaction.Rollback();
+                    if (reader != null) reader.Close();
+                    else if (transaction != null) transaction.Rollback();
                     throw ex;
                 }
 			}    finally{
@@ -473,12 +475,14 @@ namespace App
                 }
                 catch (SqlException ex)
                 {
-                    if (transaction != null) transaction.Rollback();
+                    if (reader != null) reader.Close();
+                    else if (transaction != null) transaction.Rollback();
                     throw ex;
                 }
 				catch (Exception ex)
                 {
-                    if (transaction != null) transaction.Rollback();
+                    if (reader != null) reader.Close();
+                    else if (transaction != null) transaction.Rollback();
                     throw ex;
                 }
 			}    finally{
