@@ -29,7 +29,7 @@ namespace PrisaRo
             // ToString gives the member name only for defined single values. An undefined or
             // combined flags value finds no field, and fieldInfo is then null.
             FieldInfo fieldInfo = value.GetType().GetField(description);
-            EnumDescriptionAttribute[] attributes =
+            EnumDescriptionAttribute[] attributes = fieldInfo == null ? null :
                 (EnumDescriptionAttribute[])fieldInfo.GetCustomAttributes(typeof(EnumDescriptionAttribute), false);
 
             // Without the attribute, the member name itself is the label.
