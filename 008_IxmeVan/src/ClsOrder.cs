@@ -508,6 +508,8 @@ namespace IxmeVan
             // ثبت سفارش و ثبت سرویس
             try
             {
+                if (mStationInfo is null)
+                    throw new Exception(StringTable.ReadPackedString(515));
                 int invoiceResId = Tools.CommonClient.GetInvoice(HS, info, GetSettingForService());
                 if (invoiceResId <= 0)
                     throw new Exception(StringTable.ReadPackedString(1251));
