@@ -102,6 +102,10 @@ namespace PosInterface.CommandExecutor
                             // the final expected response.
                             cnt = this.expectedResponseCount;
                             TransactionResult result = (TransactionResult)response.Clone();
+                            bool finishRequested = PosRequsetToFinishExecution(result);
+                            // A finish request makes this the last response the loop waits for.
+                            if (finishRequested)
+                                this.expectedResponseCount = 1;
                             // The handler runs on its own thread so that a slow callback does not
                             // hold up reading the port.
                             new Thread(delegate()
@@ -109,7 +113,7 @@ namespace PosInterface.CommandExecutor
                                 handler.OnTransactionDone(result);
                                 // Finishes early when the terminal's result asks to end the run,
                                 // even if more responses were expected.
-                                if (cnt == 1 || PosRequsetToFinishExecution(result))
+                                if (cnt == 1 || finishRequested)
                                     OnFinish("پایان عملیات");
                             }) { IsBackground = true }.Start();
                             break;
