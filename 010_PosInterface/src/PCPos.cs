@@ -72,7 +72,8 @@ namespace PosInterface
         {
             // Cleared here on the caller's thread as well, so a sync caller never reads results
             // left over from an earlier run.
-            transactionResults.Clear();
+            if (!IsExecutionInProgress)
+                transactionResults.Clear();
             currentExecuterThread = new Thread(
             delegate()
             {
