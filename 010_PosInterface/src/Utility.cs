@@ -9,7 +9,7 @@ namespace PosInterface
         {
             // For an odd length the last character only fills the high nibble of a slot, e.g.
             // "ABC" gives {0xAB, 0xC0}.
-            byte[] outBytes = new byte[inputStr.Length / 2];
+            byte[] outBytes = new byte[(inputStr.Length + 1) / 2];
             int s = 0, d = 0;
             // Returns null both for empty input and for any character that is not a hex digit.
             if (inputStr.Length == 0)
