@@ -1,6 +1,6 @@
 Imports RenreNo
 
-''' <summary>The accounting screens (issue 7): the menu and the ledger dialog.</summary>
+''' <summary>The accounting screens: the menu and the ledger dialog.</summary>
 Public Class AccountingTests
 
     ''' <summary>The program's own instance of a form by its name, as My.Forms hands it out.</summary>

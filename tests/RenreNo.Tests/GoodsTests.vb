@@ -1,7 +1,7 @@
 Imports RenreNo
 
 ''' <summary>
-''' The goods screen (MenuGoodSetting), issue 8, and the categories it keeps as the printer settings
+''' The goods screen (MenuGoodSetting) and the categories it keeps as the printer settings
 ''' list them, through the SQL Server stand-in, signed in as a user with every right (access level 0),
 ''' behind the licence check (no licence: its features stay off).
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports RenreNo
 
-''' <summary>The invoice screens (issue 6): the list, the registration, the payment dialogs, the cost list.</summary>
+''' <summary>The invoice screens: the list, the registration, the payment dialogs, the cost list.</summary>
 Public Class InvoiceTests
 
     Private Shared Sub Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object)

@@ -2,7 +2,7 @@ Imports A
 Imports RenreNo
 
 ''' <summary>
-''' The modules' Reports.PrintBarcode (issue 4): an order row of the touch screen's lists read into
+''' The modules' Reports.PrintBarcode: an order row of the touch screen's lists read into
 ''' the order in hand, as the order view (SelectedOrder) and the touch screen call it.
 ''' </summary>
 Public Class OrderRowTests

@@ -2,7 +2,7 @@ Imports A
 Imports RenreNo
 
 ''' <summary>
-''' The order module (issues 4 and 5): an order saved as AddToOrder saves it (Common.DoAddToOrder;
+''' The order module: an order saved as AddToOrder saves it (Common.DoAddToOrder;
 ''' AddToOrder itself builds its lines with hidden list marks and stops there) and the touch
 ''' screen's order lists' counts (OrderFunctions.RefreshOrders; its list queries are hidden
 ''' strings, so it stops after the counts), on the program's database through the stand-in.

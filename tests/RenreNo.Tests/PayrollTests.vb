@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports RenreNo
 
 ''' <summary>
-''' Payroll (issue 9) behind the licence check, signed in as a manager: the month's wage of a staff
+''' Payroll behind the licence check, signed in as a manager: the month's wage of a staff
 ''' contract, its save, its payslip on the printer stand-in (CUPS' PDF queue) and its e-mail.
 ''' </summary>
 Public Class PayrollTests

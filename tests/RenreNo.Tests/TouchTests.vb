@@ -6,7 +6,7 @@ Imports A
 Imports RenreNo
 
 ''' <summary>
-''' The touch order screen, its payment and its dialogs (issue 5), made as the program makes them
+''' The touch order screen, its payment and its dialogs, made as the program makes them
 ''' and driven as the user does, on the program's database through the SQL Server stand-in.
 ''' </summary>
 Public Class TouchTests

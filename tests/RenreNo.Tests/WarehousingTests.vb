@@ -1,7 +1,7 @@
 Imports RenreNo
 
 ''' <summary>
-''' The warehousing screen (MenuWarehousing), issue 8, through the SQL Server stand-in and the printer
+''' The warehousing screen (MenuWarehousing) through the SQL Server stand-in and the printer
 ''' stand-in, signed in as a user with every right (access level 0), behind the licence check.
 ''' </summary>
 Public Class WarehousingTests

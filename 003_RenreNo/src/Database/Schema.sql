@@ -371,7 +371,7 @@ CREATE TABLE Objects (
 )
 GO
 
--- ---- 003_RenreNo modules (issue 4; A/cDatabase, DerivativeModule, modDB, Globals.2, the order
+-- ---- 003_RenreNo modules (A/cDatabase, DerivativeModule, modDB, Globals.2, the order
 -- module's bill payment): the registers' closing vouchers, goods items, sale bills and paid bills ----
 
 -- One row a branch's register and year; SystemId is the voucher usp_GetVoucher returns.
@@ -525,7 +525,7 @@ BEGIN
 END
 GO
 
--- ---- 003_RenreNo reports (issue 9; MenuReport): the places, goods, ledgers and orders the
+-- ---- 003_RenreNo reports (MenuReport): the places, goods, ledgers and orders the
 -- report menu reads ----
 
 -- The program's kinds of things by ShortTitle (order types 'Order', pay types 'PayBill', goods
@@ -614,7 +614,7 @@ GO
 CREATE VIEW ViewOrders AS SELECT * FROM Orders
 GO
 
--- ---- 003_RenreNo customers and store settings (issue 10: MenuCustomers, AddCustomer, AddCurier,
+-- ---- 003_RenreNo customers and store settings (MenuCustomers, AddCustomer, AddCurier,
 -- AddKiosk, AddTablet, AddBoneCodes, MainSetting) ----
 
 -- The customers (MenuCustomers' list, AddCustomer, the order screen's SelectCustomer). Dates are
@@ -965,7 +965,7 @@ CREATE TABLE Quote (
     Message nvarchar(max) NULL,
     Plate nvarchar(100) NULL
 )
--- ---- 003_RenreNo accounting (issue 7; MenuAccounting, AddLedger, AddDocs, AddTreasury, BalanceSheet):
+-- ---- 003_RenreNo accounting (MenuAccounting, AddLedger, AddDocs, AddTreasury, BalanceSheet):
 -- the chart's ledgers, the vouchers and the fiscal years ----
 
 -- The ledgers of the chart (AddLedger adds and edits them, SelectLedger picks them): LedgerID is
@@ -1028,7 +1028,7 @@ GO
 -- The general ledger's settlement accounts (the balance sheet's adjustment account).
 CREATE TABLE General_Ledger_Settings (Account_Setting_ID int NOT NULL PRIMARY KEY, Account_Name nvarchar(200) NOT NULL)
 
--- ---- 003_RenreNo payroll (issue 9; MenuPayroll, AddContract, AddWage): staff, cost centres, the
+-- ---- 003_RenreNo payroll (MenuPayroll, AddContract, AddWage): staff, cost centres, the
 -- year's calendar, contracts and wages ----
 
 CREATE TABLE Staff (
@@ -1175,7 +1175,7 @@ GO
 -- in the insurance base.
 CREATE TABLE StaffCosts (CostName nvarchar(50) NOT NULL, PayOrDeduct nvarchar(20) NOT NULL)
 
--- ---- issue 6: invoices (FactureForm, SelectedFacture, SetPayBillFacture, ComplexPayBillFacture,
+-- ---- 003_RenreNo invoices (FactureForm, SelectedFacture, SetPayBillFacture, ComplexPayBillFacture,
 -- SelectedFactureCost) ----
 
 -- Goods (an id in the screens' lists carries a last digit: StuffID * 10 for the base list),
@@ -1388,7 +1388,7 @@ CREATE TABLE Withdrawal_Ingredient (
 )
 GO
 
--- ---- 003_RenreNo touch order screen and payment (issue 5: TouchView, SetPayBill, SMSOrder, ...) ----
+-- ---- 003_RenreNo touch order screen and payment (TouchView, SetPayBill, SMSOrder, ...) ----
 
 -- The partner companies the payment dialog offers (SetPayBill: the 30 newest active ones).
 CREATE TABLE companies (
@@ -1428,7 +1428,7 @@ CREATE TABLE OD_ReceiptStatus (
 )
 GO
 
--- ---- 003_RenreNo reports (issue 9): the customers as the report lists them and names one by its
+-- ---- 003_RenreNo reports: the customers as the report lists them and names one by its
 -- code (the name first), an order's customer (code and id) by the order's AutoNum, as the orders
 -- grid looks it up ----
 CREATE VIEW Members AS SELECT FullName, CustomerCode, CustomerCode AS Id FROM Customer
@@ -1437,7 +1437,7 @@ GO
 CREATE VIEW OrderCustomer AS SELECT ID AS AutoNum, CustomerCode AS fascia_cliente_fatt, CustomerID AS fascia_cliente_consegna FROM Orders
 GO
 
--- ---- 003_RenreNo warehousing and goods (issue 8; MenuGoodSetting, MenuWarehousing): categories,
+-- ---- 003_RenreNo warehousing and goods (MenuGoodSetting, MenuWarehousing): categories,
 -- goods, ingredients and their types, recipes, layouts, the stores' kinds, scoops, packings, packages,
 -- bespoke items, the stock movements and the store requests ----
 
@@ -1692,7 +1692,7 @@ CREATE TABLE Store_Request (
     Quantity decimal(18,3) NULL
 )
 GO
--- ---- 003_RenreNo order module (issues 4 and 5: A/OrderFunctions' AddToOrder and RefreshOrders,
+-- ---- 003_RenreNo order module (A/OrderFunctions' AddToOrder and RefreshOrders,
 -- the touch order screen's orders) ----
 
 -- The touch order screen saves its orders in the reports' Orders table (ViewOrders): an order's ID,
@@ -1709,7 +1709,7 @@ ALTER TABLE Orders ADD OrderID uniqueidentifier NULL, StoreID int NOT NULL DEFAU
     Discounts nvarchar(max) NULL, Taxes nvarchar(max) NULL
 GO
 
--- ---- 003_RenreNo accounting (issue 7), continued after the invoices' DetailAccounts: the detail
+-- ---- 003_RenreNo accounting, continued after the invoices' DetailAccounts: the detail
 -- chart (AddDetailAccount, the menu's detail tree) keeps its code, topic, group (ParentID, one of
 -- the eight first-level groups below), level, related record, active flag, specifications and
 -- balance on the same rows; a detail account it adds is an invoice account as well (ID, Name;

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Namespace RenreNo
     ''' <summary>
-    ''' What the warehousing and goods screens (issue 8) do under the many names their files call it
+    ''' What the warehousing and goods screens do under the many names their files call it
     ''' by: the program's query (A.ExecuteQuery), saving a grid's table back to the table it was read
     ''' from, the failure's message and the price unit.
     ''' </summary>

@@ -1,4 +1,4 @@
-' Members that the goods dialogs (issue 8) call on themselves and their files leave out, written from
+' Members that the goods dialogs call on themselves and their files leave out, written from
 ' their callers. Each dialog names the program's query, error log, messages and refreshes its own way;
 ' they all forward to the program's (GoodsData, CurrentLogger). Every dialog's designer reads its save
 ' button's picture (Resources.ImageSave), whose resource name is hidden, so none of them opens here.

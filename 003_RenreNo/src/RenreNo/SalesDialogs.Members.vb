@@ -1,4 +1,4 @@
-' Members that the dialogs of issue 5 call on themselves and their files leave out.
+' Members that the selling screens' dialogs call on themselves and their files leave out.
 Namespace RenreNo
     Partial Public Class theInputBox
         ''' <summary>The title of the box's messages: the program's caption.</summary>

@@ -1,6 +1,6 @@
 Imports System.Globalization
 
-' What the selling screens and their dialogs (issue 5) call and no file of the project holds,
+' What the selling screens and their dialogs call and no file of the project holds,
 ' written from their callers with only the members they use.
 Namespace RenreNo
     ''' <summary>Today's date and the keyboard's input language, as the dialogs read and set them.</summary>

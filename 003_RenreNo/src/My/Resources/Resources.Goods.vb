@@ -1,5 +1,5 @@
 ' The named texts and pictures of the warehousing and goods screens (MenuWarehousing, MenuGoodSetting
-' and their dialogs, issue 8) that no resource file holds. AddGood's designer reads its texts, fonts
+' and their dialogs) that no resource file holds. AddGood's designer reads its texts, fonts
 ' and control names as numbered resources (Text9...), which are hidden: they are looked up in the
 ' program's resources, whose manager is named by a hidden string, so reading one stops there. The
 ' others, names of columns, rights and fonts and the screens' messages, are written in their plainest
