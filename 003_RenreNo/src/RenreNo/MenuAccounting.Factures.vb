@@ -1,6 +1,6 @@
 Namespace RenreNo
-    ' What the invoice tab's add button (MenuAccounting.18) and the store grids' double clicks
-    ' (MenuAccounting.21) call and no file holds, written from their callers.
+    ' What the invoice tab's add button (MenuAccounting.InvoiceAdd.vb) and the store grids' double clicks
+    ' (MenuAccounting.StockGridOpen.vb) call and no file holds, written from their callers.
     Partial Public Class MenuAccounting
 
         ''' <summary>The invoice being added: its type and number (the key of its tab).</summary>

@@ -1,4 +1,4 @@
-' The named texts of the accounting menu's invoice tab (MenuAccounting.18): they are in the program's
+' The named texts of the accounting menu's invoice tab (MenuAccounting.InvoiceAdd.vb): they are in the program's
 ' resources, whose manager is named by a hidden string (Resources.Designer.vb), so reading one stops there.
 Namespace My.Resources
     Partial Friend Module Resources

@@ -1,4 +1,4 @@
-' Moved out of MenuAccounting.37.vb: the aggregate invoice, which opens SelectedFacture.
+' Moved out of MenuAccounting.SettingGrids.vb: the aggregate invoice, which opens SelectedFacture.
 Imports System.Data.SqlClient
 
 Namespace RenreNo
