@@ -7,7 +7,7 @@ Partial Public Class ChangeAppset
     ''' replacing ".bak" with ".ipk", so this path must contain ".bak". Replace changes every
     ''' occurrence in the path, not only the extension.
     ''' </summary>
-    Private c85bd41754f539970bbbb5e57fd468240 As String
+    Private PackedConfigPath As String
     Friend WithEvents cd1b21f4a608b8910f7c3cf61180c573c As System.Windows.Forms.RadioButton
     Friend WithEvents cf5a1e2827336ec8422c4cc9d8db07665 As System.Windows.Forms.NumericUpDown
     Friend WithEvents c99d9ad4659d83b8500b3fc614d602f27 As System.Windows.Forms.TextBox
@@ -29,8 +29,8 @@ Partial Public Class ChangeAppset
             If (cd1b21f4a608b8910f7c3cf61180c573c.Checked = True) Then
                 ' The file is unpacked to the ".ipk" path and opened there as a Jet database. The
                 ' packed file is touched again only after the database write has finished.
-                ReverseFile(c85bd41754f539970bbbb5e57fd468240, c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"))
-                connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password>;"
+                ReverseFile(PackedConfigPath, PackedConfigPath.Replace(".bak", ".ipk"))
+                connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & PackedConfigPath.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password>;"
                 connection = New OleDbConnection(connectionString)
                 Try
                     cmdItems = New OleDbCommand
@@ -70,15 +70,15 @@ Partial Public Class ChangeAppset
                 End Try
                 ' The packed file is deleted and then rebuilt at the same path from the updated
                 ' ".ipk" database. The ".ipk" file is removed afterwards.
-                DeleteOriginalFile(c85bd41754f539970bbbb5e57fd468240)
-                BuildTelsarexFormatFile(c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"), c85bd41754f539970bbbb5e57fd468240)
-                DeleteOriginalFile(c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"))
+                DeleteOriginalFile(PackedConfigPath)
+                BuildTelsarexFormatFile(PackedConfigPath.Replace(".bak", ".ipk"), PackedConfigPath)
+                DeleteOriginalFile(PackedConfigPath.Replace(".bak", ".ipk"))
                 MsgBox("قرار گيري هر ورد بلوكي در پست شمار در كانفيگ به روز رسانی شد.", MsgBoxStyle.MsgBoxRtlReading, "گوناگون")
             Else
                 ' Second variant: the same steps run against
                 ' SENTRAL_UNITOTHER.IdPostCustomWordBlock with the other password.
-                ReverseFile(c85bd41754f539970bbbb5e57fd468240, c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"))
-                connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password-2>;"
+                ReverseFile(PackedConfigPath, PackedConfigPath.Replace(".bak", ".ipk"))
+                connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & PackedConfigPath.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password-2>;"
                 connection = New OleDbConnection(connectionString)
                 Try
                     cmdItems = New OleDbCommand
@@ -107,9 +107,9 @@ Partial Public Class ChangeAppset
                         DirectCast(connection, IDisposable).Dispose()
                     End If
                 End Try
-                DeleteOriginalFile(c85bd41754f539970bbbb5e57fd468240)
-                BuildTelsarexFormatFile(c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"), c85bd41754f539970bbbb5e57fd468240)
-                DeleteOriginalFile(c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"))
+                DeleteOriginalFile(PackedConfigPath)
+                BuildTelsarexFormatFile(PackedConfigPath.Replace(".bak", ".ipk"), PackedConfigPath)
+                DeleteOriginalFile(PackedConfigPath.Replace(".bak", ".ipk"))
                 MsgBox("قرار گيري هر ورد بلوكي در پست شمار در كانفيگ به روز رسانی شد.", MsgBoxStyle.MsgBoxRtlReading, "گوناگون")
             End If
         Catch ex As Exception
@@ -132,8 +132,8 @@ Partial Public Class ChangeAppset
         Try
             If (c99d9ad4659d83b8500b3fc614d602f27.Text.Split("."c).Length = 4) Then
                 If (cd1b21f4a608b8910f7c3cf61180c573c.Checked = True) Then
-                    ReverseFile(c85bd41754f539970bbbb5e57fd468240, c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"))
-                    connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password>;"
+                    ReverseFile(PackedConfigPath, PackedConfigPath.Replace(".bak", ".ipk"))
+                    connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & PackedConfigPath.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password>;"
                     connection = New OleDbConnection(connectionString)
                     Try
                         cmdItems = New OleDbCommand
@@ -163,15 +163,15 @@ Partial Public Class ChangeAppset
                             DirectCast(connection, IDisposable).Dispose()
                         End If
                     End Try
-                    DeleteOriginalFile(c85bd41754f539970bbbb5e57fd468240)
-                    BuildTelsarexFormatFile(c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"), c85bd41754f539970bbbb5e57fd468240)
-                    DeleteOriginalFile(c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"))
+                    DeleteOriginalFile(PackedConfigPath)
+                    BuildTelsarexFormatFile(PackedConfigPath.Replace(".bak", ".ipk"), PackedConfigPath)
+                    DeleteOriginalFile(PackedConfigPath.Replace(".bak", ".ipk"))
                     MsgBox("به روز رساني آي پي نود ليدر در كانفيكي به روز رسانی شد.", MsgBoxStyle.MsgBoxRtlReading, "گوناگون")
                 Else
                     ' Second variant: the same steps store the address in sentral_leadip.nodeip
                     ' with the other password.
-                    ReverseFile(c85bd41754f539970bbbb5e57fd468240, c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"))
-                    connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password-2>;"
+                    ReverseFile(PackedConfigPath, PackedConfigPath.Replace(".bak", ".ipk"))
+                    connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & PackedConfigPath.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password-2>;"
                     connection = New OleDbConnection(connectionString)
                     Try
                         cmdItems = New OleDbCommand
@@ -200,9 +200,9 @@ Partial Public Class ChangeAppset
                             DirectCast(connection, IDisposable).Dispose()
                         End If
                     End Try
-                    DeleteOriginalFile(c85bd41754f539970bbbb5e57fd468240)
-                    BuildTelsarexFormatFile(c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"), c85bd41754f539970bbbb5e57fd468240)
-                    DeleteOriginalFile(c85bd41754f539970bbbb5e57fd468240.Replace(".bak", ".ipk"))
+                    DeleteOriginalFile(PackedConfigPath)
+                    BuildTelsarexFormatFile(PackedConfigPath.Replace(".bak", ".ipk"), PackedConfigPath)
+                    DeleteOriginalFile(PackedConfigPath.Replace(".bak", ".ipk"))
                     MsgBox("به روز رساني آي پي نود ليدر در كانفيكي به روز رسانی شد.", MsgBoxStyle.MsgBoxRtlReading, "گوناگون")
                 End If
             Else

@@ -106,6 +106,6 @@ Partial Public Class ChangeAppset
         DirectoryName = AppsetFullPathFile
         FileAddress = DirectoryName
         strFileName = DirectoryName
-        c85bd41754f539970bbbb5e57fd468240 = DirectoryName
+        PackedConfigPath = DirectoryName
     End Sub
 End Class

@@ -11,8 +11,8 @@ Imports System.Security.AccessControl
 Partial Public Class ChangeAppset1
     Inherits System.Windows.Forms.Form
 
-    Dim cb436139a290cf423c3c571e9235ad9e3 As String
-    Dim c1203d5fba50572eb4b530d87666932ba As Boolean
+    Dim ServerConnectionString As String
+    Dim ModuleSwitchesLoaded As Boolean
 
 
     ''' <summary>
@@ -63,7 +63,7 @@ Partial Public Class ChangeAppset1
     Private Sub AppSetOnOff(cb As CheckBox, e As EventArgs) Handles CBGift.CheckedChanged, CBStore.CheckedChanged, CBKiosk.CheckedChanged, CBPackage.CheckedChanged, CBSMS.CheckedChanged, CBTablet.CheckedChanged, CBCustomerCourier.CheckedChanged, CBGood.CheckedChanged, CBAccounting.CheckedChanged, CBIngredient.CheckedChanged, CBPacking.CheckedChanged, CBSaloonTablePager.CheckedChanged, CBBespoken.CheckedChanged, CBOrdering.CheckedChanged, CBPayroll.CheckedChanged, CBScoop.CheckedChanged
         Try
             ' Every checkbox change is dropped, with no message, until this flag is True.
-            If Not c1203d5fba50572eb4b530d87666932ba Then
+            If Not ModuleSwitchesLoaded Then
                 Exit Sub
             End If
 
@@ -108,7 +108,7 @@ Partial Public Class ChangeAppset1
                 sqlField = " set Opt_Int28=" & coeff
             End If
 
-            Using MyConnection As New SqlConnection(cb436139a290cf423c3c571e9235ad9e3)
+            Using MyConnection As New SqlConnection(ServerConnectionString)
                 Dim Cmd As New SqlCommand
 
                 Cmd.Connection = MyConnection
@@ -147,7 +147,7 @@ Partial Public Class ChangeAppset1
         Try
 
             Dim wref As String = ""
-            Using MyConnection As New SqlConnection(cb436139a290cf423c3c571e9235ad9e3)
+            Using MyConnection As New SqlConnection(ServerConnectionString)
                 Dim Cmd As New SqlCommand
 
                 Cmd.Connection = MyConnection
@@ -226,7 +226,7 @@ Partial Public Class ChangeAppset1
     End Sub
 
     Private Sub FormLoadRelay(sender As Object, e As EventArgs) Handles MyBase.Load
-        c62988bfca0fca837c674d07a78e495c3()
+        LoadModuleSwitches()
     End Sub
 
     ''' <summary>
@@ -234,7 +234,7 @@ Partial Public Class ChangeAppset1
     ''' throws.
     ''' </summary>
     Private Sub ButtonClickRelay(sender As Object, e As EventArgs) Handles PassButt.Click, SQLServerComputerName.Click, SQLServerInstanceName.Click, SmillingPortButt.Click, BoardPortButt.Click, DataBaseName.Click, CashEnabledButt.Click, StandByTimeIntervalButt.Click, PrinterIPButt.Click
-        cb2d6c645f1987fce47954c8a1b041b5b(CType(sender, Button), e)
+        CheckServerLogin(CType(sender, Button), e)
     End Sub
 
     Private Sub BrowseClickRelay(sender As Object, e As EventArgs) Handles BrowsButt.Click
@@ -242,6 +242,6 @@ Partial Public Class ChangeAppset1
     End Sub
 
     Private Sub TextBoxKeyDownRelay(sender As Object, e As KeyEventArgs) Handles SQLServerUsernameText.KeyDown, SQLServerPasswordText.KeyDown, SQLServerComputerNameText.KeyDown, SQLServerInstanceNameText.KeyDown, DataBaseNameText.KeyDown
-        ced51e3da236ae4cf2fbc6dfd1b931005(CType(sender, TextBox), e)
+        LoginFieldKeyDown(CType(sender, TextBox), e)
     End Sub
 End Class

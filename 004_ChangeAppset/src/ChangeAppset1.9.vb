@@ -153,11 +153,11 @@ Partial Public Class ChangeAppset1
 
     ' Shows the module switches as appsettings holds them once a connection has been chosen, and
     ' from then on lets AppSetOnOff write each change.
-    Private Sub c62988bfca0fca837c674d07a78e495c3()
-        If cb436139a290cf423c3c571e9235ad9e3 Is Nothing Then Exit Sub
-        c1203d5fba50572eb4b530d87666932ba = False
+    Private Sub LoadModuleSwitches()
+        If ServerConnectionString Is Nothing Then Exit Sub
+        ModuleSwitchesLoaded = False
         Try
-            Using MyConnection As New SqlConnection(cb436139a290cf423c3c571e9235ad9e3)
+            Using MyConnection As New SqlConnection(ServerConnectionString)
                 Dim dt As New DataTable
                 Dim Da As New SqlDataAdapter("SELECT * FROM appsettings WHERE ID=06", MyConnection)
                 Da.Fill(dt)
@@ -167,7 +167,7 @@ Partial Public Class ChangeAppset1
                     Next
                 Next
             End Using
-            c1203d5fba50572eb4b530d87666932ba = True
+            ModuleSwitchesLoaded = True
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, Nothing)
         End Try
@@ -176,7 +176,7 @@ Partial Public Class ChangeAppset1
     ' The SQL Server login of the panel (computer and instance names joined as the program joins
     ' them): DataBaseName checks it with the database, the other login buttons without. A login that
     ' works becomes the connection of the module switches and of FillObj.
-    Private Sub cb2d6c645f1987fce47954c8a1b041b5b(ByVal sender As Button, ByVal e As EventArgs)
+    Private Sub CheckServerLogin(ByVal sender As Button, ByVal e As EventArgs)
         If sender IsNot PassButt AndAlso sender IsNot SQLServerComputerName AndAlso sender IsNot SQLServerInstanceName AndAlso sender IsNot DataBaseName Then Exit Sub
         Dim Builder As New SqlConnectionStringBuilder
         Builder.DataSource = SQLServerComputerNameText.Text & SQLServerInstanceNameText.Text
@@ -184,25 +184,25 @@ Partial Public Class ChangeAppset1
         Builder.Password = SQLServerPasswordText.Text
         Builder.InitialCatalog = DataBaseNameText.Text
         If If(sender Is DataBaseName, TestSqlConnection(Builder), TestAuthConnection(Builder)) Then
-            cb436139a290cf423c3c571e9235ad9e3 = Builder.ConnectionString
+            ServerConnectionString = Builder.ConnectionString
             MsgBox("با موفقیت انجام شد", MsgBoxStyle.MsgBoxRtlReading, "پیام سیستم")
-            c62988bfca0fca837c674d07a78e495c3()
+            LoadModuleSwitches()
         Else
             MsgBox("به سرور وصل نمی‌باشد!", MsgBoxStyle.MsgBoxRtlReading, "خطا")
         End If
     End Sub
 
     ' Enter in a login field checks the login through the button beside it.
-    Private Sub ced51e3da236ae4cf2fbc6dfd1b931005(ByVal sender As TextBox, ByVal e As KeyEventArgs)
+    Private Sub LoginFieldKeyDown(ByVal sender As TextBox, ByVal e As KeyEventArgs)
         If e.KeyCode = Keys.Enter Then
             If sender Is SQLServerComputerNameText Then
-                cb2d6c645f1987fce47954c8a1b041b5b(SQLServerComputerName, e)
+                CheckServerLogin(SQLServerComputerName, e)
             ElseIf sender Is SQLServerInstanceNameText Then
-                cb2d6c645f1987fce47954c8a1b041b5b(SQLServerInstanceName, e)
+                CheckServerLogin(SQLServerInstanceName, e)
             ElseIf sender Is DataBaseNameText Then
-                cb2d6c645f1987fce47954c8a1b041b5b(DataBaseName, e)
+                CheckServerLogin(DataBaseName, e)
             Else
-                cb2d6c645f1987fce47954c8a1b041b5b(PassButt, e)
+                CheckServerLogin(PassButt, e)
             End If
         End If
     End Sub
