@@ -8,15 +8,15 @@ Partial Public Class ChangeAppset
     ''' occurrence in the path, not only the extension.
     ''' </summary>
     Private PackedConfigPath As String
-    Friend WithEvents cd1b21f4a608b8910f7c3cf61180c573c As System.Windows.Forms.RadioButton
-    Friend WithEvents cf5a1e2827336ec8422c4cc9d8db07665 As System.Windows.Forms.NumericUpDown
-    Friend WithEvents c99d9ad4659d83b8500b3fc614d602f27 As System.Windows.Forms.TextBox
+    Friend WithEvents AeinfVariantRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents WordBlockNumeric As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LeaderIpTextBox As System.Windows.Forms.TextBox
 
     ''' <summary>
     ''' Writes the NumericUpDown value as the word-block setting of the selected variant, then
     ''' repacks the configuration file.
     ''' </summary>
-    Private Sub UpdateWordBlockButton_Click(sender As Object, e As EventArgs) Handles c1cfdf0ac8f38f323005cd19b83fecae9.Click
+    Private Sub UpdateWordBlockButton_Click(sender As Object, e As EventArgs) Handles UpdateWordBlockButton.Click
         Dim connectionString As String
         Dim connection As OleDbConnection
         Dim dtItems As DataTable
@@ -26,7 +26,7 @@ Partial Public Class ChangeAppset
         Try
             ' The checked radio button picks the product variant. Each variant uses its own
             ' database password and its own table.
-            If (cd1b21f4a608b8910f7c3cf61180c573c.Checked = True) Then
+            If (AeinfVariantRadio.Checked = True) Then
                 ' The file is unpacked to the ".ipk" path and opened there as a Jet database. The
                 ' packed file is touched again only after the database write has finished.
                 ReverseFile(PackedConfigPath, PackedConfigPath.Replace(".bak", ".ipk"))
@@ -60,7 +60,7 @@ Partial Public Class ChangeAppset
                     ' OLE DB binds "?" placeholders by position, so the parameter name is never
                     ' matched against the SQL. This must stay the only parameter added. The value
                     ' is the Decimal from the NumericUpDown.
-                    cmdItems.Parameters.AddWithValue("@Value", cf5a1e2827336ec8422c4cc9d8db07665.Value)
+                    cmdItems.Parameters.AddWithValue("@Value", WordBlockNumeric.Value)
                     x = cmdItems.ExecuteNonQuery
                     connection.Close()
                 Finally
@@ -99,7 +99,7 @@ Partial Public Class ChangeAppset
                     Else
                         cmdItems.CommandText = "UPDATE SENTRAL_UNITOTHER Set IdPostCustomWordBlock = ?"
                     End If
-                    cmdItems.Parameters.AddWithValue("@Value", cf5a1e2827336ec8422c4cc9d8db07665.Value)
+                    cmdItems.Parameters.AddWithValue("@Value", WordBlockNumeric.Value)
                     x = cmdItems.ExecuteNonQuery
                     connection.Close()
                 Finally
@@ -123,15 +123,15 @@ Partial Public Class ChangeAppset
     ''' Follows the same unpack, write and rebuild sequence as the word-block handler, but stores
     ''' the leader IP text instead of the number.
     ''' </summary>
-    Private Sub UpdateLeaderIpButton_Click(sender As Object, e As EventArgs) Handles c5caf8ca1e3c31005110d59db327e769a.Click
+    Private Sub UpdateLeaderIpButton_Click(sender As Object, e As EventArgs) Handles UpdateLeaderIpButton.Click
         Dim connectionString As String
         Dim connection As OleDbConnection
         Dim dtItems As DataTable
         Dim cmdItems As OleDbCommand
         Dim adapter As OleDbDataAdapter
         Try
-            If (c99d9ad4659d83b8500b3fc614d602f27.Text.Split("."c).Length = 4) Then
-                If (cd1b21f4a608b8910f7c3cf61180c573c.Checked = True) Then
+            If (LeaderIpTextBox.Text.Split("."c).Length = 4) Then
+                If (AeinfVariantRadio.Checked = True) Then
                     ReverseFile(PackedConfigPath, PackedConfigPath.Replace(".bak", ".ipk"))
                     connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & PackedConfigPath.Replace(".bak", ".ipk") & ";Jet OLEDB:Database Password=<database-password>;"
                     connection = New OleDbConnection(connectionString)
@@ -155,7 +155,7 @@ Partial Public Class ChangeAppset
                             cmdItems.CommandText = "UPDATE aeinf_chl Set master_ip = ?"
                         End If
                         ' The address is stored exactly as typed, as text.
-                        cmdItems.Parameters.AddWithValue("@Value", c99d9ad4659d83b8500b3fc614d602f27.Text)
+                        cmdItems.Parameters.AddWithValue("@Value", LeaderIpTextBox.Text)
                         Dim result As Integer = cmdItems.ExecuteNonQuery
                         connection.Close()
                     Finally
@@ -192,7 +192,7 @@ Partial Public Class ChangeAppset
                         Else
                             cmdItems.CommandText = "UPDATE sentral_leadip Set nodeip = ?"
                         End If
-                        cmdItems.Parameters.AddWithValue("@Value", c99d9ad4659d83b8500b3fc614d602f27.Text)
+                        cmdItems.Parameters.AddWithValue("@Value", LeaderIpTextBox.Text)
                         cmdItems.ExecuteNonQuery()
                         connection.Close()
                     Finally

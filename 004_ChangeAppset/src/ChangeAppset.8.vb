@@ -13,8 +13,8 @@ Partial Public Class ChangeAppset
     Friend WithEvents Button31 As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button
     Friend WithEvents cmdLocal As System.Windows.Forms.Button
-    Friend WithEvents c1cfdf0ac8f38f323005cd19b83fecae9 As System.Windows.Forms.Button
-    Friend WithEvents c5caf8ca1e3c31005110d59db327e769a As System.Windows.Forms.Button
+    Friend WithEvents UpdateWordBlockButton As System.Windows.Forms.Button
+    Friend WithEvents UpdateLeaderIpButton As System.Windows.Forms.Button
     Friend WithEvents FileToolsPanel As System.Windows.Forms.FlowLayoutPanel
     ' The fields of the settings file that the load (ChangeAppset_Main) reads, and its path.
     Friend txtAppsetFullPathFile_p1, txtBONAME_p1, txtBusUnitName_p1, txtBusUnitPC_p1, txtCompanyNatID_p1, txtCompanyRegID_p1, txtCountryCode_p1, txtFamilyName1_p1, txtFirstName1_p1, txtFiscaloffco_p1, txtFiscalofficode_p1, txtFormMonth_p1, txtFormYear_p1, txtFromDay_p1, txtMainActivity_p1, txtNationalID_p1, txtSSIdentity_p1, txtTaxDay_p1, txtTaxMonth_p1, txtTaxOfficeCo_p1, txtTaxOfficeCode_p1, txtTaxYear_p1 As New TextBox
@@ -35,8 +35,8 @@ Partial Public Class ChangeAppset
         Me.Button31 = New System.Windows.Forms.Button()
         Me.cmdSave = New System.Windows.Forms.Button()
         Me.cmdLocal = New System.Windows.Forms.Button()
-        Me.c1cfdf0ac8f38f323005cd19b83fecae9 = New System.Windows.Forms.Button()
-        Me.c5caf8ca1e3c31005110d59db327e769a = New System.Windows.Forms.Button()
+        Me.UpdateWordBlockButton = New System.Windows.Forms.Button()
+        Me.UpdateLeaderIpButton = New System.Windows.Forms.Button()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.TextBox3 = New System.Windows.Forms.TextBox()
         Me.TextBox4 = New System.Windows.Forms.TextBox()
@@ -49,9 +49,9 @@ Partial Public Class ChangeAppset
         Me.SysConf_New_BP_Code = New System.Windows.Forms.NumericUpDown()
         Me.SysConf_New_DS_ID = New System.Windows.Forms.NumericUpDown()
         Me.SysConf_New_Price_ID = New System.Windows.Forms.NumericUpDown()
-        Me.cd1b21f4a608b8910f7c3cf61180c573c = New System.Windows.Forms.RadioButton()
-        Me.cf5a1e2827336ec8422c4cc9d8db07665 = New System.Windows.Forms.NumericUpDown()
-        Me.c99d9ad4659d83b8500b3fc614d602f27 = New System.Windows.Forms.TextBox()
+        Me.AeinfVariantRadio = New System.Windows.Forms.RadioButton()
+        Me.WordBlockNumeric = New System.Windows.Forms.NumericUpDown()
+        Me.LeaderIpTextBox = New System.Windows.Forms.TextBox()
         Me.Button4.Name = "Button4"
         Me.Button4.Text = "Button4"
         Me.Button5.Name = "Button5"
@@ -72,10 +72,10 @@ Partial Public Class ChangeAppset
         Me.cmdSave.Text = "cmdSave"
         Me.cmdLocal.Name = "cmdLocal"
         Me.cmdLocal.Text = "cmdLocal"
-        Me.c1cfdf0ac8f38f323005cd19b83fecae9.Name = "c1cfdf0ac8f38f323005cd19b83fecae9"
-        Me.c1cfdf0ac8f38f323005cd19b83fecae9.Text = "c1cfdf0ac8f38f323005cd19b83fecae9"
-        Me.c5caf8ca1e3c31005110d59db327e769a.Name = "c5caf8ca1e3c31005110d59db327e769a"
-        Me.c5caf8ca1e3c31005110d59db327e769a.Text = "c5caf8ca1e3c31005110d59db327e769a"
+        Me.UpdateWordBlockButton.Name = "c1cfdf0ac8f38f323005cd19b83fecae9"
+        Me.UpdateWordBlockButton.Text = "c1cfdf0ac8f38f323005cd19b83fecae9"
+        Me.UpdateLeaderIpButton.Name = "c5caf8ca1e3c31005110d59db327e769a"
+        Me.UpdateLeaderIpButton.Text = "c5caf8ca1e3c31005110d59db327e769a"
         Me.TextBox2.Name = "TextBox2"
         Me.TextBox3.Name = "TextBox3"
         Me.TextBox4.Name = "TextBox4"
@@ -89,11 +89,11 @@ Partial Public Class ChangeAppset
         Me.SysConf_New_BP_Code.Name = "SysConf_New_BP_Code"
         Me.SysConf_New_DS_ID.Name = "SysConf_New_DS_ID"
         Me.SysConf_New_Price_ID.Name = "SysConf_New_Price_ID"
-        Me.cd1b21f4a608b8910f7c3cf61180c573c.Name = "cd1b21f4a608b8910f7c3cf61180c573c"
-        Me.cd1b21f4a608b8910f7c3cf61180c573c.Text = "cd1b21f4a608b8910f7c3cf61180c573c"
-        Me.cf5a1e2827336ec8422c4cc9d8db07665.Name = "cf5a1e2827336ec8422c4cc9d8db07665"
-        Me.c99d9ad4659d83b8500b3fc614d602f27.Name = "c99d9ad4659d83b8500b3fc614d602f27"
-        Me.FileToolsPanel.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button4, Me.Button5, Me.Button8, Me.Button11, Me.Button12, Me.Button13, Me.Button14, Me.Button31, Me.cmdSave, Me.cmdLocal, Me.c1cfdf0ac8f38f323005cd19b83fecae9, Me.c5caf8ca1e3c31005110d59db327e769a, Me.TextBox2, Me.TextBox3, Me.TextBox4, Me.CheckBox62, Me.TextBox54, Me.NumericUpDown15, Me.NumericUpDown16, Me.NumericUpDown17, Me.SysConf_New_TypeDS, Me.SysConf_New_BP_Code, Me.SysConf_New_DS_ID, Me.SysConf_New_Price_ID, Me.cd1b21f4a608b8910f7c3cf61180c573c, Me.cf5a1e2827336ec8422c4cc9d8db07665, Me.c99d9ad4659d83b8500b3fc614d602f27})
+        Me.AeinfVariantRadio.Name = "cd1b21f4a608b8910f7c3cf61180c573c"
+        Me.AeinfVariantRadio.Text = "cd1b21f4a608b8910f7c3cf61180c573c"
+        Me.WordBlockNumeric.Name = "cf5a1e2827336ec8422c4cc9d8db07665"
+        Me.LeaderIpTextBox.Name = "c99d9ad4659d83b8500b3fc614d602f27"
+        Me.FileToolsPanel.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button4, Me.Button5, Me.Button8, Me.Button11, Me.Button12, Me.Button13, Me.Button14, Me.Button31, Me.cmdSave, Me.cmdLocal, Me.UpdateWordBlockButton, Me.UpdateLeaderIpButton, Me.TextBox2, Me.TextBox3, Me.TextBox4, Me.CheckBox62, Me.TextBox54, Me.NumericUpDown15, Me.NumericUpDown16, Me.NumericUpDown17, Me.SysConf_New_TypeDS, Me.SysConf_New_BP_Code, Me.SysConf_New_DS_ID, Me.SysConf_New_Price_ID, Me.AeinfVariantRadio, Me.WordBlockNumeric, Me.LeaderIpTextBox})
         Me.FileToolsPanel.Controls.AddRange(New System.Windows.Forms.Control() {RadioAccess2003Or64bit_Edit_p1, txtAppsetFullPathFile_p1, txtBONAME_p1, txtBusUnitName_p1, txtBusUnitPC_p1, txtCompanyNatID_p1, txtCompanyRegID_p1, txtCountryCode_p1, txtFamilyName1_p1, txtFirstName1_p1, txtFiscaloffco_p1, txtFiscalofficode_p1, txtFormMonth_p1, txtFormYear_p1, txtFromDay_p1, txtMainActivity_p1, txtNationalID_p1, txtSSIdentity_p1, txtTaxDay_p1, txtTaxMonth_p1, txtTaxOfficeCo_p1, txtTaxOfficeCode_p1, txtTaxYear_p1, numACTDay_p1, numACTMonth_p1, numACTYear_p1, numBusUnitID_p1, numBusinessSector_p1, numBusinessSide_p1, numEffeciveDay_p1, numEffeciveMonth_p1, numEffeciveYear_p1, numFCaltype_p1, numPerioddata_day_p1, numPerioddata_month_p1, numPerioddata_year_p1, numReportDay, numReportMonth_p1, numReportYear_p1, numTaxPayerStatus, numTaxPayerType_p1, numTaxReturnType_p1, numZCaltype_p1, Label1_p1, Label2_p1, Label3_p1, Label4_p1, Label5_p1, Label6_p1, Label7_p1, Label8_p1, Label9_p1})
         Me.FileToolsPanel.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.FileToolsPanel.AutoSize = True
