@@ -1,6 +1,6 @@
 ' The records, settings and shared state that the two hashed module families of A
 ' (c52080fed7a06549a293eb622e8e3a48a: order tickets, subtotal slips, the caller-ID port;
-' cdaf16d731dbf4e360a6a17c02e426fdf: bills, receipts, loaders) name and no file of the project
+' PosDatabase: bills, receipts, loaders) name and no file of the project
 ' holds, written from their callers with only the members they use. Their twins under plain names
 ' guided the types: the caller-ID slot is InvoiceTables.SlotInfo, the ticket date StartUp's
 ' TCalendar, an extra's packed "id + price * 1000000" Functions' order option.
@@ -58,8 +58,8 @@ Namespace A
         ' An order as the kitchen tickets and subtotal slips print it (c52080.3).
         Public Structure cc0bb1639df97648d2498228539abc8c1
             Public cf4da581816d4330b9b67fe4b3d4fd6ec, c1c043cb512c7e2f259be468f71ec193c, c17c1f5964aadb8d6f921e3b93b6376ab, c35d6e6f3535e88aa00216cd4111b82cd, c915ef25497d65f39d81d339ff9d8822e, c27076f9df4a5c85e927b039f9a167721 As Integer
-            Public c0aa9f5401d894937c58916669841ec97 As cdaf16d731dbf4e360a6a17c02e426fdf.c41148d6ff14d4defc473532f5fc0bf7c
-            Public c2ab54befd977a9f893f17ef7cbfacdbe As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586()
+            Public c0aa9f5401d894937c58916669841ec97 As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c
+            Public c2ab54befd977a9f893f17ef7cbfacdbe As PosDatabase.OrderLine()
             Public cdff042bc6a26c8e3939967dde80fc5e1 As Global.RenreNo.Payment()
             Public c4c410fac94efdb3fea79efd65a33cb7f, c9c19d03b026964261f47e454b1062863 As String
             Public c723822c985c7a5eadcf81f37dc1a1f81 As Integer
@@ -69,7 +69,7 @@ Namespace A
         ' An invoice or bill: its lines, payments, customer and the numbers the save gives back.
         Public Class ca95e4302376d5c3619a650d64d1dc613
             Public cf03123dbbd2b4275a21e6ec61fd22c1f As Guid
-            Public cbe0995a053c8d6206b92c2f3c2a34f4c As New List(Of cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586)
+            Public cbe0995a053c8d6206b92c2f3c2a34f4c As New List(Of PosDatabase.OrderLine)
             Public c95e0841ff1ec644df3f14e79b23bd706 As Global.RenreNo.Payment() = {}
             Public c8ec87c8cdacc544d6ef6aac20730dca4 As c1720d4dd64b5ac3397a22427c1e1f50b
             Public c83119401d76c7a3282d13337baf97b16, c86bf9c6366cc1833974872fbb02b199d, c147637827b14e2ce6df7d034b0d8fb70, c1a046b01f34b94c7caafdde28742eb6e, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
@@ -88,8 +88,8 @@ Namespace A
         Public c168ceba7111cbfba3cba815c30f6ca3c As Integer
 
         ' What an order line's extras add to its amount.
-        Public Function c284ef4339bcf71aee8845626562f51f4(ByVal extras As cdaf16d731dbf4e360a6a17c02e426fdf.c02724073370150834a4a7fa9c5d3efac()) As Integer
-            Return extras.Sum(Function(extra) extra.c8012ba37c00135587bd4ed34b066ec53)
+        Public Function c284ef4339bcf71aee8845626562f51f4(ByVal extras As PosDatabase.OrderLineExtra()) As Integer
+            Return extras.Sum(Function(extra) extra.RawQuantity)
         End Function
 
         ' Matches a remainder of the 33-year leap cycle (c4db225bd6034739866c7356e64b2efe5).
@@ -105,9 +105,9 @@ Namespace A
         Public cd9cab0af6ef6d2dac9a450c3d6b9e49f As New ca95e4302376d5c3619a650d64d1dc613
     End Module
 
-    Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+    Partial Module PosDatabase
         ' The program's error log under the name these modules call it by.
-        Public Sub ccd5c6d0ee66f41f660f8bff5b71d43a4(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
+        Public Sub WriteErrorLog(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
             LogError(ex, showMessage)
         End Sub
 
@@ -119,22 +119,22 @@ Namespace A
 
         ' An order line: code, name, quantity (c8012ba3, raw), unit price (c83119401), discount
         ' percent, its extras and the printers it goes to.
-        Public Class cbc0d9a2874d029e4ebea6f60b0db0586
-            Public c45db667cf78ba2e785500ef4edb23d51, cbfe1464694ce0d8380f4f9e8c1c696ec, cb6a2895faf46920d347b656a46a0037a, cb4264664ab406c40014f957f4358fe76, cb790b4a58caf5f7e93b265c74d4ac9dc, cb9535d08c14ab1c18cbea675552290fb, cf7ab7a87a53ca1e9d531e274dd74e8d6 As Integer
+        Public Class OrderLine
+            Public GoodsCode, cbfe1464694ce0d8380f4f9e8c1c696ec, cb6a2895faf46920d347b656a46a0037a, cb4264664ab406c40014f957f4358fe76, TaxRate, cb9535d08c14ab1c18cbea675552290fb, cf7ab7a87a53ca1e9d531e274dd74e8d6 As Integer
             Public cf7a6366434bf996f0c01b7c276b8a1e1, c84dd4e2f2b5112cabc51192a47c2cf9f As Integer
-            Public c8012ba37c00135587bd4ed34b066ec53 As Long
-            Public c83119401d76c7a3282d13337baf97b16, ce5122452945ece573e2154fd5fda97f8 As Decimal
+            Public RawQuantity As Long
+            Public c83119401d76c7a3282d13337baf97b16, DiscountRate As Decimal
             Public c21565bcf91979e43559d6cc23a794a38, c27662d0eae721fc0bec2b0ca331e77a6, cb4c955f666d3d6e299b6eb2113254f60, ccc897a05e559c6e9c349ba57accc34e7, cc7ce115fb498d6b9f8f53f7b91ded952 As String
-            Public cbddf63364e42966ba341ed1dd8e85d4c, caa05ac4c2841415921deebe6fb470072 As Boolean
-            Public c4fe38c36b4a34ee728fa4f177ee9a9f1 As List(Of c02724073370150834a4a7fa9c5d3efac)
+            Public cbddf63364e42966ba341ed1dd8e85d4c, HasNoPrinter As Boolean
+            Public LineExtras As List(Of OrderLineExtra)
             Public c1c4ee7a4e46888c5ab8f4f54aa477cec As List(Of c6f04d9ca240fa99894caef3dab17263e)
-            Public c09a4a3515ba5880eb15aa820d439dc54 As List(Of String)
-            Public c43a7882a5cdefa829e6f415d6e82d306 As List(Of Integer)
+            Public PrinterNames As List(Of String)
+            Public PrinterIds As List(Of Integer)
         End Class
 
         ' An extra of an order line: id, name, catalog amount, and the price packed with its id.
-        Public Structure c02724073370150834a4a7fa9c5d3efac
-            Public cf03123dbbd2b4275a21e6ec61fd22c1f, c8012ba37c00135587bd4ed34b066ec53, c83119401d76c7a3282d13337baf97b16, cad8f06b4c37fe9fcc0ae8edea3b1e658 As Integer
+        Public Structure OrderLineExtra
+            Public cf03123dbbd2b4275a21e6ec61fd22c1f, RawQuantity, c83119401d76c7a3282d13337baf97b16, cad8f06b4c37fe9fcc0ae8edea3b1e658 As Integer
             Public c21565bcf91979e43559d6cc23a794a38 As String
             Public cac5e634d03366e0242e3fd57414fa551 As Boolean
 
@@ -151,13 +151,13 @@ Namespace A
             Public c21565bcf91979e43559d6cc23a794a38 As String
             Public c8d34c7671b2e166ba3e3d6310b641335 As Integer()
 
-            Public Function cc3da4c986cc2da7afe6047f09c5c43c3(ByVal item As cbc0d9a2874d029e4ebea6f60b0db0586) As Boolean
-                Return Value = item.c45db667cf78ba2e785500ef4edb23d51
+            Public Function MatchesGroupLine(ByVal item As OrderLine) As Boolean
+                Return Value = item.GoodsCode
             End Function
         End Structure
 
         ' A good of the catalog, found by its code (Value).
-        Partial Public Structure cb93564a4843bbe97567f6c61ae2a5622
+        Partial Public Structure CatalogGood
             Public ReadOnly Property Value As Integer
                 Get
                     Return cf03123dbbd2b4275a21e6ec61fd22c1f
@@ -166,31 +166,31 @@ Namespace A
         End Structure
 
         ' A printer, found by its id.
-        Partial Public Structure ca65dba4a873775e0d9b05d0f693eb87d
-            Public Function c5e71dcf13d95da2d44bfbf93ffdfddde(ByVal id As Integer) As Boolean
+        Partial Public Structure PrinterEntry
+            Public Function HasPrinterId(ByVal id As Integer) As Boolean
                 Return cf03123dbbd2b4275a21e6ec61fd22c1f = id
             End Function
         End Structure
 
         ' A line's extra, found by the line's code.
         Partial Public Structure c4a9c4f56713c9f7761ba80622e82ebb5
-            Public Function c0ba66d8e87b0cd54bc1b1fb07ab7f84a(ByVal item As cbc0d9a2874d029e4ebea6f60b0db0586) As Boolean
-                Return cf03123dbbd2b4275a21e6ec61fd22c1f = item.c45db667cf78ba2e785500ef4edb23d51
+            Public Function MatchesLineCode(ByVal item As OrderLine) As Boolean
+                Return cf03123dbbd2b4275a21e6ec61fd22c1f = item.GoodsCode
             End Function
         End Structure
 
         ' The printers, goods groups and goods, today's date and time, and how raw quantities and
         ' money are scaled for print.
-        Public ccd711d22562fb7f89f92963535cba7f7 As ca65dba4a873775e0d9b05d0f693eb87d() = {}
-        Public c08625d74978c9a11ba6b2c65ca362142 As GoodsGroup() = {}
-        Public c49216253918df7961a79d1d3c39b9633 As cb93564a4843bbe97567f6c61ae2a5622() = {}
-        Public c9404b9e5e738bec6ffd78b9ebd4d436f As c41148d6ff14d4defc473532f5fc0bf7c
-        Public cb98c47fcaca0cb22b26dc772d6fc2076 As Integer
-        Public c3b7aaeea35a96d421245afd9bc3df802 As Boolean
-        Public cb463beca1b2edf3c745ffcce5cd6fd6c As Decimal = 1
+        Public PrinterEntries As PrinterEntry() = {}
+        Public GoodsGroups As GoodsGroup() = {}
+        Public CatalogGoods As CatalogGood() = {}
+        Public TodayPersianDate As c41148d6ff14d4defc473532f5fc0bf7c
+        Public CurrentTimeNumber As Integer
+        Public UseFastPrint As Boolean
+        Public AmountDivisor As Decimal = 1
 
         ' Appends a line to the tickets' print log.
-        Public Sub cfc5cdaa6c7e7dcc6489d7281c29edb9f(ByVal line As String)
+        Public Sub AppendPrintLog(ByVal line As String)
             IO.File.AppendAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print.log"), line & Environment.NewLine)
         End Sub
 
@@ -201,15 +201,15 @@ Namespace A
 
         ' The payments in the order the occupant payment sorts them (mdlUtama): by due date, by
         ' transaction date, and last by the date received.
-        Private Function cd2e9766242ace81bc055002b9113bc40(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
+        Private Function CompareByDueDate(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
             Return x.DueDate.CompareTo(y.DueDate)
         End Function
 
-        Private Function cceaa6e69f63c94ad9841e00f9319ac82(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
+        Private Function CompareByTransDate(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
             Return x.TransDate.CompareTo(y.TransDate)
         End Function
 
-        Private Function c13cea4ceebd0c841db9b7287f94db1c8(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
+        Private Function CompareByReceivedDate(ByVal x As Global.RenreNo.Payment, ByVal y As Global.RenreNo.Payment) As Integer
             Return Comparer.Default.Compare(x.ReceivedDate, y.ReceivedDate)
         End Function
 
@@ -239,22 +239,22 @@ Namespace A
     End Module
 
     ' The main window, as these modules reach it (its cursor, its picture box).
-    Public Module c56cc403e9df808791aa2507d7deb4d73
+    Public Module MainWindowAccess
         Public Class FormsOfProgram
-            Public ReadOnly Property cd813224ffe2b4a2f3a6fee88353fa066 As Global.RenreNo.Main
+            Public ReadOnly Property MainScreen As Global.RenreNo.Main
                 Get
                     Return My.Forms.Main
                 End Get
             End Property
 
-            Public ReadOnly Property c8522b16164602bf2741ca0e03f9d7d01 As Global.RenreNo.Main
+            Public ReadOnly Property PictureScreen As Global.RenreNo.Main
                 Get
                     Return My.Forms.Main
                 End Get
             End Property
         End Class
 
-        Public ReadOnly cc8f6e0ce54692f324f7ed9c9ebf1b355 As New FormsOfProgram
+        Public ReadOnly ProgramWindows As New FormsOfProgram
     End Module
 
     Partial Module GlobalModule

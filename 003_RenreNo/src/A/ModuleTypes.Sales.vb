@@ -94,7 +94,7 @@ Namespace A
         End Class
     End Module
 
-    Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+    Partial Module PosDatabase
         ' A bill paid by a card transaction (PayService.PayRequest.Bills).
         Partial Public Class BillItem
             Public PayType, AccountID As Integer

@@ -12,7 +12,7 @@ Namespace A
             Public OrderID, UserID, Brand, WrittenOffPrice As Object
             Public Discount, Price As Integer
             Public Payments As Global.RenreNo.Payment()
-            Public Items As List(Of cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586)
+            Public Items As List(Of PosDatabase.OrderLine)
         End Class
         Public CurrentOrder As New OrderInHand
 
@@ -24,12 +24,12 @@ Namespace A
         Public CurrentOffer As New OfferInHand
 
         ''' <summary>An order row's goods: the order module's lines built from the row's lists.</summary>
-        Public Function GetOrderItems(ByVal orderRow As DataRow, ByVal allItems As Boolean) As List(Of cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586)
+        Public Function GetOrderItems(ByVal orderRow As DataRow, ByVal allItems As Boolean) As List(Of PosDatabase.OrderLine)
             Return c52080fed7a06549a293eb622e8e3a48a.c337666122c3c5bf4c702fcfba0bc0d32(orderRow)
         End Function
 
         ''' <summary>The goods as the order table (withWeight: the weight layout).</summary>
-        Public Function ItemsToTable(ByVal items() As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586, ByVal withWeight As Boolean) As DataTable
+        Public Function ItemsToTable(ByVal items() As PosDatabase.OrderLine, ByVal withWeight As Boolean) As DataTable
             Return c52080fed7a06549a293eb622e8e3a48a.ce484068e9056a3dd548835084d3c1ed3(items, withWeight)
         End Function
     End Module
@@ -53,13 +53,13 @@ Namespace A
         End Function
     End Module
 
-    Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+    Partial Module PosDatabase
         ' An order line under the names the order row's totals read it by: its quantity, unit price,
         ' discount and tax percents.
-        Partial Public Class cbc0d9a2874d029e4ebea6f60b0db0586
+        Partial Public Class OrderLine
             Public ReadOnly Property Count As Decimal
                 Get
-                    Return c8012ba37c00135587bd4ed34b066ec53
+                    Return RawQuantity
                 End Get
             End Property
             Public ReadOnly Property Price As Decimal
@@ -69,12 +69,12 @@ Namespace A
             End Property
             Public ReadOnly Property DiscountPercent As Decimal
                 Get
-                    Return ce5122452945ece573e2154fd5fda97f8
+                    Return DiscountRate
                 End Get
             End Property
             Public ReadOnly Property TaxPercent As Decimal
                 Get
-                    Return cb790b4a58caf5f7e93b265c74d4ac9dc
+                    Return TaxRate
                 End Get
             End Property
         End Class

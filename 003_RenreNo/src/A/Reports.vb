@@ -177,7 +177,7 @@ Partial Module Reports
                 Dim discount As Decimal
                 Dim roundUnit As Decimal = 10
                 If CurrentOrder.Items IsNot Nothing Then
-                    For Each item As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 In CurrentOrder.Items
+                    For Each item As PosDatabase.OrderLine In CurrentOrder.Items
                         ' For each item, the discount is taken on the gross amount and tax on the
                         ' net amount. For example, count 2, price 1000, 10% discount and 9% tax
                         ' give a discount of 200, a net of 1800 and a tax of 162.

@@ -30,7 +30,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                         End If
                     Next
                 Catch ex As Exception
-                    ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                    WriteErrorLog(ex, False)
                     If c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then
                         MsgBox(c18a3c294013f10c3dd1e98ed1991f6a4(61), MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, c18a3c294013f10c3dd1e98ed1991f6a4(102))
                     End If
@@ -82,8 +82,8 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                         End If
 
 
-                        If dt Is Nothing And c54cb8bc00127ea3d2c4ba48fc09a9824 <> "" Then
-                            MsgBox(c54cb8bc00127ea3d2c4ba48fc09a9824, cb98d0a53e429ddd0d3a1093b1542c747, c820c38a5b4dac15146bdc167f751d2a8)
+                        If dt Is Nothing And DbFailureMessage <> "" Then
+                            MsgBox(DbFailureMessage, DbFailureStyle, DbFailureTitle)
                         ElseIf Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                             If dt.Rows.Count = 1 Then
                                 c5d25eea4a69fcd64f142c29546a80152(BZ).ce810042d2f46e70a040a1ac90d2421a2 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
@@ -174,8 +174,8 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     End If
 
 
-                    If dt Is Nothing And c54cb8bc00127ea3d2c4ba48fc09a9824 <> "" Then
-                        MsgBox(c54cb8bc00127ea3d2c4ba48fc09a9824, cb98d0a53e429ddd0d3a1093b1542c747, c820c38a5b4dac15146bdc167f751d2a8)
+                    If dt Is Nothing And DbFailureMessage <> "" Then
+                        MsgBox(DbFailureMessage, DbFailureStyle, DbFailureTitle)
                     ElseIf Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                         If dt.Rows.Count = 1 Then
                             c5d25eea4a69fcd64f142c29546a80152(ids).ce810042d2f46e70a040a1ac90d2421a2 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
@@ -198,9 +198,9 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     End If
                     c5d25eea4a69fcd64f142c29546a80152(ids).c14691c1e7d8af2d16ffea2b1ca38c13d = c88a361625f5e9d6302d7467855ca1cad.c9a0131c76bfaed96fd1dae9d38471b8c
 
-                    c0b85ff85ee56d9772d15592386769879 = (Convert.ToInt64(cf0760fec66ca385d6fa714ac7a6877c2) * 10000) + cb98c47fcaca0cb22b26dc772d6fc2076
+                    c0b85ff85ee56d9772d15592386769879 = (Convert.ToInt64(CurrentDateNumber) * 10000) + CurrentTimeNumber
                     dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855413) & rez & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(4769) & If(c5d25eea4a69fcd64f142c29546a80152(ids).c39217f1d69c8a2d4279178392f4f7660 = 0, c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(25895), CObj(c5d25eea4a69fcd64f142c29546a80152(ids).c39217f1d69c8a2d4279178392f4f7660)) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & ids & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & ids &
-                                                 c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & cf0760fec66ca385d6fa714ac7a6877c2 & cb98c47fcaca0cb22b26dc772d6fc2076 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(13310), True, True, True, 30UI, False, True)
+                                                 c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & CurrentDateNumber & CurrentTimeNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(13310), True, True, True, 30UI, False, True)
 
                     c5d25eea4a69fcd64f142c29546a80152(ids).cdcb14091666876c1281be5d1b75ef2f7 = dt.Rows(0)(0)
 
@@ -213,7 +213,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     c5d25eea4a69fcd64f142c29546a80152(ids).cdcd30363f00067fb1da8455305691ae0 = True
                     c5d25eea4a69fcd64f142c29546a80152(ids).c14691c1e7d8af2d16ffea2b1ca38c13d = c88a361625f5e9d6302d7467855ca1cad.cdee28b10cbe489ec7cbc82c5b293e8e3
 
-                    Dim hv As Boolean = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855647) & CStr(-c0b85ff85ee56d9772d15592386769879 + Convert.ToInt64(cf0760fec66ca385d6fa714ac7a6877c2) * 10000 + cb98c47fcaca0cb22b26dc772d6fc2076) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855714) & c5d25eea4a69fcd64f142c29546a80152(ids).cdcb14091666876c1281be5d1b75ef2f7.ToString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), False, True, True, 30UI, False, True)
+                    Dim hv As Boolean = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855647) & CStr(-c0b85ff85ee56d9772d15592386769879 + Convert.ToInt64(CurrentDateNumber) * 10000 + CurrentTimeNumber) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855714) & c5d25eea4a69fcd64f142c29546a80152(ids).cdcb14091666876c1281be5d1b75ef2f7.ToString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), False, True, True, 30UI, False, True)
 
 
                 End If
@@ -230,7 +230,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
         Catch ex As Exception
 
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855835)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
 
         End Try
 

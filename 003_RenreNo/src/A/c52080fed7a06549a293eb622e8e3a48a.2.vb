@@ -19,14 +19,14 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
     ''' Builds a table of the ordered items plus summary rows and copies it into the
     ''' LanviRa.PrintDGV_En settings. It also sets the header, footer, times and numbers, then
     ''' prints. Money and quantities stay raw while being summed; they are divided by
-    ''' cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c only when formatted.
+    ''' PosDatabase.AmountDivisor only when formatted.
     ''' Returns False when no printer name is set or anything throws. Returns True after printing,
     ''' and also for an empty item list, which prints nothing.
     ''' </summary>
     Public Function cb74058121315a991124895e9f3b6d3d5(ByVal factorNumber As Int32, ByVal orderType As Int32,
-                                               ByVal factorDate As cdaf16d731dbf4e360a6a17c02e426fdf.c41148d6ff14d4defc473532f5fc0bf7c,
+                                               ByVal factorDate As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c,
                                                ByVal orderTime As Int32, ByVal footerText As String,
-                                               ByVal payments As RenreNo.Payment(), ByVal items As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586(),
+                                               ByVal payments As RenreNo.Payment(), ByVal items As PosDatabase.OrderLine(),
                                                ByVal serviceType As Int32, ByVal customerName As String,
                                                ByVal discountTotal As Int32, ByVal salonId As Int32,
                                                ByVal isEdited As Boolean, ByVal note As String,
@@ -54,7 +54,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
 
             ' The printer name is checked before any work is done. The same value is later given
             ' to the print settings, and an empty one ends the call with False.
-            If cdaf16d731dbf4e360a6a17c02e426fdf.c3edb50a06be11675a7364baef75dd2fd = "" Then Return False
+            If PosDatabase.c3edb50a06be11675a7364baef75dd2fd = "" Then Return False
 
             Dim grossTotal As UInt64
             grossTotal = 0
@@ -62,7 +62,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             ' columns are created only when at least one item needs them, and the item loop writes
             ' into them under the same flags. Each scan stops at the first nonzero value.
             For Each item In items
-                If item.ce5122452945ece573e2154fd5fda97f8 <> 0 Then
+                If item.DiscountRate <> 0 Then
                     hasDiscount = True
                     Exit For
                 End If
@@ -101,21 +101,21 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 ' appear together.
                 If ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9 = True Then
                     If c3acdaf42e4384679a1920a9c2d5afcac.cedba1deead8a29c8884947e352e805a2 Then
-                        If item.c4fe38c36b4a34ee728fa4f177ee9a9f1 IsNot Nothing Then
-                            If item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count > 0 Then
+                        If item.LineExtras IsNot Nothing Then
+                            If item.LineExtras.Count > 0 Then
                                 ' The options follow the item name after one prefix, with a
                                 ' separator between entries and none after the last. An option's
                                 ' quantity is shown only when nonzero, scaled and followed by the
                                 ' unit text.
                                 itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &=
                                 c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(198637)
-                                For i = 0 To item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1
+                                For i = 0 To item.LineExtras.Count - 1
                                     itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &=
-                                    item.c4fe38c36b4a34ee728fa4f177ee9a9f1(i).c21565bcf91979e43559d6cc23a794a38 &
-                                        If(item.c4fe38c36b4a34ee728fa4f177ee9a9f1(i).c8012ba37c00135587bd4ed34b066ec53 <> 0, c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) &
-                                    (CType(item.c4fe38c36b4a34ee728fa4f177ee9a9f1(i).c8012ba37c00135587bd4ed34b066ec53 * 1, Double) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733)) &
-                                    cdaf16d731dbf4e360a6a17c02e426fdf.c1a8c79fc52f8a5d0861e3f6ce6851abf, "")
-                                    If i <> item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1 Then
+                                    item.LineExtras(i).c21565bcf91979e43559d6cc23a794a38 &
+                                        If(item.LineExtras(i).RawQuantity <> 0, c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) &
+                                    (CType(item.LineExtras(i).RawQuantity * 1, Double) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733)) &
+                                    PosDatabase.c1a8c79fc52f8a5d0861e3f6ce6851abf, "")
+                                    If i <> item.LineExtras.Count - 1 Then
                                         itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &=
                                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513)
                                     End If
@@ -128,15 +128,15 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 Dim extraCount As Int32 = 0
                 ' The count cell is the raw quantity divided by the same divisor, so quantities
                 ' use the same scaled units as the money fields.
-                itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) = ((item.c8012ba37c00135587bd4ed34b066ec53 + extraCount) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) = ((item.RawQuantity + extraCount) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
 
 
                 ' Packing is spread over the quantity and added to the unit price. The quantity
                 ' check keeps a zero quantity from being used as a divisor. Example: price 100,
                 ' packing 30 and quantity 3 give 100 + 30 / 3 = 110.
-                If item.cb3343436f61ca2d62fbea7f317221074 <> 0 And item.c8012ba37c00135587bd4ed34b066ec53 > 0 Then
+                If item.cb3343436f61ca2d62fbea7f317221074 <> 0 And item.RawQuantity > 0 Then
                     itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) =
-                        (item.c83119401d76c7a3282d13337baf97b16 + (item.cb3343436f61ca2d62fbea7f317221074 / (item.c8012ba37c00135587bd4ed34b066ec53 + extraCount)))
+                        (item.c83119401d76c7a3282d13337baf97b16 + (item.cb3343436f61ca2d62fbea7f317221074 / (item.RawQuantity + extraCount)))
 
                 Else
                     itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.c83119401d76c7a3282d13337baf97b16
@@ -145,27 +145,27 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 ' Discount is quantity times price times percent over 100, then scaled. Example:
                 ' quantity 2, price 150 and 10 percent give 30 before scaling.
                 If hasDiscount = True Then
-                    itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)) = (((item.c8012ba37c00135587bd4ed34b066ec53 + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (item.ce5122452945ece573e2154fd5fda97f8 / 100) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                    itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)) = (((item.RawQuantity + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (item.DiscountRate / 100) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                 End If
                 ' Packing is reduced by the item's own discount percent. Example: packing 30 at 10
                 ' percent gives 27 before scaling.
                 If hasPacking = True Then
                     itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(232444)) =
-                        (item.cb3343436f61ca2d62fbea7f317221074 * (1 - (item.ce5122452945ece573e2154fd5fda97f8 / 100)) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        (item.cb3343436f61ca2d62fbea7f317221074 * (1 - (item.DiscountRate / 100)) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                 End If
                 ' The line total leaves packing out. Example: quantity 2, price 150 and 10 percent
                 ' give 2 × 150 × 0.9 = 270 before scaling.
-                itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (((item.c8012ba37c00135587bd4ed34b066ec53 + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (1 - (item.ce5122452945ece573e2154fd5fda97f8 / 100)) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (((item.RawQuantity + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (1 - (item.DiscountRate / 100)) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
 
                 ' This adds to the value passed in, so the caller's discountTotal acts as a
                 ' starting amount. The Double result is converted back to Int32 on every pass,
                 ' rounding to the nearest whole number with ties to even. The printed discount
                 ' total can therefore differ from the sum of the scaled discount cells.
-                discountTotal = discountTotal + (((item.c8012ba37c00135587bd4ed34b066ec53 + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (item.ce5122452945ece573e2154fd5fda97f8 / 100))
+                discountTotal = discountTotal + (((item.RawQuantity + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (item.DiscountRate / 100))
                 ' grossTotal is the amount before discount and before packing. As a UInt64 it
                 ' cannot hold a negative running total, so one raises an OverflowException that
                 ' ends in the Catch.
-                grossTotal = grossTotal + ((item.c8012ba37c00135587bd4ed34b066ec53 + extraCount) * item.c83119401d76c7a3282d13337baf97b16)
+                grossTotal = grossTotal + ((item.RawQuantity + extraCount) * item.c83119401d76c7a3282d13337baf97b16)
                 packingTotal = packingTotal + item.cb3343436f61ca2d62fbea7f317221074
                 ' priceSum adds each unit price once, whatever the quantity. rowCount counts only
                 ' item rows. Both go into their summary rows without scaling.
@@ -177,7 +177,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             If table.Rows.Count > 0 Then
                 Dim placeClosure As New c802ca4bfd020e36ee86c98a7ef5d1db5()
                 ' This loop settles on one place for the whole order. An item counts only when its
-                ' entry in cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142 has
+                ' entry in PosDatabase.GoodsGroups has
                 ' a non-empty c8d34c7671b2e166ba3e3d6310b641335 and the matching place has
                 ' cac5e634d03366e0242e3fd57414fa551 set. Then ca71d2e8397adb068590906fa59cbbcd4
                 ' decides which of the two ids on placeClosure it feeds. An id holds only while
@@ -188,26 +188,26 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     Dim itemClosure As New c698f722b25c109a770f0f599ce2bf390()
                     itemClosure.c0b6bf600ae4416185adb066ed93fa057 = orderedItem
                     Dim indexClosure As New c94a80035786102fafe4afd94858da510()
-                    Dim groupIndex As Integer = cdaf16d731dbf4e360a6a17c02e426fdf.cd2a77ed05db1e3234440488b4752d672.ToList().FindIndex(AddressOf itemClosure.c8046831ca625f1f20e5f41b1e97243c0)
-                    indexClosure.cbe31346e36b8a1b352a85d205e92336b = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142.ToList().FindIndex(AddressOf itemClosure.ce9a47d3dad26c646a4aa3b5952e736dd)
+                    Dim groupIndex As Integer = PosDatabase.cd2a77ed05db1e3234440488b4752d672.ToList().FindIndex(AddressOf itemClosure.c8046831ca625f1f20e5f41b1e97243c0)
+                    indexClosure.cbe31346e36b8a1b352a85d205e92336b = PosDatabase.GoodsGroups.ToList().FindIndex(AddressOf itemClosure.ce9a47d3dad26c646a4aa3b5952e736dd)
                     Dim placeIndex As Integer = -1
-                    If cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(indexClosure.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335 IsNot Nothing Then
-                        If cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(indexClosure.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
-                            placeIndex = If(indexClosure.cbe31346e36b8a1b352a85d205e92336b > -1, cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList().FindIndex(AddressOf indexClosure.c96f1302e6748ab18920bdf130b6498e1), -1)
+                    If PosDatabase.GoodsGroups(indexClosure.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335 IsNot Nothing Then
+                        If PosDatabase.GoodsGroups(indexClosure.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
+                            placeIndex = If(indexClosure.cbe31346e36b8a1b352a85d205e92336b > -1, PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf indexClosure.c96f1302e6748ab18920bdf130b6498e1), -1)
                         End If
                     End If
                     If placeIndex > -1 Then
-                        If cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cac5e634d03366e0242e3fd57414fa551 Then
-                            If cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 Then
-                                If placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
-                                    placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
+                        If PosDatabase.PrinterEntries(placeIndex).cac5e634d03366e0242e3fd57414fa551 Then
+                            If PosDatabase.PrinterEntries(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 Then
+                                If placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
+                                    placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
                                 Else
                                     placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = 0
                                     Exit For
                                 End If
                             Else
-                                If placeClosure.c949f495256286928eb6e1150efe78634 = 0 Or placeClosure.c949f495256286928eb6e1150efe78634 = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
-                                    placeClosure.c949f495256286928eb6e1150efe78634 = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
+                                If placeClosure.c949f495256286928eb6e1150efe78634 = 0 Or placeClosure.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
+                                    placeClosure.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
                                 Else
                                     placeClosure.c949f495256286928eb6e1150efe78634 = 0
                                     Exit For
@@ -227,12 +227,12 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 ' When both place ids are set, the c949f495256286928eb6e1150efe78634 id is used.
                 If ca250e6834006d72deb11775db2152d53.c1d30f847e8a37d83a7d41302ad54c1fe = True And placeClosure.c949f495256286928eb6e1150efe78634 <> 0 Then
                     Dim placeRowIndex As Int32
-                    placeRowIndex = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList().FindIndex(AddressOf placeClosure.cd2656d703361c54afa51a1d09231b9d6)
-                    LanviRa.PrintDGV_En.Place = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
+                    placeRowIndex = PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf placeClosure.cd2656d703361c54afa51a1d09231b9d6)
+                    LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(placeRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
                 ElseIf ca250e6834006d72deb11775db2152d53.c1d30f847e8a37d83a7d41302ad54c1fe = True And placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
                     Dim vipPlaceRowIndex As Int32
-                    vipPlaceRowIndex = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList().FindIndex(AddressOf placeClosure.c3a4e9af1ed71deb824698dea942c9a98)
-                    LanviRa.PrintDGV_En.Place = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(vipPlaceRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
+                    vipPlaceRowIndex = PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf placeClosure.c3a4e9af1ed71deb824698dea942c9a98)
+                    LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(vipPlaceRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
                 End If
 
                 Dim headerText As String
@@ -296,7 +296,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
 
                 ' And and AndAlso bind tighter than Or, so this reads as: the list is present and
                 ' some entry matches, or the c682282da1b174aed346532f32295a6fb setting is on.
-                If cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso (cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.ce2c1e40407f7d7cbbacaa6ceae599a97).Count > 0) Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb Then
+                If PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.ce2c1e40407f7d7cbbacaa6ceae599a97).Count > 0) Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb Then
                     Dim serviceTitleShown As Boolean = True
                     ' After a payment title the 850513 separator is used. Otherwise 61103 is used,
                     ' and only when the header already has text.
@@ -309,45 +309,45 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     ' c4391781c4b06fcf201325668c1372922. The name from the list is used when it is
                     ' found and not Nothing; otherwise each service type from 1 to 5 gets its own
                     ' fixed text.
-                    Dim serviceTypeCount As Int32 = cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb.ToList().FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c4391781c4b06fcf201325668c1372922).Count
-                    Dim serviceTypeIndex As Int32 = cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb.ToList().FindIndex(AddressOf serviceClosure.cc876ceb5c7f763e2425b8e338fbcdbe0)
+                    Dim serviceTypeCount As Int32 = PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb.ToList().FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c4391781c4b06fcf201325668c1372922).Count
+                    Dim serviceTypeIndex As Int32 = PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb.ToList().FindIndex(AddressOf serviceClosure.cc876ceb5c7f763e2425b8e338fbcdbe0)
                     If serviceTypeCount > 1 Then
                         If serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 4 Then
-                            If serviceTypeIndex > -1 AndAlso Not cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
+                            If serviceTypeIndex > -1 AndAlso Not PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
                                 headerText &=
-                                        cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
+                                        PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
                             Else
                                 headerText &=
                                     c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851006)
                             End If
                         ElseIf serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 5 Then
-                            If serviceTypeIndex > -1 AndAlso Not cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
+                            If serviceTypeIndex > -1 AndAlso Not PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
                                 headerText &=
-                                         cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
+                                         PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
                             Else
                                 headerText &=
                                     c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851015)
                             End If
                         ElseIf serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 3 Then
-                            If serviceTypeIndex > -1 AndAlso Not cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
+                            If serviceTypeIndex > -1 AndAlso Not PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
                                 headerText &=
-                                         cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
+                                         PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
                             Else
                                 headerText &=
                                     c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851026)
                             End If
                         ElseIf serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 2 Then
-                            If serviceTypeIndex > -1 AndAlso Not cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
+                            If serviceTypeIndex > -1 AndAlso Not PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
                                 headerText &=
-                                         cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
+                                         PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
                             Else
                                 headerText &=
                                     c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851041)
                             End If
                         ElseIf serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 1 Then
-                            If serviceTypeIndex > -1 AndAlso Not cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
+                            If serviceTypeIndex > -1 AndAlso Not PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91 Is Nothing Then
                                 headerText &=
-                                         cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
+                                         PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(serviceTypeIndex).c025351e073487378184bd98384932b91
                             Else
                                 headerText &=
                                     c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851060)
@@ -360,9 +360,9 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     End If
                     ' The salon name is added only for a nonzero salon id when more than one entry
                     ' matches.
-                    If serviceClosure.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso (cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c15ed347b824c79b0d89b12e0fdd86abc).Count > 1) Then
-                        Dim salonIndex As Int32 = cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindIndex(AddressOf serviceClosure.c69945be3aec6f93e89c7a3f8721d15c6)
-                        If salonIndex > -1 Then headerText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14(salonIndex).c21565bcf91979e43559d6cc23a794a38
+                    If serviceClosure.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c15ed347b824c79b0d89b12e0fdd86abc).Count > 1) Then
+                        Dim salonIndex As Int32 = PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindIndex(AddressOf serviceClosure.c69945be3aec6f93e89c7a3f8721d15c6)
+                        If salonIndex > -1 Then headerText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14(salonIndex).c21565bcf91979e43559d6cc23a794a38
                     End If
 
                     If serviceTitleShown = False Then
@@ -412,8 +412,8 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     grid.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).Width = 70
                 End If
 
-                LanviRa.PrintDGV_En.MyName = If(cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce113f209666e60321babf8b08acd942d IsNot Nothing,
-                                cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce113f209666e60321babf8b08acd942d, "")
+                LanviRa.PrintDGV_En.MyName = If(PosDatabase.c023333df693caa66dc057ed189c51109.ce113f209666e60321babf8b08acd942d IsNot Nothing,
+                                PosDatabase.c023333df693caa66dc057ed189c51109.ce113f209666e60321babf8b08acd942d, "")
 
                 LanviRa.PrintDGV_En.DeliveryTime = ""
 
@@ -457,8 +457,8 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 ' the value stays one less than the four to six columns.
                 LanviRa.PrintDGV_En.ColumnCount = table.Columns.Count - 1
 
-                LanviRa.PrintDGV_En._PrinterName = cdaf16d731dbf4e360a6a17c02e426fdf.c3edb50a06be11675a7364baef75dd2fd
-                LanviRa.PrintDGV_En.margins = cdaf16d731dbf4e360a6a17c02e426fdf.cfae45422557d01550e49591845eeedd8
+                LanviRa.PrintDGV_En._PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
+                LanviRa.PrintDGV_En.margins = PosDatabase.cfae45422557d01550e49591845eeedd8
 
                 LanviRa.PrintDGV_En.PagerNumber = pageNumber
                 ' With this setting on, the daily number is printed, or a blank when no item has a
@@ -482,15 +482,15 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 LanviRa.PrintDGV_En.PrintTime = Int(orderTime / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (orderTime Mod 100 + 100).ToString().Substring(1)
 
                 LanviRa.PrintDGV_En.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(items,
-                    cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c
+                    PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor
 
-                LanviRa.PrintDGV_En.FastPrint = cdaf16d731dbf4e360a6a17c02e426fdf.c3b7aaeea35a96d421245afd9bc3df802
+                LanviRa.PrintDGV_En.FastPrint = PosDatabase.UseFastPrint
 
                 LanviRa.PrintDGV_En.HeaderText = headerText
 
                 LanviRa.PrintDGV_En.OfficialPrint = officialPrint
 
-                LanviRa.PrintDGV_En.Logo = cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ccfcb9c2a49560380033b406f16ed9dcc
+                LanviRa.PrintDGV_En.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.ccfcb9c2a49560380033b406f16ed9dcc
 
                 ' Waiting and guest counts print as 0 when their settings are off.
                 LanviRa.PrintDGV_En.WaitingOnes = If(ca250e6834006d72deb11775db2152d53.cabb21de36ead71d08b75e3703ddb8a34,
@@ -510,9 +510,9 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
 
                 ' The store footer text goes in only when there is no customer name. Each footer
                 ' piece ends with the 61103 separator, and the last one is trimmed further down.
-                If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cab076125158ae8f6747b26d380d03eb1 <> "" And customerName = "" Then
+                If PosDatabase.c023333df693caa66dc057ed189c51109.cab076125158ae8f6747b26d380d03eb1 <> "" And customerName = "" Then
                     LanviRa.PrintDGV_En.PrintFooter &=
-                        cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cab076125158ae8f6747b26d380d03eb1 &
+                        PosDatabase.c023333df693caa66dc057ed189c51109.cab076125158ae8f6747b26d380d03eb1 &
                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                 End If
                 Dim CafeName As Boolean = False
@@ -608,10 +608,10 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     summaryRow = table.NewRow()
                     ' The service charge label depends on whether
                     ' ca0cfccb9cad33093d7d02c23677cf119 equals c5937b87e00671265ea31168e193e3e6d.
-                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = cdaf16d731dbf4e360a6a17c02e426fdf.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d,
+                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d,
                                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851205), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(194094))
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) =
-                        (serviceCharge / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        (serviceCharge / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     table.Rows.Add(summaryRow)
                 End If
 
@@ -621,7 +621,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     LanviRa.PrintDGV_En.TitleRowCount = LanviRa.PrintDGV_En.TitleRowCount + 1
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851220)
-                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = ((grossTotal + packingTotal) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = ((grossTotal + packingTotal) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     table.Rows.Add(summaryRow)
                 End If
                 If packingTotal > 0 Then
@@ -630,7 +630,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     LanviRa.PrintDGV_En.PackingDisCount = True
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851105)
-                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (packingTotal / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850734))
+                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (packingTotal / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850734))
                     table.Rows.Add(summaryRow)
                 End If
                 ' discountTotal here holds the caller's starting amount plus the item discounts.
@@ -639,7 +639,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) =
-                        (discountTotal / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        (discountTotal / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     table.Rows.Add(summaryRow)
                 End If
                 If extraDiscount > 0 Then
@@ -647,7 +647,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851245)
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) =
-                        (extraDiscount / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        (extraDiscount / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     table.Rows.Add(summaryRow)
                 End If
                 If taxAmount > 0 Then
@@ -655,24 +655,24 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851280)
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) =
-                        (taxAmount / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        (taxAmount / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     table.Rows.Add(summaryRow)
                 End If
 
                 summaryRow = table.NewRow()
                 summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851289) &
-                                       cdaf16d731dbf4e360a6a17c02e426fdf.c1a8c79fc52f8a5d0861e3f6ce6851abf & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(13310)
+                                       PosDatabase.c1a8c79fc52f8a5d0861e3f6ce6851abf & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(13310)
                 Dim totalColumn As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)
                 ' When this setting equals c73cc69b3cabe170bf87072145087898a, the amount due goes
                 ' into the count column instead of the total column.
-                If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = cdaf16d731dbf4e360a6a17c02e426fdf.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
+                If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
                     totalColumn = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)
                 End If
                 ' The amount due is gross plus service charge plus tax, minus discountTotal and
                 ' extraDiscount, then scaled. Example: 1000 + 100 + 90 − 50 − 40 = 1100 before
                 ' scaling.
                 summaryRow(totalColumn) =
-                        ((grossTotal + serviceCharge + taxAmount - discountTotal - extraDiscount) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        ((grossTotal + serviceCharge + taxAmount - discountTotal - extraDiscount) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                 table.Rows.Add(summaryRow)
 
                 grid.DataSource = table
@@ -682,9 +682,9 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 LanviRa.PrintDGV_En.Barcode = ca250e6834006d72deb11775db2152d53.c22615b697522c73298e24732080ee814
                 LanviRa.PrintDGV_En.BespokenShow = ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9
 
-                LanviRa.PrintDGV_En.MyStoreName = cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
-                LanviRa.PrintDGV_En.PrinterName = cdaf16d731dbf4e360a6a17c02e426fdf.c3edb50a06be11675a7364baef75dd2fd
-                LanviRa.PrintDGV_En.PriceUnitTopic = cdaf16d731dbf4e360a6a17c02e426fdf.c998d76ccbe7ef771929c897be9ce89f5
+                LanviRa.PrintDGV_En.MyStoreName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
+                LanviRa.PrintDGV_En.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
+                LanviRa.PrintDGV_En.PriceUnitTopic = PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
 
                 LanviRa.PrintDGV_En.Print_DataGridView()
             End If
@@ -693,9 +693,9 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
 
         Catch ex As Exception
             ' Every failure ends here. The exception's Source is tagged, it is passed with True to
-            ' ccd5c6d0ee66f41f660f8bff5b71d43a4, and False is returned.
+            ' WriteErrorLog, and False is returned.
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851322)
-            cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            PosDatabase.WriteErrorLog(ex, True)
             Return False
         End Try
 

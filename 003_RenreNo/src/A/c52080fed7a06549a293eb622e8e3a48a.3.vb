@@ -8,25 +8,25 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
         Try
             ' Each printer has its own Try, so a failure on one printer is logged and the others
             ' still print.
-            For i As Integer = 0 To cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.Length - 1
+            For i As Integer = 0 To PosDatabase.PrinterEntries.Length - 1
                 Try
                     Dim printJob As New RenreNo.CancelPrint()
                     ' A printer gets the ticket only when c3c2... is 1, cac5... is set, and its
                     ' c2e456... is 0 (any order) or equals the order's c915....
-                    If cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(i).c3c2160e5ed9a21b8962ef96bfea18d46 = 1 AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(i).cac5e634d03366e0242e3fd57414fa551 AndAlso (cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(i).c2e456b3d1c0f62e7346a8229792c9a09 = 0 OrElse order.c915ef25497d65f39d81d339ff9d8822e = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(i).c2e456b3d1c0f62e7346a8229792c9a09) Then
+                    If PosDatabase.PrinterEntries(i).c3c2160e5ed9a21b8962ef96bfea18d46 = 1 AndAlso PosDatabase.PrinterEntries(i).cac5e634d03366e0242e3fd57414fa551 AndAlso (PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09 = 0 OrElse order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09) Then
                         Try
                             If order.c2ab54befd977a9f893f17ef7cbfacdbe.Length > 0 Then
-                                If Not cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then printJob.MyName = cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
+                                If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then printJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
                                 printJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16
-                                printJob.PrintDate = cdaf16d731dbf4e360a6a17c02e426fdf.c9404b9e5e738bec6ffd78b9ebd4d436f.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & cdaf16d731dbf4e360a6a17c02e426fdf.c9404b9e5e738bec6ffd78b9ebd4d436f.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & cdaf16d731dbf4e360a6a17c02e426fdf.c9404b9e5e738bec6ffd78b9ebd4d436f.c70402292b4238c9c3b7accef20918780
+                                printJob.PrintDate = PosDatabase.TodayPersianDate.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.c70402292b4238c9c3b7accef20918780
                                 ' This splits the value into its hundreds part and its last two
                                 ' digits. For example, 1435 gives 14 and 35, joined by a separator
                                 ' from the text table.
-                                printJob.PrintTime = Math.Floor(cdaf16d731dbf4e360a6a17c02e426fdf.cb98c47fcaca0cb22b26dc772d6fc2076 / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (cdaf16d731dbf4e360a6a17c02e426fdf.cb98c47fcaca0cb22b26dc772d6fc2076 Mod 100)
-                                printJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
-                                printJob.FastPrint = cdaf16d731dbf4e360a6a17c02e426fdf.c3b7aaeea35a96d421245afd9bc3df802
-                                printJob.PrinterMargin = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(i).c349c9cd4a28e0e0881563694ad8fae41
-                                printJob.PrinterName = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(i).ce810042d2f46e70a040a1ac90d2421a2
+                                printJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
+                                printJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
+                                printJob.FastPrint = PosDatabase.UseFastPrint
+                                printJob.PrinterMargin = PosDatabase.PrinterEntries(i).c349c9cd4a28e0e0881563694ad8fae41
+                                printJob.PrinterName = PosDatabase.PrinterEntries(i).ce810042d2f46e70a040a1ac90d2421a2
                                 printJob.FillRect_BorderRect = ca250e6834006d72deb11775db2152d53.c3679ce7868d95960ac684dbe55d0cab9
                                 printJob.Print_DataGridView()
                             End If
@@ -35,12 +35,12 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                             ' loop-level handler covers evaluating the printer's condition, and
                             ' each tags the exception with its own source text.
                             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851589)
-                            cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                            PosDatabase.WriteErrorLog(ex, True)
                         End Try
                     End If
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851630)
-                    cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                    PosDatabase.WriteErrorLog(ex, True)
                 End Try
             Next
 
@@ -53,44 +53,44 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             For Each orderItem In order.c2ab54befd977a9f893f17ef7cbfacdbe
                 ' Both lists are recreated on every call, so earlier assignments never carry over.
                 ' They stay parallel: entry k of one pairs with entry k of the other.
-                order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54 = New List(Of String)
-                order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c43a7882a5cdefa829e6f415d6e82d306 = New List(Of Integer)
+                order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames = New List(Of String)
+                order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds = New List(Of Integer)
                 ' groupIndex is used unchecked on the following lines, so every ordered item must
                 ' match some group. A -1 raises an exception that goes to the outer handler. No
                 ' further items or subtotal slips are then processed.
-                Dim groupIndex = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142.ToList.FindIndex(Function(n) n.cc3da4c986cc2da7afe6047f09c5c43c3(orderItem))
-                Dim groupPrinterIndex = If(groupIndex > -1, cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList.FindIndex(Function(n) n.c5e71dcf13d95da2d44bfbf93ffdfddde(groupIndex)), -1)
+                Dim groupIndex = PosDatabase.GoodsGroups.ToList.FindIndex(Function(n) n.MatchesGroupLine(orderItem))
+                Dim groupPrinterIndex = If(groupIndex > -1, PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.HasPrinterId(groupIndex)), -1)
                 Dim targetPrinterIndex = -1
-                If Not cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(groupIndex).c8d34c7671b2e166ba3e3d6310b641335 Is Nothing AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
+                If Not PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335 Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
                     ' Candidates are tried in listed order, and the first that matches a printer
                     ' wins.
-                    For j As Integer = 0 To cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.Length - 1
-                        targetPrinterIndex = If(groupIndex > -1, cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList.FindIndex(Function(n) n.c5e71dcf13d95da2d44bfbf93ffdfddde(cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(groupIndex).c8d34c7671b2e166ba3e3d6310b641335(j))), -1)
+                    For j As Integer = 0 To PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.Length - 1
+                        targetPrinterIndex = If(groupIndex > -1, PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.HasPrinterId(PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335(j))), -1)
                         If targetPrinterIndex > -1 Then Exit For
                     Next
                 End If
                 ' When this holds, the group's own printer overrides whatever the candidate list
                 ' chose.
-                If order.c35d6e6f3535e88aa00216cd4111b82cd = 2 AndAlso groupPrinterIndex > -1 AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(groupPrinterIndex).cac5e634d03366e0242e3fd57414fa551 AndAlso c3acdaf42e4384679a1920a9c2d5afcac.c43b4a71929e5f80b930f8fedde28eda4 AndAlso Not order.caa00313cd65b27c1d9cc14814d2faf15 Then
+                If order.c35d6e6f3535e88aa00216cd4111b82cd = 2 AndAlso groupPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(groupPrinterIndex).cac5e634d03366e0242e3fd57414fa551 AndAlso c3acdaf42e4384679a1920a9c2d5afcac.c43b4a71929e5f80b930f8fedde28eda4 AndAlso Not order.caa00313cd65b27c1d9cc14814d2faf15 Then
                     If groupPrinterIndex > -1 Then targetPrinterIndex = groupPrinterIndex
                 End If
                 If targetPrinterIndex > -1 Then
-                    order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54.Add(cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(targetPrinterIndex).cd1df65ba6e8aaae11cf757fe1338f4c2)
-                    order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c43a7882a5cdefa829e6f415d6e82d306.Add(cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(targetPrinterIndex).cf03123dbbd2b4275a21e6ec61fd22c1f)
+                    order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Add(PosDatabase.PrinterEntries(targetPrinterIndex).cd1df65ba6e8aaae11cf757fe1338f4c2)
+                    order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds.Add(PosDatabase.PrinterEntries(targetPrinterIndex).cf03123dbbd2b4275a21e6ec61fd22c1f)
                 End If
                 ' Only a printer with cac5... set and ca71... clear counts as a main printer. The
                 ' name and value of the last such item are kept for the second pass.
-                If targetPrinterIndex > -1 AndAlso (cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(targetPrinterIndex).cac5e634d03366e0242e3fd57414fa551 And Not cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(targetPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4) Then
+                If targetPrinterIndex > -1 AndAlso (PosDatabase.PrinterEntries(targetPrinterIndex).cac5e634d03366e0242e3fd57414fa551 And Not PosDatabase.PrinterEntries(targetPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4) Then
                     hasMainPrinter = True
-                    lastPrinterName = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54.Count - 1)
+                    lastPrinterName = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1)
                     ' Indexing by the name list's count works because the two lists are filled in
                     ' step.
-                    lastPrinterValue = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c43a7882a5cdefa829e6f415d6e82d306(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54.Count - 1)
+                    lastPrinterValue = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1)
                 End If
                 ' When the group's list contains c168ce..., the item's last printer value is set
                 ' to -1, and the subtotal loop tests values against -1. Indexing with Count - 1
                 ' requires that the item was given a printer above.
-                If Not cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(groupIndex).c8d34c7671b2e166ba3e3d6310b641335 Is Nothing AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.ToList.FindIndex(Function(n2) n2 = c168ceba7111cbfba3cba815c30f6ca3c) > -1 Then order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c43a7882a5cdefa829e6f415d6e82d306(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54.Count - 1) = -1
+                If Not PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335 Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.ToList.FindIndex(Function(n2) n2 = c168ceba7111cbfba3cba815c30f6ca3c) > -1 Then order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1) = -1
                 itemIndex += 1
             Next
             ' This pass must come after the first pass has gone over every item. It depends on
@@ -99,44 +99,44 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             itemIndex = 0
             For Each item In order.c2ab54befd977a9f893f17ef7cbfacdbe
                 Dim assignedPrinterIndex = -1
-                If order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54.Count = 0 Then order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).caa05ac4c2841415921deebe6fb470072 = True
-                For k As Integer = 0 To order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54.Count - 1
-                    assignedPrinterIndex = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList.FindIndex(Function(n) n.cd1df65ba6e8aaae11cf757fe1338f4c2 = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54(k))
+                If order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count = 0 Then order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).HasNoPrinter = True
+                For k As Integer = 0 To order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1
+                    assignedPrinterIndex = PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.cd1df65ba6e8aaae11cf757fe1338f4c2 = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames(k))
                     If assignedPrinterIndex > -1 Then Exit For
                 Next
                 ' An item whose printer has ca71... set is either cleared, with caa05... reset to
                 ' False, or moved to the last main printer, depending on c4ca28.... This happens
                 ' only when some item reached a main printer.
-                If assignedPrinterIndex > -1 AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(assignedPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4 AndAlso hasMainPrinter Then
+                If assignedPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(assignedPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4 AndAlso hasMainPrinter Then
                     If ca250e6834006d72deb11775db2152d53.c4ca28d53085396b6e74c9a06ee361c39 Then
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).caa05ac4c2841415921deebe6fb470072 = False
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54 = New List(Of String)
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c43a7882a5cdefa829e6f415d6e82d306 = New List(Of Integer)
+                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).HasNoPrinter = False
+                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames = New List(Of String)
+                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds = New List(Of Integer)
                     Else
                         ' Index 0 exists because assignedPrinterIndex is above -1 only when the
                         ' list had an entry.
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c09a4a3515ba5880eb15aa820d439dc54(0) = lastPrinterName
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).c43a7882a5cdefa829e6f415d6e82d306(0) = lastPrinterValue
+                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames(0) = lastPrinterName
+                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds(0) = lastPrinterValue
                     End If
                 End If
                 itemIndex += 1
             Next
 
-            For p As Integer = 0 To cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.Length - 1
+            For p As Integer = 0 To PosDatabase.PrinterEntries.Length - 1
                 ' OrElse binds looser than AndAlso. A printer is skipped when c3c2... is not 2, or
                 ' when it and the order both carry a nonzero c2e456... and the two differ. Unlike
                 ' the ticket loop, an order value of 0 passes here. For example, printer 3 with
                 ' order 0 prints, and printer 3 with order 5 is skipped.
-                If cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).c3c2160e5ed9a21b8962ef96bfea18d46 <> 2 OrElse cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).c2e456b3d1c0f62e7346a8229792c9a09 > 0 AndAlso order.c915ef25497d65f39d81d339ff9d8822e > 0 AndAlso Not order.c915ef25497d65f39d81d339ff9d8822e = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).c2e456b3d1c0f62e7346a8229792c9a09 Then Continue For
+                If PosDatabase.PrinterEntries(p).c3c2160e5ed9a21b8962ef96bfea18d46 <> 2 OrElse PosDatabase.PrinterEntries(p).c2e456b3d1c0f62e7346a8229792c9a09 > 0 AndAlso order.c915ef25497d65f39d81d339ff9d8822e > 0 AndAlso Not order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(p).c2e456b3d1c0f62e7346a8229792c9a09 Then Continue For
                 Try
                     Dim subtotalJob As New RenreNo.CancelPrint
                     Dim groupScopes As New List(Of LanviRa.Print_SubTotal.GroupScopeStruct)
                     For Each orderItem In order.c2ab54befd977a9f893f17ef7cbfacdbe
-                        Dim extraIndex = cdaf16d731dbf4e360a6a17c02e426fdf.cd2a77ed05db1e3234440488b4752d672.ToList.FindIndex(Function(n) n.c0ba66d8e87b0cd54bc1b1fb07ab7f84a(orderItem))
+                        Dim extraIndex = PosDatabase.cd2a77ed05db1e3234440488b4752d672.ToList.FindIndex(Function(n) n.MatchesLineCode(orderItem))
                         ' And binds tighter than Or here. The value test is paired with cf03... >
                         ' 0, and the cf7a... test with its own nonzero check. An item also
                         ' qualifies when it matches an entry in cd2a....
-                        If cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).cac5e634d03366e0242e3fd57414fa551 AndAlso (cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0 And orderItem.c43a7882a5cdefa829e6f415d6e82d306.FindIndex(Function(a) Not a = If(cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0, -1, 0)) Or (cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
+                        If PosDatabase.PrinterEntries(p).cac5e634d03366e0242e3fd57414fa551 AndAlso (PosDatabase.PrinterEntries(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0 And orderItem.PrinterIds.FindIndex(Function(a) Not a = If(PosDatabase.PrinterEntries(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0, -1, 0)) Or (PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
                             ' One scope is added per qualifying item, in the order of the item
                             ' list.
                             Dim groupScope As New LanviRa.Print_SubTotal.GroupScopeStruct With {.Name = orderItem.c21565bcf91979e43559d6cc23a794a38, .Number = orderItem.c83119401d76c7a3282d13337baf97b16, .LayoutIndex = orderItem.c84dd4e2f2b5112cabc51192a47c2cf9f}
@@ -145,27 +145,27 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     Next
                     ' A printer with no qualifying items gets no slip.
                     If groupScopes.Count > 0 Then
-                        If Not cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then subtotalJob.MyName = cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
+                        If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then subtotalJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
                         subtotalJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16
-                        subtotalJob.PrintDate = cdaf16d731dbf4e360a6a17c02e426fdf.c9404b9e5e738bec6ffd78b9ebd4d436f.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & cdaf16d731dbf4e360a6a17c02e426fdf.c9404b9e5e738bec6ffd78b9ebd4d436f.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & cdaf16d731dbf4e360a6a17c02e426fdf.c9404b9e5e738bec6ffd78b9ebd4d436f.c70402292b4238c9c3b7accef20918780
-                        subtotalJob.PrintTime = Math.Floor(cdaf16d731dbf4e360a6a17c02e426fdf.cb98c47fcaca0cb22b26dc772d6fc2076 / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (cdaf16d731dbf4e360a6a17c02e426fdf.cb98c47fcaca0cb22b26dc772d6fc2076 Mod 100)
-                        subtotalJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
-                        subtotalJob.FastPrint = cdaf16d731dbf4e360a6a17c02e426fdf.c3b7aaeea35a96d421245afd9bc3df802
-                        subtotalJob.PrinterMargin = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).c349c9cd4a28e0e0881563694ad8fae41
-                        subtotalJob.PrinterName = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(p).ce810042d2f46e70a040a1ac90d2421a2
+                        subtotalJob.PrintDate = PosDatabase.TodayPersianDate.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.c70402292b4238c9c3b7accef20918780
+                        subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
+                        subtotalJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
+                        subtotalJob.FastPrint = PosDatabase.UseFastPrint
+                        subtotalJob.PrinterMargin = PosDatabase.PrinterEntries(p).c349c9cd4a28e0e0881563694ad8fae41
+                        subtotalJob.PrinterName = PosDatabase.PrinterEntries(p).ce810042d2f46e70a040a1ac90d2421a2
                         subtotalJob.FillRect_BorderRect = ca250e6834006d72deb11775db2152d53.c3679ce7868d95960ac684dbe55d0cab9
                         subtotalJob.Print_DataGridView()
                     End If
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851589)
-                    cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                    PosDatabase.WriteErrorLog(ex, True)
                 End Try
             Next
             ' The log entry is written only when no exception reached the outer handler.
-            cdaf16d731dbf4e360a6a17c02e426fdf.cfc5cdaa6c7e7dcc6489d7281c29edb9f(cdaf16d731dbf4e360a6a17c02e426fdf.cf0760fec66ca385d6fa714ac7a6877c2 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(70375) & cdaf16d731dbf4e360a6a17c02e426fdf.cb98c47fcaca0cb22b26dc772d6fc2076 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851669) & cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16)
+            PosDatabase.AppendPrintLog(PosDatabase.CurrentDateNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(70375) & PosDatabase.CurrentTimeNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851669) & cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16)
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851696)
-            cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            PosDatabase.WriteErrorLog(ex, True)
             ' A failure that escapes the per-printer handlers is logged, and a message box names
             ' the order using two of its fields.
             MsgBox(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851500) & order.cf4da581816d4330b9b67fe4b3d4fd6ec & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851525) & order.c17c1f5964aadb8d6f921e3b93b6376ab & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103))

@@ -6,7 +6,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
 
     Public c3acdaf42e4384679a1920a9c2d5afcac As c91db182500decd9cb2927e2cc4b3b68e
 
-    Public Function ceb2e34883dc6af3cd781b8ae564be5fe(ByVal items() As cbc0d9a2874d029e4ebea6f60b0db0586, _
+    Public Function ceb2e34883dc6af3cd781b8ae564be5fe(ByVal items() As OrderLine, _
                                                       ByVal discountPercent As Short, _
                                                       Optional ByRef taxAmount As ULong = 0, _
                                                       Optional ByRef discountAmount As ULong = 0, _
@@ -24,21 +24,21 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             For Each item In items
 
                 Dim extrasPrice As Integer = 0
-                If item.c4fe38c36b4a34ee728fa4f177ee9a9f1 IsNot Nothing AndAlso item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count <> 0 Then
-                    extrasPrice = c284ef4339bcf71aee8845626562f51f4(item.c4fe38c36b4a34ee728fa4f177ee9a9f1.ToArray)
+                If item.LineExtras IsNot Nothing AndAlso item.LineExtras.Count <> 0 Then
+                    extrasPrice = c284ef4339bcf71aee8845626562f51f4(item.LineExtras.ToArray)
                 End If
                 ' Price plus extras, times quantity, less the item discount, then the order
                 ' discount: (100 + 20) × 2 × 0.90 × 0.95 = 205.2.
-                total += (item.c8012ba37c00135587bd4ed34b066ec53 + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - item.ce5122452945ece573e2154fd5fda97f8 / 100) * (1 - discountPercent / 100)
+                total += (item.RawQuantity + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100)
 
                 ' This counts the order discount only, taken before any item discount.
-                discountAmount += (item.c8012ba37c00135587bd4ed34b066ec53 + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (discountPercent / 100)
+                discountAmount += (item.RawQuantity + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (discountPercent / 100)
 
-                If c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 And c3acdaf42e4384679a1920a9c2d5afcac.ca55de3d8ce1f65a39459707fc14e0053 Then taxAmount += (item.c8012ba37c00135587bd4ed34b066ec53 + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - discountPercent / 100) * item.cb790b4a58caf5f7e93b265c74d4ac9dc / 100
+                If c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 And c3acdaf42e4384679a1920a9c2d5afcac.ca55de3d8ce1f65a39459707fc14e0053 Then taxAmount += (item.RawQuantity + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - discountPercent / 100) * item.TaxRate / 100
 
                 If Not item.cbddf63364e42966ba341ed1dd8e85d4c Then
                     eligibleCount += 1 * item.c83119401d76c7a3282d13337baf97b16
-                    eligibleTotal += (item.c8012ba37c00135587bd4ed34b066ec53 + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - item.ce5122452945ece573e2154fd5fda97f8 / 100) * (1 - discountPercent / 100)
+                    eligibleTotal += (item.RawQuantity + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100)
                 End If
 
             Next
@@ -72,7 +72,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             Return total
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851737)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
             Return Nothing
         End Try
     End Function

@@ -10,7 +10,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
     ''' Builds the order table. withWeight picks the layout: weight first with unit discounts, or
     ''' combo code first with returns and notes. Empty items give a table with columns and no rows.
     ''' </summary>
-    Public Function ce484068e9056a3dd548835084d3c1ed3(ByVal items() As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586, Optional ByVal withWeight As Boolean = False) As DataTable
+    Public Function ce484068e9056a3dd548835084d3c1ed3(ByVal items() As PosDatabase.OrderLine, Optional ByVal withWeight As Boolean = False) As DataTable
         Dim quantityAdjust As Integer
         Dim quantityOffset As Integer
         Try
@@ -27,22 +27,22 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 Dim rateColumn As DataColumn = table.Columns.Add("折扣率")
                 table.Columns.Add("已结算")
                 Dim shareColumn As DataColumn = table.Columns.Add("分摊")
-                For Each item As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 In items
+                For Each item As PosDatabase.OrderLine In items
                     Dim row As DataRow = table.NewRow
                     row.Item("单位") = item.c83119401d76c7a3282d13337baf97b16 '单位
                     ' CLng rounds half to even, so a quantity of 2.5 is stored as 2 and 3.5 as 4.
-                    row.Item("数量") = CLng(CDec(item.c8012ba37c00135587bd4ed34b066ec53) + quantityAdjust) '数量
+                    row.Item("数量") = CLng(CDec(item.RawQuantity) + quantityAdjust) '数量
                     ' The value written to 单位 times quantity, less the rate as a percent, e.g. 12
                     ' * 3 * (1 - 10 / 100) = 32.4. Unlike 数量, this value is not rounded.
-                    row.Item("小记") = item.c83119401d76c7a3282d13337baf97b16 * (CDec(item.c8012ba37c00135587bd4ed34b066ec53) + quantityAdjust) * (1 - item.ce5122452945ece573e2154fd5fda97f8 / 100) '小记
+                    row.Item("小记") = item.c83119401d76c7a3282d13337baf97b16 * (CDec(item.RawQuantity) + quantityAdjust) * (1 - item.DiscountRate / 100) '小记
                     row.Item("品名") = item.c21565bcf91979e43559d6cc23a794a38 '菜名
-                    row.Item("商品代码") = item.c45db667cf78ba2e785500ef4edb23d51 '菜编号
+                    row.Item("商品代码") = item.GoodsCode '菜编号
                     row.Item("单位优惠") = item.cb9535d08c14ab1c18cbea675552290fb
                     ' A zero member discount is stored as 1, so this column never holds 0 in this
                     ' layout. The other layout stores the value as it is.
                     row.Item("会员折扣") = If(item.cbfe1464694ce0d8380f4f9e8c1c696ec = 0, 1, item.cbfe1464694ce0d8380f4f9e8c1c696ec)
-                    row.Item("折扣率") = item.ce5122452945ece573e2154fd5fda97f8
-                    row.Item("已结算") = item.cb790b4a58caf5f7e93b265c74d4ac9dc
+                    row.Item("折扣率") = item.DiscountRate
+                    row.Item("已结算") = item.TaxRate
                     table.Rows.Add(row)
                 Next
             Else
@@ -64,23 +64,23 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 Dim returnedNoteColumn As DataColumn = table.Columns.Add("已退备注")
                 table.Columns.Add("展开标志", Type.GetType("System.Decimal"))
                 Dim rowNumber As Integer = 1 '所有行号从1开始的，所内这里要加1
-                For Each item As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 In items
+                For Each item As PosDatabase.OrderLine In items
                     Dim row As DataRow = table.NewRow
 
                     row.Item("品名") = item.c21565bcf91979e43559d6cc23a794a38 '菜名
                     row.Item("单位") = item.c83119401d76c7a3282d13337baf97b16 '规格
                     ' The quantity is divided by the shared divisor before rounding half to even,
                     ' then written as whole-number text.
-                    row.Item("数量") = CLng((CDec(item.c8012ba37c00135587bd4ed34b066ec53) + quantityOffset) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString("#0") '数量
+                    row.Item("数量") = CLng((CDec(item.RawQuantity) + quantityOffset) / PosDatabase.AmountDivisor).ToString("#0") '数量
                     ' CLng rounds the undiscounted product to a whole number before the rate and
                     ' divisor apply, e.g. 10.5 becomes 10 and 11.5 becomes 12.
-                    row.Item("小记") = CLng(item.c83119401d76c7a3282d13337baf97b16 * (CDec(item.c8012ba37c00135587bd4ed34b066ec53) + quantityOffset)) * (1 - item.ce5122452945ece573e2154fd5fda97f8 / 100) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c '单个的总金额
-                    row.Item("套餐代码") = item.c45db667cf78ba2e785500ef4edb23d51 '菜编号
+                    row.Item("小记") = CLng(item.c83119401d76c7a3282d13337baf97b16 * (CDec(item.RawQuantity) + quantityOffset)) * (1 - item.DiscountRate / 100) / PosDatabase.AmountDivisor '单个的总金额
+                    row.Item("套餐代码") = item.GoodsCode '菜编号
                     row.Item("原总数量") = item.cf7a6366434bf996f0c01b7c276b8a1e1
                     row.Item("会员折扣") = item.cbfe1464694ce0d8380f4f9e8c1c696ec
                     row.Item("单位优惠后") = item.cc7ce115fb498d6b9f8f53f7b91ded952
-                    row.Item("折扣率") = item.ce5122452945ece573e2154fd5fda97f8
-                    row.Item("已结算") = item.cb790b4a58caf5f7e93b265c74d4ac9dc
+                    row.Item("折扣率") = item.DiscountRate
+                    row.Item("已结算") = item.TaxRate
 
                     ' Joins the return entries with commas and no trailing comma. 已退 is left unset
                     ' when the list is null or empty.
@@ -93,23 +93,23 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                             End If
                         Next
                     End If
-                    If item.c4fe38c36b4a34ee728fa4f177ee9a9f1 IsNot Nothing Then
+                    If item.LineExtras IsNot Nothing Then
 
                         ' Only the first entry is checked. If its name is "全部", no notes are
                         ' written at all.
-                        If item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count > 0 AndAlso item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Item(0).c21565bcf91979e43559d6cc23a794a38 <> "全部" Then
-                            For index As Integer = 0 To item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1
-                                With item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Item(index)
+                        If item.LineExtras.Count > 0 AndAlso item.LineExtras.Item(0).c21565bcf91979e43559d6cc23a794a38 <> "全部" Then
+                            For index As Integer = 0 To item.LineExtras.Count - 1
+                                With item.LineExtras.Item(index)
                                     ' A zero entry adds its name. Otherwise it adds the entry plus
                                     ' the other field times 1000000, e.g. 5 + 2 * 1000000 =
                                     ' 2000005.
                                     If .cf03123dbbd2b4275a21e6ec61fd22c1f = 0 Then
-                                        row.Item("已退备注") &= item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Item(index).c21565bcf91979e43559d6cc23a794a38
+                                        row.Item("已退备注") &= item.LineExtras.Item(index).c21565bcf91979e43559d6cc23a794a38
                                     Else
-                                        row.Item("已退备注") &= (item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Item(index).cf03123dbbd2b4275a21e6ec61fd22c1f + item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Item(index).c83119401d76c7a3282d13337baf97b16 * 1000000)
+                                        row.Item("已退备注") &= (item.LineExtras.Item(index).cf03123dbbd2b4275a21e6ec61fd22c1f + item.LineExtras.Item(index).c83119401d76c7a3282d13337baf97b16 * 1000000)
                                     End If
                                 End With
-                                If index < item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1 Then
+                                If index < item.LineExtras.Count - 1 Then
 
                                     row.Item("已退备注") &= ","
                                 End If

@@ -6,7 +6,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
     ''' position. Any list shorter than the type list throws and ends in Nothing, as does an empty
     ''' type list.
     ''' </summary>
-    Public Function c337666122c3c5bf4c702fcfba0bc0d32(row As System.Data.DataRow) As List(Of cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586)
+    Public Function c337666122c3c5bf4c702fcfba0bc0d32(row As System.Data.DataRow) As List(Of PosDatabase.OrderLine)
         Try
             Dim priceText As String = row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(1183))
             Dim idText As String = row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144867))
@@ -32,8 +32,8 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             ' With no type codes there is nothing to build, so the user is told and no list is
             ' returned.
             If typeText = "" Then
-                If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102))
-                If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 = False Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), CInt(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102)))
+                If PosDatabase.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102))
+                If PosDatabase.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 = False Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), CInt(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102)))
                 Return Nothing
             End If
 
@@ -102,11 +102,11 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 absValues = Array.ConvertAll(absParts, New Converter(Of String, Integer)(AddressOf Integer.Parse))
             End If
 
-            Dim result As New List(Of cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586)
+            Dim result As New List(Of PosDatabase.OrderLine)
 
             For i As Integer = 0 To typeCodes.Length - 1
-                Dim item As New cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586
-                item.c8012ba37c00135587bd4ed34b066ec53 = itemIds(i)
+                Dim item As New PosDatabase.OrderLine
+                item.RawQuantity = itemIds(i)
 
                 Dim index As Integer
                 ' The last digit of the type code picks the table. For example, 231 is looked up
@@ -115,31 +115,31 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 If typeCodes(i) Mod 10 = 1 Then
                     ' FindIndex returns the first match, so with duplicate values the earlier
                     ' entry wins.
-                    index = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142.ToList().FindIndex(Function(entry) entry.Value = typeCodes(i))
+                    index = PosDatabase.GoodsGroups.ToList().FindIndex(Function(entry) entry.Value = typeCodes(i))
                     If index > -1 Then
-                        item.c21565bcf91979e43559d6cc23a794a38 = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(index).c21565bcf91979e43559d6cc23a794a38
-                        item.cbfe1464694ce0d8380f4f9e8c1c696ec = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(index).cbfe1464694ce0d8380f4f9e8c1c696ec
+                        item.c21565bcf91979e43559d6cc23a794a38 = PosDatabase.GoodsGroups(index).c21565bcf91979e43559d6cc23a794a38
+                        item.cbfe1464694ce0d8380f4f9e8c1c696ec = PosDatabase.GoodsGroups(index).cbfe1464694ce0d8380f4f9e8c1c696ec
                     Else
                         ' An unmatched code still yields an item, with this fallback text in place
                         ' of the looked-up value.
                         item.c21565bcf91979e43559d6cc23a794a38 = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(158)
                     End If
                 ElseIf typeCodes(i) Mod 10 = 0 Then
-                    index = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633.ToList().FindIndex(Function(entry) entry.Value = typeCodes(i))
+                    index = PosDatabase.CatalogGoods.ToList().FindIndex(Function(entry) entry.Value = typeCodes(i))
                     If index > -1 Then
-                        item.c21565bcf91979e43559d6cc23a794a38 = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).c21565bcf91979e43559d6cc23a794a38
-                        item.c27662d0eae721fc0bec2b0ca331e77a6 = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).c27662d0eae721fc0bec2b0ca331e77a6
-                        item.cbfe1464694ce0d8380f4f9e8c1c696ec = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).cbfe1464694ce0d8380f4f9e8c1c696ec
-                        item.cb6a2895faf46920d347b656a46a0037a = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).cb6a2895faf46920d347b656a46a0037a
-                        item.cb4264664ab406c40014f957f4358fe76 = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).cb4264664ab406c40014f957f4358fe76
-                        item.cb4c955f666d3d6e299b6eb2113254f60 = cdaf16d731dbf4e360a6a17c02e426fdf.c49216253918df7961a79d1d3c39b9633(index).cb4c955f666d3d6e299b6eb2113254f60
+                        item.c21565bcf91979e43559d6cc23a794a38 = PosDatabase.CatalogGoods(index).c21565bcf91979e43559d6cc23a794a38
+                        item.c27662d0eae721fc0bec2b0ca331e77a6 = PosDatabase.CatalogGoods(index).c27662d0eae721fc0bec2b0ca331e77a6
+                        item.cbfe1464694ce0d8380f4f9e8c1c696ec = PosDatabase.CatalogGoods(index).cbfe1464694ce0d8380f4f9e8c1c696ec
+                        item.cb6a2895faf46920d347b656a46a0037a = PosDatabase.CatalogGoods(index).cb6a2895faf46920d347b656a46a0037a
+                        item.cb4264664ab406c40014f957f4358fe76 = PosDatabase.CatalogGoods(index).cb4264664ab406c40014f957f4358fe76
+                        item.cb4c955f666d3d6e299b6eb2113254f60 = PosDatabase.CatalogGoods(index).cb4c955f666d3d6e299b6eb2113254f60
                     Else
                         item.c21565bcf91979e43559d6cc23a794a38 = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(158)
                     End If
                 End If
 
                 If certificateCodes IsNot Nothing Then
-                    item.c4fe38c36b4a34ee728fa4f177ee9a9f1 = New List(Of cdaf16d731dbf4e360a6a17c02e426fdf.c02724073370150834a4a7fa9c5d3efac)
+                    item.LineExtras = New List(Of PosDatabase.OrderLineExtra)
                     ' Each certificate entry is a backtick-separated list, and every piece is
                     ' resolved on its own.
                     For j As Integer = 0 To certificateCodes(i).ToString.Split("`").Length - 1
@@ -152,16 +152,16 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                             ' rest give a count. For example, 3000123 gives id 123 and 3. A piece
                             ' that fails to parse is skipped instead of failing the invoice.
                             Dim certificateId As Integer = CInt(CDbl(certificateCodes(i).Split("`")(j)) Mod 1000000)
-                            foundIndex = cdaf16d731dbf4e360a6a17c02e426fdf.c3ecb8cf420142604eb46f7edeeaa02ad.ToList().FindIndex(Function(certificateEntry) certificateEntry.Value = certificateId)
+                            foundIndex = PosDatabase.c3ecb8cf420142604eb46f7edeeaa02ad.ToList().FindIndex(Function(certificateEntry) certificateEntry.Value = certificateId)
                         Catch ex As Exception
                             foundIndex = -1
                         End Try
                         If foundIndex > -1 Then
-                            Dim certificate As cdaf16d731dbf4e360a6a17c02e426fdf.c02724073370150834a4a7fa9c5d3efac = cdaf16d731dbf4e360a6a17c02e426fdf.c3ecb8cf420142604eb46f7edeeaa02ad(foundIndex)
+                            Dim certificate As PosDatabase.OrderLineExtra = PosDatabase.c3ecb8cf420142604eb46f7edeeaa02ad(foundIndex)
                             ' The high part is stored on the entry taken from the table, using
                             ' integer division by 1,000,000.
                             certificate.c83119401d76c7a3282d13337baf97b16 = CInt(CLng(certificateCodes(i).Split("`")(j)) \ 1000000)
-                            item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Add(certificate)
+                            item.LineExtras.Add(certificate)
                         End If
                     Next
                     ' The raw entry text is kept alongside the resolved list.
@@ -169,11 +169,11 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 End If
 
                 If decimalValues IsNot Nothing Then
-                    item.ce5122452945ece573e2154fd5fda97f8 = decimalValues(i)
+                    item.DiscountRate = decimalValues(i)
                 End If
 
                 If wholeValues IsNot Nothing Then
-                    item.cb790b4a58caf5f7e93b265c74d4ac9dc = wholeValues(i)
+                    item.TaxRate = wholeValues(i)
                 End If
 
                 If absValues IsNot Nothing Then
@@ -191,7 +191,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     item.cbfe1464694ce0d8380f4f9e8c1c696ec = signedValues(i)
                 End If
 
-                item.c45db667cf78ba2e785500ef4edb23d51 = typeCodes(i)
+                item.GoodsCode = typeCodes(i)
 
                 ' Prices are stored as magnitudes; a negative price becomes positive.
                 item.c83119401d76c7a3282d13337baf97b16 = Math.Abs(prices(i))
@@ -203,7 +203,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             ' Source is set before the exception is handed on, and the caller receives Nothing
             ' instead of a partial list.
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(852708)
-            cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            PosDatabase.WriteErrorLog(ex, True)
             Return Nothing
         End Try
     End Function

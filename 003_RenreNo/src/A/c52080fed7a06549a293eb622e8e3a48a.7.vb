@@ -36,7 +36,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
         Try
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(852733)
-            cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            PosDatabase.WriteErrorLog(ex, True)
         End Try
     End Sub
 End Module

@@ -11,7 +11,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
         Try
             ' Clears the shared error text so that a message shown after the save reflects only
             ' this call.
-            cdaf16d731dbf4e360a6a17c02e426fdf.c54cb8bc00127ea3d2c4ba48fc09a9824 = ""
+            PosDatabase.DbFailureMessage = ""
 
             ' The lists built below follow this sort order, so changing the comparer changes the
             ' order of the saved lists.
@@ -48,9 +48,9 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
             Dim totalItemsPrice As Integer
             orderNo = 0
             Dim barcode As String = ""
-            If cdaf16d731dbf4e360a6a17c02e426fdf.c52b1d0e143b50d9d40eb3a2d06ab6c55 IsNot Nothing Then
-                Dim idx = cdaf16d731dbf4e360a6a17c02e426fdf.c52b1d0e143b50d9d40eb3a2d06ab6c55.ToList.FindIndex(Function(f) f.AccountId = invoice.cf03123dbbd2b4275a21e6ec61fd22c1f)
-                If idx > -1 Then barcode = cdaf16d731dbf4e360a6a17c02e426fdf.c52b1d0e143b50d9d40eb3a2d06ab6c55(idx).ce810042d2f46e70a040a1ac90d2421a2
+            If PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55 IsNot Nothing Then
+                Dim idx = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55.ToList.FindIndex(Function(f) f.AccountId = invoice.cf03123dbbd2b4275a21e6ec61fd22c1f)
+                If idx > -1 Then barcode = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55(idx).ce810042d2f46e70a040a1ac90d2421a2
             End If
             For Each cd In invoice.cbe0995a053c8d6206b92c2f3c2a34f4c
                 ' maxIndex is used as a Boolean here and is nonzero from the second item on. The
@@ -69,7 +69,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 ' Each item adds exactly one slot to every list, keeping the lists index-aligned.
                 ' An item with no sub-entries still gets an empty slot because the separator above
                 ' is always added.
-                kalaha &= cd.c45db667cf78ba2e785500ef4edb23d51
+                kalaha &= cd.GoodsCode
                 kalahaCount &= cd.cf7a6366434bf996f0c01b7c276b8a1e1
                 kalahaCount2 &= cd.c83119401d76c7a3282d13337baf97b16
                 If cd.c1c4ee7a4e46888c5ab8f4f54aa477cec IsNot Nothing Then
@@ -82,27 +82,27 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 End If
                 ' The same unit sum is used in the running total below, so both places must change
                 ' together.
-                kalahaCountUnit2 &= cd.c8012ba37c00135587bd4ed34b066ec53 + totalItemsPrice
-                If cd.c4fe38c36b4a34ee728fa4f177ee9a9f1 IsNot Nothing Then
-                    For i = 0 To cd.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1
-                        If cd.c4fe38c36b4a34ee728fa4f177ee9a9f1(i).cf03123dbbd2b4275a21e6ec61fd22c1f = 0 Then
-                            kalahaPrice &= cd.c4fe38c36b4a34ee728fa4f177ee9a9f1(i).c21565bcf91979e43559d6cc23a794a38
+                kalahaCountUnit2 &= cd.RawQuantity + totalItemsPrice
+                If cd.LineExtras IsNot Nothing Then
+                    For i = 0 To cd.LineExtras.Count - 1
+                        If cd.LineExtras(i).cf03123dbbd2b4275a21e6ec61fd22c1f = 0 Then
+                            kalahaPrice &= cd.LineExtras(i).c21565bcf91979e43559d6cc23a794a38
                         Else
                             ' Packs two numbers into one, with the second multiplied by 1,000,000.
                             ' For example, 25 and 3 give 3,000,025. The first value must stay
                             ' below 1,000,000 for the two parts to be separable, and a zero first
                             ' value is replaced by the other field.
-                            kalahaPrice &= cd.c4fe38c36b4a34ee728fa4f177ee9a9f1(i).cf03123dbbd2b4275a21e6ec61fd22c1f + cd.c4fe38c36b4a34ee728fa4f177ee9a9f1(i).c83119401d76c7a3282d13337baf97b16 * 1000000
+                            kalahaPrice &= cd.LineExtras(i).cf03123dbbd2b4275a21e6ec61fd22c1f + cd.LineExtras(i).c83119401d76c7a3282d13337baf97b16 * 1000000
                         End If
-                        If i < cd.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1 Then kalahaPrice += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
+                        If i < cd.LineExtras.Count - 1 Then kalahaPrice += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
                     Next
                 End If
                 kalahaName &= cd.cc7ce115fb498d6b9f8f53f7b91ded952
-                bits &= cd.ce5122452945ece573e2154fd5fda97f8
+                bits &= cd.DiscountRate
                 ' Running total of unit value times count. For example, 1500×3 plus 200×1 gives
                 ' 4700. Integer arithmetic is checked, so an overflow throws and ends in the
                 ' Catch.
-                orderNo += (cd.c8012ba37c00135587bd4ed34b066ec53 + totalItemsPrice) * cd.c83119401d76c7a3282d13337baf97b16
+                orderNo += (cd.RawQuantity + totalItemsPrice) * cd.c83119401d76c7a3282d13337baf97b16
 
 
                 maxIndex += 1
@@ -135,7 +135,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 Dim p2 = invoice.c95e0841ff1ec644df3f14e79b23bd706.ToList.Find(Function(f) f.Type = cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d)
                 ' The second amount is taken only when the configured setting equals that payment
                 ' type; otherwise it is 0.
-                If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 <> cdaf16d731dbf4e360a6a17c02e426fdf.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d OrElse p2 Is Nothing Then paidPos = 0 Else paidPos = p2.Amount
+                If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 <> PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d OrElse p2 Is Nothing Then paidPos = 0 Else paidPos = p2.Amount
 
             End If
 
@@ -145,15 +145,15 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
 
                 ' When the flag is set or the value is zero, 1 is sent instead of the value. The
                 ' later If does the same with the configured default.
-                Dim r As DataTable = cdaf16d731dbf4e360a6a17c02e426fdf.c20da60500032bca350b1ab21bb0dce99(invoice.cf03123dbbd2b4275a21e6ec61fd22c1f, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.c83119401d76c7a3282d13337baf97b16, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.cdbcaa0f475ef0d1e1b50820b4b909d34, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.cf03123dbbd2b4275a21e6ec61fd22c1f, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.c663ae979b42db207379d178f18d18ee3, invoice.c8376e6650f1260ec9bf530e57ea8479a, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.ce843a901397a288511a02d4e95e9af81, c3acdaf42e4384679a1920a9c2d5afcac.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.c41cdfaaeda3f811022c458f2591c32a4, 0, cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
+                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.cf03123dbbd2b4275a21e6ec61fd22c1f, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.c83119401d76c7a3282d13337baf97b16, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.cdbcaa0f475ef0d1e1b50820b4b909d34, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.cf03123dbbd2b4275a21e6ec61fd22c1f, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.c663ae979b42db207379d178f18d18ee3, invoice.c8376e6650f1260ec9bf530e57ea8479a, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.ce843a901397a288511a02d4e95e9af81, c3acdaf42e4384679a1920a9c2d5afcac.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.c41cdfaaeda3f811022c458f2591c32a4, 0, PosDatabase.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
                 ' A Nothing result means the save failed. The shared error text is shown and
                 ' cleared, and the method returns before any printing or sending.
                 If r Is Nothing Then
-                    Dim myMsgBoxResult As MsgBoxResult = MsgBox(cdaf16d731dbf4e360a6a17c02e426fdf.c54cb8bc00127ea3d2c4ba48fc09a9824, cdaf16d731dbf4e360a6a17c02e426fdf.cb98d0a53e429ddd0d3a1093b1542c747, cdaf16d731dbf4e360a6a17c02e426fdf.c820c38a5b4dac15146bdc167f751d2a8)
-                    cdaf16d731dbf4e360a6a17c02e426fdf.c54cb8bc00127ea3d2c4ba48fc09a9824 = ""
+                    Dim myMsgBoxResult As MsgBoxResult = MsgBox(PosDatabase.DbFailureMessage, PosDatabase.DbFailureStyle, PosDatabase.DbFailureTitle)
+                    PosDatabase.DbFailureMessage = ""
                     Return
                 ElseIf r.Columns.Count = 1 Then
-                    MsgBox(r.Rows(0)(0), cdaf16d731dbf4e360a6a17c02e426fdf.cb98d0a53e429ddd0d3a1093b1542c747, cdaf16d731dbf4e360a6a17c02e426fdf.c820c38a5b4dac15146bdc167f751d2a8)
+                    MsgBox(r.Rows(0)(0), PosDatabase.DbFailureStyle, PosDatabase.DbFailureTitle)
                 Else
                     ' Columns are read by position: 0, 1, 2 (a Guid), 4, 5 to 8, and optionally
                     ' 11. If several rows come back, the last row's values win.
@@ -192,14 +192,14 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 ' The items are re-sorted for printing only. The saved lists used the first order.
                 invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(AddressOf Compare_List_Items_JensiatSuffix)
 
-                Dim jd As New cdaf16d731dbf4e360a6a17c02e426fdf.c41148d6ff14d4defc473532f5fc0bf7c
+                Dim jd As New PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c
                 ' The value must be eight digits laid out as year (4), month (2), day (2) in the
                 ' Persian calendar. A shorter value makes Substring throw.
                 jd.c2939aa244b723c09ae07d7ece6714541 = invoice.c86bf9c6366cc1833974872fbb02b199d.ToString.Substring(0, 4)
                 jd.c0b79f07e8178cb7dbbcc56a88a5c29b0 = invoice.c86bf9c6366cc1833974872fbb02b199d.ToString.Substring(4, 2)
                 jd.cde63af416994892ba2fad63db986f5e6 = invoice.c86bf9c6366cc1833974872fbb02b199d.ToString.Substring(6, 2)
                 ' The month-name table is zero-based, so month 1 reads index 0.
-                jd.c70402292b4238c9c3b7accef20918780 = cdaf16d731dbf4e360a6a17c02e426fdf.cf3a6acc022f859dc49c3ef6447db0177(CInt(jd.c0b79f07e8178cb7dbbcc56a88a5c29b0 - 1))
+                jd.c70402292b4238c9c3b7accef20918780 = PosDatabase.cf3a6acc022f859dc49c3ef6447db0177(CInt(jd.c0b79f07e8178cb7dbbcc56a88a5c29b0 - 1))
                 jd.c1db0ad824d733fe226a28c1a43912bbd = invoice.c86bf9c6366cc1833974872fbb02b199d & invoice.cddce862dc86f75f148f8ab9f938edb8d.ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(65327))
                 If seqId IsNot Nothing Then
                     jd.c2bb7e8e4eedc32d0dddf454d36950f45 = seqId
@@ -210,7 +210,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 Dim pd82 As Date = New Date(CInt(jd.c2939aa244b723c09ae07d7ece6714541), CInt(jd.c0b79f07e8178cb7dbbcc56a88a5c29b0), CInt(jd.cde63af416994892ba2fad63db986f5e6), pc82)
                 ' Shifts DayOfWeek so that Saturday (6) becomes index 0 and Friday (5) becomes 6.
                 ' The name table must be in that order.
-                jd.c4e5367f1251ccb2b25e7c17bf895032b = cdaf16d731dbf4e360a6a17c02e426fdf.cf3ba8c85b06ff3b125004d7d482f0ebc((pc82.GetDayOfWeek(pd82) + 1) Mod 7)
+                jd.c4e5367f1251ccb2b25e7c17bf895032b = PosDatabase.cf3ba8c85b06ff3b125004d7d482f0ebc((pc82.GetDayOfWeek(pd82) + 1) Mod 7)
 
                 If invoice.c5b84b277472ec631af978615ea545a3a Or c3acdaf42e4384679a1920a9c2d5afcac.c3acb3a6d950f9d58e153f801144914e1 _
                     Or invoice.c9a656545a0db2133f7f5defa8ff55383 Then
@@ -222,17 +222,17 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
 
                         ' Both branches ask the same question; right-to-left styles are used only
                         ' when the setting is on.
-                        If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then
+                        If PosDatabase.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then
                             result = MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(96), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(163))
                         End If
-                        If Not cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then
+                        If Not PosDatabase.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then
                             result = MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(96), MsgBoxStyle.YesNo + MsgBoxStyle.Question, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(163))
                         End If
                     End If
                     If result = Windows.Forms.DialogResult.Yes Then
                         ' The language chooses the print routine. Both routines take the same
                         ' arguments in the same order, so keep the two calls in step.
-                        If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.c59e22e29fd468a51c2d411ea39d6720d = cdaf16d731dbf4e360a6a17c02e426fdf.Language.Tu Then
+                        If PosDatabase.c023333df693caa66dc057ed189c51109.c59e22e29fd468a51c2d411ea39d6720d = PosDatabase.Language.Tu Then
                             cb74058121315a991124895e9f3b6d3d5(invoice.c83119401d76c7a3282d13337baf97b16, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         Else
                             c886108f11b68c9c2f6e92a8a2f4f04a4(invoice.c83119401d76c7a3282d13337baf97b16, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
@@ -241,7 +241,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                     ' A second print runs regardless of the answer above. It needs a saved
                     ' invoice, payment type 3 and an unpaid order.
                     If Not invoice.c9a656545a0db2133f7f5defa8ff55383 AndAlso (c3acdaf42e4384679a1920a9c2d5afcac.cd3b6656f02903fbf50fb372cf06ef964 Or (c3acdaf42e4384679a1920a9c2d5afcac.c37c5581fea278dc7f69b91c9eada5032 AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 3)) AndAlso invoice.c2e456b3d1c0f62e7346a8229792c9a09 = 3 AndAlso Not printTakePart Then
-                        If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.c59e22e29fd468a51c2d411ea39d6720d = cdaf16d731dbf4e360a6a17c02e426fdf.Language.Tu Then
+                        If PosDatabase.c023333df693caa66dc057ed189c51109.c59e22e29fd468a51c2d411ea39d6720d = PosDatabase.Language.Tu Then
                             cb74058121315a991124895e9f3b6d3d5(invoice.c83119401d76c7a3282d13337baf97b16, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         Else
                             c886108f11b68c9c2f6e92a8a2f4f04a4(invoice.c83119401d76c7a3282d13337baf97b16, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
@@ -253,7 +253,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 ' and a matching payment) or (not a new order and any of the three flags).
                 ' isNewOrder reflects the number on entry, not after the save. The null check sits
                 ' inside AndAlso, so FindAll runs only on an existing list.
-                If (cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7 IsNot Nothing AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.Length > 0 AndAlso (c3acdaf42e4384679a1920a9c2d5afcac.c6cae37ae3dad0a0a70d0ba602ac910ed And (invoice.c95e0841ff1ec644df3f14e79b23bd706 IsNot Nothing AndAlso invoice.c95e0841ff1ec644df3f14e79b23bd706.ToList.FindAll(Function(f) f.c0039f0656a3e12a6e1ef020baeba60b7 = c6d0ceca5dd4a57674603328fcd6c5850.c5e5ab15b722a0ecf2ab1f60ef4e7659f).Count > 0))) Or isNewOrder = False And (invoice.c2d2d20df656bbdbd526204bcdee1f1e9 Or invoice.c9a656545a0db2133f7f5defa8ff55383 Or invoice.c5b84b277472ec631af978615ea545a3a) Then
+                If (PosDatabase.PrinterEntries IsNot Nothing AndAlso PosDatabase.PrinterEntries.Length > 0 AndAlso (c3acdaf42e4384679a1920a9c2d5afcac.c6cae37ae3dad0a0a70d0ba602ac910ed And (invoice.c95e0841ff1ec644df3f14e79b23bd706 IsNot Nothing AndAlso invoice.c95e0841ff1ec644df3f14e79b23bd706.ToList.FindAll(Function(f) f.c0039f0656a3e12a6e1ef020baeba60b7 = c6d0ceca5dd4a57674603328fcd6c5850.c5e5ab15b722a0ecf2ab1f60ef4e7659f).Count > 0))) Or isNewOrder = False And (invoice.c2d2d20df656bbdbd526204bcdee1f1e9 Or invoice.c9a656545a0db2133f7f5defa8ff55383 Or invoice.c5b84b277472ec631af978615ea545a3a) Then
                     If MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(98), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(101)) = MsgBoxResult.Yes Then
 
                         Dim ojanParamsJoz As cc0bb1639df97648d2498228539abc8c1
@@ -283,15 +283,15 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                         th.Start(ojanParamsJoz)
                     End If
 
-                    Dim abg = cdaf16d731dbf4e360a6a17c02e426fdf.c3b053f877e36be8cec2a79edbf7f194f(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cf03123dbbd2b4275a21e6ec61fd22c1f)
+                    Dim abg = PosDatabase.c3b053f877e36be8cec2a79edbf7f194f(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cf03123dbbd2b4275a21e6ec61fd22c1f)
                 End If
             End If
         Catch ex As Exception
             ' The error text is kept in the shared field before the handler runs, so a later save
             ' failure can show it.
-            cdaf16d731dbf4e360a6a17c02e426fdf.c54cb8bc00127ea3d2c4ba48fc09a9824 = ex.ToString
+            PosDatabase.DbFailureMessage = ex.ToString
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855221)
-            cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            PosDatabase.WriteErrorLog(ex, True)
         End Try
     End Sub
 

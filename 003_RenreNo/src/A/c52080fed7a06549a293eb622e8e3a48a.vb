@@ -1,7 +1,7 @@
 Namespace A
     Partial Module c52080fed7a06549a293eb622e8e3a48a
         'AllPrint Function
-        Public Function c886108f11b68c9c2f6e92a8a2f4f04a4(ByVal orderNumber As Integer, ByVal orderType As Integer, ByVal orderDate As cdaf16d731dbf4e360a6a17c02e426fdf.c41148d6ff14d4defc473532f5fc0bf7c, ByVal orderTime As Integer, ByVal extraInfo As String, ByVal payments() As Global.RenreNo.Payment, ByVal orderItems() As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586, ByVal serviceType As Integer, ByVal description As String, ByVal discountTotal As Integer, ByVal groupOption As Integer, ByVal isNeedy As Boolean, ByVal tag As String, ByVal referenceId As Integer, ByVal officialPrint As Boolean, ByVal isVow As Boolean, ByVal serviceCharge As Integer, ByVal headerExtra As String, ByVal marketerAmount As Integer, ByVal taxAmount As ULong, ByVal waitingCount As Integer, ByVal guestCount As Integer, ByVal dailyNumber As Integer) As Object
+        Public Function c886108f11b68c9c2f6e92a8a2f4f04a4(ByVal orderNumber As Integer, ByVal orderType As Integer, ByVal orderDate As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c, ByVal orderTime As Integer, ByVal extraInfo As String, ByVal payments() As Global.RenreNo.Payment, ByVal orderItems() As PosDatabase.OrderLine, ByVal serviceType As Integer, ByVal description As String, ByVal discountTotal As Integer, ByVal groupOption As Integer, ByVal isNeedy As Boolean, ByVal tag As String, ByVal referenceId As Integer, ByVal officialPrint As Boolean, ByVal isVow As Boolean, ByVal serviceCharge As Integer, ByVal headerExtra As String, ByVal marketerAmount As Integer, ByVal taxAmount As ULong, ByVal waitingCount As Integer, ByVal guestCount As Integer, ByVal dailyNumber As Integer) As Object
             ' Builds the receipt table from orderItems, adds header text, footer text and summary
             ' rows, then prints through the shared LanviRa.PrintDGV settings. Returns False when
             ' no printer name is configured or when any exception is raised. Returns True
@@ -30,15 +30,15 @@ Namespace A
                 Dim table As DataTable
                 Dim rowCount, priceSum, patternIndex As Integer
                 'get pattern
-                If cdaf16d731dbf4e360a6a17c02e426fdf.c417f6d9b619f3a477a6e33ca75925ae4 IsNot Nothing Then
+                If PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4 IsNot Nothing Then
                     ' FindIndex returns -1 when no entry matches, and the guard on the next line
                     ' keeps the default page value in that case.
-                    patternIndex = cdaf16d731dbf4e360a6a17c02e426fdf.c417f6d9b619f3a477a6e33ca75925ae4.ToList.FindIndex(AddressOf orderScope.c8046831ca625f1f20e5f41b1e97243c0)
-                    If patternIndex > -1 Then pageNumber = cdaf16d731dbf4e360a6a17c02e426fdf.c417f6d9b619f3a477a6e33ca75925ae4(patternIndex).c21565bcf91979e43559d6cc23a794a38
+                    patternIndex = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4.ToList.FindIndex(AddressOf orderScope.c8046831ca625f1f20e5f41b1e97243c0)
+                    If patternIndex > -1 Then pageNumber = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4(patternIndex).c21565bcf91979e43559d6cc23a794a38
                 End If
                 ' An empty printer name stops the call before the table is built, and the caller
                 ' gets False.
-                If cdaf16d731dbf4e360a6a17c02e426fdf.c3edb50a06be11675a7364baef75dd2fd = "" Then
+                If PosDatabase.c3edb50a06be11675a7364baef75dd2fd = "" Then
                     c886108f11b68c9c2f6e92a8a2f4f04a4 = False
                     Exit Function
                 End If
@@ -46,13 +46,13 @@ Namespace A
                 ' These two scans must finish before the columns are added. The discount and
                 ' packing columns exist only when at least one item has a non-zero value, and the
                 ' row loop writes to them only under the same flags.
-                For Each item As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 In orderItems
-                    If item.ce5122452945ece573e2154fd5fda97f8 <> 0 Then
+                For Each item As PosDatabase.OrderLine In orderItems
+                    If item.DiscountRate <> 0 Then
                         hasDiscount = True
                         Exit For
                     End If
                 Next
-                For Each item As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 In orderItems
+                For Each item As PosDatabase.OrderLine In orderItems
                     If item.cb3343436f61ca2d62fbea7f317221074 <> 0 Then
                         hasPacking = True
                         Exit For
@@ -76,7 +76,7 @@ Namespace A
                 ' The two extra columns and the larger fonts apply to one print type only.
                 ' NewFontRows is assigned again further down for every print type, so only the
                 ' footer font set here can reach the printer.
-                If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = cdaf16d731dbf4e360a6a17c02e426fdf.cce4fc5ea66839a49d0b4c31ab573b31f.cea6412a94aa20116b971c8f64ce49d0a Then
+                If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.cea6412a94aa20116b971c8f64ce49d0a Then
                     Dim extraColumn As DataColumn = table.Columns.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(233656))
                     Dim noteColumn As DataColumn = table.Columns.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(823199))
                     LanviRa.PrintDGV.NewFontRows = New Font(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(118482), 14, FontStyle.Regular)
@@ -84,29 +84,29 @@ Namespace A
                 End If
                 rowCount = 0
                 priceSum = 0
-                For Each item As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 In orderItems
+                For Each item As PosDatabase.OrderLine In orderItems
                     Dim dataSourceRow As DataRow
                     dataSourceRow = table.NewRow
                     dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = item.c21565bcf91979e43559d6cc23a794a38
                     ' Sub-item names are appended to the title only when both settings are on and
                     ' the item has at least one sub-item. A sub-item with a zero quantity adds its
                     ' name without a quantity part.
-                    If ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9 AndAlso c3acdaf42e4384679a1920a9c2d5afcac.cedba1deead8a29c8884947e352e805a2 AndAlso item.c4fe38c36b4a34ee728fa4f177ee9a9f1 IsNot Nothing AndAlso item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count > 0 Then
+                    If ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9 AndAlso c3acdaf42e4384679a1920a9c2d5afcac.cedba1deead8a29c8884947e352e805a2 AndAlso item.LineExtras IsNot Nothing AndAlso item.LineExtras.Count > 0 Then
                         dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(198637)
-                        For subIndex As Integer = 0 To item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1
+                        For subIndex As Integer = 0 To item.LineExtras.Count - 1
                             Dim unitText As String
-                            If item.c4fe38c36b4a34ee728fa4f177ee9a9f1(subIndex).c8012ba37c00135587bd4ed34b066ec53 <> 0 Then
+                            If item.LineExtras(subIndex).RawQuantity <> 0 Then
                                 ' The sub-item quantity is divided by the common scale field
                                 ' before formatting. For example, with a scale of 1000, a stored
                                 ' 2500 shows as 2.5.
-                                unitText = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & (item.c4fe38c36b4a34ee728fa4f177ee9a9f1(subIndex).c8012ba37c00135587bd4ed34b066ec53 * 1 / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733)) & cdaf16d731dbf4e360a6a17c02e426fdf.c998d76ccbe7ef771929c897be9ce89f5
+                                unitText = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & (item.LineExtras(subIndex).RawQuantity * 1 / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733)) & PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
                             Else
                                 unitText = ""
                             End If
 
-                            dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= item.c4fe38c36b4a34ee728fa4f177ee9a9f1(subIndex).c21565bcf91979e43559d6cc23a794a38 & unitText
+                            dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= item.LineExtras(subIndex).c21565bcf91979e43559d6cc23a794a38 & unitText
                             ' The separator goes between sub-items only, never after the last one.
-                            If subIndex <> item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1 Then dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513)
+                            If subIndex <> item.LineExtras.Count - 1 Then dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513)
                         Next
                     End If
                     ' extraQuantity stays 0 here, so every quantity expression below is the item
@@ -114,14 +114,14 @@ Namespace A
                     Dim extraQuantity As Integer = 0
                     ' Quantities are stored scaled, which is why each money amount below
                     ' multiplies by the raw quantity and then divides by the same scale once.
-                    dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) = ((CDec(item.c8012ba37c00135587bd4ed34b066ec53) + extraQuantity) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                    dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) = ((CDec(item.RawQuantity) + extraQuantity) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
 
                     ' Packing is spread over the quantity only when the quantity is positive,
                     ' which keeps this division from running with a zero divisor. For example, a
                     ' price of 100, packing of 20 and a raw quantity of 4 give a unit price of 100
                     ' + 20 / 4 = 105.
-                    If item.cb3343436f61ca2d62fbea7f317221074 <> 0 And CType(item.c8012ba37c00135587bd4ed34b066ec53, Decimal) > 0 Then
-                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.c83119401d76c7a3282d13337baf97b16 + item.cb3343436f61ca2d62fbea7f317221074 / (CDec(item.c8012ba37c00135587bd4ed34b066ec53) + extraQuantity)
+                    If item.cb3343436f61ca2d62fbea7f317221074 <> 0 And CType(item.RawQuantity, Decimal) > 0 Then
+                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.c83119401d76c7a3282d13337baf97b16 + item.cb3343436f61ca2d62fbea7f317221074 / (CDec(item.RawQuantity) + extraQuantity)
                     Else
                         dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.c83119401d76c7a3282d13337baf97b16
                     End If
@@ -130,13 +130,13 @@ Namespace A
                         ' The discount is quantity × price × percent / 100 / scale. For example, a
                         ' raw quantity of 2000, a price of 500 and 10 percent with a scale of 1000
                         ' give 2000 × 500 × 0.1 / 1000 = 100.
-                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)) = ((CDec(item.c8012ba37c00135587bd4ed34b066ec53) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (item.ce5122452945ece573e2154fd5fda97f8 / 100) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)) = ((CDec(item.RawQuantity) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (item.DiscountRate / 100) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     End If
 
                     If hasPacking = True Then
                         ' The item's discount percentage also reduces its packing. For example,
                         ' packing of 300 at 10 percent gives 270 before dividing by the scale.
-                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(232444)) = (item.cb3343436f61ca2d62fbea7f317221074 * (1 - (item.ce5122452945ece573e2154fd5fda97f8 / 100)) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(232444)) = (item.cb3343436f61ca2d62fbea7f317221074 * (1 - (item.DiscountRate / 100)) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     End If
 
                     ' These columns exist only for the print type checked above. An item whose
@@ -154,13 +154,13 @@ Namespace A
                     End If
 
                     'afterDiscount
-                    dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = ((CDec(item.c8012ba37c00135587bd4ed34b066ec53) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (1 - (item.ce5122452945ece573e2154fd5fda97f8 / 100)) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                    dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = ((CDec(item.RawQuantity) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (1 - (item.DiscountRate / 100)) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     ' discountTotal is an Integer parameter, so each addition is rounded to a
                     ' whole number. The amount the caller passes in is kept and added to.
-                    discountTotal += ((CDec(item.c8012ba37c00135587bd4ed34b066ec53) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (item.ce5122452945ece573e2154fd5fda97f8 / 100))
+                    discountTotal += ((CDec(item.RawQuantity) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (item.DiscountRate / 100))
                     ' grossTotal is a ULong, so each product is rounded on assignment. A negative
                     ' product throws an overflow, which the Catch turns into a False result.
-                    grossTotal += (CDec(item.c8012ba37c00135587bd4ed34b066ec53) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16
+                    grossTotal += (CDec(item.RawQuantity) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16
                     ' Packing is summed unscaled and undiscounted, unlike the packing column in
                     ' the rows above.
                     packingTotal += item.cb3343436f61ca2d62fbea7f317221074
@@ -178,26 +178,26 @@ Namespace A
                     ' items point to different places of the same kind, that kind is reset to 0
                     ' and scanning stops, so no place is printed for it.
                     placeScope = New c5c15fa93b0758cf5992bb94dbb836b5c(placeScope)
-                    For Each orderItem As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586 In orderItems
+                    For Each orderItem As PosDatabase.OrderLine In orderItems
                         itemScope = New c8e1af440b4ccfca11aa227abc8ba97ef(itemScope)
                         itemScope.c0b6bf600ae4416185adb066ed93fa057 = orderItem
                         indexScope = New cae523391ecafc58f8530e0b58682ffde(indexScope)
-                        indexScope.cbe31346e36b8a1b352a85d205e92336b = cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142.ToList.FindIndex(AddressOf itemScope.ce9a47d3dad26c646a4aa3b5952e736dd)
+                        indexScope.cbe31346e36b8a1b352a85d205e92336b = PosDatabase.GoodsGroups.ToList.FindIndex(AddressOf itemScope.ce9a47d3dad26c646a4aa3b5952e736dd)
                         Dim placeIndex As Integer = -1
                         ' The place lookup runs only when the item matched an entry and that
                         ' entry's c8d34c7671b2e166ba3e3d6310b641335 is non-empty.
-                        If indexScope.cbe31346e36b8a1b352a85d205e92336b > -1 AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(indexScope.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335 IsNot Nothing AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.c08625d74978c9a11ba6b2c65ca362142(indexScope.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
-                            placeIndex = If(indexScope.cbe31346e36b8a1b352a85d205e92336b > -1, cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList.FindIndex(AddressOf indexScope.c96f1302e6748ab18920bdf130b6498e1), -1)
+                        If indexScope.cbe31346e36b8a1b352a85d205e92336b > -1 AndAlso PosDatabase.GoodsGroups(indexScope.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335 IsNot Nothing AndAlso PosDatabase.GoodsGroups(indexScope.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
+                            placeIndex = If(indexScope.cbe31346e36b8a1b352a85d205e92336b > -1, PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf indexScope.c96f1302e6748ab18920bdf130b6498e1), -1)
                         End If
                         ' Only places with the cac5e634d03366e0242e3fd57414fa551 flag set take
                         ' part in the selection.
-                        If placeIndex > -1 AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cac5e634d03366e0242e3fd57414fa551 = True Then
+                        If placeIndex > -1 AndAlso PosDatabase.PrinterEntries(placeIndex).cac5e634d03366e0242e3fd57414fa551 = True Then
 
-                            If cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 = True Then
+                            If PosDatabase.PrinterEntries(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 = True Then
                                 ' A value of 0 means no place has been chosen yet. A matching id
                                 ' keeps the current value.
-                                If placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
-                                    placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
+                                If placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
+                                    placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
                                 Else
 
                                     ' Exit For also stops the other kind from being updated, so
@@ -208,8 +208,8 @@ Namespace A
 
                             Else
 
-                                If placeScope.c949f495256286928eb6e1150efe78634 = 0 Or placeScope.c949f495256286928eb6e1150efe78634 = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
-                                    placeScope.c949f495256286928eb6e1150efe78634 = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
+                                If placeScope.c949f495256286928eb6e1150efe78634 = 0 Or placeScope.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
+                                    placeScope.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
                                 Else
 
                                     placeScope.c949f495256286928eb6e1150efe78634 = 0
@@ -230,11 +230,11 @@ Namespace A
                     ' The kind stored in c949f495256286928eb6e1150efe78634 is checked first and
                     ' takes precedence when both kinds are set.
                     If ca250e6834006d72deb11775db2152d53.c1d30f847e8a37d83a7d41302ad54c1fe And placeScope.c949f495256286928eb6e1150efe78634 <> 0 Then
-                        Dim placeListIndex As Integer = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList.FindIndex(AddressOf placeScope.cd2656d703361c54afa51a1d09231b9d6)
-                        LanviRa.PrintDGV.Place = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(placeListIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
+                        Dim placeListIndex As Integer = PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf placeScope.cd2656d703361c54afa51a1d09231b9d6)
+                        LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(placeListIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
                     ElseIf ca250e6834006d72deb11775db2152d53.c1d30f847e8a37d83a7d41302ad54c1fe And placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
-                        Dim number As Integer = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7.ToList.FindIndex(AddressOf placeScope.c3a4e9af1ed71deb824698dea942c9a98)
-                        LanviRa.PrintDGV.Place = cdaf16d731dbf4e360a6a17c02e426fdf.ccd711d22562fb7f89f92963535cba7f7(number).cd1df65ba6e8aaae11cf757fe1338f4c2
+                        Dim number As Integer = PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf placeScope.c3a4e9af1ed71deb824698dea942c9a98)
+                        LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(number).cd1df65ba6e8aaae11cf757fe1338f4c2
                     End If
                     Dim headerLine As String
                     headerLine = ""
@@ -302,7 +302,7 @@ Namespace A
                         End If
                     End If
 
-                    If (cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c3ace10937a4d4b35d3c495df1c83eb37).Count > 0) Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb Then
+                    If (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c3ace10937a4d4b35d3c495df1c83eb37).Count > 0) Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb Then
                         hasGroupText = True
                         ' After payment text the other separator is used, and with an empty header
                         ' no separator is added.
@@ -311,39 +311,39 @@ Namespace A
                         ElseIf headerLine <> "" Then
                             headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                         End If
-                        Dim groupCount As Integer = cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.cf71856dbdf2ce73852c3750c71585bbf).Count
-                        Dim groupIndex As Integer = cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb.ToList.FindIndex(AddressOf orderScope.cc876ceb5c7f763e2425b8e338fbcdbe0)
+                        Dim groupCount As Integer = PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.cf71856dbdf2ce73852c3750c71585bbf).Count
+                        Dim groupIndex As Integer = PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb.ToList.FindIndex(AddressOf orderScope.cc876ceb5c7f763e2425b8e338fbcdbe0)
                         ' A group name is printed only when more than one group exists. Service
                         ' types 1 to 5 each fall back to their own text when the order's group is
                         ' not found. Any other service type marks the group text as absent.
                         If groupCount > 1 Then
                             If orderScope.c4210a748f375104a030261bf0c41f6b7 = 4 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
                                 Else
                                     headerLine &= c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(121)
                                 End If
                             ElseIf orderScope.c4210a748f375104a030261bf0c41f6b7 = 5 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
                                 Else
                                     headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(301423)
                                 End If
                             ElseIf orderScope.c4210a748f375104a030261bf0c41f6b7 = 3 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
                                 Else
                                     headerLine &= c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(122)
                                 End If
                             ElseIf orderScope.c4210a748f375104a030261bf0c41f6b7 = 2 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
                                 Else
                                     headerLine &= c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(123)
                                 End If
                             ElseIf orderScope.c4210a748f375104a030261bf0c41f6b7 = 1 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= cdaf16d731dbf4e360a6a17c02e426fdf.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
                                 Else
                                     headerLine &= c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(124)
                                 End If
@@ -353,9 +353,9 @@ Namespace A
                         End If
                         ' The section name is added only when groupOption is non-zero and more
                         ' than one section matches.
-                        If orderScope.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c47e011d5305a62c577080692b2662b8b).Count > 1 Then
-                            Dim sectionIndex As Integer = cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindIndex(AddressOf orderScope.c69945be3aec6f93e89c7a3f8721d15c6)
-                            If sectionIndex > -1 Then headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & cdaf16d731dbf4e360a6a17c02e426fdf.cb45c0e6f2ccbcc82ac45152ff9f69c14(sectionIndex).c21565bcf91979e43559d6cc23a794a38
+                        If orderScope.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c47e011d5305a62c577080692b2662b8b).Count > 1 Then
+                            Dim sectionIndex As Integer = PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindIndex(AddressOf orderScope.c69945be3aec6f93e89c7a3f8721d15c6)
+                            If sectionIndex > -1 Then headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14(sectionIndex).c21565bcf91979e43559d6cc23a794a38
                         End If
                         ' With no group text, the last two characters are cut off to remove the
                         ' separator appended above. This assumes the separator is two characters
@@ -408,8 +408,8 @@ Namespace A
                         dgv.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).HeaderText = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(7)
                         dgv.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).Width = 70
                     End If
-                    If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 IsNot Nothing Then
-                        LanviRa.PrintDGV.MyName = cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
+                    If PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 IsNot Nothing Then
+                        LanviRa.PrintDGV.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
                     Else
                         LanviRa.PrintDGV.MyName = ""
                     End If
@@ -450,8 +450,8 @@ Namespace A
 
                     ' ColumnCount is one less than the number of table columns.
                     LanviRa.PrintDGV.ColumnCount = table.Columns.Count - 1
-                    LanviRa.PrintDGV._PrinterName = cdaf16d731dbf4e360a6a17c02e426fdf.c3edb50a06be11675a7364baef75dd2fd
-                    LanviRa.PrintDGV.margins = cdaf16d731dbf4e360a6a17c02e426fdf.cfae45422557d01550e49591845eeedd8
+                    LanviRa.PrintDGV._PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
+                    LanviRa.PrintDGV.margins = PosDatabase.cfae45422557d01550e49591845eeedd8
 
                     LanviRa.PrintDGV.PagerNumber = pageNumber
 
@@ -478,11 +478,11 @@ Namespace A
                     ' The total comes from ceb2e34883dc6af3cd781b8ae564be5fe with zeros for all
                     ' the trailing amounts. It is converted with CStr rather than the format
                     ' string used elsewhere.
-                    LanviRa.PrintDGV.TotalPrice = CStr(ceb2e34883dc6af3cd781b8ae564be5fe(orderItems, cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0UL, 0UL, 0, 0, 0, 0, 0) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c)
-                    LanviRa.PrintDGV.FastPrint = cdaf16d731dbf4e360a6a17c02e426fdf.c3b7aaeea35a96d421245afd9bc3df802
+                    LanviRa.PrintDGV.TotalPrice = CStr(ceb2e34883dc6af3cd781b8ae564be5fe(orderItems, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
+                    LanviRa.PrintDGV.FastPrint = PosDatabase.UseFastPrint
                     LanviRa.PrintDGV.HeaderText = headerLine
                     LanviRa.PrintDGV.OfficialPrint = officialPrint
-                    LanviRa.PrintDGV.Logo = cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ccfcb9c2a49560380033b406f16ed9dcc
+                    LanviRa.PrintDGV.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.ccfcb9c2a49560380033b406f16ed9dcc
                     ' The waiting count and guest count print as 0 when their settings are off.
                     LanviRa.PrintDGV.WaitingOnes = If(ca250e6834006d72deb11775db2152d53.cabb21de36ead71d08b75e3703ddb8a34, waitingCount, 0)
                     LanviRa.PrintDGV.GuestNo = If(ca250e6834006d72deb11775db2152d53.cd040fccdf2411fa251511d7f50a81ef1, guestCount, 0)
@@ -501,8 +501,8 @@ Namespace A
                         ' swapped for "" first so the placeholder is removed rather than left in
                         ' place.
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850518), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).c83119401d76c7a3282d13337baf97b16)
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850535), cdaf16d731dbf4e360a6a17c02e426fdf.cf0760fec66ca385d6fa714ac7a6877c2.ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(8171)))
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270504), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).c8012ba37c00135587bd4ed34b066ec53)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850535), PosDatabase.CurrentDateNumber.ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(8171)))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270504), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).RawQuantity)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850548), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).c9ae2838f73e16cb0b02f043610511556)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850571), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).c21565bcf91979e43559d6cc23a794a38)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270548), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c9360b7c89229d16590c1d62134467087 Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c9360b7c89229d16590c1d62134467087))
@@ -511,7 +511,7 @@ Namespace A
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850628), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c8376e6650f1260ec9bf530e57ea8479a Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c8376e6650f1260ec9bf530e57ea8479a))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850651), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c301cfbb98a5076e0437573a6ac55f093 Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c301cfbb98a5076e0437573a6ac55f093))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270521), cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16)
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, "", cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, "", PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2))
                         ' The first field is used unless it is Nothing, DBNull or blank, and the
                         ' second field is used in those cases.
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270582), CStr(If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cd0c01da607b822f078af45dab7bac1db IsNot Nothing AndAlso cd9cab0af6ef6d2dac9a450c3d6b9e49f.cd0c01da607b822f078af45dab7bac1db IsNot DBNull.Value AndAlso cd9cab0af6ef6d2dac9a450c3d6b9e49f.cd0c01da607b822f078af45dab7bac1db.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.cd0c01da607b822f078af45dab7bac1db, cd9cab0af6ef6d2dac9a450c3d6b9e49f.c663ae979b42db207379d178f18d18ee3)))
@@ -521,8 +521,8 @@ Namespace A
                         If orderType = 3 AndAlso extraInfo <> "" Then LanviRa.PrintDGV.PrintFooter &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850676) & extraInfo & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
 
                         ' The store text is added only when there is no description.
-                        If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cbfc845764ec24255673e57827617846e <> "" And description = "" Then
-                            LanviRa.PrintDGV.PrintFooter &= cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.cbfc845764ec24255673e57827617846e & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
+                        If PosDatabase.c023333df693caa66dc057ed189c51109.cbfc845764ec24255673e57827617846e <> "" And description = "" Then
+                            LanviRa.PrintDGV.PrintFooter &= PosDatabase.c023333df693caa66dc057ed189c51109.cbfc845764ec24255673e57827617846e & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                         End If
                         Dim hasDescription As Boolean = description <> ""
                         Dim isSpecialOrder As Boolean = orderType = 3 Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb
@@ -532,7 +532,7 @@ Namespace A
                         ' it switches the footer font to 14 points.
                         If hasDescription And (isSpecialOrder Or hasSpecialPayment) Then
                             LanviRa.PrintDGV.NewFontFooter = New Font(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(118482), 14, FontStyle.Regular)
-                            LanviRa.PrintDGV.PrintFooter &= description & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103) & cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.c61346be69d084295f0338688ef71b4a8 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
+                            LanviRa.PrintDGV.PrintFooter &= description & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103) & PosDatabase.c023333df693caa66dc057ed189c51109.c61346be69d084295f0338688ef71b4a8 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                         End If
 
                         ' Only the first placeholder kind found in this chain is replaced, and any
@@ -612,8 +612,8 @@ Namespace A
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         ' The label depends on the print type.
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = cdaf16d731dbf4e360a6a17c02e426fdf.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(136), c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(137))
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (serviceCharge / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(136), c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(137))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (serviceCharge / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                         table.Rows.Add(summaryRow)
                     End If
 
@@ -624,7 +624,7 @@ Namespace A
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(134)
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = ((grossTotal + packingTotal) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = ((grossTotal + packingTotal) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                         table.Rows.Add(summaryRow)
                     End If
 
@@ -635,7 +635,7 @@ Namespace A
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(132)
                         ' Packing uses its own format string, unlike the other summary amounts.
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (packingTotal / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850734))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (packingTotal / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850734))
                         table.Rows.Add(summaryRow)
                     End If
 
@@ -645,14 +645,14 @@ Namespace A
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(5)
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (discountTotal / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (discountTotal / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                         table.Rows.Add(summaryRow)
                     End If
                     If marketerAmount > 0 Then
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(130)
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (marketerAmount / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (marketerAmount / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                         table.Rows.Add(summaryRow)
                     End If
                     'tax
@@ -660,7 +660,7 @@ Namespace A
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(131)
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (taxAmount / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (taxAmount / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                         table.Rows.Add(summaryRow)
                     End If
 
@@ -670,26 +670,26 @@ Namespace A
                     Dim sumColumnName As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)
                     ' For this print type, the final total goes in the quantity column instead of
                     ' the total column.
-                    If cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = cdaf16d731dbf4e360a6a17c02e426fdf.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
+                    If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
                         sumColumnName = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)
                     End If
                     ' CDec makes the whole expression Decimal, so subtracting discounts cannot go
                     ' below zero on the unsigned grossTotal. Packing is not part of this sum. For
                     ' example, gross 100000 + service 5000 + tax 9000 - discount 10000 - marketer
                     ' 0 = 104000, before dividing by the scale.
-                    summaryRow.Item(sumColumnName) = ((CDec(grossTotal) + serviceCharge + taxAmount - discountTotal - marketerAmount) / cdaf16d731dbf4e360a6a17c02e426fdf.cb463beca1b2edf3c745ffcce5cd6fd6c).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733)) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & cdaf16d731dbf4e360a6a17c02e426fdf.c998d76ccbe7ef771929c897be9ce89f5
+                    summaryRow.Item(sumColumnName) = ((CDec(grossTotal) + serviceCharge + taxAmount - discountTotal - marketerAmount) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733)) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
                     table.Rows.Add(summaryRow)
 
                     dgv.DataSource = table
                     LanviRa.PrintDGV.NotPrintDateTime = ca250e6834006d72deb11775db2152d53.c802f1660569e70c9d397a2bad8a40098
                     LanviRa.PrintDGV.datagrid = dgv
-                    LanviRa.PrintDGV._thePrintType = cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119
+                    LanviRa.PrintDGV._thePrintType = PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119
                     LanviRa.PrintDGV.QR = ca250e6834006d72deb11775db2152d53.caeb0edb53ae25a7d63c45f81d1d823eb
                     LanviRa.PrintDGV.Barcode = ca250e6834006d72deb11775db2152d53.c22615b697522c73298e24732080ee814
                     LanviRa.PrintDGV.BespokenShow = ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9
-                    LanviRa.PrintDGV.MyStoreName = cdaf16d731dbf4e360a6a17c02e426fdf.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
-                    LanviRa.PrintDGV.PrinterName = cdaf16d731dbf4e360a6a17c02e426fdf.c3edb50a06be11675a7364baef75dd2fd
-                    LanviRa.PrintDGV.PriceUnitTopic = cdaf16d731dbf4e360a6a17c02e426fdf.c998d76ccbe7ef771929c897be9ce89f5
+                    LanviRa.PrintDGV.MyStoreName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
+                    LanviRa.PrintDGV.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
+                    LanviRa.PrintDGV.PriceUnitTopic = PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
 
                     LanviRa.PrintDGV.FullName = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c9360b7c89229d16590c1d62134467087
                     LanviRa.PrintDGV.FatherName = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c394462c5e911b0ea3c31e91d281bdcd3
@@ -703,9 +703,9 @@ Namespace A
                 c886108f11b68c9c2f6e92a8a2f4f04a4 = True
             Catch ex As Exception
                 ' Any failure, including a missing place index or an overflow, is reported through
-                ' ccd5c6d0ee66f41f660f8bff5b71d43a4 and turns the result into False.
+                ' WriteErrorLog and turns the result into False.
                 ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850445)
-                cdaf16d731dbf4e360a6a17c02e426fdf.ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                PosDatabase.WriteErrorLog(ex, True)
                 c886108f11b68c9c2f6e92a8a2f4f04a4 = False
             End Try
 

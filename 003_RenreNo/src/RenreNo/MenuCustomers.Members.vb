@@ -680,7 +680,7 @@ Namespace RenreNo
         Private Const ConstVBnd As String = "}"
 
         ''' <summary>The price of an order row's goods (GetOrderItems: the order module's lines): the order module's price total.</summary>
-        Private Shared Function SellPrice(ByVal items As cdaf16d731dbf4e360a6a17c02e426fdf.cbc0d9a2874d029e4ebea6f60b0db0586(), ByVal discount As Short, ByRef tax As ULong, ByRef discountAmount As ULong, ByVal a As Integer, ByVal b As Integer, ByVal c As Integer, ByVal d As Integer, ByVal f As Integer) As Object
+        Private Shared Function SellPrice(ByVal items As PosDatabase.OrderLine(), ByVal discount As Short, ByRef tax As ULong, ByRef discountAmount As ULong, ByVal a As Integer, ByVal b As Integer, ByVal c As Integer, ByVal d As Integer, ByVal f As Integer) As Object
             Return c52080fed7a06549a293eb622e8e3a48a.ceb2e34883dc6af3cd781b8ae564be5fe(items, discount, tax, discountAmount, a, b, c, d, f)
         End Function
 

@@ -1,5 +1,5 @@
 Namespace A
-    Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+    Partial Module PosDatabase
         ''' <summary>
         ''' Builds and runs the query for the current document mode. Mode is ByRef, so the caller
         ''' gets back the mode whose query produced the returned table. Only a bill Guid can make it

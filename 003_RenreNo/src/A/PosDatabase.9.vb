@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.IO
 
 Namespace A
-    Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+    Partial Module PosDatabase
         Public c84d22eb647bbe605e4c7512df19a7fe7 As String
 
         ''' <summary>
@@ -14,7 +14,7 @@ Namespace A
             Try
                 ' Returning from inside the Using block still disposes the connection, so the
                 ' early Return False below leaves nothing open.
-                Using conn As New System.Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+                Using conn As New System.Data.SqlClient.SqlConnection(BaseConnectionString)
                     Dim cmd As New SqlCommand
                     cmd.Connection = conn
                     cmd.CommandType = CommandType.Text
@@ -25,15 +25,15 @@ Namespace A
                         ex.Source = "Modul.SaveTaxCollectDataSettings"
                         ' False here marks the connection-failure path. Later failures pass True,
                         ' and they do not set the message fields.
-                        ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                        WriteErrorLog(ex, False)
                         ' This flag records whether the database could be reached. It is set True
                         ' as soon as Open succeeds, before the update runs, so it stays True if
                         ' the update itself throws.
                         c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                        c820c38a5b4dac15146bdc167f751d2a8 = "Fehler"
-                        c54cb8bc00127ea3d2c4ba48fc09a9824 = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
+                        DbFailureTitle = "Fehler"
+                        DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
-                        cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
+                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
                         Return False
                     End Try
 
@@ -84,7 +84,7 @@ Namespace A
                 Return True
             Catch ex As Exception
                 ex.Source = "Modul.SaveTaxCollectDataSettings"
-                ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                WriteErrorLog(ex, True)
                 Return False
             End Try
 
@@ -96,7 +96,7 @@ Namespace A
         ''' </summary>
         Public Function c978bd6be71822bfb1469c600e9921962(cardData As String, signature As System.Drawing.Image, watchReaderId As Integer, codeReaderId As Integer, printerId As Integer, isHouse As Boolean, id As ULong)
             Try
-                Using conn As New System.Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+                Using conn As New System.Data.SqlClient.SqlConnection(BaseConnectionString)
                     Dim cmd As New SqlCommand
                     cmd.Connection = conn
                     cmd.CommandType = CommandType.Text
@@ -105,12 +105,12 @@ Namespace A
                         conn.Open()
                     Catch ex As Exception
                         ex.Source = "Modul.SaveTaxCollectDataSettings"
-                        ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                        WriteErrorLog(ex, False)
                         c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                        c820c38a5b4dac15146bdc167f751d2a8 = "Fehler"
-                        c54cb8bc00127ea3d2c4ba48fc09a9824 = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
+                        DbFailureTitle = "Fehler"
+                        DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
-                        cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
+                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
                         Return False
                     End Try
 
@@ -157,7 +157,7 @@ Namespace A
                 Return True
             Catch ex As Exception
                 ex.Source = "Modul.SaveTaxCollectDataSettings"
-                ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                WriteErrorLog(ex, True)
                 Return False
             End Try
 
@@ -169,7 +169,7 @@ Namespace A
         ''' </summary>
         Public Function cd48adac2b90afea59f9efd3e2d945147(cardData As String, signature As System.Drawing.Image, isHouse As Boolean, id As ULong, toreboxImage As System.Drawing.Image)
             Try
-                Using conn As New System.Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+                Using conn As New System.Data.SqlClient.SqlConnection(BaseConnectionString)
                     Dim cmd As New SqlCommand
                     cmd.Connection = conn
                     cmd.CommandType = CommandType.Text
@@ -178,12 +178,12 @@ Namespace A
                         conn.Open()
                     Catch ex As Exception
                         ex.Source = "Modul.SaveTaxCollectDataSettings"
-                        ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                        WriteErrorLog(ex, False)
                         c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                        c820c38a5b4dac15146bdc167f751d2a8 = "Fehler"
-                        c54cb8bc00127ea3d2c4ba48fc09a9824 = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
+                        DbFailureTitle = "Fehler"
+                        DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
-                        cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
+                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
                         Return False
                     End Try
 
@@ -234,7 +234,7 @@ Namespace A
                 Return True
             Catch ex As Exception
                 ex.Source = "Modul.SaveTaxCollectDataSettings"
-                ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                WriteErrorLog(ex, True)
                 Return False
             End Try
 

@@ -13,7 +13,7 @@ Imports System.Drawing.Imaging
 Imports CalraRel
 
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
     ''' <summary>
     ''' Records a customer's debt payment through the PayCustomerDebts procedure, sends an HTML
     ''' summary on for display and returns the result table. Any failure returns Nothing.
@@ -25,9 +25,9 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Dim PayList As List(Of RenreNo.Payment) = request.c95e0841ff1ec644df3f14e79b23bd706.ToList()
             ' The list is sorted before IDs is built and then written back to the request. Both
             ' the procedure and the caller see this order.
-            PayList.Sort(AddressOf cd2e9766242ace81bc055002b9113bc40)
-            PayList.Sort(AddressOf cceaa6e69f63c94ad9841e00f9319ac82)
-            PayList.Sort(AddressOf c13cea4ceebd0c841db9b7287f94db1c8)
+            PayList.Sort(AddressOf CompareByDueDate)
+            PayList.Sort(AddressOf CompareByTransDate)
+            PayList.Sort(AddressOf CompareByReceivedDate)
             request.c95e0841ff1ec644df3f14e79b23bd706 = PayList.ToArray
             Dim IDs As String = ""
             Dim _drecievedcash As String
@@ -97,18 +97,18 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     End If
                     ' A missing or empty nested list makes the slot hold the item's single value
                     ' instead. Only the nested branch adds to _sum.
-                    If request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c4fe38c36b4a34ee728fa4f177ee9a9f1 Is Nothing OrElse request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c4fe38c36b4a34ee728fa4f177ee9a9f1.Count = 0 Then
+                    If request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras Is Nothing OrElse request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Count = 0 Then
                         Debtsamount &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).ccc897a05e559c6e9c349ba57accc34e7
                     Else
-                        For x = 0 To CInt(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c4fe38c36b4a34ee728fa4f177ee9a9f1.Count) - 1
+                        For x = 0 To CInt(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Count) - 1
                             ' With numeric values this packs two numbers into one: 7 and 2 give
                             ' 2000007. The first value must stay below 1000000 for the two to stay
                             ' apart.
-                            Debtsamount &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c4fe38c36b4a34ee728fa4f177ee9a9f1.Item(x).cf03123dbbd2b4275a21e6ec61fd22c1f + (request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c4fe38c36b4a34ee728fa4f177ee9a9f1.Item(x).c83119401d76c7a3282d13337baf97b16 * 1000000)
+                            Debtsamount &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).cf03123dbbd2b4275a21e6ec61fd22c1f + (request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).c83119401d76c7a3282d13337baf97b16 * 1000000)
                             ' _sum is never reset between items. Nested amounts of every earlier
                             ' item carry forward into the received cash of later items.
-                            _sum += request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c4fe38c36b4a34ee728fa4f177ee9a9f1.Item(x).c8012ba37c00135587bd4ed34b066ec53
-                            If x < request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1 Then
+                            _sum += request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).RawQuantity
+                            If x < request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Count - 1 Then
                                 Debtsamount += " & "
                             End If
                         Next
@@ -116,17 +116,17 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 
                     _dvcode &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cc7ce115fb498d6b9f8f53f7b91ded952
                     tarikh &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cb9535d08c14ab1c18cbea675552290fb
-                    _dbcode &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cb790b4a58caf5f7e93b265c74d4ac9dc
-                    refferenceid &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c45db667cf78ba2e785500ef4edb23d51
+                    _dbcode &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).TaxRate
+                    refferenceid &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).GoodsCode
                     orz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cf7a6366434bf996f0c01b7c276b8a1e1
                     ' Received cash per item is its own amount plus the running _sum. Example:
                     ' item one has its own 100 and nested amounts 10 and 20, giving 130. Item two
                     ' has its own 50 and no nested list, giving 80.
-                    _drecievedcash &= CDec(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c8012ba37c00135587bd4ed34b066ec53) + _sum
+                    _drecievedcash &= CDec(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).RawQuantity) + _sum
                     ' The sign flips when the value also sent as @OpUserIDAtStation is 6 or 8.
                     ' Example: 6 with an item value of 500 writes -500 into the slot.
                     paybilltpid &= If(request.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or request.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1) * request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c83119401d76c7a3282d13337baf97b16
-                    rrnzz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).ce5122452945ece573e2154fd5fda97f8
+                    rrnzz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).DiscountRate
                     descz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cf7ab7a87a53ca1e9d531e274dd74e8d6
                 Next
                 _dvcode += "]"
@@ -154,7 +154,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             End If
             Dim dt1 As New DataTable
             ' The connection and the command each allow 60 seconds.
-            Using sqlConnection As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & "; Connect Timeout=60")
+            Using sqlConnection As New SqlConnection(BaseConnectionString & "; Connect Timeout=60")
                 Dim command As New SqlCommand
                 command.Connection = sqlConnection
                 command.CommandTimeout = 60
@@ -163,11 +163,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     sqlConnection.Open()
                 Catch ex As Exception
                     ex.Source = "59888"
-                    ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                    WriteErrorLog(ex, False)
                     c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                    c820c38a5b4dac15146bdc167f751d2a8 = "بدی های مشتری"
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = "خطایی در اتصال به پایگاه داده رخ داده است. لطفا با پشتیبانی نرم افزار تماس بگیرید."
-                    cb98d0a53e429ddd0d3a1093b1542c747 = vbCritical + vbQuestion + vbMsgBoxRtlReading
+                    DbFailureTitle = "بدی های مشتری"
+                    DbFailureMessage = "خطایی در اتصال به پایگاه داده رخ داده است. لطفا با پشتیبانی نرم افزار تماس بگیرید."
+                    DbFailureStyle = vbCritical + vbQuestion + vbMsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' The flag turns True as soon as the connection opens. It stays True if the
@@ -286,7 +286,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             ' Any later failure, including one in the summary step, is logged under this source
             ' and ends with Nothing.
             ex.Source = "PayCustomerDebts"
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
             Return Nothing
         End Try
     End Function

@@ -1,5 +1,5 @@
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 
 #Region "Accounting"
 
@@ -108,7 +108,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
         Public PayDetails As List(Of PayDetail)
         Public BarcodeText As String
         Public TaxCode As String
-        Public Stocks As List(Of cb93564a4843bbe97567f6c61ae2a5622)
+        Public Stocks As List(Of CatalogGood)
         Public ItemTypeID As Integer
         Public UnitID As Integer
         Public UnitTitle As String
@@ -268,7 +268,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
         Public Price As Decimal
         Public Discount As Decimal
         Public PayDetails() As PayDetail
-        Public Stocks() As cb93564a4843bbe97567f6c61ae2a5622
+        Public Stocks() As CatalogGood
         Public PayDetailsList As List(Of PayDetail)
         Public Notes As List(Of String)
         Public StockIDs As List(Of Integer)

@@ -21,20 +21,20 @@ Imports Microsoft.VisualBasic.CompilerServices
 
 
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 
     ''' <summary>
     ''' This loads one row set, chosen by the integer argument, into the shared fields of
     ''' c023333df693caa66dc057ed189c51109, c52080fed7a06549a293eb622e8e3a48a and a PictureBox. It
     ''' returns True only when every row is read without an exception and passes all the checks at
-    ''' the end of the loop. On the early False returns, c54cb8bc00127ea3d2c4ba48fc09a9824 holds the
+    ''' the end of the loop. On the early False returns, DbFailureMessage holds the
     ''' message.
     ''' </summary>
     Public Function cd65fb623d8f0ed1325f5490495a62650(ceb4d1a3e9302b153fbb6acc98fe426ea As Integer) As Boolean
         Try
             Dim dataTable As DataTable = New DataTable
             ' The integer argument is appended as text to the end of the connection string.
-            Using connection As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776226) & ceb4d1a3e9302b153fbb6acc98fe426ea)
+            Using connection As New SqlConnection(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776226) & ceb4d1a3e9302b153fbb6acc98fe426ea)
                 Dim command As New SqlCommand
                 command.Connection = connection
                 command.CommandType = CommandType.Text
@@ -46,13 +46,13 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     connection.Open()
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780722)
-                    ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                    WriteErrorLog(ex, False)
                     c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                    c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+                    DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+                    DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                     ' Critical (16) Or Question (32) gives 48, which is the value of
                     ' MsgBoxStyle.Exclamation. MsgBoxRtlReading adds right-to-left text.
-                    cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     Return False
                 End Try
                 ' This flag is set as soon as Open succeeds. It stays True even if the query, the
@@ -63,13 +63,13 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 Dim filledRows As Integer = adapter.Fill(dataTable)
                 ' The connection is closed before the rows are processed. Everything below works
                 ' only on the filled DataTable. The separate lookups further down open their own
-                ' access through c6594cf35bc6615903a9682f103a0e9ec.
+                ' access through RunSqlText.
                 connection.Close()
             End Using
             ' An empty result sets its own message and returns False. The connection flag above is
             ' still True at this point.
             If dataTable.Rows.Count = 0 Then
-                c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780784)
+                DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780784)
                 Return False
             End If
             ' Every row is copied into the same shared fields, so with several rows the last row's
@@ -346,7 +346,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                         imageFileName = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276978)
                     End If
                     Using fs = New FileStream(AppDomain.CurrentDomain.BaseDirectory + imageFileName, FileMode.Open)
-                        c56cc403e9df808791aa2507d7deb4d73.cc8f6e0ce54692f324f7ed9c9ebf1b355.c8522b16164602bf2741ca0e03f9d7d01.PictureBox1.Image = Image.FromStream(fs)
+                        MainWindowAccess.ProgramWindows.PictureScreen.PictureBox1.Image = Image.FromStream(fs)
                     End Using
                 End If
 
@@ -445,7 +445,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 ' the flag is False. These checks run after this row's values are already in the
                 ' session, so on a False return those values stay in place.
                 If c023333df693caa66dc057ed189c51109.ca433944a56d0e94dda724a9c944f26ce And Not cd80b15535a16ac00845477cae41434dd() Then
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781859)
+                    DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781859)
                     Return False
                 End If
 
@@ -458,7 +458,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     ' A null column returns with its own message before the elapsed arithmetic
                     ' runs.
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781890)) Is DBNull.Value Then
-                        c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781907)
+                        DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781907)
                         Return False
                     Else
                         ' The elapsed count is (year field − 1395) × 365 + day field, minus the
@@ -469,7 +469,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                         ' counts as exactly 365 units, whatever its real length. Text that is not
                         ' numeric throws, and the outer Catch returns False.
                         If ((CType(currentDate.c2939aa244b723c09ae07d7ece6714541, Double) - 1395) * 365 + currentDate.cf06c65870e124e8d55b03a619970d21d) - CType(System.Text.Encoding.UTF8.GetString(CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781890)), Byte())), Double) > c023333df693caa66dc057ed189c51109.cfbe5eee2069166c67ee92fcb658666b7 Then
-                            c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781952)
+                            DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781952)
                             Return False
                         End If
                     End If
@@ -477,7 +477,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     ' column returns before reaching this line.
                     c023333df693caa66dc057ed189c51109.c4ae06e71e039902cae25c42ade04c282 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781890)), Byte())
                 ElseIf c023333df693caa66dc057ed189c51109.c0698b333c7b12e72217d433a053d025e AndAlso Not c9fcf97eda4fdd301bc99fada7682fffa() Then
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(782007)
+                    DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(782007)
                     Return False
                 End If
 
@@ -487,7 +487,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Return True
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(782034)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
             Return False
         End Try
     End Function

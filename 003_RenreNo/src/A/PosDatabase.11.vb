@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 
 #Region "Data.DataSetAPI"
 #End Region
@@ -13,9 +13,9 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             ' Clearing the message first lets the caller tell the two failures apart. Nothing with
             ' a message means the connection could not be opened. Nothing with an empty message
             ' means the query itself failed.
-            c54cb8bc00127ea3d2c4ba48fc09a9824 = ""
+            DbFailureMessage = ""
             Dim table As DataTable = New DataTable
-            Using conn As SqlClient.SqlConnection = New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & myConnectionDB)
+            Using conn As SqlClient.SqlConnection = New SqlClient.SqlConnection(BaseConnectionString & myConnectionDB)
                 Dim command As SqlCommand
                 command = New SqlCommand
                 command.Connection = conn
@@ -31,9 +31,9 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     ex.Source = myPrgName & ": 326"
                     LogError(ex, False)
                     ActivationClass.IsConnected = False
-                    c820c38a5b4dac15146bdc167f751d2a8 = msgTitle
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = msgNoConnection2
-                    cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    DbFailureTitle = msgTitle
+                    DbFailureMessage = msgNoConnection2
+                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     ' Returning inside Using still disposes the connection.
                     Return Nothing
                 End Try
@@ -118,11 +118,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     ''' </summary>
     Public Function GetProductPeriod1Ver16New(ByVal top As Integer, ByVal pageIndex As Integer, ByVal cabangId As Integer, ByVal kategoriId As Integer, ByVal merekId As Integer, ByVal showAll As Boolean, ByVal noLimit As Boolean, ByVal barcode As Object, ByVal banyakUnit As Integer, Optional ByVal initialFilter As Integer = 0, Optional ByVal initialFom As Integer = 0, Optional ByVal orderId As Integer = 0, Optional ByVal custId As Integer = -1, Optional ByVal soProductId As Integer = -1) As DataTable
         Try
-            c54cb8bc00127ea3d2c4ba48fc09a9824 = ""
+            DbFailureMessage = ""
             Dim table As DataTable = New DataTable
             ' Disposal is in the Finally below, so the early Return on a failed open still
             ' releases the connection.
-            Dim conn As SqlClient.SqlConnection = New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & myConnectionDB)
+            Dim conn As SqlClient.SqlConnection = New SqlClient.SqlConnection(BaseConnectionString & myConnectionDB)
             Try
                 Dim command As SqlCommand
                 command = New SqlCommand
@@ -135,9 +135,9 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     ex.Source = myPrgName & ": 399"
                     LogError(ex, False)
                     ActivationClass.IsConnected = False
-                    c820c38a5b4dac15146bdc167f751d2a8 = msgTitle
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = msgNoConnection2
-                    cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    DbFailureTitle = msgTitle
+                    DbFailureMessage = msgNoConnection2
+                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ActivationClass.IsConnected = True

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports RenreNo
 
 Namespace A
-    Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+    Partial Module PosDatabase
 
         ''' <summary>
         ''' Saves one bill payment through set_PaymentBill and returns the procedure's result set.
@@ -12,9 +12,9 @@ Namespace A
         Function c38d255d908ebed848e2158b59d72fce6(ByVal billInfo As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
             Try
 
-                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.c45db667cf78ba2e785500ef4edb23d51 < y.c45db667cf78ba2e785500ef4edb23d51)
+                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.GoodsCode < y.GoodsCode)
                 billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.c83119401d76c7a3282d13337baf97b16 < y.c83119401d76c7a3282d13337baf97b16)
-                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.ce5122452945ece573e2154fd5fda97f8 < y.ce5122452945ece573e2154fd5fda97f8)
+                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.DiscountRate < y.DiscountRate)
 
                 Dim dueDates = ""
                 Dim rrns = ""
@@ -40,14 +40,14 @@ Namespace A
 
                     End If
 
-                    rrns &= item.c45db667cf78ba2e785500ef4edb23d51
+                    rrns &= item.GoodsCode
                     dueDates &= item.c83119401d76c7a3282d13337baf97b16
-                    portions &= item.c8012ba37c00135587bd4ed34b066ec53
-                    descriptions &= item.cb790b4a58caf5f7e93b265c74d4ac9dc
-                    accounts &= item.ce5122452945ece573e2154fd5fda97f8
+                    portions &= item.RawQuantity
+                    descriptions &= item.TaxRate
+                    accounts &= item.DiscountRate
                     paidFlags &= item.ccc897a05e559c6e9c349ba57accc34e7
 
-                    total = total + (CDec(item.c8012ba37c00135587bd4ed34b066ec53) * item.c83119401d76c7a3282d13337baf97b16)
+                    total = total + (CDec(item.RawQuantity) * item.c83119401d76c7a3282d13337baf97b16)
 
                     itemIndex += 1
 
@@ -86,7 +86,7 @@ Namespace A
                 ' The timeout text is appended directly, so the stored connection string must
                 ' already end with ";". This 1000-second limit covers opening only; the command
                 ' has its own 60-second limit.
-                Using connection As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & "Connection Timeout=1000;")
+                Using connection As New SqlConnection(BaseConnectionString & "Connection Timeout=1000;")
 
                     Dim command As New SqlCommand
                     command.Connection = connection
@@ -99,13 +99,13 @@ Namespace A
                         connection.Open()
                     Catch ex As Exception
                         ex.Source = "PaymentBill_Set"
-                        ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                        WriteErrorLog(ex, False)
                         ' The caller is expected to show these title, text and style values, since
                         ' this method returns Nothing without displaying anything.
                         c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                        c820c38a5b4dac15146bdc167f751d2a8 = "خطای سرور"
-                        c54cb8bc00127ea3d2c4ba48fc09a9824 = "متاسفانه در برقراری ارتباط با سرور خطایی رخ داده است لطفا مجددا تست کنید"
-                        cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                        DbFailureTitle = "خطای سرور"
+                        DbFailureMessage = "متاسفانه در برقراری ارتباط با سرور خطایی رخ داده است لطفا مجددا تست کنید"
+                        DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
 
                         Return Nothing
 
@@ -208,7 +208,7 @@ Namespace A
                 ex.Source = "set_PaymentBill"
                 ' Any failure after the connection check is logged here, and no user message
                 ' fields are set.
-                ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                WriteErrorLog(ex, True)
                 Return Nothing
             End Try
 

@@ -3,7 +3,7 @@ Imports SergeUtils
 
 Imports System.Data.Common
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 
     ''' <summary>
     ''' Builds delimited text from the order's items and payments, runs a stored procedure with it
@@ -39,7 +39,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Dim noPayType7 As Boolean
             Dim payType4Amount, payType2Amount As ULong
             Dim paymentsText As String
-            Dim item As cbc0d9a2874d029e4ebea6f60b0db0586
+            Dim item As OrderLine
             Dim discountAmount As Integer
 
             Dim i, j As Integer
@@ -60,7 +60,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     itemNotes += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
                     itemCodes += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
                 End If
-                itemIds &= item.c45db667cf78ba2e785500ef4edb23d51
+                itemIds &= item.GoodsCode
                 unitIds &= item.cf7a6366434bf996f0c01b7c276b8a1e1
                 ' Quantities are negated for order types 6 and 8. Any new order type that should
                 ' count as negative must be added to this test.
@@ -77,29 +77,29 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     Next
                 End If
 
-                prices &= item.c8012ba37c00135587bd4ed34b066ec53 + discountAmount
-                If Not item.c4fe38c36b4a34ee728fa4f177ee9a9f1 Is Nothing Then
-                    For j = 0 To item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1
-                        If (item.c4fe38c36b4a34ee728fa4f177ee9a9f1(j).cf03123dbbd2b4275a21e6ec61fd22c1f = 0) Then
-                            extraIds += item.c4fe38c36b4a34ee728fa4f177ee9a9f1(j).c21565bcf91979e43559d6cc23a794a38
+                prices &= item.RawQuantity + discountAmount
+                If Not item.LineExtras Is Nothing Then
+                    For j = 0 To item.LineExtras.Count - 1
+                        If (item.LineExtras(j).cf03123dbbd2b4275a21e6ec61fd22c1f = 0) Then
+                            extraIds += item.LineExtras(j).c21565bcf91979e43559d6cc23a794a38
                         Else
                             ' Packs the extra's id and quantity into one number as id + quantity *
                             ' 1000000. For example, id 25 with quantity 2 gives 2000025. The two
                             ' parts stay separable only while the id is below 1000000.
-                            extraIds &= item.c4fe38c36b4a34ee728fa4f177ee9a9f1(j).cf03123dbbd2b4275a21e6ec61fd22c1f + (item.c4fe38c36b4a34ee728fa4f177ee9a9f1(j).c83119401d76c7a3282d13337baf97b16 * 1000000)
+                            extraIds &= item.LineExtras(j).cf03123dbbd2b4275a21e6ec61fd22c1f + (item.LineExtras(j).c83119401d76c7a3282d13337baf97b16 * 1000000)
                         End If
                         ' As with options, the inner token appears only between extras, never
                         ' after the last one.
-                        If (j < item.c4fe38c36b4a34ee728fa4f177ee9a9f1.Count - 1) Then
+                        If (j < item.LineExtras.Count - 1) Then
                             extraIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
                         End If
                     Next
                 End If
                 itemNotes &= item.cc7ce115fb498d6b9f8f53f7b91ded952
-                itemTags &= item.cb790b4a58caf5f7e93b265c74d4ac9dc
+                itemTags &= item.TaxRate
                 itemFlags &= item.cb9535d08c14ab1c18cbea675552290fb
-                itemCodes &= item.ce5122452945ece573e2154fd5fda97f8
-                orderTotal = System.Convert.ToInt64(orderTotal + (item.c8012ba37c00135587bd4ed34b066ec53 + discountAmount) * item.c83119401d76c7a3282d13337baf97b16)
+                itemCodes &= item.DiscountRate
+                orderTotal = System.Convert.ToInt64(orderTotal + (item.RawQuantity + discountAmount) * item.c83119401d76c7a3282d13337baf97b16)
                 itemCount += 1
             Next
 
@@ -142,7 +142,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 
             Dim resultTable As New DataTable()
             ' Using disposes the connection even when an exception leaves this block.
-            Using connection As New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+            Using connection As New SqlClient.SqlConnection(BaseConnectionString)
                 Dim command As New SqlClient.SqlCommand()
                 command.Connection = connection
                 Dim adapter As New SqlClient.SqlDataAdapter(command)
@@ -153,11 +153,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     connection.Open()
                 Catch openError As Exception
                     openError.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779098)
-                    ccd5c6d0ee66f41f660f8bff5b71d43a4(openError, False)
+                    WriteErrorLog(openError, False)
                     c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                    c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-                    cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+                    DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' The flag is set True only once the connection has opened.
@@ -216,7 +216,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             ca0f03721b8a04b8bd6171bb47658feaa = resultTable
         Catch generalError As Exception
             generalError.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779154)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(generalError, True)
+            WriteErrorLog(generalError, True)
             Return Nothing
         End Try
     End Function

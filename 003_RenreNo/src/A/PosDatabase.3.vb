@@ -8,7 +8,7 @@ Imports System.Drawing.Text
 Imports RenreNo
 
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 
     ''' <summary>
     ''' Runs the bill-saving stored procedure and returns its first result set as a table. Every
@@ -54,7 +54,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 paymentList &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & payments(i).PayTypeID
             Next
             Dim resultTable = New DataTable
-            Using connection = New SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+            Using connection = New SqlConnection(BaseConnectionString)
                 Dim command = New SqlCommand
                 command.Connection = connection
                 Dim adapter = New SqlDataAdapter(command)
@@ -62,7 +62,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 ' logged with False as the second argument, the status flag is cleared, and a
                 ' right-to-left exclamation warning is staged in the module fields.
                 Try : connection.Open() : Catch ex As Exception
-                    ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778164) : LogError(ex, False) : c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False : c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478) : c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151) : cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation : Return Nothing : End Try
+                    ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778164) : LogError(ex, False) : c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False : DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478) : DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151) : DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation : Return Nothing : End Try
                 ' Set only after a successful open. It stays True even if the procedure call below
                 ' later fails.
                 c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True

@@ -1,9 +1,9 @@
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 
    Function c911221b5dbc6ecb3bed62756e0fa295f()
       Try
-         Using sqlDBConnection As New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+         Using sqlDBConnection As New SqlClient.SqlConnection(BaseConnectionString)
             Dim sqlCMDData As New SqlClient.SqlCommand
             sqlCMDData.Connection = sqlDBConnection
             sqlCMDData.CommandType = CommandType.Text
@@ -11,10 +11,10 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                sqlDBConnection.Open()
             Catch ex As Exception
                ex.Source = "51"
-               ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+               WriteErrorLog(ex, False)
                c518fdda526f67d938754596dccdaff75 = False
-               c820c38a5b4dac15146bdc167f751d2a8 = "กระบบงานขัดข้อง" : c54cb8bc00127ea3d2c4ba48fc09a9824 = "การเชื่อมต่อฐานข้อมูลผิดปกติ"
-               cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+               DbFailureTitle = "กระบบงานขัดข้อง" : DbFailureMessage = "การเชื่อมต่อฐานข้อมูลผิดปกติ"
+               DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
                Return False
             End Try
 
@@ -77,14 +77,14 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
          Return True
       Catch ex As Exception
          ex.Source = "60"
-         ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+         WriteErrorLog(ex, True)
          Return False
       End Try
 
    End Function
    Function cbf54755f302dab7bc30eda2772c6cd86(imageMenuData As Byte()) As Boolean
       Try
-         Using sqlDBConnection As New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+         Using sqlDBConnection As New SqlClient.SqlConnection(BaseConnectionString)
             Dim sqlCMDData As New SqlClient.SqlCommand
             sqlCMDData.Connection = sqlDBConnection
             sqlCMDData.CommandType = CommandType.Text
@@ -92,7 +92,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                sqlDBConnection.Open()
             Catch ex As Exception
                ex.Source = "115"
-               ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+               WriteErrorLog(ex, False)
                c518fdda526f67d938754596dccdaff75 = False
                Return False
             End Try
@@ -108,7 +108,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
          Return True
       Catch ex As Exception
          ex.Source = "143"
-         ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+         WriteErrorLog(ex, True)
          Return False
       End Try
 
@@ -119,7 +119,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
    End Function
    Function c323276da47703481ff04cef02513d200(receiptConfig As cc2aa9167a7277b032344013d5c79a2e5) As Boolean
       Try
-         Using sqlDBConnection As New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+         Using sqlDBConnection As New SqlClient.SqlConnection(BaseConnectionString)
             Dim sqlCMDData As New SqlClient.SqlCommand
             sqlCMDData.Connection = sqlDBConnection
             sqlCMDData.CommandType = CommandType.Text
@@ -127,10 +127,10 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                sqlDBConnection.Open()
             Catch ex As Exception
                ex.Source = "174"
-               ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+               WriteErrorLog(ex, False)
                c518fdda526f67d938754596dccdaff75 = False
-               c820c38a5b4dac15146bdc167f751d2a8 = "กระบบงานขัดข้อง" : c54cb8bc00127ea3d2c4ba48fc09a9824 = "การเชื่อมต่อฐานข้อมูลผิดปกติ"
-               cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+               DbFailureTitle = "กระบบงานขัดข้อง" : DbFailureMessage = "การเชื่อมต่อฐานข้อมูลผิดปกติ"
+               DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
                Return False
             End Try
 
@@ -181,7 +181,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
          Return True
       Catch ex As Exception
          ex.Source = "201"
-         ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+         WriteErrorLog(ex, True)
          Return False
       End Try
 

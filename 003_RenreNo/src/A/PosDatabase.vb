@@ -1,33 +1,33 @@
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 	''' <summary>
 	''' Base connection string for every helper in this module. The one-off helpers append text to
 	''' it and never change it.
 	''' </summary>
-	Public cf623d6385fab0d30c54f257f16a396e2 As String = My.Settings.ConnectionString
-	Public c820c38a5b4dac15146bdc167f751d2a8 As String
+	Public BaseConnectionString As String = My.Settings.ConnectionString
+	Public DbFailureTitle As String
 	''' <summary>
 	''' Message left for the screen after a failed connection. Helpers clear it at the start so a
 	''' later success does not leave an old failure text behind.
 	''' </summary>
-	Public c54cb8bc00127ea3d2c4ba48fc09a9824 As String
+	Public DbFailureMessage As String
 	''' <summary>
 	''' Dialog style set beside the title and message when a connection fails: Critical, Question
 	''' and right-to-left reading combined.
 	''' </summary>
-	Public cb98d0a53e429ddd0d3a1093b1542c747 As MsgBoxStyle
+	Public DbFailureStyle As MsgBoxStyle
 
 	''' <summary>
 	''' Has no declared return type. It returns True or False when returnTable is False, and a
 	''' DataTable or Nothing when it is True. Callers must cast according to the flag they passed.
 	''' </summary>
-	Public Function c6594cf35bc6615903a9682f103a0e9ec(ByVal sqlText As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True)
+	Public Function RunSqlText(ByVal sqlText As String, ByVal returnTable As Boolean, Optional ByVal openConnection As Boolean = True, Optional ByVal closeConnection As Boolean = True, Optional ByVal timeout As UInteger = 30, Optional ByVal extraOption As Boolean = False, Optional ByVal showError As Boolean = True)
 		Try
 			Dim cleanedSql As String = sqlText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776194), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(25083)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776197), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(168231)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776200), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(168268)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776203), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(168305)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776208), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(168345)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776211), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(168385)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776214), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(168365)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776217), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(168325)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776220), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(20714)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776223), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781))
-			c56cc403e9df808791aa2507d7deb4d73.cc8f6e0ce54692f324f7ed9c9ebf1b355.cd813224ffe2b4a2f3a6fee88353fa066.Cursor = Cursors.WaitCursor
-			c54cb8bc00127ea3d2c4ba48fc09a9824 = ""
+			MainWindowAccess.ProgramWindows.MainScreen.Cursor = Cursors.WaitCursor
+			DbFailureMessage = ""
 			Dim table As New DataTable
-			Dim connectionString As String = cf623d6385fab0d30c54f257f16a396e2
+			Dim connectionString As String = BaseConnectionString
 			Dim timeoutPart As String
 			' The default of 30 leaves the connection string as it is. Any other value appends a
 			' suffix followed by the number, so 90 adds the suffix and then "90".
@@ -51,8 +51,8 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 				Catch openEx As Exception
 					' This failure is not logged. It only sets the message, restores the cursor
 					' and returns False.
-					c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776243)
-					c56cc403e9df808791aa2507d7deb4d73.cc8f6e0ce54692f324f7ed9c9ebf1b355.cd813224ffe2b4a2f3a6fee88353fa066.Cursor = Cursors.Default
+					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776243)
+					MainWindowAccess.ProgramWindows.MainScreen.Cursor = Cursors.Default
 					Return False
 				End Try
 				command.CommandText = sqlText
@@ -60,12 +60,12 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 					Dim affected As Integer = command.ExecuteNonQuery()
 					' The cursor is reset before each normal return, because leaving the method
 					' ends the Using block.
-					c56cc403e9df808791aa2507d7deb4d73.cc8f6e0ce54692f324f7ed9c9ebf1b355.cd813224ffe2b4a2f3a6fee88353fa066.Cursor = Cursors.Default
+					MainWindowAccess.ProgramWindows.MainScreen.Cursor = Cursors.Default
 					Return True
 				Else
 					table = New DataTable
 					Dim rowCount As Integer = adapter.Fill(table)
-					c56cc403e9df808791aa2507d7deb4d73.cc8f6e0ce54692f324f7ed9c9ebf1b355.cd813224ffe2b4a2f3a6fee88353fa066.Cursor = Cursors.Default
+					MainWindowAccess.ProgramWindows.MainScreen.Cursor = Cursors.Default
 					If closeConnection And Not returnTable Then connection.Close()
 					Return table
 				End If
@@ -74,10 +74,10 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 			' Source is set so the log entry names this helper. showError decides whether the
 			' failure is also shown to the user.
 			ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776288)
-			ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, showError)
+			WriteErrorLog(ex, showError)
 			' When the message contains this text, the SQL text is logged as well, without being
 			' shown.
-			If ex.Message.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776311)) Then ccd5c6d0ee66f41f660f8bff5b71d43a4(New System.Exception(sqlText), False)
+			If ex.Message.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776311)) Then WriteErrorLog(New System.Exception(sqlText), False)
 			If returnTable = False Then
 				Return False
 			Else
@@ -91,9 +91,9 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 	''' </summary>
 	Public Function cd7aef1f0aa545dd60e71bc05ced7768e(ByVal primaryId As Integer, ByVal secondaryId As Integer)
 		Try
-			c54cb8bc00127ea3d2c4ba48fc09a9824 = ""
+			DbFailureMessage = ""
 			Dim table As New DataTable
-			Using connection As New Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+			Using connection As New Data.SqlClient.SqlConnection(BaseConnectionString)
 				Dim command As New SqlClient.SqlCommand
 				command.Connection = connection
 				Dim adapter As New SqlClient.SqlDataAdapter(command)
@@ -106,7 +106,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 				Try
 					connection.Open()
 				Catch openEx As Exception
-					c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776243)
+					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776243)
 					Return False
 				End Try
 				command.CommandText = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776382)
@@ -115,7 +115,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 			End Using
 		Catch ex As Exception
 			ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776407)
-			ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+			WriteErrorLog(ex, True)
 			Return Nothing
 		End Try
 	End Function
@@ -126,7 +126,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 	Public Function c7b2df992722c81c4be62eaaa86707be2(ByVal recordGuid As Guid) As DataTable
 		Try
 			Dim table As New DataTable
-			Using connection As New Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+			Using connection As New Data.SqlClient.SqlConnection(BaseConnectionString)
 				Dim command As New SqlClient.SqlCommand
 				command.Connection = connection
 				command.CommandType = CommandType.StoredProcedure
@@ -137,11 +137,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 					connection.Open()
 				Catch openEx As Exception
 					openEx.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776434)
-					ccd5c6d0ee66f41f660f8bff5b71d43a4(openEx, False)
+					WriteErrorLog(openEx, False)
 					c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-					c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-					c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-					cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
 					Return Nothing
 				End Try
 				' The flag is set to True only after the open succeeds, so it reflects the outcome
@@ -161,7 +161,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 			End Using
 		Catch ex As Exception
 			ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148855)
-			ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+			WriteErrorLog(ex, True)
 			Return Nothing
 		End Try
 	End Function
@@ -172,7 +172,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 	Public Function c6673edc5b6c82c7f3941168274b8cb36(ByVal recordId As Integer) As DataTable
 		Try
 			Dim table As New DataTable
-			Using connection As New Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+			Using connection As New Data.SqlClient.SqlConnection(BaseConnectionString)
 				Dim command As New SqlClient.SqlCommand
 				command.Connection = connection
 				command.CommandType = CommandType.StoredProcedure
@@ -181,11 +181,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 					connection.Open()
 				Catch openEx As Exception
 					openEx.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776518)
-					ccd5c6d0ee66f41f660f8bff5b71d43a4(openEx, False)
+					WriteErrorLog(openEx, False)
 					c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-					c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-					c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-					cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
 					Return Nothing
 				End Try
 				c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
@@ -199,7 +199,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 			Return table
 		Catch ex As Exception
 			ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776590)
-			ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+			WriteErrorLog(ex, True)
 			Return Nothing
 		End Try
 	End Function
@@ -211,7 +211,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 	Public Function cb9d9c2caeef0930cc00420834296587d(ByVal parentId As Integer, ByVal recordId As Integer) As DataTable
 		Try
 			Dim table As New DataTable
-			Using connection As New Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+			Using connection As New Data.SqlClient.SqlConnection(BaseConnectionString)
 				Dim command As New SqlClient.SqlCommand
 				command.Connection = connection
 				command.CommandType = CommandType.StoredProcedure
@@ -228,7 +228,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 			Return table
 		Catch ex As Exception
 			ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776691)
-			ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+			WriteErrorLog(ex, True)
 			Return Nothing
 		End Try
 	End Function
@@ -238,7 +238,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 	''' </summary>
 	Public Function cb1466141523dee6f1d98d252ec5fbe2a(ByVal recordId As Integer) As Boolean
 		Try
-			Using connection As New Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776724))
+			Using connection As New Data.SqlClient.SqlConnection(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776724))
 				Dim command As New SqlClient.SqlCommand
 				command.Connection = connection
 				command.CommandTimeout = 240
@@ -250,11 +250,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 					' are filled. The method returns False, so callers see the same result as for
 					' a failed execution.
 					openEx.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776747)
-					ccd5c6d0ee66f41f660f8bff5b71d43a4(openEx, False)
+					WriteErrorLog(openEx, False)
 					c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-					c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-					c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-					cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
 					Return False
 				End Try
 				c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
@@ -269,7 +269,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 			Return True
 		Catch ex As Exception
 			ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776811)
-			ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+			WriteErrorLog(ex, True)
 			Return False
 		End Try
 	End Function
@@ -279,7 +279,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 	''' </summary>
 	Public Function cbc0759ed2097651c284e872badcede75(ByVal recordId As Integer) As Boolean
 		Try
-			Using connection As New Data.SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776724))
+			Using connection As New Data.SqlClient.SqlConnection(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776724))
 				Dim command As New SqlClient.SqlCommand
 				command.CommandTimeout = 240
 				command.Connection = connection
@@ -288,11 +288,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 					connection.Open()
 				Catch openEx As Exception
 					openEx.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776846)
-					ccd5c6d0ee66f41f660f8bff5b71d43a4(openEx, False)
+					WriteErrorLog(openEx, False)
 					c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-					c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-					c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-					cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
 					Return False
 				End Try
 				c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
@@ -307,7 +307,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 			Return True
 		Catch ex As Exception
 			ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776879)
-			ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+			WriteErrorLog(ex, True)
 			Return False
 		End Try
 	End Function

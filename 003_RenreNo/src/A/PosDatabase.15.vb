@@ -1,7 +1,7 @@
 Imports System.Media
 Imports Newtonsoft.Json
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
     ''' <summary>
     ''' Being a Structure, assigning it copies every field, but the String and Image fields still
     ''' point at the same objects in both copies. A new instance has Nothing in both Strings and in
@@ -71,15 +71,15 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     End Structure
 
     Public Structure ca0773264a4507cbcacf396d41fa92580
-        Public c45db667cf78ba2e785500ef4edb23d51 As Integer
-        Public c8012ba37c00135587bd4ed34b066ec53 As ULong
-        Public ce5122452945ece573e2154fd5fda97f8 As Short
+        Public GoodsCode As Integer
+        Public RawQuantity As ULong
+        Public DiscountRate As Short
         Public c22615b697522c73298e24732080ee814 As String
     End Structure
     Public Structure ca325af99f1235b614350707ce0097186
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public c21565bcf91979e43559d6cc23a794a38 As String
-        Public c8012ba37c00135587bd4ed34b066ec53 As Integer
+        Public RawQuantity As Integer
         ''' <summary>
         ''' All four arrays start as Nothing. Copying the structure copies only the array
         ''' references, so an element written through one copy is seen through every other copy.
@@ -90,7 +90,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
         Public c035ba4b6238e29eb1d29be17428db963() As Integer
         Public cac5e634d03366e0242e3fd57414fa551 As Boolean
     End Structure
-    Public Structure ca65dba4a873775e0d9b05d0f693eb87d
+    Public Structure PrinterEntry
 
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public ce810042d2f46e70a040a1ac90d2421a2 As String
@@ -127,7 +127,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
         Public cac5e634d03366e0242e3fd57414fa551 As Object
     End Structure
 
-    Public Structure cb93564a4843bbe97567f6c61ae2a5622
+    Public Structure CatalogGood
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public c21565bcf91979e43559d6cc23a794a38 As String
         Public c27662d0eae721fc0bec2b0ca331e77a6 As String
@@ -181,7 +181,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     Public Structure ce4b2a8472bc66c676d71ee0f407d6406
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public c21565bcf91979e43559d6cc23a794a38 As String
-        Public c8012ba37c00135587bd4ed34b066ec53 As ULong
+        Public RawQuantity As ULong
     End Structure
     ''' <summary>
     ''' This structure carries about a hundred fields. Passed ByVal, all of them are copied on each

@@ -2,10 +2,10 @@ Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports SergeUtils
 Imports A.c1b57895ba0b67ae8de8e16d02e8326c4
-Imports CalraRel.cdaf16d731dbf4e360a6a17c02e426fdf
+Imports CalraRel.PosDatabase
 
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 #Region "al-osnaa"
 
     ''' <summary>
@@ -83,7 +83,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Next
         End If
     End Sub
-    Public c3ecb8cf420142604eb46f7edeeaa02ad() As c02724073370150834a4a7fa9c5d3efac
+    Public c3ecb8cf420142604eb46f7edeeaa02ad() As OrderLineExtra
     Public Sub cfb5bb372e5de15e959c735944dadd4dc(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
 
         Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824553), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
@@ -94,7 +94,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 c3ecb8cf420142604eb46f7edeeaa02ad(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(146933))
                 c3ecb8cf420142604eb46f7edeeaa02ad(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
                 ' A null value here defaults to 0.
-                c3ecb8cf420142604eb46f7edeeaa02ad(i22).c8012ba37c00135587bd4ed34b066ec53 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)))
+                c3ecb8cf420142604eb46f7edeeaa02ad(i22).RawQuantity = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)))
                 ' A null value here defaults to True, so a row without a stored flag is treated as
                 ' set.
                 c3ecb8cf420142604eb46f7edeeaa02ad(i22).cac5e634d03366e0242e3fd57414fa551 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value, True, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)))
@@ -116,7 +116,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 c78677a9b47d9574e3c0f6ad5b8ead252(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(575542))
                 c78677a9b47d9574e3c0f6ad5b8ead252(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
                 ' A null value here defaults to 0, the same rule as in the previous loader.
-                c78677a9b47d9574e3c0f6ad5b8ead252(i22).c8012ba37c00135587bd4ed34b066ec53 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)))
+                c78677a9b47d9574e3c0f6ad5b8ead252(i22).RawQuantity = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)))
                 ' A null value, or one that is empty after the Replace, gives Nothing rather than
                 ' an empty array, so readers must check for Nothing. Otherwise the text is split
                 ' on commas and each part goes through CInt, so "3,7,12" becomes {3, 7, 12}. A

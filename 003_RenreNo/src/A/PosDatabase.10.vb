@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
 
-    Public cf0760fec66ca385d6fa714ac7a6877c2 As Integer
+    Public CurrentDateNumber As Integer
 
     ''' <summary>
     ''' Saves a table either by bulk copy or through a data adapter. Returns True when the write
@@ -14,7 +14,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             If useBulkCopy = True Then
                 ' The connection string is the base string plus a fixed suffix. The adapter path
                 ' below uses the same one.
-                Using bulkCopy = New SqlBulkCopy(cf623d6385fab0d30c54f257f16a396e2 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818725))
+                Using bulkCopy = New SqlBulkCopy(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818725))
 
                     For Each column As DataColumn In table.Columns
                         ' Once any mapping is added, bulk copy sends only the mapped columns, so
@@ -33,7 +33,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     bulkCopy.WriteToServer(table)
                 End Using
             Else
-                Using cn As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818725))
+                Using cn As New SqlConnection(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818725))
 
                     Dim cmd As New SqlCommand
                     cmd.Connection = cn
@@ -65,12 +65,12 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             ' error keeps its raw text and is logged.
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818844)
             If ex.Message.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818867)) Then
-                c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780544)
+                DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780544)
             ElseIf ex.Message.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818918)) Then
-                c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818937)
+                DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(818937)
             Else
-                c54cb8bc00127ea3d2c4ba48fc09a9824 = ex.Message
-                ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+                DbFailureMessage = ex.Message
+                WriteErrorLog(ex, True)
             End If
 
             Return False
@@ -113,7 +113,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             End If
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819053)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
             Return False
         End Try
     End Function
@@ -127,7 +127,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Dim dt As New DataTable
             Dim idColumn As DataColumn = dt.Columns.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855), GetType(Long))
             dt.Columns.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(419))
-            Using cn As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819084))
+            Using cn As New SqlConnection(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819084))
                 Dim cmd As New SqlCommand
                 Dim da As New SqlDataAdapter(cmd)
                 cmd.Connection = cn
@@ -141,11 +141,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     cn.Open()
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819107)
-                    ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                    WriteErrorLog(ex, False)
                     c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                    c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-                    cb98d0a53e429ddd0d3a1093b1542c747 = vbCritical + vbMsgBoxRtlReading + MsgBoxStyle.Question
+                    DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+                    DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+                    DbFailureStyle = vbCritical + vbMsgBoxRtlReading + MsgBoxStyle.Question
                     Return Nothing
                 End Try
                 ' Set only after a successful open, so the flag reflects the latest attempt.
@@ -193,7 +193,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
         Catch ex As Exception
             ' Source gets the same string used as the procedure name above.
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819298)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
             Return Nothing
         End Try
     End Function
@@ -205,7 +205,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
     Public Function c64a683bd98338d27045ad84bbd1f6916(ByVal firstId As Integer, ByVal secondId As Integer, ByVal thirdId As Integer, ByVal text As String, ByVal fourthId As Integer, ByVal fifthId As Integer)
         Try
 
-            Using DbConn As New SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+            Using DbConn As New SqlConnection(BaseConnectionString)
                 Dim cm As New SqlCommand
                 cm.Connection = DbConn
                 cm.CommandType = CommandType.StoredProcedure
@@ -213,11 +213,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     DbConn.Open()
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819341)
-                    ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                    WriteErrorLog(ex, False)
                     c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                    c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-                    c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-                    cb98d0a53e429ddd0d3a1093b1542c747 = vbCritical + vbMsgBoxRtlReading + MsgBoxStyle.Question
+                    DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+                    DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+                    DbFailureStyle = vbCritical + vbMsgBoxRtlReading + MsgBoxStyle.Question
                     Return False
                 End Try
                 c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
@@ -227,7 +227,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 cm.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819384), SqlDbType.BigInt)
                 ' The module-level integer goes to a BigInt parameter, which always widens without
                 ' loss.
-                cm.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819384)).Value = cf0760fec66ca385d6fa714ac7a6877c2
+                cm.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819384)).Value = CurrentDateNumber
                 cm.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819401), SqlDbType.Int)
                 cm.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819401)).Value = firstId
                 Dim pr As SqlParameter = cm.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819430), SqlDbType.Int)
@@ -249,7 +249,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Return True
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819570)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
             Return False
         End Try
     End Function

@@ -1,5 +1,5 @@
 Namespace A
-Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
+Partial Module PosDatabase
     Public c023333df693caa66dc057ed189c51109 As cf358a6083fc2f78753f530a1849144e2
 
     Public Function c8de8580daa595c19379a546953f0c325(MyOrder As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
@@ -23,12 +23,12 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                     D &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
                     SK &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
                 End If
-                T &= Row1.c45db667cf78ba2e785500ef4edb23d51
+                T &= Row1.GoodsCode
                 F &= Row1.cb9535d08c14ab1c18cbea675552290fb
                 SqlText &= Row1.c83119401d76c7a3282d13337baf97b16
-                D &= Row1.c8012ba37c00135587bd4ed34b066ec53
+                D &= Row1.RawQuantity
                 SK &= Row1.ccc897a05e559c6e9c349ba57accc34e7
-                Total = Convert.ToInt32(Total + CDec(Row1.c8012ba37c00135587bd4ed34b066ec53) * Row1.c83119401d76c7a3282d13337baf97b16)
+                Total = Convert.ToInt32(Total + CDec(Row1.RawQuantity) * Row1.c83119401d76c7a3282d13337baf97b16)
                 n += 1
             Next
             T &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
@@ -38,7 +38,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             SK &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
 
             Dim DT As New DataTable
-            Using SqlConnection1 As New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776990))
+            Using SqlConnection1 As New SqlClient.SqlConnection(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776990))
                 Dim SqlCommand1 As New SqlClient.SqlCommand
                 With SqlCommand1
                     .Connection = SqlConnection1
@@ -50,11 +50,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779654)
-                        ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                        WriteErrorLog(ex, False)
                         c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                        c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-                        c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-                        cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                        DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+                        DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+                        DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return Nothing
                     End Try
                     c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
@@ -103,7 +103,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779654)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
             Return Nothing
         End Try
 
@@ -113,7 +113,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
             Dim DT As New DataTable
             Dim Temp As Byte() = System.Text.Encoding.Unicode.GetBytes(Password)
             Dim CryptoService As New System.Security.Cryptography.MD5CryptoServiceProvider
-            Using SqlConnection1 As New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+            Using SqlConnection1 As New SqlClient.SqlConnection(BaseConnectionString)
                 Dim SqlCommand1 As New SqlClient.SqlCommand
                 With SqlCommand1
                     .Connection = SqlConnection1
@@ -124,11 +124,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779797)
-                        ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                        WriteErrorLog(ex, False)
                         c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                        c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-                        c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-                        cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                        DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+                        DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+                        DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return Nothing
                     End Try
                     c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
@@ -150,7 +150,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780331)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, True)
+            WriteErrorLog(ex, True)
             Return Nothing
         End Try
 
@@ -167,7 +167,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                 Throw New Exception(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780544))
             End If
 
-            Using SqlConnection1 As New SqlClient.SqlConnection(cf623d6385fab0d30c54f257f16a396e2)
+            Using SqlConnection1 As New SqlClient.SqlConnection(BaseConnectionString)
                 Dim SqlCommand1 As New SqlClient.SqlCommand
                 With SqlCommand1
                     .Connection = SqlConnection1
@@ -177,11 +177,11 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
                         SqlConnection1.Open()
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780567)
-                        ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+                        WriteErrorLog(ex, False)
                         c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
-                        c820c38a5b4dac15146bdc167f751d2a8 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
-                        c54cb8bc00127ea3d2c4ba48fc09a9824 = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-                        cb98d0a53e429ddd0d3a1093b1542c747 = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                        DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
+                        DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
+                        DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return False
                     End Try
                     c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
@@ -200,7 +200,7 @@ Partial Module cdaf16d731dbf4e360a6a17c02e426fdf
 
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780695)
-            ccd5c6d0ee66f41f660f8bff5b71d43a4(ex, False)
+            WriteErrorLog(ex, False)
             Return False
         End Try
 
