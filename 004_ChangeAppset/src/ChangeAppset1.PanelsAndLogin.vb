@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 
-' The export tools of ChangeAppset1.6, the ConstantValues editor of ChangeAppset1.4 and the controls of
-' ChangeAppset1.5 (created after InitializeComponent in flow panels), and the members that
-' ChangeAppset1.5, .6 and .7 call.
+' The export tools of ChangeAppset1.DatabaseExport, the ConstantValues editor of ChangeAppset1.ConstantValuesEditor and the controls of
+' ChangeAppset1.CombosAndConversion (created after InitializeComponent in flow panels), and the members that
+' ChangeAppset1.CombosAndConversion, .DatabaseExport and .ModuleSwitches call.
 Partial Public Class ChangeAppset1
     Inherits System.Windows.Forms.Form
 
@@ -44,7 +44,7 @@ Partial Public Class ChangeAppset1
         Me.Controls.Add(Me.ExportToolsPanel)
     End Sub
 
-    ' The ConstantValues editor's controls (ChangeAppset1.4): the buttons are told apart by Name.
+    ' The ConstantValues editor's controls (ChangeAppset1.ConstantValuesEditor): the buttons are told apart by Name.
     Friend WithEvents btnChangeCol2Type As New Button With {.Name = "btnChangeCol2Type", .Text = "btnChangeCol2Type"}
     Friend WithEvents btnChangeColumn2 As New Button With {.Name = "btnChangeColumn2", .Text = "btnChangeColumn2"}
     Friend WithEvents btnChangeType As New Button With {.Name = "btnChangeType", .Text = "btnChangeType"}
@@ -96,7 +96,7 @@ Partial Public Class ChangeAppset1
     ' The .ily file whose ConstantValues table it edits, chosen by BrowsButt.
     Dim txtFSPath As String
 
-    ' The ConstantValues editor and the controls of PrepareCombos and SaveOnEnter (ChangeAppset1.5),
+    ' The ConstantValues editor and the controls of PrepareCombos and SaveOnEnter (ChangeAppset1.CombosAndConversion),
     ' created after InitializeComponent in one flow panel each.
     Private Sub InitializeConstantValuesAndCombos()
         Me.S_tozihat_Button = New Button With {.Name = "S_tozihat_Button", .Text = "S_tozihat_Button"}

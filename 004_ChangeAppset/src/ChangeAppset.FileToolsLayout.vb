@@ -1,4 +1,4 @@
-' Layout of the settings-file tools (ChangeAppset.4 to .7) and of the load's fields (ChangeAppset_Main):
+' Layout of the settings-file tools (ChangeAppset.ServerSettings, .CoachColumnTools, .SysConfValues and .WordBlockAndLeaderIp) and of the load's fields (ChangeAppset_Main):
 ' their buttons and fields, created after InitializeComponent in one flow panel below the settings.
 Partial Public Class ChangeAppset
     Inherits System.Windows.Forms.Form
