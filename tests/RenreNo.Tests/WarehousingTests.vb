@@ -12,7 +12,7 @@ Public Class WarehousingTests
         GB.LoginOK = True
     End Sub
 
-    ''' <summary>A new store; its number reads the same in hex, as the requests tab puts a receiving store's number in its SQL (Hex, MenuWarehousing.13).</summary>
+    ''' <summary>A new store; its number reads the same in hex, as the requests tab puts a receiving store's number in its SQL (Hex, MenuWarehousing.StoreCombos.vb).</summary>
     Private Shared Function AddStore(ByVal name As String, ByVal goods As Boolean) As Integer
         Dim id As Integer = CInt(Scalar("SELECT COALESCE(MAX(ID), 0) + 1 FROM Stores"))
         While Hex(id).Any(AddressOf Char.IsLetter)

@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 
 Namespace RenreNo
-    ' What the warehousing screen's receipt button (MenuWarehousing.7), its receiving and stock grids'
-    ' clicks (.16) and its invoice and store grids' clicks (.17) call and don't hold, written from
+    ' What the warehousing screen's receipt button (MenuWarehousing.AddLine.vb), its receiving and stock grids'
+    ' clicks (.ReceivingGridClicks.vb) and its invoice and store grids' clicks (.InvoiceGridClicks.vb) call and don't hold, written from
     ' those callers.
     Partial Public Class MenuWarehousing
         ''' <summary>Goods (not ingredients) are received, moved or listed: the kind RBGood/RBIngredient chose.</summary>
