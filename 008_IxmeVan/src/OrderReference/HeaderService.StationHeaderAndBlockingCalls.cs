@@ -4,7 +4,7 @@ namespace IxmeVan.OrderReference {
 
     // The rest of HeaderService: the blocking calls of the operations that Tools.CommonClient makes
     // for ClsOrder (their callback fields and events are in the other pieces), the header value
-    // that names the station, and the completion of InsertUserHistory_Shop from HeaderService.6.cs.
+    // that names the station, and the completion of InsertUserHistory_Shop from HeaderService.ShopInvoiceCalls.cs.
     public partial class HeaderService : System.Web.Services.Protocols.SoapHttpClientProtocol {
 
         /// <summary>
