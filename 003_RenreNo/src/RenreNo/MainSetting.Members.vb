@@ -4,7 +4,7 @@ Imports System.Runtime.CompilerServices
 
 Namespace RenreNo
     ' The members of MainSetting that its parts call and the first commit leaves out: the store's
-    ' settings, the lists it reads, the shared handlers its wrappers (.16, .17) forward to, and the
+    ' settings, the lists it reads, the shared handlers its wrappers (.ControlHandlers.vb, .MessageAndUserHandlers.vb) forward to, and the
     ' forms it opens under other names.
     Partial Public Class MainSetting
 
