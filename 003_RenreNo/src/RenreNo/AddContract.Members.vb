@@ -93,7 +93,7 @@ Partial Public Class AddContract
     End Class
     Private Const iniFN As String = "/"
     Private Const Date_Zero As String = "0"
-    ' The program's texts of a refused right (MenuPayroll.6's).
+    ' The program's texts of a refused right (MenuPayroll.GridClicks.vb's).
     Private Const Prb_Access_Denied As String = "شما مجوز ورود در این قسمت ندارید.", Msg_Title As String = "هشدار"
     ' The hidden-string lookup under the names of the message and title tables.
     Private Shared Function Messages(ByVal index As Integer) As String
