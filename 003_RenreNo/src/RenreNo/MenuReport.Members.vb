@@ -626,7 +626,7 @@ Partial Public Class MenuReport
     Private Const MANAGER_TBLCUSTOMER_TABLENAME As String = "Members"
 #End Region
 
-#Region "The order grid's look-ups and the customer search (MenuReport.10)"
+#Region "The order grid's look-ups and the customer search (MenuReport.CustomerSearch.vb)"
     ''' <summary>While the order grid sets the filters from a row, the searches it starts (no event) wait.</summary>
     Private Property AutoSelected As Boolean
         Get
