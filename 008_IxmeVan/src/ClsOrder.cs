@@ -50,7 +50,7 @@ namespace IxmeVan
             if (!CheckStation())
                 return;
             SetDefaultValues();
-            bool t = CheckStationInfo();
+            CheckStationInfo();
         }
         /// <summary>
         /// When the stored token is not valid, the activation form is shown. Only OK on that form
@@ -132,7 +132,7 @@ namespace IxmeVan
         {
             try
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(massage, StringTable.ReadPackedString(508), 7000u);
+                Tools.Common.ShowTimedMessage(massage, StringTable.ReadPackedString(508), 7000u);
             }
             catch { }
             finally
@@ -207,7 +207,7 @@ namespace IxmeVan
                 RServisI = new OrderClient();
                 if (AutologoutEnable)
                 {
-                    string logRServices = Tools.CommonClient.RLogout(HS, GetSettingForService());
+                    Tools.CommonClient.RLogout(HS, GetSettingForService());
                 }
                 timer.Enabled = true;
                 if (!RServisI.GetRservicProperty())
@@ -243,7 +243,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(782) + ex.Message, 5000u);
+                Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(782) + ex.Message, 5000u);
                 serveplaces = null;
             }
             if (serveplaces is null) return null;
@@ -272,7 +272,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(849) + ex.Message, 5000u);
+                Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(849) + ex.Message, 5000u);
                 goodgroup = null;
             }
             if (goodgroup is null) return null;
@@ -308,7 +308,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(906) + ex.Message, 5000u);
+                Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(906) + ex.Message, 5000u);
                 goods = null;
             }
             if (goods is null) return null;
@@ -349,7 +349,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(906) + ex.Message, 5000u);
+                Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(906) + ex.Message, 5000u);
                 goods = null;
             }
             if (goods is null) return null;
@@ -377,7 +377,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(961) + ex.Message, 5000u);
+                Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(961) + ex.Message, 5000u);
                 goods = null;
             }
             if (goods is null) return null;
@@ -519,7 +519,7 @@ namespace IxmeVan
                 int serviceResCode = 0;
                 // On light-way stations the caller gets the service result code. Otherwise it gets
                 // a value derived from lftServiceCode, which is also the number that gets printed.
-                long serviceResult = Tools.CommonClient.GetService(HS, invoiceResId, mStationInfo.IsLightWay, GetSettingForService(), out lftServiceCode, out serviceResCode);
+                Tools.CommonClient.GetService(HS, invoiceResId, mStationInfo.IsLightWay, GetSettingForService(), out lftServiceCode, out serviceResCode);
 
                 if (IsDoPrint)
                 {
@@ -527,11 +527,11 @@ namespace IxmeVan
                     // already been saved, so printing does not stop the method from returning.
                     try
                     {
-                        bool mRet = PrintBill(lftServiceCode, ServePlace);
+                        PrintBill(lftServiceCode, ServePlace);
                     }
                     catch (Exception exPrint)
                     {
-                        var Mg = MessageBox.Show(exPrint.Message);
+                        MessageBox.Show(exPrint.Message);
                     }
                 }
 
@@ -713,7 +713,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1464) + ex.Message, 5000u);
+                Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1464) + ex.Message, 5000u);
                 goods = null;
             }
             if (goods is null) return null;
@@ -744,7 +744,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1523) + ex.Message, 5000u);
+                Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1523) + ex.Message, 5000u);
                 differences = null;
             }
             if (differences is null) return null;
@@ -775,7 +775,7 @@ namespace IxmeVan
             }
             catch (Exception ex)
             {
-                DialogResult res = Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1523) + ex.Message, 5000u);
+                Tools.Common.ShowTimedMessage(StringTable.ReadPackedString(1523) + ex.Message, 5000u);
                 differences = null;
             }
             if (differences is null) return null;
