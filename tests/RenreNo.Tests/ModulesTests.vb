@@ -98,7 +98,7 @@ Public Class ModulesTests
             .c95e0841ff1ec644df3f14e79b23bd706 = {New Global.RenreNo.Payment With {.PayBillTypeID = 1, .Amount = 350, .RRN = "r", .AccountID = 7}}}
         bill.cbe0995a053c8d6206b92c2f3c2a34f4c.Add(New PosDatabase.OrderLine With {.GoodsCode = 11, .c83119401d76c7a3282d13337baf97b16 = 100, .RawQuantity = 1})
         bill.cbe0995a053c8d6206b92c2f3c2a34f4c.Add(New PosDatabase.OrderLine With {.GoodsCode = 12, .c83119401d76c7a3282d13337baf97b16 = 250, .RawQuantity = 1})
-        Dim saved As DataRow = PosDatabase.c38d255d908ebed848e2158b59d72fce6(bill).Rows(0)
+        Dim saved As DataRow = PosDatabase.SavePaymentBill(bill).Rows(0)
         Assert.Equal("11,12", saved("RRNs"))
         Assert.Equal("100,250", saved("DueDates"))
         Assert.Equal("1|350|r|7|0||0", saved("Payments"))

@@ -136,7 +136,7 @@ Namespace A
         Public Structure OrderLineExtra
             Public cf03123dbbd2b4275a21e6ec61fd22c1f, RawQuantity, c83119401d76c7a3282d13337baf97b16, cad8f06b4c37fe9fcc0ae8edea3b1e658 As Integer
             Public c21565bcf91979e43559d6cc23a794a38 As String
-            Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+            Public IsReadyFlag As Boolean
 
             Public ReadOnly Property Value As Integer
                 Get

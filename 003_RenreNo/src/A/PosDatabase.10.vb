@@ -8,7 +8,7 @@ Partial Module PosDatabase
     ''' Saves a table either by bulk copy or through a data adapter. Returns True when the write
     ''' finishes and False after any exception, with the message field set.
     ''' </summary>
-    Public Function c89645fd59abe892128e31827107bddfb(ByVal table As DataTable, ByVal tableName As String, Optional ByVal useBulkCopy As Boolean = False, Optional ByVal destinationTable As String = Nothing)
+    Public Function SaveTableToDatabase(ByVal table As DataTable, ByVal tableName As String, Optional ByVal useBulkCopy As Boolean = False, Optional ByVal destinationTable As String = Nothing)
         Try
 
             If useBulkCopy = True Then

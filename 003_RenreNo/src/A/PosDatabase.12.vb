@@ -16,8 +16,8 @@ Partial Module PosDatabase
     ''' Both optional flags are passed through unchanged to the query call. Callers choose them;
     ''' this method never reads them itself.
     ''' </summary>
-    Public Sub c59e434f6962f438822350d79662d7dbd(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
-        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(823457), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+    Public Sub c59e434f6962f438822350d79662d7dbd(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(823457), True, openConnection, closeConnection, 30, False, True)
         ' When the call returns Nothing or no rows, the array is not touched. It keeps whatever an
         ' earlier load put there, or stays Nothing if no load has filled it yet.
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
@@ -38,7 +38,7 @@ Partial Module PosDatabase
                 ' check keeps the colour the structure field starts with.
                 If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979)) IsNot DBNull.Value AndAlso CallByName(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979)), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781439), CallType.Get) = 4 Then cd2a77ed05db1e3234440488b4752d672(i22).cabadd209869185225c9aac2ddf8c45e4 = Color.FromArgb(CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(0)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(1)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(2)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(3)))
                 If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(179712)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).cf87228518bc0384c162263083c6b6bc3 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(179712))
-                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).cac5e634d03366e0242e3fd57414fa551 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
+                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).IsReadyFlag = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
                 If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567224)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).cab53d83e1dc9a4d642028d2b8951d3b9 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567224))
                 If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567593)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).c5931ff77b6ed48f63995358af4983b00 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567593))
                 i22 = i22 + 1
@@ -46,9 +46,9 @@ Partial Module PosDatabase
         End If
     End Sub
     Public c417f6d9b619f3a477a6e33ca75925ae4() As c65870596bfb9a0e8966d547f8fdbdf91
-    Public Sub c672de77bea0e6f758eb79f2794466389(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
+    Public Sub c672de77bea0e6f758eb79f2794466389(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
 
-        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824363), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824363), True, openConnection, closeConnection, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
             ReDim c417f6d9b619f3a477a6e33ca75925ae4(0 To dt.Rows.Count - 1)
             Dim i22 = 0
@@ -57,7 +57,7 @@ Partial Module PosDatabase
                 ' Unlike the other loaders, this column is optional here. A null leaves the field
                 ' at its default.
                 If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
-                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).cac5e634d03366e0242e3fd57414fa551 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
+                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).IsReadyFlag = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
                 If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(280699)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).cb87d93ae7eb2823f6758b945f6731946 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(280699))
                 If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(193916)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).c721d57809c068ed7895efed83fc39d3d = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(193916))
                 i22 = i22 + 1
@@ -68,9 +68,9 @@ Partial Module PosDatabase
 #Region "7eda"
 #Region "Brands & kinds & Models"
     Public ce7c2c520ff568652f00e898993a5d94d() As c8deeb8828e1a1a51a2c7c5e01f55be39
-    Public Sub cdb870a7fe1d8af080e83d39ae53e051d(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
+    Public Sub cdb870a7fe1d8af080e83d39ae53e051d(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
 
-        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824488), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824488), True, openConnection, closeConnection, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
             ReDim ce7c2c520ff568652f00e898993a5d94d(0 To dt.Rows.Count - 1)
             Dim i22 = 0
@@ -83,32 +83,32 @@ Partial Module PosDatabase
             Next
         End If
     End Sub
-    Public c3ecb8cf420142604eb46f7edeeaa02ad() As OrderLineExtra
-    Public Sub cfb5bb372e5de15e959c735944dadd4dc(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
+    Public ExtraCatalog() As OrderLineExtra
+    Public Sub LoadExtraCatalog(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
 
-        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824553), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824553), True, openConnection, closeConnection, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
-            ReDim c3ecb8cf420142604eb46f7edeeaa02ad(0 To dt.Rows.Count - 1)
+            ReDim ExtraCatalog(0 To dt.Rows.Count - 1)
             Dim i22 = 0
             For Each Row As DataRow In dt.Rows
-                c3ecb8cf420142604eb46f7edeeaa02ad(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(146933))
-                c3ecb8cf420142604eb46f7edeeaa02ad(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
+                ExtraCatalog(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(146933))
+                ExtraCatalog(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
                 ' A null value here defaults to 0.
-                c3ecb8cf420142604eb46f7edeeaa02ad(i22).RawQuantity = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)))
+                ExtraCatalog(i22).RawQuantity = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)))
                 ' A null value here defaults to True, so a row without a stored flag is treated as
                 ' set.
-                c3ecb8cf420142604eb46f7edeeaa02ad(i22).cac5e634d03366e0242e3fd57414fa551 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value, True, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)))
+                ExtraCatalog(i22).IsReadyFlag = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value, True, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)))
                 ' This column may be missing from the result. When it is missing, the field is
                 ' left at its default instead of the row lookup throwing.
-                If Row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)) Then c3ecb8cf420142604eb46f7edeeaa02ad(i22).cad8f06b4c37fe9fcc0ae8edea3b1e658 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)))
+                If Row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)) Then ExtraCatalog(i22).cad8f06b4c37fe9fcc0ae8edea3b1e658 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)))
                 i22 = i22 + 1
             Next
         End If
     End Sub
     Public c78677a9b47d9574e3c0f6ad5b8ead252() As ca325af99f1235b614350707ce0097186
-    Public Sub c1860f3a6fed2219a26119db74809caf6(Optional cd26586a69065772cbeeb190c515bb4b6 As Boolean = True, Optional cd5a88d2773aef4888f323518f358aa2c As Boolean = True)
+    Public Sub c1860f3a6fed2219a26119db74809caf6(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
 
-        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824600), True, cd26586a69065772cbeeb190c515bb4b6, cd5a88d2773aef4888f323518f358aa2c, 30, False, True)
+        Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824600), True, openConnection, closeConnection, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
             ReDim c78677a9b47d9574e3c0f6ad5b8ead252(0 To dt.Rows.Count - 1)
             Dim i22 = 0
@@ -129,7 +129,7 @@ Partial Module PosDatabase
                 ' every comma-separated part must convert with CInt.
                 c78677a9b47d9574e3c0f6ad5b8ead252(i22).c035ba4b6238e29eb1d29be17428db963 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148757)) Is Nothing OrElse Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148757)) Is DBNull.Value OrElse Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148757)).ToString.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") = "", Nothing, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(148757)).ToString.Split(",").ToList.ConvertAll(Function(x As String) CInt(x)).ToArray)
                 ' A null value defaults to True, matching the previous loader.
-                c78677a9b47d9574e3c0f6ad5b8ead252(i22).cac5e634d03366e0242e3fd57414fa551 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value, True, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)))
+                c78677a9b47d9574e3c0f6ad5b8ead252(i22).IsReadyFlag = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value, True, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)))
                 i22 = i22 + 1
             Next
         End If

@@ -3,12 +3,12 @@ Partial Module PosDatabase
 
 #Region "Accounting"
 
-    Public c91b527c55a6d89add61eeebf240599ae As DataTable 'Time Configuration
-    Public cdf3ea98750432df91130ce3b28bf5bfa As DataTable 'Transactions Config
+    Public TimeFrameValuesTable As DataTable 'Time Configuration
+    Public TransactionsConfigTable As DataTable 'Transactions Config
 
-    Public cfa7c113ef65b8222174078893a947cf2, c60ffae17580207d580d6586129362bac, c00cc554ed0cae910e176858d9f5ac6d9, c7c7237191d9c7c746271af6ad22780f3, cb413d3093dca4d8c34891f1a72cdb39f As DataTable
+    Public AccountsTable, AccountValuesTable, IntegrationTypesTable, CashesTable, GroupsTable As DataTable
 
-    Public c6061656db8e09c144b5cf92c88d464f2, cc9a8468d57b0cf4d60ca41eb68d25077, c6a8f2ac854c536997773c2e99286758d, c6a45710d29038eb3c90fd47ae70de194 As DataTable
+    Public CostAccountsTable, CostContractorsTable, SaaghiAccountsTable, TaxExemptionsTable As DataTable
 
 
     ''' <summary>
@@ -16,49 +16,49 @@ Partial Module PosDatabase
     ''' test it for rows with AccountTypeID 4.
     ''' </summary>
     Public Sub LoadAccountingTables()
-        c91b527c55a6d89add61eeebf240599ae = [Declare]("[Account_TimeFrame_Values]", True, False, False, 30, False, True)
-        cfa7c113ef65b8222174078893a947cf2 = [Declare]("[Accounts]", True, False, False, 30, False, True)
-        c60ffae17580207d580d6586129362bac = [Declare]("[Account_Values]", True, False, False, 30, False, True)
+        TimeFrameValuesTable = [Declare]("[Account_TimeFrame_Values]", True, False, False, 30, False, True)
+        AccountsTable = [Declare]("[Accounts]", True, False, False, 30, False, True)
+        AccountValuesTable = [Declare]("[Account_Values]", True, False, False, 30, False, True)
 
-        cb413d3093dca4d8c34891f1a72cdb39f = [Declare]("[Groups]", True, False, False, 30, False, True)
+        GroupsTable = [Declare]("[Groups]", True, False, False, 30, False, True)
         ' A primary key lets callers use Rows.Find on GroupsID. Setting it throws if the loaded
         ' rows already repeat a GroupsID value.
-        cb413d3093dca4d8c34891f1a72cdb39f.PrimaryKey = {cb413d3093dca4d8c34891f1a72cdb39f.Columns("GroupsID")}
+        GroupsTable.PrimaryKey = {GroupsTable.Columns("GroupsID")}
 
-        c00cc554ed0cae910e176858d9f5ac6d9 = [Declare]("[IntegrationTypes]", True, False, False, 30, False, True)
-        c7c7237191d9c7c746271af6ad22780f3 = [Declare]("[Cashs]", True, False, False, 30, False, True)
-        cdf3ea98750432df91130ce3b28bf5bfa = [Declare]("[Transactions_Config]", True, False, False, 30, False, True)
+        IntegrationTypesTable = [Declare]("[IntegrationTypes]", True, False, False, 30, False, True)
+        CashesTable = [Declare]("[Cashs]", True, False, False, 30, False, True)
+        TransactionsConfigTable = [Declare]("[Transactions_Config]", True, False, False, 30, False, True)
 
-        c6061656db8e09c144b5cf92c88d464f2 = [Declare]("[Accounts_Cost]", True, False, False, 30, False, True)
+        CostAccountsTable = [Declare]("[Accounts_Cost]", True, False, False, 30, False, True)
 
-        cc9a8468d57b0cf4d60ca41eb68d25077 = [Declare]("[Accounts_Cost_Contractors]", True, False, False, 30, False, True)
+        CostContractorsTable = [Declare]("[Accounts_Cost_Contractors]", True, False, False, 30, False, True)
         ' The Moein rows are merged in only when at least one account has AccountTypeID 4.
         ' Otherwise the table holds just the contractor rows.
-        If cfa7c113ef65b8222174078893a947cf2.Select("AccountTypeID=4").Length > 0 Then cc9a8468d57b0cf4d60ca41eb68d25077.Merge([Declare]("[Accounts_Cost_Moein]", True, False, False, 30, False, True))
+        If AccountsTable.Select("AccountTypeID=4").Length > 0 Then CostContractorsTable.Merge([Declare]("[Accounts_Cost_Moein]", True, False, False, 30, False, True))
         ' This row is added after any merge, so it is always the last row and is present even when
         ' both loads return nothing. Its other columns keep their defaults.
-        Dim rowX As DataRow = cc9a8468d57b0cf4d60ca41eb68d25077.NewRow
+        Dim rowX As DataRow = CostContractorsTable.NewRow
         rowX("CustomerTitle") = ""
         rowX("ReviewRowStatuses") = DBNull.Value
-        cc9a8468d57b0cf4d60ca41eb68d25077.Rows.Add(rowX)
+        CostContractorsTable.Rows.Add(rowX)
 
-        c6a8f2ac854c536997773c2e99286758d = [Declare]("[Accounts_Saaghi]", True, False, False, 30, False, True)
-        If cfa7c113ef65b8222174078893a947cf2.Select("AccountTypeID=4").Length > 0 Then c6a8f2ac854c536997773c2e99286758d = [Declare]("[Accounts_Saaghi]", True, False, False, 30, False, True)
+        SaaghiAccountsTable = [Declare]("[Accounts_Saaghi]", True, False, False, 30, False, True)
+        If AccountsTable.Select("AccountTypeID=4").Length > 0 Then SaaghiAccountsTable = [Declare]("[Accounts_Saaghi]", True, False, False, 30, False, True)
 
-        c6a45710d29038eb3c90fd47ae70de194 = [Declare]("[TaxExemptions]", True, False, False, 30, False, True)
+        TaxExemptionsTable = [Declare]("[TaxExemptions]", True, False, False, 30, False, True)
         ' This merges a second load of the same table, made with different flags, into the first.
         ' Merge combines the rows of both results into this table.
-        c6a45710d29038eb3c90fd47ae70de194.Merge([Declare]("[TaxExemptions]", True, True, True, 30, False, True))
+        TaxExemptionsTable.Merge([Declare]("[TaxExemptions]", True, True, True, 30, False, True))
         ' Two fixed rows are appended after the loaded rows, with ExemptionID 0 and 1. Both use
         ' the same title, so only the ID tells them apart.
-        Dim rowZ As DataRow = c6a45710d29038eb3c90fd47ae70de194.NewRow
+        Dim rowZ As DataRow = TaxExemptionsTable.NewRow
         rowZ("CustomerTitle") = "بدون معافیت"
         rowZ("ExemptionID") = 0
-        c6a45710d29038eb3c90fd47ae70de194.Rows.Add(rowZ)
-        Dim rowk As DataRow = c6a45710d29038eb3c90fd47ae70de194.NewRow
+        TaxExemptionsTable.Rows.Add(rowZ)
+        Dim rowk As DataRow = TaxExemptionsTable.NewRow
         rowk("CustomerTitle") = "بدون معافیت"
         rowk("ExemptionID") = 1
-        c6a45710d29038eb3c90fd47ae70de194.Rows.Add(rowk)
+        TaxExemptionsTable.Rows.Add(rowk)
 
     End Sub
 

@@ -11,7 +11,7 @@ Partial Module PosDatabase
     Public Structure c4a9c4f56713c9f7761ba80622e82ebb5
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Long
         Public c21565bcf91979e43559d6cc23a794a38 As String
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
         Public cab53d83e1dc9a4d642028d2b8951d3b9 As Boolean
         ''' <summary>
         ''' ULong cannot go below zero; with Visual Basic's default overflow checking, subtracting
@@ -31,31 +31,31 @@ Partial Module PosDatabase
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public c21565bcf91979e43559d6cc23a794a38 As String
         Public cd7d51af9c64221facb40d759d2bc387b As String
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
     End Structure
     Public Structure c65870596bfb9a0e8966d547f8fdbdf91
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public c21565bcf91979e43559d6cc23a794a38 As String
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
         Public cb87d93ae7eb2823f6758b945f6731946 As Integer
         Public c721d57809c068ed7895efed83fc39d3d As Integer
     End Structure
     Public Structure c6f04d9ca240fa99894caef3dab17263e
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public c21565bcf91979e43559d6cc23a794a38 As String
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
     End Structure
     Public Structure c86c228a96bbeb9d4e3094c669411b225
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public c21565bcf91979e43559d6cc23a794a38 As String
         Public c025351e073487378184bd98384932b91 As String
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
     End Structure
     Public Structure c89472b1238911fe95f2635559213c08d
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public ce810042d2f46e70a040a1ac90d2421a2 As String
         Public ce945fade802232d7211a5ee5e812fb81 As Decimal
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
     End Structure
     Public Structure c8deeb8828e1a1a51a2c7c5e01f55be39
         Public c4540489af7e7c105a6e4a3ab1a93e1ac As Integer
@@ -88,14 +88,14 @@ Partial Module PosDatabase
         Public c465cca3bba501d4f47e290be5f86a8ed() As Integer
         Public c824e9c01bc38951cee8787bd4e8ec0e0() As Integer
         Public c035ba4b6238e29eb1d29be17428db963() As Integer
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
     End Structure
     Public Structure PrinterEntry
 
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public ce810042d2f46e70a040a1ac90d2421a2 As String
         Public c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
         Public ca71d2e8397adb068590906fa59cbbcd4 As Boolean
         Public cd1df65ba6e8aaae11cf757fe1338f4c2 As String
         Public c349c9cd4a28e0e0881563694ad8fae41 As Integer
@@ -106,12 +106,12 @@ Partial Module PosDatabase
         Public c21565bcf91979e43559d6cc23a794a38 As String
         Public c559ab60514ce388dc4e4fed708d8a12b As Integer
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
     End Structure
     Public Structure cab731821f365dc7356ef27e6970fca4b
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
         Public c21565bcf91979e43559d6cc23a794a38 As String
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
     End Structure
     Public Structure cb0b717230275ba5a2e460467e9fcd841
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
@@ -124,7 +124,7 @@ Partial Module PosDatabase
         ''' can hold any value, and reading it as a flag needs a conversion. CBool(Nothing) gives
         ''' False.
         ''' </summary>
-        Public cac5e634d03366e0242e3fd57414fa551 As Object
+        Public IsReadyFlag As Object
     End Structure
 
     Public Structure CatalogGood
@@ -134,7 +134,7 @@ Partial Module PosDatabase
         Public cbfe1464694ce0d8380f4f9e8c1c696ec As Integer
         Public c22615b697522c73298e24732080ee814 As String
         Public c9e0a9eb1ea22eae4936a3ea702951887 As Long
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
+        Public IsReadyFlag As Boolean
         Public ceccde85f8adcc598232277df4aec1f81 As Boolean
         Public cb6a2895faf46920d347b656a46a0037a As Integer
         Public cb4264664ab406c40014f957f4358fe76 As Integer
@@ -145,22 +145,22 @@ Partial Module PosDatabase
         Public cd9fa5716089d5f426e32a42e4e0b1c5f As Byte()
         Public cb4c955f666d3d6e299b6eb2113254f60 As String
     End Structure
-    Public Structure cc2aa9167a7277b032344013d5c79a2e5
+    Public Structure ReceiptConfigRecord
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public cce29c6d36ad8d38dc041d2d20bd763cb As String
+        Public Remark2 As String
         Public cd1df65ba6e8aaae11cf757fe1338f4c2 As String
-        Public cac5e634d03366e0242e3fd57414fa551 As Boolean
-        Public c6eb4b8a5820b2e25e80a503030462ed6 As String
-        Public c116486232cf7db15c789eba2c9c22d84 As String
-        Public c5d233f6f3cc1395dbe87fd6bcd5887c2 As String
-        Public cf0dd2a4993eb6b139232c59426eee011 As String
-        Public cd33a18b39bcc3c69508ddb7b2e6b9a55 As String
+        Public IsReadyFlag As Boolean
+        Public Remark3 As String
+        Public Remark4 As String
+        Public Remark5 As String
+        Public Remark6 As String
+        Public QrCode As String
         Public cb9535d08c14ab1c18cbea675552290fb As Integer
         Public c08ecb3d036ee9980da743bcc4ecb4fd0 As Integer
-        Public c7b3bf90c419b8b4258d9f09bd0529e47 As Integer
-        Public c79a3cb6224d26ac6b230ded5dfc019bc As Long
-        Public c30917c847547b1c2044ae64b11844ff0 As Long
-        Public cf0c126bf4d516a0741f000981e523c41() As Byte
+        Public ShopAddress As Integer
+        Public ReceiptConfigId As Long
+        Public SettlePayId As Long
+        Public FooterImage() As Byte
     End Structure
     Public Structure cd11c22299dd26ec607ee98f70de2fab5
         Public c3712fe0c3f703873c0dc06d73e7d7def As UShort
@@ -176,7 +176,7 @@ Partial Module PosDatabase
         ''' A zero-initialised instance holds 0 here, which is the member marked as the default in
         ''' the enum.
         ''' </summary>
-        Public ccfbb0cd54fb9e73face939be55092ccb As cb5823f4475ed078a4db8d15018881e39
+        Public PriceSource As PriceValueSource
     End Structure
     Public Structure ce4b2a8472bc66c676d71ee0f407d6406
         Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
@@ -302,11 +302,11 @@ Partial Module PosDatabase
         Public cf150d837b84854cdab659970d6bee952 As Boolean
         Public c965ffe621d4447b66a6da3df58b7d419 As Integer
         Public c86379c4b3d17ac25bc53cf1f4dfedd02 As Boolean
-        Public c57aea4e096a433a16baa2d32bdb825d7 As Image
-        Public ca709ed02be767697b84eefe77bee0938 As Image
-        Public caf36eaf09a1b811d166e51744e97a5c6 As Image
-        Public c77799df3da64122bd64202d872001c02 As Image
-        Public cb15ae2a6052c5aa35b431d53c1fdf21b As Image
+        Public IconImage As Image
+        Public EnglishImage As Image
+        Public ThumbnailFirstImage As Image
+        Public ThumbnailSecondImage As Image
+        Public ThumbnailThirdImage As Image
         ''' <summary>
         ''' The DataTable is a reference, so every copy of this structure sees the same rows, and
         ''' edits through one copy show in all of them.
@@ -354,7 +354,7 @@ Partial Module PosDatabase
     ''' Contiguous 1 through 16. A zero-initialised field matches no member, and a range check must
     ''' use 1 and 16 as bounds.
     ''' </summary>
-    Public Enum c84562023b87b16ba4df431bb0335b084
+    Public Enum DocumentQueryMode
         cce0ac9281585ba7ebfb89a7016f48e70 = 1
         c50b388183e63ed67fd276a729970ed0f = 2
         c581a1a02c7dbf1ce9446189df5a3b91b = 3
@@ -404,17 +404,17 @@ Partial Module PosDatabase
     ''' Code that stores these as numbers depends on the numbering. Adding members after 9 leaves
     ''' existing numbers meaning the same thing, and renumbering does not.
     ''' </summary>
-    Public Enum cb5823f4475ed078a4db8d15018881e39
-        ca72d18b6e3904024b8adebdd36f748a7 = 0         'Mặc định
-        cb579b4454f65666dbf53819280cca6b7 = 1         'Giá trị cứng
-        c1ab8efa1767906a62631eaf6facb7ab5 = 2         'Giá trị thay đổi
-        ccddda1b076b8876ff895058ab2515d8d = 3         'Giá trị bao trùm
-        cd23155618db1b2758f46e5821980484e = 4         'Giá trị thuế
-        cc8bc633a292b0ede276671b5854114e7 = 5         'Lấy giá gốc
-        c13a2202c223175234cadfcc0673dcb89 = 6         'Lấy giá nhận
-        c0bd203fa788c5cd0f16f4ff5e531bc48 = 7         'Lấy giá bao trùm
-        c2805fa81504559fd7206722d6dfad771 = 8         'Lấy giá bán lẻ
-        c80cc512565503616151414767517f823 = 9         'No table
+    Public Enum PriceValueSource
+        DefaultValue = 0         'Mặc định
+        FixedValue = 1         'Giá trị cứng
+        VariableValue = 2         'Giá trị thay đổi
+        CoveringValue = 3         'Giá trị bao trùm
+        TaxValue = 4         'Giá trị thuế
+        OriginalPrice = 5         'Lấy giá gốc
+        ReceivedPrice = 6         'Lấy giá nhận
+        CoveringPrice = 7         'Lấy giá bao trùm
+        RetailPrice = 8         'Lấy giá bán lẻ
+        NoTable = 9         'No table
     End Enum
     Public Enum ce97e6b5e7882d843b19eb1c0f8beaaa2
         ce205a314ed456831338599cc3dec3322 = 0

@@ -9,7 +9,7 @@ Namespace A
         ''' Returns Nothing when the connection cannot be opened or any step throws, so callers must
         ''' check for Nothing.
         ''' </summary>
-        Function c38d255d908ebed848e2158b59d72fce6(ByVal billInfo As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+        Function SavePaymentBill(ByVal billInfo As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
             Try
 
                 billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.GoodsCode < y.GoodsCode)

@@ -18,7 +18,7 @@ Partial Module PosDatabase
     ''' Records a customer's debt payment through the PayCustomerDebts procedure, sends an HTML
     ''' summary on for display and returns the result table. Any failure returns Nothing.
     ''' </summary>
-    Public Function c1e887e7ca8da867601a63a429657e3dd(ByVal request As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As System.Data.DataTable
+    Public Function RecordCustomerDebtPayment(ByVal request As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As System.Data.DataTable
         ' _sum starts at 0 once per call and is shared by all items.
         Dim _sum As Integer
         Try

@@ -108,7 +108,7 @@ Partial Module PosDatabase
         End Try
 
     End Function
-    Public Function cdd22ed990fb3ef811d549edaf40cfd0d(Password As String, UserId As Integer) As DataTable
+    Public Function FindUserByPassword(Password As String, UserId As Integer) As DataTable
         Try
             Dim DT As New DataTable
             Dim Temp As Byte() = System.Text.Encoding.Unicode.GetBytes(Password)
@@ -156,7 +156,7 @@ Partial Module PosDatabase
 
 
     End Function
-    Public Function c66db194b510214525b008725b077f58b(Password As String, RecordId As Integer, UserId As Integer)
+    Public Function SetUserPassword(Password As String, RecordId As Integer, UserId As Integer)
 
         Try
             Dim data As Byte() = System.Text.Encoding.Unicode.GetBytes(Password)

@@ -146,27 +146,27 @@ Partial Module PosDatabase
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781163)) IsNot DBNull.Value Then
                     Dim imageBytes3 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781163)), Byte())
                     Dim imageStream3 As New MemoryStream(imageBytes3)
-                    c023333df693caa66dc057ed189c51109.c57aea4e096a433a16baa2d32bdb825d7 = Image.FromStream(imageStream3)
+                    c023333df693caa66dc057ed189c51109.IconImage = Image.FromStream(imageStream3)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781186)) IsNot DBNull.Value Then
                     Dim imageBytes4 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781186)), Byte())
                     Dim imageStream4 As New MemoryStream(imageBytes4)
-                    c023333df693caa66dc057ed189c51109.ca709ed02be767697b84eefe77bee0938 = Image.FromStream(imageStream4)
+                    c023333df693caa66dc057ed189c51109.EnglishImage = Image.FromStream(imageStream4)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781217)) IsNot DBNull.Value Then
                     Dim imageBytes5 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781217)), Byte())
                     Dim imageStream5 As New MemoryStream(imageBytes5)
-                    c023333df693caa66dc057ed189c51109.caf36eaf09a1b811d166e51744e97a5c6 = Image.FromStream(imageStream5)
+                    c023333df693caa66dc057ed189c51109.ThumbnailFirstImage = Image.FromStream(imageStream5)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781234)) IsNot DBNull.Value Then
                     Dim imageBytes6 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781234)), Byte())
                     Dim imageStream6 As New MemoryStream(imageBytes6)
-                    c023333df693caa66dc057ed189c51109.c77799df3da64122bd64202d872001c02 = Image.FromStream(imageStream6)
+                    c023333df693caa66dc057ed189c51109.ThumbnailSecondImage = Image.FromStream(imageStream6)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781259)) IsNot DBNull.Value Then
                     Dim imageBytes7 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781259)), Byte())
                     Dim imageStream7 As New MemoryStream(imageBytes7)
-                    c023333df693caa66dc057ed189c51109.cb15ae2a6052c5aa35b431d53c1fdf21b = Image.FromStream(imageStream7)
+                    c023333df693caa66dc057ed189c51109.ThumbnailThirdImage = Image.FromStream(imageStream7)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(774441)) IsNot DBNull.Value Then
                     ' The bytes are read as UTF-8 and split on commas. Parts 0, 1 and 2 are
@@ -181,7 +181,7 @@ Partial Module PosDatabase
                     c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.cb4c955f666d3d6e299b6eb2113254f60 = settingsText.Split(",")(0)
                     c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.ca62fc541bfb07aeb0c1d73dc7b6f29be = settingsText.Split(",")(1)
                     c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.cb6f94114c754e11398c86a6ad8fe4926 = settingsText.Split(",")(2)
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.ccfbb0cd54fb9e73face939be55092ccb = If(settingsText.Split(",").Length > 3, settingsText.Split(",")(3), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781))
+                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.PriceSource = If(settingsText.Split(",").Length > 3, settingsText.Split(",")(3), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781))
                     c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.c3712fe0c3f703873c0dc06d73e7d7def = If(settingsText.Split(",").Length > 4, CInt(settingsText.Split(",")(4)), 1)
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781284)) Then

@@ -10,7 +10,7 @@ Namespace A
         ''' Object, so callers receive a boxed True or False. It returns True even when no row
         ''' matched, because the affected-row count is not checked.
         ''' </summary>
-        Public Function c0a9b145c888814c554ee80966b85cc41(cardData As String, signature As System.Drawing.Image, userId As Integer, isHouse As Boolean, id As ULong)
+        Public Function SaveUserIdentSignature(cardData As String, signature As System.Drawing.Image, userId As Integer, isHouse As Boolean, id As ULong)
             Try
                 ' Returning from inside the Using block still disposes the connection, so the
                 ' early Return False below leaves nothing open.
@@ -94,7 +94,7 @@ Namespace A
         ''' Same as the method above, but it also stores the assigned watch reader, code reader and
         ''' printer IDs. All three are sent as Char parameters.
         ''' </summary>
-        Public Function c978bd6be71822bfb1469c600e9921962(cardData As String, signature As System.Drawing.Image, watchReaderId As Integer, codeReaderId As Integer, printerId As Integer, isHouse As Boolean, id As ULong)
+        Public Function SaveUserIdentSignatureAndReaders(cardData As String, signature As System.Drawing.Image, watchReaderId As Integer, codeReaderId As Integer, printerId As Integer, isHouse As Boolean, id As ULong)
             Try
                 Using conn As New System.Data.SqlClient.SqlConnection(BaseConnectionString)
                     Dim cmd As New SqlCommand
@@ -167,7 +167,7 @@ Namespace A
         ''' Same as the first method, but it also stores a box image. Passing Nothing for either
         ''' image clears that column.
         ''' </summary>
-        Public Function cd48adac2b90afea59f9efd3e2d945147(cardData As String, signature As System.Drawing.Image, isHouse As Boolean, id As ULong, toreboxImage As System.Drawing.Image)
+        Public Function SaveUserIdentSignatureAndBox(cardData As String, signature As System.Drawing.Image, isHouse As Boolean, id As ULong, toreboxImage As System.Drawing.Image)
             Try
                 Using conn As New System.Data.SqlClient.SqlConnection(BaseConnectionString)
                     Dim cmd As New SqlCommand

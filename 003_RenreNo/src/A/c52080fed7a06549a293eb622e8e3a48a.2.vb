@@ -179,7 +179,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 ' This loop settles on one place for the whole order. An item counts only when its
                 ' entry in PosDatabase.GoodsGroups has
                 ' a non-empty c8d34c7671b2e166ba3e3d6310b641335 and the matching place has
-                ' cac5e634d03366e0242e3fd57414fa551 set. Then ca71d2e8397adb068590906fa59cbbcd4
+                ' IsReadyFlag set. Then ca71d2e8397adb068590906fa59cbbcd4
                 ' decides which of the two ids on placeClosure it feeds. An id holds only while
                 ' every counted item agrees on it. The first disagreement resets that id to 0, and
                 ' Exit For ends the whole loop, so the other id keeps whatever it had reached. An
@@ -197,7 +197,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                         End If
                     End If
                     If placeIndex > -1 Then
-                        If PosDatabase.PrinterEntries(placeIndex).cac5e634d03366e0242e3fd57414fa551 Then
+                        If PosDatabase.PrinterEntries(placeIndex).IsReadyFlag Then
                             If PosDatabase.PrinterEntries(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 Then
                                 If placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
                                     placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f

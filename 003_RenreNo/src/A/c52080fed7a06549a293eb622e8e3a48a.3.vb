@@ -13,7 +13,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     Dim printJob As New RenreNo.CancelPrint()
                     ' A printer gets the ticket only when c3c2... is 1, cac5... is set, and its
                     ' c2e456... is 0 (any order) or equals the order's c915....
-                    If PosDatabase.PrinterEntries(i).c3c2160e5ed9a21b8962ef96bfea18d46 = 1 AndAlso PosDatabase.PrinterEntries(i).cac5e634d03366e0242e3fd57414fa551 AndAlso (PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09 = 0 OrElse order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09) Then
+                    If PosDatabase.PrinterEntries(i).c3c2160e5ed9a21b8962ef96bfea18d46 = 1 AndAlso PosDatabase.PrinterEntries(i).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09 = 0 OrElse order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09) Then
                         Try
                             If order.c2ab54befd977a9f893f17ef7cbfacdbe.Length > 0 Then
                                 If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then printJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
@@ -71,7 +71,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 End If
                 ' When this holds, the group's own printer overrides whatever the candidate list
                 ' chose.
-                If order.c35d6e6f3535e88aa00216cd4111b82cd = 2 AndAlso groupPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(groupPrinterIndex).cac5e634d03366e0242e3fd57414fa551 AndAlso c3acdaf42e4384679a1920a9c2d5afcac.c43b4a71929e5f80b930f8fedde28eda4 AndAlso Not order.caa00313cd65b27c1d9cc14814d2faf15 Then
+                If order.c35d6e6f3535e88aa00216cd4111b82cd = 2 AndAlso groupPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(groupPrinterIndex).IsReadyFlag AndAlso c3acdaf42e4384679a1920a9c2d5afcac.c43b4a71929e5f80b930f8fedde28eda4 AndAlso Not order.caa00313cd65b27c1d9cc14814d2faf15 Then
                     If groupPrinterIndex > -1 Then targetPrinterIndex = groupPrinterIndex
                 End If
                 If targetPrinterIndex > -1 Then
@@ -80,7 +80,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 End If
                 ' Only a printer with cac5... set and ca71... clear counts as a main printer. The
                 ' name and value of the last such item are kept for the second pass.
-                If targetPrinterIndex > -1 AndAlso (PosDatabase.PrinterEntries(targetPrinterIndex).cac5e634d03366e0242e3fd57414fa551 And Not PosDatabase.PrinterEntries(targetPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4) Then
+                If targetPrinterIndex > -1 AndAlso (PosDatabase.PrinterEntries(targetPrinterIndex).IsReadyFlag And Not PosDatabase.PrinterEntries(targetPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4) Then
                     hasMainPrinter = True
                     lastPrinterName = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1)
                     ' Indexing by the name list's count works because the two lists are filled in
@@ -136,7 +136,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                         ' And binds tighter than Or here. The value test is paired with cf03... >
                         ' 0, and the cf7a... test with its own nonzero check. An item also
                         ' qualifies when it matches an entry in cd2a....
-                        If PosDatabase.PrinterEntries(p).cac5e634d03366e0242e3fd57414fa551 AndAlso (PosDatabase.PrinterEntries(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0 And orderItem.PrinterIds.FindIndex(Function(a) Not a = If(PosDatabase.PrinterEntries(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0, -1, 0)) Or (PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
+                        If PosDatabase.PrinterEntries(p).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0 And orderItem.PrinterIds.FindIndex(Function(a) Not a = If(PosDatabase.PrinterEntries(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0, -1, 0)) Or (PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
                             ' One scope is added per qualifying item, in the order of the item
                             ' list.
                             Dim groupScope As New LanviRa.Print_SubTotal.GroupScopeStruct With {.Name = orderItem.c21565bcf91979e43559d6cc23a794a38, .Number = orderItem.c83119401d76c7a3282d13337baf97b16, .LayoutIndex = orderItem.c84dd4e2f2b5112cabc51192a47c2cf9f}

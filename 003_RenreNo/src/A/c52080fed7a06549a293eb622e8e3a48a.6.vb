@@ -152,12 +152,12 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                             ' rest give a count. For example, 3000123 gives id 123 and 3. A piece
                             ' that fails to parse is skipped instead of failing the invoice.
                             Dim certificateId As Integer = CInt(CDbl(certificateCodes(i).Split("`")(j)) Mod 1000000)
-                            foundIndex = PosDatabase.c3ecb8cf420142604eb46f7edeeaa02ad.ToList().FindIndex(Function(certificateEntry) certificateEntry.Value = certificateId)
+                            foundIndex = PosDatabase.ExtraCatalog.ToList().FindIndex(Function(certificateEntry) certificateEntry.Value = certificateId)
                         Catch ex As Exception
                             foundIndex = -1
                         End Try
                         If foundIndex > -1 Then
-                            Dim certificate As PosDatabase.OrderLineExtra = PosDatabase.c3ecb8cf420142604eb46f7edeeaa02ad(foundIndex)
+                            Dim certificate As PosDatabase.OrderLineExtra = PosDatabase.ExtraCatalog(foundIndex)
                             ' The high part is stored on the entry taken from the table, using
                             ' integer division by 1,000,000.
                             certificate.c83119401d76c7a3282d13337baf97b16 = CInt(CLng(certificateCodes(i).Split("`")(j)) \ 1000000)

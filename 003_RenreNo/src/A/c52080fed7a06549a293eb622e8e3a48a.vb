@@ -189,9 +189,9 @@ Namespace A
                         If indexScope.cbe31346e36b8a1b352a85d205e92336b > -1 AndAlso PosDatabase.GoodsGroups(indexScope.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335 IsNot Nothing AndAlso PosDatabase.GoodsGroups(indexScope.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
                             placeIndex = If(indexScope.cbe31346e36b8a1b352a85d205e92336b > -1, PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf indexScope.c96f1302e6748ab18920bdf130b6498e1), -1)
                         End If
-                        ' Only places with the cac5e634d03366e0242e3fd57414fa551 flag set take
+                        ' Only places with the IsReadyFlag flag set take
                         ' part in the selection.
-                        If placeIndex > -1 AndAlso PosDatabase.PrinterEntries(placeIndex).cac5e634d03366e0242e3fd57414fa551 = True Then
+                        If placeIndex > -1 AndAlso PosDatabase.PrinterEntries(placeIndex).IsReadyFlag = True Then
 
                             If PosDatabase.PrinterEntries(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 = True Then
                                 ' A value of 0 means no place has been chosen yet. A matching id
