@@ -649,7 +649,7 @@ namespace IxmeVan
                 sumTax += good.SellPrice * good.GoodAmount * (good.GoodTaxSale ? 1 : 0);
                 // GoodDiscount is a percent of the line amount: price 50000, count 2 and discount 10
                 // give a discount of 10000.
-                sumDisc += good.SellPrice * good.GoodAmount * ((double)(good.GoodDiscount) * 0.01);
+                sumDisc += good.SellPrice * good.GoodAmount * (good.GoodDiscount * 0.01);
                 // Service is charged on every line at the server's DutyPercent: price 50000, count
                 // 2 and DutyPercent 10 give 10000.
                 sumService += good.SellPrice * good.GoodAmount * TaxDuty.DutyPercent * 0.01;
