@@ -472,7 +472,7 @@ namespace IxmeVan
             info.FactorExtraDisc = 0;
             info.FactorType = 0;
             // Both IsCashFactor and FromPocketPC are false only for Naghd payments.
-            info.IsCashFactor = payment == PaymentType.Naghd ? false : true;
+            info.IsCashFactor = payment != PaymentType.Naghd;
             info.ObjectCode = 2;
             info.PersonCode = mIgroupCode;
 
@@ -486,7 +486,7 @@ namespace IxmeVan
             info.SrvInf = Convert.ToString(Guid.NewGuid()).ToUpper().Substring(2, 8);
             info.GoodsStr = goodCodeSrt;
 
-            info.FromPocketPC = payment == PaymentType.Naghd ? false : true;
+            info.FromPocketPC = payment != PaymentType.Naghd;
             info.StationCode = mObjCode;
             info.SrvType = "";
             info.GuestNo = GuestNo;
