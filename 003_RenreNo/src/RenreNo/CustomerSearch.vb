@@ -1,8 +1,8 @@
-' The customer and voucher-code searches of MenuCustomers (MenuCustomers.9) call these under A:
+' The customer and voucher-code searches of MenuCustomers (MenuCustomers.Searches.vb) call these under A:
 ' the SQL pieces of each search (Cns), the store's number and today's date.
 Namespace A
     ''' <summary>
-    ''' The pieces the customer and voucher-code searches are built from, in the order MenuCustomers.9
+    ''' The pieces the customer and voucher-code searches are built from, in the order MenuCustomers.Searches.vb
     ''' joins them: CustomerSerialCMD, an optional TOP, And13 and the text filter And2 ... And9 give
     ''' SELECT * FROM Customer WHERE 1 = 1 AND (FullName LIKE ... OR CustomerID LIKE ... ...).
     ''' </summary>
