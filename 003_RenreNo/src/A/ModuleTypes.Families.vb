@@ -19,7 +19,7 @@ Namespace A
         ' A customer as the caller-ID port finds it by phone (also a bill's client): phone, name,
         ' address, credit, and the slot's state.
         Public Class c1720d4dd64b5ac3397a22427c1e1f50b
-            Public cf03123dbbd2b4275a21e6ec61fd22c1f, cdcb14091666876c1281be5d1b75ef2f7 As Guid
+            Public EntryId, cdcb14091666876c1281be5d1b75ef2f7 As Guid
             Public ce8a759cf59d8b2ec1a32b934d54c68ca, ce810042d2f46e70a040a1ac90d2421a2, c1d40581b2c48f7d954a8add9f700003f As String
             Public c094513ef5ad4af0db3d658b6a72cdddf, c8376e6650f1260ec9bf530e57ea8479a, c3779625c10403beb59e1954cb12bf562, c28e05b11bb5d0460d1d13dd67ef95c50, c8dd7045f94ee0e22e389eb6da6257b6f, ced7efc701aabf05f8cbebdebc040d1ac As String
             Public c39217f1d69c8a2d4279178392f4f7660, c04693b0fb80a27cb0e76126b06173a21 As Integer
@@ -68,11 +68,11 @@ Namespace A
 
         ' An invoice or bill: its lines, payments, customer and the numbers the save gives back.
         Public Class ca95e4302376d5c3619a650d64d1dc613
-            Public cf03123dbbd2b4275a21e6ec61fd22c1f As Guid
+            Public EntryId As Guid
             Public cbe0995a053c8d6206b92c2f3c2a34f4c As New List(Of PosDatabase.OrderLine)
             Public c95e0841ff1ec644df3f14e79b23bd706 As Global.RenreNo.Payment() = {}
             Public c8ec87c8cdacc544d6ef6aac20730dca4 As c1720d4dd64b5ac3397a22427c1e1f50b
-            Public c83119401d76c7a3282d13337baf97b16, c86bf9c6366cc1833974872fbb02b199d, c147637827b14e2ce6df7d034b0d8fb70, c1a046b01f34b94c7caafdde28742eb6e, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
+            Public PriceAmount, c86bf9c6366cc1833974872fbb02b199d, c147637827b14e2ce6df7d034b0d8fb70, c1a046b01f34b94c7caafdde28742eb6e, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
             Public c2e456b3d1c0f62e7346a8229792c9a09, c41cdfaaeda3f811022c458f2591c32a4, c663ae979b42db207379d178f18d18ee3, c721d57809c068ed7895efed83fc39d3d, c80ee647f18721ab27c523db3dcba65f3, cdbcaa0f475ef0d1e1b50820b4b909d34 As Integer
             Public c0344c2ae725b7972e46b7811672190c2, c6622ec5ba9ae80be86d98b0751782c5f, cb43d78025a4377333ef5849385b61ff6 As Integer
             Public c40e3f2b71ebb5ab94080980a181985bb, c60eafca228dd6070b42e438bb03300d1, ce4495e6d9ed93da38d4388905cbda645, c5c2c81f763f82f0df4135063697901ef, cf804ee9922cc91be86c7dcfce86ec993, cb8039c511258e34f0d781abc9ac4a9b4 As Long
@@ -120,36 +120,36 @@ Namespace A
         ' An order line: code, name, quantity (c8012ba3, raw), unit price (c83119401), discount
         ' percent, its extras and the printers it goes to.
         Public Class OrderLine
-            Public GoodsCode, cbfe1464694ce0d8380f4f9e8c1c696ec, cb6a2895faf46920d347b656a46a0037a, cb4264664ab406c40014f957f4358fe76, TaxRate, cb9535d08c14ab1c18cbea675552290fb, cf7ab7a87a53ca1e9d531e274dd74e8d6 As Integer
+            Public GoodsCode, MemberDiscount, cb6a2895faf46920d347b656a46a0037a, cb4264664ab406c40014f957f4358fe76, TaxRate, cb9535d08c14ab1c18cbea675552290fb, cf7ab7a87a53ca1e9d531e274dd74e8d6 As Integer
             Public cf7a6366434bf996f0c01b7c276b8a1e1, c84dd4e2f2b5112cabc51192a47c2cf9f As Integer
             Public RawQuantity As Long
-            Public c83119401d76c7a3282d13337baf97b16, DiscountRate As Decimal
-            Public c21565bcf91979e43559d6cc23a794a38, c27662d0eae721fc0bec2b0ca331e77a6, cb4c955f666d3d6e299b6eb2113254f60, ccc897a05e559c6e9c349ba57accc34e7, cc7ce115fb498d6b9f8f53f7b91ded952 As String
+            Public PriceAmount, DiscountRate As Decimal
+            Public DisplayName, c27662d0eae721fc0bec2b0ca331e77a6, cb4c955f666d3d6e299b6eb2113254f60, ccc897a05e559c6e9c349ba57accc34e7, cc7ce115fb498d6b9f8f53f7b91ded952 As String
             Public cbddf63364e42966ba341ed1dd8e85d4c, HasNoPrinter As Boolean
             Public LineExtras As List(Of OrderLineExtra)
-            Public c1c4ee7a4e46888c5ab8f4f54aa477cec As List(Of c6f04d9ca240fa99894caef3dab17263e)
+            Public LineOptions As List(Of OrderLineOption)
             Public PrinterNames As List(Of String)
             Public PrinterIds As List(Of Integer)
         End Class
 
         ' An extra of an order line: id, name, catalog amount, and the price packed with its id.
         Public Structure OrderLineExtra
-            Public cf03123dbbd2b4275a21e6ec61fd22c1f, RawQuantity, c83119401d76c7a3282d13337baf97b16, cad8f06b4c37fe9fcc0ae8edea3b1e658 As Integer
-            Public c21565bcf91979e43559d6cc23a794a38 As String
+            Public EntryId, RawQuantity, PriceAmount, cad8f06b4c37fe9fcc0ae8edea3b1e658 As Integer
+            Public DisplayName As String
             Public IsReadyFlag As Boolean
 
             Public ReadOnly Property Value As Integer
                 Get
-                    Return cf03123dbbd2b4275a21e6ec61fd22c1f
+                    Return EntryId
                 End Get
             End Property
         End Structure
 
         ' A goods group: its code (Value), name, kind and the printers its lines go to.
         Public Structure GoodsGroup
-            Public Value, cbfe1464694ce0d8380f4f9e8c1c696ec As Integer
-            Public c21565bcf91979e43559d6cc23a794a38 As String
-            Public c8d34c7671b2e166ba3e3d6310b641335 As Integer()
+            Public Value, MemberDiscount As Integer
+            Public DisplayName As String
+            Public GroupPrinterIds As Integer()
 
             Public Function MatchesGroupLine(ByVal item As OrderLine) As Boolean
                 Return Value = item.GoodsCode
@@ -160,7 +160,7 @@ Namespace A
         Partial Public Structure CatalogGood
             Public ReadOnly Property Value As Integer
                 Get
-                    Return cf03123dbbd2b4275a21e6ec61fd22c1f
+                    Return EntryId
                 End Get
             End Property
         End Structure
@@ -168,14 +168,14 @@ Namespace A
         ' A printer, found by its id.
         Partial Public Structure PrinterEntry
             Public Function HasPrinterId(ByVal id As Integer) As Boolean
-                Return cf03123dbbd2b4275a21e6ec61fd22c1f = id
+                Return EntryId = id
             End Function
         End Structure
 
         ' A line's extra, found by the line's code.
         Partial Public Structure c4a9c4f56713c9f7761ba80622e82ebb5
             Public Function MatchesLineCode(ByVal item As OrderLine) As Boolean
-                Return cf03123dbbd2b4275a21e6ec61fd22c1f = item.GoodsCode
+                Return EntryId = item.GoodsCode
             End Function
         End Structure
 
@@ -229,7 +229,7 @@ Namespace A
         End Function
 
         ' The stock the product-period query sends as available.
-        Partial Public Structure cf358a6083fc2f78753f530a1849144e2
+        Partial Public Structure StationSettings
             Public AvailableStock As Integer
         End Structure
 

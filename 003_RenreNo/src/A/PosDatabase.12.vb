@@ -29,8 +29,8 @@ Partial Module PosDatabase
             For Each Row As DataRow In dt.Rows
                 ' These two columns are read with no DBNull check, so every row must hold a value
                 ' in both. A null in either one fails the assignment.
-                cd2a77ed05db1e3234440488b4752d672(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89324))
-                cd2a77ed05db1e3234440488b4752d672(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
+                cd2a77ed05db1e3234440488b4752d672(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89324))
+                cd2a77ed05db1e3234440488b4752d672(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
                 If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89230)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).c80b9bff58140952b9922d9f1da7d08e0 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89230))
                 ' The colour is read only when a member looked up by name on the stored value
                 ' equals 4, so the four indexes 0 to 3 exist. Color.FromArgb takes alpha, red,
@@ -53,10 +53,10 @@ Partial Module PosDatabase
             ReDim c417f6d9b619f3a477a6e33ca75925ae4(0 To dt.Rows.Count - 1)
             Dim i22 = 0
             For Each Row As DataRow In dt.Rows
-                c417f6d9b619f3a477a6e33ca75925ae4(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(267575))
+                c417f6d9b619f3a477a6e33ca75925ae4(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(267575))
                 ' Unlike the other loaders, this column is optional here. A null leaves the field
                 ' at its default.
-                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
+                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
                 If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).IsReadyFlag = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
                 If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(280699)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).cb87d93ae7eb2823f6758b945f6731946 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(280699))
                 If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(193916)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).c721d57809c068ed7895efed83fc39d3d = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(193916))
@@ -77,8 +77,8 @@ Partial Module PosDatabase
             For Each Row As DataRow In dt.Rows
                 ' Both columns are read without a null check, so the query must always return
                 ' values for them.
-                ce7c2c520ff568652f00e898993a5d94d(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(574687))
-                ce7c2c520ff568652f00e898993a5d94d(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
+                ce7c2c520ff568652f00e898993a5d94d(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(574687))
+                ce7c2c520ff568652f00e898993a5d94d(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
                 i22 = i22 + 1
             Next
         End If
@@ -91,8 +91,8 @@ Partial Module PosDatabase
             ReDim ExtraCatalog(0 To dt.Rows.Count - 1)
             Dim i22 = 0
             For Each Row As DataRow In dt.Rows
-                ExtraCatalog(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(146933))
-                ExtraCatalog(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
+                ExtraCatalog(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(146933))
+                ExtraCatalog(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
                 ' A null value here defaults to 0.
                 ExtraCatalog(i22).RawQuantity = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)))
                 ' A null value here defaults to True, so a row without a stored flag is treated as
@@ -113,8 +113,8 @@ Partial Module PosDatabase
             ReDim c78677a9b47d9574e3c0f6ad5b8ead252(0 To dt.Rows.Count - 1)
             Dim i22 = 0
             For Each Row As DataRow In dt.Rows
-                c78677a9b47d9574e3c0f6ad5b8ead252(i22).cf03123dbbd2b4275a21e6ec61fd22c1f = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(575542))
-                c78677a9b47d9574e3c0f6ad5b8ead252(i22).c21565bcf91979e43559d6cc23a794a38 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
+                c78677a9b47d9574e3c0f6ad5b8ead252(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(575542))
+                c78677a9b47d9574e3c0f6ad5b8ead252(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
                 ' A null value here defaults to 0, the same rule as in the previous loader.
                 c78677a9b47d9574e3c0f6ad5b8ead252(i22).RawQuantity = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)))
                 ' A null value, or one that is empty after the Replace, gives Nothing rather than

@@ -9,8 +9,8 @@ Partial Module PosDatabase
     ''' set.
     ''' </summary>
     Public Structure c4a9c4f56713c9f7761ba80622e82ebb5
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Long
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Long
+        Public DisplayName As String
         Public IsReadyFlag As Boolean
         Public cab53d83e1dc9a4d642028d2b8951d3b9 As Boolean
         ''' <summary>
@@ -28,43 +28,43 @@ Partial Module PosDatabase
 
     End Structure
     Public Structure c5a1645690271e906d2a67a74b4bfb49d
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public cd7d51af9c64221facb40d759d2bc387b As String
         Public IsReadyFlag As Boolean
     End Structure
     Public Structure c65870596bfb9a0e8966d547f8fdbdf91
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public IsReadyFlag As Boolean
         Public cb87d93ae7eb2823f6758b945f6731946 As Integer
         Public c721d57809c068ed7895efed83fc39d3d As Integer
     End Structure
-    Public Structure c6f04d9ca240fa99894caef3dab17263e
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+    Public Structure OrderLineOption
+        Public EntryId As Integer
+        Public DisplayName As String
         Public IsReadyFlag As Boolean
     End Structure
     Public Structure c86c228a96bbeb9d4e3094c669411b225
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public c025351e073487378184bd98384932b91 As String
         Public IsReadyFlag As Boolean
     End Structure
     Public Structure c89472b1238911fe95f2635559213c08d
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
+        Public EntryId As Integer
         Public ce810042d2f46e70a040a1ac90d2421a2 As String
         Public ce945fade802232d7211a5ee5e812fb81 As Decimal
         Public IsReadyFlag As Boolean
     End Structure
     Public Structure c8deeb8828e1a1a51a2c7c5e01f55be39
         Public c4540489af7e7c105a6e4a3ab1a93e1ac As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
+        Public DisplayName As String
+        Public EntryId As Integer
     End Structure
     Public Structure c8e84be0740281eb2358d07e62098edd6
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public c6372c2f087e616796c3b031671c0661a As Integer
         Public c6e2f2c828da7b7a37c49427653df0480 As Integer
         Public cef6f70257b43c150748e95ea11a2873a As Integer
@@ -77,8 +77,8 @@ Partial Module PosDatabase
         Public c22615b697522c73298e24732080ee814 As String
     End Structure
     Public Structure ca325af99f1235b614350707ce0097186
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public RawQuantity As Integer
         ''' <summary>
         ''' All four arrays start as Nothing. Copying the structure copies only the array
@@ -92,30 +92,30 @@ Partial Module PosDatabase
     End Structure
     Public Structure PrinterEntry
 
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
+        Public EntryId As Integer
         Public ce810042d2f46e70a040a1ac90d2421a2 As String
         Public c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
         Public IsReadyFlag As Boolean
         Public ca71d2e8397adb068590906fa59cbbcd4 As Boolean
         Public cd1df65ba6e8aaae11cf757fe1338f4c2 As String
-        Public c349c9cd4a28e0e0881563694ad8fae41 As Integer
+        Public PrintMargin As Integer
         Public cf7a6366434bf996f0c01b7c276b8a1e1 As Integer
         Public c2e456b3d1c0f62e7346a8229792c9a09 As Integer
     End Structure
     Public Structure ca9c308e9598337902204c820d5c75ad2
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public DisplayName As String
         Public c559ab60514ce388dc4e4fed708d8a12b As Integer
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
+        Public EntryId As Integer
         Public IsReadyFlag As Boolean
     End Structure
     Public Structure cab731821f365dc7356ef27e6970fca4b
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public IsReadyFlag As Boolean
     End Structure
     Public Structure cb0b717230275ba5a2e460467e9fcd841
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public cf87228518bc0384c162263083c6b6bc3 As Integer
         Public cb6a2895faf46920d347b656a46a0037a As Integer
         Public cb4264664ab406c40014f957f4358fe76 As Integer
@@ -128,10 +128,10 @@ Partial Module PosDatabase
     End Structure
 
     Public Structure CatalogGood
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public c27662d0eae721fc0bec2b0ca331e77a6 As String
-        Public cbfe1464694ce0d8380f4f9e8c1c696ec As Integer
+        Public MemberDiscount As Integer
         Public c22615b697522c73298e24732080ee814 As String
         Public c9e0a9eb1ea22eae4936a3ea702951887 As Long
         Public IsReadyFlag As Boolean
@@ -146,7 +146,7 @@ Partial Module PosDatabase
         Public cb4c955f666d3d6e299b6eb2113254f60 As String
     End Structure
     Public Structure ReceiptConfigRecord
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
+        Public EntryId As Integer
         Public Remark2 As String
         Public cd1df65ba6e8aaae11cf757fe1338f4c2 As String
         Public IsReadyFlag As Boolean
@@ -179,8 +179,8 @@ Partial Module PosDatabase
         Public PriceSource As PriceValueSource
     End Structure
     Public Structure ce4b2a8472bc66c676d71ee0f407d6406
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As Integer
-        Public c21565bcf91979e43559d6cc23a794a38 As String
+        Public EntryId As Integer
+        Public DisplayName As String
         Public RawQuantity As ULong
     End Structure
     ''' <summary>
@@ -188,16 +188,16 @@ Partial Module PosDatabase
     ''' call, and changes made by the callee are lost unless the structure is passed ByRef or
     ''' assigned back.
     ''' </summary>
-    Public Structure cf358a6083fc2f78753f530a1849144e2
+    Public Structure StationSettings
         Public ce810042d2f46e70a040a1ac90d2421a2 As String
-        Public ce113f209666e60321babf8b08acd942d As String
-        Public ccfcb9c2a49560380033b406f16ed9dcc As Image
+        Public ShopPrintName As String
+        Public LogoImage As Image
         Public ccc9e03bde0e88f62aa3c57be039a8ed7 As Image
         ''' <summary>
         ''' In this structure the field is a String, although the same name is Integer or Long
         ''' elsewhere, so values cannot be moved between these records without converting them.
         ''' </summary>
-        Public cf03123dbbd2b4275a21e6ec61fd22c1f As String
+        Public EntryId As String
         Public c8fd59693ccb1da33e5aa518bd83fa2ea As Integer
         Public c7fa0af68ba086ea76cabe110d5315fc5 As String
         Public caa4528b98990a47697ff8e8a107bc631 As String
@@ -217,8 +217,8 @@ Partial Module PosDatabase
         Public cae5a081eb63d57b83add15c110a49594 As Boolean
         Public ced5a06dd9b2e49e683d25a8f2f472df4 As Boolean
         Public cee290578c81cd778049989af42551e06 As String
-        Public cbfc845764ec24255673e57827617846e As String
-        Public cab076125158ae8f6747b26d380d03eb1 As String
+        Public DefaultFooterText As String
+        Public DefaultCustomerName As String
         Public c38e6fe282f9a1c75cea2ca28fa021af9 As String
         Public cadc451f04a842fc807241fd1bd17ad15 As String
         Public c6960afc00413cc69033939069f7ec5a4 As String
@@ -246,7 +246,7 @@ Partial Module PosDatabase
         Public cda7dfb7b1ae70a5ebac1cb06bf6d14de As Boolean
         Public c7b40e63f508290bcad53122935c5e30a As Boolean
         Public cbfb09f357da9626e3b6d32d8da531b08 As Integer
-        Public c98c9811a3dfdde647d671c3be731791c As Decimal
+        Public VatPercent As Decimal
         Public cb7e5f2e5bfa4007d3fc16ec85eb9775a As Boolean
         Public c9d5f5dd2aa289810e5c3a7c0b17bd1cc As Boolean
         Public c7f55e5e2e9bf035e097a71c5edf4182b As Boolean
@@ -284,7 +284,7 @@ Partial Module PosDatabase
         Public cfa46df42282e7372c37fd0200da56eba As c52080fed7a06549a293eb622e8e3a48a.c1720d4dd64b5ac3397a22427c1e1f50b
         Public cd786b893f185308e3b61f26c671a290c As c52080fed7a06549a293eb622e8e3a48a.c1720d4dd64b5ac3397a22427c1e1f50b
         Public cff129186e8a6eed315d7355c2b0bd865 As Boolean
-        Public c59e22e29fd468a51c2d411ea39d6720d As Language
+        Public StationLanguage As Language
         Public c63ab505d366351f157d8eaab3333f11f As Boolean
         Public c01c53481adc5b33b5e64dfec07f0deeb As Boolean
         Public cdd86b6faef6a22703880872c89a46028 As Boolean

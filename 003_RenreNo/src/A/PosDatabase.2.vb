@@ -13,7 +13,7 @@ Namespace A
             Try
 
                 billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.GoodsCode < y.GoodsCode)
-                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.c83119401d76c7a3282d13337baf97b16 < y.c83119401d76c7a3282d13337baf97b16)
+                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.PriceAmount < y.PriceAmount)
                 billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.DiscountRate < y.DiscountRate)
 
                 Dim dueDates = ""
@@ -41,13 +41,13 @@ Namespace A
                     End If
 
                     rrns &= item.GoodsCode
-                    dueDates &= item.c83119401d76c7a3282d13337baf97b16
+                    dueDates &= item.PriceAmount
                     portions &= item.RawQuantity
                     descriptions &= item.TaxRate
                     accounts &= item.DiscountRate
                     paidFlags &= item.ccc897a05e559c6e9c349ba57accc34e7
 
-                    total = total + (CDec(item.RawQuantity) * item.c83119401d76c7a3282d13337baf97b16)
+                    total = total + (CDec(item.RawQuantity) * item.PriceAmount)
 
                     itemIndex += 1
 
@@ -117,9 +117,9 @@ Namespace A
                     command.Parameters.Clear()
                     command.Parameters.Add("@UnitId", SqlDbType.UniqueIdentifier)
                     ' An empty Guid is sent as NULL rather than as all zeros.
-                    command.Parameters("@UnitId").Value = If(billInfo.cf03123dbbd2b4275a21e6ec61fd22c1f = New Guid, DBNull.Value, billInfo.cf03123dbbd2b4275a21e6ec61fd22c1f)
+                    command.Parameters("@UnitId").Value = If(billInfo.EntryId = New Guid, DBNull.Value, billInfo.EntryId)
                     command.Parameters.Add("@Amount", SqlDbType.Int)
-                    command.Parameters("@Amount").Value = billInfo.c83119401d76c7a3282d13337baf97b16
+                    command.Parameters("@Amount").Value = billInfo.PriceAmount
                     command.Parameters.Add("@Barcode", SqlDbType.NVarChar)
                     ' A barcode made only of tabs and "|" counts as missing and is sent as NULL.
                     command.Parameters("@Barcode").Value = If(billInfo.c9a27f977b6c72490aa63f257ff987236 Is Nothing OrElse billInfo.c9a27f977b6c72490aa63f257ff987236.Replace(vbTab, "").Replace("|", "") = "", DBNull.Value, billInfo.c9a27f977b6c72490aa63f257ff987236)

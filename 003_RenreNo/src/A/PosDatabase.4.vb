@@ -15,7 +15,7 @@ Partial Module PosDatabase
             Dim isEmptyOrder As Boolean
             ' When this value is zero and _DBG is True, Stop breaks into the debugger. Outside
             ' debug mode execution carries on.
-            If (order.c83119401d76c7a3282d13337baf97b16 = 0) Then
+            If (order.PriceAmount = 0) Then
                 If (_DBG = True) Then
                     Stop
                 Else
@@ -64,14 +64,14 @@ Partial Module PosDatabase
                 unitIds &= item.cf7a6366434bf996f0c01b7c276b8a1e1
                 ' Quantities are negated for order types 6 and 8. Any new order type that should
                 ' count as negative must be added to this test.
-                quantities &= item.c83119401d76c7a3282d13337baf97b16 * If(order.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or order.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1)
+                quantities &= item.PriceAmount * If(order.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or order.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1)
 
-                If Not item.c1c4ee7a4e46888c5ab8f4f54aa477cec Is Nothing Then
-                    For i = 0 To item.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1
-                        optionIds &= item.c1c4ee7a4e46888c5ab8f4f54aa477cec(i).cf03123dbbd2b4275a21e6ec61fd22c1f
+                If Not item.LineOptions Is Nothing Then
+                    For i = 0 To item.LineOptions.Count - 1
+                        optionIds &= item.LineOptions(i).EntryId
                         ' Options within one item are joined by a different token than the one
                         ' between items, so a single item's options don't split the item list.
-                        If (i < item.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1) Then
+                        If (i < item.LineOptions.Count - 1) Then
                             optionIds += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
                         End If
                     Next
@@ -80,13 +80,13 @@ Partial Module PosDatabase
                 prices &= item.RawQuantity + discountAmount
                 If Not item.LineExtras Is Nothing Then
                     For j = 0 To item.LineExtras.Count - 1
-                        If (item.LineExtras(j).cf03123dbbd2b4275a21e6ec61fd22c1f = 0) Then
-                            extraIds += item.LineExtras(j).c21565bcf91979e43559d6cc23a794a38
+                        If (item.LineExtras(j).EntryId = 0) Then
+                            extraIds += item.LineExtras(j).DisplayName
                         Else
                             ' Packs the extra's id and quantity into one number as id + quantity *
                             ' 1000000. For example, id 25 with quantity 2 gives 2000025. The two
                             ' parts stay separable only while the id is below 1000000.
-                            extraIds &= item.LineExtras(j).cf03123dbbd2b4275a21e6ec61fd22c1f + (item.LineExtras(j).c83119401d76c7a3282d13337baf97b16 * 1000000)
+                            extraIds &= item.LineExtras(j).EntryId + (item.LineExtras(j).PriceAmount * 1000000)
                         End If
                         ' As with options, the inner token appears only between extras, never
                         ' after the last one.
@@ -99,7 +99,7 @@ Partial Module PosDatabase
                 itemTags &= item.TaxRate
                 itemFlags &= item.cb9535d08c14ab1c18cbea675552290fb
                 itemCodes &= item.DiscountRate
-                orderTotal = System.Convert.ToInt64(orderTotal + (item.RawQuantity + discountAmount) * item.c83119401d76c7a3282d13337baf97b16)
+                orderTotal = System.Convert.ToInt64(orderTotal + (item.RawQuantity + discountAmount) * item.PriceAmount)
                 itemCount += 1
             Next
 
@@ -166,9 +166,9 @@ Partial Module PosDatabase
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()
                 Dim pOrderId = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459), SqlDbType.UniqueIdentifier)
-                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459)).Value = order.cf03123dbbd2b4275a21e6ec61fd22c1f
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459)).Value = order.EntryId
                 Dim pOrderNumber = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778779), SqlDbType.Int)
-                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778779)).Value = order.c83119401d76c7a3282d13337baf97b16
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778779)).Value = order.PriceAmount
                 Dim pItemIds = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778678), SqlDbType.VarChar)
                 command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778678)).Value = itemIds
                 Dim pPrices = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777132), SqlDbType.VarChar)

@@ -85,12 +85,12 @@ Partial Module PosDatabase
                         Debtsamount += "|"
                         descz += "|"
                     End If
-                    If Not request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c1c4ee7a4e46888c5ab8f4f54aa477cec Is Nothing Then
+                    If Not request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineOptions Is Nothing Then
                         ' Several nested codes share one slot, joined by " & ", as in "[x & y|z]".
-                        For x = 0 To CInt(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c1c4ee7a4e46888c5ab8f4f54aa477cec.Count) - 1
-                            bscode &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c1c4ee7a4e46888c5ab8f4f54aa477cec.Item(x).cf03123dbbd2b4275a21e6ec61fd22c1f
+                        For x = 0 To CInt(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineOptions.Count) - 1
+                            bscode &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineOptions.Item(x).EntryId
 
-                            If x < request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1 Then
+                            If x < request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineOptions.Count - 1 Then
                                 bscode += " & "
                             End If
                         Next
@@ -104,7 +104,7 @@ Partial Module PosDatabase
                             ' With numeric values this packs two numbers into one: 7 and 2 give
                             ' 2000007. The first value must stay below 1000000 for the two to stay
                             ' apart.
-                            Debtsamount &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).cf03123dbbd2b4275a21e6ec61fd22c1f + (request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).c83119401d76c7a3282d13337baf97b16 * 1000000)
+                            Debtsamount &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).EntryId + (request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).PriceAmount * 1000000)
                             ' _sum is never reset between items. Nested amounts of every earlier
                             ' item carry forward into the received cash of later items.
                             _sum += request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).RawQuantity
@@ -125,7 +125,7 @@ Partial Module PosDatabase
                     _drecievedcash &= CDec(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).RawQuantity) + _sum
                     ' The sign flips when the value also sent as @OpUserIDAtStation is 6 or 8.
                     ' Example: 6 with an item value of 500 writes -500 into the slot.
-                    paybilltpid &= If(request.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or request.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1) * request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).c83119401d76c7a3282d13337baf97b16
+                    paybilltpid &= If(request.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or request.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1) * request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).PriceAmount
                     rrnzz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).DiscountRate
                     descz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cf7ab7a87a53ca1e9d531e274dd74e8d6
                 Next
@@ -176,7 +176,7 @@ Partial Module PosDatabase
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()
                 Dim PARAM1 As SqlParameter = command.Parameters.Add("@Token", SqlDbType.UniqueIdentifier)
-                command.Parameters("@Token").Value = request.cf03123dbbd2b4275a21e6ec61fd22c1f
+                command.Parameters("@Token").Value = request.EntryId
                 Dim PARAM2 As SqlParameter = command.Parameters.Add("@CustomerDebtsAmount", SqlDbType.VarChar)
                 ' The procedure binds by parameter name, so the names decide where each list
                 ' lands, not the local variable names. paybilltpid goes to @CustomerDebtsAmount
@@ -201,7 +201,7 @@ Partial Module PosDatabase
                 command.Parameters.Add("@WorkStationOnline", SqlDbType.Bit)
                 command.Parameters("@WorkStationOnline").Value = request.c7b2df992722c81c4be62eaaa86707be2
                 Dim PARAM8 As SqlParameter = command.Parameters.Add("@StationCode", SqlDbType.Int)
-                command.Parameters("@StationCode").Value = request.c83119401d76c7a3282d13337baf97b16
+                command.Parameters("@StationCode").Value = request.PriceAmount
                 Dim PARAM9 As SqlParameter = command.Parameters.Add("@HakemiatID", SqlDbType.Int)
                 command.Parameters("@HakemiatID").Value = request.c0344c2ae725b7972e46b7811672190c2
                 Dim PARAM10 As SqlParameter = command.Parameters.Add("@BarsoamCustomerSlipCodeBank", SqlDbType.NVarChar)

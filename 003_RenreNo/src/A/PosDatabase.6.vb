@@ -1,6 +1,6 @@
 Namespace A
 Partial Module PosDatabase
-    Public c023333df693caa66dc057ed189c51109 As cf358a6083fc2f78753f530a1849144e2
+    Public c023333df693caa66dc057ed189c51109 As StationSettings
 
     Public Function c8de8580daa595c19379a546953f0c325(MyOrder As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
 
@@ -25,10 +25,10 @@ Partial Module PosDatabase
                 End If
                 T &= Row1.GoodsCode
                 F &= Row1.cb9535d08c14ab1c18cbea675552290fb
-                SqlText &= Row1.c83119401d76c7a3282d13337baf97b16
+                SqlText &= Row1.PriceAmount
                 D &= Row1.RawQuantity
                 SK &= Row1.ccc897a05e559c6e9c349ba57accc34e7
-                Total = Convert.ToInt32(Total + CDec(Row1.RawQuantity) * Row1.c83119401d76c7a3282d13337baf97b16)
+                Total = Convert.ToInt32(Total + CDec(Row1.RawQuantity) * Row1.PriceAmount)
                 n += 1
             Next
             T &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
@@ -62,7 +62,7 @@ Partial Module PosDatabase
 
                     .Parameters.Clear()
                     Dim para_DistId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779675), SqlDbType.UniqueIdentifier)
-                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779675)).Value = MyOrder.cf03123dbbd2b4275a21e6ec61fd22c1f
+                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779675)).Value = MyOrder.EntryId
                     .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777117), SqlDbType.VarChar)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777117)).Value = SqlText
                     Dim para_RecType As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776902), SqlDbType.VarChar)
@@ -72,7 +72,7 @@ Partial Module PosDatabase
                     Dim para_UserId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779692), SqlDbType.Int)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779692)).Value = MyOrder.c3c2160e5ed9a21b8962ef96bfea18d46
                     Dim para_UserGrpId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779717), SqlDbType.Int)
-                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779717)).Value = MyOrder.c83119401d76c7a3282d13337baf97b16
+                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779717)).Value = MyOrder.PriceAmount
                     Dim para_Vatable As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276), SqlDbType.Int)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276)).Value = If(MyOrder.c8ec87c8cdacc544d6ef6aac20730dca4.c39217f1d69c8a2d4279178392f4f7660 = 0, DBNull.Value, MyOrder.c8ec87c8cdacc544d6ef6aac20730dca4.c39217f1d69c8a2d4279178392f4f7660)
                     Dim para_DevId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777380), SqlDbType.Int)

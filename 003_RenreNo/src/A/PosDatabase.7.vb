@@ -30,11 +30,11 @@ Partial Module PosDatabase
     ''' the end of the loop. On the early False returns, DbFailureMessage holds the
     ''' message.
     ''' </summary>
-    Public Function cd65fb623d8f0ed1325f5490495a62650(ceb4d1a3e9302b153fbb6acc98fe426ea As Integer) As Boolean
+    Public Function LoadStationSettings(connectTimeout As Integer) As Boolean
         Try
             Dim dataTable As DataTable = New DataTable
             ' The integer argument is appended as text to the end of the connection string.
-            Using connection As New SqlConnection(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776226) & ceb4d1a3e9302b153fbb6acc98fe426ea)
+            Using connection As New SqlConnection(BaseConnectionString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776226) & connectTimeout)
                 Dim command As New SqlCommand
                 command.Connection = connection
                 command.CommandType = CommandType.Text
@@ -83,19 +83,19 @@ Partial Module PosDatabase
                 ' function returns False.
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780833)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780833)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.ce113f209666e60321babf8b08acd942d = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780833)), String)
+                        c023333df693caa66dc057ed189c51109.ShopPrintName = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780833)), String)
                     End If
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(637537)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(637537)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.c98c9811a3dfdde647d671c3be731791c = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(637537)), Decimal)
+                        c023333df693caa66dc057ed189c51109.VatPercent = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(637537)), Decimal)
                     End If
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780858)) IsNot DBNull.Value Then
                     c023333df693caa66dc057ed189c51109.ce3052e682f906dc090b7af1ec11f251f = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780858)), Integer)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780877)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.cbfc845764ec24255673e57827617846e = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780877)), String)
+                    c023333df693caa66dc057ed189c51109.DefaultFooterText = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780877)), String)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780900)) IsNot DBNull.Value Then
                     c023333df693caa66dc057ed189c51109.c61346be69d084295f0338688ef71b4a8 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780900)), String)
@@ -115,7 +115,7 @@ Partial Module PosDatabase
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781048)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781048)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.cab076125158ae8f6747b26d380d03eb1 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781048)), String)
+                        c023333df693caa66dc057ed189c51109.DefaultCustomerName = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781048)), String)
                     End If
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(641691)) IsNot DBNull.Value Then
@@ -136,7 +136,7 @@ Partial Module PosDatabase
                     ' ArgumentException, and the function returns False.
                     Dim imageBytes1 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781123)), Byte())
                     Dim imageStream1 As New MemoryStream(imageBytes1)
-                    c023333df693caa66dc057ed189c51109.ccfcb9c2a49560380033b406f16ed9dcc = Image.FromStream(imageStream1)
+                    c023333df693caa66dc057ed189c51109.LogoImage = Image.FromStream(imageStream1)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781142)) IsNot DBNull.Value Then
                     Dim imageBytes2 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781142)), Byte())
@@ -359,13 +359,13 @@ Partial Module PosDatabase
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781530)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781530)) IsNot DBNull.Value Then
                         With c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba
-                            .cf03123dbbd2b4275a21e6ec61fd22c1f = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781530)), Guid)
+                            .EntryId = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781530)), Guid)
                         End With
                         Dim firstDetails As DataTable = New DataTable
                         ' The query text is the text for 781555, then the GUID, then the text for
                         ' 3647. A GUID's ToString holds only hex digits and hyphens. Only row 0 of
                         ' the result is read; extra rows are ignored.
-                        firstDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.cf03123dbbd2b4275a21e6ec61fd22c1f.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
+                        firstDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.EntryId.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
                         ' When nothing matches, the new object keeps only its GUID, and all other
                         ' fields stay at their defaults.
                         If firstDetails.Rows.Count > 0 Then
@@ -402,12 +402,12 @@ Partial Module PosDatabase
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781818)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781818)) IsNot DBNull.Value Then
                         With c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c
-                            .cf03123dbbd2b4275a21e6ec61fd22c1f = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781818)), Guid)
+                            .EntryId = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781818)), Guid)
                         End With
                         Dim secondDetails As DataTable = New DataTable
                         ' This is the same lookup as for the first object, with the same
                         ' arguments, keyed by the second GUID.
-                        secondDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.cf03123dbbd2b4275a21e6ec61fd22c1f.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
+                        secondDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.EntryId.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
                         If secondDetails.Rows.Count > 0 Then
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)) IsNot DBNull.Value Then
                                 c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.ce8a759cf59d8b2ec1a32b934d54c68ca = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)), String)

@@ -21,9 +21,9 @@ Partial Module PosDatabase
             c518fdda526f67d938754596dccdaff75 = True
             sqlCMDData.Parameters.Clear()
             Dim HoldData = sqlCMDData.Parameters.Add("@HoldData", SqlDbType.UniqueIdentifier)
-            sqlCMDData.Parameters("@HoldData").Value = If(c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.cf03123dbbd2b4275a21e6ec61fd22c1f <> Nothing, c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.cf03123dbbd2b4275a21e6ec61fd22c1f, DBNull.Value)
+            sqlCMDData.Parameters("@HoldData").Value = If(c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.EntryId <> Nothing, c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.EntryId, DBNull.Value)
             Dim ID = sqlCMDData.Parameters.Add("@ID", SqlDbType.UniqueIdentifier)
-            sqlCMDData.Parameters("@ID").Value = If(c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.cf03123dbbd2b4275a21e6ec61fd22c1f = Nothing, DBNull.Value, c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.cf03123dbbd2b4275a21e6ec61fd22c1f)
+            sqlCMDData.Parameters("@ID").Value = If(c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.EntryId = Nothing, DBNull.Value, c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.EntryId)
             Dim IconData = sqlCMDData.Parameters.Add("@IconData", SqlDbType.VarBinary)
             If c023333df693caa66dc057ed189c51109.IconImage Is Nothing = False Then
                Dim cExtend = New Drawing.Bitmap(c023333df693caa66dc057ed189c51109.IconImage, New Size(CInt(100 * c023333df693caa66dc057ed189c51109.IconImage.Size.Width / c023333df693caa66dc057ed189c51109.IconImage.Size.Height), 100))
@@ -146,7 +146,7 @@ Partial Module PosDatabase
             sqlCMDData.Parameters("@RC_SettlePay_ID").Value = If(receiptConfig.SettlePayId = 0, DBNull.Value, receiptConfig.SettlePayId)
             Dim QrCodeData = sqlCMDData.Parameters.Add("@QrCodeData", SqlDbType.VarChar)
             sqlCMDData.Parameters("@QrCodeData").Value = receiptConfig.QrCode
-            If receiptConfig.cf03123dbbd2b4275a21e6ec61fd22c1f = 0 Then
+            If receiptConfig.EntryId = 0 Then
                sqlCMDData.CommandText = "UPDATE TB_ReceiptConfig SET " &
                                          "Remark1Data=" & receiptConfig.cd1df65ba6e8aaae11cf757fe1338f4c2 & ",		" &
                                          "Remark2Data=" & receiptConfig.Remark2 & ",		" &
@@ -172,7 +172,7 @@ Partial Module PosDatabase
                         "UPDATE TB_ReceiptConfig SET " &
                         "IsReadyData= @IsReady, " &
                         "ImageFooterData=@ImageFooterData " &
-                        "WHERE RC_ID=" & receiptConfig.cf03123dbbd2b4275a21e6ec61fd22c1f
+                        "WHERE RC_ID=" & receiptConfig.EntryId
             End If
             sqlCMDData.ExecuteNonQuery()
             sqlDBConnection.Close()

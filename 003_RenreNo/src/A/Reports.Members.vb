@@ -64,7 +64,7 @@ Namespace A
             End Property
             Public ReadOnly Property Price As Decimal
                 Get
-                    Return c83119401d76c7a3282d13337baf97b16
+                    Return PriceAmount
                 End Get
             End Property
             Public ReadOnly Property DiscountPercent As Decimal

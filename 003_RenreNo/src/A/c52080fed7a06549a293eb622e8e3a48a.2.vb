@@ -94,7 +94,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
             Dim priceSum As Integer = 0
             For Each item In items
                 Dim itemRow As DataRow = table.NewRow()
-                itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = item.c21565bcf91979e43559d6cc23a794a38
+                itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = item.DisplayName
 
                 ' Options are listed in the name cell only when both settings are on. The bespoken
                 ' header text further down requires the second setting to be off, so the two never
@@ -111,7 +111,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                                 c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(198637)
                                 For i = 0 To item.LineExtras.Count - 1
                                     itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &=
-                                    item.LineExtras(i).c21565bcf91979e43559d6cc23a794a38 &
+                                    item.LineExtras(i).DisplayName &
                                         If(item.LineExtras(i).RawQuantity <> 0, c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) &
                                     (CType(item.LineExtras(i).RawQuantity * 1, Double) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733)) &
                                     PosDatabase.c1a8c79fc52f8a5d0861e3f6ce6851abf, "")
@@ -136,16 +136,16 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 ' packing 30 and quantity 3 give 100 + 30 / 3 = 110.
                 If item.cb3343436f61ca2d62fbea7f317221074 <> 0 And item.RawQuantity > 0 Then
                     itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) =
-                        (item.c83119401d76c7a3282d13337baf97b16 + (item.cb3343436f61ca2d62fbea7f317221074 / (item.RawQuantity + extraCount)))
+                        (item.PriceAmount + (item.cb3343436f61ca2d62fbea7f317221074 / (item.RawQuantity + extraCount)))
 
                 Else
-                    itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.c83119401d76c7a3282d13337baf97b16
+                    itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.PriceAmount
                 End If
 
                 ' Discount is quantity times price times percent over 100, then scaled. Example:
                 ' quantity 2, price 150 and 10 percent give 30 before scaling.
                 If hasDiscount = True Then
-                    itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)) = (((item.RawQuantity + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (item.DiscountRate / 100) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                    itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)) = (((item.RawQuantity + extraCount) * item.PriceAmount) * (item.DiscountRate / 100) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                 End If
                 ' Packing is reduced by the item's own discount percent. Example: packing 30 at 10
                 ' percent gives 27 before scaling.
@@ -155,21 +155,21 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 End If
                 ' The line total leaves packing out. Example: quantity 2, price 150 and 10 percent
                 ' give 2 × 150 × 0.9 = 270 before scaling.
-                itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (((item.RawQuantity + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (1 - (item.DiscountRate / 100)) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                itemRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (((item.RawQuantity + extraCount) * item.PriceAmount) * (1 - (item.DiscountRate / 100)) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
 
                 ' This adds to the value passed in, so the caller's discountTotal acts as a
                 ' starting amount. The Double result is converted back to Int32 on every pass,
                 ' rounding to the nearest whole number with ties to even. The printed discount
                 ' total can therefore differ from the sum of the scaled discount cells.
-                discountTotal = discountTotal + (((item.RawQuantity + extraCount) * item.c83119401d76c7a3282d13337baf97b16) * (item.DiscountRate / 100))
+                discountTotal = discountTotal + (((item.RawQuantity + extraCount) * item.PriceAmount) * (item.DiscountRate / 100))
                 ' grossTotal is the amount before discount and before packing. As a UInt64 it
                 ' cannot hold a negative running total, so one raises an OverflowException that
                 ' ends in the Catch.
-                grossTotal = grossTotal + ((item.RawQuantity + extraCount) * item.c83119401d76c7a3282d13337baf97b16)
+                grossTotal = grossTotal + ((item.RawQuantity + extraCount) * item.PriceAmount)
                 packingTotal = packingTotal + item.cb3343436f61ca2d62fbea7f317221074
                 ' priceSum adds each unit price once, whatever the quantity. rowCount counts only
                 ' item rows. Both go into their summary rows without scaling.
-                priceSum = priceSum + item.c83119401d76c7a3282d13337baf97b16
+                priceSum = priceSum + item.PriceAmount
                 table.Rows.Add(itemRow)
                 rowCount = rowCount + 1
             Next
@@ -178,7 +178,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 Dim placeClosure As New c802ca4bfd020e36ee86c98a7ef5d1db5()
                 ' This loop settles on one place for the whole order. An item counts only when its
                 ' entry in PosDatabase.GoodsGroups has
-                ' a non-empty c8d34c7671b2e166ba3e3d6310b641335 and the matching place has
+                ' a non-empty GroupPrinterIds and the matching place has
                 ' IsReadyFlag set. Then ca71d2e8397adb068590906fa59cbbcd4
                 ' decides which of the two ids on placeClosure it feeds. An id holds only while
                 ' every counted item agrees on it. The first disagreement resets that id to 0, and
@@ -191,23 +191,23 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     Dim groupIndex As Integer = PosDatabase.cd2a77ed05db1e3234440488b4752d672.ToList().FindIndex(AddressOf itemClosure.c8046831ca625f1f20e5f41b1e97243c0)
                     indexClosure.cbe31346e36b8a1b352a85d205e92336b = PosDatabase.GoodsGroups.ToList().FindIndex(AddressOf itemClosure.ce9a47d3dad26c646a4aa3b5952e736dd)
                     Dim placeIndex As Integer = -1
-                    If PosDatabase.GoodsGroups(indexClosure.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335 IsNot Nothing Then
-                        If PosDatabase.GoodsGroups(indexClosure.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
+                    If PosDatabase.GoodsGroups(indexClosure.cbe31346e36b8a1b352a85d205e92336b).GroupPrinterIds IsNot Nothing Then
+                        If PosDatabase.GoodsGroups(indexClosure.cbe31346e36b8a1b352a85d205e92336b).GroupPrinterIds.Length > 0 Then
                             placeIndex = If(indexClosure.cbe31346e36b8a1b352a85d205e92336b > -1, PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf indexClosure.c96f1302e6748ab18920bdf130b6498e1), -1)
                         End If
                     End If
                     If placeIndex > -1 Then
                         If PosDatabase.PrinterEntries(placeIndex).IsReadyFlag Then
                             If PosDatabase.PrinterEntries(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 Then
-                                If placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
-                                    placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
+                                If placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).EntryId Then
+                                    placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).EntryId
                                 Else
                                     placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = 0
                                     Exit For
                                 End If
                             Else
-                                If placeClosure.c949f495256286928eb6e1150efe78634 = 0 Or placeClosure.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
-                                    placeClosure.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
+                                If placeClosure.c949f495256286928eb6e1150efe78634 = 0 Or placeClosure.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).EntryId Then
+                                    placeClosure.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).EntryId
                                 Else
                                     placeClosure.c949f495256286928eb6e1150efe78634 = 0
                                     Exit For
@@ -362,7 +362,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     ' matches.
                     If serviceClosure.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c15ed347b824c79b0d89b12e0fdd86abc).Count > 1) Then
                         Dim salonIndex As Int32 = PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindIndex(AddressOf serviceClosure.c69945be3aec6f93e89c7a3f8721d15c6)
-                        If salonIndex > -1 Then headerText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14(salonIndex).c21565bcf91979e43559d6cc23a794a38
+                        If salonIndex > -1 Then headerText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14(salonIndex).DisplayName
                     End If
 
                     If serviceTitleShown = False Then
@@ -412,8 +412,8 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     grid.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).Width = 70
                 End If
 
-                LanviRa.PrintDGV_En.MyName = If(PosDatabase.c023333df693caa66dc057ed189c51109.ce113f209666e60321babf8b08acd942d IsNot Nothing,
-                                PosDatabase.c023333df693caa66dc057ed189c51109.ce113f209666e60321babf8b08acd942d, "")
+                LanviRa.PrintDGV_En.MyName = If(PosDatabase.c023333df693caa66dc057ed189c51109.ShopPrintName IsNot Nothing,
+                                PosDatabase.c023333df693caa66dc057ed189c51109.ShopPrintName, "")
 
                 LanviRa.PrintDGV_En.DeliveryTime = ""
 
@@ -490,7 +490,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
 
                 LanviRa.PrintDGV_En.OfficialPrint = officialPrint
 
-                LanviRa.PrintDGV_En.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.ccfcb9c2a49560380033b406f16ed9dcc
+                LanviRa.PrintDGV_En.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.LogoImage
 
                 ' Waiting and guest counts print as 0 when their settings are off.
                 LanviRa.PrintDGV_En.WaitingOnes = If(ca250e6834006d72deb11775db2152d53.cabb21de36ead71d08b75e3703ddb8a34,
@@ -510,9 +510,9 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
 
                 ' The store footer text goes in only when there is no customer name. Each footer
                 ' piece ends with the 61103 separator, and the last one is trimmed further down.
-                If PosDatabase.c023333df693caa66dc057ed189c51109.cab076125158ae8f6747b26d380d03eb1 <> "" And customerName = "" Then
+                If PosDatabase.c023333df693caa66dc057ed189c51109.DefaultCustomerName <> "" And customerName = "" Then
                     LanviRa.PrintDGV_En.PrintFooter &=
-                        PosDatabase.c023333df693caa66dc057ed189c51109.cab076125158ae8f6747b26d380d03eb1 &
+                        PosDatabase.c023333df693caa66dc057ed189c51109.DefaultCustomerName &
                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                 End If
                 Dim CafeName As Boolean = False

@@ -17,7 +17,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                         Try
                             If order.c2ab54befd977a9f893f17ef7cbfacdbe.Length > 0 Then
                                 If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then printJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
-                                printJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16
+                                printJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount
                                 printJob.PrintDate = PosDatabase.TodayPersianDate.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.c70402292b4238c9c3b7accef20918780
                                 ' This splits the value into its hundreds part and its last two
                                 ' digits. For example, 1435 gives 14 and 35, joined by a separator
@@ -25,7 +25,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                                 printJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
                                 printJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
                                 printJob.FastPrint = PosDatabase.UseFastPrint
-                                printJob.PrinterMargin = PosDatabase.PrinterEntries(i).c349c9cd4a28e0e0881563694ad8fae41
+                                printJob.PrinterMargin = PosDatabase.PrinterEntries(i).PrintMargin
                                 printJob.PrinterName = PosDatabase.PrinterEntries(i).ce810042d2f46e70a040a1ac90d2421a2
                                 printJob.FillRect_BorderRect = ca250e6834006d72deb11775db2152d53.c3679ce7868d95960ac684dbe55d0cab9
                                 printJob.Print_DataGridView()
@@ -61,11 +61,11 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 Dim groupIndex = PosDatabase.GoodsGroups.ToList.FindIndex(Function(n) n.MatchesGroupLine(orderItem))
                 Dim groupPrinterIndex = If(groupIndex > -1, PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.HasPrinterId(groupIndex)), -1)
                 Dim targetPrinterIndex = -1
-                If Not PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335 Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
+                If Not PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds.Length > 0 Then
                     ' Candidates are tried in listed order, and the first that matches a printer
                     ' wins.
-                    For j As Integer = 0 To PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.Length - 1
-                        targetPrinterIndex = If(groupIndex > -1, PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.HasPrinterId(PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335(j))), -1)
+                    For j As Integer = 0 To PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds.Length - 1
+                        targetPrinterIndex = If(groupIndex > -1, PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.HasPrinterId(PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds(j))), -1)
                         If targetPrinterIndex > -1 Then Exit For
                     Next
                 End If
@@ -76,7 +76,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 End If
                 If targetPrinterIndex > -1 Then
                     order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Add(PosDatabase.PrinterEntries(targetPrinterIndex).cd1df65ba6e8aaae11cf757fe1338f4c2)
-                    order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds.Add(PosDatabase.PrinterEntries(targetPrinterIndex).cf03123dbbd2b4275a21e6ec61fd22c1f)
+                    order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds.Add(PosDatabase.PrinterEntries(targetPrinterIndex).EntryId)
                 End If
                 ' Only a printer with cac5... set and ca71... clear counts as a main printer. The
                 ' name and value of the last such item are kept for the second pass.
@@ -90,7 +90,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 ' When the group's list contains c168ce..., the item's last printer value is set
                 ' to -1, and the subtotal loop tests values against -1. Indexing with Count - 1
                 ' requires that the item was given a printer above.
-                If Not PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335 Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).c8d34c7671b2e166ba3e3d6310b641335.ToList.FindIndex(Function(n2) n2 = c168ceba7111cbfba3cba815c30f6ca3c) > -1 Then order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1) = -1
+                If Not PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds.ToList.FindIndex(Function(n2) n2 = c168ceba7111cbfba3cba815c30f6ca3c) > -1 Then order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1) = -1
                 itemIndex += 1
             Next
             ' This pass must come after the first pass has gone over every item. It depends on
@@ -136,22 +136,22 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                         ' And binds tighter than Or here. The value test is paired with cf03... >
                         ' 0, and the cf7a... test with its own nonzero check. An item also
                         ' qualifies when it matches an entry in cd2a....
-                        If PosDatabase.PrinterEntries(p).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0 And orderItem.PrinterIds.FindIndex(Function(a) Not a = If(PosDatabase.PrinterEntries(p).cf03123dbbd2b4275a21e6ec61fd22c1f > 0, -1, 0)) Or (PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
+                        If PosDatabase.PrinterEntries(p).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(p).EntryId > 0 And orderItem.PrinterIds.FindIndex(Function(a) Not a = If(PosDatabase.PrinterEntries(p).EntryId > 0, -1, 0)) Or (PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
                             ' One scope is added per qualifying item, in the order of the item
                             ' list.
-                            Dim groupScope As New LanviRa.Print_SubTotal.GroupScopeStruct With {.Name = orderItem.c21565bcf91979e43559d6cc23a794a38, .Number = orderItem.c83119401d76c7a3282d13337baf97b16, .LayoutIndex = orderItem.c84dd4e2f2b5112cabc51192a47c2cf9f}
+                            Dim groupScope As New LanviRa.Print_SubTotal.GroupScopeStruct With {.Name = orderItem.DisplayName, .Number = orderItem.PriceAmount, .LayoutIndex = orderItem.c84dd4e2f2b5112cabc51192a47c2cf9f}
                             groupScopes.Add(groupScope)
                         End If
                     Next
                     ' A printer with no qualifying items gets no slip.
                     If groupScopes.Count > 0 Then
                         If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then subtotalJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
-                        subtotalJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16
+                        subtotalJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount
                         subtotalJob.PrintDate = PosDatabase.TodayPersianDate.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.c70402292b4238c9c3b7accef20918780
                         subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
                         subtotalJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
                         subtotalJob.FastPrint = PosDatabase.UseFastPrint
-                        subtotalJob.PrinterMargin = PosDatabase.PrinterEntries(p).c349c9cd4a28e0e0881563694ad8fae41
+                        subtotalJob.PrinterMargin = PosDatabase.PrinterEntries(p).PrintMargin
                         subtotalJob.PrinterName = PosDatabase.PrinterEntries(p).ce810042d2f46e70a040a1ac90d2421a2
                         subtotalJob.FillRect_BorderRect = ca250e6834006d72deb11775db2152d53.c3679ce7868d95960ac684dbe55d0cab9
                         subtotalJob.Print_DataGridView()
@@ -162,7 +162,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 End Try
             Next
             ' The log entry is written only when no exception reached the outer handler.
-            PosDatabase.AppendPrintLog(PosDatabase.CurrentDateNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(70375) & PosDatabase.CurrentTimeNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851669) & cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16)
+            PosDatabase.AppendPrintLog(PosDatabase.CurrentDateNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(70375) & PosDatabase.CurrentTimeNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851669) & cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount)
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851696)
             PosDatabase.WriteErrorLog(ex, True)

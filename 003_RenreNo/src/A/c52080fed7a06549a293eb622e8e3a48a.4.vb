@@ -29,16 +29,16 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 End If
                 ' Price plus extras, times quantity, less the item discount, then the order
                 ' discount: (100 + 20) × 2 × 0.90 × 0.95 = 205.2.
-                total += (item.RawQuantity + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100)
+                total += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100)
 
                 ' This counts the order discount only, taken before any item discount.
-                discountAmount += (item.RawQuantity + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (discountPercent / 100)
+                discountAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (discountPercent / 100)
 
-                If c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 And c3acdaf42e4384679a1920a9c2d5afcac.ca55de3d8ce1f65a39459707fc14e0053 Then taxAmount += (item.RawQuantity + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - discountPercent / 100) * item.TaxRate / 100
+                If c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 And c3acdaf42e4384679a1920a9c2d5afcac.ca55de3d8ce1f65a39459707fc14e0053 Then taxAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - discountPercent / 100) * item.TaxRate / 100
 
                 If Not item.cbddf63364e42966ba341ed1dd8e85d4c Then
-                    eligibleCount += 1 * item.c83119401d76c7a3282d13337baf97b16
-                    eligibleTotal += (item.RawQuantity + extrasPrice) * item.c83119401d76c7a3282d13337baf97b16 * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100)
+                    eligibleCount += 1 * item.PriceAmount
+                    eligibleTotal += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100)
                 End If
 
             Next
@@ -59,7 +59,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 If Not c3acdaf42e4384679a1920a9c2d5afcac.ca55de3d8ce1f65a39459707fc14e0053 Then
                     ' This replaces the per-item tax sum with one global rate applied to the total
                     ' less the reduction.
-                    taxAmount = (total - reduction) * c023333df693caa66dc057ed189c51109.c98c9811a3dfdde647d671c3be731791c / 100
+                    taxAmount = (total - reduction) * c023333df693caa66dc057ed189c51109.VatPercent / 100
 
                 End If
             End If

@@ -29,18 +29,18 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 Dim shareColumn As DataColumn = table.Columns.Add("分摊")
                 For Each item As PosDatabase.OrderLine In items
                     Dim row As DataRow = table.NewRow
-                    row.Item("单位") = item.c83119401d76c7a3282d13337baf97b16 '单位
+                    row.Item("单位") = item.PriceAmount '单位
                     ' CLng rounds half to even, so a quantity of 2.5 is stored as 2 and 3.5 as 4.
                     row.Item("数量") = CLng(CDec(item.RawQuantity) + quantityAdjust) '数量
                     ' The value written to 单位 times quantity, less the rate as a percent, e.g. 12
                     ' * 3 * (1 - 10 / 100) = 32.4. Unlike 数量, this value is not rounded.
-                    row.Item("小记") = item.c83119401d76c7a3282d13337baf97b16 * (CDec(item.RawQuantity) + quantityAdjust) * (1 - item.DiscountRate / 100) '小记
-                    row.Item("品名") = item.c21565bcf91979e43559d6cc23a794a38 '菜名
+                    row.Item("小记") = item.PriceAmount * (CDec(item.RawQuantity) + quantityAdjust) * (1 - item.DiscountRate / 100) '小记
+                    row.Item("品名") = item.DisplayName '菜名
                     row.Item("商品代码") = item.GoodsCode '菜编号
                     row.Item("单位优惠") = item.cb9535d08c14ab1c18cbea675552290fb
                     ' A zero member discount is stored as 1, so this column never holds 0 in this
                     ' layout. The other layout stores the value as it is.
-                    row.Item("会员折扣") = If(item.cbfe1464694ce0d8380f4f9e8c1c696ec = 0, 1, item.cbfe1464694ce0d8380f4f9e8c1c696ec)
+                    row.Item("会员折扣") = If(item.MemberDiscount = 0, 1, item.MemberDiscount)
                     row.Item("折扣率") = item.DiscountRate
                     row.Item("已结算") = item.TaxRate
                     table.Rows.Add(row)
@@ -67,27 +67,27 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 For Each item As PosDatabase.OrderLine In items
                     Dim row As DataRow = table.NewRow
 
-                    row.Item("品名") = item.c21565bcf91979e43559d6cc23a794a38 '菜名
-                    row.Item("单位") = item.c83119401d76c7a3282d13337baf97b16 '规格
+                    row.Item("品名") = item.DisplayName '菜名
+                    row.Item("单位") = item.PriceAmount '规格
                     ' The quantity is divided by the shared divisor before rounding half to even,
                     ' then written as whole-number text.
                     row.Item("数量") = CLng((CDec(item.RawQuantity) + quantityOffset) / PosDatabase.AmountDivisor).ToString("#0") '数量
                     ' CLng rounds the undiscounted product to a whole number before the rate and
                     ' divisor apply, e.g. 10.5 becomes 10 and 11.5 becomes 12.
-                    row.Item("小记") = CLng(item.c83119401d76c7a3282d13337baf97b16 * (CDec(item.RawQuantity) + quantityOffset)) * (1 - item.DiscountRate / 100) / PosDatabase.AmountDivisor '单个的总金额
+                    row.Item("小记") = CLng(item.PriceAmount * (CDec(item.RawQuantity) + quantityOffset)) * (1 - item.DiscountRate / 100) / PosDatabase.AmountDivisor '单个的总金额
                     row.Item("套餐代码") = item.GoodsCode '菜编号
                     row.Item("原总数量") = item.cf7a6366434bf996f0c01b7c276b8a1e1
-                    row.Item("会员折扣") = item.cbfe1464694ce0d8380f4f9e8c1c696ec
+                    row.Item("会员折扣") = item.MemberDiscount
                     row.Item("单位优惠后") = item.cc7ce115fb498d6b9f8f53f7b91ded952
                     row.Item("折扣率") = item.DiscountRate
                     row.Item("已结算") = item.TaxRate
 
                     ' Joins the return entries with commas and no trailing comma. 已退 is left unset
                     ' when the list is null or empty.
-                    If item.c1c4ee7a4e46888c5ab8f4f54aa477cec IsNot Nothing AndAlso item.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count > 0 Then
-                        For index As Integer = 0 To item.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1
-                            row.Item("已退") &= item.c1c4ee7a4e46888c5ab8f4f54aa477cec.Item(index).cf03123dbbd2b4275a21e6ec61fd22c1f
-                            If index < item.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1 Then
+                    If item.LineOptions IsNot Nothing AndAlso item.LineOptions.Count > 0 Then
+                        For index As Integer = 0 To item.LineOptions.Count - 1
+                            row.Item("已退") &= item.LineOptions.Item(index).EntryId
+                            If index < item.LineOptions.Count - 1 Then
 
                                 row.Item("已退") &= ","
                             End If
@@ -97,16 +97,16 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
 
                         ' Only the first entry is checked. If its name is "全部", no notes are
                         ' written at all.
-                        If item.LineExtras.Count > 0 AndAlso item.LineExtras.Item(0).c21565bcf91979e43559d6cc23a794a38 <> "全部" Then
+                        If item.LineExtras.Count > 0 AndAlso item.LineExtras.Item(0).DisplayName <> "全部" Then
                             For index As Integer = 0 To item.LineExtras.Count - 1
                                 With item.LineExtras.Item(index)
                                     ' A zero entry adds its name. Otherwise it adds the entry plus
                                     ' the other field times 1000000, e.g. 5 + 2 * 1000000 =
                                     ' 2000005.
-                                    If .cf03123dbbd2b4275a21e6ec61fd22c1f = 0 Then
-                                        row.Item("已退备注") &= item.LineExtras.Item(index).c21565bcf91979e43559d6cc23a794a38
+                                    If .EntryId = 0 Then
+                                        row.Item("已退备注") &= item.LineExtras.Item(index).DisplayName
                                     Else
-                                        row.Item("已退备注") &= (item.LineExtras.Item(index).cf03123dbbd2b4275a21e6ec61fd22c1f + item.LineExtras.Item(index).c83119401d76c7a3282d13337baf97b16 * 1000000)
+                                        row.Item("已退备注") &= (item.LineExtras.Item(index).EntryId + item.LineExtras.Item(index).PriceAmount * 1000000)
                                     End If
                                 End With
                                 If index < item.LineExtras.Count - 1 Then

@@ -117,24 +117,24 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     ' entry wins.
                     index = PosDatabase.GoodsGroups.ToList().FindIndex(Function(entry) entry.Value = typeCodes(i))
                     If index > -1 Then
-                        item.c21565bcf91979e43559d6cc23a794a38 = PosDatabase.GoodsGroups(index).c21565bcf91979e43559d6cc23a794a38
-                        item.cbfe1464694ce0d8380f4f9e8c1c696ec = PosDatabase.GoodsGroups(index).cbfe1464694ce0d8380f4f9e8c1c696ec
+                        item.DisplayName = PosDatabase.GoodsGroups(index).DisplayName
+                        item.MemberDiscount = PosDatabase.GoodsGroups(index).MemberDiscount
                     Else
                         ' An unmatched code still yields an item, with this fallback text in place
                         ' of the looked-up value.
-                        item.c21565bcf91979e43559d6cc23a794a38 = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(158)
+                        item.DisplayName = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(158)
                     End If
                 ElseIf typeCodes(i) Mod 10 = 0 Then
                     index = PosDatabase.CatalogGoods.ToList().FindIndex(Function(entry) entry.Value = typeCodes(i))
                     If index > -1 Then
-                        item.c21565bcf91979e43559d6cc23a794a38 = PosDatabase.CatalogGoods(index).c21565bcf91979e43559d6cc23a794a38
+                        item.DisplayName = PosDatabase.CatalogGoods(index).DisplayName
                         item.c27662d0eae721fc0bec2b0ca331e77a6 = PosDatabase.CatalogGoods(index).c27662d0eae721fc0bec2b0ca331e77a6
-                        item.cbfe1464694ce0d8380f4f9e8c1c696ec = PosDatabase.CatalogGoods(index).cbfe1464694ce0d8380f4f9e8c1c696ec
+                        item.MemberDiscount = PosDatabase.CatalogGoods(index).MemberDiscount
                         item.cb6a2895faf46920d347b656a46a0037a = PosDatabase.CatalogGoods(index).cb6a2895faf46920d347b656a46a0037a
                         item.cb4264664ab406c40014f957f4358fe76 = PosDatabase.CatalogGoods(index).cb4264664ab406c40014f957f4358fe76
                         item.cb4c955f666d3d6e299b6eb2113254f60 = PosDatabase.CatalogGoods(index).cb4c955f666d3d6e299b6eb2113254f60
                     Else
-                        item.c21565bcf91979e43559d6cc23a794a38 = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(158)
+                        item.DisplayName = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(158)
                     End If
                 End If
 
@@ -160,7 +160,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                             Dim certificate As PosDatabase.OrderLineExtra = PosDatabase.ExtraCatalog(foundIndex)
                             ' The high part is stored on the entry taken from the table, using
                             ' integer division by 1,000,000.
-                            certificate.c83119401d76c7a3282d13337baf97b16 = CInt(CLng(certificateCodes(i).Split("`")(j)) \ 1000000)
+                            certificate.PriceAmount = CInt(CLng(certificateCodes(i).Split("`")(j)) \ 1000000)
                             item.LineExtras.Add(certificate)
                         End If
                     Next
@@ -188,13 +188,13 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                 ' This runs after the table lookup, so a value from this list replaces the one
                 ' copied from the table.
                 If signedValues IsNot Nothing Then
-                    item.cbfe1464694ce0d8380f4f9e8c1c696ec = signedValues(i)
+                    item.MemberDiscount = signedValues(i)
                 End If
 
                 item.GoodsCode = typeCodes(i)
 
                 ' Prices are stored as magnitudes; a negative price becomes positive.
-                item.c83119401d76c7a3282d13337baf97b16 = Math.Abs(prices(i))
+                item.PriceAmount = Math.Abs(prices(i))
 
                 result.Add(item)
             Next

@@ -27,11 +27,11 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
             Dim seqId As String
             ' A zero invoice number marks a new order. Otherwise the base invoice is looked up,
             ' and if it is not found, invNumMain stays Nothing.
-            If invoice.c83119401d76c7a3282d13337baf97b16 = 0 Then
+            If invoice.PriceAmount = 0 Then
                 isNewOrder = True
                 invNumMain = cf1ba40f93440b677e8a93a76e64cf086.c9360b7c89229d16590c1d62134467087
             Else
-                Dim idx = ce8483fa739d3d1180f972969a0e2ea55.ToList.FindIndex(Function(f) f.c83119401d76c7a3282d13337baf97b16 = BaseInvoiceNumber)
+                Dim idx = ce8483fa739d3d1180f972969a0e2ea55.ToList.FindIndex(Function(f) f.PriceAmount = BaseInvoiceNumber)
                 If idx > -1 Then invNumMain = ce8483fa739d3d1180f972969a0e2ea55(idx).c9360b7c89229d16590c1d62134467087
             End If
             ' Every list starts with the same prefix, and the matching suffix is appended after
@@ -49,7 +49,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
             orderNo = 0
             Dim barcode As String = ""
             If PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55 IsNot Nothing Then
-                Dim idx = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55.ToList.FindIndex(Function(f) f.AccountId = invoice.cf03123dbbd2b4275a21e6ec61fd22c1f)
+                Dim idx = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55.ToList.FindIndex(Function(f) f.AccountId = invoice.EntryId)
                 If idx > -1 Then barcode = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55(idx).ce810042d2f46e70a040a1ac90d2421a2
             End If
             For Each cd In invoice.cbe0995a053c8d6206b92c2f3c2a34f4c
@@ -71,13 +71,13 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 ' is always added.
                 kalaha &= cd.GoodsCode
                 kalahaCount &= cd.cf7a6366434bf996f0c01b7c276b8a1e1
-                kalahaCount2 &= cd.c83119401d76c7a3282d13337baf97b16
-                If cd.c1c4ee7a4e46888c5ab8f4f54aa477cec IsNot Nothing Then
+                kalahaCount2 &= cd.PriceAmount
+                If cd.LineOptions IsNot Nothing Then
                     ' Sub-entries within one item are joined by a second separator, added between
                     ' entries but not after the last one.
-                    For i = 0 To cd.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1
-                        kalahaCountUnit &= cd.c1c4ee7a4e46888c5ab8f4f54aa477cec(i).cf03123dbbd2b4275a21e6ec61fd22c1f
-                        If i < cd.c1c4ee7a4e46888c5ab8f4f54aa477cec.Count - 1 Then kalahaCountUnit += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
+                    For i = 0 To cd.LineOptions.Count - 1
+                        kalahaCountUnit &= cd.LineOptions(i).EntryId
+                        If i < cd.LineOptions.Count - 1 Then kalahaCountUnit += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
                     Next
                 End If
                 ' The same unit sum is used in the running total below, so both places must change
@@ -85,14 +85,14 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 kalahaCountUnit2 &= cd.RawQuantity + totalItemsPrice
                 If cd.LineExtras IsNot Nothing Then
                     For i = 0 To cd.LineExtras.Count - 1
-                        If cd.LineExtras(i).cf03123dbbd2b4275a21e6ec61fd22c1f = 0 Then
-                            kalahaPrice &= cd.LineExtras(i).c21565bcf91979e43559d6cc23a794a38
+                        If cd.LineExtras(i).EntryId = 0 Then
+                            kalahaPrice &= cd.LineExtras(i).DisplayName
                         Else
                             ' Packs two numbers into one, with the second multiplied by 1,000,000.
                             ' For example, 25 and 3 give 3,000,025. The first value must stay
                             ' below 1,000,000 for the two parts to be separable, and a zero first
                             ' value is replaced by the other field.
-                            kalahaPrice &= cd.LineExtras(i).cf03123dbbd2b4275a21e6ec61fd22c1f + cd.LineExtras(i).c83119401d76c7a3282d13337baf97b16 * 1000000
+                            kalahaPrice &= cd.LineExtras(i).EntryId + cd.LineExtras(i).PriceAmount * 1000000
                         End If
                         If i < cd.LineExtras.Count - 1 Then kalahaPrice += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(165130)
                     Next
@@ -102,7 +102,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 ' Running total of unit value times count. For example, 1500×3 plus 200×1 gives
                 ' 4700. Integer arithmetic is checked, so an overflow throws and ends in the
                 ' Catch.
-                orderNo += (cd.RawQuantity + totalItemsPrice) * cd.c83119401d76c7a3282d13337baf97b16
+                orderNo += (cd.RawQuantity + totalItemsPrice) * cd.PriceAmount
 
 
                 maxIndex += 1
@@ -145,7 +145,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
 
                 ' When the flag is set or the value is zero, 1 is sent instead of the value. The
                 ' later If does the same with the configured default.
-                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.cf03123dbbd2b4275a21e6ec61fd22c1f, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.c83119401d76c7a3282d13337baf97b16, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.cdbcaa0f475ef0d1e1b50820b4b909d34, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.cf03123dbbd2b4275a21e6ec61fd22c1f, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.c663ae979b42db207379d178f18d18ee3, invoice.c8376e6650f1260ec9bf530e57ea8479a, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.ce843a901397a288511a02d4e95e9af81, c3acdaf42e4384679a1920a9c2d5afcac.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.c41cdfaaeda3f811022c458f2591c32a4, 0, PosDatabase.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
+                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.EntryId, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.PriceAmount, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.cdbcaa0f475ef0d1e1b50820b4b909d34, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.EntryId, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.c663ae979b42db207379d178f18d18ee3, invoice.c8376e6650f1260ec9bf530e57ea8479a, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.ce843a901397a288511a02d4e95e9af81, c3acdaf42e4384679a1920a9c2d5afcac.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.c41cdfaaeda3f811022c458f2591c32a4, 0, PosDatabase.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
                 ' A Nothing result means the save failed. The shared error text is shown and
                 ' cleared, and the method returns before any printing or sending.
                 If r Is Nothing Then
@@ -159,17 +159,17 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                     ' 11. If several rows come back, the last row's values win.
                     For Each dataRow As Data.DataRow In r.Rows
                         If Not (dataRow(0) Is DBNull.Value) Then
-                            invoice.c83119401d76c7a3282d13337baf97b16 = dataRow(0)
-                            cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16 = dataRow(0)
-                            cd9cab0af6ef6d2dac9a450c3d6b9e49f.cf03123dbbd2b4275a21e6ec61fd22c1f = CType(dataRow(2), Guid)
+                            invoice.PriceAmount = dataRow(0)
+                            cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount = dataRow(0)
+                            cd9cab0af6ef6d2dac9a450c3d6b9e49f.EntryId = CType(dataRow(2), Guid)
                             cd9cab0af6ef6d2dac9a450c3d6b9e49f.ce843a901397a288511a02d4e95e9af81 = invoice.ce843a901397a288511a02d4e95e9af81
                             ' A new invoice object is built from the values just read back, with
                             ' the first field fixed to 2.
                             c414b66bd6ee4faa3eaf28bb280455eaa = New ca95e4302376d5c3619a650d64d1dc613 With {
                                 .c3df8fedaa6d3a30abaecebad420e3f10 = 2,
-                                .c83119401d76c7a3282d13337baf97b16 = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16,
+                                .PriceAmount = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount,
                                 .c60eafca228dd6070b42e438bb03300d1 = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c60eafca228dd6070b42e438bb03300d1,
-                                .cf03123dbbd2b4275a21e6ec61fd22c1f = cd9cab0af6ef6d2dac9a450c3d6b9e49f.cf03123dbbd2b4275a21e6ec61fd22c1f,
+                                .EntryId = cd9cab0af6ef6d2dac9a450c3d6b9e49f.EntryId,
                                 .c80ee647f18721ab27c523db3dcba65f3 = cd8cf5b27c7649629a18a1881dffe0ee9.c39217f1d69c8a2d4279178392f4f7660}
                         End If
                         packageNo = dataRow(0)
@@ -232,19 +232,19 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                     If result = Windows.Forms.DialogResult.Yes Then
                         ' The language chooses the print routine. Both routines take the same
                         ' arguments in the same order, so keep the two calls in step.
-                        If PosDatabase.c023333df693caa66dc057ed189c51109.c59e22e29fd468a51c2d411ea39d6720d = PosDatabase.Language.Tu Then
-                            cb74058121315a991124895e9f3b6d3d5(invoice.c83119401d76c7a3282d13337baf97b16, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
+                        If PosDatabase.c023333df693caa66dc057ed189c51109.StationLanguage = PosDatabase.Language.Tu Then
+                            cb74058121315a991124895e9f3b6d3d5(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         Else
-                            c886108f11b68c9c2f6e92a8a2f4f04a4(invoice.c83119401d76c7a3282d13337baf97b16, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
+                            c886108f11b68c9c2f6e92a8a2f4f04a4(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         End If
                     End If
                     ' A second print runs regardless of the answer above. It needs a saved
                     ' invoice, payment type 3 and an unpaid order.
                     If Not invoice.c9a656545a0db2133f7f5defa8ff55383 AndAlso (c3acdaf42e4384679a1920a9c2d5afcac.cd3b6656f02903fbf50fb372cf06ef964 Or (c3acdaf42e4384679a1920a9c2d5afcac.c37c5581fea278dc7f69b91c9eada5032 AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 3)) AndAlso invoice.c2e456b3d1c0f62e7346a8229792c9a09 = 3 AndAlso Not printTakePart Then
-                        If PosDatabase.c023333df693caa66dc057ed189c51109.c59e22e29fd468a51c2d411ea39d6720d = PosDatabase.Language.Tu Then
-                            cb74058121315a991124895e9f3b6d3d5(invoice.c83119401d76c7a3282d13337baf97b16, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
+                        If PosDatabase.c023333df693caa66dc057ed189c51109.StationLanguage = PosDatabase.Language.Tu Then
+                            cb74058121315a991124895e9f3b6d3d5(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         Else
-                            c886108f11b68c9c2f6e92a8a2f4f04a4(invoice.c83119401d76c7a3282d13337baf97b16, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
+                            c886108f11b68c9c2f6e92a8a2f4f04a4(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         End If
                     End If
 
@@ -258,9 +258,9 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
 
                         Dim ojanParamsJoz As cc0bb1639df97648d2498228539abc8c1
 
-                        ojanParamsJoz.cf4da581816d4330b9b67fe4b3d4fd6ec = invoice.c83119401d76c7a3282d13337baf97b16
+                        ojanParamsJoz.cf4da581816d4330b9b67fe4b3d4fd6ec = invoice.PriceAmount
                         ' Falls back to the invoice number when this field is 0.
-                        ojanParamsJoz.c1c043cb512c7e2f259be468f71ec193c = If(invoice.cb898ac71cc58fc1405abbca0ca3650a9 = 0, invoice.c83119401d76c7a3282d13337baf97b16, invoice.cb898ac71cc58fc1405abbca0ca3650a9)
+                        ojanParamsJoz.c1c043cb512c7e2f259be468f71ec193c = If(invoice.cb898ac71cc58fc1405abbca0ca3650a9 = 0, invoice.PriceAmount, invoice.cb898ac71cc58fc1405abbca0ca3650a9)
                         ojanParamsJoz.c17c1f5964aadb8d6f921e3b93b6376ab = invoice.cddce862dc86f75f148f8ab9f938edb8d
                         ojanParamsJoz.c0aa9f5401d894937c58916669841ec97 = jd
                         ojanParamsJoz.c2ab54befd977a9f893f17ef7cbfacdbe = invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray
@@ -283,7 +283,7 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                         th.Start(ojanParamsJoz)
                     End If
 
-                    Dim abg = PosDatabase.c3b053f877e36be8cec2a79edbf7f194f(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cf03123dbbd2b4275a21e6ec61fd22c1f)
+                    Dim abg = PosDatabase.c3b053f877e36be8cec2a79edbf7f194f(cd9cab0af6ef6d2dac9a450c3d6b9e49f.EntryId)
                 End If
             End If
         Catch ex As Exception

@@ -34,7 +34,7 @@ Namespace A
                     ' FindIndex returns -1 when no entry matches, and the guard on the next line
                     ' keeps the default page value in that case.
                     patternIndex = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4.ToList.FindIndex(AddressOf orderScope.c8046831ca625f1f20e5f41b1e97243c0)
-                    If patternIndex > -1 Then pageNumber = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4(patternIndex).c21565bcf91979e43559d6cc23a794a38
+                    If patternIndex > -1 Then pageNumber = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4(patternIndex).DisplayName
                 End If
                 ' An empty printer name stops the call before the table is built, and the caller
                 ' gets False.
@@ -87,7 +87,7 @@ Namespace A
                 For Each item As PosDatabase.OrderLine In orderItems
                     Dim dataSourceRow As DataRow
                     dataSourceRow = table.NewRow
-                    dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = item.c21565bcf91979e43559d6cc23a794a38
+                    dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = item.DisplayName
                     ' Sub-item names are appended to the title only when both settings are on and
                     ' the item has at least one sub-item. A sub-item with a zero quantity adds its
                     ' name without a quantity part.
@@ -104,7 +104,7 @@ Namespace A
                                 unitText = ""
                             End If
 
-                            dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= item.LineExtras(subIndex).c21565bcf91979e43559d6cc23a794a38 & unitText
+                            dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= item.LineExtras(subIndex).DisplayName & unitText
                             ' The separator goes between sub-items only, never after the last one.
                             If subIndex <> item.LineExtras.Count - 1 Then dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513)
                         Next
@@ -121,16 +121,16 @@ Namespace A
                     ' price of 100, packing of 20 and a raw quantity of 4 give a unit price of 100
                     ' + 20 / 4 = 105.
                     If item.cb3343436f61ca2d62fbea7f317221074 <> 0 And CType(item.RawQuantity, Decimal) > 0 Then
-                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.c83119401d76c7a3282d13337baf97b16 + item.cb3343436f61ca2d62fbea7f317221074 / (CDec(item.RawQuantity) + extraQuantity)
+                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.PriceAmount + item.cb3343436f61ca2d62fbea7f317221074 / (CDec(item.RawQuantity) + extraQuantity)
                     Else
-                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.c83119401d76c7a3282d13337baf97b16
+                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(55703)) = item.PriceAmount
                     End If
 
                     If hasDiscount = True Then
                         ' The discount is quantity × price × percent / 100 / scale. For example, a
                         ' raw quantity of 2000, a price of 500 and 10 percent with a scale of 1000
                         ' give 2000 × 500 × 0.1 / 1000 = 100.
-                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)) = ((CDec(item.RawQuantity) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (item.DiscountRate / 100) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                        dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(49482)) = ((CDec(item.RawQuantity) + extraQuantity) * item.PriceAmount * (item.DiscountRate / 100) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     End If
 
                     If hasPacking = True Then
@@ -154,18 +154,18 @@ Namespace A
                     End If
 
                     'afterDiscount
-                    dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = ((CDec(item.RawQuantity) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (1 - (item.DiscountRate / 100)) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
+                    dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = ((CDec(item.RawQuantity) + extraQuantity) * item.PriceAmount * (1 - (item.DiscountRate / 100)) / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                     ' discountTotal is an Integer parameter, so each addition is rounded to a
                     ' whole number. The amount the caller passes in is kept and added to.
-                    discountTotal += ((CDec(item.RawQuantity) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16 * (item.DiscountRate / 100))
+                    discountTotal += ((CDec(item.RawQuantity) + extraQuantity) * item.PriceAmount * (item.DiscountRate / 100))
                     ' grossTotal is a ULong, so each product is rounded on assignment. A negative
                     ' product throws an overflow, which the Catch turns into a False result.
-                    grossTotal += (CDec(item.RawQuantity) + extraQuantity) * item.c83119401d76c7a3282d13337baf97b16
+                    grossTotal += (CDec(item.RawQuantity) + extraQuantity) * item.PriceAmount
                     ' Packing is summed unscaled and undiscounted, unlike the packing column in
                     ' the rows above.
                     packingTotal += item.cb3343436f61ca2d62fbea7f317221074
                     ' priceSum adds unit prices without multiplying by quantity.
-                    priceSum += item.c83119401d76c7a3282d13337baf97b16
+                    priceSum += item.PriceAmount
                     table.Rows.Add(dataSourceRow)
                     ' rowCount counts item rows only, because the summary rows are added after
                     ' this loop.
@@ -185,8 +185,8 @@ Namespace A
                         indexScope.cbe31346e36b8a1b352a85d205e92336b = PosDatabase.GoodsGroups.ToList.FindIndex(AddressOf itemScope.ce9a47d3dad26c646a4aa3b5952e736dd)
                         Dim placeIndex As Integer = -1
                         ' The place lookup runs only when the item matched an entry and that
-                        ' entry's c8d34c7671b2e166ba3e3d6310b641335 is non-empty.
-                        If indexScope.cbe31346e36b8a1b352a85d205e92336b > -1 AndAlso PosDatabase.GoodsGroups(indexScope.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335 IsNot Nothing AndAlso PosDatabase.GoodsGroups(indexScope.cbe31346e36b8a1b352a85d205e92336b).c8d34c7671b2e166ba3e3d6310b641335.Length > 0 Then
+                        ' entry's GroupPrinterIds is non-empty.
+                        If indexScope.cbe31346e36b8a1b352a85d205e92336b > -1 AndAlso PosDatabase.GoodsGroups(indexScope.cbe31346e36b8a1b352a85d205e92336b).GroupPrinterIds IsNot Nothing AndAlso PosDatabase.GoodsGroups(indexScope.cbe31346e36b8a1b352a85d205e92336b).GroupPrinterIds.Length > 0 Then
                             placeIndex = If(indexScope.cbe31346e36b8a1b352a85d205e92336b > -1, PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf indexScope.c96f1302e6748ab18920bdf130b6498e1), -1)
                         End If
                         ' Only places with the IsReadyFlag flag set take
@@ -196,8 +196,8 @@ Namespace A
                             If PosDatabase.PrinterEntries(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 = True Then
                                 ' A value of 0 means no place has been chosen yet. A matching id
                                 ' keeps the current value.
-                                If placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
-                                    placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
+                                If placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).EntryId Then
+                                    placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).EntryId
                                 Else
 
                                     ' Exit For also stops the other kind from being updated, so
@@ -208,8 +208,8 @@ Namespace A
 
                             Else
 
-                                If placeScope.c949f495256286928eb6e1150efe78634 = 0 Or placeScope.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f Then
-                                    placeScope.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).cf03123dbbd2b4275a21e6ec61fd22c1f
+                                If placeScope.c949f495256286928eb6e1150efe78634 = 0 Or placeScope.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).EntryId Then
+                                    placeScope.c949f495256286928eb6e1150efe78634 = PosDatabase.PrinterEntries(placeIndex).EntryId
                                 Else
 
                                     placeScope.c949f495256286928eb6e1150efe78634 = 0
@@ -319,31 +319,31 @@ Namespace A
                         If groupCount > 1 Then
                             If orderScope.c4210a748f375104a030261bf0c41f6b7 = 4 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).DisplayName
                                 Else
                                     headerLine &= c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(121)
                                 End If
                             ElseIf orderScope.c4210a748f375104a030261bf0c41f6b7 = 5 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).DisplayName
                                 Else
                                     headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(301423)
                                 End If
                             ElseIf orderScope.c4210a748f375104a030261bf0c41f6b7 = 3 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).DisplayName
                                 Else
                                     headerLine &= c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(122)
                                 End If
                             ElseIf orderScope.c4210a748f375104a030261bf0c41f6b7 = 2 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).DisplayName
                                 Else
                                     headerLine &= c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(123)
                                 End If
                             ElseIf orderScope.c4210a748f375104a030261bf0c41f6b7 = 1 Then
                                 If groupIndex > -1 Then
-                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).c21565bcf91979e43559d6cc23a794a38
+                                    headerLine &= PosDatabase.cb007d6c93636b5ddc3f2f60077d6c6bb(groupIndex).DisplayName
                                 Else
                                     headerLine &= c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(124)
                                 End If
@@ -355,7 +355,7 @@ Namespace A
                         ' than one section matches.
                         If orderScope.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c47e011d5305a62c577080692b2662b8b).Count > 1 Then
                             Dim sectionIndex As Integer = PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindIndex(AddressOf orderScope.c69945be3aec6f93e89c7a3f8721d15c6)
-                            If sectionIndex > -1 Then headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14(sectionIndex).c21565bcf91979e43559d6cc23a794a38
+                            If sectionIndex > -1 Then headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14(sectionIndex).DisplayName
                         End If
                         ' With no group text, the last two characters are cut off to remove the
                         ' separator appended above. This assumes the separator is two characters
@@ -482,7 +482,7 @@ Namespace A
                     LanviRa.PrintDGV.FastPrint = PosDatabase.UseFastPrint
                     LanviRa.PrintDGV.HeaderText = headerLine
                     LanviRa.PrintDGV.OfficialPrint = officialPrint
-                    LanviRa.PrintDGV.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.ccfcb9c2a49560380033b406f16ed9dcc
+                    LanviRa.PrintDGV.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.LogoImage
                     ' The waiting count and guest count print as 0 when their settings are off.
                     LanviRa.PrintDGV.WaitingOnes = If(ca250e6834006d72deb11775db2152d53.cabb21de36ead71d08b75e3703ddb8a34, waitingCount, 0)
                     LanviRa.PrintDGV.GuestNo = If(ca250e6834006d72deb11775db2152d53.cd040fccdf2411fa251511d7f50a81ef1, guestCount, 0)
@@ -500,17 +500,17 @@ Namespace A
                         ' Each placeholder is replaced in turn. Fields that may be Nothing are
                         ' swapped for "" first so the placeholder is removed rather than left in
                         ' place.
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850518), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).c83119401d76c7a3282d13337baf97b16)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850518), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).PriceAmount)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850535), PosDatabase.CurrentDateNumber.ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(8171)))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270504), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).RawQuantity)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850548), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).c9ae2838f73e16cb0b02f043610511556)
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850571), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).c21565bcf91979e43559d6cc23a794a38)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850571), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).DisplayName)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270548), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c9360b7c89229d16590c1d62134467087 Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c9360b7c89229d16590c1d62134467087))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850586), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c394462c5e911b0ea3c31e91d281bdcd3 Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c394462c5e911b0ea3c31e91d281bdcd3))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850611), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbffce245ac34e21fcb14606499c80b9a Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbffce245ac34e21fcb14606499c80b9a))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850628), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c8376e6650f1260ec9bf530e57ea8479a Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c8376e6650f1260ec9bf530e57ea8479a))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850651), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c301cfbb98a5076e0437573a6ac55f093 Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c301cfbb98a5076e0437573a6ac55f093))
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270521), cd9cab0af6ef6d2dac9a450c3d6b9e49f.c83119401d76c7a3282d13337baf97b16)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270521), cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, "", PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2))
                         ' The first field is used unless it is Nothing, DBNull or blank, and the
                         ' second field is used in those cases.
@@ -521,8 +521,8 @@ Namespace A
                         If orderType = 3 AndAlso extraInfo <> "" Then LanviRa.PrintDGV.PrintFooter &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850676) & extraInfo & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
 
                         ' The store text is added only when there is no description.
-                        If PosDatabase.c023333df693caa66dc057ed189c51109.cbfc845764ec24255673e57827617846e <> "" And description = "" Then
-                            LanviRa.PrintDGV.PrintFooter &= PosDatabase.c023333df693caa66dc057ed189c51109.cbfc845764ec24255673e57827617846e & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
+                        If PosDatabase.c023333df693caa66dc057ed189c51109.DefaultFooterText <> "" And description = "" Then
+                            LanviRa.PrintDGV.PrintFooter &= PosDatabase.c023333df693caa66dc057ed189c51109.DefaultFooterText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                         End If
                         Dim hasDescription As Boolean = description <> ""
                         Dim isSpecialOrder As Boolean = orderType = 3 Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb
