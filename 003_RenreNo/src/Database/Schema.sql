@@ -346,7 +346,7 @@ BEGIN
 END
 GO
 
--- ---- 004_ChangeAppset (ChangeAppset1.7: AppSetOnOff, FillObj): module switches, trial day count ----
+-- ---- 004_ChangeAppset (ChangeAppset1.ModuleSwitches: AppSetOnOff, FillObj): module switches, trial day count ----
 
 -- The module switches (0 or 1) and the trial's start (Web_Txt01, a Persian yyyyMMdd), one row a
 -- store; FillObj reads the row with ID 06, AppSetOnOff writes a switch to every row.
