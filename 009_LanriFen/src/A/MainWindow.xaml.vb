@@ -31,7 +31,7 @@ Namespace A
         Public Sub ShowPrintSubTotal(ByVal Order As OrderStruct)
             Dim HeaderNumerator As Integer = 0
             Try
-                c37305d5e78dc1217ff6dc7284aa61855.c9f8bcfb637386a84888a5c9d5aaf95ed(CStr(StationNumber) & "" & CStr(ShiftNumber) & "" & CStr(CurrentUser.Number))
+                KioskModule.WriteLogLine(CStr(StationNumber) & "" & CStr(ShiftNumber) & "" & CStr(CurrentUser.Number))
                 For i = 0 To (Order.Items.Count() - 1)
                     ' HeaderNumerator becomes the highest item Numerator. It stays 0 when there
                     ' are no items or none is positive, and that blanks the daily number below.
@@ -154,12 +154,12 @@ Namespace A
                         End If
                     Catch ex As Exception
                         ex.Source = "Print_SubTotal"
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        KioskModule.LogError(ex, False)
                     End Try
                 Next
             Catch ex As Exception
                 ex.Source = "Show_Print_SubTotal"
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
                 MainWindow.MsgShow("چاپ تولید " & CStr(Order.OrderNumber) & " در " & CStr(Order.OrderTime) & "-", MsgBoxStyle.Exclamation, "")
             End Try
         End Sub

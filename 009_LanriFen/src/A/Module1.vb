@@ -22,7 +22,7 @@ Partial Module Module1
             End If
         Catch ex As Exception
             ex.Source = "Module1.vb,DeleteFileIfExists"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
 	End Sub
@@ -50,7 +50,7 @@ Partial Module Module1
             Else
                 Dim ex = New Exception(imageName)
                 ex.Source = "Module1.vb,LoadImage,1"
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
                 Return Nothing
             End If
             ' IgnoreImageCache makes a replaced file on disk show instead of an earlier cached
@@ -67,7 +67,7 @@ Partial Module Module1
             Else
                 Dim ex = New Exception(imageName)
                 ex.Source = "Module1.vb,LoadImage,2"
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
                 Return Nothing
             End If
             rst.CreateOptions = System.Windows.Media.Imaging.BitmapCreateOptions.IgnoreImageCache
@@ -82,7 +82,7 @@ Partial Module Module1
             ' Failures for names containing "bas" or "System" are not logged, but still return
             ' Nothing.
             If Not (imageName.Contains("bas") Or imageName.Contains("System")) Then
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
             End If
             Return Nothing
         End Try
@@ -113,7 +113,7 @@ Partial Module Module1
                     result = client.SendSimpleSMS2(Config.Sms.Username, Config.Sms.Password, "98" & mob, Config.Sms.SenderNumber, msg, False)
                 Catch ex As Exception
                     ex.Source = "Module1.vb,SendSms,Razpayamak"
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
                 End Try
                 client.Close()
                 ' A result longer than 3 characters counts as sent. A shorter or empty one,
@@ -131,7 +131,7 @@ Partial Module Module1
                     False, Config.Sms.MessageCode)
                 Catch ex As Exception
                     ex.Source = "Module1.vb,SendSms,SMSNegin"
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
                 End Try
                 client.Close()
             ElseIf Config.Sms.Provider = SmsProvider.Nornemex Then
@@ -145,7 +145,7 @@ Partial Module Module1
                     100)
                 Catch ex As Exception
                     ex.Source = "Module1.vb,SendSms,Nornemex"
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
                 End Try
                 client.Close()
             ElseIf Config.Sms.Provider = SmsProvider.NikSms Then
@@ -180,7 +180,7 @@ Partial Module Module1
 
         Catch ex As Exception
             ex.Source = "Module1.vb,SendSms"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
     End Sub

@@ -6,7 +6,7 @@ Imports OnBarcode.Barcode
 Namespace A
     Partial Module PrintModule
 
-        Public PrintConfig As cb1e3d316ee9167ad010509e3d691be81
+        Public PrintConfig As SettingsRecord
 
         ''' <summary>
         ''' Each character of bits becomes one vertical bar, barWidth pixels wide, running from y =
@@ -117,7 +117,7 @@ Namespace A
             barcode.AutoResize = True
             barcode.Rotate = Rotate.Rotate0
             barcode.ShowText = False
-            barcode.TextFont = New Font(PrintConfig.c76b0c453fe8562d933449239c1ce31ef, 10.0F, FontStyle.Regular)
+            barcode.TextFont = New Font(PrintConfig.FontName, 10.0F, FontStyle.Regular)
             barcode.TextMargin = 6.0F
             barcode.Format = ImageFormat.Gif
 

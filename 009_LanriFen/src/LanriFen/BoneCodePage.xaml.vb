@@ -125,7 +125,7 @@ Public Class BoneCodePage
             Try
                 ImaID = MainGrid.Children.Add(BoneCodeImg1(i))
             Catch ex As Exception
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
             End Try
         Next
         ' "PDC" marks the delete key. The handler wiring and the highlight restore both test for
@@ -289,7 +289,7 @@ Public Class BoneCodePage
             Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.Button)
             ' Leading zeros are lost here: "0012" is sent as 12. Empty text throws, and the error
             ' is reported by the Catch below without raising any event.
-            Dim _Dt As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e("EXEC [CheckSocialNum] '" & Convert.ToInt64(BoneCodeText.Text()) & "'", True, 30)
+            Dim _Dt As DataTable = KioskData.RunQuery("EXEC [CheckSocialNum] '" & Convert.ToInt64(BoneCodeText.Text()) & "'", True, 30)
             ' Unknown ID. LastClick stays false, so the member can correct the number and approve
             ' again.
             If _Dt.Rows.Count = 0 Then
@@ -303,7 +303,7 @@ Public Class BoneCodePage
                 Dim Dependants As String = " where LENgth(select NumID from Dependants where NuEngine='Ëäç')>0 "
 
                 Dim _Sql As String = "SELECT top " & Dependants & " * , " & MoneyCredit / 100 & " as [NewPrice] FROM [dbo].[DependantFee] and NumMahed='" & BoneCodeText.Text().Replace("'", "''") & "'"
-                Dim _Dt2 As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(_Sql, True, 30)
+                Dim _Dt2 As DataTable = KioskData.RunQuery(_Sql, True, 30)
                 If _Dt2 Is Nothing OrElse _Dt2 Is System.DBNull.Value OrElse _Dt2.Rows.Count < 2 Then
                     MainWindow.MsgShow("çě ˘ÕÔ ËÇÈĘ äĎÇÑĎ ÈÇ ĘÚÖíÉ ÝÚá ăŘÇÈŢĘ ĎÇÑĎ.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "ĂÎŘÇŃ")
                     If LastClick = False Then
@@ -336,7 +336,7 @@ Public Class BoneCodePage
                 End If
             End If
         Catch ex As Exception
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     ''' <summary>

@@ -178,7 +178,7 @@ Public Class DeliveryPage
             End If
         Catch ex As Exception
             ex.Source = "DeliveryPage.xaml.vb/DeliveryPage_Loaded : "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -371,7 +371,7 @@ Public Class DeliveryPage
             End If
         Catch ex As Exception
             ex.Source = "DeliveryPage.xaml.vb/Pay_Down : "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -30,7 +30,7 @@ Public Class EthernetInterface
             RemoteEndPoint = New System.Net.IPEndPoint(New System.Net.IPAddress(IPAddress), port)
         Catch ex As Exception
             ex.Source = "EthernetInterface -> New -> "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Public Function Run()
@@ -62,7 +62,7 @@ Public Class EthernetInterface
             Return True
         Catch ex As Exception
             ex.Source = "EthernetInterface -> Run"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             Return False
         End Try
     End Function
@@ -96,7 +96,7 @@ Public Class EthernetInterface
             Return True
         Catch ex As Exception
             ex.Source = "EthernetInterface -> SendData"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             Return False
         End Try
 
@@ -137,14 +137,14 @@ Public Class EthernetInterface
                     ' log.
                     Abort = False
                     If Not ex.Message = "The socket has not been placed in a listening state." Then
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        KioskModule.LogError(ex, False)
                     End If
                 End Try
 
             End While
         Catch ex As Exception
             ex.Source = "EthernetInterface -> ConnThread"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     ''' <summary>
@@ -172,7 +172,7 @@ Public Class EthernetInterface
         Catch ex As Exception
             If ex.Message <> "Thread is running or terminating; it cannot restart." Then
                 ex.Source = "EthernetInterface -> Dispose"
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
             End If
         End Try
     End Sub

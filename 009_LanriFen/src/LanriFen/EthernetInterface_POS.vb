@@ -33,7 +33,7 @@ Public Class EthernetInterface_POS
             'Set RemoteEndPoint
             RemoteEndPoint = New System.Net.IPEndPoint(New System.Net.IPAddress(IPAddress), port)
         Catch ex As Exception
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Public Function Run()
@@ -117,7 +117,7 @@ Public Class EthernetInterface_POS
                 ' Any error stops the loop. Only the listening-state message goes unlogged.
                 Abort = False
                 If Not ex.Message = "The socket has not been placed in a listening state." Then
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
                 End If
             End Try
         End While
@@ -143,7 +143,7 @@ Public Class EthernetInterface_POS
             End If
         Catch ex As Exception
             If ex.Message <> "Thread is running or terminating; it cannot restart." Then
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
             End If
         End Try
     End Sub

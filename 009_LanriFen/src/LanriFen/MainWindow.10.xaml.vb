@@ -83,7 +83,7 @@ Partial Public Class MainWindow
 #End Region
         Catch ex As Exception
             ex.Source = "LanriFen.MainWindow.Circle_down"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -99,7 +99,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "LanriFen.MainWindow.MainThread"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
     End Sub
@@ -117,7 +117,7 @@ Partial Public Class MainWindow
             RemoveHandler Updated, AddressOf Hint_Completed
         Catch ex As Exception
             ex.Source = "LanriFen.MainWindow.Hint_Completed"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -238,7 +238,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' The method name is set as Source so the log shows where the error came from.
             ex.Source = "ExiteIma_Down"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         ' This runs after every branch, including when an exception was logged, because it sits
         ' outside the Try.

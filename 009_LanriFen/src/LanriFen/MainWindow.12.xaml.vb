@@ -528,7 +528,7 @@ Namespace LanriFen
                 ' Source is set so the report names this screen.
                 ex.Source = "Main.xaml"
 
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
             End Try
         End Sub
 

@@ -156,7 +156,7 @@ Partial Public Class MainWindow
             Dim LastItemLeft = ItemMaxLeft
         Catch ex As Exception
             ex.Source = "ArrowKey_Down"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -299,7 +299,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "Button_Down_Type"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub GoodType_DownMore()
@@ -312,7 +312,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "Button_Down_Type"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

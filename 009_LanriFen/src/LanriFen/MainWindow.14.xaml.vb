@@ -54,7 +54,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' Puts the method name in Source so the log shows where the failure came from.
             ex.Source = System.Reflection.MethodInfo.GetCurrentMethod.Name
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
 

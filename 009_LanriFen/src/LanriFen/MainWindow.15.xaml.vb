@@ -337,7 +337,7 @@ Partial Class MainWindow
                         chkbx.Text = String.Format("{0}", b.subTitle)
                     Catch ex As Exception
                         ex.Source = "LoadProducts.SubTitle"
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        KioskModule.LogError(ex, False)
                     End Try
                     chkbx.TextAlignment = TextAlignment.Center
                     If b.CardType = GoodCardType.Large Then
@@ -560,7 +560,7 @@ Partial Class MainWindow
             ' Any exception stops building the remaining cards. The cards already added stay on
             ' the canvas and are not animated.
             ex.Source = NameOf(LoadProducts)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         ' Reached on success and after a logged failure, so Good_Loaded is raised once on every
         ' call.

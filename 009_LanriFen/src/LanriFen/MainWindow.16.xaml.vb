@@ -255,7 +255,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' This names the method in the report passed to ShowException.
             ex.Source = "InitializeScreenBoughtedBooks"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

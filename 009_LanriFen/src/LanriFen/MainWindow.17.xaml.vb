@@ -195,7 +195,7 @@ Partial Public Class MainWindow
             ' Errors are reported under this source and not rethrown, so a failed tap leaves the
             ' screen as it stands.
             ex.Source = "Stock Good Clicked "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

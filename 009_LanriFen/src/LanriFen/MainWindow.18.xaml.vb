@@ -182,7 +182,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' Marks the log entry with this method's name.
             ex.Source = "CreateGoodMenu"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

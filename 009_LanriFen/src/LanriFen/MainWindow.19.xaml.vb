@@ -30,8 +30,8 @@ Partial Public Class MainWindow
 
             ' Invoke is synchronous, so both delegates have run at Background priority before the
             ' old overlay is removed below.
-            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.cd6e662d9e6c58eb94e3bbf372ca38ab5.cf9f9858507a32638e2c3a6f647beccbe(AddressOf c9b6e0d1763c79cd133ec3c067ac43285), A.cd6e662d9e6c58eb94e3bbf372ca38ab5.cf9494f727e8e99d4cc407fc70558cde0.cd7b9099588171315e1b5512c72c885b6)
-            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.cd6e662d9e6c58eb94e3bbf372ca38ab5.cf9f9858507a32638e2c3a6f647beccbe(AddressOf cffebde3b49d08df1b86ff5f86328185e), A.cd6e662d9e6c58eb94e3bbf372ca38ab5.c026346cc774183bb33fb9ecbb023db7a.cf314833a593614bdc2c72814233bb3f7)
+            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf c9b6e0d1763c79cd133ec3c067ac43285), A.PanelSteps.cf9494f727e8e99d4cc407fc70558cde0.cd7b9099588171315e1b5512c72c885b6)
+            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf cffebde3b49d08df1b86ff5f86328185e), A.PanelSteps.c026346cc774183bb33fb9ecbb023db7a.cf314833a593614bdc2c72814233bb3f7)
             Me.MainCanvas.Children.Remove(Me.c46a7c1ee68a89195de81370542b69b69)
             Me.c46a7c1ee68a89195de81370542b69b69 = New Canvas
             Me.c46a7c1ee68a89195de81370542b69b69.VerticalAlignment = Windows.VerticalAlignment.Top
@@ -129,11 +129,11 @@ Partial Public Class MainWindow
             ' The box is 64 scaled units tall, slightly more than one 61-unit row.
             Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Height = 64 * ScreenScale.HeightRatio
             Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Background = System.Windows.Media.Brushes.Transparent
-            If A.c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.c29d163aec72a633a83933718699a66b1 = A.c37305d5e78dc1217ff6dc7284aa61855.cb94c872cc602f3f427545560fd8eb01a.En Then
+            If A.KioskModule.ShopSettings.LanguageSetting = A.KioskModule.LanguageCode.En Then
                 ' Both language branches use the same margin. Only the font family and size
                 ' differ.
                 Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Margin = New Thickness(0, unitHeight, 0, 0)
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontFamily = New System.Windows.Media.FontFamily(A.c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef)
+                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontFamily = New System.Windows.Media.FontFamily(A.KioskModule.ShopSettings.FontName)
                 Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontSize = 42 * ScreenScale.HeightRatio
             Else
                 Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Margin = New Thickness(0, unitHeight, 0, 0)
@@ -159,7 +159,7 @@ Partial Public Class MainWindow
             ' The exception goes to the shared handler tagged with this method's name. Any parts
             ' of the overlay already added stay on screen.
             ex.Source = "LanriFen.MainWindow.ShowTicketNumber"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub ' ShowTicketNumber
 
@@ -174,11 +174,11 @@ Partial Public Class MainWindow
             Dim img As Image
             Dim bitmap As BitmapImage
 
-            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.cd6e662d9e6c58eb94e3bbf372ca38ab5.cf9f9858507a32638e2c3a6f647beccbe(AddressOf ca713cf3810e980e956e1b8967e08a833), A.cd6e662d9e6c58eb94e3bbf372ca38ab5.cf9494f727e8e99d4cc407fc70558cde0.cd7b9099588171315e1b5512c72c885b6)
+            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf ca713cf3810e980e956e1b8967e08a833), A.PanelSteps.cf9494f727e8e99d4cc407fc70558cde0.cd7b9099588171315e1b5512c72c885b6)
             If errorType = 1 Then
-                Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.cd6e662d9e6c58eb94e3bbf372ca38ab5.cf9f9858507a32638e2c3a6f647beccbe(AddressOf cd7649d7b356ff355b67c88a8b4a6fa38), A.cd6e662d9e6c58eb94e3bbf372ca38ab5.c026346cc774183bb33fb9ecbb023db7a.cf314833a593614bdc2c72814233bb3f7)
+                Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf cd7649d7b356ff355b67c88a8b4a6fa38), A.PanelSteps.c026346cc774183bb33fb9ecbb023db7a.cf314833a593614bdc2c72814233bb3f7)
             Else
-                Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.cd6e662d9e6c58eb94e3bbf372ca38ab5.cf9f9858507a32638e2c3a6f647beccbe(AddressOf c241d00dbac8f91f36c57b8a0d8da2313), A.cd6e662d9e6c58eb94e3bbf372ca38ab5.c026346cc774183bb33fb9ecbb023db7a.c3adac5a9430d66215ec502a4202b65a8)
+                Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf c241d00dbac8f91f36c57b8a0d8da2313), A.PanelSteps.c026346cc774183bb33fb9ecbb023db7a.c3adac5a9430d66215ec502a4202b65a8)
             End If
             Me.MainCanvas.Children.Remove(Me.c46a7c1ee68a89195de81370542b69b69)
             Me.c46a7c1ee68a89195de81370542b69b69 = New Canvas
@@ -197,7 +197,7 @@ Partial Public Class MainWindow
             ' value 1 loads "ErrorClose" followed by the male suffix and ".png".
             If errorType = 1 Then
                 suffix = ""
-            ElseIf A.c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.c96e2f9e96169af88616af6d594b06ba0 = 1 Then
+            ElseIf A.KioskModule.ShopSettings.VoiceGender = 1 Then
                 suffix = _BodyName_ErrorExit_M
             Else
                 suffix = _BodyName_ErrorExit_F
@@ -288,7 +288,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "LanriFen.MainWindow.ShowErrorMessage"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub ' ShowErrorMessage
 

@@ -17,16 +17,16 @@ Partial Public Class MainWindow
     ''<summary>
     ''Show Final Result
     ''</summary>
-    Private Function GetOrderListText(ByVal orderItems As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee()) As String
+    Private Function GetOrderListText(ByVal orderItems As KioskModule.BasketLine()) As String
         Dim result = ""
         Try
             For Each item In orderItems
-                result = result & StringTable.GetString(26418) & item.c8670b084c6dfd1937fb27275c4a5c5e7 & StringTable.GetString(26451) & item.c6cb939c3d94824a70324678c947f8fb3 & StringTable.GetString(26478) & item.c17b864043a3cd167d3bc1fa445a33460 & StringTable.GetString(26507)
+                result = result & StringTable.GetString(26418) & item.GoodId & StringTable.GetString(26451) & item.LineTitle & StringTable.GetString(26478) & item.ItemCount & StringTable.GetString(26507)
             Next
         Catch ex As Exception
             ' Source marks where the exception came from. It is handed on and not rethrown.
             ex.Source = StringTable.GetString(26516)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         ' If an exception occurs, the text built so far is returned.
         Return result
@@ -80,7 +80,7 @@ Partial Public Class MainWindow
             _AnimObj.BeginAnimation(_Property, Custom_DA)
         Catch ex As Exception
             ex.Source = StringTable.GetString(26651)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub Custom_DA_Completed(ByVal sender As Object, ByVal e As EventArgs) Handles Custom_DA.Completed
@@ -108,7 +108,7 @@ Partial Public Class MainWindow
                 End Select
             End If
         Catch ex As Exception
-            ex.Source = StringTable.GetString(26682) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = StringTable.GetString(26682) : KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -145,7 +145,7 @@ Partial Public Class MainWindow
             End With
             _AnimObj.BeginAnimation(UIElement.OpacityProperty, Hint_Opacity_DA)
         Catch ex As Exception
-            ex.Source = StringTable.GetString(26682) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = StringTable.GetString(26682) : KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub Hint_DA_Completed(ByVal sender As Object, ByVal e As EventArgs) Handles Hint_DA.Completed
@@ -166,21 +166,21 @@ Partial Public Class MainWindow
             hintBitmap = LoadImage(imagePath, Rotation.Rotate0)
             ' Width and height are both PixelWidth, so the image is square. Its top is scaled by a
             ' factor.
-            HintIma = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, Convert.ToInt32(top * ScreenScale.HeightRatio), hintBitmap.PixelWidth, hintBitmap.PixelWidth, StringTable.GetString(26721), imagePath, False)
+            HintIma = KioskModule.MakeImage(0, Convert.ToInt32(top * ScreenScale.HeightRatio), hintBitmap.PixelWidth, hintBitmap.PixelWidth, StringTable.GetString(26721), imagePath, False)
             HintIma.HorizontalAlignment = HorizontalAlignment.Center : HintGrid.Children.Add(HintIma)
             ' With this True, the next da_Completed call hides the image and caption instead of
             ' spinning again.
             da_Finished = True
             ' This centres the 50-high caption on the image. For example, with the image at top
             ' 100 and height 80, the caption top is 100 + 40 - 25 = 115.
-            HintTxt = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(0, HintIma.Margin.Top + HintIma.Height / 2 - 25, 200, 50, StringTable.GetString(26736), StringTable.GetString(26759), c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.cc5765bc89b7de8a8612e15c4308d3cd8, Convert.ToInt32(30 * ScreenScale.WidthRatio), TextAlignment.Center, Brushes.AliceBlue, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
+            HintTxt = KioskModule.MakeLabelBox(0, HintIma.Margin.Top + HintIma.Height / 2 - 25, 200, 50, StringTable.GetString(26736), StringTable.GetString(26759), KioskModule.ShopSettings.cc5765bc89b7de8a8612e15c4308d3cd8, Convert.ToInt32(30 * ScreenScale.WidthRatio), TextAlignment.Center, Brushes.AliceBlue, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
             HintTxt.FontWeight = FontWeights.Bold : HintGrid.Children.Add(HintTxt)
             Panel.SetZIndex(HintGrid, 11)
             ' Alpha 100 of 255 gives about 39% opacity grey.
             HintGrid.Background = New SolidColorBrush(Color.FromArgb(100, 100, 100, 100))
         Catch ex As Exception
             ex.Source = StringTable.GetString(26780)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         ' If an exception occurs, the shared HintGrid is returned as far as it was built.
         Return HintGrid
@@ -215,7 +215,7 @@ Partial Public Class MainWindow
                 HintIma.RenderTransform = rt : HintIma.RenderTransformOrigin = New Point(0.5D, 0.5D)
                 rt.BeginAnimation(RotateTransform.AngleProperty, da)
             End If
-        Catch ex As Exception : ex.Source = StringTable.GetString(26813) : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+        Catch ex As Exception : ex.Source = StringTable.GetString(26813) : KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -28,7 +28,7 @@ Partial Public Class MainWindow
             ' The settings (Setting.mdb) come first: the SQL login of every later step is among
             ' them.
             If Not SettingWindow.ReadSettingItems() Then
-                MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d, c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079)
+                MsgBox(KioskModule.ErrorText, KioskModule.ErrorStyle, KioskModule.ErrorTitle)
                 End
             End If
             If (File.Exists(AppDomain.CurrentDomain.BaseDirectory + "TimerSet.txt")) Then
@@ -100,16 +100,16 @@ Partial Public Class MainWindow
 
             ' WriteValueIntoReg on the next line runs whatever this check returns. The result is
             ' only acted on after that call.
-            Dim IsValid As Boolean = c970b951298d0419956a933a95e307966.cde0b9ba08685cf5c98e3e09d6438652f()
+            Dim IsValid As Boolean = KioskData.cde0b9ba08685cf5c98e3e09d6438652f()
             StaticMemberSite.WriteValueIntoReg(My.Application.Info.DirectoryPath + "key.txt")
 
 
             If (IsValid = False) Then
-                Dim res As MsgBoxResult = MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Title)
+                Dim res As MsgBoxResult = MsgBox(KioskModule.ErrorText, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Title)
                 End
             End If
             Try
-                StaticMemberSite.SysInfo = c970b951298d0419956a933a95e307966.GetBaseBoardAndCpu()
+                StaticMemberSite.SysInfo = KioskData.GetBaseBoardAndCpu()
                 ' A missing BaseBoardId ends the application. An exception thrown by
                 ' GetBaseBoardAndCpu is only logged, and startup goes on.
                 If (StaticMemberSite.SysInfo.BaseBoardId Is Nothing) Then
@@ -136,12 +136,12 @@ Partial Public Class MainWindow
 
                     Catch ex As Exception
                         ex.Source = "Mainwindowsf"
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        KioskModule.LogError(ex, False)
                     End Try
                 End If
             Catch ex As Exception
                 ex.Source = "Mainwindowsss"
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
             End Try
 
 
@@ -171,13 +171,13 @@ Partial Public Class MainWindow
 
             ' Exits only when the check fails and also left a message. A failure with an empty
             ' LastErrorMessage lets startup continue.
-            If (Not c970b951298d0419956a933a95e307966.c3789de379d3020100e0988cbbcf4d618(True) And Not c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "") Then
-                Dim res As MsgBoxResult = MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+            If (Not KioskData.c3789de379d3020100e0988cbbcf4d618(True) And Not KioskModule.ErrorText = "") Then
+                Dim res As MsgBoxResult = MsgBox(KioskModule.ErrorText, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                 End
             End If
 
             If (Not IsDeviceAuthorized()) Then
-                Dim res As MsgBoxResult = MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+                Dim res As MsgBoxResult = MsgBox(KioskModule.ErrorText, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                 End
             End If
 
@@ -225,8 +225,8 @@ Partial Public Class MainWindow
             CheckApplicationUpdate()
             ' LastErrorMessage is not cleared here, so a message left by any earlier step also
             ' ends the application at this point.
-            If (Not c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "") Then
-                Dim res As MsgBoxResult = MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+            If (Not KioskModule.ErrorText = "") Then
+                Dim res As MsgBoxResult = MsgBox(KioskModule.ErrorText, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                 End
             End If
 
@@ -242,17 +242,17 @@ Partial Public Class MainWindow
                         Dim groups = _Order.GetAllGoodGroups()
                         ' Each upload clears the server's list first, so the server copy is
                         ' replaced as a whole rather than merged.
-                        c970b951298d0419956a933a95e307966.SendReq("/valtetecAddGood/Delete/0.0.0.0/0.0/0/", False, 30)
+                        KioskData.SendReq("/valtetecAddGood/Delete/0.0.0.0/0.0/0/", False, 30)
                         For g = 0 To groups.Length - 1
-                            If c970b951298d0419956a933a95e307966.SendReq("/valtetecAddGood/" & groups(g).GroupCode & "/" & StaticMemberSite.ipAddress & StaticMemberSite.intervalCache & "/0/" & groups(g).GroupNameFa & "/" & groups(g).GroupNameEn & "/" & groups(g).GroupCode & "/0.0.0.0/0.0/0/" & groups(g).GroupCode & "/" & groups(g).GroupNameFa & "/" & groups(g).GroupNameEn & "/" & StaticMemberSite.ipAddress & StaticMemberSite.intervalCache & "/", False, 30) Is Nothing Then
-                                MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
+                            If KioskData.SendReq("/valtetecAddGood/" & groups(g).GroupCode & "/" & StaticMemberSite.ipAddress & StaticMemberSite.intervalCache & "/0/" & groups(g).GroupNameFa & "/" & groups(g).GroupNameEn & "/" & groups(g).GroupCode & "/0.0.0.0/0.0/0/" & groups(g).GroupCode & "/" & groups(g).GroupNameFa & "/" & groups(g).GroupNameEn & "/" & StaticMemberSite.ipAddress & StaticMemberSite.intervalCache & "/", False, 30) Is Nothing Then
+                                MsgBox(KioskModule.ErrorText, MsgBoxStyle.Exclamation, Title)
                             End If
                         Next
 
                         _Order = New ClsOrder()
                         Dim allgood = _Order.GetAllGoods()
-                        If c970b951298d0419956a933a95e307966.SendReq("/valtetecAddgood/Delete/0.0.0.0/0.0/0/", False, 30) Is Nothing Then
-                            MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
+                        If KioskData.SendReq("/valtetecAddgood/Delete/0.0.0.0/0.0/0/", False, 30) Is Nothing Then
+                            MsgBox(KioskModule.ErrorText, MsgBoxStyle.Exclamation, Title)
                         End If
                         For z = 0 To allgood.Length - 1
                             Dim L1 As String = StaticMemberSite.SysInfo.BaseBoardId.Replace("""", "")
@@ -279,8 +279,8 @@ Partial Public Class MainWindow
                                 Next
                             End If
 
-                            If c970b951298d0419956a933a95e307966.SendReq("/valtetecAddgood/" & allgood(z).GoodCode & "/" & L1 & L21 & "/0/" & allgood(z).GoodNameFa & "/" & allgood(z).GoodGroup & "/" & allgood(z).SellPrice & "/" & L3 & "/" & allgood(z).GoodDescription & "/0.0.0.0/0.0/0/" & allgood(z).GoodCode & "/" & allgood(z).GoodCode & "/" & allgood(z).GoodNameFa & "/" & allgood(z).GoodNameEn & "/" & allgood(z).GoodGroup & "," & allgood(z).SellPrice & "/" & L3 & "/" & L1 & L21 & "/" & allgood(z).GoodDescription & "/", False, 30) Is Nothing Then
-                                MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
+                            If KioskData.SendReq("/valtetecAddgood/" & allgood(z).GoodCode & "/" & L1 & L21 & "/0/" & allgood(z).GoodNameFa & "/" & allgood(z).GoodGroup & "/" & allgood(z).SellPrice & "/" & L3 & "/" & allgood(z).GoodDescription & "/0.0.0.0/0.0/0/" & allgood(z).GoodCode & "/" & allgood(z).GoodCode & "/" & allgood(z).GoodNameFa & "/" & allgood(z).GoodNameEn & "/" & allgood(z).GoodGroup & "," & allgood(z).SellPrice & "/" & L3 & "/" & L1 & L21 & "/" & allgood(z).GoodDescription & "/", False, 30) Is Nothing Then
+                                MsgBox(KioskModule.ErrorText, MsgBoxStyle.Exclamation, Title)
                             End If
                         Next
                         _Order = New ClsOrder()
@@ -288,23 +288,23 @@ Partial Public Class MainWindow
                         For z = 0 To allgoodImage.Length - 1
                             ' Goods without an image, whether Nothing or DBNull, are skipped.
                             If (Not allgoodImage(z).GoodImage Is Nothing AndAlso Not allgoodImage(z).GoodImage Is DBNull.Value) Then
-                                If (Not c970b951298d0419956a933a95e307966.c2d8075365894a13657123d8064569fda(allgoodImage(z).GoodCode, allgoodImage(z).GoodImage, False)) Then
-                                    MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
+                                If (Not KioskData.c2d8075365894a13657123d8064569fda(allgoodImage(z).GoodCode, allgoodImage(z).GoodImage, False)) Then
+                                    MsgBox(KioskModule.ErrorText, MsgBoxStyle.Exclamation, Title)
                                 End If
                             End If
                         Next
 
                         Dim alldif As Difference() = _Order.GetAllDifference()
                         For j = 0 To alldif.Length - 1
-                            If c970b951298d0419956a933a95e307966.SendReq("/nikuadddif/" & alldif(j).DifferenceCode & "/" & alldif(j).DifferenceName & "/" & alldif(j).DifferenceCost & "/0/0/100.0.0.1/0/" & alldif(j).DifferenceCode & "/0.0.0.0/0.0/0/" & alldif(j).DifferenceCode & "/" & alldif(j).DifferenceName & "/" & alldif(j).DifferenceCost & "/0/", False, 30) Is Nothing Then
-                                MsgBox(c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.Exclamation, Title)
+                            If KioskData.SendReq("/nikuadddif/" & alldif(j).DifferenceCode & "/" & alldif(j).DifferenceName & "/" & alldif(j).DifferenceCost & "/0/0/100.0.0.1/0/" & alldif(j).DifferenceCode & "/0.0.0.0/0.0/0/" & alldif(j).DifferenceCode & "/" & alldif(j).DifferenceName & "/" & alldif(j).DifferenceCost & "/0/", False, 30) Is Nothing Then
+                                MsgBox(KioskModule.ErrorText, MsgBoxStyle.Exclamation, Title)
                             End If
                         Next
                         MsgBox("عملیات با موفقیت انجام شد", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "توجه")
                     End If
                 Catch ex As Exception
                     ex.Source = "Mainwindowssdg"
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
                 End Try
             End If
 
@@ -324,7 +324,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "Mainwindows"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 End Class

@@ -152,7 +152,7 @@ Partial Public Class MainWindow
                         videoDesign.Background = vidBrush
                     Catch exp As Exception
                         exp.Source = "createButton_Sale"
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(exp, False)
+                        KioskModule.LogError(exp, False)
                     End Try
                     ' This runs outside the inner Try, so a failure here goes to the outer catch
                     ' and ends the rest of the build.
@@ -420,7 +420,7 @@ Partial Public Class MainWindow
             ' Errors are traced without rethrowing, so the caller cannot tell that the panel is
             ' only partly built.
             ex.Source = "createButton_Sale"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

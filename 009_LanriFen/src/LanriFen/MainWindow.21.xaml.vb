@@ -56,7 +56,7 @@ Partial Public Class MainWindow
             TakhfifGrid.Children.Add(Takhfif)
         Catch ex As Exception
             ex.Source = "PrepareTakhfif"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private TakhfifCanvas As Canvas
@@ -150,7 +150,7 @@ Partial Public Class MainWindow
             Next
         Catch ex As Exception
             ex.Source = "ShowTakhfif"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -83,7 +83,7 @@ Partial Public Class MainWindow
             CustomAnimation(ImgChoosScrollSelect, scrolltopitem, MoveDistance, 1, -MoveDistance + ImgChoosScrollSelect.Margin.Top, 0, 0.5, Canvas.TopProperty, False)
         Catch ex As Exception
             ex.Source = "LanriFen."
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -152,7 +152,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "LanriFen."
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

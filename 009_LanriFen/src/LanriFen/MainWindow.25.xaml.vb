@@ -466,7 +466,7 @@ Partial Public Class MainWindow
             ' Totals are recalculated over the whole basket each time. Only the return value is
             ' used here; the ByRef subtotal, discount, tax and count values are not read
             ' afterwards.
-            Current_Price = CULng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray, theSecuritySettings.TaxPercent, nSubTotal, nDiscount, nTax, nItemCount, nLineCount, 0, nTotalPoint))
+            Current_Price = CULng(KioskModule.BasketTotal(theFoodCart.ToArray, theSecuritySettings.TaxPercent, nSubTotal, nDiscount, nTax, nItemCount, nLineCount, 0, nTotalPoint))
             ShowTotalPrice(CDec(Current_Price))
 
             stTempFoodWidth = Convert.ToInt32(dcBasketStartWidth)
@@ -546,7 +546,7 @@ Partial Public Class MainWindow
             ' Exceptions are logged and not rethrown. Steps that ran before the failure, such as
             ' the server call or changes to theFoodCart, are not undone.
             ex.Source = "MainWindow.AddCurrentGoodToBasket"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

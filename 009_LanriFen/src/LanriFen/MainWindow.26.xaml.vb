@@ -71,7 +71,7 @@ Else
             End If
         Catch ex As Exception
             ex.Source = MainWindowLng.CtlAdjust
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -99,7 +99,7 @@ RunFa.Text = LoginInfo.str_SelPayType_Fa
             lbl_workTime.Inlines.Add(RunFa)
         Catch ex As Exception
             ex.Source = MainWindowLng.CtlAdjust
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

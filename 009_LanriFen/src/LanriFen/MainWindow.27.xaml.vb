@@ -209,7 +209,7 @@ Partial Public Class MainWindow
 
             ' A missing or empty gift history counts as 0 instead of being passed to
             ' SumGiftHistoryCount.
-            _cc = If((stCurrentGood.GiftHistory Is Nothing OrElse stCurrentGood.GiftHistory.Count = 0), 0, c37305d5e78dc1217ff6dc7284aa61855.ca99ddf8b1b67cf63b98d6d23f756f09b(stCurrentGood.GiftHistory.ToArray()))
+            _cc = If((stCurrentGood.GiftHistory Is Nothing OrElse stCurrentGood.GiftHistory.Count = 0), 0, KioskModule.SumOptionPrices(stCurrentGood.GiftHistory.ToArray()))
             ' VB's / divides as floating point, so an integer SetDiscount is not truncated. The
             ' gift sum _cc is added per unit, so it is multiplied by SetCount too. For example,
             ' count 2, price 50000, discount 10, _cc 0 and MoneyUnitDivider 10 give 2 * 45000 / 10 =
@@ -331,7 +331,7 @@ Partial Public Class MainWindow
             ' Source is overwritten before logging, so the log shows "FileMng" as the origin
             ' whatever threw.
             ex.Source = "FileMng"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             Return Nothing
 
         End Try

@@ -175,7 +175,7 @@ Partial Public Class MainWindow
                         Dim counter As Integer = 0
                         Dim l As Long = 0
 
-                        Current_Price = CULng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(lst, SpName, mymax, mycount, sadsad, Bucket, InBucketCount, counter, l))
+                        Current_Price = CULng(KioskModule.BasketTotal(lst, SpName, mymax, mycount, sadsad, Bucket, InBucketCount, counter, l))
                         ShowTotalPrice(Current_Price)
                     End If
                     ' Runs after every removal, whether groups remain or not, but never on the
@@ -307,7 +307,7 @@ Partial Public Class MainWindow
             ' Overwrites Source so the report names this handler, and the exception's own Source
             ' is lost.
             ex.Source = "BasketArrow_Delete_ChangeNumber_Down"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 End Class

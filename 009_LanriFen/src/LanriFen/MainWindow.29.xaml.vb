@@ -54,7 +54,7 @@ Partial Public Class MainWindow
             BtnMenuLeft.Visibility = Visibility.Hidden
         Catch ex As Exception
             ex.Source = "ShiftMenu"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -201,7 +201,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' The Source label reported for errors from this method is "InsertMenu".
             ex.Source = "InsertMenu"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -359,7 +359,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "InsertMenuFastFood"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
     End Sub

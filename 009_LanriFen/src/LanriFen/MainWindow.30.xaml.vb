@@ -104,7 +104,7 @@ Partial Public Class MainWindow
                                 Dim OptPrice As New Run
                                 ' ModPrice is 0 when Mods is Nothing or empty, so GetModsPrice is
                                 ' only called when there are modifiers.
-                                Dim ModPrice As Integer = If(tempClass.Mods IsNot Nothing AndAlso tempClass.Mods.Count <> 0, c37305d5e78dc1217ff6dc7284aa61855.ca99ddf8b1b67cf63b98d6d23f756f09b(tempClass.Mods.ToArray), 0)
+                                Dim ModPrice As Integer = If(tempClass.Mods IsNot Nothing AndAlso tempClass.Mods.Count <> 0, KioskModule.SumOptionPrices(tempClass.Mods.ToArray), 0)
                                 ' Line price = count × (discounted unit price + modifiers) /
                                 ' Digit. For example, count 3, Price 20000, Discount 10, ModPrice
                                 ' 2000 and Digit 1 give 3 × (18000 + 2000) = 60000, shown as
@@ -201,7 +201,7 @@ Partial Public Class MainWindow
                 End If
                 Dim xTemp() = theFoodCart.ToArray()
                 Dim p = theSecuritySettings.TaxPercent
-                Current_Price = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(xTemp, p, 0UL, 0UL, 0UL, 0, 0, 0, 0L)
+                Current_Price = KioskModule.BasketTotal(xTemp, p, 0UL, 0UL, 0UL, 0, 0, 0, 0L)
                 ShowTotalPrice(CDec(Current_Price))
             End If
             ' This is set even when no basket entry matched the tag.
@@ -210,7 +210,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "I355 Error"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
 
 
         End Try

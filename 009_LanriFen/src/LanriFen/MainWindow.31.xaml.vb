@@ -174,7 +174,7 @@ Namespace LanriFen
                             Next
                             Dim ArrayNumberBasketOrderByNumber As OrderBasket() = theFoodCart.ToArray
                             ' The total payment is rebuilt from every basket after the relabel.
-                            Current_Price = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(ArrayNumberBasketOrderByNumber, theSecuritySettings.TaxPercent, 0, 0, 0, 0, 0, 0, 0)
+                            Current_Price = KioskModule.BasketTotal(ArrayNumberBasketOrderByNumber, theSecuritySettings.TaxPercent, 0, 0, 0, 0, 0, 0, 0)
                             ShowTotalPrice(Current_Price)
                         End If
                         ' SelectedBasket takes the number even when no basket matched.
@@ -211,7 +211,7 @@ Namespace LanriFen
                 ' Errors are logged with this method's name and are not rethrown, so the entry
                 ' state stays as it was.
                 ex.Source = NameOfFunction()
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
             End Try
         End Sub
     End Class

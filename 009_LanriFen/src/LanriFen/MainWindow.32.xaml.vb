@@ -106,7 +106,7 @@ Partial Public Class MainWindow
                                 ' A Nothing or empty listImage_Trash adds nothing to the unit
                                 ' price.
                                 If theFoodCart(idxBasketItemSelected).listImage_Trash IsNot Nothing AndAlso theFoodCart(idxBasketItemSelected).listImage_Trash.Count <> 0 Then
-                                    intTempPriceAfterScaleFood_number = c37305d5e78dc1217ff6dc7284aa61855.ca99ddf8b1b67cf63b98d6d23f756f09b(theFoodCart(idxBasketItemSelected).listImage_Trash.ToArray)
+                                    intTempPriceAfterScaleFood_number = KioskModule.SumOptionPrices(theFoodCart(idxBasketItemSelected).listImage_Trash.ToArray)
                                 Else
                                     intTempPriceAfterScaleFood_number = 0
                                 End If
@@ -187,7 +187,7 @@ Partial Public Class MainWindow
                 ' The total is recalculated from a snapshot of the whole basket. A negative or
                 ' out-of-range result makes CULng throw OverflowException, which the Catch below
                 ' logs.
-                Current_Price = CULng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(tempTotalCalcin, theSecuritySettings.TaxPercent, 0, 0, 0, 0, 0, 0, 0))
+                Current_Price = CULng(KioskModule.BasketTotal(tempTotalCalcin, theSecuritySettings.TaxPercent, 0, 0, 0, 0, 0, 0, 0))
                 ShowTotalPrice(Current_Price)
             End If
             ' This runs whether or not a basket item matched, so the panel remembers the step even
@@ -195,7 +195,7 @@ Partial Public Class MainWindow
             Select_Item.Numbered = Qstep
         Catch ex As Exception
             ex.Source = "MainWindow.xaml.vb | Function: DetectClickBasketNumberPage "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
     End Sub

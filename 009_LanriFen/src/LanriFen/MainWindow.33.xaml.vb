@@ -30,7 +30,7 @@ Partial Public Class MainWindow
                 ' At least one selected resource must accept non-cash payment. If none does,
                 ' nothing else runs and the menu stays in place.
                 For Each q In theFoodCart
-                    If q.c044cfe3dd01d15b795a16c489a1d377a = False Then
+                    If q.ExcludedFromPromotion = False Then
                         GetOnePayResource = True
                         Exit For
                     End If
@@ -58,7 +58,7 @@ Partial Public Class MainWindow
 
                     Dim persianAlphabet As Short = theSecuritySettings.ShopCodeConfig
 
-                    Dim FactorCode As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
+                    Dim FactorCode As Long = KioskModule.BasketTotal(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
                     If FactorCode > 500000000 Then
                         MsgShow(My.Resources.NumberOrderMoreThanLimit, MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, My.Resources.ErrorDesc)
                         Exit Sub
@@ -147,14 +147,14 @@ Partial Public Class MainWindow
                     ' The state of the rejected press goes to the error handler and is not thrown.
                     Dim OrderException As New Exception(IsOrderButtonClicked.ToString() & " | " & e.ToString() & " | " & CurrentPage.ToString() & " | " & AllFactorInfo.PaymentType.ToString())
                     OrderException.Source = "ShopEnd_Down"
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(OrderException, False)
+                    KioskModule.LogError(OrderException, False)
                 End If
             End If
         Catch ex As Exception
             ' Any failure clears the flag so the kiosk can take a new order.
             IsOrderButtonClicked = False
             ex.Source = My.Resources.ShopEndFunctionName
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
 
         End Try
     End Sub
@@ -199,7 +199,7 @@ Partial Public Class MainWindow
 
                     Dim activeResources = theFoodCart.ToArray()
                     Dim persianAlphabet As Short = theSecuritySettings.ShopCodeConfig
-                    Dim FactorCode As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
+                    Dim FactorCode As Long = KioskModule.BasketTotal(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
 
                     Dim OmidPayMode As Boolean = theSecuritySettings.OmidPayPcPosMode = 1 Or theSecuritySettings.OmidPayPcPosMode = 3
                     Dim SadadMode As Boolean = theSecuritySettings.SadadPcposMode = 1 Or theSecuritySettings.SadadPcposMode = 3
@@ -223,7 +223,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = My.Resources.theConfirmPageApproveDown
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
 
@@ -243,7 +243,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = My.Resources.theConfirmPageDesc
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -28,7 +28,7 @@ Partial Public Class MainWindow
                 ' after a Persian label, and that labelled text is what is later saved with the
                 ' order.
                 theIOSaves.thePhoneNum = If(thePhonePage Is Nothing OrElse thePhonePage.PhoneNum = "", "", " شماره همراه ارسال کننده:" & thePhonePage.PhoneNum)
-                Dim theTotal As Long = CLng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
+                Dim theTotal As Long = CLng(KioskModule.BasketTotal(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
                 ' A missing delivery page or a delivery type of 0 is treated as type 2.
                 Dim theDeliveryType As Integer = If(theDeliveryPage Is Nothing OrElse theDeliveryPage.theDeliveryType = 0,
                                                                 2, theDeliveryPage.theDeliveryType)
@@ -60,7 +60,7 @@ Partial Public Class MainWindow
         Catch ex As Exception
             ' Each handler logs under its own code, so the log shows which step failed.
             ex.Source = "E120"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -106,7 +106,7 @@ Partial Public Class MainWindow
                             CurrentPage = Page.MelliCodePage
                             myPageTransit.ShowPage(theMelliCodePage)
                         Else
-                            Dim theTotal As Long = CLng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
+                            Dim theTotal As Long = CLng(KioskModule.BasketTotal(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
                             Dim theDeliveryType As Integer = If(theDeliveryPage Is Nothing OrElse theDeliveryPage.theDeliveryType = 0,
                                                                 2, theDeliveryPage.theDeliveryType)
                             Dim theTakeAwayState As Boolean = (theSecuritySettings.TakeAway = 3 Or
@@ -128,7 +128,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "E119"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -139,7 +139,7 @@ Partial Public Class MainWindow
                 HintPlay(HintImage, CInt(ScreenWidth / 2 - HintImage.Width / 2), CInt(theMelliCodePage.MelliCodeText.Margin.Top + theMelliCodePage.MainGrid.Margin.Top + theMelliCodePage.MelliCodeText.Height), 3, 0, -25, 0.25, Canvas.TopProperty, True, Nothing, 1)
             Else
                 theIOSaves.theMelliCodeNumber = If(theMelliCodePage Is Nothing, "", theMelliCodePage.MelliCodeNum)
-                Dim theTotal As Long = CLng(c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
+                Dim theTotal As Long = CLng(KioskModule.BasketTotal(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, theIOSaves.theOrderPrice, theIOSaves.theOrderDiscount, 0, 0, 0, 0, 0))
                 Dim theDeliveryType As Integer = If(theDeliveryPage Is Nothing OrElse theDeliveryPage.theDeliveryType = 0,
                                                                 2, theDeliveryPage.theDeliveryType)
                 Dim theTakeAwayState As Boolean = (theSecuritySettings.TakeAway = 3 Or
@@ -158,7 +158,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "E121"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -181,7 +181,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "E25"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         ' This runs outside the Try, so it is called even when the steps above fail.
         MsgOk_Down(Nothing, Nothing)
@@ -203,7 +203,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "E26"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         MsgOk_Down(Nothing, Nothing)
     End Sub

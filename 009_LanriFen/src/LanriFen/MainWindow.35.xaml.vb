@@ -30,7 +30,7 @@ Partial Public Class MainWindow
             Dim Ac_Jam_Sef_09 As Boolean = theSecuritySettings.TakeAway = 3 Or (theSecuritySettings.TakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.TakeAway = 2 And theDeliveryType = 1)
             ' Same rule as the line above, applied to ShopMainThemeCode.
             Dim Ac_Jam_Pish_09 As Boolean = theSecuritySettings.ReadTakeAway = 3 Or (theSecuritySettings.ReadTakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.ReadTakeAway = 2 And theDeliveryType = 1)
-            Dim RegNum As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee() = theFoodCart.ToArray
+            Dim RegNum As KioskModule.BasketLine() = theFoodCart.ToArray
             Dim theVelueSS As Short = theSecuritySettings.ValtetecOrderNum
             Dim theNum As ULong = Nothing
             Dim theNum9 As ULong = Nothing
@@ -38,14 +38,14 @@ Partial Public Class MainWindow
             Dim FinalNum As Integer = Nothing
             Dim FinalNumSS As Integer = Nothing
 
-            Dim Ac_Jam As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(RegNum, theVelueSS, theNum, theNum9, theNum2, FinalNum, FinalNumSS, 0, 0)
+            Dim Ac_Jam As Long = KioskModule.BasketTotal(RegNum, theVelueSS, theNum, theNum9, theNum2, FinalNum, FinalNumSS, 0, 0)
             PayPrice(theSecuritySettings.HavePosPayment, Ac_Jam, Ac_Jam_Sef_09, Ac_Jam_Pish_09, 0, 0, "")
 
         Catch ex As Exception
             ' Each handler tags Source with its own character, so a report shows which handler
             ' failed.
             ex.Source = ChrW(24452)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
         ' This sits outside the Try, so it still runs when the steps above throw.
@@ -59,7 +59,7 @@ Partial Public Class MainWindow
             ' Stored first because the order created below reads GuestNumber back from
             ' ValtetecOrderData.
             SalonData.ValtetecOrderData.GuestNumber = theGuestNumberPage.GuestNumberNum
-            Dim RegNum As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee() = theFoodCart.ToArray
+            Dim RegNum As KioskModule.BasketLine() = theFoodCart.ToArray
             Dim theVelueSS As Short = theSecuritySettings.ValtetecOrderNum
             Dim theNum2 As ULong = Nothing
             Dim FinalNum As Integer = Nothing
@@ -67,7 +67,7 @@ Partial Public Class MainWindow
 
             ' Unlike the cancel path, this passes the order's own ticket fields instead of local
             ' zeros.
-            Dim Ac_Jam As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(RegNum, theVelueSS, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.OutLineDayTicked, theNum2, FinalNum, FinalNumSS, 0, 0)
+            Dim Ac_Jam As Long = KioskModule.BasketTotal(RegNum, theVelueSS, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.OutLineDayTicked, theNum2, FinalNum, FinalNumSS, 0, 0)
             Dim theDeliveryType As Integer
             If Not theDeliveryPage Is Nothing AndAlso theDeliveryPage.theDeliveryType <> Nothing Then theDeliveryType = theDeliveryPage.theDeliveryType Else theDeliveryType = 2
             Dim Ac_Jam_Sef_09 As Boolean = theSecuritySettings.TakeAway = 3 Or (theSecuritySettings.TakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.TakeAway = 2 And theDeliveryType = 1)
@@ -103,7 +103,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = ChrW(24501)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
     End Sub
@@ -116,7 +116,7 @@ Partial Public Class MainWindow
             ShopEnd_Down(theImage, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24546)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         MsgOk_Down(Nothing, Nothing)
     End Sub
@@ -131,13 +131,13 @@ Partial Public Class MainWindow
                 ' Stored before any branch, because CreateNewOrder reads TableNum from
                 ' ValtetecOrderData.
                 SalonData.ValtetecOrderData.TableNum = theTableNumberPage.TableNum
-                Dim RegNum As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee() = theFoodCart.ToArray
+                Dim RegNum As KioskModule.BasketLine() = theFoodCart.ToArray
                 Dim theVelueSS As Short = theSecuritySettings.ValtetecOrderNum
                 Dim theNum2 As ULong = Nothing
                 Dim FinalNum As Integer = Nothing
                 Dim FinalNumSS As Integer = Nothing
 
-                Dim Ac_Jam As Long = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(RegNum, theVelueSS, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.OutLineDayTicked, theNum2, FinalNum, FinalNumSS, 0, 0)
+                Dim Ac_Jam As Long = KioskModule.BasketTotal(RegNum, theVelueSS, SalonData.ValtetecOrderData.OutLineTikedNum, SalonData.ValtetecOrderData.OutLineDayTicked, theNum2, FinalNum, FinalNumSS, 0, 0)
                 Dim theDeliveryType As Integer
                 If Not theDeliveryPage Is Nothing AndAlso theDeliveryPage.theDeliveryType <> Nothing Then theDeliveryType = theDeliveryPage.theDeliveryType Else theDeliveryType = 2
                 Dim Ac_Jam_Sef_09 As Boolean = theSecuritySettings.TakeAway = 3 Or (theSecuritySettings.TakeAway = 1 And theDeliveryType = 2) Or (theSecuritySettings.TakeAway = 2 And theDeliveryType = 1)
@@ -160,7 +160,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = ChrW(24601)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub theTableNumberPage_DenyDown() Handles theTableNumberPage.DenyDown
@@ -169,7 +169,7 @@ Partial Public Class MainWindow
             ShopEnd_Down(theImage, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24646)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         MsgOk_Down(Nothing, Nothing)
     End Sub
@@ -187,7 +187,7 @@ Partial Public Class MainWindow
             ExiteIma_Down(theImage, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24701)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 #End Region

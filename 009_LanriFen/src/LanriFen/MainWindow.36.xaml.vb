@@ -80,7 +80,7 @@ Partial Public Class MainWindow
             PayBillActive = True
         Catch ex As Exception
             ex.Source = "Public Sub PayPrice"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -157,16 +157,16 @@ Partial Public Class MainWindow
                 Dim Major As New IxmeVan.OrderReference.ServePlace
                 For i As Integer = 0 To Goods.Length - 1
                     Goods(i) = New IxmeVan.Model.Good
-                    Goods(i).GoodAmount = CDbl(theFoodCart(i).c17b864043a3cd167d3bc1fa445a33460)
-                    Goods(i).GoodCode = theFoodCart(i).c8670b084c6dfd1937fb27275c4a5c5e7
-                    Goods(i).GoodGroup = theFoodCart(i).c40f15b69e26f8bb590ea3851258261bc
-                    Goods(i).SellPrice = CDbl(theFoodCart(i).c3fc189dfdee798c01dc55d4925f9b58a)
-                    Dim Differences(theFoodCart(i).c475ffb69ed1a881fa026014e5c0a1894.Count - 1) As IxmeVan.Model.Difference
+                    Goods(i).GoodAmount = CDbl(theFoodCart(i).ItemCount)
+                    Goods(i).GoodCode = theFoodCart(i).GoodId
+                    Goods(i).GoodGroup = theFoodCart(i).GroupCode
+                    Goods(i).SellPrice = CDbl(theFoodCart(i).UnitPrice)
+                    Dim Differences(theFoodCart(i).DifferenceList.Count - 1) As IxmeVan.Model.Difference
                     For j As Integer = 0 To Differences.Length - 1
                         Differences(j) = New IxmeVan.Model.Difference
-                        Differences(j).DifferenceCode = theFoodCart(i).c475ffb69ed1a881fa026014e5c0a1894(j).c4e3f06bec5137c3af0f78b1779474818
-                        Differences(j).DifferenceCost = CInt(theFoodCart(i).c475ffb69ed1a881fa026014e5c0a1894(j).c3fc189dfdee798c01dc55d4925f9b58a)
-                        Differences(j).DifferenceName = theFoodCart(i).c475ffb69ed1a881fa026014e5c0a1894(j).c582e13d3c77db126587dbb5a136882e5
+                        Differences(j).DifferenceCode = theFoodCart(i).DifferenceList(j).RecordId
+                        Differences(j).DifferenceCost = CInt(theFoodCart(i).DifferenceList(j).UnitPrice)
+                        Differences(j).DifferenceName = theFoodCart(i).DifferenceList(j).DisplayName
                     Next
                     Goods(i).GoodDifferences = Differences
                 Next
@@ -231,7 +231,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = "Public Sub PayPrice"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         Return Nothing
     End Function

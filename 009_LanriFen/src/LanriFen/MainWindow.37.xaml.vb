@@ -31,7 +31,7 @@ Partial Public Class MainWindow
             RaiseEvent Canceled()
         Catch o As Exception
             o.Source = "OrderCancel"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
+            KioskModule.LogError(o, False)
             ' Raised on failure too, so whoever waits on Canceled still continues.
             RaiseEvent Canceled()
         End Try
@@ -47,7 +47,7 @@ Partial Public Class MainWindow
             RemoveHandler Canceled, AddressOf OrderCanceled
         Catch o As Exception
             o.Source = "OrderCanceled"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
+            KioskModule.LogError(o, False)
         End Try
     End Sub
 
@@ -78,7 +78,7 @@ Partial Public Class MainWindow
 
         Catch o As Exception
             o.Source = "CanceledOrder"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
+            KioskModule.LogError(o, False)
         End Try
     End Sub
 
@@ -89,7 +89,7 @@ Partial Public Class MainWindow
             RemoveHandler OrderManager.Reserve, AddressOf OrderReserved
         Catch ex As Exception
             ex.Source = "OrderReserved"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Public Sub _OrderReserved(ByVal DTRow As DataRow)
@@ -133,7 +133,7 @@ Partial Public Class MainWindow
             End If
         Catch o As Exception
             o.Source = "OrderReserved"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
+            KioskModule.LogError(o, False)
         End Try
     End Sub
 
@@ -145,7 +145,7 @@ Partial Public Class MainWindow
             RemoveHandler OrderManager.Reserve, AddressOf OrderSaved
         Catch o As Exception
             o.Source = "OrderSaved"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(o, False)
+            KioskModule.LogError(o, False)
         End Try
     End Sub
 

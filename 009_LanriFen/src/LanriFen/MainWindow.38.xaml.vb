@@ -83,7 +83,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                         LogStream.Close()
                     Catch logEx As Exception
                         logEx.Source = ""
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(logEx, False)
+                        KioskModule.LogError(logEx, False)
                     End Try
                     MsgShow("", MsgBoxStyle.Exclamation, "")
                     ' After the save is given up, these values come from the in-memory Order.
@@ -140,7 +140,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                     Info.TransactionNumber = TransactionNumber
                 End If
                 ' MonthNames is zero-based and Month is 1 to 12.
-                Info.MonthName = c37305d5e78dc1217ff6dc7284aa61855.c5d9298fd40d021d98e2d2e6b9efb450a(Info.Month - 1)
+                Info.MonthName = KioskModule.c5d9298fd40d021d98e2d2e6b9efb450a(Info.Month - 1)
                 Info.OrderCode = OrderDate & SellId.ToString("")
                 Dim thePersianCalendar As New PersianCalendar()
                 ' The parts are read as a Persian calendar date. A day or month outside that
@@ -148,7 +148,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                 Dim theDate As New Date(CInt(Info.Year), CInt(Info.Month), CInt(Info.Day), thePersianCalendar)
                 ' GetDayOfWeek gives Sunday=0 through Saturday=6. Adding 1 mod 7 makes Saturday
                 ' index 0 and Sunday index 1 in DayNames.
-                Info.DayName = c37305d5e78dc1217ff6dc7284aa61855.cc4f573efb8fb15f8bf06af0083d70042((thePersianCalendar.GetDayOfWeek(theDate) + 1) Mod 7)
+                Info.DayName = KioskModule.cc4f573efb8fb15f8bf06af0083d70042((thePersianCalendar.GetDayOfWeek(theDate) + 1) Mod 7)
                 thelogstr &= DateTime.Now.TimeOfDay.ToString
 
                 Dim TransactionInfo As TransactionData
@@ -190,9 +190,9 @@ Public Sub _OrderSaved(DTRow As DataRow)
                         ' OrderDate \ 100 drops the day, so 14020517 becomes 140205. Only the part
                         ' of CenterInfo(1) before the first "-" is used. dt1 needs at least one
                         ' row, and its first value must be 0 to 3 to index Labels.
-                        Dim dt1 As DataTable = CType(c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e("" & OrderDate \ 100 & "" & Order.CenterInfo(1).Split("-"c)(0) & "", True, 30), DataTable)
+                        Dim dt1 As DataTable = CType(KioskData.RunQuery("" & OrderDate \ 100 & "" & Order.CenterInfo(1).Split("-"c)(0) & "", True, 30), DataTable)
                         Dim LabelIndex As Integer = CInt(dt1.Rows(0)(0))
-                        Dim dt2 As DataTable = CType(c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e("" & Convert.ToInt64(Order.CenterInfo(1).Split("-"c)(0)) & "", True, 30), DataTable)
+                        Dim dt2 As DataTable = CType(KioskData.RunQuery("" & Convert.ToInt64(Order.CenterInfo(1).Split("-"c)(0)) & "", True, 30), DataTable)
                         If dt2 IsNot Nothing AndAlso dt2.Rows.Count > 0 Then
                             InfoText = "" & dt2.Rows(0)("")
                             InfoName = dt2.Rows(0)("")
@@ -213,8 +213,8 @@ Public Sub _OrderSaved(DTRow As DataRow)
             ' The receipt on the receipt printer: the basket's lines, the order's number and kind,
             ' the day, its tax and guests.
             Dim receiptTax As ULong
-            c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, receiptTax)
-            c37305d5e78dc1217ff6dc7284aa61855.cf30ed602100c62facc88a6c952e31aa3(TotalPayment, SaadatDarkhast.PersonelPlace, c37305d5e78dc1217ff6dc7284aa61855.c4728029a9b67890b5a64b41811646d71, CInt(Now.ToString("HHmm")), "", Nothing, theFoodCart.ToArray(), 0, "", 0, 0, False, "", 0, False, False, 0, "", 0, receiptTax, 0, theIOSaves.theGuestCount, TotalPayment)
+            KioskModule.BasketTotal(theFoodCart.ToArray(), theSecuritySettings.TaxPercent, receiptTax)
+            KioskModule.PrintEnglishReceipt(TotalPayment, SaadatDarkhast.PersonelPlace, KioskModule.TodayDate, CInt(Now.ToString("HHmm")), "", Nothing, theFoodCart.ToArray(), 0, "", 0, 0, False, "", 0, False, False, 0, "", 0, receiptTax, 0, theIOSaves.theGuestCount, TotalPayment)
 
             theRecipePage = New RecipePage
             thelogstr &= DateTime.Now.TimeOfDay.ToString
@@ -231,7 +231,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
         Catch ex As Exception
             ' Errors are logged and not rethrown. The receipt page is then not shown.
             ex.Source = ""
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
     End Sub

@@ -40,7 +40,7 @@ Partial Public Class MainWindow
             Dim backBitmap As New BitmapImage
             backBitmap = LoadImage(backPath, Rotation.Rotate0)
 
-            MsgBackImage = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, CInt(SPointy * ScreenScale.WidthRatio), backBitmap.PixelWidth, _
+            MsgBackImage = KioskModule.MakeImage(0, CInt(SPointy * ScreenScale.WidthRatio), backBitmap.PixelWidth, _
                                      CInt(backBitmap.PixelHeight + (5 * ScreenScale.WidthRatio)), _
                                      backgroundOFCard, backPath, False)
 
@@ -58,7 +58,7 @@ Partial Public Class MainWindow
             backBitmap = LoadImage(exitPath, Rotation.Rotate0)
             ' Puts the close button near the card's bottom edge: card top plus card height minus
             ' 1.5 exit-image heights, e.g. 50 + 400 - 1.5 × 40 = 390.
-            MsgIma = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, CInt(MsgBackImage.Margin.Top + MsgBackImage.Height - (backBitmap.PixelHeight * 1.5)), 0, 0, _
+            MsgIma = KioskModule.MakeImage(0, CInt(MsgBackImage.Margin.Top + MsgBackImage.Height - (backBitmap.PixelHeight * 1.5)), 0, 0, _
                                           Orangecolor, exitPath, False)
             MsgGrid.Children.Add(MsgIma)
 
@@ -72,7 +72,7 @@ Partial Public Class MainWindow
 
             ' Starting 100 scaled units below SPointy and shortening the height by the same amount
             ' keeps the message below the title, which starts at SPointy + 10.
-            MsgTxt = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(0, CInt((SPointy + 100) * ScreenScale.WidthRatio), CInt(MsgBackImage.Width), _
+            MsgTxt = KioskModule.MakeLabelBox(0, CInt((SPointy + 100) * ScreenScale.WidthRatio), CInt(MsgBackImage.Width), _
                                          CInt(MsgBackImage.Height - (100 * ScreenScale.WidthRatio)), _
                                          CardMainFontColor, BackOfText, MyFonts.MainFont, _
                                          CInt(30 * ScreenScale.WidthRatio), TextAlignment.Center, Brushes.DarkGray, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
@@ -84,7 +84,7 @@ Partial Public Class MainWindow
             MsgGrid.Children.Add(MsgTxt)
 
 
-            MsgTitle = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(0, CInt((SPointy + 10) * ScreenScale.WidthRatio), CInt(MsgBackImage.Width), CInt(MsgBackImage.Height), _
+            MsgTitle = KioskModule.MakeLabelBox(0, CInt((SPointy + 10) * ScreenScale.WidthRatio), CInt(MsgBackImage.Width), CInt(MsgBackImage.Height), _
                                            CardMainFontColor, TitleBackColor, MyFonts.MainFont, _
                                            CInt(40 * ScreenScale.WidthRatio), TextAlignment.Center, System.Windows.Media.Brushes.Red, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
             MsgTitle.FontWeight = FontWeights.Bold
@@ -98,7 +98,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "Main_Msg_Then_Exit"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
 
         Finally
 
@@ -114,7 +114,7 @@ Partial Public Class MainWindow
             MsgTxt.Text = ""
         Catch ex As Exception
             ex.Source = "MsgOk_Down"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
 
         Finally
 
@@ -134,7 +134,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "goodShow"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
 
         Finally
 

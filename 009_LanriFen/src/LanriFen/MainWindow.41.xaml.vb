@@ -32,10 +32,10 @@ Partial Public Class MainWindow
     ''' </summary>
     Private Function IsDeviceAuthorized() As Boolean
         Try
-            Return CBool(c970b951298d0419956a933a95e307966.cf88d3d7a781e9368e6c3d0d21b464c71(New Guid(StaticMemberSite.SysInfo.SystemId)))
+            Return CBool(KioskData.cf88d3d7a781e9368e6c3d0d21b464c71(New Guid(StaticMemberSite.SysInfo.SystemId)))
         Catch ex As Exception
             ex.Source = "IsDeviceAuthorized"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             Return False
         End Try
     End Function
@@ -56,11 +56,11 @@ Partial Public Class MainWindow
     ''' the start going.
     ''' </summary>
     Private Sub CheckApplicationUpdate()
-        Dim answer As String = c970b951298d0419956a933a95e307966.SendReq("/version/", False, 10)
-        c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = ""
+        Dim answer As String = KioskData.SendReq("/version/", False, 10)
+        KioskModule.ErrorText = ""
         Dim newest As Version = Nothing
         If answer IsNot Nothing AndAlso Version.TryParse(answer.Trim(), newest) AndAlso newest > My.Application.Info.Version Then
-            c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "نسخه جدید برنامه " & newest.ToString() & " آماده است، لطفا برنامه را به روز کنید"
+            KioskModule.ErrorText = "نسخه جدید برنامه " & newest.ToString() & " آماده است، لطفا برنامه را به روز کنید"
         End If
     End Sub
 
@@ -68,7 +68,7 @@ Partial Public Class MainWindow
     ''' The support line's number at the foot of the screen.
     ''' </summary>
     Private Function CreateCustomerCare(ByVal left As Integer, ByVal top As Integer, ByVal phone As String) As UIElement
-        Dim phoneText As TextBox = c37305d5e78dc1217ff6dc7284aa61855.cd930f5ea6b57fbbaa5c5c4c58b633d63(left, ScreenHeight / ScreenScale.HeightRatio - top, 300, 40, phone, "CustomerCare", MyFonts.MainFont, 20, TextAlignment.Center, Brushes.Gray, True)
+        Dim phoneText As TextBox = KioskModule.MakeLabelBox(left, ScreenHeight / ScreenScale.HeightRatio - top, 300, 40, phone, "CustomerCare", MyFonts.MainFont, 20, TextAlignment.Center, Brushes.Gray, True)
         Panel.SetZIndex(phoneText, 11)
         Return phoneText
     End Function

@@ -103,7 +103,7 @@ Partial Public Class MainWindow
     ''' The server's date and time, from the date record the database gives (struct AA).
     ''' </summary>
     Private Function getServerInfo() As Globals.ServerInfo
-        Dim today As c37305d5e78dc1217ff6dc7284aa61855.c93b0db8d2e30c388867becf3d741c48f = c970b951298d0419956a933a95e307966.ca1ee3f75fe92fb9efad0996d51daf262()
+        Dim today As KioskModule.DateRecord = KioskData.ReadServerDate()
         Return New Globals.ServerInfo With {
             .ServerShortDate = today.c9dec410db335ee5414a077a26c8f55c5,
             .ServerDateTime = today.c42e860c41f352a690c53e0b70c0c3c9f,
@@ -180,7 +180,7 @@ Partial Public Class MainWindow
             job.StopEncoding()
         Catch ex As Exception
             ex.Source = "RecThread"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -86,7 +86,7 @@ Partial Public Class MainWindow
     ''' <summary>
     ''' The basket: one line (struct AH) for each good with its count, options and discount.
     ''' </summary>
-    Private theFoodCart As New List(Of c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee)
+    Private theFoodCart As New List(Of KioskModule.BasketLine)
     ''' <summary>
     ''' The waiters whose barcode the kiosk knows; a table order needs one.
     ''' </summary>
@@ -97,10 +97,10 @@ Partial Public Class MainWindow
     ''' there are none.
     ''' </summary>
     Private NotInheritable Class BasketData
-        Public Shared BasketList As New List(Of c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee)
+        Public Shared BasketList As New List(Of KioskModule.BasketLine)
 
         Public Shared Sub LoadBasket(ByVal _TableNumber As Integer)
-            BasketList = New List(Of c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee)
+            BasketList = New List(Of KioskModule.BasketLine)
         End Sub
     End Class
 

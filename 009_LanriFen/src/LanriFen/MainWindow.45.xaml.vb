@@ -19,7 +19,7 @@ Partial Public Class MainWindow
     ''' </summary>
     Private ReadOnly Property POSTotalPrice As ULong
         Get
-            Dim total As Object = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(theFoodCart.ToArray(), theSecuritySettings.TaxPercent)
+            Dim total As Object = KioskModule.BasketTotal(theFoodCart.ToArray(), theSecuritySettings.TaxPercent)
             Return If(total Is Nothing, 0UL, CULng(total))
         End Get
     End Property
@@ -84,7 +84,7 @@ Partial Public Class MainWindow
         ''' cannot be reached.
         ''' </summary>
         Public Shared Function GetCacheValue(ByVal _Key As String, ByVal _UseBackup As Boolean, ByVal _TimeoutSeconds As UInteger) As Boolean
-            Return c970b951298d0419956a933a95e307966.SendReq("/cache/" & _Key, _UseBackup, CInt(_TimeoutSeconds)) IsNot Nothing
+            Return KioskData.SendReq("/cache/" & _Key, _UseBackup, CInt(_TimeoutSeconds)) IsNot Nothing
         End Function
     End Class
 
@@ -239,7 +239,7 @@ Partial Public Class MainWindow
             DB_Bridge.SavedOrders.Add(Order.TrackingCode)
         Catch ex As Exception
             ex.Source = "SaveTransaction"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -255,7 +255,7 @@ Partial Public Class MainWindow
             End Using
         Catch ex As Exception
             ex.Source = "SendTransaction"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -285,7 +285,7 @@ Partial Public Class MainWindow
             End Using
         Catch ex As Exception
             ex.Source = "DoFidar"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -10,7 +10,7 @@ Partial Public Class MainWindow
             PayPrice(True, CLng(POSTotalPrice), True, SettingItems.IsCashMode, 0, CInt(theIOSaves.theDeliveryCost), Message)
         Catch ex As Exception
             ex.Source = "theBoneCodePage_ApproveDown"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -33,7 +33,7 @@ Partial Public Class MainWindow
                       If(PayType = 2, total, 0UL), If(PayType = 1, total, 0UL), If(PayType = 4, total, 0UL), 0, True)
         Catch ex As Exception
             ex.Source = "thePayBillPage_App"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -47,7 +47,7 @@ Partial Public Class MainWindow
             OrderCancel(CStr(TheFoundOrder.ID))
         Catch ex As Exception
             ex.Source = "thePayBillPage_DenyDown"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -60,7 +60,7 @@ Partial Public Class MainWindow
             thePayBillPage.thePos.Set_Ack_Nack(TheFoundOrder.ID <> 0, "")
         Catch ex As Exception
             ex.Source = "thePayBillPage_WaitforAck"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

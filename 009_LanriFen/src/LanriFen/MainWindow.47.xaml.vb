@@ -75,7 +75,7 @@ Partial Public Class MainWindow
             PCData_CategoryList = PCData_GoodList.ToList()
         Catch ex As Exception
             ex.Source = "LoadCatalogue"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -291,7 +291,7 @@ Partial Public Class MainWindow
             Next
         Catch ex As Exception
             ex.Source = "GoodItem_LoadAllQty"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

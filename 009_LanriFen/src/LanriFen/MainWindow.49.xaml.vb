@@ -192,16 +192,16 @@ Partial Public Class MainWindow
     ''' (kilos for a weight item), discount, tax and the options chosen with their prices.
     ''' </summary>
     Private Sub AddToBasket(ByVal _Code As Integer, ByVal _Name As String, ByVal _Price As Decimal, ByVal _Count As Decimal, ByVal _ByWeight As Boolean, ByVal _Discount As Decimal, ByVal _Tax As Decimal, ByVal _Options As List(Of ItemOption))
-        Dim line As New c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee
-        line.c8670b084c6dfd1937fb27275c4a5c5e7 = _Code
-        line.c582e13d3c77db126587dbb5a136882e5 = _Name
-        line.c6cb939c3d94824a70324678c947f8fb3 = _Name
-        line.c3fc189dfdee798c01dc55d4925f9b58a = CULng(_Price)
-        line.c17b864043a3cd167d3bc1fa445a33460 = _Count
-        line.c3e7576bd4188262dc616944148f040a5 = If(_ByWeight, 1, 0)
-        line.c9f74ae424541aa3534825799ea83723a = CShort(_Discount)
-        line.ce142246fe283a06cf1618ec38599fd46 = _Tax
-        line.cc2d9e2ad302417bb3e44b196bb7406dc = _Options.Select(Function(o) New c37305d5e78dc1217ff6dc7284aa61855.c6ed0e2505af5371bc22b21aae59f94d3 With {.c4e3f06bec5137c3af0f78b1779474818 = o.ID, .c582e13d3c77db126587dbb5a136882e5 = o.Title, .c3fc189dfdee798c01dc55d4925f9b58a = CStr(o.Price)}).ToList()
+        Dim line As New KioskModule.BasketLine
+        line.GoodId = _Code
+        line.DisplayName = _Name
+        line.LineTitle = _Name
+        line.UnitPrice = CULng(_Price)
+        line.ItemCount = _Count
+        line.UnitKind = If(_ByWeight, 1, 0)
+        line.DiscountRate = CShort(_Discount)
+        line.ItemTaxRate = _Tax
+        line.OptionList = _Options.Select(Function(o) New KioskModule.GoodOption With {.RecordId = o.ID, .DisplayName = o.Title, .UnitPrice = CStr(o.Price)}).ToList()
         stCurrentGood = line
         AddCurrentGoodToBasket()
         isGoodAdded = True

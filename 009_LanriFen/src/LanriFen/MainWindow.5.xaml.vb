@@ -272,7 +272,7 @@ Partial Public Class MainWindow
             hintPriceText = hintText
         Catch ex As Exception
             ex.Source = "MainWIndow.xaml.vb => Class MainWindow -> ginaryar()"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 End Class

@@ -99,8 +99,8 @@ Partial Public Class MainWindow
     Private Sub ColorItem_MouseDown(sender As Object, e As EventArgs)
         SelectedGood_Down(sender, Nothing)
         If theFoodCart.Count = 0 Then Exit Sub
-        Dim line As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee = theFoodCart(theFoodCart.Count - 1)
-        line.cc2d9e2ad302417bb3e44b196bb7406dc = DataOrder.SelectedOptions.Select(Function(o) New c37305d5e78dc1217ff6dc7284aa61855.c6ed0e2505af5371bc22b21aae59f94d3 With {.c4e3f06bec5137c3af0f78b1779474818 = o.ID, .c582e13d3c77db126587dbb5a136882e5 = o.Title, .c3fc189dfdee798c01dc55d4925f9b58a = CStr(o.Price)}).ToList()
+        Dim line As KioskModule.BasketLine = theFoodCart(theFoodCart.Count - 1)
+        line.OptionList = DataOrder.SelectedOptions.Select(Function(o) New KioskModule.GoodOption With {.RecordId = o.ID, .DisplayName = o.Title, .UnitPrice = CStr(o.Price)}).ToList()
         theFoodCart(theFoodCart.Count - 1) = line
         HintPrice = POSTotalPrice.ToString("N0")
         If hintPriceText IsNot Nothing Then hintPriceText.Text = HintPrice

@@ -84,8 +84,8 @@ Partial Public Class MainWindow
     ''' Options in the order of their ids, so a line's options read the same however they were
     ''' picked.
     ''' </summary>
-    Private Function CompareGoodOption(ByVal x As c37305d5e78dc1217ff6dc7284aa61855.c6ed0e2505af5371bc22b21aae59f94d3, ByVal y As c37305d5e78dc1217ff6dc7284aa61855.c6ed0e2505af5371bc22b21aae59f94d3) As Integer
-        Return x.c4e3f06bec5137c3af0f78b1779474818.CompareTo(y.c4e3f06bec5137c3af0f78b1779474818)
+    Private Function CompareGoodOption(ByVal x As KioskModule.GoodOption, ByVal y As KioskModule.GoodOption) As Integer
+        Return x.RecordId.CompareTo(y.RecordId)
     End Function
 
     ''' <summary>
@@ -93,8 +93,8 @@ Partial Public Class MainWindow
     ''' </summary>
     Private Function IsSameBasketGood(ByVal _Line As Flags) As Boolean
         If _Line.nGoodId <> stCurrentGood.nGoodId Then Return False
-        Dim ids As IEnumerable(Of Integer) = If(_Line.lstOptions, New List(Of c37305d5e78dc1217ff6dc7284aa61855.c6ed0e2505af5371bc22b21aae59f94d3)).Select(Function(o) o.c4e3f06bec5137c3af0f78b1779474818)
-        Dim currentIds As IEnumerable(Of Integer) = If(stCurrentGood.lstOptions, New List(Of c37305d5e78dc1217ff6dc7284aa61855.c6ed0e2505af5371bc22b21aae59f94d3)).Select(Function(o) o.c4e3f06bec5137c3af0f78b1779474818)
+        Dim ids As IEnumerable(Of Integer) = If(_Line.lstOptions, New List(Of KioskModule.GoodOption)).Select(Function(o) o.RecordId)
+        Dim currentIds As IEnumerable(Of Integer) = If(stCurrentGood.lstOptions, New List(Of KioskModule.GoodOption)).Select(Function(o) o.RecordId)
         Return ids.SequenceEqual(currentIds)
     End Function
 
@@ -217,7 +217,7 @@ Partial Public Class MainWindow
             Catch ex As Exception
                 _Errors = ex.Message
                 ex.Source = "T0421_BasketLineItem_s"
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
                 Return Nothing
             End Try
         End Function
@@ -247,7 +247,7 @@ Partial Public Class MainWindow
     Dim LastGiftList As New List(Of GiftListPosItem)
 
     Private Function P01_Find_GiftList_PosID_Byt_UnitType(ByVal _Gift As GiftListPosItem) As Boolean
-        Return _Gift.UnitType = stCurrentGood.c3e7576bd4188262dc616944148f040a5
+        Return _Gift.UnitType = stCurrentGood.UnitKind
     End Function
 
     Private Function Find_GiftList_PosID_By_GiftType(ByVal _Gift As GiftListPosItem) As Boolean

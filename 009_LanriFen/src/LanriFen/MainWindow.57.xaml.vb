@@ -175,7 +175,7 @@ Partial Public Class MainWindow
     ''' Whether the shop's database answers (the settings' connection), by the kiosk's own check.
     ''' </summary>
     Private Function IsServerConnected() As Boolean
-        Return c970b951298d0419956a933a95e307966.c15ac333c9ec021249c230280701f524a()
+        Return KioskData.CanConnect()
     End Function
 
     ''' <summary>
@@ -188,7 +188,7 @@ Partial Public Class MainWindow
             Return True
         Catch ex As Exception
             ex.Source = "CheckTimerAndStopService"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             Return False
         End Try
     End Function

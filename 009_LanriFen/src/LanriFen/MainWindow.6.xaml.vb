@@ -340,7 +340,7 @@ Partial Public Class MainWindow
             ' Any failure while building the screen is reported under this source label instead of
             ' propagating.
             ex.Source = "Main window.Loaded. Line"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
     End Sub

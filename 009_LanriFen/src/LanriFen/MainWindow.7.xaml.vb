@@ -212,7 +212,7 @@ Partial Public Class MainWindow
             ' Exceptions are caught here so that one failed tick does not end the handler's work.
             ' Source is overwritten to mark the timer as the origin.
             ex.Source = "Timer_Elapsed"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -233,7 +233,7 @@ Partial Public Class MainWindow
             ' Tags the exception with this method's name before reporting, so ExceptionWind shows
             ' where it happened.
             ex.Source = "TheMain_Hint_MovingBackComplete"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 End Class

@@ -45,7 +45,7 @@ Partial Public Class MainWindow
             End If
         Catch ex As Exception
             ex.Source = StringTable.GetString(9625)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -53,7 +53,7 @@ Partial Public Class MainWindow
         Try
             ' Cleared first, so a run with no exception leaves DbStat empty.
             Globals.DbStat = ""
-            If c970b951298d0419956a933a95e307966.c15ac333c9ec021249c230280701f524a() = False Then
+            If KioskData.CanConnect() = False Then
                 ' The process ends once the box is closed, whatever button is chosen.
                 Dim res As MsgBoxResult = MsgBox(StringTable.GetString(9646), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, StringTable.GetString(1142))
                 End
@@ -66,7 +66,7 @@ Partial Public Class MainWindow
             ' A non-numeric UserId throws and a negative one overflows the ULong conversion.
             ' Either lands in the outer handler and stops all three fetches.
             Dim passNo As ULong = Convert.ToInt64(Globals.KioskConfig.UserId)
-            Dim dt As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(9708) & passNo, True, 30)
+            Dim dt As DataTable = KioskData.RunQuery(StringTable.GetString(9708) & passNo, True, 30)
 
             If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                 Dim isHaveM As Boolean = True
@@ -86,13 +86,13 @@ Partial Public Class MainWindow
                         End If
                     Catch ex As Exception
                         ex.Source = StringTable.GetString(9945)
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        KioskModule.LogError(ex, False)
                     End Try
                 Next
             End If
 
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(9980) & passNo, True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(9980) & passNo, True, 30)
 
             If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                 Dim isHaveM As Boolean = True
@@ -106,12 +106,12 @@ Partial Public Class MainWindow
 
                     Catch ex As Exception
                         ex.Source = StringTable.GetString(10199)
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        KioskModule.LogError(ex, False)
                     End Try
                 Next
             End If
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(10242) & passNo, True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(10242) & passNo, True, 30)
 
             If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                 Dim isHaveM As Boolean = True
@@ -126,7 +126,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = StringTable.GetString(10397)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             ' A message containing the given text gets a fixed status. Any other message is stored
             ' as is.
             If ex.Message.Contains(StringTable.GetString(10420)) Then

@@ -38,9 +38,9 @@ Partial Public Class MainWindow
                 tmpGood = clsAsnad.GetGoodMojoodi()
                 For i = 0 To tmpGood.Length - 1
                     If tmpGood(i).GoodAmount = 0 Then
-                        c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(10524) & Replace(CStr(tmpGood(i).GoodCode), "'", "''"), False, 30)
+                        KioskData.RunQuery(StringTable.GetString(10524) & Replace(CStr(tmpGood(i).GoodCode), "'", "''"), False, 30)
                     Else
-                        c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(10613) & Replace(CStr(tmpGood(i).GoodCode), "'", "''"), False, 30)
+                        KioskData.RunQuery(StringTable.GetString(10613) & Replace(CStr(tmpGood(i).GoodCode), "'", "''"), False, 30)
                     End If
                 Next
             End If
@@ -49,7 +49,7 @@ Partial Public Class MainWindow
             ' The host name and the first address of the host are pasted into the query with
             ' quotes doubled. A host with no address makes AddressList(0) throw and ends the load.
             Dim queryParts() As String = New String() {StringTable.GetString(10702), Replace(System.Net.Dns.GetHostName(), "'", "''"), StringTable.GetString(10787), Replace(System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName()).AddressList(0).ToString(), "'", "''"), StringTable.GetString(1092)}
-            Dim dt As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(String.Concat(queryParts), True, 30)
+            Dim dt As DataTable = KioskData.RunQuery(String.Concat(queryParts), True, 30)
             ' This is reset before reading, so it stays False when no row comes back. The other
             ' limit fields keep their earlier values in that case.
             myPersonInfo.LimitDarkhast = False
@@ -87,7 +87,7 @@ Partial Public Class MainWindow
                 End If
             End If
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(10885), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(10885), True, 30)
             If dt Is Nothing And ErrorDisp <> "" Then
                 MsgBox(ErrorDisp, MsgBoxStyle.Exclamation, Title)
             End If
@@ -100,25 +100,25 @@ Partial Public Class MainWindow
 
             ' From here on, a failed query only shows a message. The table is still used further
             ' down, and any failure there lands in the catch block.
-            Dim dtProducts As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(11244), True, 30)
+            Dim dtProducts As DataTable = KioskData.RunQuery(StringTable.GetString(11244), True, 30)
             If dtProducts Is Nothing And ErrorDisp <> "" Then
                 MsgBox(ErrorDisp, MsgBoxStyle.Exclamation, Title)
             End If
 
-            Dim dtOptions As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(13850), True, 30)
+            Dim dtOptions As DataTable = KioskData.RunQuery(StringTable.GetString(13850), True, 30)
             If dtOptions Is Nothing And ErrorDisp <> "" Then MsgBox(ErrorDisp, MsgBoxStyle.Exclamation, Title)
 
-            Dim dtTags As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(14026), True, 30)
+            Dim dtTags As DataTable = KioskData.RunQuery(StringTable.GetString(14026), True, 30)
             If dtTags Is Nothing And ErrorDisp <> "" Then
                 MsgBox(ErrorDisp, MsgBoxStyle.Exclamation, Title)
             End If
 
-            Dim dtProductTags As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(14111), True, 30)
+            Dim dtProductTags As DataTable = KioskData.RunQuery(StringTable.GetString(14111), True, 30)
             If dtProductTags Is Nothing And ErrorDisp <> "" Then
                 MsgBox(ErrorDisp, MsgBoxStyle.Exclamation, Title)
             End If
 
-            Dim dtStations As DataTable = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(14238), True, 30)
+            Dim dtStations As DataTable = KioskData.RunQuery(StringTable.GetString(14238), True, 30)
             If dtStations Is Nothing And ErrorDisp <> "" Then MsgBox(ErrorDisp, MsgBoxStyle.Exclamation, Title)
 
             Dim imageSuffix As String = StringTable.GetString(14351)
@@ -196,7 +196,7 @@ Partial Public Class MainWindow
                 Throw New Exception(StringTable.GetString(14527))
             End If
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(14614), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(14614), True, 30)
             If dt Is Nothing And ErrorDisp <> "" Then
                 MsgBox(ErrorDisp, MsgBoxStyle.Exclamation, Title)
             End If
@@ -232,7 +232,7 @@ Partial Public Class MainWindow
                 counter += 1
             Next
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(14948), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(14948), True, 30)
             If dt Is Nothing And ErrorDisp <> "" Then
                 MsgBox(ErrorDisp, MsgBoxStyle.Exclamation, Title)
             End If
@@ -464,7 +464,7 @@ Partial Public Class MainWindow
 
             ' If the query returns Nothing, OptionGroups keeps its previous contents. Zero rows
             ' give an empty array.
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(15824), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(15824), True, 30)
             If Not dt Is Nothing Then
                 ReDim OptionGroups(dt.Rows.Count - 1)
                 counter = 0
@@ -488,7 +488,7 @@ Partial Public Class MainWindow
                 Next
             End If
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(16013), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(16013), True, 30)
             ' When no rows come back, OrderTypes, the media arrays and lists, and Printers keep
             ' whatever they held before.
             If dt IsNot Nothing AndAlso dt.Rows.Count <> 0 Then
@@ -503,7 +503,7 @@ Partial Public Class MainWindow
                 Next
             End If
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(16138), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(16138), True, 30)
             If dt IsNot Nothing AndAlso dt.Rows.Count <> 0 Then
                 ReDim KioskMedia(dt.Rows.Count - 1)
                 KioskMediaType1 = New List(Of MediaItem)
@@ -528,7 +528,7 @@ Partial Public Class MainWindow
                 Next
             End If
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(16341), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(16341), True, 30)
             If dt IsNot Nothing AndAlso dt.Rows.Count <> 0 Then
                 ReDim MenuMedia(dt.Rows.Count - 1)
                 MenuMediaType1 = New List(Of MediaItem)
@@ -551,7 +551,7 @@ Partial Public Class MainWindow
                 Next
             End If
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(16448), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(16448), True, 30)
             If dt IsNot Nothing AndAlso dt.Rows.Count <> 0 Then
                 ' Only order-type IDs 3 and 4 are read, and a later row with the same ID
                 ' overwrites an earlier one.
@@ -566,7 +566,7 @@ Partial Public Class MainWindow
                 Next
             End If
 
-            dt = c970b951298d0419956a933a95e307966.c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(16544), True, 30)
+            dt = KioskData.RunQuery(StringTable.GetString(16544), True, 30)
             If dt IsNot Nothing AndAlso dt.Rows.Count <> 0 Then
                 ReDim Printers(dt.Rows.Count - 1)
                 counter = 0
@@ -584,7 +584,7 @@ Partial Public Class MainWindow
             ' The source is set before logging so that the log entry names this load. Arrays
             ' already filled before the failure stay filled.
             ex.Source = StringTable.GetString(16889)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             ' One known message is replaced with a fixed title. Any other error shows its own
             ' text.
             If ex.Message.Contains(StringTable.GetString(10420)) Then

@@ -23,7 +23,7 @@ Partial Public Class MainWindow
         Catch W As Exception
             ' Overwrites the exception's source so the logged entry names this closing handler.
             W.Source = "Closing evt"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(W, False)
+            KioskModule.LogError(W, False)
         End Try
 
 

@@ -81,7 +81,7 @@ Public Class MelliCodePage
                     ' A key that fails to add is logged and the others are still placed.
                     MainGrid.Children.Add(Numbers(i))
                 Catch ex As Exception
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
                 End Try
             Next
             '''''''For Delete button
@@ -190,7 +190,7 @@ Public Class MelliCodePage
             End If
         Catch ex As Exception
             ex.Source = "MelliCode_KeyBoard"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub Ima_MelliCode_Del_Up(sender As Image, e As EventArgs)
@@ -312,7 +312,7 @@ Public Class MelliCodePage
 
             End If
         Catch ex As Exception
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub Ima_MelliCode_BackButton_Click()

@@ -33,7 +33,7 @@ Friend Class OrderRequest
     Public IsPaid As Boolean
     Public Reserve As Boolean
     Public PayFaVals As PayFaVal() = New PayFaVal() {}
-    Public NomayandeGoodList As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee() = New c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee() {}
+    Public NomayandeGoodList As KioskModule.BasketLine() = New KioskModule.BasketLine() {}
 End Class
 
 ''' <summary>
@@ -73,7 +73,7 @@ Friend NotInheritable Class OrderManager
     ''' module) less the welfare discount.
     ''' </summary>
     Public Shared Function OrderTotal(ByVal _Order As OrderRequest) As ULong
-        Dim total As Object = c37305d5e78dc1217ff6dc7284aa61855.c88e0e7a1fa87afaf48cb31547123e00b(_Order.NomayandeGoodList, 0)
+        Dim total As Object = KioskModule.BasketTotal(_Order.NomayandeGoodList, 0)
         Dim sum As Long = If(total Is Nothing, 0, CLng(total)) - CLng(_Order.RefahiDiscount)
         Return CULng(Math.Max(sum, 0))
     End Function
@@ -83,11 +83,11 @@ Friend NotInheritable Class OrderManager
             Dim total As ULong = OrderTotal(_Order)
             Dim lines As New Text.StringBuilder("<Order>")
             For Each line In _Order.NomayandeGoodList
-                lines.AppendFormat(CultureInfo.InvariantCulture, "<Item Code=""{0}"" Count=""{1}"" Price=""{2}"" />", line.c8670b084c6dfd1937fb27275c4a5c5e7, line.c17b864043a3cd167d3bc1fa445a33460, line.c3fc189dfdee798c01dc55d4925f9b58a)
+                lines.AppendFormat(CultureInfo.InvariantCulture, "<Item Code=""{0}"" Count=""{1}"" Price=""{2}"" />", line.GoodId, line.ItemCount, line.UnitPrice)
             Next
             lines.Append("</Order>")
             Dim payType As Integer = If(_Order.PayFaVals.Length > 0, _Order.PayFaVals(0).PayType, 0)
-            Dim saved As DataTable = c970b951298d0419956a933a95e307966.c175a07b316919f017efe0ae76c8fbed9(If(_Reserve, 0, 1), payType, total, _Order.OrderGuid, Guid.Empty, 0, 0, False, lines.ToString(), _Order.PersonelCode)
+            Dim saved As DataTable = KioskData.c175a07b316919f017efe0ae76c8fbed9(If(_Reserve, 0, 1), payType, total, _Order.OrderGuid, Guid.Empty, 0, 0, False, lines.ToString(), _Order.PersonelCode)
             If saved Is Nothing OrElse saved.Rows.Count = 0 Then Return Nothing
             Dim id As Long = CLng(saved.Rows(0)(0))
             Dim result As New DataTable()
@@ -107,7 +107,7 @@ Friend NotInheritable Class OrderManager
             Return row
         Catch ex As Exception
             ex.Source = "OrderManager.Store"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             Return Nothing
         End Try
     End Function

@@ -196,7 +196,7 @@ Partial Public Class PayBillPage
             End If
         Catch ex As Exception
             ex.Source = "PayBillPage PayBillPage_Loaded"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     ''' <summary>
@@ -237,7 +237,7 @@ Partial Public Class PayBillPage
                         streamWriter.Close()
                         fs.Close()
                     Catch ex As Exception
-                        c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        KioskModule.LogError(ex, False)
                     End Try
                     thePos.PortClose("paybill posbusy")
                 ElseIf sender.Name = ResImg.Name Then
@@ -380,7 +380,7 @@ Partial Public Class PayBillPage
             ' started.
             POSBusy = False
             ex.Source = "PayBillPage Pay_Down"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     ''' <summary>
@@ -417,7 +417,7 @@ Partial Public Class PayBillPage
             End If
         Catch ex As Exception
             ex.Source = "PayBillPage thePos_OnDone"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         POSBusy = False
     End Sub
@@ -426,7 +426,7 @@ Partial Public Class PayBillPage
             RaiseEvent App(2, {strRsCode, BoneCode}, CourierRow, POSResponse)
         Catch ex As Exception
             ex.Source = "PayBillPage PosSucceeded"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub PosFailed()
@@ -485,7 +485,7 @@ Partial Public Class PayBillPage
             PosMes.Text = StatusFa
         Catch ex As Exception
             ex.Source = "PayBillPage PosFailed"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub DoPOSPayment()
@@ -525,7 +525,7 @@ Partial Public Class PayBillPage
             End If
         Catch ex As Exception
             ex.Source = "PayBillPage DoPOSPayment"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     ''' <summary>

@@ -128,7 +128,7 @@ Public Class PhonePage
                 Try
                     Dim _RegBtn As Integer = MainGrid.Children.Add(PhoneBtn(i))
                 Catch ex As Exception
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
                 End Try
             Next
 
@@ -250,7 +250,7 @@ Public Class PhonePage
             If EyeStatuse = _Setting.PhoneEyeStatus Then EyeClick()
         Catch ex As Exception
             ex.Source = "Error In PhonePad Form-Loading Form Error : "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     ''' <summary>
@@ -288,7 +288,7 @@ Public Class PhonePage
             End If
         Catch ex As Exception
             ex.Source = "Error In PhoneForm-ApproveUp Form Error : "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 #Region "Btn"
@@ -331,7 +331,7 @@ Public Class PhonePage
             End If
         Catch ex As Exception
             ex.Source = "Error In PhoneForm-PhoneBtnUp Form Error : "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub Ima_Phone_Del_Down(sender As Image, e As EventArgs)
@@ -400,7 +400,7 @@ Public Class PhonePage
             End If
         Catch ex As Exception
             ex.Source = "Error In PhoneForm-PhoneBtnUp Form Error : "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -15,7 +15,7 @@ Partial Public Class PrintAboutUs
             e.HasMorePages = False
         Catch ex As Exception
             ex.Source = "PrintAboutUs_PrintPage"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

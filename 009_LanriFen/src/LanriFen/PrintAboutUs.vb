@@ -64,7 +64,7 @@ Partial Public Class PrintAboutUs
                     PrintDoc.Print()
                 End If
             Catch ex As Exception
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                KioskModule.LogError(ex, False)
             End Try
         Finally
         End Try
@@ -113,7 +113,7 @@ Partial Public Class PrintAboutUs
             StringFormat7.FormatFlags = StringFormatFlags.DirectionRightToLeft
 
         Catch ex As Exception
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Public Shared FastPrint As Boolean

@@ -96,7 +96,7 @@ Public Class RecipePage
             End If
         Catch ex As Exception
             ex.Source = "RecipePage_Loaded"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     ''' <summary>
@@ -160,7 +160,7 @@ Public Class RecipePage
             ' Here the canvas goes in before the receipt image, so the image draws over it. The
             ' other branch uses the opposite order.
             MainGrid.Children.Add(canvas)
-            image = c37305d5e78dc1217ff6dc7284aa61855.c29de9362aa68b980c75b9888559b0c09(0, 450, 0, 0, "BlueRecipeCodeTransparent.png", "GreenRecipeCodeTransparent.png", True)
+            image = KioskModule.MakeImage(0, 450, 0, 0, "BlueRecipeCodeTransparent.png", "GreenRecipeCodeTransparent.png", True)
             MainGrid.Children.Add(image)
             MainGrid.Children.Add(TrackingCode)
         Else
@@ -302,7 +302,7 @@ Public Class RecipePage
             BorderDigit.BeginAnimation(HeightProperty, da1)
         Catch ex As Exception
             ex.Source = "da1_Completed"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

@@ -35,11 +35,11 @@ Partial Friend Class SettingWindow
                     conSettings.Open()
                 Catch ex As Exception
                     ex.Source = "ReadSettingItems - Open"
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
 
-                    c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = "Error"
-                    c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "Cannot connect to the settings database."
-                    c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.MsgBoxRtlReading
+                    KioskModule.ErrorTitle = "Error"
+                    KioskModule.ErrorText = "Cannot connect to the settings database."
+                    KioskModule.ErrorStyle = MsgBoxStyle.MsgBoxRtlReading
                     Success = True
                     Return False
                 End Try
@@ -50,9 +50,9 @@ Partial Friend Class SettingWindow
 
                 ' These texts are set whatever the Master check finds, so they are still set after
                 ' a True return.
-                c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "The kiosk settings are not valid."
-                c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
-                c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = "Error"
+                KioskModule.ErrorText = "The kiosk settings are not valid."
+                KioskModule.ErrorStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
+                KioskModule.ErrorTitle = "Error"
                 ' Only the first column of the first row is read. A missing row or a null value
                 ' marks the read as failed, but the remaining settings are still loaded.
                 If (dta.Rows.Count > 0 AndAlso
@@ -424,9 +424,9 @@ Partial Friend Class SettingWindow
                 ' PrinterNameSign as user, AutoReset as password.
                 ConnectionString = "Data Source=" & PrinterName & PrinterNameChip & ";Initial Catalog=" & AutoResetMassag & ";User ID=" & PrinterNameSign & ";Password=" & AutoReset & ";"
                 If ConnectionString = "" Then
-                    c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = "Error"
-                    c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = "The server connection settings are empty."
-                    c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
+                    KioskModule.ErrorTitle = "Error"
+                    KioskModule.ErrorText = "The server connection settings are empty."
+                    KioskModule.ErrorStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                 End If
 
                 ' The defaults below apply only when a key is missing from appSettings. A key that
@@ -474,7 +474,7 @@ Partial Friend Class SettingWindow
             Return True
         Catch ex As Exception
             ex.Source = "ReadSettingItems"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
             Return False
         End Try
     End Function

@@ -65,7 +65,7 @@ Public NotInheritable Class StaticMemberSite
             End If
         Catch ex As Exception
             ex.Source = "CreateKey"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -80,7 +80,7 @@ Public NotInheritable Class StaticMemberSite
             End Using
         Catch ex As Exception
             ex.Source = "WriteValueIntoReg"
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 

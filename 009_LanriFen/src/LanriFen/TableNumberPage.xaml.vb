@@ -91,7 +91,7 @@ Public Class TableNumberPage
                 Try
                     MainGrid.Children.Add(Numbers(i))
                 Catch ex As Exception
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    KioskModule.LogError(ex, False)
                 End Try
             Next
 
@@ -218,7 +218,7 @@ Public Class TableNumberPage
         Catch ex As Exception
             ' The exception's Source is overwritten with a fixed tag before it is reported.
             ex.Source = "  2009  "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -264,7 +264,7 @@ Public Class TableNumberPage
 
         Catch ex As Exception
             ex.Source = "  1732  "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -337,7 +337,7 @@ Public Class TableNumberPage
             sender.Source = bm
         Catch ex As Exception
             ex.Source = "  1765  "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -378,7 +378,7 @@ Public Class TableNumberPage
 
         Catch ex As Exception
             ex.Source = "  1790  "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
     Private Sub Deny_Up()
@@ -395,7 +395,7 @@ Public Class TableNumberPage
             End If
         Catch ex As Exception
             ex.Source = "  1846  "
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
     End Sub
 End Class

@@ -52,7 +52,7 @@ Public Class POS
             ' COM terminal is created.
             PortType = _PortType : IPValorCOMName = _IPValorCOMName : PortValorBoudrate = _PortValorBoudrate : BankName = _BankName : ProtocolType = _ProtocolType : NewVerification = _NewVerification : Line_QR = _Line_QR : PurchaseID = _PurchaseID : RegistrationID = _RegistrationID : SerialNo = _SerialNo : TerminalNo = _TerminalNo : AcceptorID = _AcceptorID
         Catch ex As Exception
-            ex.Source = "نمایه 6" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = "نمایه 6" : KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -104,7 +104,7 @@ Public Class POS
                     oFileStream.Close()
                     ' end
                 Catch ex As Exception
-                    ex.Source = "نمایه 7" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    ex.Source = "نمایه 7" : KioskModule.LogError(ex, False)
                 End Try
             End If
 
@@ -174,7 +174,7 @@ Public Class POS
             Show = Show + 1
 
         Catch ex As Exception
-            ex.Source = "نمایه 8" & Show : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = "نمایه 8" & Show : KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -280,7 +280,7 @@ Public Class POS
                 End If
             End If
         Catch ex As Exception
-            ex.Source = "نمایه 9" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = "نمایه 9" : KioskModule.LogError(ex, False)
         End Try
 
     End Sub
@@ -326,7 +326,7 @@ Public Class POS
                     oFileStream.Close()
                     ' end
                 Catch ex As Exception
-                    ex.Source = "نمایه 7" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    ex.Source = "نمایه 7" : KioskModule.LogError(ex, False)
                 End Try
                 ' Ends the wait with the "ExitPOS" message. Because Elapsed runs on a thread-pool
                 ' thread, any OnDone raised from here arrives off the WPF UI thread.
@@ -335,7 +335,7 @@ Public Class POS
 
             End If
         Catch ex As Exception
-            ex.Source = "نمایه 11" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = "نمایه 11" : KioskModule.LogError(ex, False)
         End Try
     End Sub
 
@@ -371,7 +371,7 @@ Public Class POS
                 RaiseEvent OnDone(SamanData)
             End If
         Catch ex As Exception
-            ex.Source = "نمایه 12" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = "نمایه 12" : KioskModule.LogError(ex, False)
         End Try
 
     End Sub
@@ -452,11 +452,11 @@ Public Class POS
                     oFileStream.Close()
                     ' end
                 Catch ex As Exception
-                    ex.Source = "نمایه 7" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                    ex.Source = "نمایه 7" : KioskModule.LogError(ex, False)
                 End Try
             End If
         Catch ex As Exception
-            ex.Source = "نمایه 14" : c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            ex.Source = "نمایه 14" : KioskModule.LogError(ex, False)
         End Try
     End Sub
 

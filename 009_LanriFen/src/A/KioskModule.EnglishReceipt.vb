@@ -1,7 +1,7 @@
 Imports LanriFen
 
 Namespace A
-Partial Module c37305d5e78dc1217ff6dc7284aa61855
+Partial Module KioskModule
 
     ''' <summary>
     ''' Builds the order table for the English receipt, adds header, footer, delivery time and
@@ -9,9 +9,9 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' returns True after printing, and also when the item list is empty, in which case nothing is
     ''' printed.
     ''' </summary>
-    Function cf30ed602100c62facc88a6c952e31aa3(c1cb1153f23714fc3731f3bcf10cb0b6a As Integer, cd1306f6556da0dc516b21541f6fd4138 As Integer, cd5dbb9360b2e3ca1c5f5f341275b4dc9 As c93b0db8d2e30c388867becf3d741c48f, c798e41946f772ad2058c1652b8872585 As Integer, c2dd65e3922a64e30243368f67174a132 As String, c2551cd685322109d5d01d3352fa954da() As cf4de1eb46341eb4e2672dd556d3af809, c49a637bef79c9a6c00e3f5a2a158395f() As cc3043767e7723d33b021cb7e628b39ee, c1a0dbaa33aae9282e55fdebdce66ff48 As Integer, c9b72afeab81f97a2838ff636870404d3 As String, c38e4fb80749ccf44f0e25018c6c3fc1d As Integer, c791cdca6f92f18bad1ef567d1fe4d4a6 As Integer, c931e8119cc62ef859035cf5099a6bf62 As Boolean, c6eafc7d7fe8384eea25bc7d70ae763f9 As String, c3a0f61099ab732d4babc4309d272f492 As Integer, cd924cc23ad6056a9fd04c7c2cf24d590 As Boolean, cf47509ac0ec5eae9db40563d8d5951b4 As Boolean, cdae587313ba8c5fad277be13506dedde As Integer, cb7bf461336307084cf8d2969068153b7 As String, c50ae8302be3faa0f2e41135768fd4be6 As Integer, cb46a7cdba26ecfc249091da6e0f51ab1 As ULong, c71ecc4581e43e2ea15e5d840dc48978c As Integer, c112adca721f82cd0496e3c9d93d631d5 As Integer, c6257e82219c042201b27a58efd3a3033 As Integer) As Object
+    Function PrintEnglishReceipt(c1cb1153f23714fc3731f3bcf10cb0b6a As Integer, cd1306f6556da0dc516b21541f6fd4138 As Integer, cd5dbb9360b2e3ca1c5f5f341275b4dc9 As DateRecord, c798e41946f772ad2058c1652b8872585 As Integer, c2dd65e3922a64e30243368f67174a132 As String, c2551cd685322109d5d01d3352fa954da() As OrderKindFlags, c49a637bef79c9a6c00e3f5a2a158395f() As BasketLine, c1a0dbaa33aae9282e55fdebdce66ff48 As Integer, c9b72afeab81f97a2838ff636870404d3 As String, c38e4fb80749ccf44f0e25018c6c3fc1d As Integer, c791cdca6f92f18bad1ef567d1fe4d4a6 As Integer, c931e8119cc62ef859035cf5099a6bf62 As Boolean, c6eafc7d7fe8384eea25bc7d70ae763f9 As String, c3a0f61099ab732d4babc4309d272f492 As Integer, cd924cc23ad6056a9fd04c7c2cf24d590 As Boolean, cf47509ac0ec5eae9db40563d8d5951b4 As Boolean, cdae587313ba8c5fad277be13506dedde As Integer, cb7bf461336307084cf8d2969068153b7 As String, c50ae8302be3faa0f2e41135768fd4be6 As Integer, cb46a7cdba26ecfc249091da6e0f51ab1 As ULong, c71ecc4581e43e2ea15e5d840dc48978c As Integer, c112adca721f82cd0496e3c9d93d631d5 As Integer, c6257e82219c042201b27a58efd3a3033 As Integer) As Object
         Try
-            c9f8bcfb637386a84888a5c9d5aaf95ed(c2365ce7a35342e3934ec4f170c5176bb & "" & c261c1b32e895c552e7751329f5bb88ad & "" & c1cb1153f23714fc3731f3bcf10cb0b6a)
+            WriteLogLine(c2365ce7a35342e3934ec4f170c5176bb & "" & c261c1b32e895c552e7751329f5bb88ad & "" & c1cb1153f23714fc3731f3bcf10cb0b6a)
             Dim o As String = 0
             Dim PackingDis = False
             Dim hasdiscount As Boolean = False
@@ -35,12 +35,12 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             ' per-row writes below use the same flags, because writing to a column the table lacks
             ' makes the DataRow indexer throw.
             For Each item In c49a637bef79c9a6c00e3f5a2a158395f
-                If item.c9f74ae424541aa3534825799ea83723a <> 0 Then
+                If item.DiscountRate <> 0 Then
                     hasdiscount = True : Exit For
                 End If
             Next
             For Each item In c49a637bef79c9a6c00e3f5a2a158395f
-                If item.c0ec2a1be5c4ecf31192c8d6e9819151f <> 0 Then
+                If item.PackingAmount <> 0 Then
                     PackingDis = True : Exit For
                 End If
             Next
@@ -60,49 +60,49 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             Dim i = 0
             For Each PrintedProduct In c49a637bef79c9a6c00e3f5a2a158395f
                 Dim dr_OrderProduct As DataRow = dt_Order.NewRow
-                dr_OrderProduct("نام‌کالا") = PrintedProduct.c582e13d3c77db126587dbb5a136882e5
+                dr_OrderProduct("نام‌کالا") = PrintedProduct.DisplayName
                 ' Sub-items are appended to the name cell only when both settings are on and the
                 ' list is non-empty. Each sub-item goes on its own line, with its amount after a
                 ' tab when non-zero. No newline follows the last one.
-                If c8acaaaed7e1a4e729d86e5c64774a16a.c44f699fc82d4c3bf9e46bc152791b0a5 AndAlso c0ac79750c9bb08e99216a3073b2b5976.c475ffb69ed1a881fa026014e5c0a1894 AndAlso PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc IsNot Nothing AndAlso PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc.Count > 0 Then
+                If SettingSwitches.c44f699fc82d4c3bf9e46bc152791b0a5 AndAlso ExtraSwitches.DifferenceList AndAlso PrintedProduct.OptionList IsNot Nothing AndAlso PrintedProduct.OptionList.Count > 0 Then
                     dr_OrderProduct("نام‌کالا") &= vbNewLine
 
-                    For index = 0 To PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc.Count - 1
-                        dr_OrderProduct("نام‌کالا") &= PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c582e13d3c77db126587dbb5a136882e5 & (If(PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c3fc189dfdee798c01dc55d4925f9b58a <> 0, vbTab & (PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc(index).c3fc189dfdee798c01dc55d4925f9b58a * 1 / PrintMoneyUnitDivider).ToString("") & PrintMoneyUnitName, ""))
-                        If index <> PrintedProduct.cc2d9e2ad302417bb3e44b196bb7406dc.Count - 1 Then dr_OrderProduct("نام‌کالا") &= vbNewLine
+                    For index = 0 To PrintedProduct.OptionList.Count - 1
+                        dr_OrderProduct("نام‌کالا") &= PrintedProduct.OptionList(index).DisplayName & (If(PrintedProduct.OptionList(index).UnitPrice <> 0, vbTab & (PrintedProduct.OptionList(index).UnitPrice * 1 / PrintMoneyUnitDivider).ToString("") & PrintMoneyUnitName, ""))
+                        If index <> PrintedProduct.OptionList.Count - 1 Then dr_OrderProduct("نام‌کالا") &= vbNewLine
                     Next
                 End If
 
                 ' ExtraCharg is always 0 here. It is still added to the quantity in every formula
                 ' below, so those formulas stay in step if it ever changes.
                 Dim ExtraCharg = 0
-                dr_OrderProduct("تعداد") = ((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) / PrintMoneyUnitDivider).ToString("")
+                dr_OrderProduct("تعداد") = ((PrintedProduct.UnitPrice + ExtraCharg) / PrintMoneyUnitDivider).ToString("")
 
                 ' Spreads the packing amount over the quantity. Example: fee 1000, packing 200,
                 ' quantity 4 gives a unit price of 1050. The quantity > 0 check stops a division
                 ' by zero.
-                If PrintedProduct.c0ec2a1be5c4ecf31192c8d6e9819151f <> 0 And PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a > 0 Then
-                    dr_OrderProduct("فی") = PrintedProduct.c17b864043a3cd167d3bc1fa445a33460 + (PrintedProduct.c0ec2a1be5c4ecf31192c8d6e9819151f / (PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg))
+                If PrintedProduct.PackingAmount <> 0 And PrintedProduct.UnitPrice > 0 Then
+                    dr_OrderProduct("فی") = PrintedProduct.ItemCount + (PrintedProduct.PackingAmount / (PrintedProduct.UnitPrice + ExtraCharg))
                 Else
-                    dr_OrderProduct("فی") = PrintedProduct.c17b864043a3cd167d3bc1fa445a33460
+                    dr_OrderProduct("فی") = PrintedProduct.ItemCount
                 End If
                 ' Despite the column name, this holds the discount amount, not the percentage.
                 ' Example: quantity 2, fee 500, 10% gives 100 before division by PrintMoneyUnitDivider.
-                If hasdiscount Then dr_OrderProduct("درصد تخفیف") = (Convert.ToDouble((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) * PrintedProduct.c17b864043a3cd167d3bc1fa445a33460) * (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100) / PrintMoneyUnitDivider).ToString("")
-                If PackingDis Then dr_OrderProduct("تخفیف بسته‌بندی") = (Convert.ToDouble(PrintedProduct.c0ec2a1be5c4ecf31192c8d6e9819151f) * (1 - (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100)) / PrintMoneyUnitDivider).ToString("")
+                If hasdiscount Then dr_OrderProduct("درصد تخفیف") = (Convert.ToDouble((PrintedProduct.UnitPrice + ExtraCharg) * PrintedProduct.ItemCount) * (PrintedProduct.DiscountRate / 100) / PrintMoneyUnitDivider).ToString("")
+                If PackingDis Then dr_OrderProduct("تخفیف بسته‌بندی") = (Convert.ToDouble(PrintedProduct.PackingAmount) * (1 - (PrintedProduct.DiscountRate / 100)) / PrintMoneyUnitDivider).ToString("")
                 ' Line total after the percentage discount. Example: 2 × 500 × (1 − 0.10) = 900
                 ' before division by PrintMoneyUnitDivider.
-                dr_OrderProduct("مبلغ کل") = (Convert.ToDouble((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) * PrintedProduct.c17b864043a3cd167d3bc1fa445a33460) * (1 - (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100)) / PrintMoneyUnitDivider).ToString("")
+                dr_OrderProduct("مبلغ کل") = (Convert.ToDouble((PrintedProduct.UnitPrice + ExtraCharg) * PrintedProduct.ItemCount) * (1 - (PrintedProduct.DiscountRate / 100)) / PrintMoneyUnitDivider).ToString("")
                 ' The parameter is ByVal, so this running discount total stays local. Each
                 ' addition is converted back to Integer, and the total feeds the discount summary
                 ' row and the final amount.
-                c38e4fb80749ccf44f0e25018c6c3fc1d += Convert.ToDouble((PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) * PrintedProduct.c17b864043a3cd167d3bc1fa445a33460) * (PrintedProduct.c9f74ae424541aa3534825799ea83723a / 100)
+                c38e4fb80749ccf44f0e25018c6c3fc1d += Convert.ToDouble((PrintedProduct.UnitPrice + ExtraCharg) * PrintedProduct.ItemCount) * (PrintedProduct.DiscountRate / 100)
                 ' Convert.ToUInt64 throws on a negative value. That throw ends in the Catch below,
                 ' so the method returns False.
-                SumOFFactorPrice = Convert.ToUInt64(SumOFFactorPrice + (PrintedProduct.c3fc189dfdee798c01dc55d4925f9b58a + ExtraCharg) * PrintedProduct.c17b864043a3cd167d3bc1fa445a33460)
-                SumOfFee = Convert.ToUInt64(SumOfFee + PrintedProduct.c17b864043a3cd167d3bc1fa445a33460)
+                SumOFFactorPrice = Convert.ToUInt64(SumOFFactorPrice + (PrintedProduct.UnitPrice + ExtraCharg) * PrintedProduct.ItemCount)
+                SumOfFee = Convert.ToUInt64(SumOfFee + PrintedProduct.ItemCount)
 
-                packingPRice += PrintedProduct.c0ec2a1be5c4ecf31192c8d6e9819151f
+                packingPRice += PrintedProduct.PackingAmount
 
                 dt_Order.Rows.Add(dr_OrderProduct)
                 i = i + 1
@@ -135,15 +135,15 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                     End If
                     If printerIndex > -1 AndAlso PrinterSetting(printerIndex).PrintAvility Then
                         If PrinterSetting(printerIndex).AutoPrint Then
-                            If AutoPlaceId = 0 Or AutoPlaceId = PrinterSetting(printerIndex).c4e3f06bec5137c3af0f78b1779474818 Then
-                                AutoPlaceId = PrinterSetting(printerIndex).c4e3f06bec5137c3af0f78b1779474818
+                            If AutoPlaceId = 0 Or AutoPlaceId = PrinterSetting(printerIndex).RecordId Then
+                                AutoPlaceId = PrinterSetting(printerIndex).RecordId
                             Else
                                 AutoPlaceId = 0
                                 Exit For
                             End If
                         Else
-                            If PlaceId = 0 Or PlaceId = PrinterSetting(printerIndex).c4e3f06bec5137c3af0f78b1779474818 Then
-                                PlaceId = PrinterSetting(printerIndex).c4e3f06bec5137c3af0f78b1779474818
+                            If PlaceId = 0 Or PlaceId = PrinterSetting(printerIndex).RecordId Then
+                                PlaceId = PrinterSetting(printerIndex).RecordId
                             Else
                                 PlaceId = 0
                                 Exit For
@@ -155,11 +155,11 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 PrintDGV_En.Place = ""
                 ' A manual-print place takes precedence over an auto-print place. Both ids came
                 ' from PrinterSetting, so the lookup finds a match.
-                If c8acaaaed7e1a4e729d86e5c64774a16a.c3ac0a430a221bc3b7a6a190fa953a3db And PlaceId <> 0 Then
-                    Dim placeIndex = PrinterSetting.ToList.FindIndex(Function(q) q.c4e3f06bec5137c3af0f78b1779474818 = PlaceId)
+                If SettingSwitches.c3ac0a430a221bc3b7a6a190fa953a3db And PlaceId <> 0 Then
+                    Dim placeIndex = PrinterSetting.ToList.FindIndex(Function(q) q.RecordId = PlaceId)
                     PrintDGV_En.Place = PrinterSetting(placeIndex).Title
-                ElseIf c8acaaaed7e1a4e729d86e5c64774a16a.c3ac0a430a221bc3b7a6a190fa953a3db And AutoPlaceId <> 0 Then
-                    Dim autoPlaceIndex = PrinterSetting.ToList.FindIndex(Function(q) q.c4e3f06bec5137c3af0f78b1779474818 = AutoPlaceId)
+                ElseIf SettingSwitches.c3ac0a430a221bc3b7a6a190fa953a3db And AutoPlaceId <> 0 Then
+                    Dim autoPlaceIndex = PrinterSetting.ToList.FindIndex(Function(q) q.RecordId = AutoPlaceId)
                     PrintDGV_En.Place = PrinterSetting(autoPlaceIndex).Title
                 End If
                 Dim heading = ""
@@ -170,13 +170,13 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 End If
                 ' The container label is added only when the first setting is off, the second is
                 ' on, and at least one item has the flag set.
-                If Not c0ac79750c9bb08e99216a3073b2b5976.c475ffb69ed1a881fa026014e5c0a1894 AndAlso c8acaaaed7e1a4e729d86e5c64774a16a.c44f699fc82d4c3bf9e46bc152791b0a5 AndAlso c49a637bef79c9a6c00e3f5a2a158395f.ToList.FindIndex(Function(q) q.c2222fbe0d3de49b26eb0c83d8e5e8352 = True) > -1 Then
+                If Not ExtraSwitches.DifferenceList AndAlso SettingSwitches.c44f699fc82d4c3bf9e46bc152791b0a5 AndAlso c49a637bef79c9a6c00e3f5a2a158395f.ToList.FindIndex(Function(q) q.InOwnDish = True) > -1 Then
                     If heading <> "" Then heading &= " , "
                     heading &= "ظرف "
                 End If
 
                 'سفارش شتابی
-                If c8acaaaed7e1a4e729d86e5c64774a16a.c81791a64212cbb8d85188d87dd772a53 Then
+                If SettingSwitches.c81791a64212cbb8d85188d87dd772a53 Then
                     issh = True
                     ' The first matching branch wins. When no branch matches, issh goes back to
                     ' False, and the package section then joins with " , " instead of a new line.
@@ -212,7 +212,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                     End If
                 End If
                 'Specialpacks
-                If cd6c8744fde83235edc64df40b640bc91 IsNot Nothing AndAlso cd6c8744fde83235edc64df40b640bc91.ToList.FindAll(Function(q) q.cd6bb8c855b0f8c4745900858d20a6f3a).Count > 0 Or c0ac79750c9bb08e99216a3073b2b5976.cc27b354aeaeb5745c0bd13fdf073b656 Then
+                If cd6c8744fde83235edc64df40b640bc91 IsNot Nothing AndAlso cd6c8744fde83235edc64df40b640bc91.ToList.FindAll(Function(q) q.cd6bb8c855b0f8c4745900858d20a6f3a).Count > 0 Or ExtraSwitches.cc27b354aeaeb5745c0bd13fdf073b656 Then
                     Dim isPack As Boolean = True
 
                     If issh Then
@@ -263,7 +263,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                     If c791cdca6f92f18bad1ef567d1fe4d4a6 <> 0 AndAlso cd6c8744fde83235edc64df40b640bc91.ToList.FindAll(Function(q) q.cbee744766510d79e45cb4c1468e5bfbd = True).Count > 1 Then
                         Dim specialPackIndex2 = cd6c8744fde83235edc64df40b640bc91.ToList.FindIndex(Function(q) q.cbee744766510d79e45cb4c1468e5bfbd = OrderSavvalForList.cbee744766510d79e45cb4c1468e5bfbd)
                         If specialPackIndex2 > -1 Then
-                            heading = heading & vbNewLine & cd6c8744fde83235edc64df40b640bc91(specialPackIndex2).c582e13d3c77db126587dbb5a136882e5
+                            heading = heading & vbNewLine & cd6c8744fde83235edc64df40b640bc91(specialPackIndex2).DisplayName
                         End If
                     End If
 
@@ -274,10 +274,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                     End If
                 End If
 
-                PrintDGV_En.FillRect_BorderRect = c8acaaaed7e1a4e729d86e5c64774a16a.cac118f5ea5839406998d208db1109d92
+                PrintDGV_En.FillRect_BorderRect = SettingSwitches.cac118f5ea5839406998d208db1109d92
 
-                PrintDGV_En.NewFontHeader = New System.Drawing.Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 12, System.Drawing.FontStyle.Bold)
-                PrintDGV_En.NewFontRows = New System.Drawing.Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 10, System.Drawing.FontStyle.Regular)
+                PrintDGV_En.NewFontHeader = New System.Drawing.Font(ShopSettings.FontName, 12, System.Drawing.FontStyle.Bold)
+                PrintDGV_En.NewFontRows = New System.Drawing.Font(ShopSettings.FontName, 10, System.Drawing.FontStyle.Regular)
                 Dim _datagridview As New System.Windows.Forms.DataGridView()
                 Dim temproatformhide As New System.Windows.Forms.Form
                 ' Adding the grid to a form gives it a BindingContext. Binding dt_Order then
@@ -294,8 +294,8 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 If _datagridview.Columns.Contains("تخفیف بسته‌بندی") Then _datagridview.Columns("تخفیف بسته‌بندی").HeaderText = "تخفیف بسته‌بندی" : _datagridview.Columns("تخفیف بسته‌بندی").Width = 60
                 If _datagridview.Columns.Contains("مبلغ کل") Then _datagridview.Columns("مبلغ کل").HeaderText = "مبلغ‌کل" : _datagridview.Columns("مبلغ کل").Width = 70
 
-                If cf2c726005d70f0d41903b7308749b340.ceefda23cfc836af7c78be25f78bac203 IsNot Nothing Then
-                    PrintDGV_En.MyName = cf2c726005d70f0d41903b7308749b340.ceefda23cfc836af7c78be25f78bac203
+                If ShopSettings.ShopName IsNot Nothing Then
+                    PrintDGV_En.MyName = ShopSettings.ShopName
                 Else
                     PrintDGV_En.MyName = ""
                 End If
@@ -304,21 +304,21 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 ' KK is reused here, which replaces the count from the place loop. MaxWaiting ends
                 ' as the longest wait among all items.
                 For KK = 0 To (c49a637bef79c9a6c00e3f5a2a158395f.Count - 1)
-                    If MaxWaiting < c49a637bef79c9a6c00e3f5a2a158395f(KK).c0659ff6d13bc3f2a3abad758dfe0d531 Then
-                        MaxWaiting = c49a637bef79c9a6c00e3f5a2a158395f(KK).c0659ff6d13bc3f2a3abad758dfe0d531
+                    If MaxWaiting < c49a637bef79c9a6c00e3f5a2a158395f(KK).WaitMinutes Then
+                        MaxWaiting = c49a637bef79c9a6c00e3f5a2a158395f(KK).WaitMinutes
                     End If
                 Next
                 ' And binds tighter than OrElse, so this is: (neither setting is on) OrElse type
                 ' 3. In either case no delivery time is printed.
-                If Not c8acaaaed7e1a4e729d86e5c64774a16a.c0f40bc8651bea183ec3dfadd6f998990 And Not c8acaaaed7e1a4e729d86e5c64774a16a.c000946922e9f70c7497bc053991938e3 OrElse c1a0dbaa33aae9282e55fdebdce66ff48 = 3 Then
+                If Not SettingSwitches.c0f40bc8651bea183ec3dfadd6f998990 And Not SettingSwitches.c000946922e9f70c7497bc053991938e3 OrElse c1a0dbaa33aae9282e55fdebdce66ff48 = 3 Then
                     PrintDGV_En.DeliveryTime = ""
                 Else
-                    If c8acaaaed7e1a4e729d86e5c64774a16a.c000946922e9f70c7497bc053991938e3 Then
+                    If SettingSwitches.c000946922e9f70c7497bc053991938e3 Then
                         ' In this mode only a zero wait prints a value. The second setting below
                         ' can overwrite it.
                         If MaxWaiting = 0 Then PrintDGV_En.DeliveryTime = "حاضر"
                     End If
-                    If c8acaaaed7e1a4e729d86e5c64774a16a.c0f40bc8651bea183ec3dfadd6f998990 Then
+                    If SettingSwitches.c0f40bc8651bea183ec3dfadd6f998990 Then
                         If MaxWaiting = 0 Then
                             PrintDGV_En.DeliveryTime = "حاضر"
                         Else
@@ -340,7 +340,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 
                 ' In this mode an item with no wait prints an empty number. Otherwise the other
                 ' number parameter is used.
-                If c8acaaaed7e1a4e729d86e5c64774a16a.ca6feb612d860b5b5adb636a7292fcb06 Then
+                If SettingSwitches.ca6feb612d860b5b5adb636a7292fcb06 Then
                     If MaxWaiting = 0 Then
                         PrintDGV_En.PrintNumber = ""
                     Else
@@ -357,35 +357,35 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 ' 905 gives "9:05".
                 PrintDGV_En.PrintTime = Math.Floor(c798e41946f772ad2058c1652b8872585 / 100) & ":" & (c798e41946f772ad2058c1652b8872585 Mod 100 + 100).ToString.Substring(1)
 
-                PrintDGV_En.TotalPrice = c88e0e7a1fa87afaf48cb31547123e00b(c49a637bef79c9a6c00e3f5a2a158395f, cf2c726005d70f0d41903b7308749b340.c9f74ae424541aa3534825799ea83723a, 0, 0, 0, 0, 0, 0, 0) / PrintMoneyUnitDivider
+                PrintDGV_En.TotalPrice = BasketTotal(c49a637bef79c9a6c00e3f5a2a158395f, ShopSettings.DiscountRate, 0, 0, 0, 0, 0, 0, 0) / PrintMoneyUnitDivider
 
                 PrintDGV_En.FastPrint = SettingItems.AutoPrinter
                 PrintDGV_En.HeaderText = heading
                 PrintDGV_En.OfficialPrint = cd924cc23ad6056a9fd04c7c2cf24d590
-                PrintDGV_En.Logo = cf2c726005d70f0d41903b7308749b340.cc7011ad685baf3b989f30aa6ef3a47b6
+                PrintDGV_En.Logo = ShopSettings.LogoImage
 
                 ' Waiting count and guest number print only when their settings are on. Otherwise
                 ' they print as 0.
-                PrintDGV_En.WaitingOnes = If(c8acaaaed7e1a4e729d86e5c64774a16a.c794ecfde357524049edca5dbd0784386, c71ecc4581e43e2ea15e5d840dc48978c, 0)
-                PrintDGV_En.GuestNo = If(c8acaaaed7e1a4e729d86e5c64774a16a.c3d6b6939fcab9fd5af792da791980c6e, c112adca721f82cd0496e3c9d93d631d5, 0)
+                PrintDGV_En.WaitingOnes = If(SettingSwitches.c794ecfde357524049edca5dbd0784386, c71ecc4581e43e2ea15e5d840dc48978c, 0)
+                PrintDGV_En.GuestNo = If(SettingSwitches.c3d6b6939fcab9fd5af792da791980c6e, c112adca721f82cd0496e3c9d93d631d5, 0)
 
                 PrintDGV_En.UserOnlineName = ""
 
-                If c8acaaaed7e1a4e729d86e5c64774a16a.c143f4021ecb0ae2ea1e0bc44af5bc7fb Then
+                If SettingSwitches.c143f4021ecb0ae2ea1e0bc44af5bc7fb Then
                     PrintDGV_En.UserOnlineName = c43940364f457c1c52da3c74e76c3b718.c2273dd812537c446c0f58d8c11d0df3a
                 End If
 
                 PrintDGV_En.PrintFooter = ""
 
                 ' The shop's own footer is used only when there is no order-specific text.
-                If cf2c726005d70f0d41903b7308749b340.c20fcee7b55b1ca2e2fafb1db35f415e9 <> "" And c9b72afeab81f97a2838ff636870404d3 = "" Then
-                    PrintDGV_En.PrintFooter = PrintDGV_En.PrintFooter & cf2c726005d70f0d41903b7308749b340.c20fcee7b55b1ca2e2fafb1db35f415e9 & " , "
+                If ShopSettings.ShopFooter <> "" And c9b72afeab81f97a2838ff636870404d3 = "" Then
+                    PrintDGV_En.PrintFooter = PrintDGV_En.PrintFooter & ShopSettings.ShopFooter & " , "
                 End If
 
                 ' The order text is appended, in a larger 14-point font, only for type 3, when the
                 ' flag is set, or when an item carries the flag checked here.
-                If c9b72afeab81f97a2838ff636870404d3 <> "" And (cd1306f6556da0dc516b21541f6fd4138 = 3 Or c0ac79750c9bb08e99216a3073b2b5976.cc27b354aeaeb5745c0bd13fdf073b656 Or (c2551cd685322109d5d01d3352fa954da IsNot Nothing AndAlso c2551cd685322109d5d01d3352fa954da.ToList.FindIndex(Function(q) q.cb5dac7a082ba5e1a082af46259ce79cc) > -1)) Then
-                    PrintDGV_En.NewFontFooter1 = New System.Drawing.Font(cf2c726005d70f0d41903b7308749b340.c76b0c453fe8562d933449239c1ce31ef, 14, System.Drawing.FontStyle.Regular)
+                If c9b72afeab81f97a2838ff636870404d3 <> "" And (cd1306f6556da0dc516b21541f6fd4138 = 3 Or ExtraSwitches.cc27b354aeaeb5745c0bd13fdf073b656 Or (c2551cd685322109d5d01d3352fa954da IsNot Nothing AndAlso c2551cd685322109d5d01d3352fa954da.ToList.FindIndex(Function(q) q.cb5dac7a082ba5e1a082af46259ce79cc) > -1)) Then
+                    PrintDGV_En.NewFontFooter1 = New System.Drawing.Font(ShopSettings.FontName, 14, System.Drawing.FontStyle.Regular)
                     PrintDGV_En.PrintFooter = PrintDGV_En.PrintFooter & c9b72afeab81f97a2838ff636870404d3 & " , "
                 End If
 
@@ -431,11 +431,11 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 ' the final amount row, and each optional row below adds one.
                 PrintDGV_En.TitleRowCount = 1
                 PrintDGV_En.PackingDisCount = False
-                If c8acaaaed7e1a4e729d86e5c64774a16a.c2df5f21065b58eee6dce32bc3e7cadf3 Then
+                If SettingSwitches.c2df5f21065b58eee6dce32bc3e7cadf3 Then
                     ' The pack count is i, the number of item rows added above.
                     PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "تعداد پک" : drRow("مبلغ کل") = i : dt_Order.Rows.Add(drRow)
                 End If
-                If c8acaaaed7e1a4e729d86e5c64774a16a.c4ccb412e6ff51c892d421fe46354a363 Then
+                If SettingSwitches.c4ccb412e6ff51c892d421fe46354a363 Then
                     PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = "مجموع قیمت کالا ها" : drRow("مبلغ کل") = SumOfFee : dt_Order.Rows.Add(drRow)
                 End If
                 If packingPRice = 0 Then
@@ -446,7 +446,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 If cdae587313ba8c5fad277be13506dedde > 0 Then
                     ' The label depends on the currency setting, and the amount is divided by
                     ' PrintMoneyUnitDivider like every other money cell.
-                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = If(cf2c726005d70f0d41903b7308749b340.c61fac007d9e055d2a19762ac506023ce = c07a4d898900da44bd63df966f3500144.cefab7cb6942a5ce2b9d067d6e3796867, vbTab & " " & PrintMoneyUnitName & "مجموع قیمت کالا ها", vbTab & vbTab & " معادل دلاری" & "مجموع قیمت کالا ها") : drRow("مبلغ کل") = (cdae587313ba8c5fad277be13506dedde / PrintMoneyUnitDivider).ToString("") : dt_Order.Rows.Add(drRow)
+                    PrintDGV_En.TitleRowCount += 1 : drRow = dt_Order.NewRow : drRow("نام‌کالا") = If(ShopSettings.PromotionSetting = PromotionKind.HalfPrice, vbTab & " " & PrintMoneyUnitName & "مجموع قیمت کالا ها", vbTab & vbTab & " معادل دلاری" & "مجموع قیمت کالا ها") : drRow("مبلغ کل") = (cdae587313ba8c5fad277be13506dedde / PrintMoneyUnitDivider).ToString("") : dt_Order.Rows.Add(drRow)
                 End If
 
                 ' This subtotal is gross item value plus packing. It is shown only when VAT or
@@ -472,7 +472,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 Dim nameofprice As String = "مبلغ کل"
                 ' In one currency mode the final amount goes into the quantity column instead of
                 ' the total column.
-                If cf2c726005d70f0d41903b7308749b340.c61fac007d9e055d2a19762ac506023ce = c07a4d898900da44bd63df966f3500144.c749cf8ea5426d031d0a0e3017b33bf78 Then nameofprice = "تعداد"
+                If ShopSettings.PromotionSetting = PromotionKind.c749cf8ea5426d031d0a0e3017b33bf78 Then nameofprice = "تعداد"
                 ' Final amount = gross + cdae587313ba8c5fad277be13506dedde +
                 ' cb46a7cdba26ecfc249091da6e0f51ab1 − discount −
                 ' c50ae8302be3faa0f2e41135768fd4be6. Example: 10000 + 0 + 900 − 1000 − 0 = 9900,
@@ -494,7 +494,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             ' Source is cleared before logging. Every failure is reported to the caller only as
             ' False.
             ex.Source = ""
-            c61ba90f001b3b84b800ed40e2c389895(ex, True)
+            LogError(ex, True)
             Return False
         End Try
     End Function

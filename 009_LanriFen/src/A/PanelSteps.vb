@@ -5,7 +5,7 @@ Namespace A
 ''' they are built: the step's delegate, and the states it is handed (the panel closing what is
 ''' open, the panel's kind).
 ''' </summary>
-Public NotInheritable Class cd6e662d9e6c58eb94e3bbf372ca38ab5
+Public NotInheritable Class PanelSteps
     Public Delegate Sub cf9f9858507a32638e2c3a6f647beccbe(ByVal state As Object)
 
     Public Enum cf9494f727e8e99d4cc407fc70558cde0

@@ -1,36 +1,36 @@
 Namespace A
-Partial Module c37305d5e78dc1217ff6dc7284aa61855
+Partial Module KioskModule
 
     ''' <summary>
-    ''' The title that goes with the error text (c4e2e9bcd4e05dab57d44135169aef29a) and its
-    ''' message style (ca75ba595435709878de1d67d8a86b84d) when a step fails.
+    ''' The title that goes with the error text (ErrorText) and its
+    ''' message style (ErrorStyle) when a step fails.
     ''' </summary>
-    Public c5430f5377450edaa55b76ad522cd8079 As String
+    Public ErrorTitle As String
     ''' <summary>
     ''' The switches of the settings record, one bit each (struct X).
     ''' </summary>
-    Public c8acaaaed7e1a4e729d86e5c64774a16a As c4e90638a1f8d0d533b26734e00d6979b
+    Public SettingSwitches As SettingSwitchSet
     ''' <summary>
-    ''' Today's date record from the database (struct AA), as ca1ee3f75fe92fb9efad0996d51daf262
+    ''' Today's date record from the database (struct AA), as ReadServerDate
     ''' builds it.
     ''' </summary>
-    Public c4728029a9b67890b5a64b41811646d71 As c93b0db8d2e30c388867becf3d741c48f
+    Public TodayDate As DateRecord
 
     ''' <summary>
-    ''' The promotion kind of the settings record (c61fac007d9e055d2a19762ac506023ce); the basket
+    ''' The promotion kind of the settings record (PromotionSetting); the basket
     ''' total gives its half-price promotion for this one.
     ''' </summary>
-    Public Enum c07a4d898900da44bd63df966f3500144
+    Public Enum PromotionKind
         None = 0
-        cefab7cb6942a5ce2b9d067d6e3796867 = 1
+        HalfPrice = 1
         c749cf8ea5426d031d0a0e3017b33bf78 = 2
     End Enum
 
     ''' <summary>
-    ''' The kinds of failure c61ba90f001b3b84b800ed40e2c389895 reports; their names are the text it
-    ''' leaves in c4e2e9bcd4e05dab57d44135169aef29a.
+    ''' The kinds of failure LogError reports; their names are the text it
+    ''' leaves in ErrorText.
     ''' </summary>
-    Public Enum c7e5815a90ed250c7524d3d621f8e7115
+    Public Enum FailureKind
         c58faba10f6546ee3e87a99cf16529ba6
         c71350e8855e9232aeae5ebaa0b26fa0e
     End Enum

@@ -6,7 +6,7 @@ Imports System.Windows.Media
 
 
 Namespace A
-Partial Module c37305d5e78dc1217ff6dc7284aa61855
+Partial Module KioskModule
 
     ''' <summary>
     ''' Logs an exception to ERROR.log beside the executable and shows a right-to-left dialog when
@@ -14,28 +14,28 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' case-sensitive and depends on the message language. The outer catch swallows everything, so
     ''' this never throws to its caller.
     ''' </summary>
-    Public Sub c61ba90f001b3b84b800ed40e2c389895(c36307175508208111322a71b736fca03 As Exception, Optional cd0d4fcea5ad6fdfce2aa2cd9fcc2e628 As Boolean = False)
+    Public Sub LogError(errorToLog As Exception, Optional showMessage As Boolean = False)
         Try
 
 
-            If c36307175508208111322a71b736fca03.Message.Contains("A task was canceled") Then
+            If errorToLog.Message.Contains("A task was canceled") Then
                 ' A canceled task is logged but never shown, whatever the caller passed.
-                cd0d4fcea5ad6fdfce2aa2cd9fcc2e628 = False
-                ca75ba595435709878de1d67d8a86b84d = CType(MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question, MsgBoxStyle)
-                c4e2e9bcd4e05dab57d44135169aef29a = c7e5815a90ed250c7524d3d621f8e7115.c58faba10f6546ee3e87a99cf16529ba6.ToString
-            ElseIf c36307175508208111322a71b736fca03.Message.Contains("Unable to connect to the remote server") Then
-                ca75ba595435709878de1d67d8a86b84d = CType(MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question, MsgBoxStyle)
-                c4e2e9bcd4e05dab57d44135169aef29a = c7e5815a90ed250c7524d3d621f8e7115.c58faba10f6546ee3e87a99cf16529ba6.ToString
-            ElseIf c36307175508208111322a71b736fca03.Message.Contains("Error trying to process") Or c36307175508208111322a71b736fca03.Message.Contains("جهت پي‌گيري پيغام مربوط به سيستم جامع شتاب") Then
-                ca75ba595435709878de1d67d8a86b84d = CType(MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question, MsgBoxStyle)
-                c4e2e9bcd4e05dab57d44135169aef29a = c7e5815a90ed250c7524d3d621f8e7115.c71350e8855e9232aeae5ebaa0b26fa0e.ToString
+                showMessage = False
+                ErrorStyle = CType(MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question, MsgBoxStyle)
+                ErrorText = FailureKind.c58faba10f6546ee3e87a99cf16529ba6.ToString
+            ElseIf errorToLog.Message.Contains("Unable to connect to the remote server") Then
+                ErrorStyle = CType(MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question, MsgBoxStyle)
+                ErrorText = FailureKind.c58faba10f6546ee3e87a99cf16529ba6.ToString
+            ElseIf errorToLog.Message.Contains("Error trying to process") Or errorToLog.Message.Contains("جهت پي‌گيري پيغام مربوط به سيستم جامع شتاب") Then
+                ErrorStyle = CType(MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question, MsgBoxStyle)
+                ErrorText = FailureKind.c71350e8855e9232aeae5ebaa0b26fa0e.ToString
             Else
-                ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Exclamation
-                c4e2e9bcd4e05dab57d44135169aef29a = "Unexpected Error. Contact Admin"
+                ErrorStyle = MsgBoxStyle.Exclamation
+                ErrorText = "Unexpected Error. Contact Admin"
             End If
 
 
-            Dim trace As StackTrace = New StackTrace(c36307175508208111322a71b736fca03, True)
+            Dim trace As StackTrace = New StackTrace(errorToLog, True)
             ' Only the last five characters of the stack trace text are kept.
             Dim MError As String = Right(trace.ToString, 5)
             Dim MAdditionalInfo As String = ""
@@ -61,13 +61,13 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                         ' Source only when it is not Nothing, then the stack tail, ending in
                         ' "%&&&%". Messages may hold line breaks, so readers must split records on
                         ' that end marker rather than on lines.
-                        errWriter.WriteLine(c2365ce7a35342e3934ec4f170c5176bb & "****" & c261c1b32e895c552e7751329f5bb88ad & "****" & c36307175508208111322a71b736fca03.Message & "****" & MAdditionalInfo & If(c36307175508208111322a71b736fca03.Source IsNot Nothing, "****" & c36307175508208111322a71b736fca03.Source, "") & "****" & MError & "%&&&%")
+                        errWriter.WriteLine(c2365ce7a35342e3934ec4f170c5176bb & "****" & c261c1b32e895c552e7751329f5bb88ad & "****" & errorToLog.Message & "****" & MAdditionalInfo & If(errorToLog.Source IsNot Nothing, "****" & errorToLog.Source, "") & "****" & MError & "%&&&%")
                     End Using
                 End Using
 
 
-                If cd0d4fcea5ad6fdfce2aa2cd9fcc2e628 = True Then
-                    MsgBox(c4e2e9bcd4e05dab57d44135169aef29a, MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "خطا")
+                If showMessage = True Then
+                    MsgBox(ErrorText, MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "خطا")
                 End If
 
 
@@ -85,7 +85,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' Appends one line to LOG.txt in the base directory, with the same 10,000,000-byte rollover as
     ''' the error log. Failures go to the error log with no dialog.
     ''' </summary>
-    Public Sub c9f8bcfb637386a84888a5c9d5aaf95ed(cc8cffa17895b2f6e2c479e9d7ca93b28 As String)
+    Public Sub WriteLogLine(logLineText As String)
         Try
             Dim FILELOCATION As String = System.AppDomain.CurrentDomain.BaseDirectory & "LOG.txt"
 
@@ -104,7 +104,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 fStream = New FileStream(FILELOCATION, FileMode.Append)
                 sWriter = New StreamWriter(fStream)
             End If
-            sWriter.WriteLine(cc8cffa17895b2f6e2c479e9d7ca93b28)
+            sWriter.WriteLine(logLineText)
             sWriter.Flush()
             sWriter.Close()
             fStream.Close()
@@ -112,7 +112,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         Catch ex As Exception
             ' This tag is written into the error log record and tells which helper failed.
             ex.Source = "5119948e1e984de100851964193df83c2e1652dcf0713f8701d3adecf6345cb2"
-            c61ba90f001b3b84b800ed40e2c389895(ex)
+            LogError(ex)
         End Try
     End Sub
 
@@ -121,7 +121,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' and font size are multiplied by the first factor, and height and top by the second. For
     ''' example, width 200 with factor 1.5 gives 300. Only the left and top margins are set.
     ''' </summary>
-    Public Function cd930f5ea6b57fbbaa5c5c4c58b633d63(ByVal c0f53f504a0e667b74939a070d69af93a As Integer, _
+    Public Function MakeLabelBox(ByVal c0f53f504a0e667b74939a070d69af93a As Integer, _
                                                  ByVal cd9245eb8943e006c30de96c978aaf0cd As Integer, _
                                                  ByVal c51014ea48453e7f4a45911224da0e372 As Integer, _
                                                  ByVal c60191131a09a2f8ca7016581100456df As Integer, _
@@ -167,7 +167,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             End If
         Catch ex As Exception
             ex.Source = "e48495c94009e6f790fbd5eec06c48748ec59d9fb83cc071f3991d0ef4833c5c"
-            c61ba90f001b3b84b800ed40e2c389895(ex)
+            LogError(ex)
         End Try
         Return r
     End Function
@@ -176,7 +176,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' Loads Resources/&lt;name&gt;.png and sizes it. A width or height of 0 uses the bitmap's
     ''' pixel size, unscaled even when scaling is on. The scale flag defaults to True here.
     ''' </summary>
-    Public Function c29de9362aa68b980c75b9888559b0c09(ByVal c0f53f504a0e667b74939a070d69af93a As Integer, _
+    Public Function MakeImage(ByVal c0f53f504a0e667b74939a070d69af93a As Integer, _
                                                       ByVal cd9245eb8943e006c30de96c978aaf0cd As Integer, _
                                                       ByVal c51014ea48453e7f4a45911224da0e372 As Integer, _
                                                       ByVal c60191131a09a2f8ca7016581100456df As Integer, _
@@ -211,7 +211,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             End If
         Catch ex As Exception
             ex.Source = ""
-            c61ba90f001b3b84b800ed40e2c389895(ex)
+            LogError(ex)
         End Try
         Return img
     End Function
@@ -220,7 +220,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' Builds a three-column string table: "n - name" in Row, quantity with its unit in Product,
     ''' and amount with its currency suffix in Amount.
     ''' </summary>
-    Public Function cfbc244ebe32062d1a8e34c21d2b44b22(ByVal c9f1bd540ab62c543ba5becd1adc39730() As c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee) As DataTable 'creating datatable from factor rows
+    Public Function BuildOrderSummaryTable(ByVal c9f1bd540ab62c543ba5becd1adc39730() As KioskModule.BasketLine) As DataTable 'creating datatable from factor rows
         Try
             Dim extraTotal As Integer
             Dim dt As New DataTable
@@ -229,24 +229,24 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 .Columns.Add("Product")
                 .Columns.Add("Amount")
                 Dim n As Integer = 1
-                For Each item As A.c37305d5e78dc1217ff6dc7284aa61855.cc3043767e7723d33b021cb7e628b39ee In c9f1bd540ab62c543ba5becd1adc39730
+                For Each item As A.KioskModule.BasketLine In c9f1bd540ab62c543ba5becd1adc39730
                     ' Extras are summed across all items. An Integer overflow lands in the catch
                     ' and the method returns Nothing.
-                    extraTotal += item.ce142246fe283a06cf1618ec38599fd46
+                    extraTotal += item.ItemTaxRate
                     Dim row As DataRow = .NewRow
-                    row("Row") = n & " - " & item.c582e13d3c77db126587dbb5a136882e5
+                    row("Row") = n & " - " & item.DisplayName
                     ' Any language value other than En takes the Persian unit labels and the other
                     ' suffix.
-                    If cf2c726005d70f0d41903b7308749b340.c29d163aec72a633a83933718699a66b1 = c37305d5e78dc1217ff6dc7284aa61855.cb94c872cc602f3f427545560fd8eb01a.En Then
+                    If ShopSettings.LanguageSetting = KioskModule.LanguageCode.En Then
                         ' Unit code 1 shows as kilograms; every other value shows as pieces.
-                        row("Product") = item.c17b864043a3cd167d3bc1fa445a33460 & If(item.c3e7576bd4188262dc616944148f040a5 = 1, " kg", " pcs")
+                        row("Product") = item.ItemCount & If(item.UnitKind = 1, " kg", " pcs")
                         ' Amount is the quantity times the item value divided by the module
                         ' divisor, rounded by "n0" to a whole number with group separators. For
                         ' example, 2 × 15,000 / 10 gives "3,000".
-                        row("Amount") = (item.c17b864043a3cd167d3bc1fa445a33460 * item.c3fc189dfdee798c01dc55d4925f9b58a / c37305d5e78dc1217ff6dc7284aa61855.cc4f0ea5646995bdadf869a15c5da56e4).ToString("n0") & c37305d5e78dc1217ff6dc7284aa61855.cd8b5399fc36a8e3931e25672c998d9cb
+                        row("Amount") = (item.ItemCount * item.UnitPrice / KioskModule.cc4f0ea5646995bdadf869a15c5da56e4).ToString("n0") & KioskModule.cd8b5399fc36a8e3931e25672c998d9cb
                     Else
-                        row("Product") = item.c17b864043a3cd167d3bc1fa445a33460 & If(item.c3e7576bd4188262dc616944148f040a5 = 1, " کیلوگرم", " عدد")
-                        row("Amount") = (item.c17b864043a3cd167d3bc1fa445a33460 * item.c3fc189dfdee798c01dc55d4925f9b58a / c37305d5e78dc1217ff6dc7284aa61855.cc4f0ea5646995bdadf869a15c5da56e4).ToString("n0") & c37305d5e78dc1217ff6dc7284aa61855.c8d0f3bf7d9510d8b89fd64604bbd89c4
+                        row("Product") = item.ItemCount & If(item.UnitKind = 1, " کیلوگرم", " عدد")
+                        row("Amount") = (item.ItemCount * item.UnitPrice / KioskModule.cc4f0ea5646995bdadf869a15c5da56e4).ToString("n0") & KioskModule.c8d0f3bf7d9510d8b89fd64604bbd89c4
                     End If
                     .Rows.Add(row)
                     n += 1
@@ -255,12 +255,12 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
                 If extraTotal > 0 Then
                     Dim row As DataRow = .NewRow
                     row("Product") = ""
-                    If cf2c726005d70f0d41903b7308749b340.c29d163aec72a633a83933718699a66b1 = c37305d5e78dc1217ff6dc7284aa61855.cb94c872cc602f3f427545560fd8eb01a.En Then
+                    If ShopSettings.LanguageSetting = KioskModule.LanguageCode.En Then
                         row("Row") = (n + 1).ToString & " - Other"
-                        row("Amount") = extraTotal.ToString("n0") & c37305d5e78dc1217ff6dc7284aa61855.cd8b5399fc36a8e3931e25672c998d9cb
+                        row("Amount") = extraTotal.ToString("n0") & KioskModule.cd8b5399fc36a8e3931e25672c998d9cb
                     Else
                         row("Row") = (n + 1).ToString & " - سایر"
-                        row("Amount") = extraTotal.ToString("n0") & c37305d5e78dc1217ff6dc7284aa61855.c8d0f3bf7d9510d8b89fd64604bbd89c4
+                        row("Amount") = extraTotal.ToString("n0") & KioskModule.c8d0f3bf7d9510d8b89fd64604bbd89c4
                     End If
                     .Rows.Add(row)
                 End If
@@ -268,18 +268,18 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
             Return dt
         Catch ex As Exception
             ex.Source = ""
-            c61ba90f001b3b84b800ed40e2c389895(ex)
+            LogError(ex)
             Return Nothing
         End Try
     End Function
 
-    Public c4e2e9bcd4e05dab57d44135169aef29a As String
+    Public ErrorText As String
     ''' <summary>
     ''' The line logger's parameter has this same name and shadows this field inside that method.
     ''' </summary>
-    Public cc8cffa17895b2f6e2c479e9d7ca93b28 As String
+    Public logLineText As String
     Public cbce8f88dbd063eef71cd359b8882ea19 As ScaleInfo
-    Public ca75ba595435709878de1d67d8a86b84d As MsgBoxStyle
+    Public ErrorStyle As MsgBoxStyle
     Public c2365ce7a35342e3934ec4f170c5176bb As Integer
     Public c261c1b32e895c552e7751329f5bb88ad As Integer
     Public cc4f0ea5646995bdadf869a15c5da56e4 As Integer

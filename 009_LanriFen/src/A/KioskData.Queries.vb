@@ -1,9 +1,9 @@
 Imports System.Data.SqlClient
-Imports A.c37305d5e78dc1217ff6dc7284aa61855
+Imports A.KioskModule
 
 Namespace A
 
-    Partial Class c970b951298d0419956a933a95e307966
+    Partial Class KioskData
 
         Private Shared cb5199c749ed7def61fa83684223b7cdb As c31752c9144335208a9377b40246316db
 
@@ -12,8 +12,8 @@ Namespace A
         ''' fails. If parsing fails, the result comes back with only the fields set before the
         ''' failing step.
         ''' </summary>
-        Public Shared Function ca1ee3f75fe92fb9efad0996d51daf262() As c93b0db8d2e30c388867becf3d741c48f
-            Dim result As New c93b0db8d2e30c388867becf3d741c48f
+        Public Shared Function ReadServerDate() As DateRecord
+            Dim result As New DateRecord
             Try
                 Dim dayIndex As Integer
                 ' This is the time text kept when the query returns no rows.
@@ -43,7 +43,7 @@ Namespace A
                         Next
                     Catch ex As Exception
                         ex.Source = StringTable.GetString(30669)
-                        c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        LogError(ex, False)
                         ' This Nothing differs from the outer catch, which returns a partly filled
                         ' result.
                         Return Nothing
@@ -92,7 +92,7 @@ Namespace A
 
             Catch ex As Exception
                 ex.Source = StringTable.GetString(30669)
-                c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                LogError(ex, False)
             End Try
             Return result
         End Function
@@ -101,9 +101,9 @@ Namespace A
         ''' Returns True only when a connection can be opened. An Open failure returns False without
         ''' setting the error text; only the outer catch stores it.
         ''' </summary>
-        Public Shared Function c15ac333c9ec021249c230280701f524a() As Boolean
+        Public Shared Function CanConnect() As Boolean
             Try
-                c4e2e9bcd4e05dab57d44135169aef29a = ""
+                ErrorText = ""
                 Using connection As New SqlConnection(ConnectionString)
                     Try
                         connection.Open()
@@ -111,7 +111,7 @@ Namespace A
                         ' Each catch here uses its own Source text, so Open failures can be told
                         ' apart from other failures.
                         ex.Source = StringTable.GetString(30694)
-                        c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        LogError(ex, False)
                         Return False
                     End Try
                     connection.Close()
@@ -119,8 +119,8 @@ Namespace A
                 Return True
             Catch ex As Exception
                 ex.Source = StringTable.GetString(30733)
-                c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                c4e2e9bcd4e05dab57d44135169aef29a = ex.ToString
+                LogError(ex, False)
+                ErrorText = ex.ToString
                 Return False
             End Try
         End Function
@@ -130,9 +130,9 @@ Namespace A
         ''' DataTable. A failed Open returns False, and any other failure returns Nothing with the
         ''' message stored.
         ''' </summary>
-        Public Shared Function c0c6ac9cc8d9518dc6570189d79b9587e(query As String, returnsTable As Boolean, Optional connectTimeout As UInteger = 30) As Object
+        Public Shared Function RunQuery(query As String, returnsTable As Boolean, Optional connectTimeout As UInteger = 30) As Object
             Try
-                c4e2e9bcd4e05dab57d44135169aef29a = ""
+                ErrorText = ""
                 Dim table As New DataTable
                 Dim connectionString As String = LanriFen.Globals.ConnectionString
                 ' The default of 30 leaves the connection string untouched; any other value is
@@ -148,7 +148,7 @@ Namespace A
                         connection.Open()
                     Catch ex As Exception
                         ex.Source = StringTable.GetString(30779)
-                        c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        LogError(ex, False)
                         Return False
                     End Try
                     command.CommandText = query
@@ -163,14 +163,14 @@ Namespace A
                 End Using
             Catch ex As Exception
                 ex.Source = StringTable.GetString(30812)
-                c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                LogError(ex, False)
                 ' One recognised message is replaced by a fixed text; all other messages are
                 ' stored as they are.
                 If ex.Message.Contains(StringTable.GetString(10420)) Then
-                    c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(10435)
+                    ErrorText = StringTable.GetString(10435)
                     Return Nothing
                 End If
-                c4e2e9bcd4e05dab57d44135169aef29a = ex.Message
+                ErrorText = ex.Message
             End Try
             Return Nothing
         End Function
@@ -192,9 +192,9 @@ Namespace A
                         connection.Open()
                     Catch ex As Exception
                         ex.Source = StringTable.GetString(31759)
-                        c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                        c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
-                        c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(29424)
+                        LogError(ex, False)
+                        ErrorTitle = StringTable.GetString(1142)
+                        ErrorText = StringTable.GetString(29424)
                         ' Runs only when the delegate is assigned. Execution then continues, and
                         ' Fill opens a closed connection itself, so the procedure is still
                         ' attempted.
@@ -211,11 +211,11 @@ Namespace A
                 Return table.Rows(0)(0)
             Catch ex As Exception
                 ex.Source = StringTable.GetString(31813)
-                c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                LogError(ex, False)
                 If ex.Message.Contains(StringTable.GetString(10420)) Then
-                    c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(10435)
+                    ErrorText = StringTable.GetString(10435)
                 Else
-                    c4e2e9bcd4e05dab57d44135169aef29a = ex.Message
+                    ErrorText = ex.Message
                 End If
                 Return Nothing
             End Try
@@ -239,7 +239,7 @@ Namespace A
                         connection.Open()
                     Catch ex As Exception
                         ex.Source = StringTable.GetString(31838)
-                        c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                        LogError(ex, False)
                         Return False
                     End Try
                     command.Parameters.Clear()
@@ -260,7 +260,7 @@ Namespace A
                 End Using
             Catch ex As Exception
                 ex.Source = StringTable.GetString(32154)
-                c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                LogError(ex, False)
                 Return Nothing
 
             End Try
@@ -282,10 +282,10 @@ Namespace A
                         connection.Open()
                     Catch ex As Exception
                         ex.Source = StringTable.GetString(32183)
-                        c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                        c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
-                        c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(29424)
-                        ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
+                        LogError(ex, False)
+                        ErrorTitle = StringTable.GetString(1142)
+                        ErrorText = StringTable.GetString(29424)
+                        ErrorStyle = MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading
                         Return False
                     End Try
                     command.Parameters.Clear()
@@ -307,14 +307,14 @@ Namespace A
                 Return True
             Catch ex As Exception
                 ex.Source = StringTable.GetString(32436)
-                c61ba90f001b3b84b800ed40e2c389895(ex, False)
+                LogError(ex, False)
                 If ex.Message.Contains(StringTable.GetString(10420)) Then
-                    c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(10435)
+                    ErrorText = StringTable.GetString(10435)
                     Return False
                 End If
-                c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
-                c4e2e9bcd4e05dab57d44135169aef29a = ex.ToString
-                ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Exclamation
+                ErrorTitle = StringTable.GetString(1142)
+                ErrorText = ex.ToString
+                ErrorStyle = MsgBoxStyle.Exclamation
                 Return False
             End Try
         End Function

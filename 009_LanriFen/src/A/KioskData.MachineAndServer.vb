@@ -3,7 +3,7 @@ Imports LanriFen
 
 Namespace A
 
-    Partial Class c970b951298d0419956a933a95e307966
+    Partial Class KioskData
 
         ''' <summary>
         ''' This machine's identity: the main board's serial number, the product UUID and the
@@ -30,7 +30,7 @@ Namespace A
         ''' </summary>
         Public Shared Function SendReq(ByVal path As String, ByVal useBackup As Boolean, ByVal timeoutSeconds As Integer) As String
             Try
-                c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = ""
+                KioskModule.ErrorText = ""
                 Dim server As String = If(useBackup, SettingItems.ActiveBackupServerUrl, SettingItems.ActiveServerUrl)
                 Dim request As Net.HttpWebRequest = CType(Net.WebRequest.Create(server & path), Net.HttpWebRequest)
                 request.Timeout = timeoutSeconds * 1000
@@ -41,8 +41,8 @@ Namespace A
                 End Using
             Catch ex As Exception
                 ex.Source = "SendReq " & path
-                c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = ex.Message
+                KioskModule.LogError(ex, False)
+                KioskModule.ErrorText = ex.Message
                 Return Nothing
             End Try
         End Function

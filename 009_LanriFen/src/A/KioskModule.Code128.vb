@@ -1,5 +1,5 @@
 Namespace A
-Partial Module c37305d5e78dc1217ff6dc7284aa61855
+Partial Module KioskModule
     ''' <summary>
     ''' Module-level, so each call overwrites what the previous call left here; the final string
     ''' picks it up after the helper call below.

@@ -1,8 +1,8 @@
 Namespace A
-Partial Module c37305d5e78dc1217ff6dc7284aa61855
+Partial Module KioskModule
 
     ''' <summary>
-    ''' What the receipt (cf30ed602100c62facc88a6c952e31aa3) reads beside the order: the goods'
+    ''' What the receipt (PrintEnglishReceipt) reads beside the order: the goods'
     ''' groups (by name) and each group's goods with the printer place (Location) each prints at,
     ''' the goods of no group, the printer places, the order's packages and pack kinds, the shop
     ''' user online, and the phrases its footer's $1 to $4 draw one of at random.
@@ -18,7 +18,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     Public c033ad1fa7c4d5a55818efa142e862921 As New List(Of ReceiptGood)
 
     Public Structure PrinterPlace
-        Public c4e3f06bec5137c3af0f78b1779474818 As Integer
+        Public RecordId As Integer
         Public Title As String
         Public Location As String
         Public PrintAvility As Boolean
@@ -28,7 +28,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     Public PrinterSetting As PrinterPlace() = New PrinterPlace() {}
 
     Public Structure ReceiptPack
-        Public c582e13d3c77db126587dbb5a136882e5 As String
+        Public DisplayName As String
         Public c7b6eed5c3cf2b4db0b95c5b84a7ba21a As Integer
         Public c15827d54727e475b0b444a1a564e8822 As Integer
         Public cbee744766510d79e45cb4c1468e5bfbd As Boolean
@@ -40,18 +40,18 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     Public ca768c510963d010b25fbad8baf0ce6e0 As New List(Of ReceiptPack)
     Public OrderSavvalForList As ReceiptPack
 
-    Public c43940364f457c1c52da3c74e76c3b718 As c9aa1dfec3b7572185be94cf0c650e034
+    Public c43940364f457c1c52da3c74e76c3b718 As UserRecord
 
-    Public InvoicePhrases As cb266e4ca30001ff0fec353c981ec874e() = New cb266e4ca30001ff0fec353c981ec874e() {}
-    Public c3ad61c6a987543117f21119826da7987 As New List(Of cb266e4ca30001ff0fec353c981ec874e)
-    Public ceded355e6fc32a357532ae627610c77a As New List(Of cb266e4ca30001ff0fec353c981ec874e)
-    Public c5817ee6385146134cb87ae8a44e0d119 As New List(Of cb266e4ca30001ff0fec353c981ec874e)
+    Public InvoicePhrases As FooterPhrase() = New FooterPhrase() {}
+    Public c3ad61c6a987543117f21119826da7987 As New List(Of FooterPhrase)
+    Public ceded355e6fc32a357532ae627610c77a As New List(Of FooterPhrase)
+    Public c5817ee6385146134cb87ae8a44e0d119 As New List(Of FooterPhrase)
     Private ReadOnly r As New Random()
 
     ''' <summary>
     ''' The order's kind flags (struct AO) the receipt's heading reads.
     ''' </summary>
-    Partial Public Structure cf4de1eb46341eb4e2672dd556d3af809
+    Partial Public Structure OrderKindFlags
         Public c58d05eb2084be3d2e4f99d95161c4d51 As Boolean
         Public ccfafd9cf75955a9f06518ded3d60fcf3 As Boolean
         Public cd2e0a45b647de6c1d397a9eaa0e47f36 As Boolean

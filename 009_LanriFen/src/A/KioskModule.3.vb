@@ -1,7 +1,7 @@
 Imports LanriFen
 
 Namespace A
-    Partial Module c37305d5e78dc1217ff6dc7284aa61855
+    Partial Module KioskModule
 
         ''' <summary>
         ''' Builds a DataTable of product and summary rows and hands it to PrintDGV. Returns False
@@ -631,7 +631,7 @@ Namespace A
                 End If
 
             Catch ex As Exception
-                ex.Source = gcErrSrcFname1 & ":c37305d5e78dc1217ff6dc7284aa61855:Public Function SendToPrint"
+                ex.Source = gcErrSrcFname1 & ":KioskModule:Public Function SendToPrint"
                 Call ShowError(ex, True)
                 Return False
             End Try

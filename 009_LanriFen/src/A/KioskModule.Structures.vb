@@ -1,5 +1,5 @@
 Namespace A
-Partial Module c37305d5e78dc1217ff6dc7284aa61855
+Partial Module KioskModule
 #Region "Structs"
 #Region "T"
     ''' <summary>
@@ -8,10 +8,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' value has Nothing in those fields and must have them created before use.
     ''' </summary>
     Public Structure c11c8d882d778a66f813849a44d2634b2
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
+        Public RecordId As Int32
         Public c5fe0bd688de2c5a8d696c1abcea41825 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
-        Public c3fc189dfdee798c01dc55d4925f9b58a As ULong
+        Public DisplayName As String
+        Public UnitPrice As ULong
         Public cf08c064c80c8b935319aefd0dad0b26e As ULong
         ''' <summary>
         ''' This is Decimal, while the field of the same name in the V structure is ULong. Moving a
@@ -33,34 +33,34 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         ''' List items are structures, so assigning to a field of an item through the list indexer
         ''' does not compile. Read the item, change it, then assign it back.
         ''' </summary>
-        Public c475ffb69ed1a881fa026014e5c0a1894 As List(Of c6ed0e2505af5371bc22b21aae59f94d3)
+        Public DifferenceList As List(Of GoodOption)
         Public c02f1dd2dcfb513f6218a455c0516871d As List(Of ccbd7276f684e91c25a0c892dfbb90efc)
         Public cc4291ed57857eac1808d59fccd5fd990 As Int32()
-        Public c0659ff6d13bc3f2a3abad758dfe0d531 As Int32
-        Public c3e7576bd4188262dc616944148f040a5 As Integer
-        Public c21d3f87633306630d582ebbd5973f67f As String
+        Public WaitMinutes As Int32
+        Public UnitKind As Integer
+        Public CanvasTag As String
         Public c555df307c8c47fcd8269c7b8a0068384 As Boolean
-        Public c044cfe3dd01d15b795a16c489a1d377a As Boolean
+        Public ExcludedFromPromotion As Boolean
         Public cba48f0e007f8a47f7033334aa34c5bf2 As Int32
         ''' <summary>
         ''' This is Int32 here but Int16 in the AE and AH structures. CShort throws
         ''' OverflowException outside -32768 to 32767, for example on 40000.
         ''' </summary>
-        Public c9f74ae424541aa3534825799ea83723a As Int32
+        Public DiscountRate As Int32
         Public c9115fbbb292703ce61fc91e2ab1ba19a As Int32
         Public c137879eb6edf61ba7c9d5b473d56dfff As Int32
         Public c25e91ac66094ef38e81b75e26e0768c9 As Int32
         Public c49993c6e6769dd041ebf1cc092a5f942 As Long
         Public c80666a26678a90119cf0cf74695bca05 As Boolean
         Public ce1dc3a3e1562e0d66ffc487ea1f35e97 As Boolean
-        Public c18240382118f04116ba99a3f31a8f698 As Boolean
+        Public IsActive As Boolean
     End Structure
 #End Region
 #Region "U"
     Public Structure c12e4af7044378ac6cda3500d7aa183b2
-        Public c4e3f06bec5137c3af0f78b1779474818 As Integer
-        Public c582e13d3c77db126587dbb5a136882e5 As String
-        Public c18240382118f04116ba99a3f31a8f698 As Boolean
+        Public RecordId As Integer
+        Public DisplayName As String
+        Public IsActive As Boolean
     End Structure
 #End Region
 #Region "V"
@@ -69,7 +69,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' assigned across directly.
     ''' </summary>
     Public Structure c1fa99bf791670470bb7914144c240385
-        Public c17b864043a3cd167d3bc1fa445a33460 As Int32
+        Public ItemCount As Int32
         Public c5fe0bd688de2c5a8d696c1abcea41825 As Int32
         Public c7155a2065dc61162d02e83611471efe3 As Boolean
         ''' <summary>
@@ -83,7 +83,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         ''' Array elements can be changed in place through the index. A List of structures only
         ''' hands back copies.
         ''' </summary>
-        Public c1955083b00f31bb615d5d9b263346176 As cf4de1eb46341eb4e2672dd556d3af809()
+        Public c1955083b00f31bb615d5d9b263346176 As OrderKindFlags()
         Public cbed80a1a465c7f44ffbad213854ff586 As Int32
         Public cf5797d4b28bfcff616154374f4ef824a As Int32
         Public c461a6501d8c6ad7238225d009ce29534 As String
@@ -93,7 +93,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         Public ce899133551920e59b30e9bc4f4498bfa As Int32
         Public cfa69bf191dad67f91ecfdba591b30d63 As Int32
         Public cc7a81dfe2f55258dcf9be9229b1d5a60 As Int32
-        Public c4e3f06bec5137c3af0f78b1779474818 As Guid
+        Public RecordId As Guid
         Public c6a199422fbf4ec81cec4d6f355be0d2d As Boolean
         Public c76391165dd0a3cb7ca707228c5940620 As Int32
         Public c20ae73b46c418bf4da751ffdc9a37a95 As Int32
@@ -105,7 +105,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         ''' This is Int32 here but Decimal in the AE structure. CInt rounds half to even, so 2.5
         ''' gives 2 and 3.5 gives 4.
         ''' </summary>
-        Public c7634d00f8eab43aa1c40d75eed6ac605 As Int32
+        Public TaxRate As Int32
         Public c38021ec9a4c07164efbcdbb81457559b As Int32
         Public ca821ae57f9c142196f2aab5b20844c5d As Int32
         Public cd7dfc265b19826fdfcc54e3ca6e4ea83 As Boolean
@@ -114,7 +114,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         ''' Each element holds its own arrays and lists. Copying this structure copies only the
         ''' reference to this array, not the elements.
         ''' </summary>
-        Public cdc4819916ee3c27ade36bccee61a0bf9 As cc3043767e7723d33b021cb7e628b39ee()
+        Public cdc4819916ee3c27ade36bccee61a0bf9 As BasketLine()
         Public c2e563748edeba61f1e386f9d39262ada As Boolean
         Public c3d7602fe8d2ee6ebc56a4bdd32acbcf6 As Int32
         Public c794ecfde357524049edca5dbd0784386 As Int32
@@ -122,16 +122,16 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 #End Region
 #Region "W"
     Public Structure c226efae22abe2ce9679b41fac1adfcc2
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
-        Public c3fc189dfdee798c01dc55d4925f9b58a As ULong
+        Public RecordId As Int32
+        Public DisplayName As String
+        Public UnitPrice As ULong
     End Structure
 #End Region
 #Region "X"
     ''' <summary>
     ''' Every member is a Boolean, so a new value starts with all of them False.
     ''' </summary>
-    Public Structure c4e90638a1f8d0d533b26734e00d6979b
+    Public Structure SettingSwitchSet
         Public c3d36315d83ecd92fa49208d54b5e6aa4 As Boolean
         Public cf99a84a53c7bc458e3acd4429cd5c47f As Boolean
         Public c44f699fc82d4c3bf9e46bc152791b0a5 As Boolean
@@ -159,37 +159,37 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     End Structure
 #End Region
 #Region "Y"
-    Public Structure c6ed0e2505af5371bc22b21aae59f94d3
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
+    Public Structure GoodOption
+        Public RecordId As Int32
+        Public DisplayName As String
         ''' <summary>
         ''' This is String here, but ULong in the T, W and AH structures under the same name.
         ''' Converting it needs a parse, and text that is not a number throws InvalidCastException
         ''' in CULng.
         ''' </summary>
-        Public c3fc189dfdee798c01dc55d4925f9b58a As String
+        Public UnitPrice As String
         Public c644205c4ddc6771f9be3f9486ccf53e0 As Boolean
-        Public c17b864043a3cd167d3bc1fa445a33460 As Int32
+        Public ItemCount As Int32
         Public c05ee74ec8e85a3844aa526d2546aefb1 As Boolean
         Public c97db0cd7a77517460e2c31f9e17c806b As Int32
 
     End Structure
 #End Region
 #Region "Z"
-    Public Structure c7c0c539e316e60cc9439c20e89766954
+    Public Structure ExtraSwitchSet
         Public cf9339f96824bcf58dfef27a9b04f7243 As Boolean
         Public cc27b354aeaeb5745c0bd13fdf073b656 As Boolean
         Public c5ea17eec486d0adfca5c58848bcf3732 As Boolean
         Public cc576a02f3e0bf7770be9f213def351aa As Boolean
-        Public c475ffb69ed1a881fa026014e5c0a1894 As Boolean
+        Public DifferenceList As Boolean
         Public cf53802f131a0fc263a361425f243f762 As Boolean
-        Public cf5793b142ba9b6f53a44550e6cecd4c8 As Boolean
-        Public ceefaa5cc16655e6c29c0f8400b094b4c As Boolean
+        Public TaxEnabled As Boolean
+        Public TaxPerItem As Boolean
         Public c1c509e44f0336706d48dca4bc02336ef As Boolean
     End Structure
 #End Region
 #Region "AA"
-    Public Structure c93b0db8d2e30c388867becf3d741c48f
+    Public Structure DateRecord
         Public c32b4d87cc5d6cc0da410e96f02abfe8b As String
         Public cc01022f96f2ad7c807a908bc6ec32818 As String
         Public c391e70900f193110bf4c06f35d399b77 As String
@@ -217,35 +217,35 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     End Structure
 #End Region
 #Region "AB"
-    Public Structure c9aa1dfec3b7572185be94cf0c650e034
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
+    Public Structure UserRecord
+        Public RecordId As Int32
         Public c2273dd812537c446c0f58d8c11d0df3a As String
         Public ce3d9cd8f57e4719ae6fe3746a9fa6085 As String
     End Structure
 #End Region
 #Region "AC"
     Public Structure ca0a832aeaf9675682745324c52602218
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
+        Public RecordId As Int32
         Public cf67268a3f7c6504f65e52b6e25c5316d As String
         Public c5fe0bd688de2c5a8d696c1abcea41825 As Int32
-        Public c40f15b69e26f8bb590ea3851258261bc As Int32
+        Public GroupCode As Int32
         Public c3442c2ee51d13276462ef52ba232f3b5 As String
         Public c15359796855e0cc4b0ddbce93e36b85a As Boolean
-        Public c18240382118f04116ba99a3f31a8f698 As Boolean
+        Public IsActive As Boolean
         Public cd54b125a25931fc5a038ce5e916c0a84 As Int32
         Public cb0e372d77e044eb8963ed9f824f7fced As Int32
     End Structure
 #End Region
 #Region "AD"
     Public Structure cad57b10932199cbcca236168af399de6
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
+        Public RecordId As Int32
+        Public DisplayName As String
         Public c09c3ae9d1a8f941fab8e2351e728977e As String
         Public cec0c96f7486d1984420c6c765088b5ea As Int32
         Public c555df307c8c47fcd8269c7b8a0068384 As Boolean
         Public cbe4e640f389e0024a83ecdaed542ff24 As Int32
-        Public c044cfe3dd01d15b795a16c489a1d377a As Boolean
-        Public c18240382118f04116ba99a3f31a8f698 As Boolean
+        Public ExcludedFromPromotion As Boolean
+        Public IsActive As Boolean
     End Structure
 #End Region
 #Region "AE"
@@ -253,10 +253,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' Copying this structure shares the Image object rather than duplicating it. Disposing it
     ''' through one copy leaves every other copy holding a disposed image.
     ''' </summary>
-    Public Structure cb1e3d316ee9167ad010509e3d691be81
+    Public Structure SettingsRecord
         Public cf67268a3f7c6504f65e52b6e25c5316d As String
-        Public ceefda23cfc836af7c78be25f78bac203 As String
-        Public cc7011ad685baf3b989f30aa6ef3a47b6 As System.Drawing.Image
+        Public ShopName As String
+        Public LogoImage As System.Drawing.Image
         Public c81557d29297800f0eb04ff01563ad145 As String
         Public c9c56ae51567be907c64ed3c3dd08aad6 As String
         Public c9fd0d28b4a79af80e910c5a0c5b22260 As String
@@ -275,26 +275,26 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         Public c861765813394b7ddf2e9988aaecee9ec As Boolean
         Public c57afdfd75ab880c40e4f3be778a6a09c As c8fb94f627ee59a7093352d0ee6e28c11
         Public c3536a82eaf6ae82e612fc9a283db4ab9 As String
-        Public c20fcee7b55b1ca2e2fafb1db35f415e9 As String
+        Public ShopFooter As String
         Public cad3bbbc05ce69b806696dee73eb6b1ae As Boolean
         Public c8c190173268082a9a83f1bc2d919cc77 As Boolean
-        Public c61fac007d9e055d2a19762ac506023ce As c07a4d898900da44bd63df966f3500144
+        Public PromotionSetting As PromotionKind
         Public ca33e827ae1ce5cc7b5f4da26cc74f5f8 As caf8f051673ea3e8ed4283f82e9fb420f
         Public c63b15aacc45043c2bd397a422940985f As Int32
         Public cc84e07624282e4c29018c344a7c07828 As Int32
         Public ce1dc3a3e1562e0d66ffc487ea1f35e97 As Boolean
-        Public c5bb946fd4626f960bf5a89aec633eb60 As Int32
-        Public cedba02aacf852aaefcdceb113e524528 As Boolean
-        Public c2d11d72538fbbc9b7d16da67a5a35346 As String
+        Public PrinterStatusCode As Int32
+        Public PrinterReachable As Boolean
+        Public PrinterAddress As String
 
-        Public c6607a773bc5f579cb432a9c59941d0f5 As Int32
+        Public PrinterPort As Int32
         Public c7ee35790919f2c935f64722ee3934d46 As Boolean
         Public cfca77fca630e88ed6c33cbf93ec956de As Boolean
         Public c567b740678dc5084ca6e8269574e2274 As Boolean
         ''' <summary>
         ''' The language enum starts at 0, so an unset field reads as Fa.
         ''' </summary>
-        Public c29d163aec72a633a83933718699a66b1 As cb94c872cc602f3f427545560fd8eb01a
+        Public LanguageSetting As LanguageCode
         Public ce43198f7437adb8bbc9940a06b837368 As Int32
         Public c08ed803e137938c138beb8ec75d2580a As Boolean
         Public ce9fd056bfb9da87d7d753b5ac1a551c6 As Boolean
@@ -309,8 +309,8 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         Public c910f2c4363982f24d1541fc3784eddd7 As Boolean
         Public cafe5faf5becf051ec371ee325a6e850f As Boolean
         Public ceda577d7955252eb4dc25fe6e591fc24 As Boolean
-        Public c96e2f9e96169af88616af6d594b06ba0 As Int32
-        Public c7634d00f8eab43aa1c40d75eed6ac605 As Decimal
+        Public VoiceGender As Int32
+        Public TaxRate As Decimal
         Public c2d5ff49da6050d20c077a5d5df4ef86b As Boolean
         Public c483f33f9067743e3ae8e729ce33a2bb5 As Boolean
 
@@ -318,7 +318,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         ''' Int16 here, while the T structure uses Int32 under the same name. See the range note
         ''' there.
         ''' </summary>
-        Public c9f74ae424541aa3534825799ea83723a As Int16
+        Public DiscountRate As Int16
         Public c340f0eaca11fd798505dcdef31e67faf As Boolean
         Public ca6791e526b6c0f8466e5f1401e56a6ce As Int32
         Public cfcbe43ac6c82abb23e3461f57829b82f As Boolean
@@ -346,7 +346,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         Public cabdf56431400ef50a4673ad910900072 As String
         Public c9ddcd4e4d620bcf0210e479a06810949 As String
         Public c983ff01326c49272a481a10a5e8a6445 As String
-        Public c76b0c453fe8562d933449239c1ce31ef As String
+        Public FontName As String
         Public cc5765bc89b7de8a8612e15c4308d3cd8 As String
         Public c58b60de9af1b5bf5f76d7052e37cc226 As String
         Public c0ac9ef69bd55cd82b2f42030d69b2709 As String
@@ -355,9 +355,9 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     End Structure
 #End Region
 #Region "AF"
-    Public Structure cb266e4ca30001ff0fec353c981ec874e
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
+    Public Structure FooterPhrase
+        Public RecordId As Int32
+        Public DisplayName As String
         Public cb97d842d98c72030e0bf6aeb15ff9738 As String
         Public cf28dbbd64cbd0ee64bf214cd515e47bf As String
     End Structure
@@ -367,41 +367,41 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' Several fields here are arrays where the T structure uses Lists of the same element type.
     ''' Moving between them needs ToArray or New List(Of ...).
     ''' </summary>
-    Public Structure cc3043767e7723d33b021cb7e628b39ee
-        Public c8670b084c6dfd1937fb27275c4a5c5e7 As Int32
-        Public c40f15b69e26f8bb590ea3851258261bc As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
-        Public c3fc189dfdee798c01dc55d4925f9b58a As ULong
-        Public ce142246fe283a06cf1618ec38599fd46 As Decimal
-        Public c17b864043a3cd167d3bc1fa445a33460 As Decimal
+    Public Structure BasketLine
+        Public GoodId As Int32
+        Public GroupCode As Int32
+        Public DisplayName As String
+        Public UnitPrice As ULong
+        Public ItemTaxRate As Decimal
+        Public ItemCount As Decimal
         ''' <summary>
         ''' This is an array, so its elements can be modified in place through the index.
         ''' </summary>
-        Public c475ffb69ed1a881fa026014e5c0a1894 As c6ed0e2505af5371bc22b21aae59f94d3()
+        Public DifferenceList As GoodOption()
         Public c02f1dd2dcfb513f6218a455c0516871d As ccbd7276f684e91c25a0c892dfbb90efc()
         ''' <summary>
         ''' A List of structures: change an item by copying it out, editing it and writing it back.
         ''' The field is Nothing until created.
         ''' </summary>
-        Public cc2d9e2ad302417bb3e44b196bb7406dc As List(Of c6ed0e2505af5371bc22b21aae59f94d3)
-        Public c0659ff6d13bc3f2a3abad758dfe0d531 As Int32
+        Public OptionList As List(Of GoodOption)
+        Public WaitMinutes As Int32
         Public c1c4d712ea82fbc96e434691ce3a76062 As Guid
-        Public c4c4c39f4b4fae0295581e30809eb0222 As List(Of String)
+        Public OrderedItems As List(Of String)
         Public c896eaba36ba7a1d9813324c92ec72246 As List(Of Int32)
         Public cce0ff9eaac8771103ea4d03eb5b290b7 As Boolean
-        Public c3e7576bd4188262dc616944148f040a5 As Integer
-        Public c21d3f87633306630d582ebbd5973f67f As String
+        Public UnitKind As Integer
+        Public CanvasTag As String
         Public c555df307c8c47fcd8269c7b8a0068384 As Boolean
-        Public c044cfe3dd01d15b795a16c489a1d377a As Boolean
+        Public ExcludedFromPromotion As Boolean
         Public cba48f0e007f8a47f7033334aa34c5bf2 As Int32
-        Public c0ec2a1be5c4ecf31192c8d6e9819151f As Decimal
+        Public PackingAmount As Decimal
         Public ca34028756610eedb7f2a9c7f81c6813f As ce2ade1885f0b2cd532843b278506a7cd()
-        Public c6cb939c3d94824a70324678c947f8fb3 As String
-        Public c9f74ae424541aa3534825799ea83723a As Int16
+        Public LineTitle As String
+        Public DiscountRate As Int16
         Public c137879eb6edf61ba7c9d5b473d56dfff As Int32
         Public c80666a26678a90119cf0cf74695bca05 As Boolean
         Public ce1dc3a3e1562e0d66ffc487ea1f35e97 As Boolean
-        Public c18240382118f04116ba99a3f31a8f698 As Boolean
+        Public IsActive As Boolean
         ''' <summary>
         ''' Same enum as in the T structure; 0 is not a named member.
         ''' </summary>
@@ -410,14 +410,14 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 #End Region
 #Region "AI"
     Public Structure ccbd7276f684e91c25a0c892dfbb90efc
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
+        Public RecordId As Int32
+        Public DisplayName As String
     End Structure
 #End Region
 #Region "AJ"
     Public Structure cd81dd24d1df00da0630a76c39d16947b
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
+        Public RecordId As Int32
+        Public DisplayName As String
         Public c2539659a21d4b3115061f900d4c632e9 As Int32
         Public cd8d0bd79337a4a5129b07d7e189d6cc6 As Int32
         Public c2fd2bfd431becb0c2d93eba392140911 As Int32
@@ -425,8 +425,8 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 #End Region
 #Region "AL"
     Public Structure ce2ade1885f0b2cd532843b278506a7cd
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
+        Public RecordId As Int32
+        Public DisplayName As String
         Public cffe29eb4a77101f774c723f088da34ab As Boolean
         Public c5deed905157428261474bf366128631f As Int32
         Public c69f02b8e941b15736a5b6ee6377bc81b As Int32
@@ -439,10 +439,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
 #End Region
 #Region "AM"
     Public Structure ce829395ea1a53fd4a864f975d876855a
-        Public c4e3f06bec5137c3af0f78b1779474818 As Int32
-        Public c582e13d3c77db126587dbb5a136882e5 As String
+        Public RecordId As Int32
+        Public DisplayName As String
         Public ce7c1a56ae2032979dcec36300ca2cd8c As String
-        Public c18240382118f04116ba99a3f31a8f698 As Boolean
+        Public IsActive As Boolean
     End Structure
 #End Region
 #Region "AN"
@@ -455,10 +455,10 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
         ''' This is embedded by value, so a change made through a copy of this structure does not
         ''' reach the original. The array fields below are shared references instead.
         ''' </summary>
-        Public ca78b135229b03c014a89f09d6f42ac7c As c93b0db8d2e30c388867becf3d741c48f
-        Public c49a637bef79c9a6c00e3f5a2a158395f As cc3043767e7723d33b021cb7e628b39ee()
+        Public ca78b135229b03c014a89f09d6f42ac7c As DateRecord
+        Public c49a637bef79c9a6c00e3f5a2a158395f As BasketLine()
         Public cd1306f6556da0dc516b21541f6fd4138 As Int32
-        Public c2551cd685322109d5d01d3352fa954da As cf4de1eb46341eb4e2672dd556d3af809()
+        Public c2551cd685322109d5d01d3352fa954da As OrderKindFlags()
         Public c1a0dbaa33aae9282e55fdebdce66ff48 As Int32
         Public c791cdca6f92f18bad1ef567d1fe4d4a6 As Int32
         Public c9b72afeab81f97a2838ff636870404d3 As String
@@ -468,7 +468,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     End Structure
 #End Region
 #Region "AO"
-    Public Structure cf4de1eb46341eb4e2672dd556d3af809
+    Public Structure OrderKindFlags
         Public c5fe0bd688de2c5a8d696c1abcea41825 As Int32
         Public cd2de59479893f05291c0439725af9318 As ULong
         Public c530a37b0544eee8a6d3bff75f36ebfa5 As String
@@ -564,7 +564,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' Starts at 1, so 0 is not a member.
     ''' </summary>
     Public Enum cb342775735050a0de88b52b0c5607a9c
-        c17b864043a3cd167d3bc1fa445a33460 = 1
+        ItemCount = 1
         c30ef117cf879c4652e388be7fefb5cec = 2
     End Enum
 #End Region
@@ -572,7 +572,7 @@ Partial Module c37305d5e78dc1217ff6dc7284aa61855
     ''' <summary>
     ''' An unset field is Fa (0). Renumbering changes which language any stored integer selects.
     ''' </summary>
-    Public Enum cb94c872cc602f3f427545560fd8eb01a
+    Public Enum LanguageCode
         Fa = 0
         En = 1
         Ar = 2

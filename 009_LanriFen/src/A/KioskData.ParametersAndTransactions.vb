@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 
 Namespace A
-Partial Class c970b951298d0419956a933a95e307966
+Partial Class KioskData
 
     Public Shared cd63e1e7f610604c8521c90b01e6081c4 As ce7a0d92397a9c97b481a47fe357fcff9()
     Private Shared c310e3e64538d2fdafeb387a0968a040d As Object
@@ -9,9 +9,9 @@ Partial Class c970b951298d0419956a933a95e307966
     Public Delegate Sub c31752c9144335208a9377b40246316db(_Ro As DataRow)
 
     Public Structure ce7a0d92397a9c97b481a47fe357fcff9
-        Public c4e3f06bec5137c3af0f78b1779474818 As Integer
-        Public c582e13d3c77db126587dbb5a136882e5 As String
-        Public c18240382118f04116ba99a3f31a8f698 As Boolean
+        Public RecordId As Integer
+        Public DisplayName As String
+        Public IsActive As Boolean
         Public cef3c5c69f59915b45e844aaa3e546ed7 As Integer
         Public cfa69bf191dad67f91ecfdba591b30d63 As Integer
     End Structure
@@ -21,12 +21,12 @@ Partial Class c970b951298d0419956a933a95e307966
     Shared Function cde0b9ba08685cf5c98e3e09d6438652f() As Boolean
         Try
 
-            Dim _entityHashV As DataTable = c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(32467), True, 30)
+            Dim _entityHashV As DataTable = RunQuery(StringTable.GetString(32467), True, 30)
 
             If _entityHashV Is Nothing OrElse _entityHashV.Rows.Count = 0 OrElse _entityHashV.Rows(0)(0) Is DBNull.Value Then
                 Return False
             End If
-            Dim _fingerBac As c37305d5e78dc1217ff6dc7284aa61855.c93b0db8d2e30c388867becf3d741c48f = ca1ee3f75fe92fb9efad0996d51daf262()
+            Dim _fingerBac As KioskModule.DateRecord = ReadServerDate()
             Dim s As String = _fingerBac.ce8f11eb15926cbe9a9908f60b8d57ddd
 
             If CompareBytes(CType(CallByName(c310e3e64538d2fdafeb387a0968a040d, StringTable.GetString(32520), CallType.Get, System.Text.Encoding.ASCII.GetBytes(s)), Byte()), CType(_entityHashV.Rows(0)(0), Byte())) Then
@@ -46,7 +46,7 @@ Partial Class c970b951298d0419956a933a95e307966
             Return False
         Catch _exp As Exception
             _exp.Source = StringTable.GetString(32543)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(_exp, False)
+            KioskModule.LogError(_exp, False)
             Return False
         End Try
     End Function
@@ -73,7 +73,7 @@ Partial Class c970b951298d0419956a933a95e307966
             End If
         Catch ex As Exception
             ex.Source = StringTable.GetString(32562)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
 
         Return _Output
@@ -111,7 +111,7 @@ Partial Class c970b951298d0419956a933a95e307966
 
         Catch ex As Exception
             ex.Source = StringTable.GetString(32577)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
+            KioskModule.LogError(ex, False)
         End Try
         Return True
     End Function
@@ -127,19 +127,19 @@ Partial Class c970b951298d0419956a933a95e307966
         Else
             strParaxter = StringTable.GetString(32647) & customerId
         End If
-        Dim odt As DataTable = c0c6ac9cc8d9518dc6570189d79b9587e(StringTable.GetString(32676) & strParaxter, True, 30)
-        c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.ceda577d7955252eb4dc25fe6e591fc24 = False
+        Dim odt As DataTable = RunQuery(StringTable.GetString(32676) & strParaxter, True, 30)
+        KioskModule.ShopSettings.ceda577d7955252eb4dc25fe6e591fc24 = False
         If odt IsNot Nothing AndAlso odt.Rows.Count > 0 Then
-            c37305d5e78dc1217ff6dc7284aa61855.cf2c726005d70f0d41903b7308749b340.ceda577d7955252eb4dc25fe6e591fc24 = True
+            KioskModule.ShopSettings.ceda577d7955252eb4dc25fe6e591fc24 = True
 
             Dim _ListOf As New List(Of ce7a0d92397a9c97b481a47fe357fcff9)
             ReDim cd63e1e7f610604c8521c90b01e6081c4(odt.Rows.Count - 1)
 
             For Each _Row As DataRow In odt.Rows
                 Dim n As New ce7a0d92397a9c97b481a47fe357fcff9
-                n.c4e3f06bec5137c3af0f78b1779474818 = CInt(_Row(StringTable.GetString(16824)))
-                If Not (_Row(StringTable.GetString(2259)) Is DBNull.Value) Then n.c582e13d3c77db126587dbb5a136882e5 = CStr(_Row(StringTable.GetString(2259)))
-                If Not (_Row(StringTable.GetString(16839)) Is DBNull.Value) Then n.c18240382118f04116ba99a3f31a8f698 = CBool(_Row(StringTable.GetString(16839)))
+                n.RecordId = CInt(_Row(StringTable.GetString(16824)))
+                If Not (_Row(StringTable.GetString(2259)) Is DBNull.Value) Then n.DisplayName = CStr(_Row(StringTable.GetString(2259)))
+                If Not (_Row(StringTable.GetString(16839)) Is DBNull.Value) Then n.IsActive = CBool(_Row(StringTable.GetString(16839)))
                 If _Row(StringTable.GetString(16862)) Is DBNull.Value OrElse _Row(StringTable.GetString(16862)) = 1 Then
                     n.cef3c5c69f59915b45e844aaa3e546ed7 = 1
                 Else
@@ -185,10 +185,10 @@ Partial Class c970b951298d0419956a933a95e307966
                     myCon.Open()
                 Catch ex As Exception
                     ex.Source = StringTable.GetString(32868)
-                    c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, False)
-                    c37305d5e78dc1217ff6dc7284aa61855.c5430f5377450edaa55b76ad522cd8079 = StringTable.GetString(1142)
-                    c37305d5e78dc1217ff6dc7284aa61855.c4e2e9bcd4e05dab57d44135169aef29a = StringTable.GetString(32921)
-                    c37305d5e78dc1217ff6dc7284aa61855.ca75ba595435709878de1d67d8a86b84d = MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
+                    KioskModule.LogError(ex, False)
+                    KioskModule.ErrorTitle = StringTable.GetString(1142)
+                    KioskModule.ErrorText = StringTable.GetString(32921)
+                    KioskModule.ErrorStyle = MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
 
@@ -240,7 +240,7 @@ Partial Class c970b951298d0419956a933a95e307966
             Return Rtn
         Catch ex As Exception
             ex.Source = StringTable.GetString(33161)
-            c37305d5e78dc1217ff6dc7284aa61855.c61ba90f001b3b84b800ed40e2c389895(ex, True)
+            KioskModule.LogError(ex, True)
             Return Nothing
         End Try
 
