@@ -15,8 +15,8 @@ Public Class ReceiptTests
         Globals.MarginPrinter = Nothing
         SettingItems.AutoPrinter = False
         KioskModule.ShopSettings = Nothing
-        KioskModule.cc4f17f14c42039c100eca754f27a684e = New KioskModule.ReceiptGood() {}
-        KioskModule.caca7d146fc9bcd41f6ed88574fe9099c = New KioskModule.ReceiptGood()() {}
+        KioskModule.ReceiptGroups = New KioskModule.ReceiptGood() {}
+        KioskModule.ReceiptGroupGoods = New KioskModule.ReceiptGood()() {}
     End Sub
 
     <Fact>
@@ -27,8 +27,8 @@ Public Class ReceiptTests
         SettingItems.AutoPrinter = True
         KioskModule.ShopSettings.FontName = "DejaVu Sans"
         ' The goods' groups the receipt looks its printer places up in: the "En" group, empty.
-        KioskModule.cc4f17f14c42039c100eca754f27a684e = {New KioskModule.ReceiptGood With {.c133317b455a3326a633f9fbf9cc4ff6f = "En"}}
-        KioskModule.caca7d146fc9bcd41f6ed88574fe9099c = {New KioskModule.ReceiptGood() {}}
+        KioskModule.ReceiptGroups = {New KioskModule.ReceiptGood With {.GroupTitle = "En"}}
+        KioskModule.ReceiptGroupGoods = {New KioskModule.ReceiptGood() {}}
         Dim before As HashSet(Of String) = PdfPrinter.Existing()
 
         ' 2 x 60000 + 1 x 15000, order 417 for take-away (4) and 2 guests.

@@ -52,24 +52,24 @@ Namespace A
                 ' dateText must hold at least eight characters: four for the year, then two for
                 ' the month and two for the day.
                 result.c32b4d87cc5d6cc0da410e96f02abfe8b = dateText.Substring(0, 4)
-                result.cc01022f96f2ad7c807a908bc6ec32818 = dateText.Substring(4, 2)
-                result.c391e70900f193110bf4c06f35d399b77 = dateText.Substring(6, 2)
-                result.c9dec410db335ee5414a077a26c8f55c5 = dateText.Substring(0, 4) &
+                result.MonthText = dateText.Substring(4, 2)
+                result.DayText = dateText.Substring(6, 2)
+                result.ShortDate = dateText.Substring(0, 4) &
                           StringTable.GetString(3618) & dateText.Substring(4, 2) & StringTable.GetString(3618) &
                           dateText.Substring(6, 2)
-                result.c24795578a417acffd95ec65436a70c5e = cc4f573efb8fb15f8bf06af0083d70042(dayIndex)
-                result.c39dedf040eac63063c02635bb7f9b39e = CUShort(dayIndex)
+                result.DayName = PersianDayName(dayIndex)
+                result.WeekdayIndex = CUShort(dayIndex)
                 ' Subtracting one turns the 1-based month into a zero-based position; month 1 maps
                 ' to 0.
-                result.c0e6547cf9ebb090de2cdc62d737e9d31 = c5d9298fd40d021d98e2d2e6b9efb450a(CDbl(dateText.Substring(4, 2)) - 1)
-                result.c6f59fc199a659494b63ddfc6c869aca2 = ced90e38122fe0a7d7d84a54dbb2971e9(CDbl(dateText.Substring(6, 2)) - 1)
-                result.c54823bc66b10ed862f01e2da9794fbce = timeText
-                result.c42e860c41f352a690c53e0b70c0c3c9f = CDate(dateTimeText)
+                result.MonthTitle = PersianMonthName(CDbl(dateText.Substring(4, 2)) - 1)
+                result.DayNumberText = DayNumberName(CDbl(dateText.Substring(6, 2)) - 1)
+                result.ClockText = timeText
+                result.FullDateTime = CDate(dateTimeText)
                 ' Adding six and taking Mod 7 steps the index back by one with wraparound: 3 gives
                 ' 2 and 0 gives 6.
-                result.cfc001920445c32c5e66f1013ad9f6b42 = ca8f4b2295c463c2d6c28d0a8f4949d42((dayIndex + 6) Mod 7)
+                result.InvariantDayNameText = InvariantDayName((dayIndex + 6) Mod 7)
                 ' The day comes from the parsed dateTimeText, not from dateText.
-                result.c63ce4050ac02b41459eebfa7abae6083 = result.c42e860c41f352a690c53e0b70c0c3c9f.Day
+                result.DayOfMonth = result.FullDateTime.Day
                 Dim compactDate As String = dateText.Replace(StringTable.GetString(3618), "")
                 ' The separator is removed and integer division by 100 drops the last two digits.
                 ' For example, digits 143520 become 1435.
@@ -78,13 +78,13 @@ Namespace A
                 Dim dayOfYear As Integer
                 ' Months 1 to 6 count 31 days and later months count 30. Month 7 reaches the same
                 ' total through either branch: 6*31 = 186.
-                If CDbl(result.cc01022f96f2ad7c807a908bc6ec32818) > 7 Then
+                If CDbl(result.MonthText) > 7 Then
                     ' Example: month 9, day 10 gives 186 + (8 Mod 6)*30 + 10 = 256.
                     dayOfYear = _
-                        186 + ((CDbl(result.cc01022f96f2ad7c807a908bc6ec32818) - 1) Mod 6) * 30 + CDbl(result.c391e70900f193110bf4c06f35d399b77)
+                        186 + ((CDbl(result.MonthText) - 1) Mod 6) * 30 + CDbl(result.DayText)
                 Else
                     ' Example: month 3, day 5 gives 2*31 + 5 = 67.
-                    dayOfYear = (CDbl(result.cc01022f96f2ad7c807a908bc6ec32818) - 1) * 31 + CDbl(result.c391e70900f193110bf4c06f35d399b77)
+                    dayOfYear = (CDbl(result.MonthText) - 1) * 31 + CDbl(result.DayText)
                 End If
                 ' Every year counts as 365 days, with no leap day. Example: year 1396, month 2,
                 ' day 1 gives 1*365 + 32 = 397.

@@ -99,9 +99,9 @@ Partial Friend Class KioskData
                     SettingSwitches.c41186f4ed5bbd5ed5e24636d80e9d9e2 = ((r(StringTable.GetString(29756))(0) Mod 64) \ 32)
                     SettingSwitches.c51ba0567fb7b40bcc98474ca2b673059 = ((r(StringTable.GetString(29756))(0) Mod 32) \ 16)
                     SettingSwitches.cf99a84a53c7bc458e3acd4429cd5c47f = ((r(StringTable.GetString(29756))(0) Mod 16) \ 8)
-                    SettingSwitches.c0f40bc8651bea183ec3dfadd6f998990 = ((r(StringTable.GetString(29756))(0) Mod 8) \ 4)
-                    SettingSwitches.c143f4021ecb0ae2ea1e0bc44af5bc7fb = ((r(StringTable.GetString(29756))(0) Mod 4) \ 2)
-                    SettingSwitches.c81791a64212cbb8d85188d87dd772a53 = (r(StringTable.GetString(29756))(0) Mod 2)
+                    SettingSwitches.PrintWaitTime = ((r(StringTable.GetString(29756))(0) Mod 8) \ 4)
+                    SettingSwitches.PrintOnlineUser = ((r(StringTable.GetString(29756))(0) Mod 4) \ 2)
+                    SettingSwitches.QuickOrder = (r(StringTable.GetString(29756))(0) Mod 2)
 
 
                     ' The second and third bytes are read only when the CallByName result is large
@@ -110,22 +110,22 @@ Partial Friend Class KioskData
                         SettingSwitches.c0f98aaaea3002f1f2ee7318fbdb9ba38 = ((r(StringTable.GetString(29756))(1) Mod 256) \ 128)
                         SettingSwitches.c7c940073e4b4921da614d148729d86dd = ((r(StringTable.GetString(29756))(1) Mod 128) \ 64)
                         SettingSwitches.c4fd33df4b6d185bbc5928681ffd51960 = ((r(StringTable.GetString(29756))(1) Mod 64) \ 32)
-                        SettingSwitches.c3ac0a430a221bc3b7a6a190fa953a3db = ((r(StringTable.GetString(29756))(1) Mod 32) \ 16)
-                        SettingSwitches.c2df5f21065b58eee6dce32bc3e7cadf3 = ((r(StringTable.GetString(29756))(1) Mod 16) \ 8)
-                        SettingSwitches.cac118f5ea5839406998d208db1109d92 = ((r(StringTable.GetString(29756))(1) Mod 8) \ 4)
+                        SettingSwitches.PrintPlaceName = ((r(StringTable.GetString(29756))(1) Mod 32) \ 16)
+                        SettingSwitches.PrintPackCount = ((r(StringTable.GetString(29756))(1) Mod 16) \ 8)
+                        SettingSwitches.FillHeaderRect = ((r(StringTable.GetString(29756))(1) Mod 8) \ 4)
                         SettingSwitches.c8a3076feb645681d904c6b80d3ba5eb6 = ((r(StringTable.GetString(29756))(1) Mod 4) \ 2)
-                        SettingSwitches.c794ecfde357524049edca5dbd0784386 = (r(StringTable.GetString(29756))(1) Mod 2)
+                        SettingSwitches.PrintWaitingCount = (r(StringTable.GetString(29756))(1) Mod 2)
                     End If
 
                     If CallByName(r(StringTable.GetString(29756)), StringTable.GetString(29792), CallType.Get) > 2 Then
-                        SettingSwitches.c3d6b6939fcab9fd5af792da791980c6e = ((r(StringTable.GetString(29756))(2) Mod 256) \ 128)
+                        SettingSwitches.PrintGuestNumber = ((r(StringTable.GetString(29756))(2) Mod 256) \ 128)
                         SettingSwitches.c119c3b5a0d85b021274eb7c7d6fa5bcb = ((r(StringTable.GetString(29756))(2) Mod 128) \ 64)
-                        SettingSwitches.c000946922e9f70c7497bc053991938e3 = ((r(StringTable.GetString(29756))(2) Mod 64) \ 32)
+                        SettingSwitches.PrintReadyOnly = ((r(StringTable.GetString(29756))(2) Mod 64) \ 32)
                         SettingSwitches.ca6feb612d860b5b5adb636a7292fcb06 = ((r(StringTable.GetString(29756))(2) Mod 32) \ 16)
                         SettingSwitches.c90fef180d3a9d64a8e24a7c8571b316e = ((r(StringTable.GetString(29756))(2) Mod 16) \ 8)
                         SettingSwitches.cb2ece5345d2e0aa13f27e428b12d5498 = ((r(StringTable.GetString(29756))(2) Mod 8) \ 4)
                         SettingSwitches.cf5416955dd7093985403490f135e4cf6 = ((r(StringTable.GetString(29756))(2) Mod 4) \ 2)
-                        SettingSwitches.c4ccb412e6ff51c892d421fe46354a363 = (r(StringTable.GetString(29756))(2) Mod 2)
+                        SettingSwitches.PrintGoodsTotal = (r(StringTable.GetString(29756))(2) Mod 2)
                     End If
 
                 End If
@@ -223,7 +223,7 @@ Partial Friend Class KioskData
                     If dtDeletedFromSure IsNot Nothing AndAlso dtDeletedFromSure.Rows.Count > 0 Then
                         Dim rowForChecking As DataRow = dtDeletedFromSure.Rows(0)
                         If rowForChecking(StringTable.GetString(30156)) IsNot DBNull.Value Then
-                            Dim bitLen As Integer = TodayDate.c39dedf040eac63063c02635bb7f9b39e
+                            Dim bitLen As Integer = TodayDate.WeekdayIndex
                             ' Tests bit bitLen of the first byte. For example, bitLen 3 gives (b
                             ' Mod 16) \ 8. The Double result counts as True when it is nonzero.
                             If ((rowForChecking(StringTable.GetString(30156))(0) Mod (2 ^ (bitLen + 1))) \ (2 ^ bitLen)) Then
@@ -231,7 +231,7 @@ Partial Friend Class KioskData
                                 Dim dayFromR As Byte = r(StringTable.GetString(30156))(2)
                                 ' Only the text before the first colon is compared, and both
                                 ' bounds are inclusive.
-                                If TodayDate.c54823bc66b10ed862f01e2da9794fbce.Split(New Char() {":"c})(0) >= dayFromA And TodayDate.c54823bc66b10ed862f01e2da9794fbce.Split(New Char() {":"c})(0) <= dayFromR Then
+                                If TodayDate.ClockText.Split(New Char() {":"c})(0) >= dayFromA And TodayDate.ClockText.Split(New Char() {":"c})(0) <= dayFromR Then
                                     ShopSettings.DiscountRate = cmpUserInDeleted
                                 End If
                             End If

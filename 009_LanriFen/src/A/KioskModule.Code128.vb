@@ -4,17 +4,17 @@ Partial Module KioskModule
     ''' Module-level, so each call overwrites what the previous call left here; the final string
     ''' picks it up after the helper call below.
     ''' </summary>
-    Dim cea338185c7dfaa3c981beec2b1545f51 As String
+    Dim CheckCharacter As String
     ''' <summary>
     ''' Holds the check value from the most recent call, always in the range 0 to 102.
     ''' </summary>
-    Dim cd5f34fcd7d226933a6c05a4c4ea9f4a3 As Integer
+    Dim LastCheckValue As Integer
     ''' <summary>
     ''' Builds the font string for the text and computes the Code 128 check value: each character's
     ''' value is weighted by its position, the start value 104 is added, and the total is reduced
     ''' mod 103.
     ''' </summary>
-    Private Function cc543c422185a12e511aa25ccb5e33a00(ByVal text As String)
+    Private Function EncodeCode128(ByVal text As String)
 
         Dim d As String = 0
         Dim w As Integer = 0
@@ -323,17 +323,17 @@ Partial Module KioskModule
         gweight += 104
         ' Kept in a module field rather than returned, so the helper below and any later reader
         ' see the same value.
-        cd5f34fcd7d226933a6c05a4c4ea9f4a3 = gweight Mod 103
+        LastCheckValue = gweight Mod 103
         ' Reset before the helper runs, so the concatenation below uses only what that helper
         ' leaves for this call.
-        cea338185c7dfaa3c981beec2b1545f51 = 0
-        c23aecf999cba82dbac2b406bfb9c7a44(cd5f34fcd7d226933a6c05a4c4ea9f4a3)
+        CheckCharacter = 0
+        SetCheckCharacter(LastCheckValue)
         ' Added only after the check value is fixed; the leading and trailing marks are outside
         ' the weighted sum, and the start is counted through the fixed 104 instead.
         d = Chr(205) & d
         ' Order is data, then check value, then the closing mark; the check value has to come
         ' straight after the data.
-        d = d & cea338185c7dfaa3c981beec2b1545f51 & Chr(206)
+        d = d & CheckCharacter & Chr(206)
         For Each z2 In d
             y += 1
         Next

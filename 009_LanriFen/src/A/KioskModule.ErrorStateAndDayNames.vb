@@ -37,11 +37,11 @@ Partial Module KioskModule
 
     ''' <summary>
     ''' The barcode font's character for a Code 128 check value, in the same table the encoder
-    ''' (cc543c422185a12e511aa25ccb5e33a00) uses for the data: value 0 is "p", each next value the
+    ''' (EncodeCode128) uses for the data: value 0 is "p", each next value the
     ''' next character.
     ''' </summary>
-    Private Sub c23aecf999cba82dbac2b406bfb9c7a44(ByVal checkValue As Integer)
-        cea338185c7dfaa3c981beec2b1545f51 = Chr(112 + checkValue)
+    Private Sub SetCheckCharacter(ByVal checkValue As Integer)
+        CheckCharacter = Chr(112 + checkValue)
     End Sub
 
     ''' <summary>
@@ -49,19 +49,19 @@ Partial Module KioskModule
     ''' invariant week from Sunday, the Persian months, and the day of the month as a number. They
     ''' come from the framework's calendars; a name it lacks gives the number itself.
     ''' </summary>
-    Friend Function cc4f573efb8fb15f8bf06af0083d70042(ByVal dayIndex As Integer) As String
+    Friend Function PersianDayName(ByVal dayIndex As Integer) As String
         Return DayOrMonthName(dayIndex, True, False)
     End Function
 
-    Friend Function ca8f4b2295c463c2d6c28d0a8f4949d42(ByVal dayIndex As Integer) As String
+    Friend Function InvariantDayName(ByVal dayIndex As Integer) As String
         Return DayOrMonthName(dayIndex, False, False)
     End Function
 
-    Friend Function c5d9298fd40d021d98e2d2e6b9efb450a(ByVal monthIndex As Integer) As String
+    Friend Function PersianMonthName(ByVal monthIndex As Integer) As String
         Return DayOrMonthName(monthIndex, True, True)
     End Function
 
-    Friend Function ced90e38122fe0a7d7d84a54dbb2971e9(ByVal dayIndex As Integer) As String
+    Friend Function DayNumberName(ByVal dayIndex As Integer) As String
         Return CStr(dayIndex + 1)
     End Function
 

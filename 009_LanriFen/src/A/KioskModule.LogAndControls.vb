@@ -121,49 +121,49 @@ Partial Module KioskModule
     ''' and font size are multiplied by the first factor, and height and top by the second. For
     ''' example, width 200 with factor 1.5 gives 300. Only the left and top margins are set.
     ''' </summary>
-    Public Function MakeLabelBox(ByVal c0f53f504a0e667b74939a070d69af93a As Integer, _
-                                                 ByVal cd9245eb8943e006c30de96c978aaf0cd As Integer, _
-                                                 ByVal c51014ea48453e7f4a45911224da0e372 As Integer, _
-                                                 ByVal c60191131a09a2f8ca7016581100456df As Integer, _
-                                                 ByVal c9498f16a84acaf174563ecdeaaa239ac As String, _
-                                                 ByVal ca41f09bfa85a78b5928a6b140e78d704 As String, _
-                                                 ByVal c72ab89cd31e4c0949ba21a6e5df1a211 As String, _
-                                                 ByVal c00bf5bd00d2f50bf94098b610213b6af As Integer, _
-                                                 ByVal cd814440f63b14e58ae1f8d153f142d3b As TextAlignment, _
-                                                 ByVal c48dcdd15208962f68fea318ef4d0f4e8 As Brush, ByVal c4435278ec68f6307ebdf541ed83bb685 As Boolean, _
-                                                 Optional c3e09db7e74cc59b564e310c5a4006f79 As System.Windows.FlowDirection = System.Windows.FlowDirection.LeftToRight, _
-                                                 Optional c1a9c391fa2dd3ed699067bf163ef37f8 As Integer = 0, _
-                                                 Optional c5e4180026551447b3447e42e52438e00 As TextWrapping = TextWrapping.NoWrap) As System.Windows.Controls.TextBox
+    Public Function MakeLabelBox(ByVal leftPos As Integer, _
+                                                 ByVal topPos As Integer, _
+                                                 ByVal boxWidth As Integer, _
+                                                 ByVal boxHeight As Integer, _
+                                                 ByVal labelText As String, _
+                                                 ByVal elementName As String, _
+                                                 ByVal fontFamilyName As String, _
+                                                 ByVal fontSizeValue As Integer, _
+                                                 ByVal textAlign As TextAlignment, _
+                                                 ByVal textBrush As Brush, ByVal scaleToScreen As Boolean, _
+                                                 Optional flowDir As System.Windows.FlowDirection = System.Windows.FlowDirection.LeftToRight, _
+                                                 Optional zIndexValue As Integer = 0, _
+                                                 Optional textWrap As TextWrapping = TextWrapping.NoWrap) As System.Windows.Controls.TextBox
         Dim r As New System.Windows.Controls.TextBox
 
         Try
-            r.FlowDirection = c3e09db7e74cc59b564e310c5a4006f79
+            r.FlowDirection = flowDir
             r.Background = Brushes.Transparent
-            r.Foreground = c48dcdd15208962f68fea318ef4d0f4e8
-            r.TextAlignment = cd814440f63b14e58ae1f8d153f142d3b
-            r.Text = c9498f16a84acaf174563ecdeaaa239ac
-            r.Name = ca41f09bfa85a78b5928a6b140e78d704
+            r.Foreground = textBrush
+            r.TextAlignment = textAlign
+            r.Text = labelText
+            r.Name = elementName
             r.VerticalAlignment = VerticalAlignment.Top
             r.HorizontalAlignment = HorizontalAlignment.Center
-            If c4435278ec68f6307ebdf541ed83bb685 = True Then
-                r.Width = c51014ea48453e7f4a45911224da0e372 * ScreenScale.WidthRatio
-                r.Height = c60191131a09a2f8ca7016581100456df * ScreenScale.HeightRatio
-                r.Margin = New System.Windows.Thickness(c0f53f504a0e667b74939a070d69af93a * ScreenScale.WidthRatio, cd9245eb8943e006c30de96c978aaf0cd * ScreenScale.HeightRatio, 0, 0)
-                r.FontSize = c00bf5bd00d2f50bf94098b610213b6af * ScreenScale.WidthRatio
+            If scaleToScreen = True Then
+                r.Width = boxWidth * ScreenScale.WidthRatio
+                r.Height = boxHeight * ScreenScale.HeightRatio
+                r.Margin = New System.Windows.Thickness(leftPos * ScreenScale.WidthRatio, topPos * ScreenScale.HeightRatio, 0, 0)
+                r.FontSize = fontSizeValue * ScreenScale.WidthRatio
             Else
-                r.Width = c51014ea48453e7f4a45911224da0e372
-                r.Height = c60191131a09a2f8ca7016581100456df
-                r.Margin = New System.Windows.Thickness(c0f53f504a0e667b74939a070d69af93a, cd9245eb8943e006c30de96c978aaf0cd, 0, 0)
-                r.FontSize = c00bf5bd00d2f50bf94098b610213b6af
+                r.Width = boxWidth
+                r.Height = boxHeight
+                r.Margin = New System.Windows.Thickness(leftPos, topPos, 0, 0)
+                r.FontSize = fontSizeValue
             End If
-            r.FontFamily = New System.Windows.Media.FontFamily(c72ab89cd31e4c0949ba21a6e5df1a211)
+            r.FontFamily = New System.Windows.Media.FontFamily(fontFamilyName)
             r.BorderThickness = New System.Windows.Thickness(0)
             ' Clicks and touches pass through to whatever lies beneath.
             r.IsHitTestVisible = False
-            r.TextWrapping = c5e4180026551447b3447e42e52438e00
+            r.TextWrapping = textWrap
             ' Zero leaves the z-index at its default.
-            If c1a9c391fa2dd3ed699067bf163ef37f8 <> 0 Then
-                System.Windows.Controls.Panel.SetZIndex(r, c1a9c391fa2dd3ed699067bf163ef37f8)
+            If zIndexValue <> 0 Then
+                System.Windows.Controls.Panel.SetZIndex(r, zIndexValue)
             End If
         Catch ex As Exception
             ex.Source = "e48495c94009e6f790fbd5eec06c48748ec59d9fb83cc071f3991d0ef4833c5c"
@@ -176,38 +176,38 @@ Partial Module KioskModule
     ''' Loads Resources/&lt;name&gt;.png and sizes it. A width or height of 0 uses the bitmap's
     ''' pixel size, unscaled even when scaling is on. The scale flag defaults to True here.
     ''' </summary>
-    Public Function MakeImage(ByVal c0f53f504a0e667b74939a070d69af93a As Integer, _
-                                                      ByVal cd9245eb8943e006c30de96c978aaf0cd As Integer, _
-                                                      ByVal c51014ea48453e7f4a45911224da0e372 As Integer, _
-                                                      ByVal c60191131a09a2f8ca7016581100456df As Integer, _
-                                                      ByVal ca41f09bfa85a78b5928a6b140e78d704 As String, _
-                                                      ByVal cb2175be790234d386c55fa3ad2bd581a As String, _
-                                                      Optional c4435278ec68f6307ebdf541ed83bb685 As Boolean = True) As System.Windows.Controls.Image
+    Public Function MakeImage(ByVal leftPos As Integer, _
+                                                      ByVal topPos As Integer, _
+                                                      ByVal boxWidth As Integer, _
+                                                      ByVal boxHeight As Integer, _
+                                                      ByVal elementName As String, _
+                                                      ByVal imageName As String, _
+                                                      Optional scaleToScreen As Boolean = True) As System.Windows.Controls.Image
         Dim img As New System.Windows.Controls.Image
 
         Try
-            img.Name = ca41f09bfa85a78b5928a6b140e78d704
+            img.Name = elementName
             img.VerticalAlignment = VerticalAlignment.Top
             img.HorizontalAlignment = HorizontalAlignment.Center
 
             Dim Src As Media.Imaging.BitmapImage = New System.Windows.Media.Imaging.BitmapImage
-            Src = LoadImage("Resources/" & cb2175be790234d386c55fa3ad2bd581a & ".png", Media.Imaging.Rotation.Rotate0)
+            Src = LoadImage("Resources/" & imageName & ".png", Media.Imaging.Rotation.Rotate0)
             img.Source = Src
 
             ' Only a given width switches to Fill, which stretches the image to the exact box and
             ' may distort it. With width 0 the default stretch stays.
-            If c51014ea48453e7f4a45911224da0e372 > 0 Then
+            If boxWidth > 0 Then
                 img.Stretch = System.Windows.Media.Stretch.Fill
             End If
 
-            If c4435278ec68f6307ebdf541ed83bb685 = True Then
-                img.Width = If(c51014ea48453e7f4a45911224da0e372 = 0, Src.PixelWidth, c51014ea48453e7f4a45911224da0e372 * ScreenScale.WidthRatio)
-                img.Height = If(c60191131a09a2f8ca7016581100456df = 0, Src.PixelHeight, c60191131a09a2f8ca7016581100456df * ScreenScale.HeightRatio)
-                img.Margin = New System.Windows.Thickness(c0f53f504a0e667b74939a070d69af93a * ScreenScale.WidthRatio, cd9245eb8943e006c30de96c978aaf0cd * ScreenScale.HeightRatio, 0, 0)
+            If scaleToScreen = True Then
+                img.Width = If(boxWidth = 0, Src.PixelWidth, boxWidth * ScreenScale.WidthRatio)
+                img.Height = If(boxHeight = 0, Src.PixelHeight, boxHeight * ScreenScale.HeightRatio)
+                img.Margin = New System.Windows.Thickness(leftPos * ScreenScale.WidthRatio, topPos * ScreenScale.HeightRatio, 0, 0)
             Else
-                img.Width = If(c51014ea48453e7f4a45911224da0e372 = 0, Src.PixelWidth, c51014ea48453e7f4a45911224da0e372)
-                img.Height = If(c60191131a09a2f8ca7016581100456df = 0, Src.PixelHeight, c60191131a09a2f8ca7016581100456df)
-                img.Margin = New System.Windows.Thickness(c0f53f504a0e667b74939a070d69af93a, cd9245eb8943e006c30de96c978aaf0cd, 0, 0)
+                img.Width = If(boxWidth = 0, Src.PixelWidth, boxWidth)
+                img.Height = If(boxHeight = 0, Src.PixelHeight, boxHeight)
+                img.Margin = New System.Windows.Thickness(leftPos, topPos, 0, 0)
             End If
         Catch ex As Exception
             ex.Source = ""
@@ -220,7 +220,7 @@ Partial Module KioskModule
     ''' Builds a three-column string table: "n - name" in Row, quantity with its unit in Product,
     ''' and amount with its currency suffix in Amount.
     ''' </summary>
-    Public Function BuildOrderSummaryTable(ByVal c9f1bd540ab62c543ba5becd1adc39730() As KioskModule.BasketLine) As DataTable 'creating datatable from factor rows
+    Public Function BuildOrderSummaryTable(ByVal orderLines() As KioskModule.BasketLine) As DataTable 'creating datatable from factor rows
         Try
             Dim extraTotal As Integer
             Dim dt As New DataTable
@@ -229,7 +229,7 @@ Partial Module KioskModule
                 .Columns.Add("Product")
                 .Columns.Add("Amount")
                 Dim n As Integer = 1
-                For Each item As A.KioskModule.BasketLine In c9f1bd540ab62c543ba5becd1adc39730
+                For Each item As A.KioskModule.BasketLine In orderLines
                     ' Extras are summed across all items. An Integer overflow lands in the catch
                     ' and the method returns Nothing.
                     extraTotal += item.ItemTaxRate
@@ -243,10 +243,10 @@ Partial Module KioskModule
                         ' Amount is the quantity times the item value divided by the module
                         ' divisor, rounded by "n0" to a whole number with group separators. For
                         ' example, 2 × 15,000 / 10 gives "3,000".
-                        row("Amount") = (item.ItemCount * item.UnitPrice / KioskModule.cc4f0ea5646995bdadf869a15c5da56e4).ToString("n0") & KioskModule.cd8b5399fc36a8e3931e25672c998d9cb
+                        row("Amount") = (item.ItemCount * item.UnitPrice / KioskModule.AmountDivisor).ToString("n0") & KioskModule.CurrencySuffixEn
                     Else
                         row("Product") = item.ItemCount & If(item.UnitKind = 1, " کیلوگرم", " عدد")
-                        row("Amount") = (item.ItemCount * item.UnitPrice / KioskModule.cc4f0ea5646995bdadf869a15c5da56e4).ToString("n0") & KioskModule.c8d0f3bf7d9510d8b89fd64604bbd89c4
+                        row("Amount") = (item.ItemCount * item.UnitPrice / KioskModule.AmountDivisor).ToString("n0") & KioskModule.CurrencySuffixFa
                     End If
                     .Rows.Add(row)
                     n += 1
@@ -257,10 +257,10 @@ Partial Module KioskModule
                     row("Product") = ""
                     If ShopSettings.LanguageSetting = KioskModule.LanguageCode.En Then
                         row("Row") = (n + 1).ToString & " - Other"
-                        row("Amount") = extraTotal.ToString("n0") & KioskModule.cd8b5399fc36a8e3931e25672c998d9cb
+                        row("Amount") = extraTotal.ToString("n0") & KioskModule.CurrencySuffixEn
                     Else
                         row("Row") = (n + 1).ToString & " - سایر"
-                        row("Amount") = extraTotal.ToString("n0") & KioskModule.c8d0f3bf7d9510d8b89fd64604bbd89c4
+                        row("Amount") = extraTotal.ToString("n0") & KioskModule.CurrencySuffixFa
                     End If
                     .Rows.Add(row)
                 End If
@@ -282,9 +282,9 @@ Partial Module KioskModule
     Public ErrorStyle As MsgBoxStyle
     Public c2365ce7a35342e3934ec4f170c5176bb As Integer
     Public c261c1b32e895c552e7751329f5bb88ad As Integer
-    Public cc4f0ea5646995bdadf869a15c5da56e4 As Integer
-    Public c8d0f3bf7d9510d8b89fd64604bbd89c4 As String
-    Public cd8b5399fc36a8e3931e25672c998d9cb As String
+    Public AmountDivisor As Integer
+    Public CurrencySuffixFa As String
+    Public CurrencySuffixEn As String
 
 End Module
 End Namespace

@@ -8,14 +8,14 @@ Partial Module KioskModule
     ''' user online, and the phrases its footer's $1 to $4 draw one of at random.
     ''' </summary>
     Public Structure ReceiptGood
-        Public c133317b455a3326a633f9fbf9cc4ff6f As String
+        Public GroupTitle As String
         Public c60025bbf1f8b47ddee8dc101872bcb69 As Boolean
-        Public c26182b2696c9d19c428a36b2868037fb As String
+        Public PrintLocation As String
     End Structure
 
-    Public cc4f17f14c42039c100eca754f27a684e As ReceiptGood() = New ReceiptGood() {}
-    Public caca7d146fc9bcd41f6ed88574fe9099c As ReceiptGood()() = New ReceiptGood()() {}
-    Public c033ad1fa7c4d5a55818efa142e862921 As New List(Of ReceiptGood)
+    Public ReceiptGroups As ReceiptGood() = New ReceiptGood() {}
+    Public ReceiptGroupGoods As ReceiptGood()() = New ReceiptGood()() {}
+    Public UngroupedGoods As New List(Of ReceiptGood)
 
     Public Structure PrinterPlace
         Public RecordId As Integer
@@ -29,23 +29,23 @@ Partial Module KioskModule
 
     Public Structure ReceiptPack
         Public DisplayName As String
-        Public c7b6eed5c3cf2b4db0b95c5b84a7ba21a As Integer
-        Public c15827d54727e475b0b444a1a564e8822 As Integer
+        Public PackKey As Integer
+        Public PackServiceType As Integer
         Public cbee744766510d79e45cb4c1468e5bfbd As Boolean
-        Public cd6bb8c855b0f8c4745900858d20a6f3a As Boolean
-        Public ce7c1a56ae2032979dcec36300ca2cd8c As String
+        Public IsSpecial As Boolean
+        Public PackLabel As String
     End Structure
 
-    Public cd6c8744fde83235edc64df40b640bc91 As New List(Of ReceiptPack)
-    Public ca768c510963d010b25fbad8baf0ce6e0 As New List(Of ReceiptPack)
+    Public OrderPackages As New List(Of ReceiptPack)
+    Public PackKinds As New List(Of ReceiptPack)
     Public OrderSavvalForList As ReceiptPack
 
-    Public c43940364f457c1c52da3c74e76c3b718 As UserRecord
+    Public OnlineUser As UserRecord
 
     Public InvoicePhrases As FooterPhrase() = New FooterPhrase() {}
-    Public c3ad61c6a987543117f21119826da7987 As New List(Of FooterPhrase)
-    Public ceded355e6fc32a357532ae627610c77a As New List(Of FooterPhrase)
-    Public c5817ee6385146134cb87ae8a44e0d119 As New List(Of FooterPhrase)
+    Public InvoicePhrases2 As New List(Of FooterPhrase)
+    Public InvoicePhrases3 As New List(Of FooterPhrase)
+    Public InvoicePhrases4 As New List(Of FooterPhrase)
     Private ReadOnly r As New Random()
 
     ''' <summary>

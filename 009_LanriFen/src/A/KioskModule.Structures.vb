@@ -24,7 +24,7 @@ Partial Module KioskModule
         ''' member.
         ''' </summary>
         Public cb711688be4532dce1d85d003c83a4a26 As c4a9689747aa5222218d75f8037eeec08
-        Public c26182b2696c9d19c428a36b2868037fb As Byte()
+        Public PrintLocation As Byte()
         Public c0f45039e29b29054a4284d6a6d081353 As String
         Public c25358ad084e3598e13f395007a09365d As Boolean
         Public ca07a2ed1642fdc31a21a8e32cfd9f42b As Boolean
@@ -117,7 +117,7 @@ Partial Module KioskModule
         Public cdc4819916ee3c27ade36bccee61a0bf9 As BasketLine()
         Public c2e563748edeba61f1e386f9d39262ada As Boolean
         Public c3d7602fe8d2ee6ebc56a4bdd32acbcf6 As Int32
-        Public c794ecfde357524049edca5dbd0784386 As Int32
+        Public PrintWaitingCount As Int32
     End Structure
 #End Region
 #Region "W"
@@ -137,25 +137,25 @@ Partial Module KioskModule
         Public c44f699fc82d4c3bf9e46bc152791b0a5 As Boolean
         Public c51ba0567fb7b40bcc98474ca2b673059 As Boolean
         Public c41186f4ed5bbd5ed5e24636d80e9d9e2 As Boolean
-        Public c0f40bc8651bea183ec3dfadd6f998990 As Boolean
-        Public c143f4021ecb0ae2ea1e0bc44af5bc7fb As Boolean
-        Public c81791a64212cbb8d85188d87dd772a53 As Boolean
+        Public PrintWaitTime As Boolean
+        Public PrintOnlineUser As Boolean
+        Public QuickOrder As Boolean
         Public c0f98aaaea3002f1f2ee7318fbdb9ba38 As Boolean
         Public c7c940073e4b4921da614d148729d86dd As Boolean
         Public c4fd33df4b6d185bbc5928681ffd51960 As Boolean
-        Public c3ac0a430a221bc3b7a6a190fa953a3db As Boolean
-        Public c2df5f21065b58eee6dce32bc3e7cadf3 As Boolean
-        Public cac118f5ea5839406998d208db1109d92 As Boolean
+        Public PrintPlaceName As Boolean
+        Public PrintPackCount As Boolean
+        Public FillHeaderRect As Boolean
         Public c8a3076feb645681d904c6b80d3ba5eb6 As Boolean
-        Public c794ecfde357524049edca5dbd0784386 As Boolean
-        Public c3d6b6939fcab9fd5af792da791980c6e As Boolean
+        Public PrintWaitingCount As Boolean
+        Public PrintGuestNumber As Boolean
         Public c119c3b5a0d85b021274eb7c7d6fa5bcb As Boolean
-        Public c000946922e9f70c7497bc053991938e3 As Boolean
+        Public PrintReadyOnly As Boolean
         Public ca6feb612d860b5b5adb636a7292fcb06 As Boolean
         Public c90fef180d3a9d64a8e24a7c8571b316e As Boolean
         Public cb2ece5345d2e0aa13f27e428b12d5498 As Boolean
         Public cf5416955dd7093985403490f135e4cf6 As Boolean
-        Public c4ccb412e6ff51c892d421fe46354a363 As Boolean
+        Public PrintGoodsTotal As Boolean
     End Structure
 #End Region
 #Region "Y"
@@ -191,26 +191,26 @@ Partial Module KioskModule
 #Region "AA"
     Public Structure DateRecord
         Public c32b4d87cc5d6cc0da410e96f02abfe8b As String
-        Public cc01022f96f2ad7c807a908bc6ec32818 As String
-        Public c391e70900f193110bf4c06f35d399b77 As String
+        Public MonthText As String
+        Public DayText As String
         ''' <summary>
         ''' UInt16 holds only 0 to 65535. Assigning a larger or negative Integer through CUShort
         ''' throws OverflowException.
         ''' </summary>
-        Public c39dedf040eac63063c02635bb7f9b39e As UInt16
-        Public c63ce4050ac02b41459eebfa7abae6083 As String
-        Public c9dec410db335ee5414a077a26c8f55c5 As String
-        Public cfc001920445c32c5e66f1013ad9f6b42 As String
-        Public c24795578a417acffd95ec65436a70c5e As String
-        Public c0e6547cf9ebb090de2cdc62d737e9d31 As String
-        Public c6f59fc199a659494b63ddfc6c869aca2 As String
-        Public c54823bc66b10ed862f01e2da9794fbce As String
+        Public WeekdayIndex As UInt16
+        Public DayOfMonth As String
+        Public ShortDate As String
+        Public InvariantDayNameText As String
+        Public DayName As String
+        Public MonthTitle As String
+        Public DayNumberText As String
+        Public ClockText As String
         Public cab02e990cb60bddc2a11fdda9e4b896e As String
         ''' <summary>
         ''' An unassigned value is DateTime.MinValue, not Nothing. Comparing against Nothing
         ''' therefore does not detect that it was never set.
         ''' </summary>
-        Public c42e860c41f352a690c53e0b70c0c3c9f As DateTime
+        Public FullDateTime As DateTime
         Public cab99259936a7bd0b45a5887736ff42b2 As String
         Public ce8f11eb15926cbe9a9908f60b8d57ddd As String
         Public cc2a61c9590785ca45282c9994b0053b8 As Int32
@@ -219,7 +219,7 @@ Partial Module KioskModule
 #Region "AB"
     Public Structure UserRecord
         Public RecordId As Int32
-        Public c2273dd812537c446c0f58d8c11d0df3a As String
+        Public UserName As String
         Public ce3d9cd8f57e4719ae6fe3746a9fa6085 As String
     End Structure
 #End Region
@@ -358,8 +358,8 @@ Partial Module KioskModule
     Public Structure FooterPhrase
         Public RecordId As Int32
         Public DisplayName As String
-        Public cb97d842d98c72030e0bf6aeb15ff9738 As String
-        Public cf28dbbd64cbd0ee64bf214cd515e47bf As String
+        Public PhraseText As String
+        Public PhraseSource As String
     End Structure
 #End Region
 #Region "AH"
@@ -441,7 +441,7 @@ Partial Module KioskModule
     Public Structure ce829395ea1a53fd4a864f975d876855a
         Public RecordId As Int32
         Public DisplayName As String
-        Public ce7c1a56ae2032979dcec36300ca2cd8c As String
+        Public PackLabel As String
         Public IsActive As Boolean
     End Structure
 #End Region
@@ -456,15 +456,15 @@ Partial Module KioskModule
         ''' reach the original. The array fields below are shared references instead.
         ''' </summary>
         Public ca78b135229b03c014a89f09d6f42ac7c As DateRecord
-        Public c49a637bef79c9a6c00e3f5a2a158395f As BasketLine()
-        Public cd1306f6556da0dc516b21541f6fd4138 As Int32
-        Public c2551cd685322109d5d01d3352fa954da As OrderKindFlags()
-        Public c1a0dbaa33aae9282e55fdebdce66ff48 As Int32
+        Public receiptLines As BasketLine()
+        Public orderType As Int32
+        Public orderKinds As OrderKindFlags()
+        Public serviceType As Int32
         Public c791cdca6f92f18bad1ef567d1fe4d4a6 As Int32
-        Public c9b72afeab81f97a2838ff636870404d3 As String
-        Public c931e8119cc62ef859035cf5099a6bf62 As Boolean
+        Public orderText As String
+        Public isMultiPortion As Boolean
         Public c3a0f61099ab732d4babc4309d272f492 As Int32
-        Public cf47509ac0ec5eae9db40563d8d5951b4 As Boolean
+        Public isReception As Boolean
     End Structure
 #End Region
 #Region "AO"

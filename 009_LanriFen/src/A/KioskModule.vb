@@ -80,7 +80,7 @@ Partial Module KioskModule
     ''' byte leaves the code as it was but still sets the flag and disposes the interface. Empty
     ''' data throws and is logged under 420.
     ''' </summary>
-    Private Sub cc4d5c8d81f768efa63abfe499f085cc2(ByVal source As String, ByVal count As Integer, ByVal data As Byte())
+    Private Sub OnPrinterReply(ByVal source As String, ByVal count As Integer, ByVal data As Byte())
         Try
             If data(0) = &H0 Then
                 ShopSettings.PrinterStatusCode = 3
@@ -108,7 +108,7 @@ Partial Module KioskModule
             LogError(ex, False)
         End Try
     End Sub
-    Public Function cb22006fd103ed15e8aedc279852f281f() As Object
+    Public Function QueryPaperStatus() As Object
         Try
             PrinterConnection = New LanriFen.EthernetInterface(ShopSettings.PrinterAddress, ShopSettings.PrinterPort)
             If PrinterConnection.Run() Then
@@ -129,7 +129,7 @@ Partial Module KioskModule
             Return False
         End Try
     End Function
-    Public Function c5877561f411088e8be23a5a024ccda92() As Object
+    Public Function QueryOfflineStatus() As Object
         Try
             PrinterConnection = New LanriFen.EthernetInterface(ShopSettings.PrinterAddress, ShopSettings.PrinterPort)
             If PrinterConnection.Run() Then

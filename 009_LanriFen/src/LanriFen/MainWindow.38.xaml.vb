@@ -140,7 +140,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                     Info.TransactionNumber = TransactionNumber
                 End If
                 ' MonthNames is zero-based and Month is 1 to 12.
-                Info.MonthName = KioskModule.c5d9298fd40d021d98e2d2e6b9efb450a(Info.Month - 1)
+                Info.MonthName = KioskModule.PersianMonthName(Info.Month - 1)
                 Info.OrderCode = OrderDate & SellId.ToString("")
                 Dim thePersianCalendar As New PersianCalendar()
                 ' The parts are read as a Persian calendar date. A day or month outside that
@@ -148,7 +148,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                 Dim theDate As New Date(CInt(Info.Year), CInt(Info.Month), CInt(Info.Day), thePersianCalendar)
                 ' GetDayOfWeek gives Sunday=0 through Saturday=6. Adding 1 mod 7 makes Saturday
                 ' index 0 and Sunday index 1 in DayNames.
-                Info.DayName = KioskModule.cc4f573efb8fb15f8bf06af0083d70042((thePersianCalendar.GetDayOfWeek(theDate) + 1) Mod 7)
+                Info.DayName = KioskModule.PersianDayName((thePersianCalendar.GetDayOfWeek(theDate) + 1) Mod 7)
                 thelogstr &= DateTime.Now.TimeOfDay.ToString
 
                 Dim TransactionInfo As TransactionData

@@ -105,12 +105,12 @@ Partial Public Class MainWindow
     Private Function getServerInfo() As Globals.ServerInfo
         Dim today As KioskModule.DateRecord = KioskData.ReadServerDate()
         Return New Globals.ServerInfo With {
-            .ServerShortDate = today.c9dec410db335ee5414a077a26c8f55c5,
-            .ServerDateTime = today.c42e860c41f352a690c53e0b70c0c3c9f,
-            .ServerTime = today.c54823bc66b10ed862f01e2da9794fbce,
-            .ServerTDay = today.c24795578a417acffd95ec65436a70c5e,
-            .ServerLongdate = today.c6f59fc199a659494b63ddfc6c869aca2 & " " & today.c0e6547cf9ebb090de2cdc62d737e9d31 & " " & today.c32b4d87cc5d6cc0da410e96f02abfe8b,
-            .SDate = today.c9dec410db335ee5414a077a26c8f55c5}
+            .ServerShortDate = today.ShortDate,
+            .ServerDateTime = today.FullDateTime,
+            .ServerTime = today.ClockText,
+            .ServerTDay = today.DayName,
+            .ServerLongdate = today.DayNumberText & " " & today.MonthTitle & " " & today.c32b4d87cc5d6cc0da410e96f02abfe8b,
+            .SDate = today.ShortDate}
     End Function
 
     ''' <summary>
