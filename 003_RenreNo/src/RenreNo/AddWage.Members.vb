@@ -10,7 +10,7 @@ Partial Public Class AddWage
     Inherits System.Windows.Forms.Form
 
 #Region "The month's contract and state"
-    ''' <summary>The contract in force in the chosen month (AddWage.7's Contract) under the names the other files read it by.</summary>
+    ''' <summary>The contract in force in the chosen month (AddWage.OfficialPrintAndHours.vb's Contract) under the names the other files read it by.</summary>
     Private Property ContractOnMonth As MenuPayroll.Contract
         Get
             Return Contract
