@@ -3,12 +3,12 @@ Imports System.Data.SqlClient
 Namespace A
 Partial Class KioskData
 
-    Public Shared cd63e1e7f610604c8521c90b01e6081c4 As ce7a0d92397a9c97b481a47fe357fcff9()
+    Public Shared Paraxters As ParaxterRecord()
     Private Shared c310e3e64538d2fdafeb387a0968a040d As Object
 
-    Public Delegate Sub c31752c9144335208a9377b40246316db(_Ro As DataRow)
+    Public Delegate Sub RowHandler(_Ro As DataRow)
 
-    Public Structure ce7a0d92397a9c97b481a47fe357fcff9
+    Public Structure ParaxterRecord
         Public RecordId As Integer
         Public DisplayName As String
         Public IsActive As Boolean
@@ -119,8 +119,8 @@ Partial Class KioskData
 #End Region
 
 #Region "Load Paraxter Json"
-    Public Shared Sub c5558b7949cb74dcd25085cc71da67a57(customerId As Integer)
-        cd63e1e7f610604c8521c90b01e6081c4 = Nothing
+    Public Shared Sub LoadParaxters(customerId As Integer)
+        Paraxters = Nothing
         Dim strParaxter As String
         If customerId = 0 Then
             strParaxter = StringTable.GetString(32604)
@@ -128,15 +128,15 @@ Partial Class KioskData
             strParaxter = StringTable.GetString(32647) & customerId
         End If
         Dim odt As DataTable = RunQuery(StringTable.GetString(32676) & strParaxter, True, 30)
-        KioskModule.ShopSettings.ceda577d7955252eb4dc25fe6e591fc24 = False
+        KioskModule.ShopSettings.HasParaxters = False
         If odt IsNot Nothing AndAlso odt.Rows.Count > 0 Then
-            KioskModule.ShopSettings.ceda577d7955252eb4dc25fe6e591fc24 = True
+            KioskModule.ShopSettings.HasParaxters = True
 
-            Dim _ListOf As New List(Of ce7a0d92397a9c97b481a47fe357fcff9)
-            ReDim cd63e1e7f610604c8521c90b01e6081c4(odt.Rows.Count - 1)
+            Dim _ListOf As New List(Of ParaxterRecord)
+            ReDim Paraxters(odt.Rows.Count - 1)
 
             For Each _Row As DataRow In odt.Rows
-                Dim n As New ce7a0d92397a9c97b481a47fe357fcff9
+                Dim n As New ParaxterRecord
                 n.RecordId = CInt(_Row(StringTable.GetString(16824)))
                 If Not (_Row(StringTable.GetString(2259)) Is DBNull.Value) Then n.DisplayName = CStr(_Row(StringTable.GetString(2259)))
                 If Not (_Row(StringTable.GetString(16839)) Is DBNull.Value) Then n.IsActive = CBool(_Row(StringTable.GetString(16839)))
@@ -149,14 +149,14 @@ Partial Class KioskData
 
                 _ListOf.Add(n)
             Next
-            cd63e1e7f610604c8521c90b01e6081c4 = _ListOf.ToArray
+            Paraxters = _ListOf.ToArray
         End If
 
     End Sub
 
 #End Region
 
-    Public Shared Function c175a07b316919f017efe0ae76c8fbed9(typeId As Integer _
+    Public Shared Function SaveOrderTransaction(typeId As Integer _
                                          , platformId As Integer _
                                          , amount As Decimal _
                                          , referenceId As Guid _

@@ -5,7 +5,7 @@ Namespace A
 
     Partial Class KioskData
 
-        Private Shared cb5199c749ed7def61fa83684223b7cdb As c31752c9144335208a9377b40246316db
+        Private Shared OpenFailedHandler As RowHandler
 
         ''' <summary>
         ''' Builds the date record from the latest database row. It returns Nothing if the query
@@ -179,7 +179,7 @@ Namespace A
         ''' This is an instance member, unlike the rest, and runs a stored procedure. It returns the
         ''' first column of the first row, or Nothing on failure.
         ''' </summary>
-        Public Function ce26e7e2448ad7532a79b3a85aa8d60f7() As Object
+        Public Function RunProcedure() As Object
             Try
                 Dim table As New DataTable
                 Dim connection As New SqlConnection(ConnectionString)
@@ -198,7 +198,7 @@ Namespace A
                         ' Runs only when the delegate is assigned. Execution then continues, and
                         ' Fill opens a closed connection itself, so the procedure is still
                         ' attempted.
-                        cb5199c749ed7def61fa83684223b7cdb?.Invoke(Nothing)
+                        OpenFailedHandler?.Invoke(Nothing)
                     End Try
                     command.Parameters.Clear()
                     ' Gives the procedure 60 seconds, compared with the 30 second default.
@@ -270,7 +270,7 @@ Namespace A
         ''' Returns True once the update command has run, and False on any failure. The catch also
         ''' sets the message style fields.
         ''' </summary>
-        Public Shared Function c2d8075365894a13657123d8064569fda(recordId As Integer, imageBytes() As Byte, Optional saveToDisk As Boolean = False) As Object
+        Public Shared Function SaveGoodImage(recordId As Integer, imageBytes() As Byte, Optional saveToDisk As Boolean = False) As Object
             Try
                 Dim connection As New SqlConnection(ConnectionString)
                 Using connection

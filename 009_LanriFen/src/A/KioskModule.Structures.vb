@@ -308,7 +308,7 @@ Partial Module KioskModule
         Public c8eefb6a46f42eb3c5e32cde2835c8182 As Boolean
         Public c910f2c4363982f24d1541fc3784eddd7 As Boolean
         Public cafe5faf5becf051ec371ee325a6e850f As Boolean
-        Public ceda577d7955252eb4dc25fe6e591fc24 As Boolean
+        Public HasParaxters As Boolean
         Public VoiceGender As Int32
         Public TaxRate As Decimal
         Public c2d5ff49da6050d20c077a5d5df4ef86b As Boolean

@@ -9,13 +9,13 @@ Namespace LanriFen
 Partial Public Class MainWindow
     Inherits System.Windows.Window
 
-    Private c0ea4841fd258cf8653505d88d1b15884 As Boolean
-    Private c46a7c1ee68a89195de81370542b69b69 As Canvas
-    Private c3c6363ef76c0a94b6dc5e06bde49a413 As Image
-    Private c318dcc7d6e080c6a82fda97b04f88985 As Image
-    Private c104aa6521c6b4c02f09d167dc9b41052 As Image
-    Private c795aa890c3a6fc263caab4f0ceaab5e2 As String
-    Private cdbb5d99ab45cf9b931ce7f9ce2de1e36 As TextBox
+    Private OverlayShown As Boolean
+    Private OverlayCanvas As Canvas
+    Private OverlayHeaderImage As Image
+    Private OverlayRetryImage As Image
+    Private OverlayDeliveryImage As Image
+    Private TicketNumberText As String
+    Private TicketNumberBox As TextBox
 
     ''' <summary>
     ''' Builds the ticket-number overlay. The old overlay is removed from MainCanvas and replaced,
@@ -30,18 +30,18 @@ Partial Public Class MainWindow
 
             ' Invoke is synchronous, so both delegates have run at Background priority before the
             ' old overlay is removed below.
-            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf c9b6e0d1763c79cd133ec3c067ac43285), A.PanelSteps.cf9494f727e8e99d4cc407fc70558cde0.cd7b9099588171315e1b5512c72c885b6)
-            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf cffebde3b49d08df1b86ff5f86328185e), A.PanelSteps.c026346cc774183bb33fb9ecbb023db7a.cf314833a593614bdc2c72814233bb3f7)
-            Me.MainCanvas.Children.Remove(Me.c46a7c1ee68a89195de81370542b69b69)
-            Me.c46a7c1ee68a89195de81370542b69b69 = New Canvas
-            Me.c46a7c1ee68a89195de81370542b69b69.VerticalAlignment = Windows.VerticalAlignment.Top
-            Me.c46a7c1ee68a89195de81370542b69b69.HorizontalAlignment = Windows.HorizontalAlignment.Left
-            Me.c46a7c1ee68a89195de81370542b69b69.Margin = New Thickness(location.X, location.Y, 0, 0)
+            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.PanelStep(AddressOf HideHintBeforeTicket), A.PanelSteps.PanelCloseState.cd7b9099588171315e1b5512c72c885b6)
+            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.PanelStep(AddressOf PlayTicketPrompt), A.PanelSteps.PanelKind.cf314833a593614bdc2c72814233bb3f7)
+            Me.MainCanvas.Children.Remove(Me.OverlayCanvas)
+            Me.OverlayCanvas = New Canvas
+            Me.OverlayCanvas.VerticalAlignment = Windows.VerticalAlignment.Top
+            Me.OverlayCanvas.HorizontalAlignment = Windows.HorizontalAlignment.Left
+            Me.OverlayCanvas.Margin = New Thickness(location.X, location.Y, 0, 0)
             ' Both overlay builders set this flag before adding their canvas.
-            Me.c0ea4841fd258cf8653505d88d1b15884 = True
-            Me.MainCanvas.Children.Add(Me.c46a7c1ee68a89195de81370542b69b69)
+            Me.OverlayShown = True
+            Me.MainCanvas.Children.Add(Me.OverlayCanvas)
             ' Z index 5 keeps the overlay above MainCanvas children that have a lower z index.
-            Canvas.SetZIndex(Me.c46a7c1ee68a89195de81370542b69b69, 5)
+            Canvas.SetZIndex(Me.OverlayCanvas, 5)
 
 
             Dim img As Image
@@ -55,10 +55,10 @@ Partial Public Class MainWindow
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             img.Margin = New Thickness(-5, -2, 0, 0)
-            Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
             ' Only this image reference is replaced here. The other two image fields keep whatever
             ' ShowErrorMessage last stored.
-            c3c6363ef76c0a94b6dc5e06bde49a413 = img
+            OverlayHeaderImage = img
 
             img = New Image
             img.Name = "error"
@@ -68,7 +68,7 @@ Partial Public Class MainWindow
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             img.Margin = New Thickness(-5, unitHeight * 2, 0, 0)
-            Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
 
             img = New Image
             bitmap = New BitmapImage
@@ -77,7 +77,7 @@ Partial Public Class MainWindow
             img.Height = unitHeight
             img.Source = bitmap
             img.Margin = New Thickness(0, unitHeight * 5, 0, 0)
-            Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
 
             img = New Image
             bitmap = New BitmapImage
@@ -86,7 +86,7 @@ Partial Public Class MainWindow
             img.Height = unitHeight
             img.Source = bitmap
             img.Margin = New Thickness(unitWidth * 2, unitHeight, 0, 0)
-            Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
 
             ' These four arrays are parallel and must all have twelve entries. Indexes 0 and 11
             ' carry the same tag, so their handlers cannot tell the two cells apart by tag.
@@ -112,7 +112,7 @@ Partial Public Class MainWindow
                 ' rectangle's interior receive touch and mouse hits.
                 Dim buttonBrush As SolidColorBrush = New SolidColorBrush(System.Windows.Media.Color.FromArgb(50, 100, 100, 100))
                 buttonRect.Fill = buttonBrush
-                Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(buttonRect)
+                Me.OverlayCanvas.Children.Add(buttonRect)
 
                 ' Each cell gets either a touch handler or a mouse handler, never both, depending
                 ' on this flag.
@@ -124,36 +124,36 @@ Partial Public Class MainWindow
             Next
 
             ' The text box is added after the rectangles, so it sits on top of them.
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36 = New TextBox
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Width = unitWidth * 2
+            Me.TicketNumberBox = New TextBox
+            Me.TicketNumberBox.Width = unitWidth * 2
             ' The box is 64 scaled units tall, slightly more than one 61-unit row.
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Height = 64 * ScreenScale.HeightRatio
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Background = System.Windows.Media.Brushes.Transparent
+            Me.TicketNumberBox.Height = 64 * ScreenScale.HeightRatio
+            Me.TicketNumberBox.Background = System.Windows.Media.Brushes.Transparent
             If A.KioskModule.ShopSettings.LanguageSetting = A.KioskModule.LanguageCode.En Then
                 ' Both language branches use the same margin. Only the font family and size
                 ' differ.
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Margin = New Thickness(0, unitHeight, 0, 0)
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontFamily = New System.Windows.Media.FontFamily(A.KioskModule.ShopSettings.FontName)
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontSize = 42 * ScreenScale.HeightRatio
+                Me.TicketNumberBox.Margin = New Thickness(0, unitHeight, 0, 0)
+                Me.TicketNumberBox.FontFamily = New System.Windows.Media.FontFamily(A.KioskModule.ShopSettings.FontName)
+                Me.TicketNumberBox.FontSize = 42 * ScreenScale.HeightRatio
             Else
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Margin = New Thickness(0, unitHeight, 0, 0)
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontFamily = New System.Windows.Media.FontFamily("Bahij2")
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.FontSize = 44 * ScreenScale.HeightRatio
+                Me.TicketNumberBox.Margin = New Thickness(0, unitHeight, 0, 0)
+                Me.TicketNumberBox.FontFamily = New System.Windows.Media.FontFamily("Bahij2")
+                Me.TicketNumberBox.FontSize = 44 * ScreenScale.HeightRatio
             End If
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.BorderThickness = New Thickness(0)
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.VerticalAlignment = Windows.VerticalAlignment.Top
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.HorizontalAlignment = Windows.HorizontalAlignment.Left
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.TextAlignment = Windows.TextAlignment.Center
+            Me.TicketNumberBox.BorderThickness = New Thickness(0)
+            Me.TicketNumberBox.VerticalAlignment = Windows.VerticalAlignment.Top
+            Me.TicketNumberBox.HorizontalAlignment = Windows.HorizontalAlignment.Left
+            Me.TicketNumberBox.TextAlignment = Windows.TextAlignment.Center
             ' Hit testing is off so touches and clicks pass through to the rectangles underneath.
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.IsHitTestVisible = False
+            Me.TicketNumberBox.IsHitTestVisible = False
             ' MaxLength limits only typed input. The four-character placeholder below is assigned
             ' in code and is not cut.
-            Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.MaxLength = 3
-            Me.c795aa890c3a6fc263caab4f0ceaab5e2 = ""
-            Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36)
+            Me.TicketNumberBox.MaxLength = 3
+            Me.TicketNumberText = ""
+            Me.OverlayCanvas.Children.Add(Me.TicketNumberBox)
             ' A new TextBox starts with empty text, so this placeholder is always set.
-            If Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Text = "" Then
-                Me.cdbb5d99ab45cf9b931ce7f9ce2de1e36.Text = "0000"
+            If Me.TicketNumberBox.Text = "" Then
+                Me.TicketNumberBox.Text = "0000"
             End If
         Catch ex As Exception
             ' The exception goes to the shared handler tagged with this method's name. Any parts
@@ -174,20 +174,20 @@ Partial Public Class MainWindow
             Dim img As Image
             Dim bitmap As BitmapImage
 
-            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf ca713cf3810e980e956e1b8967e08a833), A.PanelSteps.cf9494f727e8e99d4cc407fc70558cde0.cd7b9099588171315e1b5512c72c885b6)
+            Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.PanelStep(AddressOf HideHintBeforeError), A.PanelSteps.PanelCloseState.cd7b9099588171315e1b5512c72c885b6)
             If errorType = 1 Then
-                Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf cd7649d7b356ff355b67c88a8b4a6fa38), A.PanelSteps.c026346cc774183bb33fb9ecbb023db7a.cf314833a593614bdc2c72814233bb3f7)
+                Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.PanelStep(AddressOf PlayErrorPrompt), A.PanelSteps.PanelKind.cf314833a593614bdc2c72814233bb3f7)
             Else
-                Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.cf9f9858507a32638e2c3a6f647beccbe(AddressOf c241d00dbac8f91f36c57b8a0d8da2313), A.PanelSteps.c026346cc774183bb33fb9ecbb023db7a.c3adac5a9430d66215ec502a4202b65a8)
+                Me.MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New A.PanelSteps.PanelStep(AddressOf PlayGenderedErrorPrompt), A.PanelSteps.PanelKind.c3adac5a9430d66215ec502a4202b65a8)
             End If
-            Me.MainCanvas.Children.Remove(Me.c46a7c1ee68a89195de81370542b69b69)
-            Me.c46a7c1ee68a89195de81370542b69b69 = New Canvas
-            Me.c46a7c1ee68a89195de81370542b69b69.VerticalAlignment = Windows.VerticalAlignment.Top
-            Me.c46a7c1ee68a89195de81370542b69b69.HorizontalAlignment = Windows.HorizontalAlignment.Left
-            Me.c46a7c1ee68a89195de81370542b69b69.Margin = New Thickness(location.X, location.Y, 0, 0)
-            Me.c0ea4841fd258cf8653505d88d1b15884 = True
-            Me.MainCanvas.Children.Add(Me.c46a7c1ee68a89195de81370542b69b69)
-            Canvas.SetZIndex(Me.c46a7c1ee68a89195de81370542b69b69, 5)
+            Me.MainCanvas.Children.Remove(Me.OverlayCanvas)
+            Me.OverlayCanvas = New Canvas
+            Me.OverlayCanvas.VerticalAlignment = Windows.VerticalAlignment.Top
+            Me.OverlayCanvas.HorizontalAlignment = Windows.HorizontalAlignment.Left
+            Me.OverlayCanvas.Margin = New Thickness(location.X, location.Y, 0, 0)
+            Me.OverlayShown = True
+            Me.MainCanvas.Children.Add(Me.OverlayCanvas)
+            Canvas.SetZIndex(Me.OverlayCanvas, 5)
 
 
             img = New Image
@@ -208,11 +208,11 @@ Partial Public Class MainWindow
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             img.Margin = New Thickness(0, 53 * ScreenScale.HeightRatio, 0, 0)
-            Dim headerIndex = Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
+            Dim headerIndex = Me.OverlayCanvas.Children.Add(img)
             ' The header and the retry image start hidden. The close, Class1 and again images are
             ' visible from the start.
             img.Visibility = Windows.Visibility.Hidden
-            c3c6363ef76c0a94b6dc5e06bde49a413 = img
+            OverlayHeaderImage = img
 
             img = New Image
             img.Name = "error"
@@ -224,8 +224,8 @@ Partial Public Class MainWindow
             ' Offsets are design pixels multiplied by the horizontal or vertical scale factor.
             img.Margin = New Thickness(41 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
             img.Visibility = Windows.Visibility.Hidden
-            Dim repeatIndex = Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
-            c318dcc7d6e080c6a82fda97b04f88985 = img
+            Dim repeatIndex = Me.OverlayCanvas.Children.Add(img)
+            OverlayRetryImage = img
             ' Only the retry image and the again image receive input handlers here. The close
             ' image gets none.
             If errorType = 1 Then
@@ -249,7 +249,7 @@ Partial Public Class MainWindow
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             img.Margin = New Thickness(132 * ScreenScale.WidthRatio, 0, 0, 0)
-            Dim closeIndex = Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
+            Dim closeIndex = Me.OverlayCanvas.Children.Add(img)
 
             img = New Image
             bitmap = New BitmapImage
@@ -258,8 +258,8 @@ Partial Public Class MainWindow
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             img.Margin = New Thickness(174 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
-            Dim deliveryIndex = Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
-            Me.c104aa6521c6b4c02f09d167dc9b41052 = img
+            Dim deliveryIndex = Me.OverlayCanvas.Children.Add(img)
+            Me.OverlayDeliveryImage = img
 
             img = New Image
             img.Name = "button"
@@ -271,7 +271,7 @@ Partial Public Class MainWindow
             ' The again image sits one unit left of the Class1 image. Because it is added later,
             ' it is drawn on top of it.
             img.Margin = New Thickness(173 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
-            Me.c46a7c1ee68a89195de81370542b69b69.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
             If errorType = 1 Then
                 If IsTouchScreen Then
                     AddHandler img.TouchDown, AddressOf bt

@@ -9,10 +9,10 @@ Namespace LanriFen
 Partial Public Class MainWindow
     Inherits Window
 
-    Dim c09b47cb9d9f34261a569b06a0168f89a As New Canvas
-    Dim cb89deef9b2729570570e020b44e4f29f As Canvas
-    Dim c632acd5524240720760fa2352e4407d9 As Boolean
-    Dim c739bd7cae1d53a3e6a3fde7b2fb65d6d As Boolean
+    Dim AnimatedPanel As New Canvas
+    Dim AnimatedPanelChild As Canvas
+    Dim AnimatedPanelChildShown As Boolean
+    Dim AnimatedPanelShown As Boolean
 
     ''<summary>
     ''Show Final Result
@@ -39,8 +39,8 @@ Partial Public Class MainWindow
     Sub CustomAnimation(ByVal _AnimObj As Object, ByVal _X As Int32, ByVal _Y As Int32, ByVal _RepeatationNumber As Int32, ByVal _From As Int32, ByVal _To As Int32, ByVal _Duration As Double, ByVal _Property As DependencyProperty, ByVal _AutoReverse As Boolean, Optional ByVal _ease As BackEase = Nothing, Optional ByVal _BeginTime As Decimal = 0, Optional ByVal _ZIndex As Integer = -1, Optional ByVal _InitialOpacity As Double = -1, Optional ByVal SetTarget As Boolean = True)
         Try
             ' This flag stays True until the completion handler removes this canvas.
-            If _AnimObj.Name = c09b47cb9d9f34261a569b06a0168f89a.Name Then
-                c739bd7cae1d53a3e6a3fde7b2fb65d6d = True
+            If _AnimObj.Name = AnimatedPanel.Name Then
+                AnimatedPanelShown = True
             End If
             ' Custom_DA is WithEvents, so assigning a new animation moves the Completed handler to
             ' it. An earlier animation still running will not reach Custom_DA_Completed.
@@ -93,17 +93,17 @@ Partial Public Class MainWindow
                 Dim criteria As String = oDependencyObject.GetValue(FrameworkElement.NameProperty)
                 Select Case criteria
                     Case StringTable.GetString(21137)
-                        c1935b4e86fe68034b6359d7bb2960f8f()
+                        HideHintLayer()
                     Case StringTable.GetString(23279)
-                        c632acd5524240720760fa2352e4407d9 = False
-                        c09b47cb9d9f34261a569b06a0168f89a.Children.Remove(cb89deef9b2729570570e020b44e4f29f)
+                        AnimatedPanelChildShown = False
+                        AnimatedPanel.Children.Remove(AnimatedPanelChild)
                     Case StringTable.GetString(21520)
                         ' The canvas is removed only if its margin ends within 100 of either of
                         ' these values, the same ones used as HintGrid's width and height. The
                         ' flag set in CustomAnimation is cleared only here.
-                        If c09b47cb9d9f34261a569b06a0168f89a.Margin.Left > ScreenWidth - 100 Or c09b47cb9d9f34261a569b06a0168f89a.Margin.Top > ScreenHeight - 100 Then
-                            MainCanvas.Children.Remove(c09b47cb9d9f34261a569b06a0168f89a)
-                            c739bd7cae1d53a3e6a3fde7b2fb65d6d = False
+                        If AnimatedPanel.Margin.Left > ScreenWidth - 100 Or AnimatedPanel.Margin.Top > ScreenHeight - 100 Then
+                            MainCanvas.Children.Remove(AnimatedPanel)
+                            AnimatedPanelShown = False
                         End If
                 End Select
             End If

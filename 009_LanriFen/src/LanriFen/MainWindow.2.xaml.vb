@@ -288,7 +288,7 @@ Partial Public Class MainWindow
                         For z = 0 To allgoodImage.Length - 1
                             ' Goods without an image, whether Nothing or DBNull, are skipped.
                             If (Not allgoodImage(z).GoodImage Is Nothing AndAlso Not allgoodImage(z).GoodImage Is DBNull.Value) Then
-                                If (Not KioskData.c2d8075365894a13657123d8064569fda(allgoodImage(z).GoodCode, allgoodImage(z).GoodImage, False)) Then
+                                If (Not KioskData.SaveGoodImage(allgoodImage(z).GoodCode, allgoodImage(z).GoodImage, False)) Then
                                     MsgBox(KioskModule.ErrorText, MsgBoxStyle.Exclamation, Title)
                                 End If
                             End If

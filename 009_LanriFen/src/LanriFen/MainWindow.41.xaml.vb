@@ -77,7 +77,7 @@ Partial Public Class MainWindow
     ''' The hint's canvas ends its animation: the hint layer is put away, as Hint_DA_Completed
     ''' does for the hint image.
     ''' </summary>
-    Private Sub c1935b4e86fe68034b6359d7bb2960f8f()
+    Private Sub HideHintLayer()
         HintCan.Visibility = Visibility.Hidden
     End Sub
 

@@ -36,23 +36,23 @@ Partial Public Class MainWindow
     ''' Before a panel is built: what the main page has open over it is put away, and the
     ''' panel's prompt is said (the ticket's, an error's).
     ''' </summary>
-    Private Sub c9b6e0d1763c79cd133ec3c067ac43285(ByVal state As Object)
+    Private Sub HideHintBeforeTicket(ByVal state As Object)
         HintCan.Visibility = Visibility.Hidden
     End Sub
 
-    Private Sub ca713cf3810e980e956e1b8967e08a833(ByVal state As Object)
+    Private Sub HideHintBeforeError(ByVal state As Object)
         HintCan.Visibility = Visibility.Hidden
     End Sub
 
-    Private Sub cffebde3b49d08df1b86ff5f86328185e(ByVal state As Object)
+    Private Sub PlayTicketPrompt(ByVal state As Object)
         Sound.PlaySound(Sound.VoiceName.PageLoad)
     End Sub
 
-    Private Sub cd7649d7b356ff355b67c88a8b4a6fa38(ByVal state As Object)
+    Private Sub PlayErrorPrompt(ByVal state As Object)
         Sound.PlaySound(Sound.VoiceName.Error)
     End Sub
 
-    Private Sub c241d00dbac8f91f36c57b8a0d8da2313(ByVal state As Object)
+    Private Sub PlayGenderedErrorPrompt(ByVal state As Object)
         Sound.PlaySound(Sound.VoiceName.Error)
     End Sub
 
@@ -64,8 +64,8 @@ Partial Public Class MainWindow
     End Sub
 
     Private Sub bo(ByVal sender As Object, ByVal e As MouseButtonEventArgs)
-        c795aa890c3a6fc263caab4f0ceaab5e2 = CStr(CType(sender, FrameworkElement).Tag)
-        cdbb5d99ab45cf9b931ce7f9ce2de1e36.Text = c795aa890c3a6fc263caab4f0ceaab5e2
+        TicketNumberText = CStr(CType(sender, FrameworkElement).Tag)
+        TicketNumberBox.Text = TicketNumberText
     End Sub
 
     ''' <summary>
@@ -76,8 +76,8 @@ Partial Public Class MainWindow
     End Sub
 
     Private Sub bq(ByVal sender As Object, ByVal e As MouseButtonEventArgs)
-        MainCanvas.Children.Remove(c46a7c1ee68a89195de81370542b69b69)
-        c0ea4841fd258cf8653505d88d1b15884 = False
+        MainCanvas.Children.Remove(OverlayCanvas)
+        OverlayShown = False
         Dim retryThread As New Thread(AddressOf RetrySaveOrder)
         retryThread.Start(SaadatDarkhast)
     End Sub

@@ -38,7 +38,7 @@ End Class
 
 ''' <summary>
 ''' Keeps the kiosk's orders in its database through the order procedure of the A module
-''' (c175a07b316919f017efe0ae76c8fbed9): a reserve before the payment, the sale after it. Reserve
+''' (SaveOrderTransaction): a reserve before the payment, the sale after it. Reserve
 ''' tells the window the row of each, or Nothing when the database refused.
 ''' </summary>
 Friend NotInheritable Class OrderManager
@@ -87,7 +87,7 @@ Friend NotInheritable Class OrderManager
             Next
             lines.Append("</Order>")
             Dim payType As Integer = If(_Order.PayFaVals.Length > 0, _Order.PayFaVals(0).PayType, 0)
-            Dim saved As DataTable = KioskData.c175a07b316919f017efe0ae76c8fbed9(If(_Reserve, 0, 1), payType, total, _Order.OrderGuid, Guid.Empty, 0, 0, False, lines.ToString(), _Order.PersonelCode)
+            Dim saved As DataTable = KioskData.SaveOrderTransaction(If(_Reserve, 0, 1), payType, total, _Order.OrderGuid, Guid.Empty, 0, 0, False, lines.ToString(), _Order.PersonelCode)
             If saved Is Nothing OrElse saved.Rows.Count = 0 Then Return Nothing
             Dim id As Long = CLng(saved.Rows(0)(0))
             Dim result As New DataTable()
