@@ -113,7 +113,7 @@ Namespace A
 
         ' A ticket's date (Persian year, month, day, names and serial), as StartUp's TCalendar.
         Public Structure c41148d6ff14d4defc473532f5fc0bf7c
-            Public c2939aa244b723c09ae07d7ece6714541, c0b79f07e8178cb7dbbcc56a88a5c29b0, cde63af416994892ba2fad63db986f5e6, c70402292b4238c9c3b7accef20918780, c4e5367f1251ccb2b25e7c17bf895032b, c1db0ad824d733fe226a28c1a43912bbd, c2bb7e8e4eedc32d0dddf454d36950f45 As String
+            Public c2939aa244b723c09ae07d7ece6714541, MonthText, DayText, MonthTitle, DayOfWeekName, DateTimeSerial, SequenceNumber As String
             Public cf06c65870e124e8d55b03a619970d21d As Integer
         End Structure
 

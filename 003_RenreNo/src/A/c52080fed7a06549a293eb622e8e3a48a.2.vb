@@ -473,9 +473,9 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     LanviRa.PrintDGV_En.PrintNumber = factorNumber
                 End If
                 LanviRa.PrintDGV_En.BarcodeNumber = factorNumber
-                LanviRa.PrintDGV_En.PrintDateLock = factorDate.c1db0ad824d733fe226a28c1a43912bbd
+                LanviRa.PrintDGV_En.PrintDateLock = factorDate.DateTimeSerial
 
-                LanviRa.PrintDGV_En.PrintDate = factorDate.c2bb7e8e4eedc32d0dddf454d36950f45
+                LanviRa.PrintDGV_En.PrintDate = factorDate.SequenceNumber
 
                 ' Adding 100 and dropping the first character pads the minutes to two digits, so
                 ' 1407 prints as 14, the separator, then 07. This holds for minute values 0 to 99.

@@ -18,7 +18,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                             If order.c2ab54befd977a9f893f17ef7cbfacdbe.Length > 0 Then
                                 If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then printJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
                                 printJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount
-                                printJob.PrintDate = PosDatabase.TodayPersianDate.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.c70402292b4238c9c3b7accef20918780
+                                printJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
                                 ' This splits the value into its hundreds part and its last two
                                 ' digits. For example, 1435 gives 14 and 35, joined by a separator
                                 ' from the text table.
@@ -147,7 +147,7 @@ Partial Module c52080fed7a06549a293eb622e8e3a48a
                     If groupScopes.Count > 0 Then
                         If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then subtotalJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
                         subtotalJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount
-                        subtotalJob.PrintDate = PosDatabase.TodayPersianDate.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.c70402292b4238c9c3b7accef20918780
+                        subtotalJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
                         subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
                         subtotalJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
                         subtotalJob.FastPrint = PosDatabase.UseFastPrint

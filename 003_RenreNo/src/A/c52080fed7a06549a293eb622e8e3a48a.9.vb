@@ -196,21 +196,21 @@ Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
                 ' The value must be eight digits laid out as year (4), month (2), day (2) in the
                 ' Persian calendar. A shorter value makes Substring throw.
                 jd.c2939aa244b723c09ae07d7ece6714541 = invoice.c86bf9c6366cc1833974872fbb02b199d.ToString.Substring(0, 4)
-                jd.c0b79f07e8178cb7dbbcc56a88a5c29b0 = invoice.c86bf9c6366cc1833974872fbb02b199d.ToString.Substring(4, 2)
-                jd.cde63af416994892ba2fad63db986f5e6 = invoice.c86bf9c6366cc1833974872fbb02b199d.ToString.Substring(6, 2)
+                jd.MonthText = invoice.c86bf9c6366cc1833974872fbb02b199d.ToString.Substring(4, 2)
+                jd.DayText = invoice.c86bf9c6366cc1833974872fbb02b199d.ToString.Substring(6, 2)
                 ' The month-name table is zero-based, so month 1 reads index 0.
-                jd.c70402292b4238c9c3b7accef20918780 = PosDatabase.cf3a6acc022f859dc49c3ef6447db0177(CInt(jd.c0b79f07e8178cb7dbbcc56a88a5c29b0 - 1))
-                jd.c1db0ad824d733fe226a28c1a43912bbd = invoice.c86bf9c6366cc1833974872fbb02b199d & invoice.cddce862dc86f75f148f8ab9f938edb8d.ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(65327))
+                jd.MonthTitle = PosDatabase.cf3a6acc022f859dc49c3ef6447db0177(CInt(jd.MonthText - 1))
+                jd.DateTimeSerial = invoice.c86bf9c6366cc1833974872fbb02b199d & invoice.cddce862dc86f75f148f8ab9f938edb8d.ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(65327))
                 If seqId IsNot Nothing Then
-                    jd.c2bb7e8e4eedc32d0dddf454d36950f45 = seqId
+                    jd.SequenceNumber = seqId
                 End If
                 Dim pc82 As New System.Globalization.PersianCalendar
                 ' Building a Date through PersianCalendar throws ArgumentOutOfRangeException on an
                 ' invalid year, month or day.
-                Dim pd82 As Date = New Date(CInt(jd.c2939aa244b723c09ae07d7ece6714541), CInt(jd.c0b79f07e8178cb7dbbcc56a88a5c29b0), CInt(jd.cde63af416994892ba2fad63db986f5e6), pc82)
+                Dim pd82 As Date = New Date(CInt(jd.c2939aa244b723c09ae07d7ece6714541), CInt(jd.MonthText), CInt(jd.DayText), pc82)
                 ' Shifts DayOfWeek so that Saturday (6) becomes index 0 and Friday (5) becomes 6.
                 ' The name table must be in that order.
-                jd.c4e5367f1251ccb2b25e7c17bf895032b = PosDatabase.cf3ba8c85b06ff3b125004d7d482f0ebc((pc82.GetDayOfWeek(pd82) + 1) Mod 7)
+                jd.DayOfWeekName = PosDatabase.cf3ba8c85b06ff3b125004d7d482f0ebc((pc82.GetDayOfWeek(pd82) + 1) Mod 7)
 
                 If invoice.c5b84b277472ec631af978615ea545a3a Or c3acdaf42e4384679a1920a9c2d5afcac.c3acb3a6d950f9d58e153f801144914e1 _
                     Or invoice.c9a656545a0db2133f7f5defa8ff55383 Then

@@ -470,8 +470,8 @@ Namespace A
 
                     LanviRa.PrintDGV.BarcodeNumber = orderNumber
 
-                    LanviRa.PrintDGV.PrintDateLock = orderDate.c1db0ad824d733fe226a28c1a43912bbd
-                    LanviRa.PrintDGV.PrintDate = orderDate.c4e5367f1251ccb2b25e7c17bf895032b & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & orderDate.cde63af416994892ba2fad63db986f5e6 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & orderDate.c70402292b4238c9c3b7accef20918780
+                    LanviRa.PrintDGV.PrintDateLock = orderDate.DateTimeSerial
+                    LanviRa.PrintDGV.PrintDate = orderDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & orderDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & orderDate.MonthTitle
                     ' Adding 100 and dropping the first digit pads the minutes to two digits. For
                     ' example, 905 gives 5 + 100 = 105, which becomes "05", with hour 9.
                     LanviRa.PrintDGV.PrintTime = Math.Floor(orderTime / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (orderTime Mod 100 + 100).ToString.Substring(1)

@@ -3,9 +3,9 @@ Partial Public Class BalanceSheet
     Inherits System.Windows.Forms.Form
 
     'Required by the Windows Form Designer
-    Private c2c6fe231f84e50efec8349c7231c9219 As System.ComponentModel.IContainer
+    Private DesignerComponents As System.ComponentModel.IContainer
 
-    Private c4ced2d234d2aae58e1ca593aa35098c2 As Boolean = True
+    Private SuppressCheckHandling As Boolean = True
     Private ce4695c0239264297164b5c1423d75958 As New ComboBox
     Private cea16362b69c819e57f1549764a53fbf7 As Boolean = False
 
@@ -14,9 +14,9 @@ Partial Public Class BalanceSheet
     ''' gives three.
     ''' </summary>
     Dim ca5733973ce73a0361825bdb509de0f9a(5) As String
-    Dim c58da63ca2235c5da88a3177987bd7d30(5) As String
+    Dim SortedColumnNames(5) As String
     Dim cdf624b6208209862da3dc7ca12dad973(5) As ComponentModel.ListSortDirection
-    Dim c37c2637a87c0a21a33d0d8bf1f2030e1(5) As ComponentModel.ListSortDirection
+    Dim SortDirections(5) As ComponentModel.ListSortDirection
 
     Dim c7539d5c0c6f9793284ec8dabf60623d2(3) As Integer
     Dim cbf1ff79167a9a65f8301115657e9c3dd(3) As Integer
@@ -44,8 +44,8 @@ Partial Public Class BalanceSheet
         Try
             ' When disposing is False the call comes from the finalizer, so managed components are
             ' left alone.
-            If disposing AndAlso c2c6fe231f84e50efec8349c7231c9219 IsNot Nothing Then
-                c2c6fe231f84e50efec8349c7231c9219.Dispose()
+            If disposing AndAlso DesignerComponents IsNot Nothing Then
+                DesignerComponents.Dispose()
             End If
         Finally
             ' Runs in Finally so the base form is disposed even when disposing the container

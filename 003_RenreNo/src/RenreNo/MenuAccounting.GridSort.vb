@@ -5,69 +5,69 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
-    Private c58da63ca2235c5da88a3177987bd7d30 As String()
-    Private c37c2637a87c0a21a33d0d8bf1f2030e1 As ComponentModel.ListSortDirection()
-    Private ccda036b36378a4cf0b22a526a0c6fa28 As Boolean
+    Private SortedColumnNames As String()
+    Private SortDirections As ComponentModel.ListSortDirection()
+    Private SuppressSortHandling As Boolean
 
     Private Sub DGV_Sorted(ByVal dgv As DataGridView, ByVal e As System.EventArgs) Handles DGV_Facture.Sorted, DGV_Inventory.Sorted, DGV_Stuff.Sorted, DGV_MainInventory.Sorted, DGV_Treasury.Sorted, DGV_Report.Sorted, DGVDoc_Doc.Sorted
         ' Skips work while the flag is set, when the grid is already sorted by its own row-number
         ' column (named after the grid minus "DGV_"), or when it has fewer than two rows. The
         ' column check also ends the second Sorted event raised by the re-sort at the end of this
         ' method.
-        If ccda036b36378a4cf0b22a526a0c6fa28 Or dgv.SortedColumn Is dgv.Columns.Item(dgv.Name.Replace("DGV_", "")) OrElse dgv.Rows.Count < 2 Then Exit Sub
+        If SuppressSortHandling Or dgv.SortedColumn Is dgv.Columns.Item(dgv.Name.Replace("DGV_", "")) OrElse dgv.Rows.Count < 2 Then Exit Sub
         Dim direct As ComponentModel.ListSortDirection
         If dgv.Name = DGV_MainInventory.Name Then
             ' Each grid owns a fixed slot in both arrays: 0 MainInventory, 1 Inventory, 2 Stuff, 3
             ' Report, 4 Treasury, 5 Facture, so both arrays need at least six elements. The stored
             ' direction flips on every call, so the next re-sort of that grid runs the opposite
             ' way.
-            c58da63ca2235c5da88a3177987bd7d30(0) = dgv.SortedColumn.Name
-            If c37c2637a87c0a21a33d0d8bf1f2030e1(0) = ComponentModel.ListSortDirection.Descending Then
-                c37c2637a87c0a21a33d0d8bf1f2030e1(0) = ComponentModel.ListSortDirection.Ascending
+            SortedColumnNames(0) = dgv.SortedColumn.Name
+            If SortDirections(0) = ComponentModel.ListSortDirection.Descending Then
+                SortDirections(0) = ComponentModel.ListSortDirection.Ascending
             Else
-                c37c2637a87c0a21a33d0d8bf1f2030e1(0) = ComponentModel.ListSortDirection.Descending
+                SortDirections(0) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = c37c2637a87c0a21a33d0d8bf1f2030e1(0)
+            direct = SortDirections(0)
         ElseIf dgv.Name = DGV_Inventory.Name Then
-            c58da63ca2235c5da88a3177987bd7d30(1) = dgv.SortedColumn.Name
-            If c37c2637a87c0a21a33d0d8bf1f2030e1(1) = ComponentModel.ListSortDirection.Descending Then
-                c37c2637a87c0a21a33d0d8bf1f2030e1(1) = ComponentModel.ListSortDirection.Ascending
+            SortedColumnNames(1) = dgv.SortedColumn.Name
+            If SortDirections(1) = ComponentModel.ListSortDirection.Descending Then
+                SortDirections(1) = ComponentModel.ListSortDirection.Ascending
             Else
-                c37c2637a87c0a21a33d0d8bf1f2030e1(1) = ComponentModel.ListSortDirection.Descending
+                SortDirections(1) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = c37c2637a87c0a21a33d0d8bf1f2030e1(1)
+            direct = SortDirections(1)
         ElseIf dgv.Name = DGV_Stuff.Name Then
-            c58da63ca2235c5da88a3177987bd7d30(2) = dgv.SortedColumn.Name
-            If c37c2637a87c0a21a33d0d8bf1f2030e1(2) = ComponentModel.ListSortDirection.Descending Then
-                c37c2637a87c0a21a33d0d8bf1f2030e1(2) = ComponentModel.ListSortDirection.Ascending
+            SortedColumnNames(2) = dgv.SortedColumn.Name
+            If SortDirections(2) = ComponentModel.ListSortDirection.Descending Then
+                SortDirections(2) = ComponentModel.ListSortDirection.Ascending
             Else
-                c37c2637a87c0a21a33d0d8bf1f2030e1(2) = ComponentModel.ListSortDirection.Descending
+                SortDirections(2) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = c37c2637a87c0a21a33d0d8bf1f2030e1(2)
+            direct = SortDirections(2)
         ElseIf dgv.Name = DGV_Report.Name Then
-            c58da63ca2235c5da88a3177987bd7d30(3) = dgv.SortedColumn.Name
-            If c37c2637a87c0a21a33d0d8bf1f2030e1(3) = ComponentModel.ListSortDirection.Descending Then
-                c37c2637a87c0a21a33d0d8bf1f2030e1(3) = ComponentModel.ListSortDirection.Ascending
+            SortedColumnNames(3) = dgv.SortedColumn.Name
+            If SortDirections(3) = ComponentModel.ListSortDirection.Descending Then
+                SortDirections(3) = ComponentModel.ListSortDirection.Ascending
             Else
-                c37c2637a87c0a21a33d0d8bf1f2030e1(3) = ComponentModel.ListSortDirection.Descending
+                SortDirections(3) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = c37c2637a87c0a21a33d0d8bf1f2030e1(3)
+            direct = SortDirections(3)
         ElseIf dgv.Name = DGV_Treasury.Name Then
-            c58da63ca2235c5da88a3177987bd7d30(4) = dgv.SortedColumn.Name
-            If c37c2637a87c0a21a33d0d8bf1f2030e1(4) = ComponentModel.ListSortDirection.Descending Then
-                c37c2637a87c0a21a33d0d8bf1f2030e1(4) = ComponentModel.ListSortDirection.Ascending
+            SortedColumnNames(4) = dgv.SortedColumn.Name
+            If SortDirections(4) = ComponentModel.ListSortDirection.Descending Then
+                SortDirections(4) = ComponentModel.ListSortDirection.Ascending
             Else
-                c37c2637a87c0a21a33d0d8bf1f2030e1(4) = ComponentModel.ListSortDirection.Descending
+                SortDirections(4) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = c37c2637a87c0a21a33d0d8bf1f2030e1(4)
+            direct = SortDirections(4)
         ElseIf dgv.Name = DGV_Facture.Name Then
-            c58da63ca2235c5da88a3177987bd7d30(5) = dgv.SortedColumn.Name
-            If c37c2637a87c0a21a33d0d8bf1f2030e1(5) = ComponentModel.ListSortDirection.Descending Then
-                c37c2637a87c0a21a33d0d8bf1f2030e1(5) = ComponentModel.ListSortDirection.Ascending
+            SortedColumnNames(5) = dgv.SortedColumn.Name
+            If SortDirections(5) = ComponentModel.ListSortDirection.Descending Then
+                SortDirections(5) = ComponentModel.ListSortDirection.Ascending
             Else
-                c37c2637a87c0a21a33d0d8bf1f2030e1(5) = ComponentModel.ListSortDirection.Descending
+                SortDirections(5) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = c37c2637a87c0a21a33d0d8bf1f2030e1(5)
+            direct = SortDirections(5)
         End If
         ' Starts at 1 and counts only non-separator rows, so after the loop it equals the data-row
         ' count plus one.
@@ -175,7 +175,7 @@ Partial Public Class MenuAccounting
         If lastEmptyRow > 0 AndAlso rowCounter < dgv.RowCount - 1 Then dgv.Sort(dgv.Columns(dgv.Name.Replace("DGV_", "")), direct)
         ' Cleared on every exit path that reaches here, so a set flag suppresses at most the sorts
         ' before this point.
-        ccda036b36378a4cf0b22a526a0c6fa28 = False
+        SuppressSortHandling = False
     End Sub
 
 End Class

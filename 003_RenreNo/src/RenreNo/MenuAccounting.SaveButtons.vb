@@ -2,7 +2,7 @@ Namespace RenreNo
 Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
-    Private c4ced2d234d2aae58e1ca593aa35098c2 As Boolean
+    Private SuppressCheckHandling As Boolean
 
     Private Sub SaveChequeButt_Click(sender As Object, e As EventArgs) Handles SaveChequeButt.Click
         Dim Treasury_Name As String
@@ -176,7 +176,7 @@ DUp:
     End Sub
 
     Private Sub AllDGVChk_Checked(sender As RadioButton, e As EventArgs)
-        If c4ced2d234d2aae58e1ca593aa35098c2 Then Return
+        If SuppressCheckHandling Then Return
         ' The check-state event also fires on uncheck, so only a newly checked button selects all
         ' invoices.
         If sender.Checked Then

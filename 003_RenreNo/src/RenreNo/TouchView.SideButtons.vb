@@ -6,7 +6,7 @@ Namespace RenreNo
 Partial Public Class TouchView
     Inherits System.Windows.Forms.Form
 
-    Dim cd966780a35c3e84236e916c57f77f724 As Boolean
+    Dim OrdersFirstBindingDone As Boolean
 #Region "Select Button"
     Private Sub ActivateButton(sender As System.Windows.Forms.Button, e As System.Windows.Forms.MouseEventArgs) Handles ReporPriceButt.Click, ReportNumberButt.Click, ReportReciepcButt.Click
         If sender.Name = ReporPriceButt.Name Then
@@ -126,7 +126,7 @@ Partial Public Class TouchView
             End If
             ' The search below runs only after DGVOrders has finished its first binding and
             ' mn_DataBindingComplete has set this flag.
-            If cd966780a35c3e84236e916c57f77f724 Then
+            If OrdersFirstBindingDone Then
                 If CBNowDate.Checked Then
                     ' Before Int16_Shab * 100 the orders still count as yesterday's. With
                     ' Int16_Shab = 4 the cutoff is 400, so a Time_Now of 230 uses YesterdayDate.
@@ -223,9 +223,9 @@ Partial Public Class TouchView
         ' Checked is set before the flag turns True, so if CBNowDate_CheckChanged runs from this
         ' change it only updates the date controls and skips its search. Every later change of the
         ' box does search.
-        If cd966780a35c3e84236e916c57f77f724 = False Then
+        If OrdersFirstBindingDone = False Then
             CBNowDate.Checked = True
-            cd966780a35c3e84236e916c57f77f724 = True
+            OrdersFirstBindingDone = True
         End If
     End Sub
 
