@@ -347,7 +347,7 @@ Partial Module KioskModule
         Public c9ddcd4e4d620bcf0210e479a06810949 As String
         Public c983ff01326c49272a481a10a5e8a6445 As String
         Public FontName As String
-        Public cc5765bc89b7de8a8612e15c4308d3cd8 As String
+        Public HintFontName As String
         Public c58b60de9af1b5bf5f76d7052e37cc226 As String
         Public c0ac9ef69bd55cd82b2f42030d69b2709 As String
         Public c5685a058f5e89c33835cd31c6fac02fc As String

@@ -173,7 +173,7 @@ Partial Public Class MainWindow
             da_Finished = True
             ' This centres the 50-high caption on the image. For example, with the image at top
             ' 100 and height 80, the caption top is 100 + 40 - 25 = 115.
-            HintTxt = KioskModule.MakeLabelBox(0, HintIma.Margin.Top + HintIma.Height / 2 - 25, 200, 50, StringTable.GetString(26736), StringTable.GetString(26759), KioskModule.ShopSettings.cc5765bc89b7de8a8612e15c4308d3cd8, Convert.ToInt32(30 * ScreenScale.WidthRatio), TextAlignment.Center, Brushes.AliceBlue, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
+            HintTxt = KioskModule.MakeLabelBox(0, HintIma.Margin.Top + HintIma.Height / 2 - 25, 200, 50, StringTable.GetString(26736), StringTable.GetString(26759), KioskModule.ShopSettings.HintFontName, Convert.ToInt32(30 * ScreenScale.WidthRatio), TextAlignment.Center, Brushes.AliceBlue, False, FlowDirection.RightToLeft, 10, TextWrapping.NoWrap)
             HintTxt.FontWeight = FontWeights.Bold : HintGrid.Children.Add(HintTxt)
             Panel.SetZIndex(HintGrid, 11)
             ' Alpha 100 of 255 gives about 39% opacity grey.
