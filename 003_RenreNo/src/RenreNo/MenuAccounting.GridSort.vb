@@ -6,7 +6,7 @@ Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
     Private SortedColumnNames As String()
-    Private SortDirections As ComponentModel.ListSortDirection()
+    Private GridSortDirections As ComponentModel.ListSortDirection()
     Private SuppressSortHandling As Boolean
 
     Private Sub DGV_Sorted(ByVal dgv As DataGridView, ByVal e As System.EventArgs) Handles DGV_Facture.Sorted, DGV_Inventory.Sorted, DGV_Stuff.Sorted, DGV_MainInventory.Sorted, DGV_Treasury.Sorted, DGV_Report.Sorted, DGVDoc_Doc.Sorted
@@ -22,52 +22,52 @@ Partial Public Class MenuAccounting
             ' direction flips on every call, so the next re-sort of that grid runs the opposite
             ' way.
             SortedColumnNames(0) = dgv.SortedColumn.Name
-            If SortDirections(0) = ComponentModel.ListSortDirection.Descending Then
-                SortDirections(0) = ComponentModel.ListSortDirection.Ascending
+            If GridSortDirections(0) = ComponentModel.ListSortDirection.Descending Then
+                GridSortDirections(0) = ComponentModel.ListSortDirection.Ascending
             Else
-                SortDirections(0) = ComponentModel.ListSortDirection.Descending
+                GridSortDirections(0) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = SortDirections(0)
+            direct = GridSortDirections(0)
         ElseIf dgv.Name = DGV_Inventory.Name Then
             SortedColumnNames(1) = dgv.SortedColumn.Name
-            If SortDirections(1) = ComponentModel.ListSortDirection.Descending Then
-                SortDirections(1) = ComponentModel.ListSortDirection.Ascending
+            If GridSortDirections(1) = ComponentModel.ListSortDirection.Descending Then
+                GridSortDirections(1) = ComponentModel.ListSortDirection.Ascending
             Else
-                SortDirections(1) = ComponentModel.ListSortDirection.Descending
+                GridSortDirections(1) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = SortDirections(1)
+            direct = GridSortDirections(1)
         ElseIf dgv.Name = DGV_Stuff.Name Then
             SortedColumnNames(2) = dgv.SortedColumn.Name
-            If SortDirections(2) = ComponentModel.ListSortDirection.Descending Then
-                SortDirections(2) = ComponentModel.ListSortDirection.Ascending
+            If GridSortDirections(2) = ComponentModel.ListSortDirection.Descending Then
+                GridSortDirections(2) = ComponentModel.ListSortDirection.Ascending
             Else
-                SortDirections(2) = ComponentModel.ListSortDirection.Descending
+                GridSortDirections(2) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = SortDirections(2)
+            direct = GridSortDirections(2)
         ElseIf dgv.Name = DGV_Report.Name Then
             SortedColumnNames(3) = dgv.SortedColumn.Name
-            If SortDirections(3) = ComponentModel.ListSortDirection.Descending Then
-                SortDirections(3) = ComponentModel.ListSortDirection.Ascending
+            If GridSortDirections(3) = ComponentModel.ListSortDirection.Descending Then
+                GridSortDirections(3) = ComponentModel.ListSortDirection.Ascending
             Else
-                SortDirections(3) = ComponentModel.ListSortDirection.Descending
+                GridSortDirections(3) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = SortDirections(3)
+            direct = GridSortDirections(3)
         ElseIf dgv.Name = DGV_Treasury.Name Then
             SortedColumnNames(4) = dgv.SortedColumn.Name
-            If SortDirections(4) = ComponentModel.ListSortDirection.Descending Then
-                SortDirections(4) = ComponentModel.ListSortDirection.Ascending
+            If GridSortDirections(4) = ComponentModel.ListSortDirection.Descending Then
+                GridSortDirections(4) = ComponentModel.ListSortDirection.Ascending
             Else
-                SortDirections(4) = ComponentModel.ListSortDirection.Descending
+                GridSortDirections(4) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = SortDirections(4)
+            direct = GridSortDirections(4)
         ElseIf dgv.Name = DGV_Facture.Name Then
             SortedColumnNames(5) = dgv.SortedColumn.Name
-            If SortDirections(5) = ComponentModel.ListSortDirection.Descending Then
-                SortDirections(5) = ComponentModel.ListSortDirection.Ascending
+            If GridSortDirections(5) = ComponentModel.ListSortDirection.Descending Then
+                GridSortDirections(5) = ComponentModel.ListSortDirection.Ascending
             Else
-                SortDirections(5) = ComponentModel.ListSortDirection.Descending
+                GridSortDirections(5) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = SortDirections(5)
+            direct = GridSortDirections(5)
         End If
         ' Starts at 1 and counts only non-separator rows, so after the loop it equals the data-row
         ' count plus one.
