@@ -1,11 +1,11 @@
 ' The records, settings and shared state that the two hashed module families of A
-' (c52080fed7a06549a293eb622e8e3a48a: order tickets, subtotal slips, the caller-ID port;
+' (SaleInvoices: order tickets, subtotal slips, the caller-ID port;
 ' PosDatabase: bills, receipts, loaders) name and no file of the project
 ' holds, written from their callers with only the members they use. Their twins under plain names
 ' guided the types: the caller-ID slot is InvoiceTables.SlotInfo, the ticket date StartUp's
 ' TCalendar, an extra's packed "id + price * 1000000" Functions' order option.
 Namespace A
-    Partial Module c52080fed7a06549a293eb622e8e3a48a
+    Partial Module SaleInvoices
         ' Whether the database answered last time: the program's one connected flag.
         Public Property c518fdda526f67d938754596dccdaff75 As Boolean
             Get
@@ -260,7 +260,7 @@ Namespace A
     Partial Module GlobalModule
         ' What the caller-ID port sends goes to the order module's reader.
         Private Sub theSP_DataRecieve1(ByVal data As String) Handles theSP.DataRecieve1
-            c52080fed7a06549a293eb622e8e3a48a.c5f40f91d85718ad3cd32195b5fef6a96(data)
+            SaleInvoices.c5f40f91d85718ad3cd32195b5fef6a96(data)
         End Sub
     End Module
 End Namespace

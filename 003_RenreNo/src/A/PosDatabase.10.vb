@@ -142,14 +142,14 @@ Partial Module PosDatabase
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819107)
                     WriteErrorLog(ex, False)
-                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
                     DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                     DbFailureStyle = vbCritical + vbMsgBoxRtlReading + MsgBoxStyle.Question
                     Return Nothing
                 End Try
                 ' Set only after a successful open, so the flag reflects the latest attempt.
-                c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
 
                 cmd.Parameters.Clear()
                 Dim pr As SqlParameter = cmd.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819160), SqlDbType.UniqueIdentifier)
@@ -214,13 +214,13 @@ Partial Module PosDatabase
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819341)
                     WriteErrorLog(ex, False)
-                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
                     DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                     DbFailureStyle = vbCritical + vbMsgBoxRtlReading + MsgBoxStyle.Question
                     Return False
                 End Try
-                c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
 
 
                 cm.Parameters.Clear()

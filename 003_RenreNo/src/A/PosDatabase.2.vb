@@ -9,7 +9,7 @@ Namespace A
         ''' Returns Nothing when the connection cannot be opened or any step throws, so callers must
         ''' check for Nothing.
         ''' </summary>
-        Function SavePaymentBill(ByVal billInfo As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+        Function SavePaymentBill(ByVal billInfo As SaleInvoices.ca95e4302376d5c3619a650d64d1dc613) As DataTable
             Try
 
                 billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.GoodsCode < y.GoodsCode)
@@ -102,7 +102,7 @@ Namespace A
                         WriteErrorLog(ex, False)
                         ' The caller is expected to show these title, text and style values, since
                         ' this method returns Nothing without displaying anything.
-                        c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
                         DbFailureTitle = "خطای سرور"
                         DbFailureMessage = "متاسفانه در برقراری ارتباط با سرور خطایی رخ داده است لطفا مجددا تست کنید"
                         DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
@@ -112,7 +112,7 @@ Namespace A
                     End Try
 
                     ' The flag is set to True only after the connection has opened.
-                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
                     command.CommandType = CommandType.StoredProcedure
                     command.Parameters.Clear()
                     command.Parameters.Add("@UnitId", SqlDbType.UniqueIdentifier)

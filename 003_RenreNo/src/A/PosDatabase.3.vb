@@ -21,7 +21,7 @@ Partial Module PosDatabase
     , ByVal flag1 As Boolean, ByVal payments() As Payment _
     , ByVal number1 As Integer, ByVal number2 As Integer _
     , ByVal number3 As Integer, ByVal number4 As Integer _
-    , ByVal billClient As c52080fed7a06549a293eb622e8e3a48a.c1720d4dd64b5ac3397a22427c1e1f50b, ByVal number5 As Integer _
+    , ByVal billClient As SaleInvoices.c1720d4dd64b5ac3397a22427c1e1f50b, ByVal number5 As Integer _
     , ByVal longValue1 As Long, ByVal number6 As Integer _
     , ByVal text5 As String, ByVal text6 As String _
     , ByVal text7 As String, ByVal text8 As String _
@@ -62,10 +62,10 @@ Partial Module PosDatabase
                 ' logged with False as the second argument, the status flag is cleared, and a
                 ' right-to-left exclamation warning is staged in the module fields.
                 Try : connection.Open() : Catch ex As Exception
-                    ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778164) : LogError(ex, False) : c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False : DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478) : DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151) : DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation : Return Nothing : End Try
+                    ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778164) : LogError(ex, False) : SaleInvoices.c518fdda526f67d938754596dccdaff75 = False : DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478) : DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151) : DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation : Return Nothing : End Try
                 ' Set only after a successful open. It stays True even if the procedure call below
                 ' later fails.
-                c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()
                 Dim billIdParameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459), SqlDbType.UniqueIdentifier) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459)).Value = billId

@@ -10,7 +10,7 @@ Partial Module PosDatabase
     ''' and returns the procedure's result table. It returns Nothing on any failure, so callers must
     ''' check for Nothing before using the table.
     ''' </summary>
-    Public Function ca0f03721b8a04b8bd6171bb47658feaa(order As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+    Public Function ca0f03721b8a04b8bd6171bb47658feaa(order As SaleInvoices.ca95e4302376d5c3619a650d64d1dc613) As DataTable
         Try
             Dim isEmptyOrder As Boolean
             ' When this value is zero and _DBG is True, Stop breaks into the debugger. Outside
@@ -154,14 +154,14 @@ Partial Module PosDatabase
                 Catch openError As Exception
                     openError.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779098)
                     WriteErrorLog(openError, False)
-                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
                     DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                     DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' The flag is set True only once the connection has opened.
-                c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
 
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()

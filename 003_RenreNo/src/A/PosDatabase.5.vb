@@ -18,7 +18,7 @@ Partial Module PosDatabase
     ''' Records a customer's debt payment through the PayCustomerDebts procedure, sends an HTML
     ''' summary on for display and returns the result table. Any failure returns Nothing.
     ''' </summary>
-    Public Function RecordCustomerDebtPayment(ByVal request As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As System.Data.DataTable
+    Public Function RecordCustomerDebtPayment(ByVal request As SaleInvoices.ca95e4302376d5c3619a650d64d1dc613) As System.Data.DataTable
         ' _sum starts at 0 once per call and is shared by all items.
         Dim _sum As Integer
         Try
@@ -164,7 +164,7 @@ Partial Module PosDatabase
                 Catch ex As Exception
                     ex.Source = "59888"
                     WriteErrorLog(ex, False)
-                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
                     DbFailureTitle = "بدی های مشتری"
                     DbFailureMessage = "خطایی در اتصال به پایگاه داده رخ داده است. لطفا با پشتیبانی نرم افزار تماس بگیرید."
                     DbFailureStyle = vbCritical + vbQuestion + vbMsgBoxRtlReading
@@ -172,7 +172,7 @@ Partial Module PosDatabase
                 End Try
                 ' The flag turns True as soon as the connection opens. It stays True if the
                 ' procedure or the summary fails later.
-                c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()
                 Dim PARAM1 As SqlParameter = command.Parameters.Add("@Token", SqlDbType.UniqueIdentifier)

@@ -2,7 +2,7 @@ Namespace A
 Partial Module PosDatabase
     Public c023333df693caa66dc057ed189c51109 As StationSettings
 
-    Public Function c8de8580daa595c19379a546953f0c325(MyOrder As c52080fed7a06549a293eb622e8e3a48a.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+    Public Function c8de8580daa595c19379a546953f0c325(MyOrder As SaleInvoices.ca95e4302376d5c3619a650d64d1dc613) As DataTable
 
         Try
             Dim SqlText As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
@@ -51,13 +51,13 @@ Partial Module PosDatabase
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779654)
                         WriteErrorLog(ex, False)
-                        c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
                         DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                         DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                         DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return Nothing
                     End Try
-                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
                     .CommandType = CommandType.StoredProcedure
 
                     .Parameters.Clear()
@@ -125,13 +125,13 @@ Partial Module PosDatabase
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779797)
                         WriteErrorLog(ex, False)
-                        c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
                         DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                         DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                         DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return Nothing
                     End Try
-                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
                     .CommandType = CommandType.Text
 
                     .Parameters.Clear()
@@ -178,13 +178,13 @@ Partial Module PosDatabase
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780567)
                         WriteErrorLog(ex, False)
-                        c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
                         DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                         DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                         DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return False
                     End Try
-                    c52080fed7a06549a293eb622e8e3a48a.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
                     .Parameters.Clear()
 
                     Dim para_bin1 As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779814), SqlDbType.VarBinary)

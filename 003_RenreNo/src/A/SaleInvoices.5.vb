@@ -5,7 +5,7 @@ Imports Ak = cb61e9f2c2a43403180056c42404beb40
 Imports Ap = c04ddd1b107d3491fa8f322c1f1a4a404
 Imports CalraRel.c892c013642674c49a321981f890c4cc4
 Namespace A
-Partial Module c52080fed7a06549a293eb622e8e3a48a
+Partial Module SaleInvoices
     ''' <summary>
     ''' Builds the order table. withWeight picks the layout: weight first with unit discounts, or
     ''' combo code first with returns and notes. Empty items give a table with columns and no rows.

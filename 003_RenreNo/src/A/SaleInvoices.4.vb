@@ -1,5 +1,5 @@
 Namespace A
-Partial Module c52080fed7a06549a293eb622e8e3a48a
+Partial Module SaleInvoices
 
 
 #Region "========================================================= SEARCH PRICE ============================================================"

@@ -13,7 +13,7 @@ Imports System.Printing
 
 Imports Newtonsoft.Json
 Namespace A
-Partial Module c52080fed7a06549a293eb622e8e3a48a
+Partial Module SaleInvoices
 
     ''' <summary>
     ''' Builds a table of the ordered items plus summary rows and copies it into the

@@ -1,5 +1,5 @@
 Namespace A
-Partial Friend Module c52080fed7a06549a293eb622e8e3a48a
+Partial Friend Module SaleInvoices
 
     ''' <summary>
     ''' Records one invoice. It sorts the items and builds the delimited lists, saves the invoice

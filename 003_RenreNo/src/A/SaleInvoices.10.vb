@@ -1,5 +1,5 @@
 Namespace A
-Partial Module c52080fed7a06549a293eb622e8e3a48a
+Partial Module SaleInvoices
 
     Private c48b7c66eaaffa17eef64eb6521b64acc As String
     Public c5d25eea4a69fcd64f142c29546a80152() As c1720d4dd64b5ac3397a22427c1e1f50b

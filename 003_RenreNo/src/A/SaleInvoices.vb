@@ -1,5 +1,5 @@
 Namespace A
-    Partial Module c52080fed7a06549a293eb622e8e3a48a
+    Partial Module SaleInvoices
         'AllPrint Function
         Public Function c886108f11b68c9c2f6e92a8a2f4f04a4(ByVal orderNumber As Integer, ByVal orderType As Integer, ByVal orderDate As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c, ByVal orderTime As Integer, ByVal extraInfo As String, ByVal payments() As Global.RenreNo.Payment, ByVal orderItems() As PosDatabase.OrderLine, ByVal serviceType As Integer, ByVal description As String, ByVal discountTotal As Integer, ByVal groupOption As Integer, ByVal isNeedy As Boolean, ByVal tag As String, ByVal referenceId As Integer, ByVal officialPrint As Boolean, ByVal isVow As Boolean, ByVal serviceCharge As Integer, ByVal headerExtra As String, ByVal marketerAmount As Integer, ByVal taxAmount As ULong, ByVal waitingCount As Integer, ByVal guestCount As Integer, ByVal dailyNumber As Integer) As Object
             ' Builds the receipt table from orderItems, adds header text, footer text and summary

@@ -1,5 +1,5 @@
 Namespace A
-Partial Module c52080fed7a06549a293eb622e8e3a48a
+Partial Module SaleInvoices
     Public Function c8ea5b0c0aab5f9ea98418928250618fa(ByVal c4ae40bcdeedb8d4ccc761839281f83f7 As String) As String
         Dim depth As Integer = 0
         Dim startIndex As Integer = 0

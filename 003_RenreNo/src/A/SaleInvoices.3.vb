@@ -1,5 +1,5 @@
 Namespace A
-Partial Module c52080fed7a06549a293eb622e8e3a48a
+Partial Module SaleInvoices
     ''' <summary>
     ''' Prints the order's tickets, assigns each item a printer, prints per-printer subtotal slips
     ''' and logs the job. The item printer lists are rewritten as a side effect.
