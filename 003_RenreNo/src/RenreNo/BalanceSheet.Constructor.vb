@@ -16,7 +16,7 @@ Partial Public Class BalanceSheet
     Dim ca5733973ce73a0361825bdb509de0f9a(5) As String
     Dim SortedColumnNames(5) As String
     Dim cdf624b6208209862da3dc7ca12dad973(5) As ComponentModel.ListSortDirection
-    Dim GridSortDirections(5) As ComponentModel.ListSortDirection
+    Dim SortSlotDirections(5) As ComponentModel.ListSortDirection
 
     Dim c7539d5c0c6f9793284ec8dabf60623d2(3) As Integer
     Dim cbf1ff79167a9a65f8301115657e9c3dd(3) As Integer

@@ -6,7 +6,7 @@ Partial Public Class MenuAccounting
     Inherits System.Windows.Forms.Form
 
     Private SortedColumnNames As String()
-    Private GridSortDirections As ComponentModel.ListSortDirection()
+    Private SortSlotDirections As ComponentModel.ListSortDirection()
     Private SuppressSortHandling As Boolean
 
     Private Sub DGV_Sorted(ByVal dgv As DataGridView, ByVal e As System.EventArgs) Handles DGV_Facture.Sorted, DGV_Inventory.Sorted, DGV_Stuff.Sorted, DGV_MainInventory.Sorted, DGV_Treasury.Sorted, DGV_Report.Sorted, DGVDoc_Doc.Sorted
@@ -22,52 +22,52 @@ Partial Public Class MenuAccounting
             ' direction flips on every call, so the next re-sort of that grid runs the opposite
             ' way.
             SortedColumnNames(0) = dgv.SortedColumn.Name
-            If GridSortDirections(0) = ComponentModel.ListSortDirection.Descending Then
-                GridSortDirections(0) = ComponentModel.ListSortDirection.Ascending
+            If SortSlotDirections(0) = ComponentModel.ListSortDirection.Descending Then
+                SortSlotDirections(0) = ComponentModel.ListSortDirection.Ascending
             Else
-                GridSortDirections(0) = ComponentModel.ListSortDirection.Descending
+                SortSlotDirections(0) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = GridSortDirections(0)
+            direct = SortSlotDirections(0)
         ElseIf dgv.Name = DGV_Inventory.Name Then
             SortedColumnNames(1) = dgv.SortedColumn.Name
-            If GridSortDirections(1) = ComponentModel.ListSortDirection.Descending Then
-                GridSortDirections(1) = ComponentModel.ListSortDirection.Ascending
+            If SortSlotDirections(1) = ComponentModel.ListSortDirection.Descending Then
+                SortSlotDirections(1) = ComponentModel.ListSortDirection.Ascending
             Else
-                GridSortDirections(1) = ComponentModel.ListSortDirection.Descending
+                SortSlotDirections(1) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = GridSortDirections(1)
+            direct = SortSlotDirections(1)
         ElseIf dgv.Name = DGV_Stuff.Name Then
             SortedColumnNames(2) = dgv.SortedColumn.Name
-            If GridSortDirections(2) = ComponentModel.ListSortDirection.Descending Then
-                GridSortDirections(2) = ComponentModel.ListSortDirection.Ascending
+            If SortSlotDirections(2) = ComponentModel.ListSortDirection.Descending Then
+                SortSlotDirections(2) = ComponentModel.ListSortDirection.Ascending
             Else
-                GridSortDirections(2) = ComponentModel.ListSortDirection.Descending
+                SortSlotDirections(2) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = GridSortDirections(2)
+            direct = SortSlotDirections(2)
         ElseIf dgv.Name = DGV_Report.Name Then
             SortedColumnNames(3) = dgv.SortedColumn.Name
-            If GridSortDirections(3) = ComponentModel.ListSortDirection.Descending Then
-                GridSortDirections(3) = ComponentModel.ListSortDirection.Ascending
+            If SortSlotDirections(3) = ComponentModel.ListSortDirection.Descending Then
+                SortSlotDirections(3) = ComponentModel.ListSortDirection.Ascending
             Else
-                GridSortDirections(3) = ComponentModel.ListSortDirection.Descending
+                SortSlotDirections(3) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = GridSortDirections(3)
+            direct = SortSlotDirections(3)
         ElseIf dgv.Name = DGV_Treasury.Name Then
             SortedColumnNames(4) = dgv.SortedColumn.Name
-            If GridSortDirections(4) = ComponentModel.ListSortDirection.Descending Then
-                GridSortDirections(4) = ComponentModel.ListSortDirection.Ascending
+            If SortSlotDirections(4) = ComponentModel.ListSortDirection.Descending Then
+                SortSlotDirections(4) = ComponentModel.ListSortDirection.Ascending
             Else
-                GridSortDirections(4) = ComponentModel.ListSortDirection.Descending
+                SortSlotDirections(4) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = GridSortDirections(4)
+            direct = SortSlotDirections(4)
         ElseIf dgv.Name = DGV_Facture.Name Then
             SortedColumnNames(5) = dgv.SortedColumn.Name
-            If GridSortDirections(5) = ComponentModel.ListSortDirection.Descending Then
-                GridSortDirections(5) = ComponentModel.ListSortDirection.Ascending
+            If SortSlotDirections(5) = ComponentModel.ListSortDirection.Descending Then
+                SortSlotDirections(5) = ComponentModel.ListSortDirection.Ascending
             Else
-                GridSortDirections(5) = ComponentModel.ListSortDirection.Descending
+                SortSlotDirections(5) = ComponentModel.ListSortDirection.Descending
             End If
-            direct = GridSortDirections(5)
+            direct = SortSlotDirections(5)
         End If
         ' Starts at 1 and counts only non-separator rows, so after the loop it equals the data-row
         ' count plus one.
