@@ -14,7 +14,7 @@ Partial Module KioskModule
         Public InOwnDish As Boolean
 
         ''' <summary>
-        ''' The names MainWindow.30 (the count picker) reads the line by.
+        ''' The names MainWindow.BasketCountPicker (the count picker) reads the line by.
         ''' </summary>
         Public Property ItemId As Integer
             Get
@@ -71,7 +71,7 @@ Partial Module KioskModule
         End Property
 
         ''' <summary>
-        ''' The names MainWindow.31 (the basket-number keypad) reads the line by: its price, the
+        ''' The names MainWindow.BasketNumberKeypad (the basket-number keypad) reads the line by: its price, the
         ''' basket (number) it is in, the items ordered in it.
         ''' </summary>
         Public Property PriceOrder As ULong
@@ -111,7 +111,7 @@ Partial Module KioskModule
         End Property
 
         ''' <summary>
-        ''' The names MainWindow.32 (the weight picker) reads the line by.
+        ''' The names MainWindow.BasketWeightPicker (the weight picker) reads the line by.
         ''' </summary>
         Public Property Name As String
             Get
@@ -159,7 +159,7 @@ Partial Module KioskModule
         End Property
 
         ''' <summary>
-        ''' The names MainWindow.28 (the basket bar's arrows) reads the line by: its name, whether
+        ''' The names MainWindow.BasketArrows (the basket bar's arrows) reads the line by: its name, whether
         ''' it is active, its count and price.
         ''' </summary>
         Public Property Groupname As String
@@ -199,7 +199,7 @@ Partial Module KioskModule
         End Property
 
         ''' <summary>
-        ''' The names MainWindow.25 (adding the good to the basket) and .27 (its line's card) read
+        ''' The names MainWindow.AddToBasket (adding the good to the basket) and MainWindow.LoadBasketGood (its line's card) read
         ''' the line by.
         ''' </summary>
         Public Property nGoodId As Integer

@@ -1,7 +1,7 @@
 Namespace A
 
 ''' <summary>
-''' The steps the ticket and error panels (MainWindow.19) queue on the window's thread before
+''' The steps the ticket and error panels (MainWindow.TicketAndErrorPanels) queue on the window's thread before
 ''' they are built: the step's delegate, and the states it is handed (the panel closing what is
 ''' open, the panel's kind).
 ''' </summary>

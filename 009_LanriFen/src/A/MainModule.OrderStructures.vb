@@ -2,7 +2,7 @@ Namespace A
 Partial Module MainModule
 
     ''' <summary>
-    ''' The kiosk's layout switches the good's detail panel reads (MainWindow.20): how the screen
+    ''' The kiosk's layout switches the good's detail panel reads (MainWindow.GoodDetailPanel): how the screen
     ''' stands, whether a good's advertisement plays as a film, whether a good comes chosen; and
     ''' the kitchen slips' (ShowPrintSubTotal): whether a package order is marked, whether the
     ''' day's number is printed, whether a slip's header names its station.
