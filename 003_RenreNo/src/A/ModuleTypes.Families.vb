@@ -121,7 +121,7 @@ Namespace A
         ' percent, its extras and the printers it goes to.
         Public Class OrderLine
             Public GoodsCode, MemberDiscount, cb6a2895faf46920d347b656a46a0037a, cb4264664ab406c40014f957f4358fe76, TaxRate, cb9535d08c14ab1c18cbea675552290fb, cf7ab7a87a53ca1e9d531e274dd74e8d6 As Integer
-            Public cf7a6366434bf996f0c01b7c276b8a1e1, c84dd4e2f2b5112cabc51192a47c2cf9f As Integer
+            Public cf7a6366434bf996f0c01b7c276b8a1e1, SubtotalLayoutIndex As Integer
             Public RawQuantity As Long
             Public PriceAmount, DiscountRate As Decimal
             Public DisplayName, c27662d0eae721fc0bec2b0ca331e77a6, cb4c955f666d3d6e299b6eb2113254f60, ccc897a05e559c6e9c349ba57accc34e7, cc7ce115fb498d6b9f8f53f7b91ded952 As String
@@ -134,7 +134,7 @@ Namespace A
 
         ' An extra of an order line: id, name, catalog amount, and the price packed with its id.
         Public Structure OrderLineExtra
-            Public EntryId, RawQuantity, PriceAmount, cad8f06b4c37fe9fcc0ae8edea3b1e658 As Integer
+            Public EntryId, RawQuantity, PriceAmount, PackedIdPrice As Integer
             Public DisplayName As String
             Public IsReadyFlag As Boolean
 

@@ -100,7 +100,7 @@ Partial Module PosDatabase
                 ExtraCatalog(i22).IsReadyFlag = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value, True, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)))
                 ' This column may be missing from the result. When it is missing, the field is
                 ' left at its default instead of the row lookup throwing.
-                If Row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)) Then ExtraCatalog(i22).cad8f06b4c37fe9fcc0ae8edea3b1e658 = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)))
+                If Row.Table.Columns.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)) Then ExtraCatalog(i22).PackedIdPrice = If(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)) Is DBNull.Value, 0, Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3383)))
                 i22 = i22 + 1
             Next
         End If

@@ -121,7 +121,7 @@ Partial Module PosDatabase
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(641691)) IsNot DBNull.Value Then
                     ' CType to Int16 throws OverflowException for values outside −32768 to 32767.
                     ' That exception is caught below and the function returns False.
-                    c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(641691)), Int16)
+                    c023333df693caa66dc057ed189c51109.DefaultDiscountPercent = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(641691)), Int16)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781077)) IsNot DBNull.Value Then
                     c023333df693caa66dc057ed189c51109.c6de1ab19cd1195e25c48deea021e4f25 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781077)), Int16)

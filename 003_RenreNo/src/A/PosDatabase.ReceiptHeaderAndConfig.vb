@@ -154,7 +154,7 @@ Partial Module PosDatabase
                                          "Remark4Data=" & receiptConfig.Remark4 & ",		" &
                                          "Remark5Data=" & receiptConfig.Remark5 & ",		" &
                                          "Remark6Data=" & receiptConfig.Remark6 & ",		" &
-                                         "ShopNameData=" & If(receiptConfig.c08ecb3d036ee9980da743bcc4ecb4fd0 = 0, "NULL", receiptConfig.c08ecb3d036ee9980da743bcc4ecb4fd0) & ",		" &
+                                         "ShopNameData=" & If(receiptConfig.ShopNameId = 0, "NULL", receiptConfig.ShopNameId) & ",		" &
                                          "ShopAddressData=" & If(receiptConfig.ShopAddress = 0, "NULL", receiptConfig.ShopAddress) & ",		" &
                                          "RemarkData=" & If(receiptConfig.cb9535d08c14ab1c18cbea675552290fb = 0, "NULL", receiptConfig.cb9535d08c14ab1c18cbea675552290fb) & ""
             Else
@@ -165,7 +165,7 @@ Partial Module PosDatabase
                                          receiptConfig.Remark4 & ",		" &
                                          receiptConfig.Remark5 & ",		" &
                                          receiptConfig.Remark6 & ",		" &
-                                         If(receiptConfig.c08ecb3d036ee9980da743bcc4ecb4fd0 = 0, "NULL", receiptConfig.c08ecb3d036ee9980da743bcc4ecb4fd0) & ",		" &
+                                         If(receiptConfig.ShopNameId = 0, "NULL", receiptConfig.ShopNameId) & ",		" &
                                          If(receiptConfig.ShopAddress = 0, "NULL", receiptConfig.ShopAddress) & ",		" &
                                          If(receiptConfig.cb9535d08c14ab1c18cbea675552290fb = 0, "NULL", receiptConfig.cb9535d08c14ab1c18cbea675552290fb) & ") " &
                         "SET @ReceiptConfig_ID = SCOPE_IDENTITY() " &

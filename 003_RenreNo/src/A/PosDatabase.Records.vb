@@ -22,7 +22,7 @@ Partial Module PosDatabase
         Public c80b9bff58140952b9922d9f1da7d08e0 As Integer
         Public cabadd209869185225c9aac2ddf8c45e4 As Color
         Public c84d22eb647bbe605e4c7512df19a7fe7 As ULong
-        Public c84dd4e2f2b5112cabc51192a47c2cf9f As Integer
+        Public SubtotalLayoutIndex As Integer
         Public cb2b903051857c1f3891fcb7240418036 As Image
         Public cf87228518bc0384c162263083c6b6bc3 As Integer
 
@@ -156,7 +156,7 @@ Partial Module PosDatabase
         Public Remark6 As String
         Public QrCode As String
         Public cb9535d08c14ab1c18cbea675552290fb As Integer
-        Public c08ecb3d036ee9980da743bcc4ecb4fd0 As Integer
+        Public ShopNameId As Integer
         Public ShopAddress As Integer
         Public ReceiptConfigId As Long
         Public SettlePayId As Long
@@ -254,7 +254,7 @@ Partial Module PosDatabase
         ''' Short limits this value to -32768 through 32767. Assigning a larger Integer throws
         ''' OverflowException.
         ''' </summary>
-        Public c29ea257b40d89010c6021193e6520aac As Short
+        Public DefaultDiscountPercent As Short
         Public c6de1ab19cd1195e25c48deea021e4f25 As Short
         Public c0698b333c7b12e72217d433a053d025e As Boolean
         Public ca433944a56d0e94dda724a9c944f26ce As Boolean
@@ -265,7 +265,7 @@ Partial Module PosDatabase
         ''' </summary>
         Public c4ae06e71e039902cae25c42ade04c282() As Byte
         Public cb40f9b736295396452a5e851ffd969fd As Boolean
-        Public c08ecb3d036ee9980da743bcc4ecb4fd0 As Integer
+        Public ShopNameId As Integer
         Public c680d3fbd0dad15a497fcc41831ca3106 As Integer
         Public ce349d971095617ccafac22cb0f07801d As Integer
         Public ca7f6b6425737e681cbbb3b3119a645de As Integer

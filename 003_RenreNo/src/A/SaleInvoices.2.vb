@@ -482,7 +482,7 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.PrintTime = Int(orderTime / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (orderTime Mod 100 + 100).ToString().Substring(1)
 
                 LanviRa.PrintDGV_En.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(items,
-                    PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor
+                    PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor
 
                 LanviRa.PrintDGV_En.FastPrint = PosDatabase.UseFastPrint
 

@@ -23,7 +23,7 @@ Partial Module SaleInvoices
                                 ' digits. For example, 1435 gives 14 and 35, joined by a separator
                                 ' from the text table.
                                 printJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
-                                printJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
+                                printJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                                 printJob.FastPrint = PosDatabase.UseFastPrint
                                 printJob.PrinterMargin = PosDatabase.PrinterEntries(i).PrintMargin
                                 printJob.PrinterName = PosDatabase.PrinterEntries(i).ce810042d2f46e70a040a1ac90d2421a2
@@ -139,7 +139,7 @@ Partial Module SaleInvoices
                         If PosDatabase.PrinterEntries(p).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(p).EntryId > 0 And orderItem.PrinterIds.FindIndex(Function(a) Not a = If(PosDatabase.PrinterEntries(p).EntryId > 0, -1, 0)) Or (PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
                             ' One scope is added per qualifying item, in the order of the item
                             ' list.
-                            Dim groupScope As New LanviRa.Print_SubTotal.GroupScopeStruct With {.Name = orderItem.DisplayName, .Number = orderItem.PriceAmount, .LayoutIndex = orderItem.c84dd4e2f2b5112cabc51192a47c2cf9f}
+                            Dim groupScope As New LanviRa.Print_SubTotal.GroupScopeStruct With {.Name = orderItem.DisplayName, .Number = orderItem.PriceAmount, .LayoutIndex = orderItem.SubtotalLayoutIndex}
                             groupScopes.Add(groupScope)
                         End If
                     Next
@@ -149,7 +149,7 @@ Partial Module SaleInvoices
                         subtotalJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount
                         subtotalJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
                         subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
-                        subtotalJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0, 0, 0, 0, 0, 0, 0)
+                        subtotalJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                         subtotalJob.FastPrint = PosDatabase.UseFastPrint
                         subtotalJob.PrinterMargin = PosDatabase.PrinterEntries(p).PrintMargin
                         subtotalJob.PrinterName = PosDatabase.PrinterEntries(p).ce810042d2f46e70a040a1ac90d2421a2

@@ -478,7 +478,7 @@ Namespace A
                     ' The total comes from ceb2e34883dc6af3cd781b8ae564be5fe with zeros for all
                     ' the trailing amounts. It is converted with CStr rather than the format
                     ' string used elsewhere.
-                    LanviRa.PrintDGV.TotalPrice = CStr(ceb2e34883dc6af3cd781b8ae564be5fe(orderItems, PosDatabase.c023333df693caa66dc057ed189c51109.c29ea257b40d89010c6021193e6520aac, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
+                    LanviRa.PrintDGV.TotalPrice = CStr(ceb2e34883dc6af3cd781b8ae564be5fe(orderItems, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
                     LanviRa.PrintDGV.FastPrint = PosDatabase.UseFastPrint
                     LanviRa.PrintDGV.HeaderText = headerLine
                     LanviRa.PrintDGV.OfficialPrint = officialPrint
