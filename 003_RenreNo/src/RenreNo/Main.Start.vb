@@ -1,7 +1,7 @@
 Imports System.Globalization
 
 Namespace RenreNo
-    ' The members of Main that its start (Main.2, Main.3) calls and the first commit leaves out.
+    ' The members of Main that its start (Main.Load.vb, Main.WindowButtons.vb) calls and the first commit leaves out.
     Partial Public Class Main
         Inherits System.Windows.Forms.Form
 

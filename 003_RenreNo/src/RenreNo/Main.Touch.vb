@@ -1,4 +1,4 @@
-' The members that Main's parts driving the touch order screen (Main.4's caller-ID slots, Main.5's
+' The members that Main's parts driving the touch order screen (Main.CallerIdGrid.vb's caller-ID slots, Main.TimerAndDrag.vb's
 ' timer) call and leave out.
 Namespace RenreNo
     Partial Public Class Main
