@@ -40,7 +40,7 @@ Partial Module KioskModule
         Public UnitKind As Integer
         Public CanvasTag As String
         Public c555df307c8c47fcd8269c7b8a0068384 As Boolean
-        Public ExcludedFromPromotion As Boolean
+        Public NotEligible As Boolean
         Public cba48f0e007f8a47f7033334aa34c5bf2 As Int32
         ''' <summary>
         ''' This is Int32 here but Int16 in the AE and AH structures. CShort throws
@@ -244,7 +244,7 @@ Partial Module KioskModule
         Public cec0c96f7486d1984420c6c765088b5ea As Int32
         Public c555df307c8c47fcd8269c7b8a0068384 As Boolean
         Public cbe4e640f389e0024a83ecdaed542ff24 As Int32
-        Public ExcludedFromPromotion As Boolean
+        Public NotEligible As Boolean
         Public IsActive As Boolean
     End Structure
 #End Region
@@ -392,7 +392,7 @@ Partial Module KioskModule
         Public UnitKind As Integer
         Public CanvasTag As String
         Public c555df307c8c47fcd8269c7b8a0068384 As Boolean
-        Public ExcludedFromPromotion As Boolean
+        Public NotEligible As Boolean
         Public cba48f0e007f8a47f7033334aa34c5bf2 As Int32
         Public PackingAmount As Decimal
         Public ca34028756610eedb7f2a9c7f81c6813f As ce2ade1885f0b2cd532843b278506a7cd()

@@ -37,7 +37,7 @@ Partial Module KioskModule
                 If ExtraSwitches.TaxEnabled And ExtraSwitches.TaxPerItem Then
                     taxAmount += (item.UnitPrice + extraPrice) * item.ItemCount * (1 - discountPercent / 100) * item.ItemTaxRate / 100
                 End If
-                If item.ExcludedFromPromotion = False Then
+                If item.NotEligible = False Then
                     ' Counts units rather than lines, so a line with quantity 3 adds 3.
                     eligibleCount += 1 * item.ItemCount
                     eligibleAmount += (item.UnitPrice + extraPrice) * item.ItemCount * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100)

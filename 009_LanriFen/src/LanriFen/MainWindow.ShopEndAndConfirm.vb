@@ -30,7 +30,7 @@ Partial Public Class MainWindow
                 ' At least one selected resource must accept non-cash payment. If none does,
                 ' nothing else runs and the menu stays in place.
                 For Each q In theFoodCart
-                    If q.ExcludedFromPromotion = False Then
+                    If q.NotEligible = False Then
                         GetOnePayResource = True
                         Exit For
                     End If
