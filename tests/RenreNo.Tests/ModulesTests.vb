@@ -32,15 +32,15 @@ Public Class ModulesTests
             .RawQuantity = quantity, .PriceAmount = price, .DiscountRate = discount}
         Dim lines = {line(2, 1000, 10), line(1, 500, 0)}
         ' 2 x 1000 less 10% and 500, then 10% off the order: 2070; with 9% tax on that: 2070 + 186.
-        Assert.Equal(2070D, SaleInvoices.ceb2e34883dc6af3cd781b8ae564be5fe(lines, 10))
-        SaleInvoices.c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 = True
+        Assert.Equal(2070D, SaleInvoices.ComputeTotalPrice(lines, 10))
+        SaleInvoices.OrderOptions.TaxEnabled = True
         PosDatabase.c023333df693caa66dc057ed189c51109.VatPercent = 9
         Try
             Dim tax As ULong
-            Assert.Equal(2256D, SaleInvoices.ceb2e34883dc6af3cd781b8ae564be5fe(lines, 10, tax))
+            Assert.Equal(2256D, SaleInvoices.ComputeTotalPrice(lines, 10, tax))
             Assert.Equal(186UL, tax)
         Finally
-            SaleInvoices.c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 = False
+            SaleInvoices.OrderOptions.TaxEnabled = False
         End Try
     End Sub
 
@@ -93,11 +93,11 @@ Public Class ModulesTests
 
     <Fact>
     Public Sub A_bill_s_payment_goes_with_its_lines_and_payments_listed()
-        Dim bill As New SaleInvoices.ca95e4302376d5c3619a650d64d1dc613 With {.PriceAmount = 350,
-            .c8ec87c8cdacc544d6ef6aac20730dca4 = New SaleInvoices.c1720d4dd64b5ac3397a22427c1e1f50b With {.c39217f1d69c8a2d4279178392f4f7660 = 9},
-            .c95e0841ff1ec644df3f14e79b23bd706 = {New Global.RenreNo.Payment With {.PayBillTypeID = 1, .Amount = 350, .RRN = "r", .AccountID = 7}}}
-        bill.cbe0995a053c8d6206b92c2f3c2a34f4c.Add(New PosDatabase.OrderLine With {.GoodsCode = 11, .PriceAmount = 100, .RawQuantity = 1})
-        bill.cbe0995a053c8d6206b92c2f3c2a34f4c.Add(New PosDatabase.OrderLine With {.GoodsCode = 12, .PriceAmount = 250, .RawQuantity = 1})
+        Dim bill As New SaleInvoices.InvoiceRecord With {.PriceAmount = 350,
+            .InvoiceCustomer = New SaleInvoices.CustomerInfo With {.CustomerNumber = 9},
+            .InvoicePayments = {New Global.RenreNo.Payment With {.PayBillTypeID = 1, .Amount = 350, .RRN = "r", .AccountID = 7}}}
+        bill.InvoiceLines.Add(New PosDatabase.OrderLine With {.GoodsCode = 11, .PriceAmount = 100, .RawQuantity = 1})
+        bill.InvoiceLines.Add(New PosDatabase.OrderLine With {.GoodsCode = 12, .PriceAmount = 250, .RawQuantity = 1})
         Dim saved As DataRow = PosDatabase.SavePaymentBill(bill).Rows(0)
         Assert.Equal("11,12", saved("RRNs"))
         Assert.Equal("100,250", saved("DueDates"))

@@ -7,7 +7,7 @@
 Namespace A
     Partial Module SaleInvoices
         ' Whether the database answered last time: the program's one connected flag.
-        Public Property c518fdda526f67d938754596dccdaff75 As Boolean
+        Public Property DatabaseConnected As Boolean
             Get
                 Return ActivationClass.IsConnected
             End Get
@@ -18,91 +18,91 @@ Namespace A
 
         ' A customer as the caller-ID port finds it by phone (also a bill's client): phone, name,
         ' address, credit, and the slot's state.
-        Public Class c1720d4dd64b5ac3397a22427c1e1f50b
-            Public EntryId, cdcb14091666876c1281be5d1b75ef2f7 As Guid
-            Public ce8a759cf59d8b2ec1a32b934d54c68ca, ce810042d2f46e70a040a1ac90d2421a2, c1d40581b2c48f7d954a8add9f700003f As String
-            Public c094513ef5ad4af0db3d658b6a72cdddf, c8376e6650f1260ec9bf530e57ea8479a, c3779625c10403beb59e1954cb12bf562, c28e05b11bb5d0460d1d13dd67ef95c50, c8dd7045f94ee0e22e389eb6da6257b6f, ced7efc701aabf05f8cbebdebc040d1ac As String
-            Public c39217f1d69c8a2d4279178392f4f7660, c04693b0fb80a27cb0e76126b06173a21 As Integer
-            Public cdcd30363f00067fb1da8455305691ae0, c2d19a3da1c27fad2f6f1aab6d1d0a0d2, c53df07bf6c43fb454e357a6d7a987c89 As Boolean
-            Public c14691c1e7d8af2d16ffea2b1ca38c13d As c88a361625f5e9d6302d7467855ca1cad
+        Public Class CustomerInfo
+            Public EntryId, CallLogId As Guid
+            Public PhoneNumber, ce810042d2f46e70a040a1ac90d2421a2, c1d40581b2c48f7d954a8add9f700003f As String
+            Public c094513ef5ad4af0db3d658b6a72cdddf, NationalIdCode, c3779625c10403beb59e1954cb12bf562, c28e05b11bb5d0460d1d13dd67ef95c50, c8dd7045f94ee0e22e389eb6da6257b6f, ced7efc701aabf05f8cbebdebc040d1ac As String
+            Public CustomerNumber, LineNumber As Integer
+            Public LineChanged, MultipleCustomers, CustomerNotFound As Boolean
+            Public LineState As CallerLineState
         End Class
 
         ' What a caller-ID slot holds: a customer's phone, a cash sale or a printed ticket.
-        Public Enum c88a361625f5e9d6302d7467855ca1cad
-            c9a0131c76bfaed96fd1dae9d38471b8c = 1
+        Public Enum CallerLineState
+            IncomingCall = 1
             c93f692780d89325997af1919d6b504a2
-            cdee28b10cbe489ec7cbc82c5b293e8e3
+            CallEnded
         End Enum
 
         ' The order tickets' switches (tblsystem's flag bytes, read by cdaf16's loader).
-        Public Structure c91db182500decd9cb2927e2cc4b3b68e
-            Public c094869df42091f085e457ce7663022d4, c0d542c926386fd6316725a5cc16d9a58, c111e0a67cd377b689f17237ea9cc34e9, c14dc864b17da4e2b8834d54389de0137, c1f10b131e4a8f8ccb5e621e3b2f33cb4, c20285b62030c33a2db06b0ab696ac437 As Boolean
-            Public c236afc3e85bbb9f67475625dda5f4835, c2b445146b05fd48e07d41ba32a629dd8, c2de34c182b4a5bbd2f61443517c76a11, c318355a5caa4dee25b603a12a1880a78, c37c5581fea278dc7f69b91c9eada5032, c3acb3a6d950f9d58e153f801144914e1 As Boolean
-            Public c3cb8d2cc903cfeeb4dd29a3bdccb9cb9, c40e3f2b71ebb5ab94080980a181985bb, c435b0aa4352ca537446be35794ccee6d, c43b4a71929e5f80b930f8fedde28eda4, c4496d816e7578a046ed78f6baf9eca2b, c482263a60d1b56a5b585d81bdafcd779 As Boolean
-            Public c5dd8ffc10387c93d7cce798dc4acf21a, c5de0eb3a0e4eebfc11caffa6f466efee, c654ad1abb72364fc1dd1f5957e9cc52e, c682282da1b174aed346532f32295a6fb, c6cae37ae3dad0a0a70d0ba602ac910ed, c6e00b9461422c2eff6ec86e725e17e09 As Boolean
+        Public Structure OrderSwitches
+            Public c094869df42091f085e457ce7663022d4, c0d542c926386fd6316725a5cc16d9a58, c111e0a67cd377b689f17237ea9cc34e9, c14dc864b17da4e2b8834d54389de0137, c1f10b131e4a8f8ccb5e621e3b2f33cb4, TaxEnabled As Boolean
+            Public c236afc3e85bbb9f67475625dda5f4835, c2b445146b05fd48e07d41ba32a629dd8, c2de34c182b4a5bbd2f61443517c76a11, c318355a5caa4dee25b603a12a1880a78, c37c5581fea278dc7f69b91c9eada5032, AutoPrintReceipt As Boolean
+            Public c3cb8d2cc903cfeeb4dd29a3bdccb9cb9, c40e3f2b71ebb5ab94080980a181985bb, c435b0aa4352ca537446be35794ccee6d, UseGroupPrinter, c4496d816e7578a046ed78f6baf9eca2b, c482263a60d1b56a5b585d81bdafcd779 As Boolean
+            Public c5dd8ffc10387c93d7cce798dc4acf21a, c5de0eb3a0e4eebfc11caffa6f466efee, c654ad1abb72364fc1dd1f5957e9cc52e, c682282da1b174aed346532f32295a6fb, OfferKitchenTickets, c6e00b9461422c2eff6ec86e725e17e09 As Boolean
             Public c70b2f49e4b1f3e35c687f80f9a32fc37, c7b40e63f508290bcad53122935c5e30a, c7b6a8211fd260be772ca976433e2447a, c87b91c97eafb04304f86d35374a237fd, c8e442190a00a5e5e34230263d392a841, c8fee336cda39f96dfbe71a5a827322f5 As Boolean
-            Public c9b81df5f3406e0cc09be55ee619882a9, ca0e0435b513bb9fa926813c0e479d922, ca55de3d8ce1f65a39459707fc14e0053, caebf5bc4a6858845c03a68f8f6c93ec1, caf058806e887d27304fffefddc8c6007, cb1c3f74c0517065bc5a976f31c0902c7 As Boolean
+            Public AskBeforePrint, ca0e0435b513bb9fa926813c0e479d922, TaxPerItem, caebf5bc4a6858845c03a68f8f6c93ec1, caf058806e887d27304fffefddc8c6007, cb1c3f74c0517065bc5a976f31c0902c7 As Boolean
             Public cb9b950b69b4470cf3f96437d685b5ca8, cbb5d6733f4a23caf38ffc704a3d140ae, cbc4f036e448413f4d0a99bfef98a7f89, cbf11277a5db3f9dee2fd425384e4558c, cd3b6656f02903fbf50fb372cf06ef964, cd8f36d9c771d4ed9b4d0f8033d6cce03 As Boolean
-            Public cdc5e80eee06e82f7480f3ce8dde85b25, ced56be99ea7e41b8ec3c6cdb7cb11634, cedba1deead8a29c8884947e352e805a2 As Boolean
+            Public cdc5e80eee06e82f7480f3ce8dde85b25, ced56be99ea7e41b8ec3c6cdb7cb11634, ExtrasBesideItemName As Boolean
         End Structure
 
         ' The receipt's print switches (a second flag record of the same loader).
         Public Structure ReceiptSwitches
-            Public c1d30f847e8a37d83a7d41302ad54c1fe, c22615b697522c73298e24732080ee814, c24f80ebfa17b1eb1b998c2fb20112f3c, c2f8aa28eef1bbf39825144e945a1e79b, c30bdaec7cc2d21f5863d3fe629ab9dd2, c3679ce7868d95960ac684dbe55d0cab9 As Boolean
-            Public c3865c5de369ca74cbfc33c4e79a0309e, c4ca28d53085396b6e74c9a06ee361c39, c4f714ff15db43497102daf17cbca84f2, c55925975fa8e261e0ffd42762a96617c, c6ad73ad59b79a942b69714dba986c7c9, c802f1660569e70c9d397a2bad8a40098 As Boolean
-            Public c841bc544051ea43aa4e3f391955b44dd, c86bc96b22127f34780b25f7d39929a3a, c950c582a549dc2b6890ca26a14a53189, cabb21de36ead71d08b75e3703ddb8a34, caeb0edb53ae25a7d63c45f81d1d823eb, cb5adf99825f7f2498854a5526cc26a45 As Boolean
-            Public ccce6386419360ea2d80e5b6441d325aa, cd040fccdf2411fa251511d7f50a81ef1, cd3cbe3e65b01ef199d4440d762c4d4bf, cd64817cc6d3e1c757b806d98d9ccd42c, ce8d269a929a98ed6b02b53084317b601, cf9325b72cd359cd36f08684fb7a3debd As Boolean
+            Public c1d30f847e8a37d83a7d41302ad54c1fe, c22615b697522c73298e24732080ee814, c24f80ebfa17b1eb1b998c2fb20112f3c, c2f8aa28eef1bbf39825144e945a1e79b, c30bdaec7cc2d21f5863d3fe629ab9dd2, FillBorderRect As Boolean
+            Public c3865c5de369ca74cbfc33c4e79a0309e, ClearSecondaryPrinterLines, c4f714ff15db43497102daf17cbca84f2, c55925975fa8e261e0ffd42762a96617c, PrintExtras, HideDateTime As Boolean
+            Public c841bc544051ea43aa4e3f391955b44dd, c86bc96b22127f34780b25f7d39929a3a, c950c582a549dc2b6890ca26a14a53189, PrintWaitingCount, PrintQrCode, cb5adf99825f7f2498854a5526cc26a45 As Boolean
+            Public ccce6386419360ea2d80e5b6441d325aa, PrintGuestCount, cd3cbe3e65b01ef199d4440d762c4d4bf, cd64817cc6d3e1c757b806d98d9ccd42c, ce8d269a929a98ed6b02b53084317b601, cf9325b72cd359cd36f08684fb7a3debd As Boolean
         End Structure
-        Public ca250e6834006d72deb11775db2152d53 As ReceiptSwitches
+        Public ReceiptOptions As ReceiptSwitches
 
         ' An order as the kitchen tickets and subtotal slips print it (c52080.3).
-        Public Structure cc0bb1639df97648d2498228539abc8c1
-            Public cf4da581816d4330b9b67fe4b3d4fd6ec, c1c043cb512c7e2f259be468f71ec193c, c17c1f5964aadb8d6f921e3b93b6376ab, c35d6e6f3535e88aa00216cd4111b82cd, c915ef25497d65f39d81d339ff9d8822e, c27076f9df4a5c85e927b039f9a167721 As Integer
-            Public c0aa9f5401d894937c58916669841ec97 As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c
-            Public c2ab54befd977a9f893f17ef7cbfacdbe As PosDatabase.OrderLine()
-            Public cdff042bc6a26c8e3939967dde80fc5e1 As Global.RenreNo.Payment()
+        Public Structure TicketOrder
+            Public InvoiceNumber, c1c043cb512c7e2f259be468f71ec193c, OrderTime, c35d6e6f3535e88aa00216cd4111b82cd, c915ef25497d65f39d81d339ff9d8822e, c27076f9df4a5c85e927b039f9a167721 As Integer
+            Public OrderDate As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c
+            Public OrderLines As PosDatabase.OrderLine()
+            Public OrderPayments As Global.RenreNo.Payment()
             Public c4c410fac94efdb3fea79efd65a33cb7f, c9c19d03b026964261f47e454b1062863 As String
             Public c723822c985c7a5eadcf81f37dc1a1f81 As Integer
             Public caa00313cd65b27c1d9cc14814d2faf15 As Boolean
         End Structure
 
         ' An invoice or bill: its lines, payments, customer and the numbers the save gives back.
-        Public Class ca95e4302376d5c3619a650d64d1dc613
+        Public Class InvoiceRecord
             Public EntryId As Guid
-            Public cbe0995a053c8d6206b92c2f3c2a34f4c As New List(Of PosDatabase.OrderLine)
-            Public c95e0841ff1ec644df3f14e79b23bd706 As Global.RenreNo.Payment() = {}
-            Public c8ec87c8cdacc544d6ef6aac20730dca4 As c1720d4dd64b5ac3397a22427c1e1f50b
+            Public InvoiceLines As New List(Of PosDatabase.OrderLine)
+            Public InvoicePayments As Global.RenreNo.Payment() = {}
+            Public InvoiceCustomer As CustomerInfo
             Public PriceAmount, c86bf9c6366cc1833974872fbb02b199d, c147637827b14e2ce6df7d034b0d8fb70, c1a046b01f34b94c7caafdde28742eb6e, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
             Public c2e456b3d1c0f62e7346a8229792c9a09, c41cdfaaeda3f811022c458f2591c32a4, c663ae979b42db207379d178f18d18ee3, c721d57809c068ed7895efed83fc39d3d, c80ee647f18721ab27c523db3dcba65f3, cdbcaa0f475ef0d1e1b50820b4b909d34 As Integer
             Public c0344c2ae725b7972e46b7811672190c2, c6622ec5ba9ae80be86d98b0751782c5f, cb43d78025a4377333ef5849385b61ff6 As Integer
             Public c40e3f2b71ebb5ab94080980a181985bb, c60eafca228dd6070b42e438bb03300d1, ce4495e6d9ed93da38d4388905cbda645, c5c2c81f763f82f0df4135063697901ef, cf804ee9922cc91be86c7dcfce86ec993, cb8039c511258e34f0d781abc9ac4a9b4 As Long
             Public c07398caf0b2e1d589721f0c4c22a0093, c429bc811d113b07b05f5aa2cc2fe5776, c43d2e87164769332f719ec7d2abd5653 As Long
             Public cd0f1ad69dbcd659d8ab7422ac9f6f7d9, c57f6f4a58927923209e5dd661080fba9 As Byte
-            Public c9a27f977b6c72490aa63f257ff987236, c492122916e71555a4cb39ac8976eb1dd, ccc4c140f42c921360d2b08c781f35d5a, cef0f6206c4cbf9e19dcf9d4bc0169847, c5a5c76a80dc1c61c2a2006cdb4c3d482, c8376e6650f1260ec9bf530e57ea8479a As String
+            Public c9a27f977b6c72490aa63f257ff987236, c492122916e71555a4cb39ac8976eb1dd, ccc4c140f42c921360d2b08c781f35d5a, cef0f6206c4cbf9e19dcf9d4bc0169847, c5a5c76a80dc1c61c2a2006cdb4c3d482, NationalIdCode As String
             Public c55f6758afcf656e2546f5a6b832c217d, c824e9c01bc38951cee8787bd4e8ec0e0, c465cca3bba501d4f47e290be5f86a8ed, c8f58ac8341c9c99d15f690537c22ddd7, cf6cadcdda270978562c1696b7d77247f, c7eb4c390db4be9abd38b9484bfaaa636, cfacb091bb702ad563191d99d0df049a7 As String
             Public c7b2df992722c81c4be62eaaa86707be2, cf432154c52af8483f54e1ce6c604e0dc, ce843a901397a288511a02d4e95e9af81, c4464569a35a28c3867cc509b97f96905, c6acb895476c82e400f44ad8be8965a12, cadc2b48b1b7bf6c8a7a2d76e25a9a893 As Boolean
             Public c5215a73d80bfae7375ab18fa2912589f, c71d3d59aa0768c23552bdb1ec2df3933 As Boolean
         End Class
 
         ' The printer whose lines take no subtotal slip.
-        Public c168ceba7111cbfba3cba815c30f6ca3c As Integer
+        Public NoSubtotalPrinterId As Integer
 
         ' What an order line's extras add to its amount.
-        Public Function c284ef4339bcf71aee8845626562f51f4(ByVal extras As PosDatabase.OrderLineExtra()) As Integer
+        Public Function SumExtrasPrice(ByVal extras As PosDatabase.OrderLineExtra()) As Integer
             Return extras.Sum(Function(extra) extra.RawQuantity)
         End Function
 
-        ' Matches a remainder of the 33-year leap cycle (c4db225bd6034739866c7356e64b2efe5).
-        Public Class cc51f278aadd92ee27ffbecbc84f66845
-            Public c0a605b652deb83418fcd86efc01dd914 As Integer
+        ' Matches a remainder of the 33-year leap cycle (IsPersianLeapYear).
+        Public Class LeapRemainderMatcher
+            Public TargetRemainder As Integer
 
-            Public Function c8046831ca625f1f20e5f41b1e97243c0(ByVal remainder As Integer) As Boolean
-                Return remainder = c0a605b652deb83418fcd86efc01dd914
+            Public Function MatchesRemainder(ByVal remainder As Integer) As Boolean
+                Return remainder = TargetRemainder
             End Function
         End Class
 
         ' The invoice being recorded (its number and lines head the tickets).
-        Public cd9cab0af6ef6d2dac9a450c3d6b9e49f As New ca95e4302376d5c3619a650d64d1dc613
+        Public CurrentInvoice As New InvoiceRecord
     End Module
 
     Partial Module PosDatabase
@@ -260,7 +260,7 @@ Namespace A
     Partial Module GlobalModule
         ' What the caller-ID port sends goes to the order module's reader.
         Private Sub theSP_DataRecieve1(ByVal data As String) Handles theSP.DataRecieve1
-            SaleInvoices.c5f40f91d85718ad3cd32195b5fef6a96(data)
+            SaleInvoices.HandleCallerIdData(data)
         End Sub
     End Module
 End Namespace

@@ -119,7 +119,7 @@ Namespace A
 
         ''' <summary>The Persian day before a Persian date given as yyyyMMdd (14020101 gives 14011229): the order module's own rule.</summary>
         Public Function GetPreviousDay(ByVal persianDate As Integer) As Integer
-            Return CInt(SaleInvoices.c68767d8bb4cc6138d8fd87b267d82437(persianDate))
+            Return CInt(SaleInvoices.PreviousPersianDay(persianDate))
         End Function
     End Module
     ' The price lists, meat points, groups and terminals that MainModule.2 loads, and the panel options

@@ -18,17 +18,17 @@ Partial Module PosDatabase
     ''' Records a customer's debt payment through the PayCustomerDebts procedure, sends an HTML
     ''' summary on for display and returns the result table. Any failure returns Nothing.
     ''' </summary>
-    Public Function RecordCustomerDebtPayment(ByVal request As SaleInvoices.ca95e4302376d5c3619a650d64d1dc613) As System.Data.DataTable
+    Public Function RecordCustomerDebtPayment(ByVal request As SaleInvoices.InvoiceRecord) As System.Data.DataTable
         ' _sum starts at 0 once per call and is shared by all items.
         Dim _sum As Integer
         Try
-            Dim PayList As List(Of RenreNo.Payment) = request.c95e0841ff1ec644df3f14e79b23bd706.ToList()
+            Dim PayList As List(Of RenreNo.Payment) = request.InvoicePayments.ToList()
             ' The list is sorted before IDs is built and then written back to the request. Both
             ' the procedure and the caller see this order.
             PayList.Sort(AddressOf CompareByDueDate)
             PayList.Sort(AddressOf CompareByTransDate)
             PayList.Sort(AddressOf CompareByReceivedDate)
-            request.c95e0841ff1ec644df3f14e79b23bd706 = PayList.ToArray
+            request.InvoicePayments = PayList.ToArray
             Dim IDs As String = ""
             Dim _drecievedcash As String
             Dim refferenceid As String
@@ -41,14 +41,14 @@ Partial Module PosDatabase
             Dim descz As String
             Dim paybilltpid As String
             Dim Debtsamount As String
-            For z = 0 To request.c95e0841ff1ec644df3f14e79b23bd706.Length - 1
+            For z = 0 To request.InvoicePayments.Length - 1
                 If z > 0 Then
                     IDs += "|"
                 End If
                 ' Each payment becomes seven comma-separated fields, and payments are separated by
                 ' "|". A comma or pipe inside Description or any other field shifts the fields
                 ' that follow. An empty payment array leaves IDs as "".
-                IDs += request.c95e0841ff1ec644df3f14e79b23bd706(z).PayBillTypeID & "," & request.c95e0841ff1ec644df3f14e79b23bd706(z).Amount & "," & request.c95e0841ff1ec644df3f14e79b23bd706(z).RRN & "," & request.c95e0841ff1ec644df3f14e79b23bd706(z).AccountID & "," & request.c95e0841ff1ec644df3f14e79b23bd706(z).DueDate & "," & request.c95e0841ff1ec644df3f14e79b23bd706(z).Description & "," & CInt(request.c95e0841ff1ec644df3f14e79b23bd706(z).PayTypeID)
+                IDs += request.InvoicePayments(z).PayBillTypeID & "," & request.InvoicePayments(z).Amount & "," & request.InvoicePayments(z).RRN & "," & request.InvoicePayments(z).AccountID & "," & request.InvoicePayments(z).DueDate & "," & request.InvoicePayments(z).Description & "," & CInt(request.InvoicePayments(z).PayTypeID)
             Next
             ' Each list opens with "[" here and gets its "]" only after the loop.
             refferenceid = "["
@@ -67,7 +67,7 @@ Partial Module PosDatabase
             ' are sent empty.
             If request.c55f6758afcf656e2546f5a6b832c217d Is Nothing OrElse request.c55f6758afcf656e2546f5a6b832c217d = "" Then
 
-                For z = 0 To request.cbe0995a053c8d6206b92c2f3c2a34f4c.Count - 1
+                For z = 0 To request.InvoiceLines.Count - 1
 
                     ' Every list gets its separator in the same pass, so slot i of each bracketed
                     ' list belongs to item i. Example: two items give "[a|b]" and no items give
@@ -85,49 +85,49 @@ Partial Module PosDatabase
                         Debtsamount += "|"
                         descz += "|"
                     End If
-                    If Not request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineOptions Is Nothing Then
+                    If Not request.InvoiceLines.Item(z).LineOptions Is Nothing Then
                         ' Several nested codes share one slot, joined by " & ", as in "[x & y|z]".
-                        For x = 0 To CInt(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineOptions.Count) - 1
-                            bscode &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineOptions.Item(x).EntryId
+                        For x = 0 To CInt(request.InvoiceLines.Item(z).LineOptions.Count) - 1
+                            bscode &= request.InvoiceLines.Item(z).LineOptions.Item(x).EntryId
 
-                            If x < request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineOptions.Count - 1 Then
+                            If x < request.InvoiceLines.Item(z).LineOptions.Count - 1 Then
                                 bscode += " & "
                             End If
                         Next
                     End If
                     ' A missing or empty nested list makes the slot hold the item's single value
                     ' instead. Only the nested branch adds to _sum.
-                    If request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras Is Nothing OrElse request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Count = 0 Then
-                        Debtsamount &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).ccc897a05e559c6e9c349ba57accc34e7
+                    If request.InvoiceLines.Item(z).LineExtras Is Nothing OrElse request.InvoiceLines.Item(z).LineExtras.Count = 0 Then
+                        Debtsamount &= request.InvoiceLines.Item(z).ccc897a05e559c6e9c349ba57accc34e7
                     Else
-                        For x = 0 To CInt(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Count) - 1
+                        For x = 0 To CInt(request.InvoiceLines.Item(z).LineExtras.Count) - 1
                             ' With numeric values this packs two numbers into one: 7 and 2 give
                             ' 2000007. The first value must stay below 1000000 for the two to stay
                             ' apart.
-                            Debtsamount &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).EntryId + (request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).PriceAmount * 1000000)
+                            Debtsamount &= request.InvoiceLines.Item(z).LineExtras.Item(x).EntryId + (request.InvoiceLines.Item(z).LineExtras.Item(x).PriceAmount * 1000000)
                             ' _sum is never reset between items. Nested amounts of every earlier
                             ' item carry forward into the received cash of later items.
-                            _sum += request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Item(x).RawQuantity
-                            If x < request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).LineExtras.Count - 1 Then
+                            _sum += request.InvoiceLines.Item(z).LineExtras.Item(x).RawQuantity
+                            If x < request.InvoiceLines.Item(z).LineExtras.Count - 1 Then
                                 Debtsamount += " & "
                             End If
                         Next
                     End If
 
-                    _dvcode &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cc7ce115fb498d6b9f8f53f7b91ded952
-                    tarikh &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cb9535d08c14ab1c18cbea675552290fb
-                    _dbcode &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).TaxRate
-                    refferenceid &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).GoodsCode
-                    orz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cf7a6366434bf996f0c01b7c276b8a1e1
+                    _dvcode &= request.InvoiceLines.Item(z).cc7ce115fb498d6b9f8f53f7b91ded952
+                    tarikh &= request.InvoiceLines.Item(z).cb9535d08c14ab1c18cbea675552290fb
+                    _dbcode &= request.InvoiceLines.Item(z).TaxRate
+                    refferenceid &= request.InvoiceLines.Item(z).GoodsCode
+                    orz &= request.InvoiceLines.Item(z).cf7a6366434bf996f0c01b7c276b8a1e1
                     ' Received cash per item is its own amount plus the running _sum. Example:
                     ' item one has its own 100 and nested amounts 10 and 20, giving 130. Item two
                     ' has its own 50 and no nested list, giving 80.
-                    _drecievedcash &= CDec(request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).RawQuantity) + _sum
+                    _drecievedcash &= CDec(request.InvoiceLines.Item(z).RawQuantity) + _sum
                     ' The sign flips when the value also sent as @OpUserIDAtStation is 6 or 8.
                     ' Example: 6 with an item value of 500 writes -500 into the slot.
-                    paybilltpid &= If(request.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or request.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1) * request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).PriceAmount
-                    rrnzz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).DiscountRate
-                    descz &= request.cbe0995a053c8d6206b92c2f3c2a34f4c.Item(z).cf7ab7a87a53ca1e9d531e274dd74e8d6
+                    paybilltpid &= If(request.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or request.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1) * request.InvoiceLines.Item(z).PriceAmount
+                    rrnzz &= request.InvoiceLines.Item(z).DiscountRate
+                    descz &= request.InvoiceLines.Item(z).cf7ab7a87a53ca1e9d531e274dd74e8d6
                 Next
                 _dvcode += "]"
                 bscode += "]"
@@ -164,7 +164,7 @@ Partial Module PosDatabase
                 Catch ex As Exception
                     ex.Source = "59888"
                     WriteErrorLog(ex, False)
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                    SaleInvoices.DatabaseConnected = False
                     DbFailureTitle = "بدی های مشتری"
                     DbFailureMessage = "خطایی در اتصال به پایگاه داده رخ داده است. لطفا با پشتیبانی نرم افزار تماس بگیرید."
                     DbFailureStyle = vbCritical + vbQuestion + vbMsgBoxRtlReading
@@ -172,7 +172,7 @@ Partial Module PosDatabase
                 End Try
                 ' The flag turns True as soon as the connection opens. It stays True if the
                 ' procedure or the summary fails later.
-                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.DatabaseConnected = True
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()
                 Dim PARAM1 As SqlParameter = command.Parameters.Add("@Token", SqlDbType.UniqueIdentifier)
@@ -207,15 +207,15 @@ Partial Module PosDatabase
                 Dim PARAM10 As SqlParameter = command.Parameters.Add("@BarsoamCustomerSlipCodeBank", SqlDbType.NVarChar)
                 ' Each slip field checks the slip object first, so a missing slip sends DBNull for
                 ' all three fields.
-                command.Parameters("@BarsoamCustomerSlipCodeBank").Value = If(request.c8ec87c8cdacc544d6ef6aac20730dca4 IsNot Nothing AndAlso request.c8ec87c8cdacc544d6ef6aac20730dca4.c1d40581b2c48f7d954a8add9f700003f IsNot Nothing, request.c8ec87c8cdacc544d6ef6aac20730dca4.c1d40581b2c48f7d954a8add9f700003f, DBNull.Value)
+                command.Parameters("@BarsoamCustomerSlipCodeBank").Value = If(request.InvoiceCustomer IsNot Nothing AndAlso request.InvoiceCustomer.c1d40581b2c48f7d954a8add9f700003f IsNot Nothing, request.InvoiceCustomer.c1d40581b2c48f7d954a8add9f700003f, DBNull.Value)
                 command.Parameters.Add("@BarsoamCustomerSlipSSN", SqlDbType.VarChar)
-                command.Parameters("@BarsoamCustomerSlipSSN").Value = If(request.c8ec87c8cdacc544d6ef6aac20730dca4 IsNot Nothing AndAlso request.c8ec87c8cdacc544d6ef6aac20730dca4.ce8a759cf59d8b2ec1a32b934d54c68ca IsNot Nothing, request.c8ec87c8cdacc544d6ef6aac20730dca4.ce8a759cf59d8b2ec1a32b934d54c68ca, DBNull.Value)
+                command.Parameters("@BarsoamCustomerSlipSSN").Value = If(request.InvoiceCustomer IsNot Nothing AndAlso request.InvoiceCustomer.PhoneNumber IsNot Nothing, request.InvoiceCustomer.PhoneNumber, DBNull.Value)
                 command.Parameters.Add("@BarsoamCustomerSlipBankBranchName", SqlDbType.NVarChar)
-                command.Parameters("@BarsoamCustomerSlipBankBranchName").Value = If(request.c8ec87c8cdacc544d6ef6aac20730dca4 IsNot Nothing AndAlso request.c8ec87c8cdacc544d6ef6aac20730dca4.ce810042d2f46e70a040a1ac90d2421a2 IsNot Nothing, request.c8ec87c8cdacc544d6ef6aac20730dca4.ce810042d2f46e70a040a1ac90d2421a2, DBNull.Value)
+                command.Parameters("@BarsoamCustomerSlipBankBranchName").Value = If(request.InvoiceCustomer IsNot Nothing AndAlso request.InvoiceCustomer.ce810042d2f46e70a040a1ac90d2421a2 IsNot Nothing, request.InvoiceCustomer.ce810042d2f46e70a040a1ac90d2421a2, DBNull.Value)
                 Dim PARAM19 As SqlParameter = command.Parameters.Add("@PayType", SqlDbType.Int)
                 ' Zero counts as no value and is sent as DBNull. The same rule holds for @Satr,
                 ' @PaymentType and @ChargeType.
-                command.Parameters("@PayType").Value = If(request.c8ec87c8cdacc544d6ef6aac20730dca4 Is Nothing OrElse request.c8ec87c8cdacc544d6ef6aac20730dca4.c39217f1d69c8a2d4279178392f4f7660 = 0, DBNull.Value, request.c8ec87c8cdacc544d6ef6aac20730dca4.c39217f1d69c8a2d4279178392f4f7660)
+                command.Parameters("@PayType").Value = If(request.InvoiceCustomer Is Nothing OrElse request.InvoiceCustomer.CustomerNumber = 0, DBNull.Value, request.InvoiceCustomer.CustomerNumber)
                 command.Parameters.Add("@Satr", SqlDbType.Int)
                 command.Parameters("@Satr").Value = If(request.c721d57809c068ed7895efed83fc39d3d = 0, DBNull.Value, request.c721d57809c068ed7895efed83fc39d3d)
                 Dim PARAM21 As SqlParameter = command.Parameters.Add("@SetMobileNo", SqlDbType.Int)
@@ -234,7 +234,7 @@ Partial Module PosDatabase
                 Dim PARAM27 As SqlParameter = command.Parameters.Add("@CashShabaCode", SqlDbType.Char, 10)
                 ' A value of only spaces is sent as DBNull. Any other value is sent with its
                 ' spaces unchanged.
-                command.Parameters("@CashShabaCode").Value = If(request.c8376e6650f1260ec9bf530e57ea8479a IsNot Nothing AndAlso request.c8376e6650f1260ec9bf530e57ea8479a.Replace(" ", "") <> "", request.c8376e6650f1260ec9bf530e57ea8479a, DBNull.Value)
+                command.Parameters("@CashShabaCode").Value = If(request.NationalIdCode IsNot Nothing AndAlso request.NationalIdCode.Replace(" ", "") <> "", request.NationalIdCode, DBNull.Value)
                 Dim PARAM28 As SqlParameter = command.Parameters.Add("@IDs", SqlDbType.VarChar)
                 command.Parameters("@IDs").Value = IDs
                 command.Parameters.Add("@AppType", SqlDbType.Int)

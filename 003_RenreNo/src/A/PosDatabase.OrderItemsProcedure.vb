@@ -10,7 +10,7 @@ Partial Module PosDatabase
     ''' and returns the procedure's result table. It returns Nothing on any failure, so callers must
     ''' check for Nothing before using the table.
     ''' </summary>
-    Public Function ca0f03721b8a04b8bd6171bb47658feaa(order As SaleInvoices.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+    Public Function ca0f03721b8a04b8bd6171bb47658feaa(order As SaleInvoices.InvoiceRecord) As DataTable
         Try
             Dim isEmptyOrder As Boolean
             ' When this value is zero and _DBG is True, Stop breaks into the debugger. Outside
@@ -44,7 +44,7 @@ Partial Module PosDatabase
 
             Dim i, j As Integer
 
-            For Each item In order.cbe0995a053c8d6206b92c2f3c2a34f4c
+            For Each item In order.InvoiceLines
                 ' The item separator goes before every item except the first, so N items get N-1
                 ' separators. Zero items leave only the opening token and, after the loop, the
                 ' closing one.
@@ -115,28 +115,28 @@ Partial Module PosDatabase
             itemFlags += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
             itemCodes += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191)
 
-            If Not order.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing AndAlso order.c95e0841ff1ec644df3f14e79b23bd706.ToList.FindIndex(Function(x) x.PayTypeID = 7) > -1 Then noPayType7 = False Else noPayType7 = True
-            Dim foundPayment As RenreNo.Payment = If(order.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing, Nothing, order.c95e0841ff1ec644df3f14e79b23bd706.ToList.Find(Function(x) x.PayTypeID = 4))
+            If Not order.InvoicePayments Is Nothing AndAlso order.InvoicePayments.ToList.FindIndex(Function(x) x.PayTypeID = 7) > -1 Then noPayType7 = False Else noPayType7 = True
+            Dim foundPayment As RenreNo.Payment = If(order.InvoicePayments Is Nothing, Nothing, order.InvoicePayments.ToList.Find(Function(x) x.PayTypeID = 4))
             payType4Amount = If(foundPayment Is Nothing, 0, foundPayment.Amount)
-            foundPayment = If(order.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing, Nothing, order.c95e0841ff1ec644df3f14e79b23bd706.ToList.Find(Function(x) x.PayTypeID = 2))
+            foundPayment = If(order.InvoicePayments Is Nothing, Nothing, order.InvoicePayments.ToList.Find(Function(x) x.PayTypeID = 2))
             payType2Amount = If(foundPayment Is Nothing, 0, foundPayment.Amount)
             paymentsText = ""
-            If Not order.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing Then
+            If Not order.InvoicePayments Is Nothing Then
                 ' Each payment is written as PayBillTypeID, Amount, RRN, AccountID, DueDate,
                 ' Description and PayTypeID, in that fixed order. Fields are joined by one token
                 ' and records by the item separator. Reordering them changes the text the
                 ' procedure receives. With no payment array, an empty string is passed.
-                For i = 0 To order.c95e0841ff1ec644df3f14e79b23bd706.Length - 1
+                For i = 0 To order.InvoicePayments.Length - 1
 
                     If Not i = 0 Then paymentsText += c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
-                    paymentsText &= order.c95e0841ff1ec644df3f14e79b23bd706(i).PayBillTypeID
-                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).Amount
-                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).RRN
-                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).AccountID
-                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).DueDate
-                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.c95e0841ff1ec644df3f14e79b23bd706(i).Description
+                    paymentsText &= order.InvoicePayments(i).PayBillTypeID
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.InvoicePayments(i).Amount
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.InvoicePayments(i).RRN
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.InvoicePayments(i).AccountID
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.InvoicePayments(i).DueDate
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & order.InvoicePayments(i).Description
 
-                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & CType(order.c95e0841ff1ec644df3f14e79b23bd706(i).PayTypeID, String)
+                    paymentsText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & CType(order.InvoicePayments(i).PayTypeID, String)
                 Next
             End If
 
@@ -154,14 +154,14 @@ Partial Module PosDatabase
                 Catch openError As Exception
                     openError.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779098)
                     WriteErrorLog(openError, False)
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                    SaleInvoices.DatabaseConnected = False
                     DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                     DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' The flag is set True only once the connection has opened.
-                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.DatabaseConnected = True
 
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()

@@ -2,7 +2,7 @@ Namespace A
 Partial Module PosDatabase
     Public c023333df693caa66dc057ed189c51109 As StationSettings
 
-    Public Function c8de8580daa595c19379a546953f0c325(MyOrder As SaleInvoices.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+    Public Function c8de8580daa595c19379a546953f0c325(MyOrder As SaleInvoices.InvoiceRecord) As DataTable
 
         Try
             Dim SqlText As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194)
@@ -15,7 +15,7 @@ Partial Module PosDatabase
             Dim Total As Integer = 0
             Dim sPromotion As String = ""
 
-            For Each Row1 In MyOrder.cbe0995a053c8d6206b92c2f3c2a34f4c
+            For Each Row1 In MyOrder.InvoiceLines
                 If n <> 0 Then
                     T &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
                     F &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485)
@@ -51,13 +51,13 @@ Partial Module PosDatabase
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779654)
                         WriteErrorLog(ex, False)
-                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.DatabaseConnected = False
                         DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                         DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                         DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return Nothing
                     End Try
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.DatabaseConnected = True
                     .CommandType = CommandType.StoredProcedure
 
                     .Parameters.Clear()
@@ -74,7 +74,7 @@ Partial Module PosDatabase
                     Dim para_UserGrpId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779717), SqlDbType.Int)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779717)).Value = MyOrder.PriceAmount
                     Dim para_Vatable As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276), SqlDbType.Int)
-                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276)).Value = If(MyOrder.c8ec87c8cdacc544d6ef6aac20730dca4.c39217f1d69c8a2d4279178392f4f7660 = 0, DBNull.Value, MyOrder.c8ec87c8cdacc544d6ef6aac20730dca4.c39217f1d69c8a2d4279178392f4f7660)
+                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276)).Value = If(MyOrder.InvoiceCustomer.CustomerNumber = 0, DBNull.Value, MyOrder.InvoiceCustomer.CustomerNumber)
                     Dim para_DevId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777380), SqlDbType.Int)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777380)).Value = MyOrder.ceee7d19c818d3be54bc0ef497701db7f
                     .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776354), SqlDbType.Int)
@@ -125,13 +125,13 @@ Partial Module PosDatabase
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779797)
                         WriteErrorLog(ex, False)
-                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.DatabaseConnected = False
                         DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                         DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                         DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return Nothing
                     End Try
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.DatabaseConnected = True
                     .CommandType = CommandType.Text
 
                     .Parameters.Clear()
@@ -178,13 +178,13 @@ Partial Module PosDatabase
                     Catch ex As Exception
                         ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780567)
                         WriteErrorLog(ex, False)
-                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.DatabaseConnected = False
                         DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                         DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                         DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
                         Return False
                     End Try
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.DatabaseConnected = True
                     .Parameters.Clear()
 
                     Dim para_bin1 As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779814), SqlDbType.VarBinary)

@@ -12,13 +12,13 @@ Partial Module PosDatabase
             Catch ex As Exception
                ex.Source = "51"
                WriteErrorLog(ex, False)
-               c518fdda526f67d938754596dccdaff75 = False
+               DatabaseConnected = False
                DbFailureTitle = "กระบบงานขัดข้อง" : DbFailureMessage = "การเชื่อมต่อฐานข้อมูลผิดปกติ"
                DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
                Return False
             End Try
 
-            c518fdda526f67d938754596dccdaff75 = True
+            DatabaseConnected = True
             sqlCMDData.Parameters.Clear()
             Dim HoldData = sqlCMDData.Parameters.Add("@HoldData", SqlDbType.UniqueIdentifier)
             sqlCMDData.Parameters("@HoldData").Value = If(c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.EntryId <> Nothing, c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.EntryId, DBNull.Value)
@@ -93,11 +93,11 @@ Partial Module PosDatabase
             Catch ex As Exception
                ex.Source = "115"
                WriteErrorLog(ex, False)
-               c518fdda526f67d938754596dccdaff75 = False
+               DatabaseConnected = False
                Return False
             End Try
 
-            c518fdda526f67d938754596dccdaff75 = True
+            DatabaseConnected = True
             sqlCMDData.Parameters.Clear()
             Dim ImagemenuDic = sqlCMDData.Parameters.Add("@Imagemenu_Dic", SqlDbType.VarBinary)
             sqlCMDData.Parameters("@Imagemenu_Dic").Value = imageMenuData
@@ -128,13 +128,13 @@ Partial Module PosDatabase
             Catch ex As Exception
                ex.Source = "174"
                WriteErrorLog(ex, False)
-               c518fdda526f67d938754596dccdaff75 = False
+               DatabaseConnected = False
                DbFailureTitle = "กระบบงานขัดข้อง" : DbFailureMessage = "การเชื่อมต่อฐานข้อมูลผิดปกติ"
                DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
                Return False
             End Try
 
-            c518fdda526f67d938754596dccdaff75 = True
+            DatabaseConnected = True
             sqlCMDData.Parameters.Clear()
             Dim IsReady = sqlCMDData.Parameters.Add("@IsReady", SqlDbType.Bit)
             sqlCMDData.Parameters("@IsReady").Value = receiptConfig.IsReadyFlag

@@ -21,7 +21,7 @@ Partial Module PosDatabase
     , ByVal flag1 As Boolean, ByVal payments() As Payment _
     , ByVal number1 As Integer, ByVal number2 As Integer _
     , ByVal number3 As Integer, ByVal number4 As Integer _
-    , ByVal billClient As SaleInvoices.c1720d4dd64b5ac3397a22427c1e1f50b, ByVal number5 As Integer _
+    , ByVal billClient As SaleInvoices.CustomerInfo, ByVal number5 As Integer _
     , ByVal longValue1 As Long, ByVal number6 As Integer _
     , ByVal text5 As String, ByVal text6 As String _
     , ByVal text7 As String, ByVal text8 As String _
@@ -62,10 +62,10 @@ Partial Module PosDatabase
                 ' logged with False as the second argument, the status flag is cleared, and a
                 ' right-to-left exclamation warning is staged in the module fields.
                 Try : connection.Open() : Catch ex As Exception
-                    ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778164) : LogError(ex, False) : SaleInvoices.c518fdda526f67d938754596dccdaff75 = False : DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478) : DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151) : DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation : Return Nothing : End Try
+                    ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778164) : LogError(ex, False) : SaleInvoices.DatabaseConnected = False : DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478) : DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151) : DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation : Return Nothing : End Try
                 ' Set only after a successful open. It stays True even if the procedure call below
                 ' later fails.
-                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.DatabaseConnected = True
                 command.CommandType = CommandType.StoredProcedure
                 command.Parameters.Clear()
                 Dim billIdParameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459), SqlDbType.UniqueIdentifier) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459)).Value = billId
@@ -89,12 +89,12 @@ Partial Module PosDatabase
                 Dim number4Parameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778804), SqlDbType.Int) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778804)).Value = number4
                 ' A client field that is Nothing goes as DBNull rather than an empty string.
                 Dim clientNameParameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777681), SqlDbType.NVarChar) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777681)).Value = IIf(billClient Is Nothing OrElse billClient.c1d40581b2c48f7d954a8add9f700003f Is Nothing, DBNull.Value, billClient.c1d40581b2c48f7d954a8add9f700003f)
-                command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778817), SqlDbType.VarChar) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778817)).Value = IIf(billClient Is Nothing OrElse billClient.ce8a759cf59d8b2ec1a32b934d54c68ca Is Nothing, DBNull.Value, billClient.ce8a759cf59d8b2ec1a32b934d54c68ca)
+                command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778817), SqlDbType.VarChar) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778817)).Value = IIf(billClient Is Nothing OrElse billClient.PhoneNumber Is Nothing, DBNull.Value, billClient.PhoneNumber)
                 Dim clientTextParameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778832), SqlDbType.NVarChar) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778832)).Value = IIf(billClient Is Nothing OrElse billClient.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, DBNull.Value, billClient.ce810042d2f46e70a040a1ac90d2421a2)
                 ' Zero means no value: number6, number8, number10, number11, longValue3 and the
                 ' client number all send DBNull for 0, so a real 0 cannot be passed through them.
                 Dim number6Parameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778859), SqlDbType.Int) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778859)).Value = IIf(number6 = 0, DBNull.Value, number6)
-                Dim clientNumberParameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276), SqlDbType.Int) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276)).Value = IIf(billClient Is Nothing OrElse billClient.c39217f1d69c8a2d4279178392f4f7660 = 0, DBNull.Value, billClient.c39217f1d69c8a2d4279178392f4f7660)
+                Dim clientNumberParameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276), SqlDbType.Int) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276)).Value = IIf(billClient Is Nothing OrElse billClient.CustomerNumber = 0, DBNull.Value, billClient.CustomerNumber)
                 Dim number3Parameter = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778878), SqlDbType.Int) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778878)).Value = number3
                 command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777330), SqlDbType.BigInt) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777330)).Value = longValue1
                 command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777349), SqlDbType.Int) : command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777349)).Value = number5

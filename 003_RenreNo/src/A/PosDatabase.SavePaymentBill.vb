@@ -9,12 +9,12 @@ Namespace A
         ''' Returns Nothing when the connection cannot be opened or any step throws, so callers must
         ''' check for Nothing.
         ''' </summary>
-        Function SavePaymentBill(ByVal billInfo As SaleInvoices.ca95e4302376d5c3619a650d64d1dc613) As DataTable
+        Function SavePaymentBill(ByVal billInfo As SaleInvoices.InvoiceRecord) As DataTable
             Try
 
-                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.GoodsCode < y.GoodsCode)
-                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.PriceAmount < y.PriceAmount)
-                billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(Function(x, y) x.DiscountRate < y.DiscountRate)
+                billInfo.InvoiceLines.Sort(Function(x, y) x.GoodsCode < y.GoodsCode)
+                billInfo.InvoiceLines.Sort(Function(x, y) x.PriceAmount < y.PriceAmount)
+                billInfo.InvoiceLines.Sort(Function(x, y) x.DiscountRate < y.DiscountRate)
 
                 Dim dueDates = ""
                 Dim rrns = ""
@@ -27,7 +27,7 @@ Namespace A
 
                 ' Every list below is built in this single pass, so position n in each list refers
                 ' to the same instalment.
-                For Each item In billInfo.cbe0995a053c8d6206b92c2f3c2a34f4c
+                For Each item In billInfo.InvoiceLines
                     ' A comma goes before every item except the first, so two items give "a,b".
                     ' paidFlags gets no separator, so its values run together.
                     If itemIndex <> 0 Then
@@ -60,7 +60,7 @@ Namespace A
                 accounts &= ""
                 paidFlags &= ""
 
-                If Not billInfo.c95e0841ff1ec644df3f14e79b23bd706 Is Nothing AndAlso billInfo.c95e0841ff1ec644df3f14e79b23bd706.ToList.FindIndex(Function(pay) pay.PayBillTypeID = 4) > -1 Then
+                If Not billInfo.InvoicePayments Is Nothing AndAlso billInfo.InvoicePayments.ToList.FindIndex(Function(pay) pay.PayBillTypeID = 4) > -1 Then
 
                     billInfo.c7b2df992722c81c4be62eaaa86707be2 = False
 
@@ -73,12 +73,12 @@ Namespace A
                 Dim payments = ""
                 ' This reads .Length without the Nothing check used above. A Nothing payment array
                 ' throws here, and the outer Catch logs it and returns Nothing.
-                For i = 0 To billInfo.c95e0841ff1ec644df3f14e79b23bd706.Length - 1
+                For i = 0 To billInfo.InvoicePayments.Length - 1
                     If i > 0 Then payments &= ","
                     ' Each payment line is seven fields joined by "|" in the order type, amount,
                     ' RRN, account, due date, description, pay type. Lines are separated by ",",
                     ' e.g. "4|500|r1|7|d|x|2,1|300|r2|7|d|y|1".
-                    payments &= billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).PayBillTypeID & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).Amount & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).RRN & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).AccountID & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).DueDate & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).Description & "|" & billInfo.c95e0841ff1ec644df3f14e79b23bd706(i).PayTypeID
+                    payments &= billInfo.InvoicePayments(i).PayBillTypeID & "|" & billInfo.InvoicePayments(i).Amount & "|" & billInfo.InvoicePayments(i).RRN & "|" & billInfo.InvoicePayments(i).AccountID & "|" & billInfo.InvoicePayments(i).DueDate & "|" & billInfo.InvoicePayments(i).Description & "|" & billInfo.InvoicePayments(i).PayTypeID
                 Next
 
                 Dim resultTable As New DataTable
@@ -102,7 +102,7 @@ Namespace A
                         WriteErrorLog(ex, False)
                         ' The caller is expected to show these title, text and style values, since
                         ' this method returns Nothing without displaying anything.
-                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.DatabaseConnected = False
                         DbFailureTitle = "خطای سرور"
                         DbFailureMessage = "متاسفانه در برقراری ارتباط با سرور خطایی رخ داده است لطفا مجددا تست کنید"
                         DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
@@ -112,7 +112,7 @@ Namespace A
                     End Try
 
                     ' The flag is set to True only after the connection has opened.
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.DatabaseConnected = True
                     command.CommandType = CommandType.StoredProcedure
                     command.Parameters.Clear()
                     command.Parameters.Add("@UnitId", SqlDbType.UniqueIdentifier)
@@ -129,7 +129,7 @@ Namespace A
                     command.Parameters.Add("@PayTypeID", SqlDbType.Int).Value = If(billInfo.c147637827b14e2ce6df7d034b0d8fb70 = 0, DBNull.Value, billInfo.c147637827b14e2ce6df7d034b0d8fb70)
                     command.Parameters.Add("@ShPayTypeId", SqlDbType.Int).Value = If(billInfo.c1a046b01f34b94c7caafdde28742eb6e = 0, DBNull.Value, billInfo.c1a046b01f34b94c7caafdde28742eb6e)
                     command.Parameters.Add("@UserID", SqlDbType.Int)
-                    command.Parameters("@UserID").Value = billInfo.c8ec87c8cdacc544d6ef6aac20730dca4.c39217f1d69c8a2d4279178392f4f7660
+                    command.Parameters("@UserID").Value = billInfo.InvoiceCustomer.CustomerNumber
 
                     ' With no instalments, these lists are sent as empty strings rather than NULL.
                     ' Only @Account maps an empty string to NULL.

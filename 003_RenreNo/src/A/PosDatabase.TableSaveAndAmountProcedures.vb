@@ -142,14 +142,14 @@ Partial Module PosDatabase
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819107)
                     WriteErrorLog(ex, False)
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                    SaleInvoices.DatabaseConnected = False
                     DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                     DbFailureStyle = vbCritical + vbMsgBoxRtlReading + MsgBoxStyle.Question
                     Return Nothing
                 End Try
                 ' Set only after a successful open, so the flag reflects the latest attempt.
-                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.DatabaseConnected = True
 
                 cmd.Parameters.Clear()
                 Dim pr As SqlParameter = cmd.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819160), SqlDbType.UniqueIdentifier)
@@ -214,13 +214,13 @@ Partial Module PosDatabase
                 Catch ex As Exception
                     ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(819341)
                     WriteErrorLog(ex, False)
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                    SaleInvoices.DatabaseConnected = False
                     DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
                     DbFailureStyle = vbCritical + vbMsgBoxRtlReading + MsgBoxStyle.Question
                     Return False
                 End Try
-                SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                SaleInvoices.DatabaseConnected = True
 
 
                 cm.Parameters.Clear()

@@ -29,7 +29,7 @@ Namespace A
                         ' This flag records whether the database could be reached. It is set True
                         ' as soon as Open succeeds, before the update runs, so it stays True if
                         ' the update itself throws.
-                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.DatabaseConnected = False
                         DbFailureTitle = "Fehler"
                         DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
@@ -37,7 +37,7 @@ Namespace A
                         Return False
                     End Try
 
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.DatabaseConnected = True
 
                     cmd.Parameters.Clear()
                     Dim ParameterLogoText As SqlParameter = cmd.Parameters.Add("@signature", SqlDbType.VarBinary)
@@ -106,7 +106,7 @@ Namespace A
                     Catch ex As Exception
                         ex.Source = "Modul.SaveTaxCollectDataSettings"
                         WriteErrorLog(ex, False)
-                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.DatabaseConnected = False
                         DbFailureTitle = "Fehler"
                         DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
@@ -114,7 +114,7 @@ Namespace A
                         Return False
                     End Try
 
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.DatabaseConnected = True
 
                     cmd.Parameters.Clear()
                     Dim ParameterLogoText As SqlParameter = cmd.Parameters.Add("@signature", SqlDbType.VarBinary)
@@ -179,7 +179,7 @@ Namespace A
                     Catch ex As Exception
                         ex.Source = "Modul.SaveTaxCollectDataSettings"
                         WriteErrorLog(ex, False)
-                        SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+                        SaleInvoices.DatabaseConnected = False
                         DbFailureTitle = "Fehler"
                         DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
@@ -187,7 +187,7 @@ Namespace A
                         Return False
                     End Try
 
-                    SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+                    SaleInvoices.DatabaseConnected = True
 
                     cmd.Parameters.Clear()
                     Dim ParameterSignature As SqlParameter = cmd.Parameters.Add("@signature", SqlDbType.VarBinary)

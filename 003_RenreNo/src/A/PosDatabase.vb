@@ -138,7 +138,7 @@ Partial Module PosDatabase
 				Catch openEx As Exception
 					openEx.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776434)
 					WriteErrorLog(openEx, False)
-					SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+					SaleInvoices.DatabaseConnected = False
 					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
 					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
 					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
@@ -146,7 +146,7 @@ Partial Module PosDatabase
 				End Try
 				' The flag is set to True only after the open succeeds, so it reflects the outcome
 				' of the latest open in these helpers.
-				SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+				SaleInvoices.DatabaseConnected = True
 				command.Parameters.Clear()
 				command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459), SqlDbType.UniqueIdentifier)
 				command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776459)).Value = recordGuid
@@ -182,13 +182,13 @@ Partial Module PosDatabase
 				Catch openEx As Exception
 					openEx.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776518)
 					WriteErrorLog(openEx, False)
-					SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+					SaleInvoices.DatabaseConnected = False
 					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
 					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
 					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
 					Return Nothing
 				End Try
-				SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+				SaleInvoices.DatabaseConnected = True
 				command.Parameters.Clear()
 				command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776565), SqlDbType.Int)
 				command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776565)).Value = recordId
@@ -216,7 +216,7 @@ Partial Module PosDatabase
 				command.Connection = connection
 				command.CommandType = CommandType.StoredProcedure
 				Dim adapter As New SqlClient.SqlDataAdapter(command)
-				SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+				SaleInvoices.DatabaseConnected = True
 				command.Parameters.Clear()
 				command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776670), SqlDbType.Int)
 				command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776670)).Value = parentId
@@ -251,13 +251,13 @@ Partial Module PosDatabase
 					' a failed execution.
 					openEx.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776747)
 					WriteErrorLog(openEx, False)
-					SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+					SaleInvoices.DatabaseConnected = False
 					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
 					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
 					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
 					Return False
 				End Try
-				SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+				SaleInvoices.DatabaseConnected = True
 				command.CommandType = CommandType.StoredProcedure
 				command.Parameters.Clear()
 				command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776354), SqlDbType.Int)
@@ -289,13 +289,13 @@ Partial Module PosDatabase
 				Catch openEx As Exception
 					openEx.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776846)
 					WriteErrorLog(openEx, False)
-					SaleInvoices.c518fdda526f67d938754596dccdaff75 = False
+					SaleInvoices.DatabaseConnected = False
 					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
 					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
 					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
 					Return False
 				End Try
-				SaleInvoices.c518fdda526f67d938754596dccdaff75 = True
+				SaleInvoices.DatabaseConnected = True
 				command.CommandType = CommandType.StoredProcedure
 				command.Parameters.Clear()
 				command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776354), SqlDbType.Int)

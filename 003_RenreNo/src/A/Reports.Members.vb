@@ -25,12 +25,12 @@ Namespace A
 
         ''' <summary>An order row's goods: the order module's lines built from the row's lists.</summary>
         Public Function GetOrderItems(ByVal orderRow As DataRow, ByVal allItems As Boolean) As List(Of PosDatabase.OrderLine)
-            Return SaleInvoices.c337666122c3c5bf4c702fcfba0bc0d32(orderRow)
+            Return SaleInvoices.ParseOrderLines(orderRow)
         End Function
 
         ''' <summary>The goods as the order table (withWeight: the weight layout).</summary>
         Public Function ItemsToTable(ByVal items() As PosDatabase.OrderLine, ByVal withWeight As Boolean) As DataTable
-            Return SaleInvoices.ce484068e9056a3dd548835084d3c1ed3(items, withWeight)
+            Return SaleInvoices.BuildOrderTable(items, withWeight)
         End Function
     End Module
 

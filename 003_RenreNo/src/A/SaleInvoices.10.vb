@@ -1,24 +1,24 @@
 Namespace A
 Partial Module SaleInvoices
 
-    Private c48b7c66eaaffa17eef64eb6521b64acc As String
-    Public c5d25eea4a69fcd64f142c29546a80152() As c1720d4dd64b5ac3397a22427c1e1f50b
+    Private CallerIdBuffer As String
+    Public CallerLines() As CustomerInfo
 
 
-    Private c0b85ff85ee56d9772d15592386769879 As ULong
+    Private CallStartStamp As ULong
 
-    Friend Sub c5f40f91d85718ad3cd32195b5fef6a96(data As String)
+    Friend Sub HandleCallerIdData(data As String)
         Try
 
-            c48b7c66eaaffa17eef64eb6521b64acc &= data
+            CallerIdBuffer &= data
 
-            If c48b7c66eaaffa17eef64eb6521b64acc.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855735)) Then
+            If CallerIdBuffer.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855735)) Then
 
                 Dim BZ As Integer
                 Dim drezult As String
                 Try
                     Dim wrd() As Char = {ChrW(64), ChrW(67), ChrW(13)}
-                    For Each tr As String In c48b7c66eaaffa17eef64eb6521b64acc.Split(wrd)
+                    For Each tr As String In CallerIdBuffer.Split(wrd)
                         If tr.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(849944)) AndAlso tr.Length = 13 AndAlso (tr.Split(":"c).Length = 1 OrElse tr.Split(":"c)(1).Length < 10) Then
                             BZ = CInt(tr.Split(":"c)(0).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(849944), "").Substring(0, 1))
                             drezult = tr.Split(":"c)(0).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(849944), "").Substring(1)
@@ -67,18 +67,18 @@ Partial Module SaleInvoices
                         End If
 
 
-                        c5d25eea4a69fcd64f142c29546a80152(BZ).cdcd30363f00067fb1da8455305691ae0 = True
-                        c5d25eea4a69fcd64f142c29546a80152(BZ).c04693b0fb80a27cb0e76126b06173a21 = BZ
+                        CallerLines(BZ).LineChanged = True
+                        CallerLines(BZ).LineNumber = BZ
                         Dim aa As Int64 = Convert.ToInt64(drezult)
-                        c5d25eea4a69fcd64f142c29546a80152(BZ).ce8a759cf59d8b2ec1a32b934d54c68ca = drezult
+                        CallerLines(BZ).PhoneNumber = drezult
 
                         Dim dt As DataTable
 
                         If drezult.Substring(0, 1) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781) Then
-                            dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & c5d25eea4a69fcd64f142c29546a80152(BZ).ce8a759cf59d8b2ec1a32b934d54c68ca.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) _
-            & c5d25eea4a69fcd64f142c29546a80152(BZ).ce8a759cf59d8b2ec1a32b934d54c68ca.Substring(2) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276586) & c5d25eea4a69fcd64f142c29546a80152(BZ).ce8a759cf59d8b2ec1a32b934d54c68ca.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(22166), True, True, True, 30UI, False, True)
+                            dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & CallerLines(BZ).PhoneNumber.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) _
+            & CallerLines(BZ).PhoneNumber.Substring(2) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276586) & CallerLines(BZ).PhoneNumber.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(22166), True, True, True, 30UI, False, True)
                         Else
-                            dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & c5d25eea4a69fcd64f142c29546a80152(BZ).ce8a759cf59d8b2ec1a32b934d54c68ca & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) & c5d25eea4a69fcd64f142c29546a80152(BZ).ce8a759cf59d8b2ec1a32b934d54c68ca & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276586) & c5d25eea4a69fcd64f142c29546a80152(BZ).ce8a759cf59d8b2ec1a32b934d54c68ca & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(22166), True, True, True, 30UI, False, True)
+                            dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & CallerLines(BZ).PhoneNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) & CallerLines(BZ).PhoneNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276586) & CallerLines(BZ).PhoneNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(22166), True, True, True, 30UI, False, True)
                         End If
 
 
@@ -86,45 +86,45 @@ Partial Module SaleInvoices
                             MsgBox(DbFailureMessage, DbFailureStyle, DbFailureTitle)
                         ElseIf Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                             If dt.Rows.Count = 1 Then
-                                c5d25eea4a69fcd64f142c29546a80152(BZ).ce810042d2f46e70a040a1ac90d2421a2 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
-                                c5d25eea4a69fcd64f142c29546a80152(BZ).c1d40581b2c48f7d954a8add9f700003f = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700))
-                                c5d25eea4a69fcd64f142c29546a80152(BZ).c39217f1d69c8a2d4279178392f4f7660 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21675))
-                                c5d25eea4a69fcd64f142c29546a80152(BZ).c2d19a3da1c27fad2f6f1aab6d1d0a0d2 = False
+                                CallerLines(BZ).ce810042d2f46e70a040a1ac90d2421a2 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
+                                CallerLines(BZ).c1d40581b2c48f7d954a8add9f700003f = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700))
+                                CallerLines(BZ).CustomerNumber = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21675))
+                                CallerLines(BZ).MultipleCustomers = False
                             Else
-                                c5d25eea4a69fcd64f142c29546a80152(BZ).ce810042d2f46e70a040a1ac90d2421a2 = ""
-                                c5d25eea4a69fcd64f142c29546a80152(BZ).c1d40581b2c48f7d954a8add9f700003f = ""
-                                c5d25eea4a69fcd64f142c29546a80152(BZ).c39217f1d69c8a2d4279178392f4f7660 = Nothing
-                                c5d25eea4a69fcd64f142c29546a80152(BZ).c2d19a3da1c27fad2f6f1aab6d1d0a0d2 = True
+                                CallerLines(BZ).ce810042d2f46e70a040a1ac90d2421a2 = ""
+                                CallerLines(BZ).c1d40581b2c48f7d954a8add9f700003f = ""
+                                CallerLines(BZ).CustomerNumber = Nothing
+                                CallerLines(BZ).MultipleCustomers = True
                             End If
-                            c5d25eea4a69fcd64f142c29546a80152(BZ).c53df07bf6c43fb454e357a6d7a987c89 = False
+                            CallerLines(BZ).CustomerNotFound = False
                         Else
-                            c5d25eea4a69fcd64f142c29546a80152(BZ).ce810042d2f46e70a040a1ac90d2421a2 = ""
-                            c5d25eea4a69fcd64f142c29546a80152(BZ).c1d40581b2c48f7d954a8add9f700003f = ""
-                            c5d25eea4a69fcd64f142c29546a80152(BZ).c39217f1d69c8a2d4279178392f4f7660 = Nothing
-                            c5d25eea4a69fcd64f142c29546a80152(BZ).c53df07bf6c43fb454e357a6d7a987c89 = True
-                            c5d25eea4a69fcd64f142c29546a80152(BZ).c2d19a3da1c27fad2f6f1aab6d1d0a0d2 = False
+                            CallerLines(BZ).ce810042d2f46e70a040a1ac90d2421a2 = ""
+                            CallerLines(BZ).c1d40581b2c48f7d954a8add9f700003f = ""
+                            CallerLines(BZ).CustomerNumber = Nothing
+                            CallerLines(BZ).CustomerNotFound = True
+                            CallerLines(BZ).MultipleCustomers = False
                         End If
-                        c5d25eea4a69fcd64f142c29546a80152(BZ).c14691c1e7d8af2d16ffea2b1ca38c13d = c88a361625f5e9d6302d7467855ca1cad.c9a0131c76bfaed96fd1dae9d38471b8c
+                        CallerLines(BZ).LineState = CallerLineState.IncomingCall
 
                     End If
                 Catch ex As Exception
 
                     If drezult.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855762)) Then
-                        c5d25eea4a69fcd64f142c29546a80152(BZ).c14691c1e7d8af2d16ffea2b1ca38c13d = c88a361625f5e9d6302d7467855ca1cad.c93f692780d89325997af1919d6b504a2
+                        CallerLines(BZ).LineState = CallerLineState.c93f692780d89325997af1919d6b504a2
                     ElseIf drezult.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855775)) Then
-                        c5d25eea4a69fcd64f142c29546a80152(BZ).c14691c1e7d8af2d16ffea2b1ca38c13d = c88a361625f5e9d6302d7467855ca1cad.cdee28b10cbe489ec7cbc82c5b293e8e3
+                        CallerLines(BZ).LineState = CallerLineState.CallEnded
                     End If
 
                 End Try
 
-                c48b7c66eaaffa17eef64eb6521b64acc = ""
+                CallerIdBuffer = ""
 
-            ElseIf c48b7c66eaaffa17eef64eb6521b64acc.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(85035)) Then
+            ElseIf CallerIdBuffer.Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(85035)) Then
 
                 Dim txt As String
                 Dim dt As DataTable
                 Dim splt() As Char = {":"c, "."c, " "c}
-                Dim b As String() = c48b7c66eaaffa17eef64eb6521b64acc.Split(splt, StringSplitOptions.RemoveEmptyEntries)
+                Dim b As String() = CallerIdBuffer.Split(splt, StringSplitOptions.RemoveEmptyEntries)
                 Dim ids As Integer
                 For a As Integer = 0 To b.Length - 1
                     If b(a).Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(849944)) Then
@@ -160,17 +160,17 @@ Partial Module SaleInvoices
                         rez = rez.Substring(rez.Length - 11)
                     End If
 
-                    c5d25eea4a69fcd64f142c29546a80152(ids).c04693b0fb80a27cb0e76126b06173a21 = ids
-                    c5d25eea4a69fcd64f142c29546a80152(ids).cdcd30363f00067fb1da8455305691ae0 = True
+                    CallerLines(ids).LineNumber = ids
+                    CallerLines(ids).LineChanged = True
 
                     Dim aa As Int64 = Convert.ToInt64(rez)
-                    c5d25eea4a69fcd64f142c29546a80152(ids).ce8a759cf59d8b2ec1a32b934d54c68ca = CStr(rez)
+                    CallerLines(ids).PhoneNumber = CStr(rez)
 
                     If rez.Substring(0, 1) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781) Then
-                        dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & c5d25eea4a69fcd64f142c29546a80152(ids).ce8a759cf59d8b2ec1a32b934d54c68ca.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) _
-            & c5d25eea4a69fcd64f142c29546a80152(ids).ce8a759cf59d8b2ec1a32b934d54c68ca.Substring(2) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276586) & c5d25eea4a69fcd64f142c29546a80152(ids).ce8a759cf59d8b2ec1a32b934d54c68ca.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(22166), True, True, True, 30UI, False, True)
+                        dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & CallerLines(ids).PhoneNumber.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) _
+            & CallerLines(ids).PhoneNumber.Substring(2) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276586) & CallerLines(ids).PhoneNumber.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(22166), True, True, True, 30UI, False, True)
                     Else
-                        dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & c5d25eea4a69fcd64f142c29546a80152(ids).ce8a759cf59d8b2ec1a32b934d54c68ca & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) & c5d25eea4a69fcd64f142c29546a80152(ids).ce8a759cf59d8b2ec1a32b934d54c68ca & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276586) & c5d25eea4a69fcd64f142c29546a80152(ids).ce8a759cf59d8b2ec1a32b934d54c68ca & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(22166), True, True, True, 30UI, False, True)
+                        dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & CallerLines(ids).PhoneNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) & CallerLines(ids).PhoneNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276586) & CallerLines(ids).PhoneNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(22166), True, True, True, 30UI, False, True)
                     End If
 
 
@@ -178,52 +178,52 @@ Partial Module SaleInvoices
                         MsgBox(DbFailureMessage, DbFailureStyle, DbFailureTitle)
                     ElseIf Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                         If dt.Rows.Count = 1 Then
-                            c5d25eea4a69fcd64f142c29546a80152(ids).ce810042d2f46e70a040a1ac90d2421a2 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
-                            c5d25eea4a69fcd64f142c29546a80152(ids).c1d40581b2c48f7d954a8add9f700003f = If(dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)) Is DBNull.Value, "", dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)))
-                            c5d25eea4a69fcd64f142c29546a80152(ids).c39217f1d69c8a2d4279178392f4f7660 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21675))
-                            c5d25eea4a69fcd64f142c29546a80152(ids).c2d19a3da1c27fad2f6f1aab6d1d0a0d2 = False
+                            CallerLines(ids).ce810042d2f46e70a040a1ac90d2421a2 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
+                            CallerLines(ids).c1d40581b2c48f7d954a8add9f700003f = If(dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)) Is DBNull.Value, "", dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)))
+                            CallerLines(ids).CustomerNumber = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21675))
+                            CallerLines(ids).MultipleCustomers = False
                         Else
-                            c5d25eea4a69fcd64f142c29546a80152(ids).ce810042d2f46e70a040a1ac90d2421a2 = ""
-                            c5d25eea4a69fcd64f142c29546a80152(ids).c1d40581b2c48f7d954a8add9f700003f = ""
-                            c5d25eea4a69fcd64f142c29546a80152(ids).c39217f1d69c8a2d4279178392f4f7660 = Nothing
-                            c5d25eea4a69fcd64f142c29546a80152(ids).c2d19a3da1c27fad2f6f1aab6d1d0a0d2 = True
+                            CallerLines(ids).ce810042d2f46e70a040a1ac90d2421a2 = ""
+                            CallerLines(ids).c1d40581b2c48f7d954a8add9f700003f = ""
+                            CallerLines(ids).CustomerNumber = Nothing
+                            CallerLines(ids).MultipleCustomers = True
                         End If
-                        c5d25eea4a69fcd64f142c29546a80152(ids).c53df07bf6c43fb454e357a6d7a987c89 = False
+                        CallerLines(ids).CustomerNotFound = False
                     Else
-                        c5d25eea4a69fcd64f142c29546a80152(ids).ce810042d2f46e70a040a1ac90d2421a2 = ""
-                        c5d25eea4a69fcd64f142c29546a80152(ids).c1d40581b2c48f7d954a8add9f700003f = ""
-                        c5d25eea4a69fcd64f142c29546a80152(ids).c39217f1d69c8a2d4279178392f4f7660 = Nothing
-                        c5d25eea4a69fcd64f142c29546a80152(ids).c53df07bf6c43fb454e357a6d7a987c89 = True
-                        c5d25eea4a69fcd64f142c29546a80152(ids).c2d19a3da1c27fad2f6f1aab6d1d0a0d2 = False
+                        CallerLines(ids).ce810042d2f46e70a040a1ac90d2421a2 = ""
+                        CallerLines(ids).c1d40581b2c48f7d954a8add9f700003f = ""
+                        CallerLines(ids).CustomerNumber = Nothing
+                        CallerLines(ids).CustomerNotFound = True
+                        CallerLines(ids).MultipleCustomers = False
                     End If
-                    c5d25eea4a69fcd64f142c29546a80152(ids).c14691c1e7d8af2d16ffea2b1ca38c13d = c88a361625f5e9d6302d7467855ca1cad.c9a0131c76bfaed96fd1dae9d38471b8c
+                    CallerLines(ids).LineState = CallerLineState.IncomingCall
 
-                    c0b85ff85ee56d9772d15592386769879 = (Convert.ToInt64(CurrentDateNumber) * 10000) + CurrentTimeNumber
-                    dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855413) & rez & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(4769) & If(c5d25eea4a69fcd64f142c29546a80152(ids).c39217f1d69c8a2d4279178392f4f7660 = 0, c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(25895), CObj(c5d25eea4a69fcd64f142c29546a80152(ids).c39217f1d69c8a2d4279178392f4f7660)) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & ids & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & ids &
+                    CallStartStamp = (Convert.ToInt64(CurrentDateNumber) * 10000) + CurrentTimeNumber
+                    dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855413) & rez & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(4769) & If(CallerLines(ids).CustomerNumber = 0, c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(25895), CObj(CallerLines(ids).CustomerNumber)) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & ids & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & ids &
                                                  c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3485) & CurrentDateNumber & CurrentTimeNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(13310), True, True, True, 30UI, False, True)
 
-                    c5d25eea4a69fcd64f142c29546a80152(ids).cdcb14091666876c1281be5d1b75ef2f7 = dt.Rows(0)(0)
+                    CallerLines(ids).CallLogId = dt.Rows(0)(0)
 
                 ElseIf txt = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855807) Then
-                    c5d25eea4a69fcd64f142c29546a80152(ids).c04693b0fb80a27cb0e76126b06173a21 = ids
-                    c5d25eea4a69fcd64f142c29546a80152(ids).cdcd30363f00067fb1da8455305691ae0 = True
-                    c5d25eea4a69fcd64f142c29546a80152(ids).c14691c1e7d8af2d16ffea2b1ca38c13d = c88a361625f5e9d6302d7467855ca1cad.c93f692780d89325997af1919d6b504a2
+                    CallerLines(ids).LineNumber = ids
+                    CallerLines(ids).LineChanged = True
+                    CallerLines(ids).LineState = CallerLineState.c93f692780d89325997af1919d6b504a2
                 ElseIf txt = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855820) Then
-                    c5d25eea4a69fcd64f142c29546a80152(ids).c04693b0fb80a27cb0e76126b06173a21 = ids
-                    c5d25eea4a69fcd64f142c29546a80152(ids).cdcd30363f00067fb1da8455305691ae0 = True
-                    c5d25eea4a69fcd64f142c29546a80152(ids).c14691c1e7d8af2d16ffea2b1ca38c13d = c88a361625f5e9d6302d7467855ca1cad.cdee28b10cbe489ec7cbc82c5b293e8e3
+                    CallerLines(ids).LineNumber = ids
+                    CallerLines(ids).LineChanged = True
+                    CallerLines(ids).LineState = CallerLineState.CallEnded
 
-                    Dim hv As Boolean = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855647) & CStr(-c0b85ff85ee56d9772d15592386769879 + Convert.ToInt64(CurrentDateNumber) * 10000 + CurrentTimeNumber) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855714) & c5d25eea4a69fcd64f142c29546a80152(ids).cdcb14091666876c1281be5d1b75ef2f7.ToString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), False, True, True, 30UI, False, True)
+                    Dim hv As Boolean = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855647) & CStr(-CallStartStamp + Convert.ToInt64(CurrentDateNumber) * 10000 + CurrentTimeNumber) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855714) & CallerLines(ids).CallLogId.ToString & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), False, True, True, 30UI, False, True)
 
 
                 End If
 
-                If c48b7c66eaaffa17eef64eb6521b64acc.Split(ControlChars.Lf).Length > 1 AndAlso c48b7c66eaaffa17eef64eb6521b64acc.Split(ControlChars.Lf)(1).Length > 1 Then
+                If CallerIdBuffer.Split(ControlChars.Lf).Length > 1 AndAlso CallerIdBuffer.Split(ControlChars.Lf)(1).Length > 1 Then
 
-                    c48b7c66eaaffa17eef64eb6521b64acc = c48b7c66eaaffa17eef64eb6521b64acc.Replace(c48b7c66eaaffa17eef64eb6521b64acc.Split(ControlChars.Lf)(0) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(85035), "")
-                    c5f40f91d85718ad3cd32195b5fef6a96("")
+                    CallerIdBuffer = CallerIdBuffer.Replace(CallerIdBuffer.Split(ControlChars.Lf)(0) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(85035), "")
+                    HandleCallerIdData("")
                 Else
-                    c48b7c66eaaffa17eef64eb6521b64acc = ""
+                    CallerIdBuffer = ""
                 End If
             End If
 

@@ -23,7 +23,7 @@ Partial Module SaleInvoices
     ''' Returns False when no printer name is set or anything throws. Returns True after printing,
     ''' and also for an empty item list, which prints nothing.
     ''' </summary>
-    Public Function cb74058121315a991124895e9f3b6d3d5(ByVal factorNumber As Int32, ByVal orderType As Int32,
+    Public Function PrintTurkishReceipt(ByVal factorNumber As Int32, ByVal orderType As Int32,
                                                ByVal factorDate As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c,
                                                ByVal orderTime As Int32, ByVal footerText As String,
                                                ByVal payments As RenreNo.Payment(), ByVal items As PosDatabase.OrderLine(),
@@ -99,8 +99,8 @@ Partial Module SaleInvoices
                 ' Options are listed in the name cell only when both settings are on. The bespoken
                 ' header text further down requires the second setting to be off, so the two never
                 ' appear together.
-                If ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9 = True Then
-                    If c3acdaf42e4384679a1920a9c2d5afcac.cedba1deead8a29c8884947e352e805a2 Then
+                If ReceiptOptions.PrintExtras = True Then
+                    If OrderOptions.ExtrasBesideItemName Then
                         If item.LineExtras IsNot Nothing Then
                             If item.LineExtras.Count > 0 Then
                                 ' The options follow the item name after one prefix, with a
@@ -188,7 +188,7 @@ Partial Module SaleInvoices
                     Dim itemClosure As New c698f722b25c109a770f0f599ce2bf390()
                     itemClosure.c0b6bf600ae4416185adb066ed93fa057 = orderedItem
                     Dim indexClosure As New c94a80035786102fafe4afd94858da510()
-                    Dim groupIndex As Integer = PosDatabase.cd2a77ed05db1e3234440488b4752d672.ToList().FindIndex(AddressOf itemClosure.c8046831ca625f1f20e5f41b1e97243c0)
+                    Dim groupIndex As Integer = PosDatabase.cd2a77ed05db1e3234440488b4752d672.ToList().FindIndex(AddressOf itemClosure.MatchesRemainder)
                     indexClosure.cbe31346e36b8a1b352a85d205e92336b = PosDatabase.GoodsGroups.ToList().FindIndex(AddressOf itemClosure.ce9a47d3dad26c646a4aa3b5952e736dd)
                     Dim placeIndex As Integer = -1
                     If PosDatabase.GoodsGroups(indexClosure.cbe31346e36b8a1b352a85d205e92336b).GroupPrinterIds IsNot Nothing Then
@@ -225,11 +225,11 @@ Partial Module SaleInvoices
                 ' receipt's values would print again.
                 LanviRa.PrintDGV_En.Place = ""
                 ' When both place ids are set, the c949f495256286928eb6e1150efe78634 id is used.
-                If ca250e6834006d72deb11775db2152d53.c1d30f847e8a37d83a7d41302ad54c1fe = True And placeClosure.c949f495256286928eb6e1150efe78634 <> 0 Then
+                If ReceiptOptions.c1d30f847e8a37d83a7d41302ad54c1fe = True And placeClosure.c949f495256286928eb6e1150efe78634 <> 0 Then
                     Dim placeRowIndex As Int32
                     placeRowIndex = PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf placeClosure.cd2656d703361c54afa51a1d09231b9d6)
                     LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(placeRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
-                ElseIf ca250e6834006d72deb11775db2152d53.c1d30f847e8a37d83a7d41302ad54c1fe = True And placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
+                ElseIf ReceiptOptions.c1d30f847e8a37d83a7d41302ad54c1fe = True And placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
                     Dim vipPlaceRowIndex As Int32
                     vipPlaceRowIndex = PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf placeClosure.c3a4e9af1ed71deb824698dea942c9a98)
                     LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(vipPlaceRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
@@ -247,7 +247,7 @@ Partial Module SaleInvoices
                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850776)
                 End If
                 Dim showBespoken As Boolean
-                showBespoken = If(c3acdaf42e4384679a1920a9c2d5afcac.cedba1deead8a29c8884947e352e805a2, False, ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9)
+                showBespoken = If(OrderOptions.ExtrasBesideItemName, False, ReceiptOptions.PrintExtras)
                 If showBespoken AndAlso items.ToList().FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.cc4c0de024de0cd138f636c76d38935b1) > -1 Then
                     ' Each later part adds a separator only when the header already has text, so
                     ' the header never starts with one.
@@ -258,7 +258,7 @@ Partial Module SaleInvoices
                 ' only on orderType. hasPaymentTitle stays False when the setting is off or
                 ' nothing matched, and that decides which separator comes before the service
                 ' title.
-                If ca250e6834006d72deb11775db2152d53.c3865c5de369ca74cbfc33c4e79a0309e = True Then
+                If ReceiptOptions.c3865c5de369ca74cbfc33c4e79a0309e = True Then
                     hasPaymentTitle = True
                     If (payments IsNot Nothing) AndAlso (payments.ToList().FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.cd7250028c4b0e18daf7783cce80025d7) > -1) And orderType = 3 Then
                         If headerText <> "" Then headerText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
@@ -296,7 +296,7 @@ Partial Module SaleInvoices
 
                 ' And and AndAlso bind tighter than Or, so this reads as: the list is present and
                 ' some entry matches, or the c682282da1b174aed346532f32295a6fb setting is on.
-                If PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.ce2c1e40407f7d7cbbacaa6ceae599a97).Count > 0) Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb Then
+                If PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.ce2c1e40407f7d7cbbacaa6ceae599a97).Count > 0) Or OrderOptions.c682282da1b174aed346532f32295a6fb Then
                     Dim serviceTitleShown As Boolean = True
                     ' After a payment title the 850513 separator is used. Otherwise 61103 is used,
                     ' and only when the header already has text.
@@ -372,7 +372,7 @@ Partial Module SaleInvoices
                     End If
                 End If
 
-                LanviRa.PrintDGV_En.FillRect_BorderRect = ca250e6834006d72deb11775db2152d53.c3679ce7868d95960ac684dbe55d0cab9
+                LanviRa.PrintDGV_En.FillRect_BorderRect = ReceiptOptions.FillBorderRect
                 LanviRa.PrintDGV_En.NewFontHeader = New Font(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851077), 12, FontStyle.Bold)
                 LanviRa.PrintDGV_En.NewFontRows = New Font(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851077), 10, FontStyle.Regular)
 
@@ -429,17 +429,17 @@ Partial Module SaleInvoices
                 Next
                 ' And binds tighter than Or. Delivery time stays blank when both settings are off,
                 ' or whenever the service type is 3.
-                If ca250e6834006d72deb11775db2152d53.c841bc544051ea43aa4e3f391955b44dd = False And ca250e6834006d72deb11775db2152d53.cd64817cc6d3e1c757b806d98d9ccd42c = False Or serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 3 Then
+                If ReceiptOptions.c841bc544051ea43aa4e3f391955b44dd = False And ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c = False Or serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 3 Then
                     LanviRa.PrintDGV_En.DeliveryTime = ""
                 Else
                     ' With only this setting on, the fixed text appears only when no item has a
                     ' delivery time; a nonzero maximum leaves the field blank.
-                    If ca250e6834006d72deb11775db2152d53.cd64817cc6d3e1c757b806d98d9ccd42c = True Then
+                    If ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c = True Then
                         If maxDeliveryMinutes = 0 Then
                             LanviRa.PrintDGV_En.DeliveryTime = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851136)
                         End If
                     End If
-                    If ca250e6834006d72deb11775db2152d53.c841bc544051ea43aa4e3f391955b44dd = True Then
+                    If ReceiptOptions.c841bc544051ea43aa4e3f391955b44dd = True Then
                         If maxDeliveryMinutes = 0 Then
                             LanviRa.PrintDGV_En.DeliveryTime = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851136)
                         Else
@@ -463,7 +463,7 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.PagerNumber = pageNumber
                 ' With this setting on, the daily number is printed, or a blank when no item has a
                 ' delivery time. The barcode always carries factorNumber.
-                If ca250e6834006d72deb11775db2152d53.c24f80ebfa17b1eb1b998c2fb20112f3c = True Then
+                If ReceiptOptions.c24f80ebfa17b1eb1b998c2fb20112f3c = True Then
                     If maxDeliveryMinutes = 0 Then
                         LanviRa.PrintDGV_En.PrintNumber = ""
                     Else
@@ -481,7 +481,7 @@ Partial Module SaleInvoices
                 ' 1407 prints as 14, the separator, then 07. This holds for minute values 0 to 99.
                 LanviRa.PrintDGV_En.PrintTime = Int(orderTime / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (orderTime Mod 100 + 100).ToString().Substring(1)
 
-                LanviRa.PrintDGV_En.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(items,
+                LanviRa.PrintDGV_En.TotalPrice = ComputeTotalPrice(items,
                     PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor
 
                 LanviRa.PrintDGV_En.FastPrint = PosDatabase.UseFastPrint
@@ -493,14 +493,14 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.LogoImage
 
                 ' Waiting and guest counts print as 0 when their settings are off.
-                LanviRa.PrintDGV_En.WaitingOnes = If(ca250e6834006d72deb11775db2152d53.cabb21de36ead71d08b75e3703ddb8a34,
+                LanviRa.PrintDGV_En.WaitingOnes = If(ReceiptOptions.PrintWaitingCount,
                                           waitingCount, 0)
-                LanviRa.PrintDGV_En.GuestNo = If(ca250e6834006d72deb11775db2152d53.cd040fccdf2411fa251511d7f50a81ef1,
+                LanviRa.PrintDGV_En.GuestNo = If(ReceiptOptions.PrintGuestCount,
                                           guestCount, 0)
 
 
                 LanviRa.PrintDGV_En.UserOnlineName = ""
-                If ca250e6834006d72deb11775db2152d53.ccce6386419360ea2d80e5b6441d325aa = True Then
+                If ReceiptOptions.ccce6386419360ea2d80e5b6441d325aa = True Then
                     LanviRa.PrintDGV_En.UserOnlineName =
                         cf1ba40f93440b677e8a93a76e64cf086.c9360b7c89229d16590c1d62134467087
                 End If
@@ -518,7 +518,7 @@ Partial Module SaleInvoices
                 Dim CafeName As Boolean = False
                 CafeName = customerName <> ""
                 Dim showCafeName As Boolean = False
-                showCafeName = (orderType = 3 Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb)
+                showCafeName = (orderType = 3 Or OrderOptions.c682282da1b174aed346532f32295a6fb)
 
                 ' The customer name is printed for orderType 3, when the
                 ' c682282da1b174aed346532f32295a6fb setting is on, or when a payment matches. Only
@@ -583,14 +583,14 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.TitleRowCount = 1
 
                 LanviRa.PrintDGV_En.PackingDisCount = False
-                If ca250e6834006d72deb11775db2152d53.c950c582a549dc2b6890ca26a14a53189 = True Then
+                If ReceiptOptions.c950c582a549dc2b6890ca26a14a53189 = True Then
                     LanviRa.PrintDGV_En.TitleRowCount = LanviRa.PrintDGV_En.TitleRowCount + 1
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851173)
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = rowCount
                     table.Rows.Add(summaryRow)
                 End If
-                If ca250e6834006d72deb11775db2152d53.cf9325b72cd359cd36f08684fb7a3debd = True Then
+                If ReceiptOptions.cf9325b72cd359cd36f08684fb7a3debd = True Then
                     LanviRa.PrintDGV.TitleRowCount = LanviRa.PrintDGV.TitleRowCount + 1
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851188)
@@ -678,9 +678,9 @@ Partial Module SaleInvoices
                 grid.DataSource = table
 
                 LanviRa.PrintDGV_En.datagrid = grid
-                LanviRa.PrintDGV_En.QR = ca250e6834006d72deb11775db2152d53.caeb0edb53ae25a7d63c45f81d1d823eb
-                LanviRa.PrintDGV_En.Barcode = ca250e6834006d72deb11775db2152d53.c22615b697522c73298e24732080ee814
-                LanviRa.PrintDGV_En.BespokenShow = ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9
+                LanviRa.PrintDGV_En.QR = ReceiptOptions.PrintQrCode
+                LanviRa.PrintDGV_En.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
+                LanviRa.PrintDGV_En.BespokenShow = ReceiptOptions.PrintExtras
 
                 LanviRa.PrintDGV_En.MyStoreName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
                 LanviRa.PrintDGV_En.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd

@@ -4,7 +4,7 @@ Partial Module SaleInvoices
     ''' Prints the order's tickets, assigns each item a printer, prints per-printer subtotal slips
     ''' and logs the job. The item printer lists are rewritten as a side effect.
     ''' </summary>
-    Public Sub ceb52443418fbd071aaa007416d348059(order As cc0bb1639df97648d2498228539abc8c1)
+    Public Sub PrintOrderTickets(order As TicketOrder)
         Try
             ' Each printer has its own Try, so a failure on one printer is logged and the others
             ' still print.
@@ -15,19 +15,19 @@ Partial Module SaleInvoices
                     ' c2e456... is 0 (any order) or equals the order's c915....
                     If PosDatabase.PrinterEntries(i).c3c2160e5ed9a21b8962ef96bfea18d46 = 1 AndAlso PosDatabase.PrinterEntries(i).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09 = 0 OrElse order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09) Then
                         Try
-                            If order.c2ab54befd977a9f893f17ef7cbfacdbe.Length > 0 Then
+                            If order.OrderLines.Length > 0 Then
                                 If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then printJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
-                                printJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount
+                                printJob.PrintNumber = CurrentInvoice.PriceAmount
                                 printJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
                                 ' This splits the value into its hundreds part and its last two
                                 ' digits. For example, 1435 gives 14 and 35, joined by a separator
                                 ' from the text table.
                                 printJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
-                                printJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
+                                printJob.TotalPrice = ComputeTotalPrice(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                                 printJob.FastPrint = PosDatabase.UseFastPrint
                                 printJob.PrinterMargin = PosDatabase.PrinterEntries(i).PrintMargin
                                 printJob.PrinterName = PosDatabase.PrinterEntries(i).ce810042d2f46e70a040a1ac90d2421a2
-                                printJob.FillRect_BorderRect = ca250e6834006d72deb11775db2152d53.c3679ce7868d95960ac684dbe55d0cab9
+                                printJob.FillRect_BorderRect = ReceiptOptions.FillBorderRect
                                 printJob.Print_DataGridView()
                             End If
                         Catch ex As Exception
@@ -50,11 +50,11 @@ Partial Module SaleInvoices
             ' pass relies on implicit conversion.
             Dim lastPrinterValue As String = 0
             Dim itemIndex As Integer = 0
-            For Each orderItem In order.c2ab54befd977a9f893f17ef7cbfacdbe
+            For Each orderItem In order.OrderLines
                 ' Both lists are recreated on every call, so earlier assignments never carry over.
                 ' They stay parallel: entry k of one pairs with entry k of the other.
-                order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames = New List(Of String)
-                order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds = New List(Of Integer)
+                order.OrderLines(itemIndex).PrinterNames = New List(Of String)
+                order.OrderLines(itemIndex).PrinterIds = New List(Of Integer)
                 ' groupIndex is used unchecked on the following lines, so every ordered item must
                 ' match some group. A -1 raises an exception that goes to the outer handler. No
                 ' further items or subtotal slips are then processed.
@@ -71,52 +71,52 @@ Partial Module SaleInvoices
                 End If
                 ' When this holds, the group's own printer overrides whatever the candidate list
                 ' chose.
-                If order.c35d6e6f3535e88aa00216cd4111b82cd = 2 AndAlso groupPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(groupPrinterIndex).IsReadyFlag AndAlso c3acdaf42e4384679a1920a9c2d5afcac.c43b4a71929e5f80b930f8fedde28eda4 AndAlso Not order.caa00313cd65b27c1d9cc14814d2faf15 Then
+                If order.c35d6e6f3535e88aa00216cd4111b82cd = 2 AndAlso groupPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(groupPrinterIndex).IsReadyFlag AndAlso OrderOptions.UseGroupPrinter AndAlso Not order.caa00313cd65b27c1d9cc14814d2faf15 Then
                     If groupPrinterIndex > -1 Then targetPrinterIndex = groupPrinterIndex
                 End If
                 If targetPrinterIndex > -1 Then
-                    order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Add(PosDatabase.PrinterEntries(targetPrinterIndex).cd1df65ba6e8aaae11cf757fe1338f4c2)
-                    order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds.Add(PosDatabase.PrinterEntries(targetPrinterIndex).EntryId)
+                    order.OrderLines(itemIndex).PrinterNames.Add(PosDatabase.PrinterEntries(targetPrinterIndex).cd1df65ba6e8aaae11cf757fe1338f4c2)
+                    order.OrderLines(itemIndex).PrinterIds.Add(PosDatabase.PrinterEntries(targetPrinterIndex).EntryId)
                 End If
                 ' Only a printer with cac5... set and ca71... clear counts as a main printer. The
                 ' name and value of the last such item are kept for the second pass.
                 If targetPrinterIndex > -1 AndAlso (PosDatabase.PrinterEntries(targetPrinterIndex).IsReadyFlag And Not PosDatabase.PrinterEntries(targetPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4) Then
                     hasMainPrinter = True
-                    lastPrinterName = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1)
+                    lastPrinterName = order.OrderLines(itemIndex).PrinterNames(order.OrderLines(itemIndex).PrinterNames.Count - 1)
                     ' Indexing by the name list's count works because the two lists are filled in
                     ' step.
-                    lastPrinterValue = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1)
+                    lastPrinterValue = order.OrderLines(itemIndex).PrinterIds(order.OrderLines(itemIndex).PrinterNames.Count - 1)
                 End If
                 ' When the group's list contains c168ce..., the item's last printer value is set
                 ' to -1, and the subtotal loop tests values against -1. Indexing with Count - 1
                 ' requires that the item was given a printer above.
-                If Not PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds.ToList.FindIndex(Function(n2) n2 = c168ceba7111cbfba3cba815c30f6ca3c) > -1 Then order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds(order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1) = -1
+                If Not PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds.ToList.FindIndex(Function(n2) n2 = NoSubtotalPrinterId) > -1 Then order.OrderLines(itemIndex).PrinterIds(order.OrderLines(itemIndex).PrinterNames.Count - 1) = -1
                 itemIndex += 1
             Next
             ' This pass must come after the first pass has gone over every item. It depends on
             ' hasMainPrinter, lastPrinterName and lastPrinterValue, which are final only once all
             ' items have been assigned.
             itemIndex = 0
-            For Each item In order.c2ab54befd977a9f893f17ef7cbfacdbe
+            For Each item In order.OrderLines
                 Dim assignedPrinterIndex = -1
-                If order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count = 0 Then order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).HasNoPrinter = True
-                For k As Integer = 0 To order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames.Count - 1
-                    assignedPrinterIndex = PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.cd1df65ba6e8aaae11cf757fe1338f4c2 = order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames(k))
+                If order.OrderLines(itemIndex).PrinterNames.Count = 0 Then order.OrderLines(itemIndex).HasNoPrinter = True
+                For k As Integer = 0 To order.OrderLines(itemIndex).PrinterNames.Count - 1
+                    assignedPrinterIndex = PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.cd1df65ba6e8aaae11cf757fe1338f4c2 = order.OrderLines(itemIndex).PrinterNames(k))
                     If assignedPrinterIndex > -1 Then Exit For
                 Next
                 ' An item whose printer has ca71... set is either cleared, with caa05... reset to
                 ' False, or moved to the last main printer, depending on c4ca28.... This happens
                 ' only when some item reached a main printer.
                 If assignedPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(assignedPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4 AndAlso hasMainPrinter Then
-                    If ca250e6834006d72deb11775db2152d53.c4ca28d53085396b6e74c9a06ee361c39 Then
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).HasNoPrinter = False
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames = New List(Of String)
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds = New List(Of Integer)
+                    If ReceiptOptions.ClearSecondaryPrinterLines Then
+                        order.OrderLines(itemIndex).HasNoPrinter = False
+                        order.OrderLines(itemIndex).PrinterNames = New List(Of String)
+                        order.OrderLines(itemIndex).PrinterIds = New List(Of Integer)
                     Else
                         ' Index 0 exists because assignedPrinterIndex is above -1 only when the
                         ' list had an entry.
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterNames(0) = lastPrinterName
-                        order.c2ab54befd977a9f893f17ef7cbfacdbe(itemIndex).PrinterIds(0) = lastPrinterValue
+                        order.OrderLines(itemIndex).PrinterNames(0) = lastPrinterName
+                        order.OrderLines(itemIndex).PrinterIds(0) = lastPrinterValue
                     End If
                 End If
                 itemIndex += 1
@@ -131,7 +131,7 @@ Partial Module SaleInvoices
                 Try
                     Dim subtotalJob As New RenreNo.CancelPrint
                     Dim groupScopes As New List(Of LanviRa.Print_SubTotal.GroupScopeStruct)
-                    For Each orderItem In order.c2ab54befd977a9f893f17ef7cbfacdbe
+                    For Each orderItem In order.OrderLines
                         Dim extraIndex = PosDatabase.cd2a77ed05db1e3234440488b4752d672.ToList.FindIndex(Function(n) n.MatchesLineCode(orderItem))
                         ' And binds tighter than Or here. The value test is paired with cf03... >
                         ' 0, and the cf7a... test with its own nonzero check. An item also
@@ -146,14 +146,14 @@ Partial Module SaleInvoices
                     ' A printer with no qualifying items gets no slip.
                     If groupScopes.Count > 0 Then
                         If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then subtotalJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
-                        subtotalJob.PrintNumber = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount
+                        subtotalJob.PrintNumber = CurrentInvoice.PriceAmount
                         subtotalJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
                         subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
-                        subtotalJob.TotalPrice = ceb2e34883dc6af3cd781b8ae564be5fe(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
+                        subtotalJob.TotalPrice = ComputeTotalPrice(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                         subtotalJob.FastPrint = PosDatabase.UseFastPrint
                         subtotalJob.PrinterMargin = PosDatabase.PrinterEntries(p).PrintMargin
                         subtotalJob.PrinterName = PosDatabase.PrinterEntries(p).ce810042d2f46e70a040a1ac90d2421a2
-                        subtotalJob.FillRect_BorderRect = ca250e6834006d72deb11775db2152d53.c3679ce7868d95960ac684dbe55d0cab9
+                        subtotalJob.FillRect_BorderRect = ReceiptOptions.FillBorderRect
                         subtotalJob.Print_DataGridView()
                     End If
                 Catch ex As Exception
@@ -162,13 +162,13 @@ Partial Module SaleInvoices
                 End Try
             Next
             ' The log entry is written only when no exception reached the outer handler.
-            PosDatabase.AppendPrintLog(PosDatabase.CurrentDateNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(70375) & PosDatabase.CurrentTimeNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851669) & cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount)
+            PosDatabase.AppendPrintLog(PosDatabase.CurrentDateNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(70375) & PosDatabase.CurrentTimeNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851669) & CurrentInvoice.PriceAmount)
         Catch ex As Exception
             ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851696)
             PosDatabase.WriteErrorLog(ex, True)
             ' A failure that escapes the per-printer handlers is logged, and a message box names
             ' the order using two of its fields.
-            MsgBox(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851500) & order.cf4da581816d4330b9b67fe4b3d4fd6ec & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851525) & order.c17c1f5964aadb8d6f921e3b93b6376ab & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103))
+            MsgBox(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851500) & order.InvoiceNumber & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851525) & order.OrderTime & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103))
         End Try
     End Sub
 End Module

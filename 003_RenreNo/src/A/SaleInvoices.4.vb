@@ -4,9 +4,9 @@ Partial Module SaleInvoices
 
 #Region "========================================================= SEARCH PRICE ============================================================"
 
-    Public c3acdaf42e4384679a1920a9c2d5afcac As c91db182500decd9cb2927e2cc4b3b68e
+    Public OrderOptions As OrderSwitches
 
-    Public Function ceb2e34883dc6af3cd781b8ae564be5fe(ByVal items() As OrderLine, _
+    Public Function ComputeTotalPrice(ByVal items() As OrderLine, _
                                                       ByVal discountPercent As Short, _
                                                       Optional ByRef taxAmount As ULong = 0, _
                                                       Optional ByRef discountAmount As ULong = 0, _
@@ -25,7 +25,7 @@ Partial Module SaleInvoices
 
                 Dim extrasPrice As Integer = 0
                 If item.LineExtras IsNot Nothing AndAlso item.LineExtras.Count <> 0 Then
-                    extrasPrice = c284ef4339bcf71aee8845626562f51f4(item.LineExtras.ToArray)
+                    extrasPrice = SumExtrasPrice(item.LineExtras.ToArray)
                 End If
                 ' Price plus extras, times quantity, less the item discount, then the order
                 ' discount: (100 + 20) × 2 × 0.90 × 0.95 = 205.2.
@@ -34,7 +34,7 @@ Partial Module SaleInvoices
                 ' This counts the order discount only, taken before any item discount.
                 discountAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (discountPercent / 100)
 
-                If c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 And c3acdaf42e4384679a1920a9c2d5afcac.ca55de3d8ce1f65a39459707fc14e0053 Then taxAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - discountPercent / 100) * item.TaxRate / 100
+                If OrderOptions.TaxEnabled And OrderOptions.TaxPerItem Then taxAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - discountPercent / 100) * item.TaxRate / 100
 
                 If Not item.cbddf63364e42966ba341ed1dd8e85d4c Then
                     eligibleCount += 1 * item.PriceAmount
@@ -55,8 +55,8 @@ Partial Module SaleInvoices
                     End If
                 End If
             End If
-            If c3acdaf42e4384679a1920a9c2d5afcac.c20285b62030c33a2db06b0ab696ac437 Then
-                If Not c3acdaf42e4384679a1920a9c2d5afcac.ca55de3d8ce1f65a39459707fc14e0053 Then
+            If OrderOptions.TaxEnabled Then
+                If Not OrderOptions.TaxPerItem Then
                     ' This replaces the per-item tax sum with one global rate applied to the total
                     ' less the reduction.
                     taxAmount = (total - reduction) * c023333df693caa66dc057ed189c51109.VatPercent / 100

@@ -10,7 +10,7 @@ Partial Module SaleInvoices
     ''' Builds the order table. withWeight picks the layout: weight first with unit discounts, or
     ''' combo code first with returns and notes. Empty items give a table with columns and no rows.
     ''' </summary>
-    Public Function ce484068e9056a3dd548835084d3c1ed3(ByVal items() As PosDatabase.OrderLine, Optional ByVal withWeight As Boolean = False) As DataTable
+    Public Function BuildOrderTable(ByVal items() As PosDatabase.OrderLine, Optional ByVal withWeight As Boolean = False) As DataTable
         Dim quantityAdjust As Integer
         Dim quantityOffset As Integer
         Try

@@ -6,7 +6,7 @@ Partial Module SaleInvoices
     ''' position. Any list shorter than the type list throws and ends in Nothing, as does an empty
     ''' type list.
     ''' </summary>
-    Public Function c337666122c3c5bf4c702fcfba0bc0d32(row As System.Data.DataRow) As List(Of PosDatabase.OrderLine)
+    Public Function ParseOrderLines(row As System.Data.DataRow) As List(Of PosDatabase.OrderLine)
         Try
             Dim priceText As String = row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(1183))
             Dim idText As String = row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144867))
@@ -27,7 +27,7 @@ Partial Module SaleInvoices
 
             ' The type list is normalised before the emptiness test, so a value holding only
             ' separators still counts as empty.
-            typeText = c8ea5b0c0aab5f9ea98418928250618fa(typeText)
+            typeText = StripOuterBrackets(typeText)
 
             ' With no type codes there is nothing to build, so the user is told and no list is
             ' returned.
@@ -54,13 +54,13 @@ Partial Module SaleInvoices
             ' Prices are required. An empty or malformed part makes Decimal.Parse throw under the
             ' current culture, which ends in the outer catch.
             Dim prices() As Decimal = Array.ConvertAll(priceParts, New Converter(Of String, Decimal)(AddressOf Decimal.Parse))
-            typeText = c8ea5b0c0aab5f9ea98418928250618fa(typeText)
+            typeText = StripOuterBrackets(typeText)
             ' The loop count comes from this array, so every other list must have at least this
             ' many parts.
             Dim typeCodes As Integer() = Array.ConvertAll(typeText.Split(","), New Converter(Of String, Integer)(AddressOf Integer.Parse))
-            idText = c8ea5b0c0aab5f9ea98418928250618fa(idText)
+            idText = StripOuterBrackets(idText)
             Dim itemIds As Int64() = Array.ConvertAll(idText.Split(","), New Converter(Of String, Int64)(AddressOf Int64.Parse))
-            decimalText = c8ea5b0c0aab5f9ea98418928250618fa(decimalText)
+            decimalText = StripOuterBrackets(decimalText)
             Dim decimalValues() As Decimal
             ' Optional lists stay Nothing when empty, and the matching item field is then left
             ' unset.
@@ -68,34 +68,34 @@ Partial Module SaleInvoices
                 Dim decimalParts = CType(decimalText.Split(","), String())
                 decimalValues = Array.ConvertAll(decimalParts, New Converter(Of String, Decimal)(AddressOf Decimal.Parse))
             End If
-            intText = c8ea5b0c0aab5f9ea98418928250618fa(intText)
+            intText = StripOuterBrackets(intText)
             Dim intValues As Integer()
             If intText <> "" Then intValues = Array.ConvertAll(intText.Split(","), New Converter(Of String, Integer)(AddressOf Integer.Parse))
             ' The integer -1 is passed as the replacement string "-1" here, before normalising.
-            signedText = c8ea5b0c0aab5f9ea98418928250618fa(signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567215), -1))
+            signedText = StripOuterBrackets(signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567215), -1))
             Dim signedValues As Integer()
             ' Parsing happens only when something remains after both substitutions.
             If signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567204), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567215), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(25083)) <> "" Then signedValues = Array.ConvertAll(signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567204), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781)).Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567215), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(25083)).Split(","), New Converter(Of String, Integer)(AddressOf Integer.Parse))
 
-            certificateText = c8ea5b0c0aab5f9ea98418928250618fa(certificateText)
+            certificateText = StripOuterBrackets(certificateText)
             Dim certificateCodes() As String
             ' A certificate list holding nothing but this string counts as absent.
             If certificateText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
                 certificateCodes = certificateText.Split(",")
             End If
-            extraText = c8ea5b0c0aab5f9ea98418928250618fa(extraText)
+            extraText = StripOuterBrackets(extraText)
             Dim extraParts As String()
             If extraText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
                 extraParts = extraText.Split(",")
             End If
 
-            wholeText = c8ea5b0c0aab5f9ea98418928250618fa(wholeText)
+            wholeText = StripOuterBrackets(wholeText)
             Dim wholeValues As Integer()
             If wholeText <> "" Then
                 Dim wholeParts = CType(wholeText.Split(","), String())
                 wholeValues = Array.ConvertAll(wholeParts, New Converter(Of String, Integer)(AddressOf Integer.Parse))
             End If
-            absText = c8ea5b0c0aab5f9ea98418928250618fa(absText)
+            absText = StripOuterBrackets(absText)
             Dim absValues As Integer()
             If absText <> "" Then
                 Dim absParts = CType(absText.Split(","), String())

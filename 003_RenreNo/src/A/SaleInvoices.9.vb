@@ -7,7 +7,7 @@ Partial Friend Module SaleInvoices
     ''' Persian-calendar date, prints, and after the user confirms, starts the background send. All
     ''' exceptions are caught here and never reach the caller.
     ''' </summary>
-    Public Sub ccf312776e2e185e6438dd3c603b0b6f7(invoice As ca95e4302376d5c3619a650d64d1dc613)
+    Public Sub RecordInvoice(invoice As InvoiceRecord)
         Try
             ' Clears the shared error text so that a message shown after the save reflects only
             ' this call.
@@ -15,7 +15,7 @@ Partial Friend Module SaleInvoices
 
             ' The lists built below follow this sort order, so changing the comparer changes the
             ' order of the saved lists.
-            invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(AddressOf Compare_List_Items)
+            invoice.InvoiceLines.Sort(AddressOf Compare_List_Items)
             Dim packageNo As Integer
             Dim isNewOrder As Boolean
             Dim printTakePart As Boolean
@@ -52,7 +52,7 @@ Partial Friend Module SaleInvoices
                 Dim idx = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55.ToList.FindIndex(Function(f) f.AccountId = invoice.EntryId)
                 If idx > -1 Then barcode = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55(idx).ce810042d2f46e70a040a1ac90d2421a2
             End If
-            For Each cd In invoice.cbe0995a053c8d6206b92c2f3c2a34f4c
+            For Each cd In invoice.InvoiceLines
                 ' maxIndex is used as a Boolean here and is nonzero from the second item on. The
                 ' separator therefore goes before every item but the first, so three items give
                 ' two separators per list.
@@ -121,18 +121,18 @@ Partial Friend Module SaleInvoices
 
             ' The invoice counts as unpaid when any payment has the flag set. A Nothing payment
             ' list counts as paid, so printTakePart is True.
-            Dim isOrderNotPaid As Boolean = (invoice.c95e0841ff1ec644df3f14e79b23bd706 IsNot Nothing AndAlso invoice.c95e0841ff1ec644df3f14e79b23bd706.ToList.FindIndex(Function(f) f.c4dc7ca721d508c724533e5a02d9cc2fc) > -1)
+            Dim isOrderNotPaid As Boolean = (invoice.InvoicePayments IsNot Nothing AndAlso invoice.InvoicePayments.ToList.FindIndex(Function(f) f.c4dc7ca721d508c724533e5a02d9cc2fc) > -1)
             If isOrderNotPaid Then printTakePart = False Else printTakePart = True
 
             Dim paid As ULong
             Dim paidPos As ULong
-            If invoice.c95e0841ff1ec644df3f14e79b23bd706 IsNot Nothing Then
+            If invoice.InvoicePayments IsNot Nothing Then
                 ' Find returns only the first payment of each type, and both amounts stay 0 when
                 ' there is no payment list.
-                Dim p = invoice.c95e0841ff1ec644df3f14e79b23bd706.ToList.Find(Function(f) f.Type = c51f7f364dd95ffea726d6111c2077448.c520ed3cbec28b5ff1601760833c201f8)
+                Dim p = invoice.InvoicePayments.ToList.Find(Function(f) f.Type = c51f7f364dd95ffea726d6111c2077448.c520ed3cbec28b5ff1601760833c201f8)
                 If p Is Nothing Then paid = 0 Else paid = p.Amount
 
-                Dim p2 = invoice.c95e0841ff1ec644df3f14e79b23bd706.ToList.Find(Function(f) f.Type = cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d)
+                Dim p2 = invoice.InvoicePayments.ToList.Find(Function(f) f.Type = cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d)
                 ' The second amount is taken only when the configured setting equals that payment
                 ' type; otherwise it is 0.
                 If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 <> PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d OrElse p2 Is Nothing Then paidPos = 0 Else paidPos = p2.Amount
@@ -145,7 +145,7 @@ Partial Friend Module SaleInvoices
 
                 ' When the flag is set or the value is zero, 1 is sent instead of the value. The
                 ' later If does the same with the configured default.
-                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.EntryId, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.PriceAmount, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.cdbcaa0f475ef0d1e1b50820b4b909d34, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.EntryId, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.c663ae979b42db207379d178f18d18ee3, invoice.c8376e6650f1260ec9bf530e57ea8479a, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.ce843a901397a288511a02d4e95e9af81, c3acdaf42e4384679a1920a9c2d5afcac.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.c41cdfaaeda3f811022c458f2591c32a4, 0, PosDatabase.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
+                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.EntryId, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.InvoicePayments, invoice.PriceAmount, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.cdbcaa0f475ef0d1e1b50820b4b909d34, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.EntryId, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.c663ae979b42db207379d178f18d18ee3, invoice.NationalIdCode, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.ce843a901397a288511a02d4e95e9af81, OrderOptions.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.c41cdfaaeda3f811022c458f2591c32a4, 0, PosDatabase.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
                 ' A Nothing result means the save failed. The shared error text is shown and
                 ' cleared, and the method returns before any printing or sending.
                 If r Is Nothing Then
@@ -160,17 +160,17 @@ Partial Friend Module SaleInvoices
                     For Each dataRow As Data.DataRow In r.Rows
                         If Not (dataRow(0) Is DBNull.Value) Then
                             invoice.PriceAmount = dataRow(0)
-                            cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount = dataRow(0)
-                            cd9cab0af6ef6d2dac9a450c3d6b9e49f.EntryId = CType(dataRow(2), Guid)
-                            cd9cab0af6ef6d2dac9a450c3d6b9e49f.ce843a901397a288511a02d4e95e9af81 = invoice.ce843a901397a288511a02d4e95e9af81
+                            CurrentInvoice.PriceAmount = dataRow(0)
+                            CurrentInvoice.EntryId = CType(dataRow(2), Guid)
+                            CurrentInvoice.ce843a901397a288511a02d4e95e9af81 = invoice.ce843a901397a288511a02d4e95e9af81
                             ' A new invoice object is built from the values just read back, with
                             ' the first field fixed to 2.
-                            c414b66bd6ee4faa3eaf28bb280455eaa = New ca95e4302376d5c3619a650d64d1dc613 With {
+                            c414b66bd6ee4faa3eaf28bb280455eaa = New InvoiceRecord With {
                                 .c3df8fedaa6d3a30abaecebad420e3f10 = 2,
-                                .PriceAmount = cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount,
-                                .c60eafca228dd6070b42e438bb03300d1 = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c60eafca228dd6070b42e438bb03300d1,
-                                .EntryId = cd9cab0af6ef6d2dac9a450c3d6b9e49f.EntryId,
-                                .c80ee647f18721ab27c523db3dcba65f3 = cd8cf5b27c7649629a18a1881dffe0ee9.c39217f1d69c8a2d4279178392f4f7660}
+                                .PriceAmount = CurrentInvoice.PriceAmount,
+                                .c60eafca228dd6070b42e438bb03300d1 = CurrentInvoice.c60eafca228dd6070b42e438bb03300d1,
+                                .EntryId = CurrentInvoice.EntryId,
+                                .c80ee647f18721ab27c523db3dcba65f3 = cd8cf5b27c7649629a18a1881dffe0ee9.CustomerNumber}
                         End If
                         packageNo = dataRow(0)
                         If Not (dataRow(1) Is DBNull.Value) Then invoice.cddce862dc86f75f148f8ab9f938edb8d = dataRow(1)
@@ -178,19 +178,19 @@ Partial Friend Module SaleInvoices
                             invoice.c86bf9c6366cc1833974872fbb02b199d = dataRow(4)
                         End If
                         If Not (dataRow(5) Is DBNull.Value) Then platformId = dataRow(5)
-                        If Not (dataRow(6) Is DBNull.Value) Then cd9cab0af6ef6d2dac9a450c3d6b9e49f.cfcc5a5f75f2f5352ca6206d50b46e8c9 = dataRow(6)
+                        If Not (dataRow(6) Is DBNull.Value) Then CurrentInvoice.cfcc5a5f75f2f5352ca6206d50b46e8c9 = dataRow(6)
                         If Not (dataRow(7) Is DBNull.Value) Then barcod = dataRow(7)
-                        If Not (dataRow(8) Is DBNull.Value) Then jaryanNum = dataRow(8) : cd9cab0af6ef6d2dac9a450c3d6b9e49f.cb898ac71cc58fc1405abbca0ca3650a9 = dataRow(8)
+                        If Not (dataRow(8) Is DBNull.Value) Then jaryanNum = dataRow(8) : CurrentInvoice.cb898ac71cc58fc1405abbca0ca3650a9 = dataRow(8)
                         ' Column 11 is read only when the row has more than 11 columns; otherwise
                         ' seqId stays Nothing.
-                        If dataRow.ItemArray.Length > 11 AndAlso Not (dataRow(11) Is DBNull.Value) Then seqId = dataRow(11) : cd9cab0af6ef6d2dac9a450c3d6b9e49f.c5110cfdd0cd56052b6d630d759366dc7 = dataRow(11)
+                        If dataRow.ItemArray.Length > 11 AndAlso Not (dataRow(11) Is DBNull.Value) Then seqId = dataRow(11) : CurrentInvoice.c5110cfdd0cd56052b6d630d759366dc7 = dataRow(11)
                     Next
                 End If
             End If
             ' This flag gates the date stamp, all printing and the send prompt.
-            If invoice.c886108f11b68c9c2f6e92a8a2f4f04a4 Then
+            If invoice.PrintReceipt Then
                 ' The items are re-sorted for printing only. The saved lists used the first order.
-                invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.Sort(AddressOf Compare_List_Items_JensiatSuffix)
+                invoice.InvoiceLines.Sort(AddressOf Compare_List_Items_JensiatSuffix)
 
                 Dim jd As New PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c
                 ' The value must be eight digits laid out as year (4), month (2), day (2) in the
@@ -212,13 +212,13 @@ Partial Friend Module SaleInvoices
                 ' The name table must be in that order.
                 jd.DayOfWeekName = PosDatabase.cf3ba8c85b06ff3b125004d7d482f0ebc((pc82.GetDayOfWeek(pd82) + 1) Mod 7)
 
-                If invoice.c5b84b277472ec631af978615ea545a3a Or c3acdaf42e4384679a1920a9c2d5afcac.c3acb3a6d950f9d58e153f801144914e1 _
+                If invoice.c5b84b277472ec631af978615ea545a3a Or OrderOptions.AutoPrintReceipt _
                     Or invoice.c9a656545a0db2133f7f5defa8ff55383 Then
 
                     ' Defaults to Yes, so printing happens without asking unless both conditions
                     ' below hold.
                     Dim result = Windows.Forms.DialogResult.Yes
-                    If c3acdaf42e4384679a1920a9c2d5afcac.c9b81df5f3406e0cc09be55ee619882a9 AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 1 Then
+                    If OrderOptions.AskBeforePrint AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 1 Then
 
                         ' Both branches ask the same question; right-to-left styles are used only
                         ' when the setting is on.
@@ -233,18 +233,18 @@ Partial Friend Module SaleInvoices
                         ' The language chooses the print routine. Both routines take the same
                         ' arguments in the same order, so keep the two calls in step.
                         If PosDatabase.c023333df693caa66dc057ed189c51109.StationLanguage = PosDatabase.Language.Tu Then
-                            cb74058121315a991124895e9f3b6d3d5(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
+                            PrintTurkishReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         Else
-                            c886108f11b68c9c2f6e92a8a2f4f04a4(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
+                            PrintReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         End If
                     End If
                     ' A second print runs regardless of the answer above. It needs a saved
                     ' invoice, payment type 3 and an unpaid order.
-                    If Not invoice.c9a656545a0db2133f7f5defa8ff55383 AndAlso (c3acdaf42e4384679a1920a9c2d5afcac.cd3b6656f02903fbf50fb372cf06ef964 Or (c3acdaf42e4384679a1920a9c2d5afcac.c37c5581fea278dc7f69b91c9eada5032 AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 3)) AndAlso invoice.c2e456b3d1c0f62e7346a8229792c9a09 = 3 AndAlso Not printTakePart Then
+                    If Not invoice.c9a656545a0db2133f7f5defa8ff55383 AndAlso (OrderOptions.cd3b6656f02903fbf50fb372cf06ef964 Or (OrderOptions.c37c5581fea278dc7f69b91c9eada5032 AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 3)) AndAlso invoice.c2e456b3d1c0f62e7346a8229792c9a09 = 3 AndAlso Not printTakePart Then
                         If PosDatabase.c023333df693caa66dc057ed189c51109.StationLanguage = PosDatabase.Language.Tu Then
-                            cb74058121315a991124895e9f3b6d3d5(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
+                            PrintTurkishReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         Else
-                            c886108f11b68c9c2f6e92a8a2f4f04a4(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.c95e0841ff1ec644df3f14e79b23bd706, invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
+                            PrintReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         End If
                     End If
 
@@ -253,19 +253,19 @@ Partial Friend Module SaleInvoices
                 ' and a matching payment) or (not a new order and any of the three flags).
                 ' isNewOrder reflects the number on entry, not after the save. The null check sits
                 ' inside AndAlso, so FindAll runs only on an existing list.
-                If (PosDatabase.PrinterEntries IsNot Nothing AndAlso PosDatabase.PrinterEntries.Length > 0 AndAlso (c3acdaf42e4384679a1920a9c2d5afcac.c6cae37ae3dad0a0a70d0ba602ac910ed And (invoice.c95e0841ff1ec644df3f14e79b23bd706 IsNot Nothing AndAlso invoice.c95e0841ff1ec644df3f14e79b23bd706.ToList.FindAll(Function(f) f.c0039f0656a3e12a6e1ef020baeba60b7 = c6d0ceca5dd4a57674603328fcd6c5850.c5e5ab15b722a0ecf2ab1f60ef4e7659f).Count > 0))) Or isNewOrder = False And (invoice.c2d2d20df656bbdbd526204bcdee1f1e9 Or invoice.c9a656545a0db2133f7f5defa8ff55383 Or invoice.c5b84b277472ec631af978615ea545a3a) Then
+                If (PosDatabase.PrinterEntries IsNot Nothing AndAlso PosDatabase.PrinterEntries.Length > 0 AndAlso (OrderOptions.OfferKitchenTickets And (invoice.InvoicePayments IsNot Nothing AndAlso invoice.InvoicePayments.ToList.FindAll(Function(f) f.c0039f0656a3e12a6e1ef020baeba60b7 = c6d0ceca5dd4a57674603328fcd6c5850.c5e5ab15b722a0ecf2ab1f60ef4e7659f).Count > 0))) Or isNewOrder = False And (invoice.c2d2d20df656bbdbd526204bcdee1f1e9 Or invoice.c9a656545a0db2133f7f5defa8ff55383 Or invoice.c5b84b277472ec631af978615ea545a3a) Then
                     If MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(98), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(101)) = MsgBoxResult.Yes Then
 
-                        Dim ojanParamsJoz As cc0bb1639df97648d2498228539abc8c1
+                        Dim ojanParamsJoz As TicketOrder
 
-                        ojanParamsJoz.cf4da581816d4330b9b67fe4b3d4fd6ec = invoice.PriceAmount
+                        ojanParamsJoz.InvoiceNumber = invoice.PriceAmount
                         ' Falls back to the invoice number when this field is 0.
                         ojanParamsJoz.c1c043cb512c7e2f259be468f71ec193c = If(invoice.cb898ac71cc58fc1405abbca0ca3650a9 = 0, invoice.PriceAmount, invoice.cb898ac71cc58fc1405abbca0ca3650a9)
-                        ojanParamsJoz.c17c1f5964aadb8d6f921e3b93b6376ab = invoice.cddce862dc86f75f148f8ab9f938edb8d
-                        ojanParamsJoz.c0aa9f5401d894937c58916669841ec97 = jd
-                        ojanParamsJoz.c2ab54befd977a9f893f17ef7cbfacdbe = invoice.cbe0995a053c8d6206b92c2f3c2a34f4c.ToArray
+                        ojanParamsJoz.OrderTime = invoice.cddce862dc86f75f148f8ab9f938edb8d
+                        ojanParamsJoz.OrderDate = jd
+                        ojanParamsJoz.OrderLines = invoice.InvoiceLines.ToArray
                         ojanParamsJoz.c35d6e6f3535e88aa00216cd4111b82cd = invoice.c3c2160e5ed9a21b8962ef96bfea18d46
-                        ojanParamsJoz.cdff042bc6a26c8e3939967dde80fc5e1 = invoice.c95e0841ff1ec644df3f14e79b23bd706
+                        ojanParamsJoz.OrderPayments = invoice.InvoicePayments
                         ojanParamsJoz.c915ef25497d65f39d81d339ff9d8822e = invoice.c2e456b3d1c0f62e7346a8229792c9a09
                         ojanParamsJoz.c27076f9df4a5c85e927b039f9a167721 = invoice.c721d57809c068ed7895efed83fc39d3d
                         ' Only the text before the first carriage return is sent, and it is empty
@@ -283,7 +283,7 @@ Partial Friend Module SaleInvoices
                         th.Start(ojanParamsJoz)
                     End If
 
-                    Dim abg = PosDatabase.c3b053f877e36be8cec2a79edbf7f194f(cd9cab0af6ef6d2dac9a450c3d6b9e49f.EntryId)
+                    Dim abg = PosDatabase.c3b053f877e36be8cec2a79edbf7f194f(CurrentInvoice.EntryId)
                 End If
             End If
         Catch ex As Exception

@@ -1,7 +1,7 @@
 Namespace A
     Partial Module SaleInvoices
         'AllPrint Function
-        Public Function c886108f11b68c9c2f6e92a8a2f4f04a4(ByVal orderNumber As Integer, ByVal orderType As Integer, ByVal orderDate As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c, ByVal orderTime As Integer, ByVal extraInfo As String, ByVal payments() As Global.RenreNo.Payment, ByVal orderItems() As PosDatabase.OrderLine, ByVal serviceType As Integer, ByVal description As String, ByVal discountTotal As Integer, ByVal groupOption As Integer, ByVal isNeedy As Boolean, ByVal tag As String, ByVal referenceId As Integer, ByVal officialPrint As Boolean, ByVal isVow As Boolean, ByVal serviceCharge As Integer, ByVal headerExtra As String, ByVal marketerAmount As Integer, ByVal taxAmount As ULong, ByVal waitingCount As Integer, ByVal guestCount As Integer, ByVal dailyNumber As Integer) As Object
+        Public Function PrintReceipt(ByVal orderNumber As Integer, ByVal orderType As Integer, ByVal orderDate As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c, ByVal orderTime As Integer, ByVal extraInfo As String, ByVal payments() As Global.RenreNo.Payment, ByVal orderItems() As PosDatabase.OrderLine, ByVal serviceType As Integer, ByVal description As String, ByVal discountTotal As Integer, ByVal groupOption As Integer, ByVal isNeedy As Boolean, ByVal tag As String, ByVal referenceId As Integer, ByVal officialPrint As Boolean, ByVal isVow As Boolean, ByVal serviceCharge As Integer, ByVal headerExtra As String, ByVal marketerAmount As Integer, ByVal taxAmount As ULong, ByVal waitingCount As Integer, ByVal guestCount As Integer, ByVal dailyNumber As Integer) As Object
             ' Builds the receipt table from orderItems, adds header text, footer text and summary
             ' rows, then prints through the shared LanviRa.PrintDGV settings. Returns False when
             ' no printer name is configured or when any exception is raised. Returns True
@@ -33,13 +33,13 @@ Namespace A
                 If PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4 IsNot Nothing Then
                     ' FindIndex returns -1 when no entry matches, and the guard on the next line
                     ' keeps the default page value in that case.
-                    patternIndex = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4.ToList.FindIndex(AddressOf orderScope.c8046831ca625f1f20e5f41b1e97243c0)
+                    patternIndex = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4.ToList.FindIndex(AddressOf orderScope.MatchesRemainder)
                     If patternIndex > -1 Then pageNumber = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4(patternIndex).DisplayName
                 End If
                 ' An empty printer name stops the call before the table is built, and the caller
                 ' gets False.
                 If PosDatabase.c3edb50a06be11675a7364baef75dd2fd = "" Then
-                    c886108f11b68c9c2f6e92a8a2f4f04a4 = False
+                    PrintReceipt = False
                     Exit Function
                 End If
                 grossTotal = 0
@@ -91,7 +91,7 @@ Namespace A
                     ' Sub-item names are appended to the title only when both settings are on and
                     ' the item has at least one sub-item. A sub-item with a zero quantity adds its
                     ' name without a quantity part.
-                    If ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9 AndAlso c3acdaf42e4384679a1920a9c2d5afcac.cedba1deead8a29c8884947e352e805a2 AndAlso item.LineExtras IsNot Nothing AndAlso item.LineExtras.Count > 0 Then
+                    If ReceiptOptions.PrintExtras AndAlso OrderOptions.ExtrasBesideItemName AndAlso item.LineExtras IsNot Nothing AndAlso item.LineExtras.Count > 0 Then
                         dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(198637)
                         For subIndex As Integer = 0 To item.LineExtras.Count - 1
                             Dim unitText As String
@@ -229,10 +229,10 @@ Namespace A
                     LanviRa.PrintDGV.Place = ""
                     ' The kind stored in c949f495256286928eb6e1150efe78634 is checked first and
                     ' takes precedence when both kinds are set.
-                    If ca250e6834006d72deb11775db2152d53.c1d30f847e8a37d83a7d41302ad54c1fe And placeScope.c949f495256286928eb6e1150efe78634 <> 0 Then
+                    If ReceiptOptions.c1d30f847e8a37d83a7d41302ad54c1fe And placeScope.c949f495256286928eb6e1150efe78634 <> 0 Then
                         Dim placeListIndex As Integer = PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf placeScope.cd2656d703361c54afa51a1d09231b9d6)
                         LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(placeListIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
-                    ElseIf ca250e6834006d72deb11775db2152d53.c1d30f847e8a37d83a7d41302ad54c1fe And placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
+                    ElseIf ReceiptOptions.c1d30f847e8a37d83a7d41302ad54c1fe And placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
                         Dim number As Integer = PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf placeScope.c3a4e9af1ed71deb824698dea942c9a98)
                         LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(number).cd1df65ba6e8aaae11cf757fe1338f4c2
                     End If
@@ -246,7 +246,7 @@ Namespace A
                     End If
                     Dim hasGroupText As Boolean
 
-                    If Not c3acdaf42e4384679a1920a9c2d5afcac.cedba1deead8a29c8884947e352e805a2 AndAlso ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9 AndAlso orderItems.ToList.FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c2ef860b9f253941cc6795a1b055a83f7) > -1 Then
+                    If Not OrderOptions.ExtrasBesideItemName AndAlso ReceiptOptions.PrintExtras AndAlso orderItems.ToList.FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c2ef860b9f253941cc6795a1b055a83f7) > -1 Then
                         ' The separator is added only between parts, never at the start of the
                         ' header.
                         If headerLine <> "" Then
@@ -256,7 +256,7 @@ Namespace A
                     End If
                     ' hasPaymentText starts True and is cleared only in the final Else. It then
                     ' decides which separator comes before the group text.
-                    If ca250e6834006d72deb11775db2152d53.c3865c5de369ca74cbfc33c4e79a0309e Then
+                    If ReceiptOptions.c3865c5de369ca74cbfc33c4e79a0309e Then
                         hasPaymentText = True
                         If headerExtra IsNot Nothing AndAlso headerExtra.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
                             If headerLine <> "" Then headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
@@ -302,7 +302,7 @@ Namespace A
                         End If
                     End If
 
-                    If (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c3ace10937a4d4b35d3c495df1c83eb37).Count > 0) Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb Then
+                    If (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c3ace10937a4d4b35d3c495df1c83eb37).Count > 0) Or OrderOptions.c682282da1b174aed346532f32295a6fb Then
                         hasGroupText = True
                         ' After payment text the other separator is used, and with an empty header
                         ' no separator is added.
@@ -365,7 +365,7 @@ Namespace A
                         End If
                     End If
 
-                    LanviRa.PrintDGV.FillRect_BorderRect = ca250e6834006d72deb11775db2152d53.c3679ce7868d95960ac684dbe55d0cab9
+                    LanviRa.PrintDGV.FillRect_BorderRect = ReceiptOptions.FillBorderRect
                     'Set new font for header
                     LanviRa.PrintDGV.NewFontHeader = New Font(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(118482), 12, FontStyle.Bold)
                     ' This overrides the 14-point row font set for the special print type, so item
@@ -423,16 +423,16 @@ Namespace A
                     ' Not binds tighter than And, and And tighter than OrElse. Delivery time is
                     ' blank when both settings are off, or for service type 3 whatever the
                     ' settings.
-                    If Not ca250e6834006d72deb11775db2152d53.c841bc544051ea43aa4e3f391955b44dd And Not ca250e6834006d72deb11775db2152d53.cd64817cc6d3e1c757b806d98d9ccd42c OrElse orderScope.c4210a748f375104a030261bf0c41f6b7 = 3 Then
+                    If Not ReceiptOptions.c841bc544051ea43aa4e3f391955b44dd And Not ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c OrElse orderScope.c4210a748f375104a030261bf0c41f6b7 = 3 Then
                         LanviRa.PrintDGV.DeliveryTime = ""
                     Else
-                        If ca250e6834006d72deb11775db2152d53.cd64817cc6d3e1c757b806d98d9ccd42c Then
+                        If ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c Then
                             If maxDeliveryMinutes = 0 Then
                                 LanviRa.PrintDGV.DeliveryTime = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(138)
                             End If
                         End If
                         ' When both settings are on, this branch runs last and its value wins.
-                        If ca250e6834006d72deb11775db2152d53.c841bc544051ea43aa4e3f391955b44dd Then
+                        If ReceiptOptions.c841bc544051ea43aa4e3f391955b44dd Then
                             If maxDeliveryMinutes = 0 Then
                                 LanviRa.PrintDGV.DeliveryTime = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(138)
                             Else
@@ -458,7 +458,7 @@ Namespace A
 
                     ' With this setting on, the daily number is printed only when some item has a
                     ' delivery time, and the number is blank otherwise.
-                    If ca250e6834006d72deb11775db2152d53.c24f80ebfa17b1eb1b998c2fb20112f3c Then
+                    If ReceiptOptions.c24f80ebfa17b1eb1b998c2fb20112f3c Then
                         If maxDeliveryMinutes = 0 Then
                             LanviRa.PrintDGV.PrintNumber = ""
                         Else
@@ -475,46 +475,46 @@ Namespace A
                     ' Adding 100 and dropping the first digit pads the minutes to two digits. For
                     ' example, 905 gives 5 + 100 = 105, which becomes "05", with hour 9.
                     LanviRa.PrintDGV.PrintTime = Math.Floor(orderTime / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (orderTime Mod 100 + 100).ToString.Substring(1)
-                    ' The total comes from ceb2e34883dc6af3cd781b8ae564be5fe with zeros for all
+                    ' The total comes from ComputeTotalPrice with zeros for all
                     ' the trailing amounts. It is converted with CStr rather than the format
                     ' string used elsewhere.
-                    LanviRa.PrintDGV.TotalPrice = CStr(ceb2e34883dc6af3cd781b8ae564be5fe(orderItems, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
+                    LanviRa.PrintDGV.TotalPrice = CStr(ComputeTotalPrice(orderItems, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
                     LanviRa.PrintDGV.FastPrint = PosDatabase.UseFastPrint
                     LanviRa.PrintDGV.HeaderText = headerLine
                     LanviRa.PrintDGV.OfficialPrint = officialPrint
                     LanviRa.PrintDGV.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.LogoImage
                     ' The waiting count and guest count print as 0 when their settings are off.
-                    LanviRa.PrintDGV.WaitingOnes = If(ca250e6834006d72deb11775db2152d53.cabb21de36ead71d08b75e3703ddb8a34, waitingCount, 0)
-                    LanviRa.PrintDGV.GuestNo = If(ca250e6834006d72deb11775db2152d53.cd040fccdf2411fa251511d7f50a81ef1, guestCount, 0)
+                    LanviRa.PrintDGV.WaitingOnes = If(ReceiptOptions.PrintWaitingCount, waitingCount, 0)
+                    LanviRa.PrintDGV.GuestNo = If(ReceiptOptions.PrintGuestCount, guestCount, 0)
                     LanviRa.PrintDGV.UserOnlineName = ""
-                    If ca250e6834006d72deb11775db2152d53.ccce6386419360ea2d80e5b6441d325aa Then
+                    If ReceiptOptions.ccce6386419360ea2d80e5b6441d325aa Then
                         LanviRa.PrintDGV.UserOnlineName = cf1ba40f93440b677e8a93a76e64cf086.c9360b7c89229d16590c1d62134467087
                     End If
 
                     LanviRa.PrintDGV.PrintFooter = ""
                     'Print Footer
-                    If cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c IsNot Nothing AndAlso cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c.Count = 1 AndAlso c3acdaf42e4384679a1920a9c2d5afcac.c132fd390bd3e0f3ef8373f46df63bf8e IsNot Nothing AndAlso c3acdaf42e4384679a1920a9c2d5afcac.c132fd390bd3e0f3ef8373f46df63bf8e.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
+                    If CurrentInvoice.InvoiceLines IsNot Nothing AndAlso CurrentInvoice.InvoiceLines.Count = 1 AndAlso OrderOptions.c132fd390bd3e0f3ef8373f46df63bf8e IsNot Nothing AndAlso OrderOptions.c132fd390bd3e0f3ef8373f46df63bf8e.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
                         ' The template footer is used only when there is exactly one customer
                         ' record and the template is not blank after removing the 3402 text.
-                        LanviRa.PrintDGV.PrintFooter = c3acdaf42e4384679a1920a9c2d5afcac.c132fd390bd3e0f3ef8373f46df63bf8e
+                        LanviRa.PrintDGV.PrintFooter = OrderOptions.c132fd390bd3e0f3ef8373f46df63bf8e
                         ' Each placeholder is replaced in turn. Fields that may be Nothing are
                         ' swapped for "" first so the placeholder is removed rather than left in
                         ' place.
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850518), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).PriceAmount)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850518), CurrentInvoice.InvoiceLines(0).PriceAmount)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850535), PosDatabase.CurrentDateNumber.ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(8171)))
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270504), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).RawQuantity)
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850548), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).c9ae2838f73e16cb0b02f043610511556)
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850571), cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbe0995a053c8d6206b92c2f3c2a34f4c(0).DisplayName)
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270548), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c9360b7c89229d16590c1d62134467087 Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c9360b7c89229d16590c1d62134467087))
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850586), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c394462c5e911b0ea3c31e91d281bdcd3 Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c394462c5e911b0ea3c31e91d281bdcd3))
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850611), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbffce245ac34e21fcb14606499c80b9a Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbffce245ac34e21fcb14606499c80b9a))
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850628), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c8376e6650f1260ec9bf530e57ea8479a Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c8376e6650f1260ec9bf530e57ea8479a))
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850651), If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.c301cfbb98a5076e0437573a6ac55f093 Is Nothing, "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.c301cfbb98a5076e0437573a6ac55f093))
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270521), cd9cab0af6ef6d2dac9a450c3d6b9e49f.PriceAmount)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270504), CurrentInvoice.InvoiceLines(0).RawQuantity)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850548), CurrentInvoice.InvoiceLines(0).c9ae2838f73e16cb0b02f043610511556)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850571), CurrentInvoice.InvoiceLines(0).DisplayName)
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270548), If(CurrentInvoice.c9360b7c89229d16590c1d62134467087 Is Nothing, "", CurrentInvoice.c9360b7c89229d16590c1d62134467087))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850586), If(CurrentInvoice.c394462c5e911b0ea3c31e91d281bdcd3 Is Nothing, "", CurrentInvoice.c394462c5e911b0ea3c31e91d281bdcd3))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850611), If(CurrentInvoice.cbffce245ac34e21fcb14606499c80b9a Is Nothing, "", CurrentInvoice.cbffce245ac34e21fcb14606499c80b9a))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850628), If(CurrentInvoice.NationalIdCode Is Nothing, "", CurrentInvoice.NationalIdCode))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850651), If(CurrentInvoice.c301cfbb98a5076e0437573a6ac55f093 Is Nothing, "", CurrentInvoice.c301cfbb98a5076e0437573a6ac55f093))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270521), CurrentInvoice.PriceAmount)
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, "", PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2))
                         ' The first field is used unless it is Nothing, DBNull or blank, and the
                         ' second field is used in those cases.
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270582), CStr(If(cd9cab0af6ef6d2dac9a450c3d6b9e49f.cd0c01da607b822f078af45dab7bac1db IsNot Nothing AndAlso cd9cab0af6ef6d2dac9a450c3d6b9e49f.cd0c01da607b822f078af45dab7bac1db IsNot DBNull.Value AndAlso cd9cab0af6ef6d2dac9a450c3d6b9e49f.cd0c01da607b822f078af45dab7bac1db.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "", cd9cab0af6ef6d2dac9a450c3d6b9e49f.cd0c01da607b822f078af45dab7bac1db, cd9cab0af6ef6d2dac9a450c3d6b9e49f.c663ae979b42db207379d178f18d18ee3)))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270582), CStr(If(CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot Nothing AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot DBNull.Value AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "", CurrentInvoice.cd0c01da607b822f078af45dab7bac1db, CurrentInvoice.c663ae979b42db207379d178f18d18ee3)))
                     Else
                         ' Without a usable template, the footer is built from parts, each ending
                         ' in the 61103 separator.
@@ -525,7 +525,7 @@ Namespace A
                             LanviRa.PrintDGV.PrintFooter &= PosDatabase.c023333df693caa66dc057ed189c51109.DefaultFooterText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                         End If
                         Dim hasDescription As Boolean = description <> ""
-                        Dim isSpecialOrder As Boolean = orderType = 3 Or c3acdaf42e4384679a1920a9c2d5afcac.c682282da1b174aed346532f32295a6fb
+                        Dim isSpecialOrder As Boolean = orderType = 3 Or OrderOptions.c682282da1b174aed346532f32295a6fb
                         Dim hasSpecialPayment As Boolean = Not payments Is Nothing AndAlso payments.ToList.FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.ce4cbf3a4d0bb516204cabe845d2b666d) > -1
 
                         ' A description prints only for special orders or a matching payment, and
@@ -591,7 +591,7 @@ Namespace A
                     ' PackingDisCount is reset because it is shared state, and it is set again
                     ' once packingTotal is known.
                     LanviRa.PrintDGV.PackingDisCount = False
-                    If ca250e6834006d72deb11775db2152d53.c950c582a549dc2b6890ca26a14a53189 Then
+                    If ReceiptOptions.c950c582a549dc2b6890ca26a14a53189 Then
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(135)
@@ -600,7 +600,7 @@ Namespace A
                         table.Rows.Add(summaryRow)
                     End If
 
-                    If ca250e6834006d72deb11775db2152d53.cf9325b72cd359cd36f08684fb7a3debd Then
+                    If ReceiptOptions.cf9325b72cd359cd36f08684fb7a3debd Then
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850717)
@@ -681,32 +681,32 @@ Namespace A
                     table.Rows.Add(summaryRow)
 
                     dgv.DataSource = table
-                    LanviRa.PrintDGV.NotPrintDateTime = ca250e6834006d72deb11775db2152d53.c802f1660569e70c9d397a2bad8a40098
+                    LanviRa.PrintDGV.NotPrintDateTime = ReceiptOptions.HideDateTime
                     LanviRa.PrintDGV.datagrid = dgv
                     LanviRa.PrintDGV._thePrintType = PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119
-                    LanviRa.PrintDGV.QR = ca250e6834006d72deb11775db2152d53.caeb0edb53ae25a7d63c45f81d1d823eb
-                    LanviRa.PrintDGV.Barcode = ca250e6834006d72deb11775db2152d53.c22615b697522c73298e24732080ee814
-                    LanviRa.PrintDGV.BespokenShow = ca250e6834006d72deb11775db2152d53.c6ad73ad59b79a942b69714dba986c7c9
+                    LanviRa.PrintDGV.QR = ReceiptOptions.PrintQrCode
+                    LanviRa.PrintDGV.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
+                    LanviRa.PrintDGV.BespokenShow = ReceiptOptions.PrintExtras
                     LanviRa.PrintDGV.MyStoreName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
                     LanviRa.PrintDGV.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
                     LanviRa.PrintDGV.PriceUnitTopic = PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
 
-                    LanviRa.PrintDGV.FullName = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c9360b7c89229d16590c1d62134467087
-                    LanviRa.PrintDGV.FatherName = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c394462c5e911b0ea3c31e91d281bdcd3
-                    LanviRa.PrintDGV.CompanyName = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c301cfbb98a5076e0437573a6ac55f093
-                    LanviRa.PrintDGV.MelliCode = cd9cab0af6ef6d2dac9a450c3d6b9e49f.c8376e6650f1260ec9bf530e57ea8479a
-                    LanviRa.PrintDGV.Mobile = cd9cab0af6ef6d2dac9a450c3d6b9e49f.cbffce245ac34e21fcb14606499c80b9a
+                    LanviRa.PrintDGV.FullName = CurrentInvoice.c9360b7c89229d16590c1d62134467087
+                    LanviRa.PrintDGV.FatherName = CurrentInvoice.c394462c5e911b0ea3c31e91d281bdcd3
+                    LanviRa.PrintDGV.CompanyName = CurrentInvoice.c301cfbb98a5076e0437573a6ac55f093
+                    LanviRa.PrintDGV.MelliCode = CurrentInvoice.NationalIdCode
+                    LanviRa.PrintDGV.Mobile = CurrentInvoice.cbffce245ac34e21fcb14606499c80b9a
                     ' Printing reads every PrintDGV member assigned above, so all of them must be
                     ' set before this call.
                     LanviRa.PrintDGV.Print_DataGridView()
                 End If
-                c886108f11b68c9c2f6e92a8a2f4f04a4 = True
+                PrintReceipt = True
             Catch ex As Exception
                 ' Any failure, including a missing place index or an overflow, is reported through
                 ' WriteErrorLog and turns the result into False.
                 ex.Source = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850445)
                 PosDatabase.WriteErrorLog(ex, True)
-                c886108f11b68c9c2f6e92a8a2f4f04a4 = False
+                PrintReceipt = False
             End Try
 
         End Function
