@@ -4,7 +4,7 @@ Option Explicit On
 
 Namespace RenreNo.NegareshPayamak
 
-    ' The service contract its SendSoapClient (Reference.2.vb) implements: the same contract as
+    ' The service contract its SendSoapClient (Reference.SoapClient.vb) implements: the same contract as
     ' Razpayamak.SendSoap, under this provider's configuration name and message types.
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _

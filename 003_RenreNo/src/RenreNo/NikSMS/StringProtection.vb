@@ -1,6 +1,6 @@
 Namespace RenreNo.StringProtection
     ''' <summary>
-    ''' The hidden-string lookup the NikSMS models (Reference.2.vb) name their properties through:
+    ''' The hidden-string lookup the NikSMS models (Reference.ModelsAndGroupMessages.vb) name their properties through:
     ''' the program's one table, A.StringTable.GetString, by its index.
     ''' </summary>
     Friend NotInheritable Class Decoder
