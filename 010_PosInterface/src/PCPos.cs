@@ -115,12 +115,12 @@ namespace PosInterface
                      handler.OnFinish("ابتدا می\u200cبایست سوکت یا سریال را با فراخوانی توابع مربوطه مقداردهی اولیه کنید");
                      return;
                  }
-                 string tempMsg="";
+                 string mismatchMessage="";
                             // Only checks that the two lists have the same number of ';'-separated
                             // entries, e.g. "a;b" against "x;y" passes.
-                            if (!CheckBillParam(PaymentIds, BillIds, ref tempMsg))
+                            if (!CheckBillParam(PaymentIds, BillIds, ref mismatchMessage))
                             {
-                                handler.OnFinish("فرمت درخواست ورودی صحیح نیست" + tempMsg);
+                                handler.OnFinish("فرمت درخواست ورودی صحیح نیست" + mismatchMessage);
                                 return;
                             }
 

@@ -29,7 +29,7 @@ namespace PosInterface.CommandExecutor
         /// <summary>False, after ending the run, once the time is up.</summary>
         protected bool CheckTimeOut()
         {
-            if (!executionTimer.isTimeOut()) return true;
+            if (!executionTimer.HasTimedOut()) return true;
             ExecutionError("زمان انتظار برای پاسخ پوز به پایان رسید");
             return false;
         }
@@ -58,7 +58,7 @@ namespace PosInterface.CommandExecutor
         }
 
         /// <summary>The terminal ends the run itself with an answer that belongs to no request.</summary>
-        protected bool PosRequsetToFinishExecution(TransactionResult result)
+        protected bool PosRequestToFinishExecution(TransactionResult result)
         {
             return result.Sequence == 0;
         }
@@ -74,7 +74,7 @@ namespace PosInterface.CommandExecutor
 
         public void Stop() { watch.Stop(); }
 
-        public bool isTimeOut() { return watch.ElapsedMilliseconds >= TimeOut; }
+        public bool HasTimedOut() { return watch.ElapsedMilliseconds >= TimeOut; }
 
         /// <summary>At least 1, since a port's timeouts take no 0.</summary>
         public long RemainTime() { return Math.Max(1, TimeOut - watch.ElapsedMilliseconds); }

@@ -65,18 +65,18 @@ namespace PosInterface.CommandExecutor
             if (!CheckTimeOut()) return;
 
             TransactionResult response;
-            byte[] sbuffer;
+            byte[] responseBuffer;
             int len;
             while (this.expectedResponseCount != 0)
             {
-                sbuffer = new byte[maxCommandLen];
+                responseBuffer = new byte[maxCommandLen];
                 len = 0;
                 response = null;
-                bool loopctd = true;
-                bool isexception = false;
+                bool goOn = true;
+                bool readFailed = false;
                 // Bytes are collected until a full response is parsed, the parser rejects the
                 // frame, the buffer is full, a read fails, or time runs out.
-                while (response == null && loopctd == true && len < maxCommandLen && !isexception && !executionTimer.isTimeOut())
+                while (response == null && goOn == true && len < maxCommandLen && !readFailed && !executionTimer.HasTimedOut())
                 {
                     try
                     {
@@ -86,7 +86,7 @@ namespace PosInterface.CommandExecutor
                         cnt = serialPort.BytesToRead;
                         if (cnt > 0)
                         {
-                            serialPort.Read(sbuffer, len, cnt);
+                            serialPort.Read(responseBuffer, len, cnt);
                             len += cnt;
                         }
                         else
@@ -96,13 +96,13 @@ namespace PosInterface.CommandExecutor
                         }
                         // The buffer holds the bytes received since the last response; each
                         // response starts a fresh buffer.
-                        if (CommandMessageUtil.ExtractCommandResponse(sbuffer, len, out loopctd, out response))
+                        if (CommandMessageUtil.ExtractCommandResponse(responseBuffer, len, out goOn, out response))
                         {
                             // Taken before the count is decremented, so a value of 1 means this is
                             // the final expected response.
                             cnt = this.expectedResponseCount;
                             TransactionResult result = (TransactionResult)response.Clone();
-                            bool finishRequested = PosRequsetToFinishExecution(result);
+                            bool finishRequested = PosRequestToFinishExecution(result);
                             // A finish request makes this the last response the loop waits for.
                             if (finishRequested)
                                 this.expectedResponseCount = 1;
@@ -122,7 +122,7 @@ namespace PosInterface.CommandExecutor
                     catch (Exception ex)
                     {
                         tempException = ex;
-                        isexception = true;
+                        readFailed = true;
                         ExecutionError(tempException, "دریافت پاسخ ناموفق");
                     }
                 }
@@ -135,7 +135,7 @@ namespace PosInterface.CommandExecutor
                 executionTimer.Start();
                 // A cleared continue flag means the received bytes could not be parsed as a valid
                 // response.
-                if (!loopctd)
+                if (!goOn)
                 {
                     ExecutionError("فرمت پاسخ دریافتی از پوز معتبر نیست");
                     return;

@@ -56,17 +56,17 @@ namespace PosInterface.CommandExecutor
 
             while (this.expectedResponseCount != 0)
             {
-                byte[] sbuffer = new byte[maxCommandLen];
+                byte[] responseBuffer = new byte[maxCommandLen];
                 int len = 0;
                 TransactionResult response = null;
-                bool loopctd = true;
-                while (response == null && loopctd && len < maxCommandLen)
+                bool goOn = true;
+                while (response == null && goOn && len < maxCommandLen)
                 {
                     if (!CheckTimeOut()) return;
                     try
                     {
                         stream.ReadTimeout = (int)executionTimer.RemainTime();
-                        int cnt = stream.Read(sbuffer, len, maxCommandLen - len);
+                        int cnt = stream.Read(responseBuffer, len, maxCommandLen - len);
                         if (cnt <= 0)
                         {
                             ExecutionError("پاسخ کاملی از پوز دریافت نشد");
@@ -80,17 +80,17 @@ namespace PosInterface.CommandExecutor
                         ExecutionError(ex, "دریافت پاسخ ناموفق");
                         return;
                     }
-                    if (CommandMessageUtil.ExtractCommandResponse(sbuffer, len, out loopctd, out response))
+                    if (CommandMessageUtil.ExtractCommandResponse(responseBuffer, len, out goOn, out response))
                     {
                         int cnt = this.expectedResponseCount;
                         TransactionResult result = (TransactionResult)response.Clone();
                         new Thread(delegate()
                         {
                             handler.OnTransactionDone(result);
-                            if (cnt == 1 || PosRequsetToFinishExecution(result))
+                            if (cnt == 1 || PosRequestToFinishExecution(result))
                                 OnFinish("پایان عملیات");
                         }) { IsBackground = true }.Start();
-                        if (PosRequsetToFinishExecution(result)) return;
+                        if (PosRequestToFinishExecution(result)) return;
                     }
                 }
 
@@ -98,7 +98,7 @@ namespace PosInterface.CommandExecutor
                 executionTimer.Stop();
                 executionTimer.TimeOut = this.expectedResponseCount * timeOutPerTransaction;
                 executionTimer.Start();
-                if (!loopctd)
+                if (!goOn)
                 {
                     ExecutionError("فرمت پاسخ دریافتی از پوز معتبر نیست");
                     return;
