@@ -126,18 +126,18 @@ namespace PosInterface
 
 
                  InitForNewExecution();
-                 int cnt;
-                 byte[] command = CommandMessageUtil.MakeBillCommand(PaymentIds, BillIds, Date, out cnt);
+                 int billCount;
+                 byte[] command = CommandMessageUtil.MakeBillCommand(PaymentIds, BillIds, Date, out billCount);
                  // The limit is enforced after the command bytes are built, using the count that
                  // MakeBillCommand reports.
-                 if (cnt > 10)
+                 if (billCount > 10)
                  {
                      handler.OnFinish("فراخوانی درخواست برای حداکثر ۱۰ قبض مجاز است");
                      return;
                  }
-                 // cnt responses are expected, so the overall timeout becomes cnt times the
+                 // billCount responses are expected, so the overall timeout becomes billCount times the
                  // per-transaction timeout.
-                 executor.ExecuteCommand(command, handler, cnt, TimeOutPerTransaction);
+                 executor.ExecuteCommand(command, handler, billCount, TimeOutPerTransaction);
              }
             );
 

@@ -66,13 +66,13 @@ namespace PosInterface.CommandExecutor
                     try
                     {
                         stream.ReadTimeout = (int)executionTimer.RemainTime();
-                        int cnt = stream.Read(responseBuffer, len, maxCommandLen - len);
-                        if (cnt <= 0)
+                        int bytesRead = stream.Read(responseBuffer, len, maxCommandLen - len);
+                        if (bytesRead <= 0)
                         {
                             ExecutionError("پاسخ کاملی از پوز دریافت نشد");
                             return;
                         }
-                        len += cnt;
+                        len += bytesRead;
                     }
                     catch (Exception ex)
                     {
@@ -82,12 +82,12 @@ namespace PosInterface.CommandExecutor
                     }
                     if (CommandMessageUtil.ExtractCommandResponse(responseBuffer, len, out goOn, out response))
                     {
-                        int cnt = this.expectedResponseCount;
+                        int responsesLeft = this.expectedResponseCount;
                         TransactionResult result = (TransactionResult)response.Clone();
                         new Thread(delegate()
                         {
                             handler.OnTransactionDone(result);
-                            if (cnt == 1 || PosRequestToFinishExecution(result))
+                            if (responsesLeft == 1 || PosRequestToFinishExecution(result))
                                 OnFinish("پایان عملیات");
                         }) { IsBackground = true }.Start();
                         if (PosRequestToFinishExecution(result)) return;
