@@ -32,15 +32,15 @@ Public Class ModulesTests
             .RawQuantity = quantity, .PriceAmount = price, .DiscountRate = discount}
         Dim lines = {line(2, 1000, 10), line(1, 500, 0)}
         ' 2 x 1000 less 10% and 500, then 10% off the order: 2070; with 9% tax on that: 2070 + 186.
-        Assert.Equal(2070D, SaleInvoices.ComputeTotalPrice(lines, 10))
-        SaleInvoices.OrderOptions.TaxEnabled = True
+        Assert.Equal(2070D, SaleInvoices.ComputeLinesTotal(lines, 10))
+        SaleInvoices.InvoiceOptions.TaxEnabled = True
         PosDatabase.c023333df693caa66dc057ed189c51109.VatPercent = 9
         Try
             Dim tax As ULong
-            Assert.Equal(2256D, SaleInvoices.ComputeTotalPrice(lines, 10, tax))
+            Assert.Equal(2256D, SaleInvoices.ComputeLinesTotal(lines, 10, tax))
             Assert.Equal(186UL, tax)
         Finally
-            SaleInvoices.OrderOptions.TaxEnabled = False
+            SaleInvoices.InvoiceOptions.TaxEnabled = False
         End Try
     End Sub
 
@@ -94,7 +94,7 @@ Public Class ModulesTests
     <Fact>
     Public Sub A_bill_s_payment_goes_with_its_lines_and_payments_listed()
         Dim bill As New SaleInvoices.InvoiceRecord With {.PriceAmount = 350,
-            .InvoiceCustomer = New SaleInvoices.CustomerInfo With {.CustomerNumber = 9},
+            .InvoiceCustomer = New SaleInvoices.CallerCustomer With {.CustomerNumber = 9},
             .InvoicePayments = {New Global.RenreNo.Payment With {.PayBillTypeID = 1, .Amount = 350, .RRN = "r", .AccountID = 7}}}
         bill.InvoiceLines.Add(New PosDatabase.OrderLine With {.GoodsCode = 11, .PriceAmount = 100, .RawQuantity = 1})
         bill.InvoiceLines.Add(New PosDatabase.OrderLine With {.GoodsCode = 12, .PriceAmount = 250, .RawQuantity = 1})

@@ -18,7 +18,7 @@ Namespace A
 
         ' A customer as the caller-ID port finds it by phone (also a bill's client): phone, name,
         ' address, credit, and the slot's state.
-        Public Class CustomerInfo
+        Public Class CallerCustomer
             Public EntryId, CallLogId As Guid
             Public PhoneNumber, ce810042d2f46e70a040a1ac90d2421a2, c1d40581b2c48f7d954a8add9f700003f As String
             Public c094513ef5ad4af0db3d658b6a72cdddf, NationalIdCode, c3779625c10403beb59e1954cb12bf562, c28e05b11bb5d0460d1d13dd67ef95c50, c8dd7045f94ee0e22e389eb6da6257b6f, ced7efc701aabf05f8cbebdebc040d1ac As String
@@ -35,7 +35,7 @@ Namespace A
         End Enum
 
         ' The order tickets' switches (tblsystem's flag bytes, read by cdaf16's loader).
-        Public Structure OrderSwitches
+        Public Structure InvoiceSwitches
             Public c094869df42091f085e457ce7663022d4, c0d542c926386fd6316725a5cc16d9a58, c111e0a67cd377b689f17237ea9cc34e9, c14dc864b17da4e2b8834d54389de0137, c1f10b131e4a8f8ccb5e621e3b2f33cb4, TaxEnabled As Boolean
             Public c236afc3e85bbb9f67475625dda5f4835, c2b445146b05fd48e07d41ba32a629dd8, c2de34c182b4a5bbd2f61443517c76a11, c318355a5caa4dee25b603a12a1880a78, c37c5581fea278dc7f69b91c9eada5032, AutoPrintReceipt As Boolean
             Public c3cb8d2cc903cfeeb4dd29a3bdccb9cb9, c40e3f2b71ebb5ab94080980a181985bb, c435b0aa4352ca537446be35794ccee6d, UseGroupPrinter, c4496d816e7578a046ed78f6baf9eca2b, c482263a60d1b56a5b585d81bdafcd779 As Boolean
@@ -71,7 +71,7 @@ Namespace A
             Public EntryId As Guid
             Public InvoiceLines As New List(Of PosDatabase.OrderLine)
             Public InvoicePayments As Global.RenreNo.Payment() = {}
-            Public InvoiceCustomer As CustomerInfo
+            Public InvoiceCustomer As CallerCustomer
             Public PriceAmount, c86bf9c6366cc1833974872fbb02b199d, c147637827b14e2ce6df7d034b0d8fb70, c1a046b01f34b94c7caafdde28742eb6e, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
             Public c2e456b3d1c0f62e7346a8229792c9a09, c41cdfaaeda3f811022c458f2591c32a4, c663ae979b42db207379d178f18d18ee3, c721d57809c068ed7895efed83fc39d3d, c80ee647f18721ab27c523db3dcba65f3, cdbcaa0f475ef0d1e1b50820b4b909d34 As Integer
             Public c0344c2ae725b7972e46b7811672190c2, c6622ec5ba9ae80be86d98b0751782c5f, cb43d78025a4377333ef5849385b61ff6 As Integer

@@ -281,8 +281,8 @@ Partial Module PosDatabase
         Public c9786044d8b8af87b428ec295b5e9d46b As Boolean
         Public ca9e3d22dd52ef39c5e3229e2a410aaad As Boolean
         Public cd2faa82ad6761f48b4edb8ede882a279 As Boolean
-        Public cfa46df42282e7372c37fd0200da56eba As SaleInvoices.CustomerInfo
-        Public cd786b893f185308e3b61f26c671a290c As SaleInvoices.CustomerInfo
+        Public cfa46df42282e7372c37fd0200da56eba As SaleInvoices.CallerCustomer
+        Public cd786b893f185308e3b61f26c671a290c As SaleInvoices.CallerCustomer
         Public cff129186e8a6eed315d7355c2b0bd865 As Boolean
         Public StationLanguage As Language
         Public c63ab505d366351f157d8eaab3333f11f As Boolean

@@ -21,7 +21,7 @@ Partial Module PosDatabase
     , ByVal flag1 As Boolean, ByVal payments() As Payment _
     , ByVal number1 As Integer, ByVal number2 As Integer _
     , ByVal number3 As Integer, ByVal number4 As Integer _
-    , ByVal billClient As SaleInvoices.CustomerInfo, ByVal number5 As Integer _
+    , ByVal billClient As SaleInvoices.CallerCustomer, ByVal number5 As Integer _
     , ByVal longValue1 As Long, ByVal number6 As Integer _
     , ByVal text5 As String, ByVal text6 As String _
     , ByVal text7 As String, ByVal text8 As String _

@@ -2,7 +2,7 @@ Namespace A
 Partial Module SaleInvoices
 
     Private CallerIdBuffer As String
-    Public CallerLines() As CustomerInfo
+    Public CallerLines() As CallerCustomer
 
 
     Private CallStartStamp As ULong

@@ -100,7 +100,7 @@ Partial Module SaleInvoices
                 ' header text further down requires the second setting to be off, so the two never
                 ' appear together.
                 If ReceiptOptions.PrintExtras = True Then
-                    If OrderOptions.ExtrasBesideItemName Then
+                    If InvoiceOptions.ExtrasBesideItemName Then
                         If item.LineExtras IsNot Nothing Then
                             If item.LineExtras.Count > 0 Then
                                 ' The options follow the item name after one prefix, with a
@@ -247,7 +247,7 @@ Partial Module SaleInvoices
                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850776)
                 End If
                 Dim showBespoken As Boolean
-                showBespoken = If(OrderOptions.ExtrasBesideItemName, False, ReceiptOptions.PrintExtras)
+                showBespoken = If(InvoiceOptions.ExtrasBesideItemName, False, ReceiptOptions.PrintExtras)
                 If showBespoken AndAlso items.ToList().FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.cc4c0de024de0cd138f636c76d38935b1) > -1 Then
                     ' Each later part adds a separator only when the header already has text, so
                     ' the header never starts with one.
@@ -296,7 +296,7 @@ Partial Module SaleInvoices
 
                 ' And and AndAlso bind tighter than Or, so this reads as: the list is present and
                 ' some entry matches, or the c682282da1b174aed346532f32295a6fb setting is on.
-                If PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.ce2c1e40407f7d7cbbacaa6ceae599a97).Count > 0) Or OrderOptions.c682282da1b174aed346532f32295a6fb Then
+                If PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.ce2c1e40407f7d7cbbacaa6ceae599a97).Count > 0) Or InvoiceOptions.c682282da1b174aed346532f32295a6fb Then
                     Dim serviceTitleShown As Boolean = True
                     ' After a payment title the 850513 separator is used. Otherwise 61103 is used,
                     ' and only when the header already has text.
@@ -481,7 +481,7 @@ Partial Module SaleInvoices
                 ' 1407 prints as 14, the separator, then 07. This holds for minute values 0 to 99.
                 LanviRa.PrintDGV_En.PrintTime = Int(orderTime / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (orderTime Mod 100 + 100).ToString().Substring(1)
 
-                LanviRa.PrintDGV_En.TotalPrice = ComputeTotalPrice(items,
+                LanviRa.PrintDGV_En.TotalPrice = ComputeLinesTotal(items,
                     PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor
 
                 LanviRa.PrintDGV_En.FastPrint = PosDatabase.UseFastPrint
@@ -518,7 +518,7 @@ Partial Module SaleInvoices
                 Dim CafeName As Boolean = False
                 CafeName = customerName <> ""
                 Dim showCafeName As Boolean = False
-                showCafeName = (orderType = 3 Or OrderOptions.c682282da1b174aed346532f32295a6fb)
+                showCafeName = (orderType = 3 Or InvoiceOptions.c682282da1b174aed346532f32295a6fb)
 
                 ' The customer name is printed for orderType 3, when the
                 ' c682282da1b174aed346532f32295a6fb setting is on, or when a payment matches. Only

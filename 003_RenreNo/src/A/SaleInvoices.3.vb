@@ -23,7 +23,7 @@ Partial Module SaleInvoices
                                 ' digits. For example, 1435 gives 14 and 35, joined by a separator
                                 ' from the text table.
                                 printJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
-                                printJob.TotalPrice = ComputeTotalPrice(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
+                                printJob.TotalPrice = ComputeLinesTotal(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                                 printJob.FastPrint = PosDatabase.UseFastPrint
                                 printJob.PrinterMargin = PosDatabase.PrinterEntries(i).PrintMargin
                                 printJob.PrinterName = PosDatabase.PrinterEntries(i).ce810042d2f46e70a040a1ac90d2421a2
@@ -71,7 +71,7 @@ Partial Module SaleInvoices
                 End If
                 ' When this holds, the group's own printer overrides whatever the candidate list
                 ' chose.
-                If order.c35d6e6f3535e88aa00216cd4111b82cd = 2 AndAlso groupPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(groupPrinterIndex).IsReadyFlag AndAlso OrderOptions.UseGroupPrinter AndAlso Not order.caa00313cd65b27c1d9cc14814d2faf15 Then
+                If order.c35d6e6f3535e88aa00216cd4111b82cd = 2 AndAlso groupPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(groupPrinterIndex).IsReadyFlag AndAlso InvoiceOptions.UseGroupPrinter AndAlso Not order.caa00313cd65b27c1d9cc14814d2faf15 Then
                     If groupPrinterIndex > -1 Then targetPrinterIndex = groupPrinterIndex
                 End If
                 If targetPrinterIndex > -1 Then
@@ -149,7 +149,7 @@ Partial Module SaleInvoices
                         subtotalJob.PrintNumber = CurrentInvoice.PriceAmount
                         subtotalJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
                         subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
-                        subtotalJob.TotalPrice = ComputeTotalPrice(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
+                        subtotalJob.TotalPrice = ComputeLinesTotal(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                         subtotalJob.FastPrint = PosDatabase.UseFastPrint
                         subtotalJob.PrinterMargin = PosDatabase.PrinterEntries(p).PrintMargin
                         subtotalJob.PrinterName = PosDatabase.PrinterEntries(p).ce810042d2f46e70a040a1ac90d2421a2

@@ -4,9 +4,9 @@ Partial Module SaleInvoices
 
 #Region "========================================================= SEARCH PRICE ============================================================"
 
-    Public OrderOptions As OrderSwitches
+    Public InvoiceOptions As InvoiceSwitches
 
-    Public Function ComputeTotalPrice(ByVal items() As OrderLine, _
+    Public Function ComputeLinesTotal(ByVal items() As OrderLine, _
                                                       ByVal discountPercent As Short, _
                                                       Optional ByRef taxAmount As ULong = 0, _
                                                       Optional ByRef discountAmount As ULong = 0, _
@@ -34,7 +34,7 @@ Partial Module SaleInvoices
                 ' This counts the order discount only, taken before any item discount.
                 discountAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (discountPercent / 100)
 
-                If OrderOptions.TaxEnabled And OrderOptions.TaxPerItem Then taxAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - discountPercent / 100) * item.TaxRate / 100
+                If InvoiceOptions.TaxEnabled And InvoiceOptions.TaxPerItem Then taxAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - discountPercent / 100) * item.TaxRate / 100
 
                 If Not item.cbddf63364e42966ba341ed1dd8e85d4c Then
                     eligibleCount += 1 * item.PriceAmount
@@ -55,8 +55,8 @@ Partial Module SaleInvoices
                     End If
                 End If
             End If
-            If OrderOptions.TaxEnabled Then
-                If Not OrderOptions.TaxPerItem Then
+            If InvoiceOptions.TaxEnabled Then
+                If Not InvoiceOptions.TaxPerItem Then
                     ' This replaces the per-item tax sum with one global rate applied to the total
                     ' less the reduction.
                     taxAmount = (total - reduction) * c023333df693caa66dc057ed189c51109.VatPercent / 100

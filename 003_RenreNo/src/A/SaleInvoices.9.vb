@@ -145,7 +145,7 @@ Partial Friend Module SaleInvoices
 
                 ' When the flag is set or the value is zero, 1 is sent instead of the value. The
                 ' later If does the same with the configured default.
-                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.EntryId, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.InvoicePayments, invoice.PriceAmount, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.cdbcaa0f475ef0d1e1b50820b4b909d34, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.EntryId, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.c663ae979b42db207379d178f18d18ee3, invoice.NationalIdCode, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.ce843a901397a288511a02d4e95e9af81, OrderOptions.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.c41cdfaaeda3f811022c458f2591c32a4, 0, PosDatabase.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
+                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.EntryId, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.InvoicePayments, invoice.PriceAmount, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.cdbcaa0f475ef0d1e1b50820b4b909d34, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.EntryId, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.c663ae979b42db207379d178f18d18ee3, invoice.NationalIdCode, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.ce843a901397a288511a02d4e95e9af81, InvoiceOptions.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.c41cdfaaeda3f811022c458f2591c32a4, 0, PosDatabase.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
                 ' A Nothing result means the save failed. The shared error text is shown and
                 ' cleared, and the method returns before any printing or sending.
                 If r Is Nothing Then
@@ -212,13 +212,13 @@ Partial Friend Module SaleInvoices
                 ' The name table must be in that order.
                 jd.DayOfWeekName = PosDatabase.cf3ba8c85b06ff3b125004d7d482f0ebc((pc82.GetDayOfWeek(pd82) + 1) Mod 7)
 
-                If invoice.c5b84b277472ec631af978615ea545a3a Or OrderOptions.AutoPrintReceipt _
+                If invoice.c5b84b277472ec631af978615ea545a3a Or InvoiceOptions.AutoPrintReceipt _
                     Or invoice.c9a656545a0db2133f7f5defa8ff55383 Then
 
                     ' Defaults to Yes, so printing happens without asking unless both conditions
                     ' below hold.
                     Dim result = Windows.Forms.DialogResult.Yes
-                    If OrderOptions.AskBeforePrint AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 1 Then
+                    If InvoiceOptions.AskBeforePrint AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 1 Then
 
                         ' Both branches ask the same question; right-to-left styles are used only
                         ' when the setting is on.
@@ -240,7 +240,7 @@ Partial Friend Module SaleInvoices
                     End If
                     ' A second print runs regardless of the answer above. It needs a saved
                     ' invoice, payment type 3 and an unpaid order.
-                    If Not invoice.c9a656545a0db2133f7f5defa8ff55383 AndAlso (OrderOptions.cd3b6656f02903fbf50fb372cf06ef964 Or (OrderOptions.c37c5581fea278dc7f69b91c9eada5032 AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 3)) AndAlso invoice.c2e456b3d1c0f62e7346a8229792c9a09 = 3 AndAlso Not printTakePart Then
+                    If Not invoice.c9a656545a0db2133f7f5defa8ff55383 AndAlso (InvoiceOptions.cd3b6656f02903fbf50fb372cf06ef964 Or (InvoiceOptions.c37c5581fea278dc7f69b91c9eada5032 AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 3)) AndAlso invoice.c2e456b3d1c0f62e7346a8229792c9a09 = 3 AndAlso Not printTakePart Then
                         If PosDatabase.c023333df693caa66dc057ed189c51109.StationLanguage = PosDatabase.Language.Tu Then
                             PrintTurkishReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.c663ae979b42db207379d178f18d18ee3, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.c41cdfaaeda3f811022c458f2591c32a4, jaryanNum)
                         Else
@@ -253,7 +253,7 @@ Partial Friend Module SaleInvoices
                 ' and a matching payment) or (not a new order and any of the three flags).
                 ' isNewOrder reflects the number on entry, not after the save. The null check sits
                 ' inside AndAlso, so FindAll runs only on an existing list.
-                If (PosDatabase.PrinterEntries IsNot Nothing AndAlso PosDatabase.PrinterEntries.Length > 0 AndAlso (OrderOptions.OfferKitchenTickets And (invoice.InvoicePayments IsNot Nothing AndAlso invoice.InvoicePayments.ToList.FindAll(Function(f) f.c0039f0656a3e12a6e1ef020baeba60b7 = c6d0ceca5dd4a57674603328fcd6c5850.c5e5ab15b722a0ecf2ab1f60ef4e7659f).Count > 0))) Or isNewOrder = False And (invoice.c2d2d20df656bbdbd526204bcdee1f1e9 Or invoice.c9a656545a0db2133f7f5defa8ff55383 Or invoice.c5b84b277472ec631af978615ea545a3a) Then
+                If (PosDatabase.PrinterEntries IsNot Nothing AndAlso PosDatabase.PrinterEntries.Length > 0 AndAlso (InvoiceOptions.OfferKitchenTickets And (invoice.InvoicePayments IsNot Nothing AndAlso invoice.InvoicePayments.ToList.FindAll(Function(f) f.c0039f0656a3e12a6e1ef020baeba60b7 = c6d0ceca5dd4a57674603328fcd6c5850.c5e5ab15b722a0ecf2ab1f60ef4e7659f).Count > 0))) Or isNewOrder = False And (invoice.c2d2d20df656bbdbd526204bcdee1f1e9 Or invoice.c9a656545a0db2133f7f5defa8ff55383 Or invoice.c5b84b277472ec631af978615ea545a3a) Then
                     If MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(98), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(101)) = MsgBoxResult.Yes Then
 
                         Dim ojanParamsJoz As TicketOrder

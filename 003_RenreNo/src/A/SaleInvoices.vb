@@ -91,7 +91,7 @@ Namespace A
                     ' Sub-item names are appended to the title only when both settings are on and
                     ' the item has at least one sub-item. A sub-item with a zero quantity adds its
                     ' name without a quantity part.
-                    If ReceiptOptions.PrintExtras AndAlso OrderOptions.ExtrasBesideItemName AndAlso item.LineExtras IsNot Nothing AndAlso item.LineExtras.Count > 0 Then
+                    If ReceiptOptions.PrintExtras AndAlso InvoiceOptions.ExtrasBesideItemName AndAlso item.LineExtras IsNot Nothing AndAlso item.LineExtras.Count > 0 Then
                         dataSourceRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(198637)
                         For subIndex As Integer = 0 To item.LineExtras.Count - 1
                             Dim unitText As String
@@ -246,7 +246,7 @@ Namespace A
                     End If
                     Dim hasGroupText As Boolean
 
-                    If Not OrderOptions.ExtrasBesideItemName AndAlso ReceiptOptions.PrintExtras AndAlso orderItems.ToList.FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c2ef860b9f253941cc6795a1b055a83f7) > -1 Then
+                    If Not InvoiceOptions.ExtrasBesideItemName AndAlso ReceiptOptions.PrintExtras AndAlso orderItems.ToList.FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c2ef860b9f253941cc6795a1b055a83f7) > -1 Then
                         ' The separator is added only between parts, never at the start of the
                         ' header.
                         If headerLine <> "" Then
@@ -302,7 +302,7 @@ Namespace A
                         End If
                     End If
 
-                    If (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c3ace10937a4d4b35d3c495df1c83eb37).Count > 0) Or OrderOptions.c682282da1b174aed346532f32295a6fb Then
+                    If (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c3ace10937a4d4b35d3c495df1c83eb37).Count > 0) Or InvoiceOptions.c682282da1b174aed346532f32295a6fb Then
                         hasGroupText = True
                         ' After payment text the other separator is used, and with an empty header
                         ' no separator is added.
@@ -475,10 +475,10 @@ Namespace A
                     ' Adding 100 and dropping the first digit pads the minutes to two digits. For
                     ' example, 905 gives 5 + 100 = 105, which becomes "05", with hour 9.
                     LanviRa.PrintDGV.PrintTime = Math.Floor(orderTime / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (orderTime Mod 100 + 100).ToString.Substring(1)
-                    ' The total comes from ComputeTotalPrice with zeros for all
+                    ' The total comes from ComputeLinesTotal with zeros for all
                     ' the trailing amounts. It is converted with CStr rather than the format
                     ' string used elsewhere.
-                    LanviRa.PrintDGV.TotalPrice = CStr(ComputeTotalPrice(orderItems, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
+                    LanviRa.PrintDGV.TotalPrice = CStr(ComputeLinesTotal(orderItems, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
                     LanviRa.PrintDGV.FastPrint = PosDatabase.UseFastPrint
                     LanviRa.PrintDGV.HeaderText = headerLine
                     LanviRa.PrintDGV.OfficialPrint = officialPrint
@@ -493,10 +493,10 @@ Namespace A
 
                     LanviRa.PrintDGV.PrintFooter = ""
                     'Print Footer
-                    If CurrentInvoice.InvoiceLines IsNot Nothing AndAlso CurrentInvoice.InvoiceLines.Count = 1 AndAlso OrderOptions.c132fd390bd3e0f3ef8373f46df63bf8e IsNot Nothing AndAlso OrderOptions.c132fd390bd3e0f3ef8373f46df63bf8e.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
+                    If CurrentInvoice.InvoiceLines IsNot Nothing AndAlso CurrentInvoice.InvoiceLines.Count = 1 AndAlso InvoiceOptions.c132fd390bd3e0f3ef8373f46df63bf8e IsNot Nothing AndAlso InvoiceOptions.c132fd390bd3e0f3ef8373f46df63bf8e.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
                         ' The template footer is used only when there is exactly one customer
                         ' record and the template is not blank after removing the 3402 text.
-                        LanviRa.PrintDGV.PrintFooter = OrderOptions.c132fd390bd3e0f3ef8373f46df63bf8e
+                        LanviRa.PrintDGV.PrintFooter = InvoiceOptions.c132fd390bd3e0f3ef8373f46df63bf8e
                         ' Each placeholder is replaced in turn. Fields that may be Nothing are
                         ' swapped for "" first so the placeholder is removed rather than left in
                         ' place.
@@ -525,7 +525,7 @@ Namespace A
                             LanviRa.PrintDGV.PrintFooter &= PosDatabase.c023333df693caa66dc057ed189c51109.DefaultFooterText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                         End If
                         Dim hasDescription As Boolean = description <> ""
-                        Dim isSpecialOrder As Boolean = orderType = 3 Or OrderOptions.c682282da1b174aed346532f32295a6fb
+                        Dim isSpecialOrder As Boolean = orderType = 3 Or InvoiceOptions.c682282da1b174aed346532f32295a6fb
                         Dim hasSpecialPayment As Boolean = Not payments Is Nothing AndAlso payments.ToList.FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.ce4cbf3a4d0bb516204cabe845d2b666d) > -1
 
                         ' A description prints only for special orders or a matching payment, and

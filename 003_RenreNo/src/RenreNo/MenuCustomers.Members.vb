@@ -681,7 +681,7 @@ Namespace RenreNo
 
         ''' <summary>The price of an order row's goods (GetOrderItems: the order module's lines): the order module's price total.</summary>
         Private Shared Function SellPrice(ByVal items As PosDatabase.OrderLine(), ByVal discount As Short, ByRef tax As ULong, ByRef discountAmount As ULong, ByVal a As Integer, ByVal b As Integer, ByVal c As Integer, ByVal d As Integer, ByVal f As Integer) As Object
-            Return SaleInvoices.ComputeTotalPrice(items, discount, tax, discountAmount, a, b, c, d, f)
+            Return SaleInvoices.ComputeLinesTotal(items, discount, tax, discountAmount, a, b, c, d, f)
         End Function
 
         ''' <summary>The customer's row into the customer form (GeneralMethods.FillCustomerForm).</summary>
