@@ -251,12 +251,12 @@ Module MainModule
     Public Sub SetSecurityAccess(_address As String)
         Try
 
-            Dim FileIO = New System.IO.FileInfo(_address)
-            Dim _FS As New FileSecurity
+            Dim TargetFile = New System.IO.FileInfo(_address)
+            Dim AccessRules As New FileSecurity
 
-            _FS.AddAccessRule(New FileSystemAccessRule("Everyone", FileSystemRights.Modify, InheritanceFlags.None, _
+            AccessRules.AddAccessRule(New FileSystemAccessRule("Everyone", FileSystemRights.Modify, InheritanceFlags.None, _
                 PropagationFlags.None, AccessControlType.Allow))
-            FileIO.SetAccessControl(_FS)
+            TargetFile.SetAccessControl(AccessRules)
         Catch ex As Exception
             Exception_Sub(ex)
         End Try
@@ -347,8 +347,8 @@ Module MainModule
     Public Function CalTPriceandTax(DGs As SelectedGood(), DiscountPer As Int16, Optional ByRef AddedValuTax As UInt64 = 0, Optional ByRef Discount As UInt64 = 0, Optional ByRef RefahiPrice As Integer = 0, Optional ByRef RefahiDiscount As Integer = 0, Optional ByRef RefahiGoodNumber As Integer = 0, Optional DependantsNumber As Integer = 0, Optional ByRef RefahiServiceCost As Integer = 0)
         Try
             Dim thePrice As Decimal = 0
-            ' This is the rounding step, not a tax rate. Amounts are rounded to multiples of 10.
-            Dim Tax As Decimal = 10
+            ' Amounts are rounded to multiples of 10.
+            Dim RoundingStep As Decimal = 10
             For Each DG As SelectedGood In DGs
                 ' Bespoken extras are added to the unit price before the quantity is applied.
                 Dim BKPrice As Integer = If(DG.SelectedBespoken Is Nothing OrElse DG.SelectedBespoken.Count = 0, 0, CalTotalPriceofBespoken(DG.SelectedBespoken.ToArray))
@@ -385,8 +385,8 @@ Module MainModule
             End If
             ' CInt rounds halves to even, so 12345 becomes 12340 and 12355 becomes 12360. Tax and
             ' price are rounded separately, so the sum stays a multiple of 10.
-            AddedValuTax = Tax * CInt(AddedValuTax / Tax)
-            thePrice = Tax * CInt(thePrice / Tax)
+            AddedValuTax = RoundingStep * CInt(AddedValuTax / RoundingStep)
+            thePrice = RoundingStep * CInt(thePrice / RoundingStep)
             thePrice += AddedValuTax
             Return thePrice
         Catch ex As Exception
@@ -433,9 +433,9 @@ Module MainModule
     ''' year, while 1402 gives 16 and is not.
     ''' </summary>
     Public Function IsLeap(_Year As Integer)
-        Dim Varibal As Integer = _Year Mod 33
-        Dim List1() As Integer = {1, 5, 9, 13, 17, 22, 26, 30}
-        If List1.ToList.FindIndex(Function(p) p = Varibal) > -1 Then
+        Dim YearInCycle As Integer = _Year Mod 33
+        Dim LeapYearsInCycle() As Integer = {1, 5, 9, 13, 17, 22, 26, 30}
+        If LeapYearsInCycle.ToList.FindIndex(Function(p) p = YearInCycle) > -1 Then
             Return True
         Else
             Return False
