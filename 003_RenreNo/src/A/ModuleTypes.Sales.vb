@@ -1,4 +1,4 @@
-' Types and state that the sale, payment and order-line modules of A (Functions, Globals.2, modDB,
+' Types and state that the sale, payment and order-line modules of A (Functions, Globals.PayTransactions.vb, modDB,
 ' mdlUtama, modNiku) name and no file of the project holds, written from their callers with only the
 ' members they use.
 Namespace A

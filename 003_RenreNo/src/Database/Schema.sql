@@ -371,7 +371,7 @@ CREATE TABLE Objects (
 )
 GO
 
--- ---- 003_RenreNo modules (A/cDatabase, DerivativeModule, modDB, Globals.2, the order
+-- ---- 003_RenreNo modules (A/cDatabase, DerivativeModule, modDB, Globals.PayTransactions.vb, the order
 -- module's bill payment): the registers' closing vouchers, goods items, sale bills and paid bills ----
 
 -- One row a branch's register and year; SystemId is the voucher usp_GetVoucher returns.
