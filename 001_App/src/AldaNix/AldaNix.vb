@@ -20,12 +20,12 @@ Namespace AldaNix
                 Dim rrn As String = ""
                 Try
                     Dim internetAvailable As Boolean = CheckInternet()
-                    Dim j As String = String.Empty
+                    Dim responseText As String = String.Empty
                     Dim currentDetails As DatabaseSettingsLoader.CustomerDetails = DatabaseSettingsLoader.LoadCurrentDate()
 
-                    Dim nodeURLBase As String
+                    Dim requestUrl As String
                     Dim sql As String
-                    Dim sqlParam As String
+                    Dim requestBody As String
                     Dim dt As DataTable
                     Dim dt2 As DataTable
                     Dim dr As DataRow
@@ -43,8 +43,8 @@ Namespace AldaNix
                     Dim drDocuments As DataRow()
                     Dim items As String
 
-                    Dim wordArrayToSent As String()
-                    Dim byteText As String
+                    Dim byteValueTexts As String()
+                    Dim byteListText As String
                     Dim i As Integer
                     Dim lineCount As Integer
 
@@ -82,11 +82,11 @@ Namespace AldaNix
 
                     ServicePointManager.ServerCertificateValidationCallback = New RemoteCertificateValidationCallback(AddressOf ValidateRemoteCertificate)
 
-                    nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl.Replace(ResourceStrings.ReadString(7484), ResourceStrings.ReadString(7495))
-                    sqlParam = ResourceStrings.ReadString(7508)
-                    bytes = Encoding.UTF8.GetBytes(sqlParam)
+                    requestUrl = DatabaseSettingsLoader.Options.BaseUrl.Replace(ResourceStrings.ReadString(7484), ResourceStrings.ReadString(7495))
+                    requestBody = ResourceStrings.ReadString(7508)
+                    bytes = Encoding.UTF8.GetBytes(requestBody)
 
-                    request = HttpWebRequest.Create(nodeURLBase)
+                    request = HttpWebRequest.Create(requestUrl)
 
                     SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                     request.Timeout = 50000
@@ -100,39 +100,39 @@ Namespace AldaNix
 
                     Try
                         response = request.GetResponse()
-                        j = New StreamReader(response.GetResponseStream()).ReadToEnd()
+                        responseText = New StreamReader(response.GetResponseStream()).ReadToEnd()
                         response.Close()
-                        If j Is Nothing OrElse j <> ResourceStrings.ReadString(7561) Then
-                            Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                        If responseText Is Nothing OrElse responseText <> ResourceStrings.ReadString(7561) Then
+                            Dim ex As New Exception(ResourceStrings.ReadString(7574) & requestUrl & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
                             ex.Source = ResourceStrings.ReadString(7495)
                             DatabaseSettingsLoader.LogException(ex)
                         End If
                     Catch ex As WebException
 
-                        Dim gex As New Exception
+                        Dim loggedException As New Exception
                         body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                        Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                        Dim sReader As IO.StreamReader = Nothing
-                        If Not response1 Is Nothing Then
-                            body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                            sReader = New IO.StreamReader(response1.GetResponseStream)
+                        Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                        Dim errorReader As IO.StreamReader = Nothing
+                        If Not errorResponse Is Nothing Then
+                            body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                            errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                         End If
 
-                        If sReader Is Nothing Then
-                            gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(7630) & ex.Message & body)
+                        If errorReader Is Nothing Then
+                            loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(7630) & ex.Message & body)
                         Else
-                            gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                            loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                         End If
 
-                        gex.Source = ResourceStrings.ReadString(7495)
-                        DatabaseSettingsLoader.LogException(gex)
+                        loggedException.Source = ResourceStrings.ReadString(7495)
+                        DatabaseSettingsLoader.LogException(loggedException)
 
                         Continue While
                     Catch ex As Exception
-                        Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(7630) & ex.Message & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                        Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(7630) & ex.Message & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
 
-                        gex.Source = ResourceStrings.ReadString(7495)
-                        DatabaseSettingsLoader.LogException(gex)
+                        loggedException.Source = ResourceStrings.ReadString(7495)
+                        DatabaseSettingsLoader.LogException(loggedException)
 
                         Continue While
                     End Try
@@ -141,9 +141,9 @@ Namespace AldaNix
                     Else
                         dt = DatabaseSettingsLoader.ExecuteQuery(ResourceStrings.ReadString(7664) & maxSentDocumentId & ResourceStrings.ReadString(7978), True, True, True, 30UI, False)
                         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
-                            nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(8032)
+                            requestUrl = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(8032)
                             For Each dr In dt.Rows
-                                j = String.Empty
+                                responseText = String.Empty
 
                                 referenceId = 0
                                 If Not dr(ResourceStrings.ReadString(8055)) Is DBNull.Value Then
@@ -153,7 +153,7 @@ Namespace AldaNix
                                     End If
                                 End If
 
-                                sqlParam = ResourceStrings.ReadString(8206) & dr(ResourceStrings.ReadString(8245)) & ResourceStrings.ReadString(1862) &
+                                requestBody = ResourceStrings.ReadString(8206) & dr(ResourceStrings.ReadString(8245)) & ResourceStrings.ReadString(1862) &
                                     ResourceStrings.ReadString(8266) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(8295) & ResourceStrings.ReadString(8300) & Chr(34) &
                                     dr(ResourceStrings.ReadString(6324)).Replace(Chr(34), "'"c).ToString.Replace(ResourceStrings.ReadString(8332), "").Replace(ResourceStrings.ReadString(8335), "").Replace(ResourceStrings.ReadString(8338), ResourceStrings.ReadString(2442)) & Chr(34) & ResourceStrings.ReadString(1862) &
                                     If(dr(ResourceStrings.ReadString(8341)) IsNot DBNull.Value, ResourceStrings.ReadString(8358) & dr(ResourceStrings.ReadString(8341)).Replace(Chr(34), "'"c).ToString.Replace(ResourceStrings.ReadString(8332), "").Replace(ResourceStrings.ReadString(8335), "").Replace(ResourceStrings.ReadString(8338), ResourceStrings.ReadString(2442)) & ResourceStrings.ReadString(8381), "") &
@@ -163,9 +163,9 @@ Namespace AldaNix
                                     ResourceStrings.ReadString(8554) & If(dr(ResourceStrings.ReadString(8591)) IsNot DBNull.Value, dr(ResourceStrings.ReadString(8591)), ResourceStrings.ReadString(8628)) & ResourceStrings.ReadString(1862) &
                                     ResourceStrings.ReadString(8637) & If(Not dr(ResourceStrings.ReadString(8656)) Is DBNull.Value AndAlso dr(ResourceStrings.ReadString(8656)), 1, 0) & ResourceStrings.ReadString(8497)
 
-                                bytes = Encoding.UTF8.GetBytes(sqlParam)
+                                bytes = Encoding.UTF8.GetBytes(requestBody)
 
-                                request = HttpWebRequest.Create(nodeURLBase)
+                                request = HttpWebRequest.Create(requestUrl)
                                 SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                                 request.Timeout = 50000
                                 request.Method = ResourceStrings.ReadString(7519)
@@ -179,40 +179,40 @@ Namespace AldaNix
 
                                     Try
                                         response = request.GetResponse()
-                                        j = New StreamReader(response.GetResponseStream()).ReadToEnd()
+                                        responseText = New StreamReader(response.GetResponseStream()).ReadToEnd()
                                         response.Close()
-                                        If j <> "" And IsNumeric(j) Then
-                                            sentDocumentId = j
+                                        If responseText <> "" And IsNumeric(responseText) Then
+                                            sentDocumentId = responseText
                                             DatabaseSettingsLoader.ExecuteQuery(ResourceStrings.ReadString(8675) & sentDocumentId & ResourceStrings.ReadString(8746) & dr(ResourceStrings.ReadString(8245)), False, True, True, 30UI, False)
                                         Else
-                                            Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                            Dim ex As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
                                             ex.Source = ResourceStrings.ReadString(8804)
                                             DatabaseSettingsLoader.LogException(ex)
                                         End If
                                     Catch ex As WebException
 
-                                        Dim gex As New Exception
+                                        Dim loggedException As New Exception
                                         body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                                        Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                                        Dim sReader As IO.StreamReader = Nothing
-                                        If Not response1 Is Nothing Then
-                                            body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                                            sReader = New IO.StreamReader(response1.GetResponseStream)
+                                        Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                                        Dim errorReader As IO.StreamReader = Nothing
+                                        If Not errorResponse Is Nothing Then
+                                            body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                                            errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                                         End If
 
-                                        If sReader Is Nothing Then
-                                            gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7630) & ex.Message & body)
+                                        If errorReader Is Nothing Then
+                                            loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7630) & ex.Message & body)
                                         Else
-                                            gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                                            loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                                         End If
-                                        gex.Source = ResourceStrings.ReadString(8827)
-                                        DatabaseSettingsLoader.LogException(gex)
+                                        loggedException.Source = ResourceStrings.ReadString(8827)
+                                        DatabaseSettingsLoader.LogException(loggedException)
 
                                     Catch ex As Exception
-                                        Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7630) & ex.Message & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                        Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7630) & ex.Message & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
 
-                                        gex.Source = ResourceStrings.ReadString(8827)
-                                        DatabaseSettingsLoader.LogException(gex)
+                                        loggedException.Source = ResourceStrings.ReadString(8827)
+                                        DatabaseSettingsLoader.LogException(loggedException)
                                     End Try
                                 End If
 
@@ -224,27 +224,27 @@ Namespace AldaNix
                         dt2 = DatabaseSettingsLoader.ExecuteQuery(ResourceStrings.ReadString(8848) & maxSentDocumentId, True, True, True, 30UI, False)
 
                         If dt2 IsNot Nothing AndAlso dt2.Rows.Count > 0 Then
-                            nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(8967)
+                            requestUrl = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(8967)
                             For Each dr In dt2.Rows
 
-                                j = String.Empty
+                                responseText = String.Empty
 
-                                sqlParam = ResourceStrings.ReadString(8988) & dr(ResourceStrings.ReadString(9029)) & ResourceStrings.ReadString(8381) &
+                                requestBody = ResourceStrings.ReadString(8988) & dr(ResourceStrings.ReadString(9029)) & ResourceStrings.ReadString(8381) &
                                     ResourceStrings.ReadString(9050) & dr(ResourceStrings.ReadString(6324)).ToString.Replace(Chr(34), "'"c).ToString.Replace(ResourceStrings.ReadString(8332), "").Replace(ResourceStrings.ReadString(8335), "").Replace(ResourceStrings.ReadString(8338), ResourceStrings.ReadString(2442)) & ResourceStrings.ReadString(8381) &
                                     If(dr(ResourceStrings.ReadString(8341)) IsNot DBNull.Value, ResourceStrings.ReadString(8358) & dr(ResourceStrings.ReadString(8341)).Replace(Chr(34), "'"c).ToString.Replace(ResourceStrings.ReadString(8332), "").Replace(ResourceStrings.ReadString(8335), "").Replace(ResourceStrings.ReadString(8338), ResourceStrings.ReadString(2442)) & ResourceStrings.ReadString(8381), "") &
                                     If(dr(ResourceStrings.ReadString(8386)) IsNot DBNull.Value, ResourceStrings.ReadString(8403) & dr(ResourceStrings.ReadString(8386)).Replace(Chr(34), "'"c).ToString.Replace(ResourceStrings.ReadString(8332), "").Replace(ResourceStrings.ReadString(8335), "").Replace(ResourceStrings.ReadString(8338), ResourceStrings.ReadString(2442)) & ResourceStrings.ReadString(8381), "") &
                                     ResourceStrings.ReadString(9069) & dr(ResourceStrings.ReadString(9086)) & ResourceStrings.ReadString(1862) &
                                     ResourceStrings.ReadString(8637) & If(Not dr(ResourceStrings.ReadString(9097)) Is DBNull.Value AndAlso dr(ResourceStrings.ReadString(9097)), 1, 0) & ResourceStrings.ReadString(8497)
 
-                                bytes = Encoding.UTF8.GetBytes(sqlParam)
+                                bytes = Encoding.UTF8.GetBytes(requestBody)
 
-                                ReDim wordArrayToSent(bytes.Length - 1)
+                                ReDim byteValueTexts(bytes.Length - 1)
                                 For byteIndex As Integer = 0 To bytes.Length - 1
-                                    wordArrayToSent(byteIndex) = bytes(byteIndex).ToString
+                                    byteValueTexts(byteIndex) = bytes(byteIndex).ToString
                                 Next
-                                byteText = Join(wordArrayToSent, ResourceStrings.ReadString(1862))
+                                byteListText = Join(byteValueTexts, ResourceStrings.ReadString(1862))
 
-                                request = HttpWebRequest.Create(nodeURLBase)
+                                request = HttpWebRequest.Create(requestUrl)
                                 SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                                 request.Timeout = 50000
                                 request.Method = ResourceStrings.ReadString(7519)
@@ -258,41 +258,41 @@ Namespace AldaNix
 
                                     Try
                                         response = request.GetResponse()
-                                        j = New StreamReader(response.GetResponseStream()).ReadToEnd()
+                                        responseText = New StreamReader(response.GetResponseStream()).ReadToEnd()
                                         response.Close()
-                                        If j <> "" And IsNumeric(j) Then
-                                            sentDocumentId = j
+                                        If responseText <> "" And IsNumeric(responseText) Then
+                                            sentDocumentId = responseText
                                             DatabaseSettingsLoader.ExecuteQuery(ResourceStrings.ReadString(9110) & sentDocumentId & ResourceStrings.ReadString(9181) & dr(ResourceStrings.ReadString(9029)), False, True, True, 30UI, False)
                                         Else
-                                            Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                            Dim ex As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
                                             ex.Source = ResourceStrings.ReadString(9218)
                                             DatabaseSettingsLoader.LogException(ex)
                                         End If
 
                                     Catch ex As WebException
 
-                                        Dim gex As New Exception
+                                        Dim loggedException As New Exception
                                         body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                                        Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                                        Dim sReader As IO.StreamReader = Nothing
-                                        If Not response1 Is Nothing Then
-                                            body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                                            sReader = New IO.StreamReader(response1.GetResponseStream)
+                                        Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                                        Dim errorReader As IO.StreamReader = Nothing
+                                        If Not errorResponse Is Nothing Then
+                                            body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                                            errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                                         End If
 
-                                        If sReader Is Nothing Then
-                                            gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7630) & ex.Message & body)
+                                        If errorReader Is Nothing Then
+                                            loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7630) & ex.Message & body)
                                         Else
-                                            gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                                            loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                                         End If
-                                        gex.Source = ResourceStrings.ReadString(9239)
-                                        DatabaseSettingsLoader.LogException(gex)
+                                        loggedException.Source = ResourceStrings.ReadString(9239)
+                                        DatabaseSettingsLoader.LogException(loggedException)
 
                                     Catch ex As Exception
-                                        Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7630) & ex.Message & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                        Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7630) & ex.Message & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
 
-                                        gex.Source = ResourceStrings.ReadString(9239)
-                                        DatabaseSettingsLoader.LogException(gex)
+                                        loggedException.Source = ResourceStrings.ReadString(9239)
+                                        DatabaseSettingsLoader.LogException(loggedException)
                                     End Try
                                 End If
                             Next
@@ -304,7 +304,7 @@ Namespace AldaNix
                         sql = ResourceStrings.ReadString(9305) & maxSentDocumentId
                         dt = DatabaseSettingsLoader.ExecuteQuery(sql, True, True, True, 30UI, False)
                         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
-                            nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(10267)
+                            requestUrl = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(10267)
 
                             For Each dr In dt.Rows
                                 If dr(ResourceStrings.ReadString(8179)) Is DBNull.Value Then
@@ -326,9 +326,9 @@ Namespace AldaNix
                                         items = ResourceStrings.ReadString(10382) & Join(lines.ToArray, ResourceStrings.ReadString(1862)) & ResourceStrings.ReadString(10409)
                                     End If
 
-                                    j = String.Empty
+                                    responseText = String.Empty
 
-                                    sqlParam = ResourceStrings.ReadString(10414) & dr(ResourceStrings.ReadString(10453)) & ResourceStrings.ReadString(8381) &
+                                    requestBody = ResourceStrings.ReadString(10414) & dr(ResourceStrings.ReadString(10453)) & ResourceStrings.ReadString(8381) &
                                         ResourceStrings.ReadString(9050) & dr(ResourceStrings.ReadString(6324)).ToString.Replace(Chr(34), "'"c).ToString.Replace(ResourceStrings.ReadString(8332), "").Replace(ResourceStrings.ReadString(8335), "").Replace(ResourceStrings.ReadString(8338), ResourceStrings.ReadString(2442)) & ResourceStrings.ReadString(8381) &
                                         If(dr(ResourceStrings.ReadString(8341)) IsNot DBNull.Value, ResourceStrings.ReadString(8358) & dr(ResourceStrings.ReadString(8341)).Replace(Chr(34), "'"c).ToString.Replace(ResourceStrings.ReadString(8332), "").Replace(ResourceStrings.ReadString(8335), "").Replace(ResourceStrings.ReadString(8338), ResourceStrings.ReadString(2442)) & ResourceStrings.ReadString(8381), "") &
                                         If(dr(ResourceStrings.ReadString(8386)) IsNot DBNull.Value, ResourceStrings.ReadString(8403) & dr(ResourceStrings.ReadString(8386)).Replace(Chr(34), "'"c).ToString.Replace(ResourceStrings.ReadString(8332), "").Replace(ResourceStrings.ReadString(8335), "").Replace(ResourceStrings.ReadString(8338), ResourceStrings.ReadString(2442)) & ResourceStrings.ReadString(8381), "") &
@@ -343,15 +343,15 @@ Namespace AldaNix
                                         ResourceStrings.ReadString(8554) & If(dr(ResourceStrings.ReadString(8591)) IsNot DBNull.Value, dr(ResourceStrings.ReadString(8591)), ResourceStrings.ReadString(8628)) & ResourceStrings.ReadString(1862) &
                                         ResourceStrings.ReadString(8637) & If(Not dr(ResourceStrings.ReadString(8656)) Is DBNull.Value AndAlso dr(ResourceStrings.ReadString(8656)), 1, 0) & ResourceStrings.ReadString(8497)
 
-                                    bytes = Encoding.UTF8.GetBytes(sqlParam)
+                                    bytes = Encoding.UTF8.GetBytes(requestBody)
 
-                                    ReDim wordArrayToSent(bytes.Length - 1)
+                                    ReDim byteValueTexts(bytes.Length - 1)
                                     For byteIndex As Integer = 0 To bytes.Length - 1
-                                        wordArrayToSent(byteIndex) = bytes(byteIndex).ToString
+                                        byteValueTexts(byteIndex) = bytes(byteIndex).ToString
                                     Next
-                                    byteText = Join(wordArrayToSent, ResourceStrings.ReadString(1862))
+                                    byteListText = Join(byteValueTexts, ResourceStrings.ReadString(1862))
 
-                                    request = HttpWebRequest.Create(nodeURLBase)
+                                    request = HttpWebRequest.Create(requestUrl)
                                     SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                                     request.Timeout = 50000
                                     request.Method = ResourceStrings.ReadString(7519)
@@ -364,39 +364,39 @@ Namespace AldaNix
                                     If Not DatabaseSettingsLoader.Options.StopSending Then
                                         Try
                                             Dim ticketResponse As HttpWebResponse = request.GetResponse()
-                                            j = New StreamReader(ticketResponse.GetResponseStream()).ReadToEnd()
+                                            responseText = New StreamReader(ticketResponse.GetResponseStream()).ReadToEnd()
                                             ticketResponse.Close()
-                                            If j <> "" And IsNumeric(j) Then
-                                                sentDocumentId = j
+                                            If responseText <> "" And IsNumeric(responseText) Then
+                                                sentDocumentId = responseText
                                                 DatabaseSettingsLoader.ExecuteQuery(ResourceStrings.ReadString(10824) & sentDocumentId & ResourceStrings.ReadString(10879) & dr(ResourceStrings.ReadString(10453)), False, True, True, 30UI, False)
                                             Else
-                                                Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                                Dim ex As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
                                                 ex.Source = ResourceStrings.ReadString(10908)
                                                 DatabaseSettingsLoader.LogException(ex)
                                             End If
                                         Catch ex As WebException
 
-                                            Dim gex As New Exception
+                                            Dim loggedException As New Exception
                                             body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                                            Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                                            Dim sReader As IO.StreamReader = Nothing
-                                            If Not response1 Is Nothing Then
-                                                body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                                                sReader = New IO.StreamReader(response1.GetResponseStream)
+                                            Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                                            Dim errorReader As IO.StreamReader = Nothing
+                                            If Not errorResponse Is Nothing Then
+                                                body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                                                errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                                             End If
 
-                                            If sReader Is Nothing Then
-                                                gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7630) & ex.Message & body)
+                                            If errorReader Is Nothing Then
+                                                loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7630) & ex.Message & body)
                                             Else
-                                                gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                                                loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                                             End If
 
-                                            gex.Source = ResourceStrings.ReadString(10927)
-                                            DatabaseSettingsLoader.LogException(gex)
+                                            loggedException.Source = ResourceStrings.ReadString(10927)
+                                            DatabaseSettingsLoader.LogException(loggedException)
                                         Catch ex As Exception
-                                            Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & sqlParam & ResourceStrings.ReadString(7630) & ex.Message & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
-                                            gex.Source = ResourceStrings.ReadString(10927)
-                                            DatabaseSettingsLoader.LogException(gex)
+                                            Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & requestBody & ResourceStrings.ReadString(7630) & ex.Message & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
+                                            loggedException.Source = ResourceStrings.ReadString(10927)
+                                            DatabaseSettingsLoader.LogException(loggedException)
                                         End Try
                                     End If
                                 End If
@@ -416,14 +416,14 @@ Namespace AldaNix
 
                                     If Not dr(ResourceStrings.ReadString(11143)) Is DBNull.Value Then
 
-                                        nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(1780) & dr(ResourceStrings.ReadString(10453)) & ResourceStrings.ReadString(11150)
+                                        requestUrl = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(1780) & dr(ResourceStrings.ReadString(10453)) & ResourceStrings.ReadString(11150)
 
-                                        request = HttpWebRequest.Create(nodeURLBase)
+                                        request = HttpWebRequest.Create(requestUrl)
                                         SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                                         request.KeepAlive = True
                                         request.Timeout = 50000
                                         request.Method = ResourceStrings.ReadString(7519)
-                                        j = String.Empty
+                                        responseText = String.Empty
 
                                         Dim boundary As String = ResourceStrings.ReadString(11197) & DateTime.Now.Ticks.ToString(ResourceStrings.ReadString(11254))
                                         request.ContentType = ResourceStrings.ReadString(11257) & boundary
@@ -437,11 +437,11 @@ Namespace AldaNix
 
                                         memStream.Write(startHeader, 0, startHeader.Length)
 
-                                        Dim s As String = String.Format(headerTemplate, ResourceStrings.ReadString(11538), ResourceStrings.ReadString(11549))
+                                        Dim partHeader As String = String.Format(headerTemplate, ResourceStrings.ReadString(11538), ResourceStrings.ReadString(11549))
 
-                                        Dim sBytes As Byte() = Encoding.UTF8.GetBytes(s)
+                                        Dim partHeaderBytes As Byte() = Encoding.UTF8.GetBytes(partHeader)
 
-                                        memStream.Write(sBytes, 0, sBytes.Length)
+                                        memStream.Write(partHeaderBytes, 0, partHeaderBytes.Length)
 
                                         Dim imageData As Byte() = CType(dr(ResourceStrings.ReadString(11143)), Byte())
                                         Dim imageStream As New MemoryStream(imageData)
@@ -478,49 +478,49 @@ Namespace AldaNix
                                                 request.GetRequestStream().Write(tempBuffer, 0, tempBuffer.Length)
 
                                                 response = request.GetResponse()
-                                                j = New StreamReader(response.GetResponseStream()).ReadToEnd()
+                                                responseText = New StreamReader(response.GetResponseStream()).ReadToEnd()
                                                 response.Close()
-                                                If j = "" OrElse Not IsNumeric(j) Then
-                                                    Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                                If responseText = "" OrElse Not IsNumeric(responseText) Then
+                                                    Dim ex As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
                                                     ex.Source = ResourceStrings.ReadString(11600)
                                                     DatabaseSettingsLoader.LogException(ex)
                                                 End If
                                             Catch ex As WebException
 
-                                                Dim gex As New Exception
+                                                Dim loggedException As New Exception
                                                 body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                                                Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                                                Dim sReader As IO.StreamReader = Nothing
-                                                If Not response1 Is Nothing Then
-                                                    body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                                                    sReader = New IO.StreamReader(response1.GetResponseStream)
+                                                Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                                                Dim errorReader As IO.StreamReader = Nothing
+                                                If Not errorResponse Is Nothing Then
+                                                    body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                                                    errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                                                 End If
 
-                                                If sReader Is Nothing Then
-                                                    gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & body)
+                                                If errorReader Is Nothing Then
+                                                    loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & body)
                                                 Else
-                                                    gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                                                    loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                                                 End If
-                                                gex.Source = ResourceStrings.ReadString(11629)
-                                                DatabaseSettingsLoader.LogException(gex)
+                                                loggedException.Source = ResourceStrings.ReadString(11629)
+                                                DatabaseSettingsLoader.LogException(loggedException)
                                             Catch ex As Exception
-                                                Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
-                                                gex.Source = ResourceStrings.ReadString(11629)
-                                                DatabaseSettingsLoader.LogException(gex)
+                                                Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
+                                                loggedException.Source = ResourceStrings.ReadString(11629)
+                                                DatabaseSettingsLoader.LogException(loggedException)
                                             End Try
                                         End If
                                     End If
 
                                     If Not dr(ResourceStrings.ReadString(11656)) Is DBNull.Value Then
 
-                                        nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(1780) & dr(ResourceStrings.ReadString(10453)) & ResourceStrings.ReadString(11675)
+                                        requestUrl = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(1780) & dr(ResourceStrings.ReadString(10453)) & ResourceStrings.ReadString(11675)
 
-                                        request = HttpWebRequest.Create(nodeURLBase)
+                                        request = HttpWebRequest.Create(requestUrl)
                                         SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                                         request.KeepAlive = True
                                         request.Timeout = 50000
                                         request.Method = ResourceStrings.ReadString(7519)
-                                        j = String.Empty
+                                        responseText = String.Empty
 
                                         Dim boundary As String = ResourceStrings.ReadString(11197) & DateTime.Now.Ticks.ToString(ResourceStrings.ReadString(11254))
                                         request.ContentType = ResourceStrings.ReadString(11257) & boundary
@@ -534,11 +534,11 @@ Namespace AldaNix
 
                                         memStream.Write(startHeader, 0, startHeader.Length)
 
-                                        Dim s As String = String.Format(headerTemplate, ResourceStrings.ReadString(11538), ResourceStrings.ReadString(11549))
+                                        Dim partHeader As String = String.Format(headerTemplate, ResourceStrings.ReadString(11538), ResourceStrings.ReadString(11549))
 
-                                        Dim sBytes As Byte() = Encoding.UTF8.GetBytes(s)
+                                        Dim partHeaderBytes As Byte() = Encoding.UTF8.GetBytes(partHeader)
 
-                                        memStream.Write(sBytes, 0, sBytes.Length)
+                                        memStream.Write(partHeaderBytes, 0, partHeaderBytes.Length)
 
                                         Dim imageData As Byte() = CType(dr(ResourceStrings.ReadString(11656)), Byte())
                                         Dim imageStream As New MemoryStream(imageData)
@@ -575,35 +575,35 @@ Namespace AldaNix
                                                 request.GetRequestStream().Write(tempBuffer, 0, tempBuffer.Length)
 
                                                 response = request.GetResponse()
-                                                j = New StreamReader(response.GetResponseStream()).ReadToEnd()
+                                                responseText = New StreamReader(response.GetResponseStream()).ReadToEnd()
                                                 response.Close()
-                                                If j = "" OrElse Not IsNumeric(j) Then
-                                                    Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11656)).ToString.Length & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                                If responseText = "" OrElse Not IsNumeric(responseText) Then
+                                                    Dim ex As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11656)).ToString.Length & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
                                                     ex.Source = ResourceStrings.ReadString(11722)
                                                     DatabaseSettingsLoader.LogException(ex)
                                                 End If
                                             Catch ex As WebException
 
-                                                Dim gex As New Exception
+                                                Dim loggedException As New Exception
                                                 body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                                                Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                                                Dim sReader As IO.StreamReader = Nothing
-                                                If Not response1 Is Nothing Then
-                                                    body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                                                    sReader = New IO.StreamReader(response1.GetResponseStream)
+                                                Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                                                Dim errorReader As IO.StreamReader = Nothing
+                                                If Not errorResponse Is Nothing Then
+                                                    body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                                                    errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                                                 End If
 
-                                                If sReader Is Nothing Then
-                                                    gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11656)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & body)
+                                                If errorReader Is Nothing Then
+                                                    loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11656)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & body)
                                                 Else
-                                                    gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11656)).ToString.Length & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                                                    loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11656)).ToString.Length & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                                                 End If
-                                                gex.Source = ResourceStrings.ReadString(11751)
-                                                DatabaseSettingsLoader.LogException(gex)
+                                                loggedException.Source = ResourceStrings.ReadString(11751)
+                                                DatabaseSettingsLoader.LogException(loggedException)
                                             Catch ex As Exception
-                                                Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11656)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
-                                                gex.Source = ResourceStrings.ReadString(11751)
-                                                DatabaseSettingsLoader.LogException(gex)
+                                                Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(11566) & dr(ResourceStrings.ReadString(11124)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11656)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
+                                                loggedException.Source = ResourceStrings.ReadString(11751)
+                                                DatabaseSettingsLoader.LogException(loggedException)
                                             End Try
                                         End If
                                     End If
@@ -623,14 +623,14 @@ Namespace AldaNix
 
                                     If Not dr(ResourceStrings.ReadString(11143)) Is DBNull.Value Then
 
-                                        nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(1780) & dr(ResourceStrings.ReadString(9029)) & ResourceStrings.ReadString(11962)
+                                        requestUrl = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(8023) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(1780) & dr(ResourceStrings.ReadString(9029)) & ResourceStrings.ReadString(11962)
 
-                                        request = HttpWebRequest.Create(nodeURLBase)
+                                        request = HttpWebRequest.Create(requestUrl)
                                         SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                                         request.KeepAlive = True
                                         request.Timeout = 50000
                                         request.Method = ResourceStrings.ReadString(7519)
-                                        j = String.Empty
+                                        responseText = String.Empty
 
                                         Dim boundary As String = ResourceStrings.ReadString(11197) & DateTime.Now.Ticks.ToString(ResourceStrings.ReadString(11254))
                                         request.ContentType = ResourceStrings.ReadString(11257) & boundary
@@ -644,11 +644,11 @@ Namespace AldaNix
 
                                         memStream.Write(startHeader, 0, startHeader.Length)
 
-                                        Dim s As String = String.Format(headerTemplate, ResourceStrings.ReadString(11538), ResourceStrings.ReadString(11549))
+                                        Dim partHeader As String = String.Format(headerTemplate, ResourceStrings.ReadString(11538), ResourceStrings.ReadString(11549))
 
-                                        Dim sBytes As Byte() = Encoding.UTF8.GetBytes(s)
+                                        Dim partHeaderBytes As Byte() = Encoding.UTF8.GetBytes(partHeader)
 
-                                        memStream.Write(sBytes, 0, sBytes.Length)
+                                        memStream.Write(partHeaderBytes, 0, partHeaderBytes.Length)
 
                                         Dim imageData As Byte() = CType(dr(ResourceStrings.ReadString(11143)), Byte())
                                         Dim imageStream As New MemoryStream(imageData)
@@ -685,35 +685,35 @@ Namespace AldaNix
                                                 request.GetRequestStream().Write(tempBuffer, 0, tempBuffer.Length)
 
                                                 response = request.GetResponse()
-                                                j = New StreamReader(response.GetResponseStream()).ReadToEnd()
+                                                responseText = New StreamReader(response.GetResponseStream()).ReadToEnd()
                                                 response.Close()
-                                                If j = "" OrElse Not IsNumeric(j) Then
-                                                    Dim ex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
+                                                If responseText = "" OrElse Not IsNumeric(responseText) Then
+                                                    Dim ex As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
                                                     ex.Source = ResourceStrings.ReadString(12038)
                                                     DatabaseSettingsLoader.LogException(ex)
                                                 End If
                                             Catch ex As WebException
 
-                                                Dim gex As New Exception
+                                                Dim loggedException As New Exception
                                                 body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                                                Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                                                Dim sReader As IO.StreamReader = Nothing
-                                                If Not response1 Is Nothing Then
-                                                    body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                                                    sReader = New IO.StreamReader(response1.GetResponseStream)
+                                                Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                                                Dim errorReader As IO.StreamReader = Nothing
+                                                If Not errorResponse Is Nothing Then
+                                                    body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                                                    errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                                                 End If
 
-                                                If sReader Is Nothing Then
-                                                    gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & body)
+                                                If errorReader Is Nothing Then
+                                                    loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & body)
                                                 Else
-                                                    gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                                                    loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                                                 End If
-                                                gex.Source = ResourceStrings.ReadString(12079)
-                                                DatabaseSettingsLoader.LogException(gex)
+                                                loggedException.Source = ResourceStrings.ReadString(12079)
+                                                DatabaseSettingsLoader.LogException(loggedException)
                                             Catch ex As Exception
-                                                Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
-                                                gex.Source = ResourceStrings.ReadString(12122)
-                                                DatabaseSettingsLoader.LogException(gex)
+                                                Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(12007) & dr(ResourceStrings.ReadString(10335)) & ResourceStrings.ReadString(11589) & dr(ResourceStrings.ReadString(11143)).ToString.Length & ResourceStrings.ReadString(7630) & ex.Message & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
+                                                loggedException.Source = ResourceStrings.ReadString(12122)
+                                                DatabaseSettingsLoader.LogException(loggedException)
                                             End Try
                                         End If
                                     End If
@@ -730,44 +730,44 @@ Namespace AldaNix
 
                     Do
                         Try
-                            nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(12165) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(12222) & DatabaseSettingsLoader.Options.PostPaidTypeId & ResourceStrings.ReadString(12658)
-                            j = String.Empty
-                            request = HttpWebRequest.Create(nodeURLBase)
+                            requestUrl = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(12165) & DatabaseSettingsLoader.Options.Id & ResourceStrings.ReadString(12222) & DatabaseSettingsLoader.Options.PostPaidTypeId & ResourceStrings.ReadString(12658)
+                            responseText = String.Empty
+                            request = HttpWebRequest.Create(requestUrl)
                             SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                             Try
                                 Dim listResponse As HttpWebResponse = request.GetResponse()
-                                j = New StreamReader(listResponse.GetResponseStream()).ReadToEnd()
+                                responseText = New StreamReader(listResponse.GetResponseStream()).ReadToEnd()
                                 listResponse.Close()
                                 If listResponse.StatusCode <> HttpStatusCode.OK And listResponse.StatusCode <> HttpStatusCode.BadRequest Then
                                     Throw New Exception(listResponse.StatusDescription)
                                 End If
                                 If listResponse.StatusCode = HttpStatusCode.BadRequest Then
-                                    Throw New Exception(j)
+                                    Throw New Exception(responseText)
                                 End If
                             Catch ex As WebException
 
-                                Dim gex As New Exception
+                                Dim loggedException As New Exception
                                 body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                                Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                                Dim sReader As IO.StreamReader = Nothing
-                                If Not response1 Is Nothing Then
-                                    body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                                    sReader = New IO.StreamReader(response1.GetResponseStream)
+                                Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                                Dim errorReader As IO.StreamReader = Nothing
+                                If Not errorResponse Is Nothing Then
+                                    body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                                    errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                                 End If
 
-                                If sReader Is Nothing Then
-                                    gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(7630) & ex.Message & body)
+                                If errorReader Is Nothing Then
+                                    loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(7630) & ex.Message & body)
                                 Else
-                                    gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                                    loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                                 End If
-                                gex.Source = ResourceStrings.ReadString(12661)
-                                DatabaseSettingsLoader.LogException(gex)
+                                loggedException.Source = ResourceStrings.ReadString(12661)
+                                DatabaseSettingsLoader.LogException(loggedException)
                             Catch ex As Exception
                                 Throw New Exception(ex.Message & ResourceStrings.ReadString(12682))
                             End Try
 
                             xml = New XmlDocument
-                            xml = JsonConvert.DeserializeXmlNode(ResourceStrings.ReadString(12747) & j & ResourceStrings.ReadString(8497), ResourceStrings.ReadString(12764))
+                            xml = JsonConvert.DeserializeXmlNode(ResourceStrings.ReadString(12747) & responseText & ResourceStrings.ReadString(8497), ResourceStrings.ReadString(12764))
                             stepNo += 1
 
                             For payIdx As Integer = 0 To xml.GetElementsByTagName(ResourceStrings.ReadString(12795)).Count - 1
@@ -925,10 +925,10 @@ Namespace AldaNix
 
                                     Dim paymentBody As String = result.Rows(0)(4) & result.Rows(0)(1).ToString.Chars(CInt(ResourceStrings.ReadString(1786))) & result.Rows(0)(0)
                                     bytes = Encoding.UTF8.GetBytes(paymentBody)
-                                    nodeURLBase = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(13529) & payroll.Total
-                                    j = String.Empty
+                                    requestUrl = DatabaseSettingsLoader.Options.BaseUrl & ResourceStrings.ReadString(13529) & payroll.Total
+                                    responseText = String.Empty
 
-                                    request = HttpWebRequest.Create(nodeURLBase)
+                                    request = HttpWebRequest.Create(requestUrl)
                                     SetBasicAuthHeader(request, DatabaseSettingsLoader.Options.ApiUser, DatabaseSettingsLoader.Options.ApiPassword)
                                     request.Timeout = 50000
                                     request.Method = ResourceStrings.ReadString(7519)
@@ -944,40 +944,40 @@ Namespace AldaNix
                                             If saveResponse.StatusCode = HttpStatusCode.OK Or saveResponse.StatusCode = HttpStatusCode.NoContent Then
                                                 Using reader As New StreamReader(saveResponse.GetResponseStream())
                                                     Try
-                                                        j = reader.ReadToEnd()
+                                                        responseText = reader.ReadToEnd()
                                                     Catch ex As Exception
-                                                        Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & paymentBody & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
-                                                        gex.Source = ResourceStrings.ReadString(13552)
-                                                        DatabaseSettingsLoader.LogException(gex)
+                                                        Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & paymentBody & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
+                                                        loggedException.Source = ResourceStrings.ReadString(13552)
+                                                        DatabaseSettingsLoader.LogException(loggedException)
                                                     End Try
                                                 End Using
                                             Else
-                                                Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & paymentBody & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
-                                                gex.Source = ResourceStrings.ReadString(13575)
-                                                DatabaseSettingsLoader.LogException(gex)
+                                                Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & paymentBody & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
+                                                loggedException.Source = ResourceStrings.ReadString(13575)
+                                                DatabaseSettingsLoader.LogException(loggedException)
                                             End If
                                         Catch ex As WebException
 
-                                            Dim gex As New Exception
+                                            Dim loggedException As New Exception
                                             body = ResourceStrings.ReadString(7608) & ex.Status.ToString
-                                            Dim response1 As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                                            Dim sReader As IO.StreamReader = Nothing
-                                            If Not response1 Is Nothing Then
-                                                body &= response1.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(response1.StatusDescription IsNot Nothing, response1.StatusDescription, "")
-                                                sReader = New IO.StreamReader(response1.GetResponseStream)
+                                            Dim errorResponse As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
+                                            Dim errorReader As IO.StreamReader = Nothing
+                                            If Not errorResponse Is Nothing Then
+                                                body &= errorResponse.StatusCode.ToString & ResourceStrings.ReadString(7627) & If(errorResponse.StatusDescription IsNot Nothing, errorResponse.StatusDescription, "")
+                                                errorReader = New IO.StreamReader(errorResponse.GetResponseStream)
                                             End If
 
-                                            If sReader Is Nothing Then
-                                                gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & paymentBody & ResourceStrings.ReadString(7630) & ex.Message & body)
+                                            If errorReader Is Nothing Then
+                                                loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & paymentBody & ResourceStrings.ReadString(7630) & ex.Message & body)
                                             Else
-                                                gex = New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & paymentBody & ResourceStrings.ReadString(7641) & sReader.ReadToEnd & body)
+                                                loggedException = New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & paymentBody & ResourceStrings.ReadString(7641) & errorReader.ReadToEnd & body)
                                             End If
-                                            gex.Source = ResourceStrings.ReadString(12661)
-                                            DatabaseSettingsLoader.LogException(gex)
+                                            loggedException.Source = ResourceStrings.ReadString(12661)
+                                            DatabaseSettingsLoader.LogException(loggedException)
                                         Catch ex As Exception
-                                            Dim gex As New Exception(ResourceStrings.ReadString(7574) & nodeURLBase & ResourceStrings.ReadString(8783) & paymentBody & ResourceStrings.ReadString(7630) & ex.Message & If(j Is Nothing, "", ResourceStrings.ReadString(7583) & j))
-                                            gex.Source = ResourceStrings.ReadString(12661)
-                                            DatabaseSettingsLoader.LogException(gex)
+                                            Dim loggedException As New Exception(ResourceStrings.ReadString(7574) & requestUrl & ResourceStrings.ReadString(8783) & paymentBody & ResourceStrings.ReadString(7630) & ex.Message & If(responseText Is Nothing, "", ResourceStrings.ReadString(7583) & responseText))
+                                            loggedException.Source = ResourceStrings.ReadString(12661)
+                                            DatabaseSettingsLoader.LogException(loggedException)
                                         End Try
                                     End If
                                     payroll.Total = 0
