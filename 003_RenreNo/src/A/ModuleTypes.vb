@@ -122,7 +122,7 @@ Namespace A
             Return CInt(SaleInvoices.PreviousPersianDay(persianDate))
         End Function
     End Module
-    ' The price lists, meat points, groups and terminals that MainModule.2 loads, and the panel options
+    ' The price lists, meat points, groups and terminals that MainModule.LookupLoads.vb loads, and the panel options
     ' they switch.
     Public Structure cPriceCategory
         Public CvCvSerial, CvPlaceSerial, CvCvFired, CvPlaceFromSerial As Integer
@@ -166,7 +166,7 @@ Namespace A
         Public ReadOnly Paths As New SharedPaths
     End Module
 
-    ' MainModule.3's line items, the rights items and their code match, and the cached codes table.
+    ' MainModule.UserAndCodes.vb's line items, the rights items and their code match, and the cached codes table.
     Public Module Db
         Public Structure LineItem
             Public Quantity As Integer
