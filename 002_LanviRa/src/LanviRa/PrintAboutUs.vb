@@ -138,7 +138,7 @@ Public Class PrintAboutUs
         ' PrintTex is a Structure, so each Add stores a copy and reusing MyPrintData for the next
         ' row leaves earlier entries unchanged.
         Dim MyPrintData As New PrintTex
-        Dim Htex As Integer
+        Dim TextHeight As Integer
         Try
 
             ' Rotating by -90 degrees turns the page sideways, so from here x runs along the page
@@ -158,38 +158,38 @@ Public Class PrintAboutUs
             MyPrintData.Font = New Font("David", 24, FontStyle.Regular)
 
             ' Rows are laid out twice the margin width wide, and the measured height is truncated
-            ' to whole units when stored in Htex.
-            Htex = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
+            ' to whole units when stored in TextHeight.
+            TextHeight = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
             MyPrintData.Brushes = Brushes.Black
 
-            MyPrintData.rect = New RectangleF(xPos, yPos, e.MarginBounds.Width * 2, Htex)
+            MyPrintData.rect = New RectangleF(xPos, yPos, e.MarginBounds.Width * 2, TextHeight)
             MyPrintData.TextFormat = StringFormCenter
             MyPrintTex.Add(MyPrintData)
 
 
-            yPos = yPos + Htex
+            yPos = yPos + TextHeight
 
             MyPrintData.Text = "חברה לדוגמה \ חברה שנייה לדוגמה"
             MyPrintData.Font = New Font("David", 18, FontStyle.Regular)
 
-            Htex = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
+            TextHeight = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
             MyPrintData.Brushes = Brushes.Black
 
-            MyPrintData.rect = New RectangleF(xPos, yPos, e.MarginBounds.Width * 2, Htex)
+            MyPrintData.rect = New RectangleF(xPos, yPos, e.MarginBounds.Width * 2, TextHeight)
             MyPrintData.TextFormat = StringFormCenter
             MyPrintTex.Add(MyPrintData)
 
-            yPos = yPos + Htex
+            yPos = yPos + TextHeight
 
 
             MyPrintData.Text = "חברה לדוגמה / רחוב הדוגמה 1 עיר לדוגמה 00000"
             MyPrintData.Font = New Font("David", 18, FontStyle.Regular)
 
-            Htex = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
+            TextHeight = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
             MyPrintData.Brushes = Brushes.White
 
             ' Inset by 40 on each side, so the black band is 80 narrower than the other rows.
-            MyPrintData.rect = New RectangleF(xPos + 40, yPos, e.MarginBounds.Width * 2 - 80, Htex)
+            MyPrintData.rect = New RectangleF(xPos + 40, yPos, e.MarginBounds.Width * 2 - 80, TextHeight)
 
             MyPrintData.TextFormat = StringFormCenter
             MyPrintTex.Add(MyPrintData)
@@ -198,32 +198,32 @@ Public Class PrintAboutUs
             ' text ends up on top of the black band.
             e.Graphics.FillRectangle(Brushes.Black, MyPrintData.rect)
 
-            yPos = yPos + Htex
+            yPos = yPos + TextHeight
 
             MyPrintData.Text = "03-5550123"
             MyPrintData.Font = New Font("David", 18, FontStyle.Regular)
 
-            Htex = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
+            TextHeight = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
             MyPrintData.Brushes = Brushes.Black
 
-            MyPrintData.rect = New RectangleF(xPos, yPos, e.MarginBounds.Width * 2, Htex)
+            MyPrintData.rect = New RectangleF(xPos, yPos, e.MarginBounds.Width * 2, TextHeight)
             MyPrintData.TextFormat = StringFormCenter
             MyPrintTex.Add(MyPrintData)
 
-            yPos = yPos + Htex
+            yPos = yPos + TextHeight
 
             MyPrintData.Text = "www.sample-one.example" & vbCrLf & "www.sample-two.example"
             MyPrintData.Font = New Font("Tahoma", 21, FontStyle.Regular)
 
-            Htex = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
+            TextHeight = e.Graphics.MeasureString(MyPrintData.Text, MyPrintData.Font, e.MarginBounds.Width * 2).Height
 
             MyPrintData.Brushes = Brushes.Black
 
-            MyPrintData.rect = New RectangleF(xPos, yPos, e.MarginBounds.Width * 2, Htex)
+            MyPrintData.rect = New RectangleF(xPos, yPos, e.MarginBounds.Width * 2, TextHeight)
 
             MyPrintData.TextFormat = StringFormCenter
             MyPrintTex.Add(MyPrintData)
-            yPos = yPos + Htex
+            yPos = yPos + TextHeight
 
             ' All rows are drawn only after every background fill, so no fill can cover text.
             For cntData As Integer = 0 To MyPrintTex.Count - 1

@@ -189,11 +189,11 @@ Public Class PrintBarcode
     Public Shared AzName As String
 
     ''' <summary>
-    ''' Encodes the text into a module pattern, then draws it at _Sacle pixels per module and
+    ''' Encodes the text into a module pattern, then draws it at moduleWidth pixels per module and
     ''' _Height pixels tall. The page handler calls it with 1 and 50.
     ''' </summary>
-    Public Shared Function Generate(Barcode As String, _Sacle As UInt16, _Height As UInt16) As Image
-        Return Code39(EncodePattern(Barcode), _Sacle, _Height)
+    Public Shared Function Generate(Barcode As String, moduleWidth As UInt16, _Height As UInt16) As Image
+        Return Code39(EncodePattern(Barcode), moduleWidth, _Height)
     End Function
 
     ''' <summary>
@@ -740,14 +740,14 @@ Public Class PrintBarcode
     ''' <summary>
     ''' Draws a pattern string as vertical lines, one line for each character.
     ''' </summary>
-    Private Shared Function Code39(ByVal _text As String, ByVal _Sacle As UInt16, ByVal _Height As UInt16) As Image
+    Private Shared Function Code39(ByVal _text As String, ByVal moduleWidth As UInt16, ByVal _Height As UInt16) As Image
         Dim _intX As Integer = 0
         'Calculet The Barcode Width
         For _Code As Integer = 0 To _text.Length - 1
             Dim str As String = _text(_Code)
-            ' The bitmap width is the pattern length × _Sacle. For example, a 90-character pattern
+            ' The bitmap width is the pattern length × moduleWidth. For example, a 90-character pattern
             ' at scale 1 gives a bitmap 90 pixels wide.
-            _intX = _intX + _Sacle
+            _intX = _intX + moduleWidth
         Next
 
         Dim rect As New System.Drawing.Rectangle(1, 1, _intX, _Height)
@@ -760,14 +760,14 @@ Public Class PrintBarcode
         Dim p_W As Pen = New Pen(Color.White)
 
         ' The pen width equals the module width, so neighbouring lines meet without gaps.
-        p.Width = _Sacle
-        p_W.Width = _Sacle
+        p.Width = moduleWidth
+        p_W.Width = moduleWidth
 
         _PointY = _PointY + _Height
         For Each c As String In _text
-            ' X moves before each line is drawn, so module n is drawn at x = n × _Sacle, starting
-            ' at x = _Sacle.
-            _PointX = _PointX + _Sacle
+            ' X moves before each line is drawn, so module n is drawn at x = n × moduleWidth, starting
+            ' at x = moduleWidth.
+            _PointX = _PointX + moduleWidth
             ' Each pattern character is one module. Only a "1" is drawn black; anything else is
             ' drawn white.
             If c = 1 Then

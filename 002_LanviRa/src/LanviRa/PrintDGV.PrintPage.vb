@@ -28,7 +28,7 @@ Partial Public Class PrintDGV
 
     ''' <summary>
     ''' Draws one page: the header block (logo or store name, header text, date and numbers) on
-    ''' the first page, then the grid rows from LKeepPrinting on, the last TitleRowCount rows in the
+    ''' the first page, then the grid rows from NextRowToPrint on, the last TitleRowCount rows in the
     ''' header font as the summary, and after the last row the footer, barcode and QR code as
     ''' PrintDGV_Haram draws them.
     ''' </summary>
@@ -45,10 +45,10 @@ Partial Public Class PrintDGV
                     e.Graphics.DrawImage(Logo, New Rectangle(e.MarginBounds.Left + (e.MarginBounds.Width - wi) \ 2, PagerY, wi, hi))
                     PagerY += hi
                 Else
-                    PagerY += QueueLine(e, MyStoreName, New Font("Tahoma", 16, FontStyle.Bold), PagerY, TiteleHorizontalL)
+                    PagerY += QueueLine(e, MyStoreName, New Font("Tahoma", 16, FontStyle.Bold), PagerY, TitleHorizontalL)
                 End If
-                PagerY += QueueLine(e, HeaderText, NewFontTitle, PagerY, TiteleHorizontalL)
-                If NotPrintDateTime = False Then PagerY += QueueLine(e, PrintDate & " " & PrintTime, NewFontText, PagerY, TiteleHorizontalL)
+                PagerY += QueueLine(e, HeaderText, NewFontTitle, PagerY, TitleHorizontalL)
+                If NotPrintDateTime = False Then PagerY += QueueLine(e, PrintDate & " " & PrintTime, NewFontText, PagerY, TitleHorizontalL)
                 PagerY += QueuePair(e, "شماره چاپی", PrintNumber, PagerY)
                 If PagerNumber <> "0" Then PagerY += QueuePair(e, "شماره پیجر", PagerNumber, PagerY)
                 PagerY += QueuePair(e, "محل", Place, PagerY)
@@ -86,7 +86,7 @@ Partial Public Class PrintDGV
                     x -= widths(i)
                     Dim cellRect As New Rectangle(x, PagerY, widths(i), 30)
                     If FillRect_BorderRect Then e.Graphics.FillRectangle(Brushes.LightGray, cellRect) Else e.Graphics.DrawRectangle(Pens.Black, cellRect)
-                    am.Text = cols(i).HeaderText : am.Font = NewFontHeader : am.rect = cellRect : am.TextFormat = TiteleHorizontalF
+                    am.Text = cols(i).HeaderText : am.Font = NewFontHeader : am.rect = cellRect : am.TextFormat = TitleHorizontalF
                     PrintArray.Add(am)
                 Next
                 PagerY += 30
@@ -94,9 +94,9 @@ Partial Public Class PrintDGV
 
             Dim lastRow As Integer = datagrid.Rows.Count - 1
             If lastRow >= 0 AndAlso datagrid.Rows(lastRow).IsNewRow Then lastRow -= 1
-            While LKeepPrinting <= lastRow
-                Dim row As DataGridViewRow = datagrid.Rows(LKeepPrinting)
-                Dim rowFont As Font = If(LKeepPrinting > lastRow - TitleRowCount, NewFontHeader, NewFontRows)
+            While NextRowToPrint <= lastRow
+                Dim row As DataGridViewRow = datagrid.Rows(NextRowToPrint)
+                Dim rowFont As Font = If(NextRowToPrint > lastRow - TitleRowCount, NewFontHeader, NewFontRows)
                 Dim rowHeight As Integer = 0
                 For i As Integer = 0 To cols.Count - 1
                     rowHeight = Math.Max(rowHeight, CInt(e.Graphics.MeasureString(CStr(row.Cells(cols(i).Index).FormattedValue), rowFont, widths(i)).Height) + 4)
@@ -111,17 +111,17 @@ Partial Public Class PrintDGV
                 For i As Integer = 0 To cols.Count - 1
                     x -= widths(i)
                     am.Text = CStr(row.Cells(cols(i).Index).FormattedValue) : am.Font = rowFont
-                    am.rect = New RectangleF(x, PagerY, widths(i), rowHeight) : am.TextFormat = TiteleHorizontalF
+                    am.rect = New RectangleF(x, PagerY, widths(i), rowHeight) : am.TextFormat = TitleHorizontalF
                     PrintArray.Add(am)
                 Next
                 ' The summary rows are set off by a line above the first of them.
-                If LKeepPrinting = lastRow - TitleRowCount + 1 Then e.Graphics.DrawLine(Pens.Black, x0, PagerY, x0 + tableWidth, PagerY)
+                If NextRowToPrint = lastRow - TitleRowCount + 1 Then e.Graphics.DrawLine(Pens.Black, x0, PagerY, x0 + tableWidth, PagerY)
                 PagerY += rowHeight
-                LKeepPrinting += 1
+                NextRowToPrint += 1
             End While
 
             If PrintFooter IsNot Nothing AndAlso PrintFooter.Replace("\n", "") <> "" Then
-                PagerY += QueueLine(e, PrintFooter, NewFontFooter, PagerY + 10, TiteleVerticalToLV) + 10
+                PagerY += QueueLine(e, PrintFooter, NewFontFooter, PagerY + 10, TitleVerticalToLV) + 10
             End If
 
             Dim code As String = PrintDateLock & If(Not PrintNumber Is Nothing AndAlso PrintNumber <> "", PrintNumber, BarcodeNumber)
@@ -129,17 +129,17 @@ Partial Public Class PrintDGV
                 If Not BarcodeGenerator.IsEnabled Then
                     e.Graphics.DrawImage(BarcodeGenerator.CreateLinearBarcodeStream(code, 50), e.MarginBounds.Left + 10, PagerY + 10, e.MarginBounds.Width - 20, 50)
                 Else
-                    Dim imram As Bitmap = CType(BarcodeGenerator.CreateBarcodeImage(code, 1, 50), Bitmap)
-                    e.Graphics.DrawImage(imram, e.MarginBounds.Left + CInt((e.MarginBounds.Width - imram.Width) / 2), PagerY + 10, imram.Width, 50)
+                    Dim barcodeImage As Bitmap = CType(BarcodeGenerator.CreateBarcodeImage(code, 1, 50), Bitmap)
+                    e.Graphics.DrawImage(barcodeImage, e.MarginBounds.Left + CInt((e.MarginBounds.Width - barcodeImage.Width) / 2), PagerY + 10, barcodeImage.Width, 50)
                 End If
                 PagerY += 60
-                PagerY += QueueLine(e, code, New Font("Tahoma", 10, FontStyle.Regular), PagerY, TiteleVerticalToLV)
+                PagerY += QueueLine(e, code, New Font("Tahoma", 10, FontStyle.Regular), PagerY, TitleVerticalToLV)
             End If
             If QR Then
-                Dim finala As Image = BarcodeGenerator.CreateQRCode(code, "UTF8", 5, "H", If(theScale = Scale.Small, 2, 3))
-                e.Graphics.DrawImage(finala, CInt(e.MarginBounds.Left + (e.MarginBounds.Width / 2) - (finala.Width / 2)), PagerY + 10, finala.Width, finala.Height)
-                PagerY += finala.Height + 15
-                PagerY += QueueLine(e, code, New Font("Tahoma", 10, FontStyle.Regular), PagerY, TiteleVerticalToLV)
+                Dim receiptQrImage As Image = BarcodeGenerator.CreateQRCode(code, "UTF8", 5, "H", If(theScale = Scale.Small, 2, 3))
+                e.Graphics.DrawImage(receiptQrImage, CInt(e.MarginBounds.Left + (e.MarginBounds.Width / 2) - (receiptQrImage.Width / 2)), PagerY + 10, receiptQrImage.Width, receiptQrImage.Height)
+                PagerY += receiptQrImage.Height + 15
+                PagerY += QueueLine(e, code, New Font("Tahoma", 10, FontStyle.Regular), PagerY, TitleVerticalToLV)
             End If
 
             DrawQueue(e)
@@ -172,11 +172,11 @@ Partial Public Class PrintDGV
         am.Font = NewFontText : am.Brushes = Brushes.Black
         am.Text = label
         am.rect = New RectangleF(e.MarginBounds.Left + (e.MarginBounds.Width \ 2), y, e.MarginBounds.Width \ 2, 30)
-        am.TextFormat = TiteleVerticalToFV
+        am.TextFormat = TitleVerticalToFV
         PrintArray.Add(am)
         am.Text = value
         am.rect = New RectangleF(e.MarginBounds.Left, y, e.MarginBounds.Width \ 2, 30)
-        am.TextFormat = TiteleHorizontalLToFH
+        am.TextFormat = TitleHorizontalLToFH
         PrintArray.Add(am)
         Return 30
     End Function

@@ -5,23 +5,23 @@ Imports BarcodeImaging
 Namespace LanviRa
 Partial Public Class PrintDGV
 
-    Private Shared TiteleHorizontalF As StringFormat
-    Private Shared TiteleHorizontalL As StringFormat
-    Private Shared TiteleVertical As StringFormat
+    Private Shared TitleHorizontalF As StringFormat
+    Private Shared TitleHorizontalL As StringFormat
+    Private Shared TitleVertical As StringFormat
 
-    Private Shared TiteleHorizontalFToFH As StringFormat
-    Private Shared TiteleHorizontalLToFH As StringFormat
-    Private Shared TiteleVerticalToFV As StringFormat
+    Private Shared TitleHorizontalFToFH As StringFormat
+    Private Shared TitleHorizontalLToFH As StringFormat
+    Private Shared TitleVerticalToFV As StringFormat
 
-    Private Shared TiteleVerticalToLV As StringFormat
-    Private Shared TiteleHorizontalRowsToLH As StringFormat
+    Private Shared TitleVerticalToLV As StringFormat
+    Private Shared TitleHorizontalRowsToLH As StringFormat
 
 
     Private Shared BackColorRow As DataGridViewCell
     Private Shared RowControl As TextBox
 
     Private Shared AllPageWidth As Short
-    Private Shared LKeepPrinting As Short
+    Private Shared NextRowToPrint As Short
     Private Shared IsTopPat As Boolean
     Private Shared _PageNumber As Short
 
@@ -129,7 +129,7 @@ Partial Public Class PrintDGV
             ColumnHeader = True
             _PageNumber = 1
             IsTopPat = True
-            LKeepPrinting = 0
+            NextRowToPrint = 0
             ColumnArrayList.Clear()
             ColumnWidths.Clear()
             FirstHeightPrinting.Clear()
@@ -212,57 +212,57 @@ Partial Public Class PrintDGV
             style.ForeColor = Color.IndianRed
             style.BackColor = Color.Ivory
 
-            TiteleHorizontalF = New StringFormat()
-            TiteleHorizontalL = New StringFormat(StringFormatFlags.MeasureTrailingSpaces)
+            TitleHorizontalF = New StringFormat()
+            TitleHorizontalL = New StringFormat(StringFormatFlags.MeasureTrailingSpaces)
 
-            TiteleHorizontalF.Alignment = StringAlignment.Center
-            TiteleHorizontalF.LineAlignment = StringAlignment.Center
-            TiteleHorizontalF.Trimming = StringTrimming.EllipsisCharacter
-            TiteleHorizontalF.FormatFlags = StringFormatFlags.DirectionRightToLeft
-
-
-            TiteleHorizontalL = New StringFormat(StringFormatFlags.LineLimit)
-            TiteleHorizontalL.Alignment = StringAlignment.Center
-            TiteleHorizontalL.LineAlignment = StringAlignment.Near
-            TiteleHorizontalL.Trimming = StringTrimming.EllipsisCharacter
+            TitleHorizontalF.Alignment = StringAlignment.Center
+            TitleHorizontalF.LineAlignment = StringAlignment.Center
+            TitleHorizontalF.Trimming = StringTrimming.EllipsisCharacter
+            TitleHorizontalF.FormatFlags = StringFormatFlags.DirectionRightToLeft
 
 
-            TiteleHorizontalFToFH = New StringFormat(StringFormatFlags.LineLimit)
-            TiteleHorizontalFToFH.Alignment = StringAlignment.Near
-            TiteleHorizontalFToFH.LineAlignment = StringAlignment.Center
-            TiteleHorizontalFToFH.Trimming = StringTrimming.EllipsisCharacter
-            TiteleHorizontalFToFH.FormatFlags = StringFormatFlags.DirectionRightToLeft
+            TitleHorizontalL = New StringFormat(StringFormatFlags.LineLimit)
+            TitleHorizontalL.Alignment = StringAlignment.Center
+            TitleHorizontalL.LineAlignment = StringAlignment.Near
+            TitleHorizontalL.Trimming = StringTrimming.EllipsisCharacter
 
 
-            TiteleVertical = New StringFormat(StringFormatFlags.LineLimit)
-            TiteleVertical.Alignment = StringAlignment.Far
-            TiteleVertical.LineAlignment = StringAlignment.Center
-            TiteleVertical.Trimming = StringTrimming.EllipsisCharacter
-            TiteleVertical.FormatFlags = StringFormatFlags.DirectionRightToLeft
-
-            TiteleHorizontalRowsToLH = New StringFormat(StringFormatFlags.LineLimit)
-            TiteleHorizontalRowsToLH.Alignment = StringAlignment.Near
-            TiteleHorizontalRowsToLH.LineAlignment = StringAlignment.Center
-            TiteleHorizontalRowsToLH.Trimming = StringTrimming.EllipsisCharacter
+            TitleHorizontalFToFH = New StringFormat(StringFormatFlags.LineLimit)
+            TitleHorizontalFToFH.Alignment = StringAlignment.Near
+            TitleHorizontalFToFH.LineAlignment = StringAlignment.Center
+            TitleHorizontalFToFH.Trimming = StringTrimming.EllipsisCharacter
+            TitleHorizontalFToFH.FormatFlags = StringFormatFlags.DirectionRightToLeft
 
 
-            TiteleVerticalToFV = New StringFormat(StringFormatFlags.LineLimit)
-            TiteleVerticalToFV.Alignment = StringAlignment.Near
-            TiteleVerticalToFV.LineAlignment = StringAlignment.Far
-            TiteleVerticalToFV.Trimming = StringTrimming.EllipsisCharacter
-            TiteleVerticalToFV.FormatFlags = StringFormatFlags.DirectionRightToLeft
+            TitleVertical = New StringFormat(StringFormatFlags.LineLimit)
+            TitleVertical.Alignment = StringAlignment.Far
+            TitleVertical.LineAlignment = StringAlignment.Center
+            TitleVertical.Trimming = StringTrimming.EllipsisCharacter
+            TitleVertical.FormatFlags = StringFormatFlags.DirectionRightToLeft
 
-            TiteleHorizontalLToFH = New StringFormat(StringFormatFlags.LineLimit)
-            TiteleHorizontalLToFH.Alignment = StringAlignment.Center
-            TiteleHorizontalLToFH.LineAlignment = StringAlignment.Near
-            TiteleHorizontalLToFH.Trimming = StringTrimming.EllipsisCharacter
-            TiteleHorizontalLToFH.FormatFlags = StringFormatFlags.DirectionRightToLeft
+            TitleHorizontalRowsToLH = New StringFormat(StringFormatFlags.LineLimit)
+            TitleHorizontalRowsToLH.Alignment = StringAlignment.Near
+            TitleHorizontalRowsToLH.LineAlignment = StringAlignment.Center
+            TitleHorizontalRowsToLH.Trimming = StringTrimming.EllipsisCharacter
 
-            TiteleVerticalToLV = New StringFormat()
-            TiteleVerticalToLV.Alignment = StringAlignment.Center
-            TiteleVerticalToLV.LineAlignment = StringAlignment.Near
-            TiteleVerticalToLV.Trimming = StringTrimming.EllipsisCharacter
-            TiteleVerticalToLV.FormatFlags = StringFormatFlags.DirectionRightToLeft
+
+            TitleVerticalToFV = New StringFormat(StringFormatFlags.LineLimit)
+            TitleVerticalToFV.Alignment = StringAlignment.Near
+            TitleVerticalToFV.LineAlignment = StringAlignment.Far
+            TitleVerticalToFV.Trimming = StringTrimming.EllipsisCharacter
+            TitleVerticalToFV.FormatFlags = StringFormatFlags.DirectionRightToLeft
+
+            TitleHorizontalLToFH = New StringFormat(StringFormatFlags.LineLimit)
+            TitleHorizontalLToFH.Alignment = StringAlignment.Center
+            TitleHorizontalLToFH.LineAlignment = StringAlignment.Near
+            TitleHorizontalLToFH.Trimming = StringTrimming.EllipsisCharacter
+            TitleHorizontalLToFH.FormatFlags = StringFormatFlags.DirectionRightToLeft
+
+            TitleVerticalToLV = New StringFormat()
+            TitleVerticalToLV.Alignment = StringAlignment.Center
+            TitleVerticalToLV.LineAlignment = StringAlignment.Near
+            TitleVerticalToLV.Trimming = StringTrimming.EllipsisCharacter
+            TitleVerticalToLV.FormatFlags = StringFormatFlags.DirectionRightToLeft
 
             ColumnArrayList.Clear()
             ColumnWidths.Clear()
@@ -284,7 +284,7 @@ Partial Public Class PrintDGV
 
             _PageNumber = 1
             IsTopPat = True
-            LKeepPrinting = 0
+            NextRowToPrint = 0
         Catch ex As Exception
             BarcodeGenerator.LogException(ex, False)
         Finally
@@ -321,8 +321,8 @@ Partial Public Class PrintDGV
         End If
         Dim am As PrintTex
         Dim oRectangle As Rectangle
-        Dim finala As Image
-        Dim imram As Bitmap
+        Dim receiptQrImage As Image
+        Dim barcodeImage As Bitmap
         Try
             oRectangle = New Rectangle
             ' The header block is printed on page 1, or on every page when the paper is wider than
@@ -355,7 +355,7 @@ Partial Public Class PrintDGV
                     ' The name is drawn across the full width, while oRectangle spans only the
                     ' measured text. That rectangle is the area later whitened behind the name.
                     am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width, hi)
-                    am.TextFormat = TiteleHorizontalL
+                    am.TextFormat = TitleHorizontalL
                     PrintArray.Add(am)
                     oRectangle = New Rectangle(e.MarginBounds.Left + (e.MarginBounds.Width / 2) - (wi / 2), PagerY, wi, hi)
 
@@ -369,7 +369,7 @@ Partial Public Class PrintDGV
                     am.Font = New Font("Tahoma", 14, FontStyle.Bold)
                     am.Brushes = Brushes.Black
                     am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width, 40)
-                    am.TextFormat = TiteleHorizontalL
+                    am.TextFormat = TitleHorizontalL
                     PrintArray.Add(am)
                     PagerY += 40
                 End If
@@ -380,13 +380,13 @@ Partial Public Class PrintDGV
                     ' In right-to-left order, the label fills the right half and the value the
                     ' left half, each 40 units tall.
                     am.rect = New RectangleF(e.MarginBounds.Left + (e.MarginBounds.Width \ 2), PagerY, e.MarginBounds.Width \ 2, 40)
-                    am.TextFormat = TiteleVerticalToFV
+                    am.TextFormat = TitleVerticalToFV
                     PrintArray.Add(am)
                     am.Text = RRN
                     am.Font = New Font("Tahoma", 14, FontStyle.Bold)
                     am.Brushes = Brushes.Black
                     am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width \ 2, 40)
-                    am.TextFormat = TiteleHorizontalLToFH
+                    am.TextFormat = TitleHorizontalLToFH
                     PrintArray.Add(am)
                     PagerY += 40
 
@@ -396,13 +396,13 @@ Partial Public Class PrintDGV
                     am.Font = New Font("Tahoma", 14, FontStyle.Bold)
                     am.Brushes = Brushes.Black
                     am.rect = New RectangleF(e.MarginBounds.Left + (e.MarginBounds.Width \ 2), PagerY, e.MarginBounds.Width \ 2, 40)
-                    am.TextFormat = TiteleVerticalToFV
+                    am.TextFormat = TitleVerticalToFV
                     PrintArray.Add(am)
                     am.Text = PrintNumber
                     am.Font = New Font("Tahoma", 14, FontStyle.Bold)
                     am.Brushes = Brushes.Black
                     am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width \ 2, 40)
-                    am.TextFormat = TiteleHorizontalLToFH
+                    am.TextFormat = TitleHorizontalLToFH
                     PrintArray.Add(am)
                     PagerY += 40
 
@@ -412,23 +412,23 @@ Partial Public Class PrintDGV
 
             '@Line Rows ---------------------------------------------------------------------------------
             While (True)
-                ' This loop draws nothing. It only advances LKeepPrinting and, on page 1, counts
+                ' This loop draws nothing. It only advances NextRowToPrint and, on page 1, counts
                 ' _WhiteRow. It stops TitleRowCount + 1 rows before the end. Example: 10 rows and
-                ' TitleRowCount 2 means it stops once LKeepPrinting reaches 7, after rows 0 to 6.
-                If LKeepPrinting > datagrid.Rows.Count - 1 Then
+                ' TitleRowCount 2 means it stops once NextRowToPrint reaches 7, after rows 0 to 6.
+                If NextRowToPrint > datagrid.Rows.Count - 1 Then
                     Exit While
                 Else
-                    If LKeepPrinting >= datagrid.Rows.Count - 1 - TitleRowCount Then
+                    If NextRowToPrint >= datagrid.Rows.Count - 1 - TitleRowCount Then
                         Exit While
                     End If
                 End If
 
                 Dim ColumnChecker As Boolean
                 ColumnChecker = False
-                Dim row As DataGridViewRow = datagrid.Rows(LKeepPrinting)
+                Dim row As DataGridViewRow = datagrid.Rows(NextRowToPrint)
                 Dim HeightwithDESC As Boolean
                 HeightwithDESC = False
-                LKeepPrinting += 1
+                NextRowToPrint += 1
 
                 If _PageNumber = 1 Then
                     _WhiteRow += 1
@@ -448,7 +448,7 @@ Partial Public Class PrintDGV
                     Dim HeightOfPrint As Integer = CInt(e.Graphics.MeasureString(am.Text, am.Font, CInt(rf.Width)).Height)
                     am.Brushes = Brushes.Black
                     am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width, CInt(HeightOfPrint))
-                    am.TextFormat = TiteleVerticalToLV
+                    am.TextFormat = TitleVerticalToLV
                     PrintArray.Add(am)
                     PagerY += HeightOfPrint
                 End If
@@ -465,15 +465,15 @@ Partial Public Class PrintDGV
                 If Not BarcodeGenerator.IsEnabled Then
                     e.Graphics.DrawImage(BarcodeGenerator.CreateLinearBarcodeStream(BarcodeString, 50), e.MarginBounds.Left + 10, PagerY + 10, e.MarginBounds.Width - 20, 50)
                 Else
-                    imram = CType(BarcodeGenerator.CreateBarcodeImage(BarcodeString, 1, 50), Bitmap)
-                    e.Graphics.DrawImage(imram, e.MarginBounds.Left + CInt((e.MarginBounds.Width - imram.Width) / 2), PagerY + 10, imram.Width, 50)
+                    barcodeImage = CType(BarcodeGenerator.CreateBarcodeImage(BarcodeString, 1, 50), Bitmap)
+                    e.Graphics.DrawImage(barcodeImage, e.MarginBounds.Left + CInt((e.MarginBounds.Width - barcodeImage.Width) / 2), PagerY + 10, barcodeImage.Width, 50)
                 End If
                 PagerY += 55
                 am.Text = BarcodeString
                 am.Font = New Font("Tahoma", 10, FontStyle.Regular)
                 am.Brushes = Brushes.Black
                 am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width, 20)
-                am.TextFormat = TiteleVerticalToLV
+                am.TextFormat = TitleVerticalToLV
                 PrintArray.Add(am)
                 PagerY += 30
             End If
@@ -482,19 +482,19 @@ Partial Public Class PrintDGV
                 Dim qrstring = PrintDateLock & If(Not PrintNumber Is Nothing AndAlso PrintNumber <> "", PrintNumber, BarcodeNumber)
                 ' The two scales differ only in the last argument passed to CreateQRCode.
                 If theScale = Scale.Small Then
-                    finala = BarcodeGenerator.CreateQRCode(qrstring, "UTF8", 5, "H", 2)
+                    receiptQrImage = BarcodeGenerator.CreateQRCode(qrstring, "UTF8", 5, "H", 2)
                 Else
-                    finala = BarcodeGenerator.CreateQRCode(qrstring, "UTF8", 5, "H", 3)
+                    receiptQrImage = BarcodeGenerator.CreateQRCode(qrstring, "UTF8", 5, "H", 3)
                 End If
 
                 ' The QR image is centred horizontally at its own size, 10 units below the cursor.
-                e.Graphics.DrawImage(finala, CInt(e.MarginBounds.Left + (e.MarginBounds.Width / 2) - (finala.Width / 2)), PagerY + 10, finala.Width, finala.Height)
-                PagerY += (finala.Height + 5)
+                e.Graphics.DrawImage(receiptQrImage, CInt(e.MarginBounds.Left + (e.MarginBounds.Width / 2) - (receiptQrImage.Width / 2)), PagerY + 10, receiptQrImage.Width, receiptQrImage.Height)
+                PagerY += (receiptQrImage.Height + 5)
                 am.Text = qrstring
                 am.Font = New Font("Tahoma", 10, FontStyle.Regular)
                 am.Brushes = Brushes.Black
                 am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width, 20)
-                am.TextFormat = TiteleVerticalToLV
+                am.TextFormat = TitleVerticalToLV
                 PrintArray.Add(am)
                 PagerY += 20
             End If
@@ -503,7 +503,7 @@ Partial Public Class PrintDGV
             am.Font = New Font(Settings.PrintFont, 8, FontStyle.Regular)
             am.Brushes = Brushes.Black
             am.rect = New RectangleF(e.MarginBounds.Left, PagerY + 40, e.MarginBounds.Width, 40)
-            am.TextFormat = TiteleVerticalToLV
+            am.TextFormat = TitleVerticalToLV
             PrintArray.Add(am)
 
             ' The frame's top edge runs through the vertical middle of the logo rectangle and ends

@@ -252,7 +252,7 @@ Partial Public Class PrintDGVCopy
             PageNo = 0
             RowPos = 0
             HasMorePages = False
-            Dim Dpa As PageSetupDialog
+            Dim pageSetup As PageSetupDialog
             Dim dlgPrint As PrintDialog
             If LogoImage IsNot Nothing Then
                 HasLogo = True
@@ -266,32 +266,32 @@ Partial Public Class PrintDGVCopy
             FooterLeftMargineImage.Clear()
             ImageHeight = 0 : ImageWidth = 0
 
-            Dpa = New PageSetupDialog()
-            Dpa.PageSettings = PrintDoc.DefaultPageSettings
-            Dpa.PrinterSettings = PrintDoc.PrinterSettings
+            pageSetup = New PageSetupDialog()
+            pageSetup.PageSettings = PrintDoc.DefaultPageSettings
+            pageSetup.PrinterSettings = PrintDoc.PrinterSettings
             dlgPrint = New PrintDialog()
             dlgPrint.PrinterSettings = PrintDoc.PrinterSettings
             ' PaperSize.Width is in hundredths of an inch, so under 500 means a paper narrower
             ' than 5 inches, such as a roll, which gets no margins. Otherwise 50 gives half-inch
             ' margins on every side.
             If PrintDoc.PrinterSettings.PaperSizes(0).Width < 500 Then
-                Dpa.PageSettings.Margins = New Margins(0, 0, 0, 0)
+                pageSetup.PageSettings.Margins = New Margins(0, 0, 0, 0)
             Else
-                Dpa.PageSettings.Margins = New Margins(50, 50, 50, 50)
+                pageSetup.PageSettings.Margins = New Margins(50, 50, 50, 50)
             End If
             ' The first installed paper whose name contains _PrinterPageSize is used. If nothing
             ' matches, the margins chosen above stay in place.
             If Not _PrinterPageSize Is Nothing Then
                 For pn As Integer = 0 To PrintDoc.PrinterSettings.PaperSizes.Count - 1
                     If PrintDoc.PrinterSettings.PaperSizes(pn).PaperName.Contains(_PrinterPageSize) Then
-                        Dpa.PageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(pn)
+                        pageSetup.PageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(pn)
                         ' Padding.All is -1 both for the default Padding(-1) and whenever the four
                         ' sides differ. So a custom margin is applied only when all four sides are
                         ' equal; otherwise the preset 50, 50, 20, 50 is used.
                         If _Margin.All = -1 Then
-                            Dpa.PageSettings.Margins = New Margins(50, 50, 20, 50)
+                            pageSetup.PageSettings.Margins = New Margins(50, 50, 20, 50)
                         Else
-                            Dpa.PageSettings.Margins = New Margins(_Margin.Left, _Margin.Right, _Margin.Top, _Margin.Bottom)
+                            pageSetup.PageSettings.Margins = New Margins(_Margin.Left, _Margin.Right, _Margin.Top, _Margin.Bottom)
                         End If
 
 
@@ -300,7 +300,7 @@ Partial Public Class PrintDGVCopy
                 Next
             End If
 
-            Dpa.PageSettings.Landscape = _PrintPageSetting.Landscape
+            pageSetup.PageSettings.Landscape = _PrintPageSetting.Landscape
             Dim r1 As DialogResult
             ' When Advance_Deactive is set, r1 stays DialogResult.None, so the Else branch prints
             ' with the preset settings and shows no dialogs. MsgBoxResult.Yes and DialogResult.Yes
@@ -317,34 +317,34 @@ Partial Public Class PrintDGVCopy
                     PrintDoc.PrinterSettings.PrinterName = dlgPrint.PrinterSettings.PrinterName
                 Else : Exit Sub
                 End If
-                r2 = Dpa.ShowDialog()
+                r2 = pageSetup.ShowDialog()
 
                 If r2 = DialogResult.OK Then
-                    PrintDoc.DefaultPageSettings.Margins = Dpa.PageSettings.Margins
-                    PrintDoc.DefaultPageSettings.PaperSize = Dpa.PageSettings.PaperSize
-                    PrintDoc.DefaultPageSettings.Landscape = Dpa.PageSettings.Landscape
-                    PrintDoc.PrinterSettings.PrinterName = Dpa.PrinterSettings.PrinterName
+                    PrintDoc.DefaultPageSettings.Margins = pageSetup.PageSettings.Margins
+                    PrintDoc.DefaultPageSettings.PaperSize = pageSetup.PageSettings.PaperSize
+                    PrintDoc.DefaultPageSettings.Landscape = pageSetup.PageSettings.Landscape
+                    PrintDoc.PrinterSettings.PrinterName = pageSetup.PrinterSettings.PrinterName
                     ' FastPrint sends the job straight to the printer instead of opening a
                     ' preview.
                     If FastPrint = False Then
-                        Dim prpForm As New PrintPreviewDialog With {.Document = PrintDoc}
-                        prpForm.ShowDialog()
+                        Dim previewDialog As New PrintPreviewDialog With {.Document = PrintDoc}
+                        previewDialog.ShowDialog()
                     Else : PrintDoc.Print()
                     End If
                     ' The accepted settings are kept so the next call starts with the same
                     ' orientation.
-                    _PrintPageSetting = Dpa.PageSettings
+                    _PrintPageSetting = pageSetup.PageSettings
                 Else
                     'Do nothing
                 End If
             Else
-                PrintDoc.DefaultPageSettings.Margins = Dpa.PageSettings.Margins
-                PrintDoc.DefaultPageSettings.PaperSize = Dpa.PageSettings.PaperSize
-                PrintDoc.DefaultPageSettings.Landscape = Dpa.PageSettings.Landscape
-                PrintDoc.PrinterSettings.PrinterName = Dpa.PrinterSettings.PrinterName
+                PrintDoc.DefaultPageSettings.Margins = pageSetup.PageSettings.Margins
+                PrintDoc.DefaultPageSettings.PaperSize = pageSetup.PageSettings.PaperSize
+                PrintDoc.DefaultPageSettings.Landscape = pageSetup.PageSettings.Landscape
+                PrintDoc.PrinterSettings.PrinterName = pageSetup.PrinterSettings.PrinterName
                 If FastPrint = False Then
-                    Dim prpForm As New PrintPreviewDialog With {.Document = PrintDoc}
-                    Dim x = prpForm.ShowDialog()
+                    Dim previewDialog As New PrintPreviewDialog With {.Document = PrintDoc}
+                    Dim x = previewDialog.ShowDialog()
                 Else : PrintDoc.Print()
                 End If
             End If
@@ -628,11 +628,11 @@ Partial Public Class PrintDGVCopy
 
                     Else
                         If TypeOf T_C(X) Is DataGridViewImageColumn Then
-                            Dim Bit_M As Bitmap
+                            Dim cellBitmap As Bitmap
                             ' Images are redrawn 10 pixels narrower than the column and as tall as
                             ' the template row.
-                            Bit_M = New Bitmap(Datagrid(X, x1).FormattedValue, New Size(T_C(X).Width - 10, Datagrid.RowTemplate.Height))
-                            dt_prt.Rows(x1).Cells(T_C(X).Name).Value = Bit_M
+                            cellBitmap = New Bitmap(Datagrid(X, x1).FormattedValue, New Size(T_C(X).Width - 10, Datagrid.RowTemplate.Height))
+                            dt_prt.Rows(x1).Cells(T_C(X).Name).Value = cellBitmap
                         ElseIf TypeOf T_C(X) Is DataGridViewButtonColumn Then
                             dt_prt.Rows(x1).Cells(T_C(X).Name).Value = Datagrid.Rows(x1).Cells(T_C(X).Name).FormattedValue
                         ElseIf TypeOf T_C(X) Is DataGridViewComboBoxColumn Then

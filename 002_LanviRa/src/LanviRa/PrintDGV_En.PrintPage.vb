@@ -5,7 +5,7 @@ Namespace LanviRa
 Partial Public Class PrintDGV_En
 
     ''' <summary>
-    ''' Draws one page of the English receipt: on the first page (isNewRec2) the logo (Logo, else
+    ''' Draws one page of the English receipt: on the first page (IsFirstPage) the logo (Logo, else
     ''' Logo.png, else the store name), the header text, date and numbers; then the grid rows from
     ''' newrec on, the last TitleRowCount rows in the header font as the summary, inside a rounded
     ''' frame; after the last row the footer, barcode, QR code and the Print.png mark.
@@ -14,7 +14,7 @@ Partial Public Class PrintDGV_En
         Dim y As Integer = e.MarginBounds.Top
         PrintTexList = New List(Of PrintTex)
         Try
-            If isNewRec2 Then
+            If IsFirstPage Then
                 Dim headLogo As Image = If(Logo, LogoImage)
                 If headLogo IsNot Nothing Then
                     Dim hi As Integer = 60
@@ -71,7 +71,7 @@ Partial Public Class PrintDGV_En
                 If y + rowHeight > e.MarginBounds.Bottom Then
                     e.Graphics.DrawPath(Pens.Black, GraphicsPathGet(e.MarginBounds.Left, frameTop, e.MarginBounds.Width, y - frameTop, 10))
                     DrawTexts(e)
-                    isNewRec2 = False
+                    IsFirstPage = False
                     newrec2 += 1
                     e.HasMorePages = True
                     Exit Sub

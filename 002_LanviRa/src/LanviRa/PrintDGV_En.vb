@@ -55,7 +55,7 @@ Partial Public Class PrintDGV_En
     Private Shared ListPrint As ArrayList = New ArrayList
     Private Shared newrec As Short
     Private Shared newrec2 As Short
-    Private Shared isNewRec2 As Boolean
+    Private Shared IsFirstPage As Boolean
     Private Shared PrintTexList As List(Of PrintTex)
     Public Shared FastPrint As Boolean
     Public Shared Logo As Image
@@ -125,7 +125,7 @@ Partial Public Class PrintDGV_En
             datagrid.RightToLeft = System.Windows.Forms.RightToLeft.Yes
             IsPrintNow = True
             newrec2 = 1
-            isNewRec2 = True
+            IsFirstPage = True
             newrec = 0
             AllItemList.Clear()
             mybyte_font.Clear()
@@ -263,7 +263,7 @@ Partial Public Class PrintDGV_En
             ' The paging counters start again here so that each job, including a print started
             ' from the preview, begins at the first row.
             newrec2 = 1
-            isNewRec2 = True
+            IsFirstPage = True
             newrec = 0
 
         Catch ex As Exception

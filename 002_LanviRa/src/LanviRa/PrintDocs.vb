@@ -116,14 +116,14 @@ Partial Public Class PrintDocs
             ColWidth.Clear()
             cc4 = 0
             index_RowHeadText = 0
-            Dim pgST As New PageSetupDialog()
+            Dim pageSettingsDialog As New PageSetupDialog()
             ' Margins are in hundredths of an inch. The 100 bottom margin leaves room for
             ' DrawFooter, which draws below MarginBounds at +10 and puts the page number at
             ' +SignHeight.
             PrintDoc.DefaultPageSettings.Margins = New Drawing.Printing.Margins(50, 50, 50, 100)
 
-            pgST.PageSettings = PrintDoc.DefaultPageSettings
-            pgST.PrinterSettings = PrintDoc.PrinterSettings
+            pageSettingsDialog.PageSettings = PrintDoc.DefaultPageSettings
+            pageSettingsDialog.PrinterSettings = PrintDoc.PrinterSettings
             Dim ppd As New PrintDialog()
             ppd.PrinterSettings = PrintDoc.PrinterSettings
             ' Cancelling either dialog returns without printing or previewing.
@@ -133,15 +133,15 @@ Partial Public Class PrintDocs
             Else
                 Return
             End If
-            pgST.ShowNetwork = True
-            btn = pgST.ShowDialog()
+            pageSettingsDialog.ShowNetwork = True
+            btn = pageSettingsDialog.ShowDialog()
             If btn = DialogResult.OK Then
                 ' The dialog's choices are copied back field by field onto the document's default
                 ' page settings.
-                PrintDoc.DefaultPageSettings.Margins = pgST.PageSettings.Margins
-                PrintDoc.DefaultPageSettings.PaperSize = pgST.PageSettings.PaperSize
-                PrintDoc.DefaultPageSettings.Landscape = pgST.PageSettings.Landscape
-                PrintDoc.PrinterSettings.PrinterName = pgST.PrinterSettings.PrinterName
+                PrintDoc.DefaultPageSettings.Margins = pageSettingsDialog.PageSettings.Margins
+                PrintDoc.DefaultPageSettings.PaperSize = pageSettingsDialog.PageSettings.PaperSize
+                PrintDoc.DefaultPageSettings.Landscape = pageSettingsDialog.PageSettings.Landscape
+                PrintDoc.PrinterSettings.PrinterName = pageSettingsDialog.PrinterSettings.PrinterName
                 ' With FastPrint off, a modal preview opens; otherwise the job goes straight to
                 ' the chosen printer.
                 If False = FastPrint Then
@@ -299,7 +299,7 @@ Partial Public Class PrintDocs
             RowSum = 0
             Dim dg As DataGridView, j As Integer, indx As Integer
 
-            Dim GrVi As New List(Of DataGridView)
+            Dim gridViews As New List(Of DataGridView)
 
             dg = New DataGridView()
             For i As Integer = 0 To DatagridArray.Length - 1
@@ -336,10 +336,10 @@ Partial Public Class PrintDocs
                     dg.Columns(indx).Width = _Width(x)
                 Next
 
-                GrVi.Add(dg)
+                gridViews.Add(dg)
             Next
             ' Returns only after the dialogs close and the preview or print has finished.
-            Print_DataGridView(GrVi.ToArray())
+            Print_DataGridView(gridViews.ToArray())
 
         Catch ex As Exception
             BarcodeGenerator.LogException(ex, True)

@@ -236,7 +236,7 @@ Public Class Print_SubTotal
         myTextList = New List(Of PrintTex)
         Try
             Dim pageBounds As RectangleF
-            Dim liner As Integer = 50
+            Dim leftColumnWidth As Integer = 50
             Dim VisibleQty As Boolean
 
             Dim onePrintText As PrintTex
@@ -374,19 +374,19 @@ Public Class Print_SubTotal
                 onePrintText.Text = "順番"
                 onePrintText.Font = New Font("Meiryo", 12, FontStyle.Bold)
                 onePrintText.Brushes = Brushes.Black
-                onePrintText.rect = New RectangleF(e.MarginBounds.Left, topIndex1, liner, 30)
+                onePrintText.rect = New RectangleF(e.MarginBounds.Left, topIndex1, leftColumnWidth, 30)
                 onePrintText.TextFormat = tfstr3
                 myTextList.Add(onePrintText)
 
                 onePrintText.Text = "品名"
                 onePrintText.Font = New Font("Meiryo", 12, FontStyle.Bold)
                 onePrintText.Brushes = Brushes.Black
-                onePrintText.rect = New RectangleF(e.MarginBounds.Left + 100, topIndex1, e.MarginBounds.Width - liner, 30)
+                onePrintText.rect = New RectangleF(e.MarginBounds.Left + 100, topIndex1, e.MarginBounds.Width - leftColumnWidth, 30)
                 onePrintText.TextFormat = tfstr3
                 myTextList.Add(onePrintText)
 
                 e.Graphics.DrawRectangle(Pens.Black, e.MarginBounds.Left, topIndex1, e.MarginBounds.Width, 30)
-                e.Graphics.DrawRectangle(Pens.Black, e.MarginBounds.Left, topIndex1, liner, 30)
+                e.Graphics.DrawRectangle(Pens.Black, e.MarginBounds.Left, topIndex1, leftColumnWidth, 30)
 
                 topIndex1 += 30
             End If
@@ -406,9 +406,9 @@ Public Class Print_SubTotal
                 onePrintText.Text = graphicsScope.Name & If(graphicsScope.Dish IsNot Nothing AndAlso graphicsScope.Dish <> "", "（" & graphicsScope.Dish & "）", "")
                 onePrintText.Font = New Font("Meiryo", 13, FontStyle.Bold)
 
-                Dim titleHeight As Integer = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - liner).Height)
+                Dim titleHeight As Integer = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
                 onePrintText.Brushes = Brushes.Black
-                onePrintText.rect = New RectangleF(e.MarginBounds.Left + liner, topIndex1, e.MarginBounds.Width - liner, titleHeight)
+                onePrintText.rect = New RectangleF(e.MarginBounds.Left + leftColumnWidth, topIndex1, e.MarginBounds.Width - leftColumnWidth, titleHeight)
                 onePrintText.TextFormat = tfstr6
                 myTextList.Add(onePrintText)
                 Dim allHeigh As Integer = 0
@@ -442,9 +442,9 @@ Public Class Print_SubTotal
                     onePrintText.Text &= "(" & nameNShow & ")"
 
                     onePrintText.Font = New Font("Meiryo", 10, FontStyle.Bold)
-                    allHeigh = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - liner).Height)
+                    allHeigh = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
                     onePrintText.Brushes = Brushes.Black
-                    onePrintText.rect = New Rectangle(e.MarginBounds.Left + liner, topIndex1 + titleHeight, e.MarginBounds.Width - liner, allHeigh)
+                    onePrintText.rect = New Rectangle(e.MarginBounds.Left + leftColumnWidth, topIndex1 + titleHeight, e.MarginBounds.Width - leftColumnWidth, allHeigh)
                     onePrintText.TextFormat = tfstr6
                     VisibleQty = True
                 End If
@@ -454,9 +454,9 @@ Public Class Print_SubTotal
                     ' re-measured with the 14 point font, which then applies to the whole block.
                     onePrintText.Text &= "(" & String.Join("┃", graphicsScope.Bespoken) & ")"
                     onePrintText.Font = New Font("Meiryo", 14, FontStyle.Bold)
-                    allHeigh = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - liner).Height)
+                    allHeigh = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
                     onePrintText.Brushes = Brushes.Black
-                    onePrintText.rect = New Rectangle(e.MarginBounds.Left + liner, topIndex1 + titleHeight, e.MarginBounds.Width - liner, allHeigh)
+                    onePrintText.rect = New Rectangle(e.MarginBounds.Left + leftColumnWidth, topIndex1 + titleHeight, e.MarginBounds.Width - leftColumnWidth, allHeigh)
                     onePrintText.TextFormat = tfstr6
                     VisibleQty = True
                 End If
@@ -468,11 +468,11 @@ Public Class Print_SubTotal
                 onePrintText.Text = graphicsScope.Number
                 onePrintText.Font = New Font("Meiryo", 16, FontStyle.Bold)
                 onePrintText.Brushes = Brushes.Black
-                onePrintText.rect = New RectangleF(e.MarginBounds.Left, topIndex1, liner, titleHeight + allHeigh)
+                onePrintText.rect = New RectangleF(e.MarginBounds.Left, topIndex1, leftColumnWidth, titleHeight + allHeigh)
                 onePrintText.TextFormat = tfstr3
                 myTextList.Add(onePrintText)
 
-                e.Graphics.DrawRectangle(Pens.Black, e.MarginBounds.Left, onePrintText.rect.Top, liner, onePrintText.rect.Height)
+                e.Graphics.DrawRectangle(Pens.Black, e.MarginBounds.Left, onePrintText.rect.Top, leftColumnWidth, onePrintText.rect.Height)
 
                 rectInner = New Rectangle(e.MarginBounds.Left, CInt(onePrintText.rect.Top), e.MarginBounds.Width, CInt(onePrintText.rect.Height))
                 e.Graphics.DrawRectangle(Pens.Black, rectInner)
@@ -580,7 +580,7 @@ Public Class Print_SubTotal
         myTextList = New List(Of PrintTex)
 
         Try
-            Dim liner As Integer = 50
+            Dim leftColumnWidth As Integer = 50
             Dim onePrintText As PrintTex
 
             Dim rectOuter As Rectangle
@@ -660,16 +660,16 @@ Public Class Print_SubTotal
                 End If
 
                 onePrintText.Font = New Font("MeiryoUI", 20, FontStyle.Bold)
-                Dim titleHeight As Integer = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - liner).Height)
+                Dim titleHeight As Integer = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
                 onePrintText.Brushes = Brushes.Black
-                onePrintText.rect = New RectangleF(liner, topIndex1, e.MarginBounds.Width - liner, titleHeight)
+                onePrintText.rect = New RectangleF(leftColumnWidth, topIndex1, e.MarginBounds.Width - leftColumnWidth, titleHeight)
                 onePrintText.TextFormat = tfstr6
                 myTextList.Add(onePrintText)
 
                 onePrintText.Text = graphicsScope.Number
                 onePrintText.Font = New Font("Meiryo", 20, FontStyle.Bold)
                 onePrintText.Brushes = Brushes.Black
-                onePrintText.rect = New RectangleF(0, topIndex1, liner, titleHeight)
+                onePrintText.rect = New RectangleF(0, topIndex1, leftColumnWidth, titleHeight)
                 onePrintText.TextFormat = tfstr3
                 myTextList.Add(onePrintText)
 
@@ -854,20 +854,20 @@ Public Class Print_SubTotal
                     rectInner = New Rectangle(rectInner.Left - maxWidth, 0, maxWidth, e.MarginBounds.Width)
 
                     e.Graphics.DrawRectangle(Pens.Black, rectInner)
-                    Dim mvAds As Integer
+                    Dim closedColumnEntries As Integer
 
-                    ' mvAds counts the PrintTex entries in the column just closed, two per item.
+                    ' closedColumnEntries counts the PrintTex entries in the column just closed, two per item.
                     ' For example, with rowOffset 2 and 10 items, the first close at topCounts 6
                     ' gives 12, and the last close at 10 gives (12 Mod 8) * 2 = 8, which is 4
                     ' items.
-                    mvAds = If((topCounts + rowOffset) Mod 8 = 0,
+                    closedColumnEntries = If((topCounts + rowOffset) Mod 8 = 0,
                                 If(topCounts > 8 - rowOffset, 16, (8 - rowOffset) * 2),
                                 If((topCounts + rowOffset) > 8, ((topCounts + rowOffset) Mod 8) * 2, (topCounts Mod 8) * 2))
 
                     ' The closed column's entries are moved left by the column width and narrowed
                     ' to it, so every row in a column shares the widest row's width. Text is cut
                     ' at the first ASCII "(".
-                    For i As Integer = 1 To mvAds
+                    For i As Integer = 1 To closedColumnEntries
                         onePrintText.Text = myTextList(myTextList.Count - i).Text.Split("("c)(0)
                         onePrintText.Font = myTextList(myTextList.Count - i).Font
                         onePrintText.Brushes = myTextList(myTextList.Count - i).Brushes
