@@ -126,7 +126,7 @@ Public Class PrintBarcode
             ' margin widths wide, so centred text lands at x = MarginBounds.Width / 2. For a width
             ' of 700, x = -350, the rectangle is 1400 wide, and the centre is 350.
             x = x - (e.MarginBounds.Width / 2)
-            Dim _Texh As Integer
+            Dim lineTextHeight As Integer
             Dim CodeText As String
             CodeText = PrintBarcode.Barcode
             Dim QRCodeImage As Bitmap
@@ -146,9 +146,9 @@ Public Class PrintBarcode
             ' The text is measured against twice the margin width, the same width as its
             ' rectangle, so the wrapping matches what is drawn. The height is rounded to an
             ' Integer.
-            _Texh = e.Graphics.MeasureString(BarcodText.Text, BarcodText.Font, e.MarginBounds.Width * 2).Height
+            lineTextHeight = e.Graphics.MeasureString(BarcodText.Text, BarcodText.Font, e.MarginBounds.Width * 2).Height
             BarcodText.Brushes = Brushes.Black
-            BarcodText.rect = New RectangleF(x, y, e.MarginBounds.Width * 2, _Texh)
+            BarcodText.rect = New RectangleF(x, y, e.MarginBounds.Width * 2, lineTextHeight)
             ' RtlTextFormat is created in BeginPrint, which PrintDocument raises before the first
             ' PrintPage of a job.
             BarcodText.TextFormat = PrintBarcode.RtlTextFormat
@@ -156,18 +156,18 @@ Public Class PrintBarcode
             ' Only half of the code text height is added, so the name rectangle starts halfway
             ' down the code text rectangle. Both texts are vertically centred in their own
             ' rectangles.
-            y = y + _Texh / 2
+            y = y + lineTextHeight / 2
 
             ' PrintTex is a structure, so Add stored a copy. Refilling BarcodText for the name
             ' leaves the first list item unchanged.
             BarcodText.Text = PrintBarcode.PerName
             BarcodText.Font = New Font(StringPool.ReadString(3382), 8, FontStyle.Regular)
-            _Texh = e.Graphics.MeasureString(BarcodText.Text, BarcodText.Font, e.MarginBounds.Width * 2).Height
+            lineTextHeight = e.Graphics.MeasureString(BarcodText.Text, BarcodText.Font, e.MarginBounds.Width * 2).Height
             BarcodText.Brushes = Brushes.Black
-            BarcodText.rect = New RectangleF(x, y, e.MarginBounds.Width * 2, _Texh)
+            BarcodText.rect = New RectangleF(x, y, e.MarginBounds.Width * 2, lineTextHeight)
             BarcodText.TextFormat = PrintBarcode.RtlTextFormat
             PrintItems.Add(BarcodText)
-            y = y + _Texh
+            y = y + lineTextHeight
 
             ' Drawing waits until both items have been measured and placed, then everything is
             ' drawn in one pass.

@@ -7,7 +7,7 @@ Partial Public Class PrintDGV_En
     ''' <summary>
     ''' Draws one page of the English receipt: on the first page (IsFirstPage) the logo (Logo, else
     ''' Logo.png, else the store name), the header text, date and numbers; then the grid rows from
-    ''' newrec on, the last TitleRowCount rows in the header font as the summary, inside a rounded
+    ''' NextRowToPrint on, the last TitleRowCount rows in the header font as the summary, inside a rounded
     ''' frame; after the last row the footer, barcode, QR code and the Print.png mark.
     ''' </summary>
     Private Shared Sub PrintDoc_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
@@ -61,9 +61,9 @@ Partial Public Class PrintDGV_En
 
             Dim lastRow As Integer = datagrid.Rows.Count - 1
             If lastRow >= 0 AndAlso datagrid.Rows(lastRow).IsNewRow Then lastRow -= 1
-            While newrec <= lastRow
-                Dim row As DataGridViewRow = datagrid.Rows(newrec)
-                Dim rowFont As Font = If(newrec > lastRow - TitleRowCount, NewFontHeader, NewFontRows)
+            While NextRowToPrint <= lastRow
+                Dim row As DataGridViewRow = datagrid.Rows(NextRowToPrint)
+                Dim rowFont As Font = If(NextRowToPrint > lastRow - TitleRowCount, NewFontHeader, NewFontRows)
                 Dim rowHeight As Integer = 0
                 For i As Integer = 0 To cols.Count - 1
                     rowHeight = Math.Max(rowHeight, CInt(e.Graphics.MeasureString(CStr(row.Cells(cols(i).Index).FormattedValue), rowFont, widths(i)).Height) + 4)
@@ -83,9 +83,9 @@ Partial Public Class PrintDGV_En
                     am.rect = New RectangleF(x, y, widths(i), rowHeight) : am.TextFormat = CenterStringFormat
                     PrintTexList.Add(am)
                 Next
-                If newrec = lastRow - TitleRowCount + 1 Then e.Graphics.DrawLine(Pens.Black, e.MarginBounds.Left, y, e.MarginBounds.Right, y)
+                If NextRowToPrint = lastRow - TitleRowCount + 1 Then e.Graphics.DrawLine(Pens.Black, e.MarginBounds.Left, y, e.MarginBounds.Right, y)
                 y += rowHeight
-                newrec += 1
+                NextRowToPrint += 1
             End While
             e.Graphics.DrawPath(Pens.Black, GraphicsPathGet(e.MarginBounds.Left, frameTop, e.MarginBounds.Width, y - frameTop, 10))
 

@@ -53,7 +53,7 @@ Partial Public Class PrintDGV_En
     Private Shared AllItemList As ArrayList = New ArrayList
     Private Shared mybyte_font As ArrayList = New ArrayList
     Private Shared ListPrint As ArrayList = New ArrayList
-    Private Shared newrec As Short
+    Private Shared NextRowToPrint As Short
     Private Shared newrec2 As Short
     Private Shared IsFirstPage As Boolean
     Private Shared PrintTexList As List(Of PrintTex)
@@ -126,7 +126,7 @@ Partial Public Class PrintDGV_En
             IsPrintNow = True
             newrec2 = 1
             IsFirstPage = True
-            newrec = 0
+            NextRowToPrint = 0
             AllItemList.Clear()
             mybyte_font.Clear()
             ListPrint.Clear()
@@ -264,7 +264,7 @@ Partial Public Class PrintDGV_En
             ' from the preview, begins at the first row.
             newrec2 = 1
             IsFirstPage = True
-            newrec = 0
+            NextRowToPrint = 0
 
         Catch ex As Exception
             BarcodeGenerator.LogException(ex, False)
