@@ -124,12 +124,12 @@ Partial Public Class PrintDocs
 
             pageSettingsDialog.PageSettings = PrintDoc.DefaultPageSettings
             pageSettingsDialog.PrinterSettings = PrintDoc.PrinterSettings
-            Dim ppd As New PrintDialog()
-            ppd.PrinterSettings = PrintDoc.PrinterSettings
+            Dim printerDialog As New PrintDialog()
+            printerDialog.PrinterSettings = PrintDoc.PrinterSettings
             ' Cancelling either dialog returns without printing or previewing.
-            Dim btn As DialogResult = ppd.ShowDialog()
+            Dim btn As DialogResult = printerDialog.ShowDialog()
             If btn = DialogResult.OK Then
-                PrintDoc.PrinterSettings.PrinterName = ppd.PrinterSettings.PrinterName
+                PrintDoc.PrinterSettings.PrinterName = printerDialog.PrinterSettings.PrinterName
             Else
                 Return
             End If
