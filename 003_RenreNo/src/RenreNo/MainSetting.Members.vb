@@ -790,7 +790,7 @@ Namespace RenreNo
         End Property
 #End Region
 
-#Region "The handlers the wrappers (.16, .17) and the designer's controls forward to"
+#Region "The handlers the wrappers (.ControlHandlers.vb, .MessageAndUserHandlers.vb) and the designer's controls forward to"
         Private Sub SaveButton_Click(ByVal sender As Button, ByVal e As EventArgs)
             ButtonClick(sender, e)
         End Sub
