@@ -41,7 +41,7 @@ Public Class POSNovin
 
     Private UTF8 As System.Text.Encoding
 
-    Private ENc As System.Text.Encoding
+    Private Cp1252Encoding As System.Text.Encoding
 
     Private ResCodes() As Integer = {0, 99}
     Private ResFaDesc() As String = {"SUCCESSFUL", "ERROR"}
@@ -104,7 +104,7 @@ Public Class POSNovin
         Raised = False
         WaitVal = False
         UTF8 = Encoding.GetEncoding(65001)
-        ENc = Encoding.GetEncoding(1252)
+        Cp1252Encoding = Encoding.GetEncoding(1252)
         ResponseCodes = New List(Of _ResponseCode)()
         ' The description arrays are matched to ResCodes by position. A shorter array leaves that
         ' description as Nothing.

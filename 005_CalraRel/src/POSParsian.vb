@@ -432,21 +432,21 @@ Public Class POSParsian
                             Else
                                 bytes = Encoding.UTF8.GetBytes(others)
                             End If
-                            Dim hex2 As String = Encoding.ASCII.GetString(bytes, 0, bytes.Length)
+                            Dim responseText As String = Encoding.ASCII.GetString(bytes, 0, bytes.Length)
 
                             Dim fillChars As String = ""
                             ' Collects the run of ChrW(255) at the end of the text, then
                             ' removes every occurrence of that run.
-                            For k As Integer = hex2.Length - 1 To 0 Step -1
-                                If hex2.Chars(k) = ChrW(255) Then
+                            For k As Integer = responseText.Length - 1 To 0 Step -1
+                                If responseText.Chars(k) = ChrW(255) Then
                                     fillChars &= ChrW(255)
                                 Else
-                                    If fillChars <> "" Then hex2 = hex2.Replace(fillChars, "")
+                                    If fillChars <> "" Then responseText = responseText.Replace(fillChars, "")
                                     Exit For
                                 End If
                             Next
 
-                            Dim PosResponse As POS.POS.POSResponseData = GetParsedResp(hex2)
+                            Dim PosResponse As POS.POS.POSResponseData = GetParsedResp(responseText)
                             ' Ack is set either by the application after POSWaitforAck or
                             ' automatically when NewVerification is off. A reply that arrives
                             ' while it is True is therefore the terminal's answer to the
@@ -819,7 +819,7 @@ Public Class POSParsian
     ''' </summary>
     Private Function GetSalesReq() As Byte()
 
-        Dim CONLDTLs As String = ""
+        Dim requestFields As String = ""
 
         For Each t_Kvp As KeyValuePair(Of String, String) In DtlsByTg
             If Not String.IsNullOrEmpty(t_Kvp.Value) Then
@@ -827,7 +827,7 @@ Public Class POSParsian
                 ' to two characters but not cut, so D10, D11, D20 and D21 go out as
                 ' three-character tags. Values must stay under 1000 characters, because the
                 ' length is padded to three digits but never cut.
-                CONLDTLs = CONLDTLs & t_Kvp.Key.PadLeft(2, " ") & CStr(t_Kvp.Value.Length).PadLeft(3, "0") & t_Kvp.Value
+                requestFields = requestFields & t_Kvp.Key.PadLeft(2, " ") & CStr(t_Kvp.Value.Length).PadLeft(3, "0") & t_Kvp.Value
             End If
         Next
 
@@ -841,7 +841,7 @@ Public Class POSParsian
                 If d.Length = 2 Then
                     t = t & "SN".PadLeft(2, " ") & d(0).Length.ToString.PadLeft(3, "0") & d(0)
                     t = t & "SV".PadLeft(2, " ") & d(1).Length.ToString.PadLeft(3, "0") & d(1)
-                    CONLDTLs = CONLDTLs & "SE".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
+                    requestFields = requestFields & "SE".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
                 End If
             Next
         End If
@@ -855,21 +855,21 @@ Public Class POSParsian
                     t = t & "KK".PadLeft(2, " ") & d(0).Length.ToString.PadLeft(3, "0") & d(0)
                     t = t & "KV".PadLeft(2, " ") & d(1).Length.ToString.PadLeft(3, "0") & d(1)
                     ' The same key/value pair is sent twice, under KE and under K0.
-                    CONLDTLs = CONLDTLs & "KE".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
-                    CONLDTLs = CONLDTLs & "K0".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
+                    requestFields = requestFields & "KE".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
+                    requestFields = requestFields & "K0".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
                 End If
             Next
         End If
 
         ' A 7-character body gives RP28&TG007 followed by the body, 17 characters in all, sent
         ' as 0017 followed by those 17.
-        CONLDTLs = "RP28&TG" & CONLDTLs.Length.ToString.PadLeft(3, "0") & CONLDTLs
-        Request = CONLDTLs
+        requestFields = "RP28&TG" & requestFields.Length.ToString.PadLeft(3, "0") & requestFields
+        Request = requestFields
 
         ' ISO-8859-1 gives one byte per character, so the four-digit prefix equals the byte
         ' count that follows it. Characters outside that set are sent as "?".
-        Dim data As Byte() = Encoding.GetEncoding("iso-8859-1").GetBytes(CONLDTLs.Length.ToString.PadLeft(4, "0") & CONLDTLs)
-        Console.WriteLine("Sales Req => " & CONLDTLs)
+        Dim data As Byte() = Encoding.GetEncoding("iso-8859-1").GetBytes(requestFields.Length.ToString.PadLeft(4, "0") & requestFields)
+        Console.WriteLine("Sales Req => " & requestFields)
         Return data
     End Function
 
@@ -879,11 +879,11 @@ Public Class POSParsian
     ''' </summary>
     Private Function GetSalesRequest() As Byte()
 
-        Dim CONLDTLs As String = ""
+        Dim requestFields As String = ""
 
         For Each t_Kvp As KeyValuePair(Of String, String) In DtlsByTg
             If Not String.IsNullOrEmpty(t_Kvp.Value) Then
-                CONLDTLs = CONLDTLs & t_Kvp.Key.PadLeft(2, " ") & CStr(t_Kvp.Value.Length).PadLeft(3, "0") & t_Kvp.Value
+                requestFields = requestFields & t_Kvp.Key.PadLeft(2, " ") & CStr(t_Kvp.Value.Length).PadLeft(3, "0") & t_Kvp.Value
             End If
         Next
 
@@ -895,7 +895,7 @@ Public Class POSParsian
                 If d.Length = 2 Then
                     t = t & "SN".PadLeft(2, " ") & d(0).Length.ToString.PadLeft(3, "0") & d(0)
                     t = t & "SV".PadLeft(2, " ") & d(1).Length.ToString.PadLeft(3, "0") & d(1)
-                    CONLDTLs = CONLDTLs & "SE".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
+                    requestFields = requestFields & "SE".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
                 End If
             Next
         End If
@@ -908,16 +908,16 @@ Public Class POSParsian
                 If d.Length = 2 Then
                     t = t & "KK".PadLeft(2, " ") & d(0).Length.ToString.PadLeft(3, "0") & d(0)
                     t = t & "KV".PadLeft(2, " ") & d(1).Length.ToString.PadLeft(3, "0") & d(1)
-                    CONLDTLs = CONLDTLs & "KE".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
-                    CONLDTLs = CONLDTLs & "KB".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
+                    requestFields = requestFields & "KE".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
+                    requestFields = requestFields & "KB".PadLeft(2, " ") & t.Length.ToString.PadLeft(3, "0") & t
                 End If
             Next
         End If
 
-        CONLDTLs = "RP28&TG" & CONLDTLs.Length.ToString.PadLeft(3, "0") & CONLDTLs
-        Request = CONLDTLs
-        Dim data As Byte() = Encoding.GetEncoding("iso-8859-1").GetBytes(CONLDTLs.Length.ToString.PadLeft(4, "0") & CONLDTLs)
-        Console.WriteLine("Confirm Req => " & CONLDTLs)
+        requestFields = "RP28&TG" & requestFields.Length.ToString.PadLeft(3, "0") & requestFields
+        Request = requestFields
+        Dim data As Byte() = Encoding.GetEncoding("iso-8859-1").GetBytes(requestFields.Length.ToString.PadLeft(4, "0") & requestFields)
+        Console.WriteLine("Confirm Req => " & requestFields)
         Return data
     End Function
 
@@ -929,18 +929,18 @@ Public Class POSParsian
     ''' </summary>
     Private Function GetConfirmReq() As Byte()
 
-        Dim CONLDTLs As String = ""
+        Dim requestFields As String = ""
 
         For Each t_Kvp As KeyValuePair(Of String, String) In DtlsByTg
             If Not String.IsNullOrEmpty(t_Kvp.Value) Then
-                CONLDTLs = CONLDTLs & t_Kvp.Key.PadLeft(2, " ") & CStr(t_Kvp.Value.Length).PadLeft(3, "0") & t_Kvp.Value
+                requestFields = requestFields & t_Kvp.Key.PadLeft(2, " ") & CStr(t_Kvp.Value.Length).PadLeft(3, "0") & t_Kvp.Value
             End If
         Next
 
-        Dim data As Byte() = Encoding.GetEncoding("iso-8859-1").GetBytes("RP28&TG" & CONLDTLs.Length.ToString.PadLeft(3, "0") & CONLDTLs)
-        Console.WriteLine("Confirm Req => " & "RP28&TG" & CONLDTLs.Length.ToString.PadLeft(3, "0") & CONLDTLs)
+        Dim data As Byte() = Encoding.GetEncoding("iso-8859-1").GetBytes("RP28&TG" & requestFields.Length.ToString.PadLeft(3, "0") & requestFields)
+        Console.WriteLine("Confirm Req => " & "RP28&TG" & requestFields.Length.ToString.PadLeft(3, "0") & requestFields)
 
-        Request = CONLDTLs
+        Request = requestFields
 
         Return data
     End Function

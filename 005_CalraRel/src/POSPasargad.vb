@@ -22,8 +22,8 @@ Public Class POSPasargad
 
     Private ESC_ErrorList As New List(Of POS_ERRORS)
 
-    Private dEnc As System.Text.Encoding
-    Private dEncSer As System.Text.Encoding
+    Private Utf8Text As System.Text.Encoding
+    Private SerialEncoding As System.Text.Encoding
 
     Public Ack, NewVerification As Boolean
     Public Ack_Result As String
@@ -80,8 +80,8 @@ Public Class POSPasargad
         Raised = False
         WaitVal = False
 
-        dEnc = System.Text.Encoding.GetEncoding(65001)
-        dEncSer = System.Text.Encoding.GetEncoding("")
+        Utf8Text = System.Text.Encoding.GetEncoding(65001)
+        SerialEncoding = System.Text.Encoding.GetEncoding("")
 
         Dim i As Integer
         ' If a message array is shorter than the code array, the missing texts stay Nothing

@@ -42,9 +42,9 @@ Public Class POSSaman
                                                        StringPool.GetString(16320), StringPool.GetString(16345), StringPool.GetString(16390), StringPool.GetString(16435),
                                                        StringPool.GetString(16476)}
 
-    Private bankMAC_txt As String
+    Private bankMacText As String
     ' Placeholder: the terminal's MAC key
-    Private Bin_ModifyMBK As Byte() = New Byte() {&H11, &H22, &H33, &H44, &H55, &H66, &H77, &H88}
+    Private MacKey As Byte() = New Byte() {&H11, &H22, &H33, &H44, &H55, &H66, &H77, &H88}
     Private EP As System.Net.EndPoint
     Private mmtSocket As Socket
     Private AllRespComing As Boolean = False
@@ -52,7 +52,7 @@ Public Class POSSaman
     Public WaitVal As Boolean = False
 
     Dim _Enx As System.Text.Encoding = System.Text.Encoding.GetEncoding(65001)
-    Dim Enx As System.Text.Encoding = System.Text.Encoding.GetEncoding(StringPool.GetString(1369))
+    Dim FieldEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(StringPool.GetString(1369))
 
     Public Ack As Boolean
     Public Ack_Result As String
@@ -146,23 +146,23 @@ Public Class POSSaman
 
             Dim Retur As String = ""
 
-            Dim RRN As String = BitConverter.ToString(Enx.GetBytes(__SamanData.RRN)).Replace("-", "")
+            Dim RRN As String = BitConverter.ToString(FieldEncoding.GetBytes(__SamanData.RRN)).Replace("-", "")
             RRN = (RRN.Length / 2).ToString("00") & RRN
-            Dim TraceNumber As String = BitConverter.ToString(Enx.GetBytes(__SamanData.RRN)).Replace("-", "")
+            Dim TraceNumber As String = BitConverter.ToString(FieldEncoding.GetBytes(__SamanData.RRN)).Replace("-", "")
             TraceNumber = (TraceNumber.Length / 2).ToString("00") & TraceNumber
             Dim T24 As String = StringPool.GetString(13118)
             Dim Date_Time As String = Now.Hour.ToString(StringPool.GetString(13151)) & Now.Minute.ToString(StringPool.GetString(13151)) & StringPool.GetString(13151) & Now.Date.Month.ToString(StringPool.GetString(13151)) & Now.Date.Day.ToString(StringPool.GetString(13151))
             Retur = StringPool.GetString(13156) & T24 & StringPool.GetString(13165) & Date_Time & StringPool.GetString(13178) & RRN & StringPool.GetString(13183)
-            Dim ModifyM5 As Byte() = GetBytes(Retur & StringPool.GetString(13196))
-            Dim ModifyM As Byte() = GetBytes(Retur)
-            Dim Mac_Signiture As Byte() = CalculateMAC(Bin_ModifyMBK, ModifyM)
-            Dim End_M As Integer = ModifyM5.Length - 8 'M5 End Module
-            Dim En_M5 As Integer = ModifyM5.Length - 1 'M5 End Module
+            Dim signedMessage As Byte() = GetBytes(Retur & StringPool.GetString(13196))
+            Dim messageBytes As Byte() = GetBytes(Retur)
+            Dim macSignature As Byte() = CalculateMAC(MacKey, messageBytes)
+            Dim macStart As Integer = signedMessage.Length - 8 'M5 End Module
+            Dim macEnd As Integer = signedMessage.Length - 1 'M5 End Module
 
-            For iM5 = End_M To En_M5
-                ModifyM5(iM5) = Mac_Signiture(iM5 - ModifyM5.Length + 8)
+            For iM5 = macStart To macEnd
+                signedMessage(iM5) = macSignature(iM5 - signedMessage.Length + 8)
             Next
-            bankMAC_txt = ByteHex(Mac_Signiture, 8)
+            bankMacText = ByteHex(macSignature, 8)
 
             If ThePortType = _PortType.LAN Then
                 If mmtSocket IsNot Nothing Then
@@ -185,24 +185,24 @@ Public Class POSSaman
 
             If (ThePortType = _PortType.Serial AndAlso SamanPort.IsOpen) Or (ThePortType = _PortType.LAN AndAlso CC AndAlso mmtSocket.Connected) Then
                 If ThePortType = _PortType.LAN Then
-                    Dim w As System.Int32 = mmtSocket.Send(ModifyM5, ModifyM5.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                    Dim w As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
 
                     ReceiveByteArray = New [Byte](mmtSocket.ReceiveBufferSize - 1) {}
                 Else
 
-                    SamanPort.Write(ModifyM5, 0, ModifyM5.Length)
+                    SamanPort.Write(signedMessage, 0, signedMessage.Length)
                     Threading.Thread.Sleep(200)
                 End If
                 WaitForSend = True
 
-                Dim DelayM As Integer = 300
-                Dim LoopM As Integer = 10000 / DelayM
+                Dim pollDelay As Integer = 300
+                Dim maxPolls As Integer = 10000 / pollDelay
                 Dim iM As Integer = 0
                 Dim theSamanData As New CalraRel.POS.POS.POSResponseData
                 While WaitForSend
                     Try
 
-                        Threading.Thread.Sleep(DelayM)
+                        Threading.Thread.Sleep(pollDelay)
                         Dim B As String
                         If ThePortType = _PortType.Serial Then
 
@@ -211,10 +211,10 @@ Public Class POSSaman
 
 
                             If Not B = "" Then 'برای مطمئن شدن 
-                                Threading.Thread.Sleep(DelayM)
-                                Dim AdditionB As String = SamanPort.ReadExisting
-                                If Not AdditionB = "" Then
-                                    B = B & AdditionB
+                                Threading.Thread.Sleep(pollDelay)
+                                Dim moreData As String = SamanPort.ReadExisting
+                                If Not moreData = "" Then
+                                    B = B & moreData
                                 End If
                             End If
                         End If
@@ -263,7 +263,7 @@ Public Class POSSaman
                             If Response.ResponseCode = 15 Then 'Device is Busy
                                 iM = 0
                                 theSamanData = New CalraRel.POS.POS.POSResponseData
-                                LoopM = 120000 / DelayM
+                                maxPolls = 120000 / pollDelay
                             ElseIf Response.ResponseCode = 17 Then
                                 iM = 0
 
@@ -293,31 +293,31 @@ Public Class POSSaman
 
                                 ACK_Code = ACK_Code & StringPool.GetString(13151) & If(Response.Date Is Nothing, NowDate.ToString.Substring(4), Response.Date)
 
-                                Retur = StringPool.GetString(13229) & ACK_Code & StringPool.GetString(13178) & BitConverter.ToString(Enx.GetBytes(Response.TerminalID)).Replace("-", "")
-                                Dim ModifyM51 As Byte() = GetBytes(Retur & bankMAC_txt)
-                                Dim ModifyM1 As Byte() = GetBytes(Retur)
-                                Dim Mac_Signiture1 As Byte() = CalculateMAC(Bin_ModifyMBK, ModifyM1)
-                                Dim End_M1 As Integer = ModifyM51.Length - 8 'M5 End Module
-                                Dim En_M51 As Integer = ModifyM51.Length - 1 'M5 End Module
+                                Retur = StringPool.GetString(13229) & ACK_Code & StringPool.GetString(13178) & BitConverter.ToString(FieldEncoding.GetBytes(Response.TerminalID)).Replace("-", "")
+                                Dim signedAckMessage As Byte() = GetBytes(Retur & bankMacText)
+                                Dim ackMessageBytes As Byte() = GetBytes(Retur)
+                                Dim ackMacSignature As Byte() = CalculateMAC(MacKey, ackMessageBytes)
+                                Dim ackMacStart As Integer = signedAckMessage.Length - 8 'M5 End Module
+                                Dim ackMacEnd As Integer = signedAckMessage.Length - 1 'M5 End Module
 
-                                For iM51 = End_M1 To En_M51
-                                    ModifyM51(iM51) = Mac_Signiture1(iM51 - ModifyM51.Length + 8)
+                                For iM51 = ackMacStart To ackMacEnd
+                                    signedAckMessage(iM51) = ackMacSignature(iM51 - signedAckMessage.Length + 8)
                                 Next
-                                Dim Lenx As Integer = ModifyM51.Length
+                                Dim bytesSent As Integer = signedAckMessage.Length
 
 
                                 If ThePortType = _PortType.LAN Then
 
-                                    If Not Response.ResponseCode = 98 Then Lenx = mmtSocket.Send(ModifyM51, ModifyM51.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                                    If Not Response.ResponseCode = 98 Then bytesSent = mmtSocket.Send(signedAckMessage, signedAckMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
                                 Else
-                                    If Not Response.ResponseCode = 98 Then SamanPort.Write(ModifyM51, 0, ModifyM51.Length)
+                                    If Not Response.ResponseCode = 98 Then SamanPort.Write(signedAckMessage, 0, signedAckMessage.Length)
 
                                     theSamanData = Response
                                 End If
                                 If Response.ResponseCode = 0 Then
-                                    LoopM = 10000 / DelayM
+                                    maxPolls = 10000 / pollDelay
                                     WaitVal = True
-                                    If Lenx = ModifyM51.Length Then
+                                    If bytesSent = signedAckMessage.Length Then
                                         theSamanData = Response
                                     Else
                                         Dim TheOut As New CalraRel.POS.POS.POSResponseData
@@ -361,7 +361,7 @@ Public Class POSSaman
                         End If
 
                         iM = iM + 1
-                        If iM > LoopM Then
+                        If iM > maxPolls Then
                             Dim ThePOSData As New CalraRel.POS.POS.POSResponseData
                             ThePOSData.ResponseCode = 100
                             ThePOSData.ResponseFa = "پاسخ از دستگاه پرداخت دیر رسید . لطفا وضعیت دریافت پاسخ استعلام را از طریق تایید تراکنش ها بررسی کنید"
@@ -451,7 +451,7 @@ Public Class POSSaman
                 Next
             End If
 
-            Dim CountBytes As String = BitConverter.ToString(Enx.GetBytes(StringPool.GetString(13462))).Replace("-", "")
+            Dim CountBytes As String = BitConverter.ToString(FieldEncoding.GetBytes(StringPool.GetString(13462))).Replace("-", "")
             CountBytes = (CountBytes.Length / 2).ToString("00") & CountBytes
 
             'Count Configures
@@ -468,14 +468,14 @@ Public Class POSSaman
                 M = M & StringPool.GetString(13477)
                 If Not Row.Title Is Nothing AndAlso Not Row.Title = "" Then
                     Dim M_Title As EncodedField
-                    M_Title.Value = BitConverter.ToString(Enx.GetBytes(Row.Title)).Replace("-", "")
-                    M_Title.LengthPrefix = BitConverter.ToString(Enx.GetBytes(Row.Title.Length.ToString(StringPool.GetString(13487)))).Replace("-", "")
+                    M_Title.Value = BitConverter.ToString(FieldEncoding.GetBytes(Row.Title)).Replace("-", "")
+                    M_Title.LengthPrefix = BitConverter.ToString(FieldEncoding.GetBytes(Row.Title.Length.ToString(StringPool.GetString(13487)))).Replace("-", "")
                     M = M & M_Title.LengthPrefix & M_Title.Value
                 End If
                 If Not Row.Text Is Nothing AndAlso Not Row.Text = "" Then
                     Dim M_Value As EncodedField
-                    M_Value.Value = BitConverter.ToString(Enx.GetBytes(Row.Text)).Replace("-", "")
-                    M_Value.LengthPrefix = BitConverter.ToString(Enx.GetBytes(Row.Text.Length.ToString(StringPool.GetString(13487)))).Replace("-", "")
+                    M_Value.Value = BitConverter.ToString(FieldEncoding.GetBytes(Row.Text)).Replace("-", "")
+                    M_Value.LengthPrefix = BitConverter.ToString(FieldEncoding.GetBytes(Row.Text.Length.ToString(StringPool.GetString(13487)))).Replace("-", "")
                     M = M & M_Value.LengthPrefix & M_Value.Value
                 End If
                 If (Row.Title Is Nothing OrElse Row.Title = "") Or (Row.Text Is Nothing OrElse Row.Text = "") Then
@@ -512,7 +512,7 @@ Public Class POSSaman
                         If (i < __Amount.Length - 1) Then Iban = Iban & StringPool.GetString(2862)
                     Next
                     Dim IbanField As EncodedField
-                    IbanField.Value = BitConverter.ToString(Enx.GetBytes(Iban)).Replace("-", "")
+                    IbanField.Value = BitConverter.ToString(FieldEncoding.GetBytes(Iban)).Replace("-", "")
                     Purchase_Amount = (IbanField.Value.Length / 2).ToString("00") & IbanField.Value
                 Else
                     M2 = StringPool.GetString(13611)
@@ -539,7 +539,7 @@ Public Class POSSaman
                             If (i < __Amount.Length - 1) Then Iban = Iban & StringPool.GetString(2862)
 
                         Next
-                        AmountField.Value = BitConverter.ToString(Enx.GetBytes(Iban)).Replace("-", "")
+                        AmountField.Value = BitConverter.ToString(FieldEncoding.GetBytes(Iban)).Replace("-", "")
                         Purchase_Amount = (AmountField.Value.Length / 2).ToString("00") & AmountField.Value
                     Else
                         M2 = StringPool.GetString(13611)
@@ -551,7 +551,7 @@ Public Class POSSaman
                     For i = 0 To __Amount.Length - 1
                         A = A & __Amount(i) & StringPool.GetString(2812)
                     Next
-                    AmountField.Value = BitConverter.ToString(Enx.GetBytes(A)).Replace("-", "")
+                    AmountField.Value = BitConverter.ToString(FieldEncoding.GetBytes(A)).Replace("-", "")
                     PurchaseID = (AmountField.Value.Length / 2).ToString("00") & AmountField.Value
                 Else
                     If Not StoredPurchaseId Is Nothing Then
@@ -561,14 +561,14 @@ Public Class POSSaman
                             If Not Barcode Is Nothing AndAlso Not Barcode = "" Then
                                 M2 = StringPool.GetString(13710)
                             End If
-                            Purchase_Amount = BitConverter.ToString(Enx.GetBytes(StoredPurchaseId)).Replace("-", "")
+                            Purchase_Amount = BitConverter.ToString(FieldEncoding.GetBytes(StoredPurchaseId)).Replace("-", "")
                             Purchase_Amount = (Purchase_Amount.Length / 2).ToString("00") & Purchase_Amount
                         Else
                             M2 = StringPool.GetString(13748)
                             If Not Barcode Is Nothing AndAlso Not Barcode = "" Then
                                 M2 = StringPool.GetString(13781)
                             End If
-                            Purchase_Amount = BitConverter.ToString(Enx.GetBytes(StoredPurchaseId)).Replace("-", "")
+                            Purchase_Amount = BitConverter.ToString(FieldEncoding.GetBytes(StoredPurchaseId)).Replace("-", "")
                             Purchase_Amount = (Purchase_Amount.Length / 2).ToString("00") & Purchase_Amount
                         End If
                     End If
@@ -576,7 +576,7 @@ Public Class POSSaman
 
                 If Not _RegistrationID Is Nothing AndAlso Not _RegistrationID.Replace(":", "") = "" Then
                     M2 = M2.Substring(0, 13) & StringPool.GetString(10811) & M2.Substring(14, 2)
-                    ED = BitConverter.ToString(Enx.GetBytes(_RegistrationID)).Replace("-", "")
+                    ED = BitConverter.ToString(FieldEncoding.GetBytes(_RegistrationID)).Replace("-", "")
                     ED = (ED.Length / 2).ToString("00") & ED
                 End If
             End If
@@ -584,25 +584,25 @@ Public Class POSSaman
 
             Dim Barcode_N As String = ""
             If Not Barcode Is Nothing AndAlso Not Barcode = "" Then
-                Dim Crd_Bytes2 As EncodedField
-                Crd_Bytes2.Value = BitConverter.ToString(Enx.GetBytes((If(Line_QR, StringPool.GetString(10811), "0") & Barcode))).Replace("-", "")
-                Barcode_N = Barcode_N & ((Crd_Bytes2.Value.Length / 2)).ToString("00") & Crd_Bytes2.Value
+                Dim barcodeField As EncodedField
+                barcodeField.Value = BitConverter.ToString(FieldEncoding.GetBytes((If(Line_QR, StringPool.GetString(10811), "0") & Barcode))).Replace("-", "")
+                Barcode_N = Barcode_N & ((barcodeField.Value.Length / 2)).ToString("00") & barcodeField.Value
             End If
 
             Dim And_Time As String = NowTime.ToString("00") & StringPool.GetString(13151) & NowDate.ToString.Substring(4)
 
             Retur = StringPool.GetString(13156) & M2 & StringPool.GetString(10356) & __Amount.Sum().ToString(StringPool.GetString(13814)) & And_Time & If(FundsPayFlow, If(M2 = StringPool.GetString(13573), StringPool.GetString(13852), StringPool.GetString(13839)), StringPool.GetString(13178)) & StringPool.GetString(13865) & PurchaseID & M & StringPool.GetString(13183) & ED & CountBytes & Barcode_N & Purchase_Amount
 
-            Dim ModifyM5 As Byte() = GetBytes(Retur & StringPool.GetString(13886))
-            Dim ModifyM As Byte() = GetBytes(Retur)
-            Dim Mac_Signiture As Byte() = CalculateMAC(Bin_ModifyMBK, ModifyM)
-            Dim End_M As Integer = ModifyM5.Length - 8 'M5 End Module
-            Dim En_M5 As Integer = ModifyM5.Length - 1 'M5 End Module
+            Dim signedMessage As Byte() = GetBytes(Retur & StringPool.GetString(13886))
+            Dim messageBytes As Byte() = GetBytes(Retur)
+            Dim macSignature As Byte() = CalculateMAC(MacKey, messageBytes)
+            Dim macStart As Integer = signedMessage.Length - 8 'M5 End Module
+            Dim macEnd As Integer = signedMessage.Length - 1 'M5 End Module
 
-            For iM5 = End_M To En_M5
-                ModifyM5(iM5) = Mac_Signiture(iM5 - ModifyM5.Length + 8)
+            For iM5 = macStart To macEnd
+                signedMessage(iM5) = macSignature(iM5 - signedMessage.Length + 8)
             Next
-            bankMAC_txt = ByteHex(Mac_Signiture, 8)
+            bankMacText = ByteHex(macSignature, 8)
 
             If ThePortType = _PortType.LAN Then
                 If mmtSocket IsNot Nothing Then
@@ -625,24 +625,24 @@ Public Class POSSaman
 
             If (ThePortType = _PortType.Serial AndAlso SamanPort.IsOpen) Or (ThePortType = _PortType.LAN AndAlso CC AndAlso mmtSocket.Connected) Then
                 If ThePortType = _PortType.LAN Then
-                    Dim w As System.Int32 = mmtSocket.Send(ModifyM5, ModifyM5.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                    Dim w As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
 
                     ReceiveByteArray = New [Byte](mmtSocket.ReceiveBufferSize - 1) {}
                 Else
 
-                    SamanPort.Write(ModifyM5, 0, ModifyM5.Length)
+                    SamanPort.Write(signedMessage, 0, signedMessage.Length)
                     Threading.Thread.Sleep(200)
                 End If
                 WaitForSend = True
 
-                Dim DelayM As Integer = 300
-                Dim LoopM As Integer = 10000 / DelayM
+                Dim pollDelay As Integer = 300
+                Dim maxPolls As Integer = 10000 / pollDelay
                 Dim iM As Integer = 0
                 Dim theSamanData As New CalraRel.POS.POS.POSResponseData
                 While WaitForSend
                     Try
 
-                        Threading.Thread.Sleep(DelayM)
+                        Threading.Thread.Sleep(pollDelay)
                         Dim B As String
                         If ThePortType = _PortType.Serial Then
 
@@ -651,10 +651,10 @@ Public Class POSSaman
 
 
                             If Not B = "" Then 'برای مطمئن شدن 
-                                Threading.Thread.Sleep(DelayM)
-                                Dim AdditionB As String = SamanPort.ReadExisting
-                                If Not AdditionB = "" Then
-                                    B = B & AdditionB
+                                Threading.Thread.Sleep(pollDelay)
+                                Dim moreData As String = SamanPort.ReadExisting
+                                If Not moreData = "" Then
+                                    B = B & moreData
                                 End If
                             End If
                         End If
@@ -704,7 +704,7 @@ Public Class POSSaman
                             If Response.ResponseCode = 15 Then 'Device is Busy
                                 iM = 0
                                 theSamanData = New CalraRel.POS.POS.POSResponseData
-                                LoopM = 120000 / DelayM
+                                maxPolls = 120000 / pollDelay
                             ElseIf Response.ResponseCode = 17 Then
                                 iM = 0
 
@@ -763,48 +763,48 @@ Public Class POSSaman
                                     ElseIf Not Response.Date Is Nothing AndAlso Response.Date.Length > 4 Then
                                         Response.Date = Response.Date.Substring(0, 4)
                                     End If
-                                    Retur = StringPool.GetString(13156) & ACK_Code & If(OKReply, StringPool.GetString(13965), StringPool.GetString(13952)) & If(Response.Time Is Nothing, NowTime.ToString("00"), Response.Time) & StringPool.GetString(13151) & If(Response.Date Is Nothing, NowDate.ToString.Substring(4), Response.Date) & StringPool.GetString(13178) & If(OKReply Or Not OKReply, BitConverter.ToString(Enx.GetBytes(Response.TerminalID)).Replace("-", ""), "")
+                                    Retur = StringPool.GetString(13156) & ACK_Code & If(OKReply, StringPool.GetString(13965), StringPool.GetString(13952)) & If(Response.Time Is Nothing, NowTime.ToString("00"), Response.Time) & StringPool.GetString(13151) & If(Response.Date Is Nothing, NowDate.ToString.Substring(4), Response.Date) & StringPool.GetString(13178) & If(OKReply Or Not OKReply, BitConverter.ToString(FieldEncoding.GetBytes(Response.TerminalID)).Replace("-", ""), "")
                                 Catch ex As Exception
-                                    Retur = StringPool.GetString(13156) & ACK_Code & If(OKReply, StringPool.GetString(13965), StringPool.GetString(13952)) & If(Response.Time Is Nothing, "00", Response.Time) & StringPool.GetString(13151) & If(Response.Date Is Nothing, StringPool.GetString(13978), Response.Date) & StringPool.GetString(13178) & If(OKReply Or Not OKReply, BitConverter.ToString(Enx.GetBytes(Response.TerminalID)).Replace("-", ""), "")
+                                    Retur = StringPool.GetString(13156) & ACK_Code & If(OKReply, StringPool.GetString(13965), StringPool.GetString(13952)) & If(Response.Time Is Nothing, "00", Response.Time) & StringPool.GetString(13151) & If(Response.Date Is Nothing, StringPool.GetString(13978), Response.Date) & StringPool.GetString(13178) & If(OKReply Or Not OKReply, BitConverter.ToString(FieldEncoding.GetBytes(Response.TerminalID)).Replace("-", ""), "")
                                     ex.Source = "Plzo-ACK-1101-" & Retur
                                     ErrorLogger.LogException(ex, False)
                                 End Try
                                 Try
-                                    ModifyM5 = GetBytes(Retur & bankMAC_txt)
+                                    signedMessage = GetBytes(Retur & bankMacText)
                                 Catch ex As Exception
-                                    ex.Source = "Void-ACK-bankMAC_txt"
+                                    ex.Source = "Void-ACK-bankMacText"
                                     ErrorLogger.LogException(ex, False)
                                 End Try
                                 Try
-                                    ModifyM = GetBytes(Retur)
+                                    messageBytes = GetBytes(Retur)
                                 Catch ex As Exception
                                     ex.Source = "Void-ACK-Retur"
                                     ErrorLogger.LogException(ex, False)
                                 End Try
                                 Try
-                                    Mac_Signiture = CalculateMAC(Bin_ModifyMBK, ModifyM)
+                                    macSignature = CalculateMAC(MacKey, messageBytes)
 
-                                    System.Array.Copy(Mac_Signiture, 0, ModifyM5, ModifyM5.Length - 8, 8)
+                                    System.Array.Copy(macSignature, 0, signedMessage, signedMessage.Length - 8, 8)
                                 Catch ex As Exception
                                     ex.Source = "Void-ACK-Macode"
                                     ErrorLogger.LogException(ex, False)
                                 End Try
-                                Dim Lenx As Integer = ModifyM5.Length
+                                Dim bytesSent As Integer = signedMessage.Length
 
 
                                 If ThePortType = _PortType.LAN Then
 
-                                    If Not Response.ResponseCode = 98 Then Lenx = mmtSocket.Send(ModifyM5, ModifyM5.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                                    If Not Response.ResponseCode = 98 Then bytesSent = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
                                 Else
-                                    If Not Response.ResponseCode = 98 Then SamanPort.Write(ModifyM5, 0, ModifyM5.Length)
-                                    Lenx = ModifyM5.Length
+                                    If Not Response.ResponseCode = 98 Then SamanPort.Write(signedMessage, 0, signedMessage.Length)
+                                    bytesSent = signedMessage.Length
 
 
                                 End If
 
                                 If Response.ResponseCode = 0 Then
-                                    If Lenx = ModifyM5.Length Then
-                                        LoopM = 5000 / DelayM
+                                    If bytesSent = signedMessage.Length Then
+                                        maxPolls = 5000 / pollDelay
                                         WaitVal = True
                                         theSamanData = Response
 
@@ -868,9 +868,9 @@ Public Class POSSaman
                         End If
 
                         iM = iM + 1
-                        If iM > LoopM Then
+                        If iM > maxPolls Then
                             Try
-                                Throw New Exception(If(WaitVal, "Avaiable", "Non") + " Process Not Finish , Can not send check ok message To posmasn ,iM >" & iM & " LoopM >" & LoopM & " ReTry >" & ReTry & " Amount >" & Retur)
+                                Throw New Exception(If(WaitVal, "Avaiable", "Non") + " Process Not Finish , Can not send check ok message To posmasn ,iM >" & iM & " maxPolls >" & maxPolls & " ReTry >" & ReTry & " Amount >" & Retur)
                             Catch ex As Exception
                                 ex.Source = "Void-ACK"
                                 ErrorLogger.LogException(ex, False)
@@ -883,9 +883,9 @@ Public Class POSSaman
                                     iM = 0
                                     If ThePortType = _PortType.LAN Then
 
-                                        Dim Lenx As System.Int32 = mmtSocket.Send(ModifyM5, ModifyM5.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                                        Dim bytesSent As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
                                     Else
-                                        SamanPort.Write(ModifyM5, 0, ModifyM5.Length)
+                                        SamanPort.Write(signedMessage, 0, signedMessage.Length)
 
                                     End If
                                     Continue While
@@ -964,27 +964,27 @@ Public Class POSSaman
             System.Threading.Thread.Sleep(500)
             Dim Retur As String = StringPool.GetString(14116) & NowTime.ToString("00") & StringPool.GetString(13151) & NowDate.ToString.Substring(4) & StringPool.GetString(13178)
 
-            Dim ModifyM5 As Byte() = GetBytes(Retur & bankMAC_txt)
-            Dim ModifyM1 As Byte() = GetBytes(Retur)
-            Dim Mac_Signiture1 As Byte() = CalculateMAC(Bin_ModifyMBK, ModifyM1)
-            Dim End_M1 As Integer = ModifyM5.Length - 8 'M5 End Module
-            Dim En_M51 As Integer = ModifyM5.Length - 1 'M5 End Module
+            Dim signedMessage As Byte() = GetBytes(Retur & bankMacText)
+            Dim ackMessageBytes As Byte() = GetBytes(Retur)
+            Dim ackMacSignature As Byte() = CalculateMAC(MacKey, ackMessageBytes)
+            Dim ackMacStart As Integer = signedMessage.Length - 8 'M5 End Module
+            Dim ackMacEnd As Integer = signedMessage.Length - 1 'M5 End Module
 
-            For iM51 = End_M1 To En_M51
-                ModifyM5(iM51) = Mac_Signiture1(iM51 - ModifyM5.Length + 8)
+            For iM51 = ackMacStart To ackMacEnd
+                signedMessage(iM51) = ackMacSignature(iM51 - signedMessage.Length + 8)
             Next
 
             If ThePortType = _PortType.LAN Then
-                Dim Lenx As System.Int32 = mmtSocket.Send(ModifyM5, ModifyM5.Length, System.Net.Sockets.SocketFlags.None)
+                Dim bytesSent As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None)
 
-                If Lenx = ModifyM5.Length Then
+                If bytesSent = signedMessage.Length Then
                     Return True
                 Else
                     Return False
                 End If
 
             Else
-                SamanPort.Write(ModifyM5, 0, ModifyM5.Length)
+                SamanPort.Write(signedMessage, 0, signedMessage.Length)
 
                 Return True
 
@@ -1075,38 +1075,38 @@ Public Class POSSaman
                                 ElseIf CodesV(Jx) = 25 Then
                                     BaseLenth = BaseLenth + 4 + 0 'Amountd
                                 ElseIf CodesV(Jx) = 37 Then
-                                    theSamanData.RRN = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 24)))
+                                    theSamanData.RRN = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 24)))
                                     BaseLenth = BaseLenth + 24 'Amountd
                                 ElseIf CodesV(Jx) = 38 Then
-                                    theSamanData.TraceNumber = Enx.GetString(GetBytes(ResponseData.Substring(iM + 48, 12)))
+                                    theSamanData.TraceNumber = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + 48, 12)))
                                     BaseLenth = BaseLenth + 12 'Amountd
                                 ElseIf CodesV(Jx) = 39 Then
-                                    theSamanData.ResponseCode = CInt(Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 4))))
+                                    theSamanData.ResponseCode = CInt(FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 4))))
                                     If theSamanData.ResponseCode = 15 Or theSamanData.ResponseCode = 17 Then
                                         Exit For
                                     Else
                                         BaseLenth = BaseLenth + 4
                                     End If
                                 ElseIf CodesV(Jx) = 41 Then
-                                    theSamanData.TerminalID = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 16)))
+                                    theSamanData.TerminalID = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 16)))
                                     BaseLenth = BaseLenth + 16 'Amountd
                                 ElseIf CodesV(Jx) = 43 Then
-                                    theSamanData.TerminalID = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 16)))
+                                    theSamanData.TerminalID = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 16)))
                                     BaseLenth = BaseLenth + 16 'TerminalID 
                                 ElseIf CodesV(Jx) = 46 Or CodesV(Jx) = 44 Then
                                     Dim J As Integer = ResponseData.Substring(iM + BaseLenth, 4) * 2
                                     If J = 42 Then
-                                        theSamanData.Date_Fa = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, 20).Replace(StringPool.GetString(14208), ""))) & (Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 24 + 6, 16).Replace(StringPool.GetString(14213), "")))).Substring(0, 4)
-                                        theSamanData.DateAndTime = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
+                                        theSamanData.Date_Fa = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, 20).Replace(StringPool.GetString(14208), ""))) & (FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 24 + 6, 16).Replace(StringPool.GetString(14213), "")))).Substring(0, 4)
+                                        theSamanData.DateAndTime = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
                                     ElseIf J = 28 Then
-                                        theSamanData.CardNumber = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
+                                        theSamanData.CardNumber = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
                                     End If
 
                                     BaseLenth = BaseLenth + J + 4
                                 ElseIf CodesV(Jx) = 47 Then
                                     Dim J As Integer = ResponseData.Substring(iM + BaseLenth, 4) * 2
                                     If J = 128 Then
-                                        theSamanData.CardNumberFull = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
+                                        theSamanData.CardNumberFull = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
                                     End If
                                     BaseLenth = BaseLenth + J + 4
                                 ElseIf CodesV(Jx) = 48 Then
@@ -1117,7 +1117,7 @@ Public Class POSSaman
                                     BaseLenth = BaseLenth + 4
                                 ElseIf CodesV(Jx) = 54 Or CodesV(Jx) = 45 Then
                                     Dim J As Integer = ResponseData.Substring(iM + BaseLenth, 4) * 2
-                                    theSamanData.Amount = CInt(Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J))))
+                                    theSamanData.Amount = CInt(FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J))))
                                     BaseLenth = BaseLenth + J + 4 'FarsCap
                                 ElseIf CodesV(Jx) = 60 Then
                                     Dim J As Integer = ResponseData.Substring(iM + BaseLenth, 4) * 2
@@ -1127,11 +1127,11 @@ Public Class POSSaman
                                     BaseLenth = BaseLenth + J + 4 'FarsCap
                                 ElseIf CodesV(Jx) = 62 Then
                                     Dim J As Integer = ResponseData.Substring(iM + BaseLenth, 4) * 2
-                                    theSamanData.CardNumber = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
+                                    theSamanData.CardNumber = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
                                     BaseLenth = BaseLenth + J + 4 'FarsCap
                                 ElseIf CodesV(Jx) = 63 Then
                                     Dim J As Integer = ResponseData.Substring(iM + BaseLenth, 4) * 2
-                                    theSamanData.CardNumberFull = Enx.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
+                                    theSamanData.CardNumberFull = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth + 4, J)))
                                     BaseLenth = BaseLenth + J + 4 'FarsCap
                                 ElseIf CodesV(Jx) = 56 Then
                                     Dim J As Integer = ResponseData.Substring(iM + BaseLenth, 4) * 2
@@ -1294,10 +1294,10 @@ Public Class POSSaman
             Next
 
 
-            Dim M_BillCode As String = BitConverter.ToString(Enx.GetBytes(CStr(BillCode))).Replace("-", "")
+            Dim M_BillCode As String = BitConverter.ToString(FieldEncoding.GetBytes(CStr(BillCode))).Replace("-", "")
             M_BillCode = (M_BillCode.Length / 2).ToString("00") & M_BillCode
 
-            Dim M_P_BillCode As String = BitConverter.ToString(Enx.GetBytes(CStr(PayBillCode))).Replace("-", "")
+            Dim M_P_BillCode As String = BitConverter.ToString(FieldEncoding.GetBytes(CStr(PayBillCode))).Replace("-", "")
             M_P_BillCode = (M_P_BillCode.Length / 2).ToString("00") & M_P_BillCode
 
             'Count Configures
@@ -1315,14 +1315,14 @@ Public Class POSSaman
                 M = M & StringPool.GetString(13482)
                 If Not Row.Title Is Nothing AndAlso Not Row.Title = "" Then
                     Dim M_Title As EncodedField
-                    M_Title.Value = BitConverter.ToString(Enx.GetBytes(Row.Title)).Replace("-", "")
-                    M_Title.LengthPrefix = BitConverter.ToString(Enx.GetBytes(Row.Title.Length.ToString(StringPool.GetString(13487)))).Replace("-", "")
+                    M_Title.Value = BitConverter.ToString(FieldEncoding.GetBytes(Row.Title)).Replace("-", "")
+                    M_Title.LengthPrefix = BitConverter.ToString(FieldEncoding.GetBytes(Row.Title.Length.ToString(StringPool.GetString(13487)))).Replace("-", "")
                     M = M & M_Title.LengthPrefix & M_Title.Value
                 End If
                 If Not Row.Text Is Nothing AndAlso Not Row.Text = "" Then
                     Dim M_Value As EncodedField
-                    M_Value.Value = BitConverter.ToString(Enx.GetBytes(Row.Text)).Replace("-", "")
-                    M_Value.LengthPrefix = BitConverter.ToString(Enx.GetBytes(Row.Text.Length.ToString(StringPool.GetString(13487)))).Replace("-", "")
+                    M_Value.Value = BitConverter.ToString(FieldEncoding.GetBytes(Row.Text)).Replace("-", "")
+                    M_Value.LengthPrefix = BitConverter.ToString(FieldEncoding.GetBytes(Row.Text.Length.ToString(StringPool.GetString(13487)))).Replace("-", "")
                     M = M & M_Value.LengthPrefix & M_Value.Value
                 End If
             Next
@@ -1341,16 +1341,16 @@ Public Class POSSaman
 
 
             Retur = StringPool.GetString(13156) & M2 & StringPool.GetString(13165) & And_Time & StringPool.GetString(14339) & M_BillCode & M_P_BillCode
-            Dim ModifyM5 As Byte() = GetBytes(Retur & StringPool.GetString(13196))
-            Dim ModifyM As Byte() = GetBytes(Retur)
-            Dim Mac_Signiture As Byte() = CalculateMAC(Bin_ModifyMBK, ModifyM)
-            Dim End_M As Integer = ModifyM5.Length - 8 'M5 End Module
-            Dim En_M5 As Integer = ModifyM5.Length - 1 'M5 End Module
+            Dim signedMessage As Byte() = GetBytes(Retur & StringPool.GetString(13196))
+            Dim messageBytes As Byte() = GetBytes(Retur)
+            Dim macSignature As Byte() = CalculateMAC(MacKey, messageBytes)
+            Dim macStart As Integer = signedMessage.Length - 8 'M5 End Module
+            Dim macEnd As Integer = signedMessage.Length - 1 'M5 End Module
 
-            For iM5 = End_M To En_M5
-                ModifyM5(iM5) = Mac_Signiture(iM5 - ModifyM5.Length + 8)
+            For iM5 = macStart To macEnd
+                signedMessage(iM5) = macSignature(iM5 - signedMessage.Length + 8)
             Next
-            bankMAC_txt = ByteHex(Mac_Signiture, 8)
+            bankMacText = ByteHex(macSignature, 8)
 
             If ThePortType = _PortType.LAN Then
                 If mmtSocket IsNot Nothing Then
@@ -1373,24 +1373,24 @@ Public Class POSSaman
 
             If (ThePortType = _PortType.Serial AndAlso SamanPort.IsOpen) Or (ThePortType = _PortType.LAN AndAlso CC AndAlso mmtSocket.Connected) Then
                 If ThePortType = _PortType.LAN Then
-                    Dim w As System.Int32 = mmtSocket.Send(ModifyM5, ModifyM5.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                    Dim w As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
 
                     ReceiveByteArray = New [Byte](mmtSocket.ReceiveBufferSize - 1) {}
                 Else
 
-                    SamanPort.Write(ModifyM5, 0, ModifyM5.Length)
+                    SamanPort.Write(signedMessage, 0, signedMessage.Length)
                     System.Threading.Thread.Sleep(200)
                 End If
                 WaitForSend = True
 
-                Dim DelayM As Integer = 300
-                Dim LoopM As Integer = 10000 / DelayM
+                Dim pollDelay As Integer = 300
+                Dim maxPolls As Integer = 10000 / pollDelay
                 Dim iM As Integer = 0
                 Dim theSamanData As New CalraRel.POS.POS.POSResponseData
                 While WaitForSend
                     Try
 
-                        Threading.Thread.Sleep(DelayM)
+                        Threading.Thread.Sleep(pollDelay)
                         Dim B As String
                         If ThePortType = _PortType.Serial Then
 
@@ -1399,10 +1399,10 @@ Public Class POSSaman
 
 
                             If Not B = "" Then 'برای مطمئن شدن 
-                                Threading.Thread.Sleep(DelayM)
-                                Dim AdditionB As String = SamanPort.ReadExisting
-                                If Not AdditionB = "" Then
-                                    B = B & AdditionB
+                                Threading.Thread.Sleep(pollDelay)
+                                Dim moreData As String = SamanPort.ReadExisting
+                                If Not moreData = "" Then
+                                    B = B & moreData
                                 End If
                             End If
                         End If
@@ -1451,7 +1451,7 @@ Public Class POSSaman
                             If Response.ResponseCode = 15 Then 'Device is Busy
                                 iM = 0
                                 theSamanData = New CalraRel.POS.POS.POSResponseData
-                                LoopM = 120000 / DelayM
+                                maxPolls = 120000 / pollDelay
                             ElseIf Response.ResponseCode = 17 Then
                                 iM = 0
 
@@ -1481,31 +1481,31 @@ Public Class POSSaman
                                 ACK_Code = ACK_Code & StringPool.GetString(13151) & If(Response.Date Is Nothing, NowDate.ToString.Substring(4), Response.Date)
 
 
-                                Retur = StringPool.GetString(13229) & ACK_Code & StringPool.GetString(13178) & BitConverter.ToString(Enx.GetBytes(Response.TerminalID)).Replace("-", "")
-                                Dim ModifyM51 As Byte() = GetBytes(Retur & bankMAC_txt)
-                                Dim ModifyM1 As Byte() = GetBytes(Retur)
-                                Dim Mac_Signiture1 As Byte() = CalculateMAC(Bin_ModifyMBK, ModifyM1)
-                                Dim End_M1 As Integer = ModifyM51.Length - 8 'M5 End Module
-                                Dim En_M51 As Integer = ModifyM51.Length - 1 'M5 End Module
+                                Retur = StringPool.GetString(13229) & ACK_Code & StringPool.GetString(13178) & BitConverter.ToString(FieldEncoding.GetBytes(Response.TerminalID)).Replace("-", "")
+                                Dim signedAckMessage As Byte() = GetBytes(Retur & bankMacText)
+                                Dim ackMessageBytes As Byte() = GetBytes(Retur)
+                                Dim ackMacSignature As Byte() = CalculateMAC(MacKey, ackMessageBytes)
+                                Dim ackMacStart As Integer = signedAckMessage.Length - 8 'M5 End Module
+                                Dim ackMacEnd As Integer = signedAckMessage.Length - 1 'M5 End Module
 
-                                For iM51 = End_M1 To En_M51
-                                    ModifyM51(iM51) = Mac_Signiture1(iM51 - ModifyM51.Length + 8)
+                                For iM51 = ackMacStart To ackMacEnd
+                                    signedAckMessage(iM51) = ackMacSignature(iM51 - signedAckMessage.Length + 8)
                                 Next
-                                Dim Lenx As Integer = ModifyM51.Length
+                                Dim bytesSent As Integer = signedAckMessage.Length
 
 
                                 If ThePortType = _PortType.LAN Then
 
-                                    If Not Response.ResponseCode = 98 Then Lenx = mmtSocket.Send(ModifyM51, ModifyM51.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                                    If Not Response.ResponseCode = 98 Then bytesSent = mmtSocket.Send(signedAckMessage, signedAckMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
                                 Else
-                                    If Not Response.ResponseCode = 98 Then SamanPort.Write(ModifyM51, 0, ModifyM51.Length)
+                                    If Not Response.ResponseCode = 98 Then SamanPort.Write(signedAckMessage, 0, signedAckMessage.Length)
 
                                     theSamanData = Response
                                 End If
                                 If Response.ResponseCode = 0 Then
-                                    LoopM = 10000 / DelayM
+                                    maxPolls = 10000 / pollDelay
                                     WaitVal = True
-                                    If Lenx = ModifyM51.Length Then
+                                    If bytesSent = signedAckMessage.Length Then
                                         theSamanData = Response
                                     Else
                                         Dim TheOut As New CalraRel.POS.POS.POSResponseData
@@ -1550,7 +1550,7 @@ Public Class POSSaman
                         End If
 
                         iM = iM + 1
-                        If iM > LoopM Then
+                        If iM > maxPolls Then
                             Dim ThePOSData As New CalraRel.POS.POS.POSResponseData
                             ThePOSData.ResponseCode = 100
                             ThePOSData.ResponseFa = "پاسخ از دستگاه پرداخت دیر رسید . لطفا وضعیت دریافت پاسخ استعلام را از طریق تایید تراکنش ها بررسی کنید"

@@ -13,7 +13,7 @@ Namespace POS
     Public Class POS
 
 #Region "Vars"
-        Dim sfinalLog As String
+        Dim paymentLog As String
 
         Public NowDate As Int32
         Public NowTime As Int32
@@ -22,12 +22,12 @@ Namespace POS
 
         Private _PortType As String
         Private _IPValorCOMName As String
-        Private _PortValorBoudrate As String
+        Private _PortValorBaudrate As String
         Private _ProtocolType As String
 
         Public BankName As String
 
-        Dim pcposthread As Thread
+        Dim paymentThread As Thread
 
         Dim _AttemptcountForExceptionEndTransaction As Integer
 
@@ -42,15 +42,15 @@ Namespace POS
         ''' raises them. OnDone subscribers in Windows Forms must marshal to the UI thread
         ''' themselves.
         ''' </summary>
-        Private WithEvents tim As New System.Timers.Timer(10000)
+        Private WithEvents ResponseTimer As New System.Timers.Timer(10000)
         ''' <summary>
         ''' These fields are Shared. Every POS instance reads the values from the most recent
         ''' btbDoSyncPayment_Click call on any instance.
         ''' </summary>
-        Shared thedatein As ULong
-        Shared theInvoiceNumbesr() As String
+        Shared theTotalAmount As ULong
+        Shared theInvoiceNumbers() As String
         Shared theTitleInvoiceNumbers() As String
-        Shared theBarcode1 As String
+        Shared theSaleBarcode As String
 
         Public WithEvents theSamanPOS As POSSaman
         Public WithEvents theMellatPOS As POSMellat
@@ -65,7 +65,7 @@ Namespace POS
         Public Raised As Boolean
 
 
-        Dim _NewVerficationHesab As Boolean
+        Dim _NewVerificationHesab As Boolean
         Dim _Line_QRHesab As Boolean
 
         Dim _PurchaseIDHesab As String
@@ -131,7 +131,7 @@ Namespace POS
         ''' when a port is opened. Errors are logged, not thrown, so a failed construction leaves
         ''' fields unset.
         ''' </summary>
-        Sub New(ByVal _PortType As String, ByVal _IPValorCOMName As String, ByVal _PortValorBoudrate As Integer, ByVal _BankName As String,
+        Sub New(ByVal _PortType As String, ByVal _IPValorCOMName As String, ByVal _PortValorBaudrate As Integer, ByVal _BankName As String,
                 ByVal _ProtocolType As String, ByVal _NewVerification As Boolean, ByVal _Line_QR As Boolean, ByVal _PurchaseID As String, ByVal _RegistrationID As String, _TerminalNo As String, _AcceptorID As String, _SerialNo As String)
             Try
                 Raised = False
@@ -141,11 +141,11 @@ Namespace POS
 
                 Me._PortType = _PortType
                 Me._IPValorCOMName = _IPValorCOMName
-                Me._PortValorBoudrate = _PortValorBoudrate
+                Me._PortValorBaudrate = _PortValorBaudrate
                 BankName = _BankName
                 Me._ProtocolType = _ProtocolType
 
-                _NewVerficationHesab = _NewVerification
+                _NewVerificationHesab = _NewVerification
                 _Line_QRHesab = _Line_QR
                 _PurchaseIDHesab = _PurchaseID
                 _RegistrationIDHesab = _RegistrationID
@@ -196,7 +196,7 @@ Namespace POS
                         End If
                         ' Write the log collected so far before this payment begins. The stream is
                         ' closed straight after, so the file stays free between writes.
-                        MessagesSW.WriteLine(StringPool.GetString(9711) & sfinalLog)
+                        MessagesSW.WriteLine(StringPool.GetString(9711) & paymentLog)
                         MessagesSW.Flush()
                         MessagesSW.Close()
                         MessagesFile.Close()
@@ -210,8 +210,8 @@ Namespace POS
                 Raised = False
                 ' Abort any earlier payment thread before starting a new one, so two workers never
                 ' drive the terminal at once.
-                If pcposthread IsNot Nothing AndAlso pcposthread.IsAlive Then
-                    pcposthread.Abort()
+                If paymentThread IsNot Nothing AndAlso paymentThread.IsAlive Then
+                    paymentThread.Abort()
                 End If
                 iStep += 1
                 ' In test mode the caller's amounts are overwritten in place, because array
@@ -231,29 +231,29 @@ Namespace POS
                     End If
                 End If
                 iStep += 1
-                thedatein = 0
+                theTotalAmount = 0
                 For i As Integer = 0 To PaymentAmount.Length - 1
                     ' The total is the sum of all amounts. For example, 2000 + 500 gives 2500.
                     ' CULng throws OverflowException if the sum is negative, and the outer catch
                     ' logs it with the current iStep.
-                    thedatein = CULng(thedatein + PaymentAmount(i).Amount)
+                    theTotalAmount = CULng(theTotalAmount + PaymentAmount(i).Amount)
                 Next
-                theInvoiceNumbesr = InvoiceNumber
+                theInvoiceNumbers = InvoiceNumber
                 theTitleInvoiceNumbers = TitleInvoiceNumber
-                theBarcode1 = Barcode
+                theSaleBarcode = Barcode
                 iStep += 1
                 ' Only these six bank names start a payment. For any other name no thread or timer
                 ' starts, and OnDone is never raised.
                 If BankName = StringPool.GetString(9782) Or BankName = StringPool.GetString(9793) Or BankName = StringPool.GetString(9765) Or BankName = StringPool.GetString(9806) Or BankName = StringPool.GetString(9823) Or BankName = StringPool.GetString(9838) Then
-                    pcposthread = New Thread(AddressOf DoPayment)
+                    paymentThread = New Thread(AddressOf DoPayment)
                     ' The worker gets a copy of the array, so later changes by the caller do not
                     ' reach the payment in progress.
-                    pcposthread.Start(PaymentAmount.ToArray())
+                    paymentThread.Start(PaymentAmount.ToArray())
                     ' The timer starts after the worker, so the 180 s timeout covers the whole
                     ' exchange with the terminal.
-                    tim.Enabled = True
-                    tim.Start()
-                    sfinalLog += StringPool.GetString(9849) & CStr(thedatein)
+                    ResponseTimer.Enabled = True
+                    ResponseTimer.Start()
+                    paymentLog += StringPool.GetString(9849) & CStr(theTotalAmount)
                 End If
                 iStep += 1
             Catch ex As Exception
@@ -304,52 +304,52 @@ Namespace POS
                     ' This port type uses the serial form with a baud rate. Any other type
                     ' prefixes the address and uses the network constructor.
                     If _PortType = StringPool.GetString(9929) Then
-                        theSamanPOS = New POSSaman(_IPValorCOMName, CInt(_PortValorBoudrate), _PurchaseIDHesab, _NewVerficationHesab, theBarcode1, _Line_QRHesab, NowDate, NowTime)
-                        theSamanPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr, IBANs.ToArray(), _RegistrationIDHesab, PurchaseIDs.ToArray())
+                        theSamanPOS = New POSSaman(_IPValorCOMName, CInt(_PortValorBaudrate), _PurchaseIDHesab, _NewVerificationHesab, theSaleBarcode, _Line_QRHesab, NowDate, NowTime)
+                        theSamanPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers, IBANs.ToArray(), _RegistrationIDHesab, PurchaseIDs.ToArray())
                     Else
-                        theSamanPOS = New POSSaman(StringPool.GetString(9936) & _IPValorCOMName, _PurchaseIDHesab, _NewVerficationHesab, theBarcode1, _Line_QRHesab, NowDate, NowTime)
-                        theSamanPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr, IBANs.ToArray(), _RegistrationIDHesab, PurchaseIDs.ToArray())
+                        theSamanPOS = New POSSaman(StringPool.GetString(9936) & _IPValorCOMName, _PurchaseIDHesab, _NewVerificationHesab, theSaleBarcode, _Line_QRHesab, NowDate, NowTime)
+                        theSamanPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers, IBANs.ToArray(), _RegistrationIDHesab, PurchaseIDs.ToArray())
                     End If
                 ElseIf BankName = StringPool.GetString(9793) Then
                     If _PortType = StringPool.GetString(9929) Then
-                        theMellatPOS = New POSMellat(_IPValorCOMName, CInt(_PortValorBoudrate), _NewVerficationHesab)
+                        theMellatPOS = New POSMellat(_IPValorCOMName, CInt(_PortValorBaudrate), _NewVerificationHesab)
                         ' The last argument is True only when the protocol type matches this
                         ' value.
-                        theMellatPOS.PayAmount(Amounts.ToArray(), AccountIDs.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr, _ProtocolType = StringPool.GetString(9943))
+                        theMellatPOS.PayAmount(Amounts.ToArray(), AccountIDs.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers, _ProtocolType = StringPool.GetString(9943))
                     End If
                 ElseIf BankName = StringPool.GetString(9823) Then
                     If _PortType = StringPool.GetString(9929) Then
-                        theParsianPOS = New POSParsian(_IPValorCOMName, CInt(_PortValorBoudrate), _PurchaseIDHesab, _NewVerficationHesab, theBarcode1, _Line_QRHesab)
-                        theParsianPOS.PayAmount(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr, IBANs.ToArray(), _RegistrationIDHesab, PurchaseIDs.ToArray())
+                        theParsianPOS = New POSParsian(_IPValorCOMName, CInt(_PortValorBaudrate), _PurchaseIDHesab, _NewVerificationHesab, theSaleBarcode, _Line_QRHesab)
+                        theParsianPOS.PayAmount(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers, IBANs.ToArray(), _RegistrationIDHesab, PurchaseIDs.ToArray())
                     Else
-                        theParsianPOS = New POSParsian(StringPool.GetString(9936) & _IPValorCOMName, _PurchaseIDHesab, _NewVerficationHesab, theBarcode1, _Line_QRHesab)
-                        theParsianPOS.PayAmount(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr, IBANs.ToArray(), _RegistrationIDHesab, PurchaseIDs.ToArray())
+                        theParsianPOS = New POSParsian(StringPool.GetString(9936) & _IPValorCOMName, _PurchaseIDHesab, _NewVerificationHesab, theSaleBarcode, _Line_QRHesab)
+                        theParsianPOS.PayAmount(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers, IBANs.ToArray(), _RegistrationIDHesab, PurchaseIDs.ToArray())
                     End If
                 ElseIf BankName = StringPool.GetString(9765) Then
                     If _PortType = StringPool.GetString(9929) Then
-                        thePasargadPOS = New POSPasargad(_IPValorCOMName, CInt(_PortValorBoudrate), _NewVerficationHesab)
-                        thePasargadPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr)
+                        thePasargadPOS = New POSPasargad(_IPValorCOMName, CInt(_PortValorBaudrate), _NewVerificationHesab)
+                        thePasargadPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers)
                     Else
-                        thePasargadPOS = New POSPasargad(StringPool.GetString(9936) & _IPValorCOMName, _NewVerficationHesab)
-                        thePasargadPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr)
+                        thePasargadPOS = New POSPasargad(StringPool.GetString(9936) & _IPValorCOMName, _NewVerificationHesab)
+                        thePasargadPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers)
                     End If
                 ElseIf BankName = StringPool.GetString(9806) Then
                     If _PortType = StringPool.GetString(9929) Then
-                        theIranKishPOS = New POSIranKish(_IPValorCOMName, CInt(_PortValorBoudrate), _NewVerficationHesab, _SerialNoHesab, _AcceptorIDHesab, _TerminalNoHesab)
-                        theIranKishPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr)
+                        theIranKishPOS = New POSIranKish(_IPValorCOMName, CInt(_PortValorBaudrate), _NewVerificationHesab, _SerialNoHesab, _AcceptorIDHesab, _TerminalNoHesab)
+                        theIranKishPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers)
                     Else
-                        theIranKishPOS = New POSIranKish(StringPool.GetString(9936) & _IPValorCOMName, _NewVerficationHesab, _SerialNoHesab, _AcceptorIDHesab, _TerminalNoHesab)
-                        theIranKishPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr)
+                        theIranKishPOS = New POSIranKish(StringPool.GetString(9936) & _IPValorCOMName, _NewVerificationHesab, _SerialNoHesab, _AcceptorIDHesab, _TerminalNoHesab)
+                        theIranKishPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers)
                     End If
                 ElseIf BankName = StringPool.GetString(9954) Then
                     If _PortType = StringPool.GetString(9929) Then
-                        theOmidPay = New POSOmidPay(_IPValorCOMName, CInt(_PortValorBoudrate), _NewVerficationHesab)
-                        theOmidPay.PayAmount(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr)
+                        theOmidPay = New POSOmidPay(_IPValorCOMName, CInt(_PortValorBaudrate), _NewVerificationHesab)
+                        theOmidPay.PayAmount(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers)
                     End If
                 ElseIf BankName = StringPool.GetString(9969) Then
                     If _PortType = StringPool.GetString(9929) Then
-                        theSadad = New POSSadad(_IPValorCOMName, CInt(_PortValorBoudrate), _NewVerficationHesab)
-                        theSadad.PayAmount(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr)
+                        theSadad = New POSSadad(_IPValorCOMName, CInt(_PortValorBaudrate), _NewVerificationHesab)
+                        theSadad.PayAmount(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers)
                     End If
                 ElseIf BankName = StringPool.GetString(9838) Then
                     ' The previous Novin port is released and given 400 ms before it is opened
@@ -360,11 +360,11 @@ Namespace POS
                         Thread.Sleep(400)
                     End If
                     If _PortType = StringPool.GetString(9929) Then
-                        theNovinPOS = New POSNovin(_IPValorCOMName, CInt(_PortValorBoudrate), _NewVerficationHesab, _PurchaseIDHesab, Nothing, Nothing)
-                        theNovinPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr)
+                        theNovinPOS = New POSNovin(_IPValorCOMName, CInt(_PortValorBaudrate), _NewVerificationHesab, _PurchaseIDHesab, Nothing, Nothing)
+                        theNovinPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers)
                     Else
-                        theNovinPOS = New POSNovin(StringPool.GetString(9936) & _IPValorCOMName, CInt(_NewVerficationHesab), CBool(_PurchaseIDHesab), Nothing, Nothing, Nothing)
-                        theNovinPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbesr)
+                        theNovinPOS = New POSNovin(StringPool.GetString(9936) & _IPValorCOMName, CInt(_NewVerificationHesab), CBool(_PurchaseIDHesab), Nothing, Nothing, Nothing)
+                        theNovinPOS.PayAmount_SSP1126(Amounts.ToArray(), theTitleInvoiceNumbers, theInvoiceNumbers)
                     End If
                 End If
             Catch ex As Exception
@@ -374,7 +374,7 @@ Namespace POS
             End Try
         End Sub
 
-        Private Sub tim_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles tim.Elapsed
+        Private Sub tim_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles ResponseTimer.Elapsed
             Try
                 Count += 1
                 ' The timer ticks every 10 000 ms, so 18 ticks is 180 s of waiting. The test is
@@ -400,7 +400,7 @@ Namespace POS
                             MessagesFile = New FileStream(sPath, FileMode.Append)
                             MessagesSW = New StreamWriter(MessagesFile)
                         End If
-                        MessagesSW.WriteLine(sfinalLog & StringPool.GetString(10001) & CStr(Count))
+                        MessagesSW.WriteLine(paymentLog & StringPool.GetString(10001) & CStr(Count))
                         MessagesSW.Flush()
                         MessagesSW.Close()
                         MessagesFile.Close()
@@ -425,8 +425,8 @@ Namespace POS
         ''' </summary>
         Public Sub PortClose(_message As String)
             Try
-                tim.Stop()
-                tim.Enabled = False
+                ResponseTimer.Stop()
+                ResponseTimer.Enabled = False
                 If BankName = StringPool.GetString(9782) Then
                     theSamanPOS.PortClose()
                 ElseIf BankName = StringPool.GetString(9793) Then
@@ -472,8 +472,8 @@ Namespace POS
             Try
                 ' Stop the timeout first, so a tick that is still counting cannot close the port
                 ' and report a timeout after the real answer has arrived.
-                tim.Stop()
-                tim.Enabled = False
+                ResponseTimer.Stop()
+                ResponseTimer.Enabled = False
                 If BankName = StringPool.GetString(9782) Then
                     ' WaitVal = False releases the terminal class's wait loop before the port is
                     ' closed.
@@ -502,7 +502,7 @@ Namespace POS
                     theSadad.Port_Dispose()
                 End If
                 ' A missing RRN is logged as an empty string, so the concatenation never fails.
-                sfinalLog += StringPool.GetString(10074) + CStr(POSResponse.ResponseCode) & StringPool.GetString(10111) & If(POSResponse.RRN Is Nothing, "", POSResponse.RRN)
+                paymentLog += StringPool.GetString(10074) + CStr(POSResponse.ResponseCode) & StringPool.GetString(10111) & If(POSResponse.RRN Is Nothing, "", POSResponse.RRN)
                 If Not Raised Then
                     Raised = True
                     ' OnDone is raised before the log write, so the caller is told the result even
@@ -530,7 +530,7 @@ Namespace POS
                             MessagesFile = New FileStream(sPath, FileMode.Append)
                             MessagesSW = New StreamWriter(MessagesFile)
                         End If
-                        MessagesSW.WriteLine(StringPool.GetString(9711) & sfinalLog)
+                        MessagesSW.WriteLine(StringPool.GetString(9711) & paymentLog)
                         MessagesSW.Flush()
                         MessagesSW.Close()
                         MessagesFile.Close()
