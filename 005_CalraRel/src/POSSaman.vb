@@ -772,7 +772,7 @@ Public Class POSSaman
                                 Try
                                     signedMessage = GetBytes(Retur & bankMacText)
                                 Catch ex As Exception
-                                    ex.Source = "Void-ACK-bankMacText"
+                                    ex.Source = "Void-ACK-bankMAC_txt"
                                     ErrorLogger.LogException(ex, False)
                                 End Try
                                 Try
@@ -870,7 +870,7 @@ Public Class POSSaman
                         iM = iM + 1
                         If iM > maxPolls Then
                             Try
-                                Throw New Exception(If(WaitVal, "Avaiable", "Non") + " Process Not Finish , Can not send check ok message To posmasn ,iM >" & iM & " maxPolls >" & maxPolls & " ReTry >" & ReTry & " Amount >" & Retur)
+                                Throw New Exception(If(WaitVal, "Avaiable", "Non") + " Process Not Finish , Can not send check ok message To posmasn ,iM >" & iM & " LoopM >" & maxPolls & " ReTry >" & ReTry & " Amount >" & Retur)
                             Catch ex As Exception
                                 ex.Source = "Void-ACK"
                                 ErrorLogger.LogException(ex, False)
