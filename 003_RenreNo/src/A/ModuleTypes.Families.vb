@@ -37,21 +37,21 @@ Namespace A
         ' The order tickets' switches (tblsystem's flag bytes, read by cdaf16's loader).
         Public Structure InvoiceSwitches
             Public c094869df42091f085e457ce7663022d4, c0d542c926386fd6316725a5cc16d9a58, c111e0a67cd377b689f17237ea9cc34e9, c14dc864b17da4e2b8834d54389de0137, c1f10b131e4a8f8ccb5e621e3b2f33cb4, TaxEnabled As Boolean
-            Public c236afc3e85bbb9f67475625dda5f4835, c2b445146b05fd48e07d41ba32a629dd8, c2de34c182b4a5bbd2f61443517c76a11, c318355a5caa4dee25b603a12a1880a78, c37c5581fea278dc7f69b91c9eada5032, AutoPrintReceipt As Boolean
+            Public c236afc3e85bbb9f67475625dda5f4835, c2b445146b05fd48e07d41ba32a629dd8, c2de34c182b4a5bbd2f61443517c76a11, c318355a5caa4dee25b603a12a1880a78, PrintSecondCopyForType3, AutoPrintReceipt As Boolean
             Public c3cb8d2cc903cfeeb4dd29a3bdccb9cb9, c40e3f2b71ebb5ab94080980a181985bb, c435b0aa4352ca537446be35794ccee6d, UseGroupPrinter, c4496d816e7578a046ed78f6baf9eca2b, c482263a60d1b56a5b585d81bdafcd779 As Boolean
             Public c5dd8ffc10387c93d7cce798dc4acf21a, c5de0eb3a0e4eebfc11caffa6f466efee, c654ad1abb72364fc1dd1f5957e9cc52e, c682282da1b174aed346532f32295a6fb, OfferKitchenTickets, c6e00b9461422c2eff6ec86e725e17e09 As Boolean
             Public c70b2f49e4b1f3e35c687f80f9a32fc37, c7b40e63f508290bcad53122935c5e30a, c7b6a8211fd260be772ca976433e2447a, c87b91c97eafb04304f86d35374a237fd, c8e442190a00a5e5e34230263d392a841, c8fee336cda39f96dfbe71a5a827322f5 As Boolean
             Public AskBeforePrint, ca0e0435b513bb9fa926813c0e479d922, TaxPerItem, caebf5bc4a6858845c03a68f8f6c93ec1, caf058806e887d27304fffefddc8c6007, cb1c3f74c0517065bc5a976f31c0902c7 As Boolean
-            Public cb9b950b69b4470cf3f96437d685b5ca8, cbb5d6733f4a23caf38ffc704a3d140ae, cbc4f036e448413f4d0a99bfef98a7f89, cbf11277a5db3f9dee2fd425384e4558c, cd3b6656f02903fbf50fb372cf06ef964, cd8f36d9c771d4ed9b4d0f8033d6cce03 As Boolean
+            Public cb9b950b69b4470cf3f96437d685b5ca8, cbb5d6733f4a23caf38ffc704a3d140ae, cbc4f036e448413f4d0a99bfef98a7f89, cbf11277a5db3f9dee2fd425384e4558c, PrintSecondCopy, cd8f36d9c771d4ed9b4d0f8033d6cce03 As Boolean
             Public cdc5e80eee06e82f7480f3ce8dde85b25, ced56be99ea7e41b8ec3c6cdb7cb11634, ExtrasBesideItemName As Boolean
         End Structure
 
         ' The receipt's print switches (a second flag record of the same loader).
         Public Structure ReceiptSwitches
-            Public c1d30f847e8a37d83a7d41302ad54c1fe, c22615b697522c73298e24732080ee814, c24f80ebfa17b1eb1b998c2fb20112f3c, c2f8aa28eef1bbf39825144e945a1e79b, c30bdaec7cc2d21f5863d3fe629ab9dd2, FillBorderRect As Boolean
+            Public PrintPlace, c22615b697522c73298e24732080ee814, UseDailyNumber, c2f8aa28eef1bbf39825144e945a1e79b, c30bdaec7cc2d21f5863d3fe629ab9dd2, FillBorderRect As Boolean
             Public c3865c5de369ca74cbfc33c4e79a0309e, ClearSecondaryPrinterLines, c4f714ff15db43497102daf17cbca84f2, c55925975fa8e261e0ffd42762a96617c, PrintExtras, HideDateTime As Boolean
-            Public c841bc544051ea43aa4e3f391955b44dd, c86bc96b22127f34780b25f7d39929a3a, c950c582a549dc2b6890ca26a14a53189, PrintWaitingCount, PrintQrCode, cb5adf99825f7f2498854a5526cc26a45 As Boolean
-            Public ccce6386419360ea2d80e5b6441d325aa, PrintGuestCount, cd3cbe3e65b01ef199d4440d762c4d4bf, cd64817cc6d3e1c757b806d98d9ccd42c, ce8d269a929a98ed6b02b53084317b601, cf9325b72cd359cd36f08684fb7a3debd As Boolean
+            Public PrintDeliveryTime, c86bc96b22127f34780b25f7d39929a3a, PrintItemCount, PrintWaitingCount, PrintQrCode, cb5adf99825f7f2498854a5526cc26a45 As Boolean
+            Public PrintOnlineUser, PrintGuestCount, cd3cbe3e65b01ef199d4440d762c4d4bf, cd64817cc6d3e1c757b806d98d9ccd42c, ce8d269a929a98ed6b02b53084317b601, PrintPriceSum As Boolean
         End Structure
         Public ReceiptOptions As ReceiptSwitches
 
@@ -62,7 +62,7 @@ Namespace A
             Public OrderLines As PosDatabase.OrderLine()
             Public OrderPayments As Global.RenreNo.Payment()
             Public c4c410fac94efdb3fea79efd65a33cb7f, c9c19d03b026964261f47e454b1062863 As String
-            Public c723822c985c7a5eadcf81f37dc1a1f81 As Integer
+            Public OrderPaymentKind As Integer
             Public caa00313cd65b27c1d9cc14814d2faf15 As Boolean
         End Structure
 
@@ -72,15 +72,15 @@ Namespace A
             Public InvoiceLines As New List(Of PosDatabase.OrderLine)
             Public InvoicePayments As Global.RenreNo.Payment() = {}
             Public InvoiceCustomer As CallerCustomer
-            Public PriceAmount, c86bf9c6366cc1833974872fbb02b199d, c147637827b14e2ce6df7d034b0d8fb70, c1a046b01f34b94c7caafdde28742eb6e, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
-            Public c2e456b3d1c0f62e7346a8229792c9a09, c41cdfaaeda3f811022c458f2591c32a4, c663ae979b42db207379d178f18d18ee3, c721d57809c068ed7895efed83fc39d3d, c80ee647f18721ab27c523db3dcba65f3, cdbcaa0f475ef0d1e1b50820b4b909d34 As Integer
-            Public c0344c2ae725b7972e46b7811672190c2, c6622ec5ba9ae80be86d98b0751782c5f, cb43d78025a4377333ef5849385b61ff6 As Integer
-            Public c40e3f2b71ebb5ab94080980a181985bb, c60eafca228dd6070b42e438bb03300d1, ce4495e6d9ed93da38d4388905cbda645, c5c2c81f763f82f0df4135063697901ef, cf804ee9922cc91be86c7dcfce86ec993, cb8039c511258e34f0d781abc9ac4a9b4 As Long
-            Public c07398caf0b2e1d589721f0c4c22a0093, c429bc811d113b07b05f5aa2cc2fe5776, c43d2e87164769332f719ec7d2abd5653 As Long
-            Public cd0f1ad69dbcd659d8ab7422ac9f6f7d9, c57f6f4a58927923209e5dd661080fba9 As Byte
-            Public c9a27f977b6c72490aa63f257ff987236, c492122916e71555a4cb39ac8976eb1dd, ccc4c140f42c921360d2b08c781f35d5a, cef0f6206c4cbf9e19dcf9d4bc0169847, c5a5c76a80dc1c61c2a2006cdb4c3d482, NationalIdCode As String
+            Public PriceAmount, c86bf9c6366cc1833974872fbb02b199d, PayTypeCode, ShPayTypeCode, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
+            Public c2e456b3d1c0f62e7346a8229792c9a09, DestinationAmount, PaymentKind, c721d57809c068ed7895efed83fc39d3d, ChargeKind, SetMobileNumber As Integer
+            Public HakemiatCode, AutoComplaintCode, PaymentTotal As Integer
+            Public c40e3f2b71ebb5ab94080980a181985bb, BarcodeIdNumber, FireInsTodayCode, c5c2c81f763f82f0df4135063697901ef, BillInfoCode, MainBillCode As Long
+            Public c07398caf0b2e1d589721f0c4c22a0093, c429bc811d113b07b05f5aa2cc2fe5776, BankAccountCode As Long
+            Public OtherDebtKind, YearNumber As Byte
+            Public BillBarcode, c492122916e71555a4cb39ac8976eb1dd, PaymentCode, MunicipalCode, BillBarcodeOwner, NationalIdCode As String
             Public c55f6758afcf656e2546f5a6b832c217d, c824e9c01bc38951cee8787bd4e8ec0e0, c465cca3bba501d4f47e290be5f86a8ed, c8f58ac8341c9c99d15f690537c22ddd7, cf6cadcdda270978562c1696b7d77247f, c7eb4c390db4be9abd38b9484bfaaa636, cfacb091bb702ad563191d99d0df049a7 As String
-            Public c7b2df992722c81c4be62eaaa86707be2, cf432154c52af8483f54e1ce6c604e0dc, ce843a901397a288511a02d4e95e9af81, c4464569a35a28c3867cc509b97f96905, c6acb895476c82e400f44ad8be8965a12, cadc2b48b1b7bf6c8a7a2d76e25a9a893 As Boolean
+            Public c7b2df992722c81c4be62eaaa86707be2, Is114Pay, IsChargePay, c4464569a35a28c3867cc509b97f96905, c6acb895476c82e400f44ad8be8965a12, cadc2b48b1b7bf6c8a7a2d76e25a9a893 As Boolean
             Public c5215a73d80bfae7375ab18fa2912589f, c71d3d59aa0768c23552bdb1ec2df3933 As Boolean
         End Class
 

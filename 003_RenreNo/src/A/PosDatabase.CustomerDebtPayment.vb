@@ -203,7 +203,7 @@ Partial Module PosDatabase
                 Dim PARAM8 As SqlParameter = command.Parameters.Add("@StationCode", SqlDbType.Int)
                 command.Parameters("@StationCode").Value = request.PriceAmount
                 Dim PARAM9 As SqlParameter = command.Parameters.Add("@HakemiatID", SqlDbType.Int)
-                command.Parameters("@HakemiatID").Value = request.c0344c2ae725b7972e46b7811672190c2
+                command.Parameters("@HakemiatID").Value = request.HakemiatCode
                 Dim PARAM10 As SqlParameter = command.Parameters.Add("@BarsoamCustomerSlipCodeBank", SqlDbType.NVarChar)
                 ' Each slip field checks the slip object first, so a missing slip sends DBNull for
                 ' all three fields.
@@ -219,7 +219,7 @@ Partial Module PosDatabase
                 command.Parameters.Add("@Satr", SqlDbType.Int)
                 command.Parameters("@Satr").Value = If(request.c721d57809c068ed7895efed83fc39d3d = 0, DBNull.Value, request.c721d57809c068ed7895efed83fc39d3d)
                 Dim PARAM21 As SqlParameter = command.Parameters.Add("@SetMobileNo", SqlDbType.Int)
-                command.Parameters("@SetMobileNo").Value = request.cdbcaa0f475ef0d1e1b50820b4b909d34
+                command.Parameters("@SetMobileNo").Value = request.SetMobileNumber
                 Dim PARAM22 As SqlParameter = command.Parameters.Add("@NationalCode", SqlDbType.BigInt)
                 command.Parameters("@NationalCode").Value = request.c40e3f2b71ebb5ab94080980a181985bb
                 Dim PARAM23 As SqlParameter = command.Parameters.Add("@OrganID", SqlDbType.Int)
@@ -227,7 +227,7 @@ Partial Module PosDatabase
                 Dim PARAM24 As SqlParameter = command.Parameters.Add("@Niroo", SqlDbType.Int)
                 command.Parameters("@Niroo").Value = request.ceee7d19c818d3be54bc0ef497701db7f
                 Dim PARAM25 As SqlParameter = command.Parameters.Add("@PaymentType", SqlDbType.Int)
-                command.Parameters("@PaymentType").Value = IIf(request.c663ae979b42db207379d178f18d18ee3 = 0, DBNull.Value, request.c663ae979b42db207379d178f18d18ee3)
+                command.Parameters("@PaymentType").Value = IIf(request.PaymentKind = 0, DBNull.Value, request.PaymentKind)
                 Dim PARAM26 As SqlParameter = command.Parameters.Add("@PaidCode", SqlDbType.Int)
                 ' This value comes from module state, not from the request.
                 command.Parameters("@PaidCode").Value = c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb
@@ -248,26 +248,26 @@ Partial Module PosDatabase
                 ' DBNull. The string is empty in the second branch. The same holds for @Shaba.
                 command.Parameters("@MobileNo").Value = IIf(tarikh Is Nothing, DBNull.Value, tarikh)
                 command.Parameters.Add("@BankAccountID", SqlDbType.BigInt)
-                command.Parameters("@BankAccountID").Value = request.c43d2e87164769332f719ec7d2abd5653
+                command.Parameters("@BankAccountID").Value = request.BankAccountCode
                 Dim PARAM31 As SqlParameter = command.Parameters.Add("@Shaba", SqlDbType.VarChar)
                 command.Parameters("@Shaba").Value = IIf(_dbcode Is Nothing, DBNull.Value, _dbcode)
                 Dim PARAM32 As SqlParameter = command.Parameters.Add("@AutocomplaintID", SqlDbType.Int)
                 ' Comparing with Nothing tests for the type's default value, so a default here is
                 ' sent as DBNull. The same applies to @TotalPayment.
-                command.Parameters("@AutocomplaintID").Value = IIf(request.c6622ec5ba9ae80be86d98b0751782c5f = Nothing, DBNull.Value, request.c6622ec5ba9ae80be86d98b0751782c5f)
+                command.Parameters("@AutocomplaintID").Value = IIf(request.AutoComplaintCode = Nothing, DBNull.Value, request.AutoComplaintCode)
                 Dim PARAM33 As SqlParameter = command.Parameters.Add("@TotalPayment", SqlDbType.Int)
-                command.Parameters("@TotalPayment").Value = IIf(request.cb43d78025a4377333ef5849385b61ff6 = Nothing, DBNull.Value, request.cb43d78025a4377333ef5849385b61ff6)
+                command.Parameters("@TotalPayment").Value = IIf(request.PaymentTotal = Nothing, DBNull.Value, request.PaymentTotal)
                 Dim PARAM34 As SqlParameter = command.Parameters.Add("@ExtraparamToGetRID", SqlDbType.NVarChar, 8000)
                 command.Parameters("@ExtraparamToGetRID").Value = IIf(request.c492122916e71555a4cb39ac8976eb1dd Is Nothing, DBNull.Value, request.c492122916e71555a4cb39ac8976eb1dd)
                 Dim PARAM35 As SqlParameter = command.Parameters.Add("@IsNetworkPayment", SqlDbType.Bit)
                 ' Either flag marks the payment as a network payment.
-                command.Parameters("@IsNetworkPayment").Value = request.c4464569a35a28c3867cc509b97f96905 Or request.cf432154c52af8483f54e1ce6c604e0dc
+                command.Parameters("@IsNetworkPayment").Value = request.c4464569a35a28c3867cc509b97f96905 Or request.Is114Pay
                 Dim PARAM36 As SqlParameter = command.Parameters.Add("@IsChargePayment", SqlDbType.Bit)
-                command.Parameters("@IsChargePayment").Value = request.ce843a901397a288511a02d4e95e9af81
+                command.Parameters("@IsChargePayment").Value = request.IsChargePay
                 Dim PARAM37 As SqlParameter = command.Parameters.Add("@ChargeType", SqlDbType.Int)
-                command.Parameters("@ChargeType").Value = If(request.c80ee647f18721ab27c523db3dcba65f3 = 0, DBNull.Value, request.c80ee647f18721ab27c523db3dcba65f3)
+                command.Parameters("@ChargeType").Value = If(request.ChargeKind = 0, DBNull.Value, request.ChargeKind)
                 Dim PARAM38 As SqlParameter = command.Parameters.Add("@DestAmount", SqlDbType.Int)
-                command.Parameters("@DestAmount").Value = request.c41cdfaaeda3f811022c458f2591c32a4
+                command.Parameters("@DestAmount").Value = request.DestinationAmount
                 Dim PARAM39 As SqlParameter = command.Parameters.Add("@PersonID", SqlDbType.Int)
                 command.Parameters("@PersonID").Value = request.c86bf9c6366cc1833974872fbb02b199d
                 command.CommandText = "PayCustomerDebts"
@@ -275,7 +275,7 @@ Partial Module PosDatabase
                 sqlConnection.Close()
             End Using
             ' Each text block appears only when its value has non-space content.
-            Dim tilogospamerr As Object = "<br><br>" + If(request.cef0f6206c4cbf9e19dcf9d4bc0169847 IsNot Nothing AndAlso request.cef0f6206c4cbf9e19dcf9d4bc0169847.Replace(" ", "") <> "", "<Div style=""text-align:right;""><span style=""font-size:14px; color:Black;""><br>" + request.cef0f6206c4cbf9e19dcf9d4bc0169847 + "<br>", "") + "</span></Div>" + If(request.c8f58ac8341c9c99d15f690537c22ddd7 IsNot Nothing AndAlso request.c8f58ac8341c9c99d15f690537c22ddd7.Replace(" ", "") <> "", "<Div style=""text-align:right;""><span style=""font-size:14px; color:Black;""><br>" + request.c8f58ac8341c9c99d15f690537c22ddd7 + "<br>", "") + "</span></Div><table style=""border-collapse:collapse; width:100%;font-size:10px; color:Black; BORDER=1; FRAME=BOX; line-height:90%;""><tr height='1px' style=""background-color: Cornsilk ;""><th width='1%'>" + If(request.cadc2b48b1b7bf6c8a7a2d76e25a9a893, "✓", "") + "</th></tr><tr height='1px'><th width='17%'>" & If(request.cd0f1ad69dbcd659d8ab7422ac9f6f7d9 = Nothing, "", request.cd0f1ad69dbcd659d8ab7422ac9f6f7d9) & "</th><th width='17%'>" & If(request.c57f6f4a58927923209e5dd661080fba9 = Nothing, "", request.c57f6f4a58927923209e5dd661080fba9) & "</th></tr>"
+            Dim tilogospamerr As Object = "<br><br>" + If(request.MunicipalCode IsNot Nothing AndAlso request.MunicipalCode.Replace(" ", "") <> "", "<Div style=""text-align:right;""><span style=""font-size:14px; color:Black;""><br>" + request.MunicipalCode + "<br>", "") + "</span></Div>" + If(request.c8f58ac8341c9c99d15f690537c22ddd7 IsNot Nothing AndAlso request.c8f58ac8341c9c99d15f690537c22ddd7.Replace(" ", "") <> "", "<Div style=""text-align:right;""><span style=""font-size:14px; color:Black;""><br>" + request.c8f58ac8341c9c99d15f690537c22ddd7 + "<br>", "") + "</span></Div><table style=""border-collapse:collapse; width:100%;font-size:10px; color:Black; BORDER=1; FRAME=BOX; line-height:90%;""><tr height='1px' style=""background-color: Cornsilk ;""><th width='1%'>" + If(request.cadc2b48b1b7bf6c8a7a2d76e25a9a893, "✓", "") + "</th></tr><tr height='1px'><th width='17%'>" & If(request.OtherDebtKind = Nothing, "", request.OtherDebtKind) & "</th><th width='17%'>" & If(request.YearNumber = Nothing, "", request.YearNumber) & "</th></tr>"
             ' This reads column 2 of the first result row, so the procedure must return at least
             ' one row with three columns. An empty result throws here after the procedure has
             ' already run, and the outer handler then returns Nothing instead of dt1. descz is

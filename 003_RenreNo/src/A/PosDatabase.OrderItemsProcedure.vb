@@ -179,7 +179,7 @@ Partial Module PosDatabase
                 Dim pItemTags = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777456), SqlDbType.VarChar)
                 command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777456)).Value = IIf(itemTags Is Nothing, DBNull.Value, itemTags)
                 Dim pReference = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777447), SqlDbType.BigInt)
-                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777447)).Value = order.c43d2e87164769332f719ec7d2abd5653
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777447)).Value = order.BankAccountCode
                 Dim pOrderType = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778754), SqlDbType.Int)
                 command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778754)).Value = order.c3c2160e5ed9a21b8962ef96bfea18d46
                 Dim pFlag = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777229), SqlDbType.Bit)
@@ -195,9 +195,9 @@ Partial Module PosDatabase
                 Dim pTable = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777496), SqlDbType.Int)
                 ' Zero stands for no value here and is sent as NULL. The next parameter follows
                 ' the same rule.
-                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777496)).Value = IIf(order.cb43d78025a4377333ef5849385b61ff6 = 0, DBNull.Value, order.cb43d78025a4377333ef5849385b61ff6)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777496)).Value = IIf(order.PaymentTotal = 0, DBNull.Value, order.PaymentTotal)
                 Dim pDriver = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777469), SqlDbType.Int)
-                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777469)).Value = IIf(order.c6622ec5ba9ae80be86d98b0751782c5f = 0, DBNull.Value, order.c6622ec5ba9ae80be86d98b0751782c5f)
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777469)).Value = IIf(order.AutoComplaintCode = 0, DBNull.Value, order.AutoComplaintCode)
                 Dim pNote = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777525), SqlDbType.NVarChar)
                 ' A missing note is sent as NULL. IIf evaluates both branches, which is harmless
                 ' here because neither has side effects.

@@ -122,12 +122,12 @@ Namespace A
                     command.Parameters("@Amount").Value = billInfo.PriceAmount
                     command.Parameters.Add("@Barcode", SqlDbType.NVarChar)
                     ' A barcode made only of tabs and "|" counts as missing and is sent as NULL.
-                    command.Parameters("@Barcode").Value = If(billInfo.c9a27f977b6c72490aa63f257ff987236 Is Nothing OrElse billInfo.c9a27f977b6c72490aa63f257ff987236.Replace(vbTab, "").Replace("|", "") = "", DBNull.Value, billInfo.c9a27f977b6c72490aa63f257ff987236)
+                    command.Parameters("@Barcode").Value = If(billInfo.BillBarcode Is Nothing OrElse billInfo.BillBarcode.Replace(vbTab, "").Replace("|", "") = "", DBNull.Value, billInfo.BillBarcode)
                     command.Parameters.Add("@PayBillTypeID", SqlDbType.Int)
                     command.Parameters("@PayBillTypeID").Value = billInfo.c86bf9c6366cc1833974872fbb02b199d
                     ' A zero in these id fields means "not set" and is sent as NULL.
-                    command.Parameters.Add("@PayTypeID", SqlDbType.Int).Value = If(billInfo.c147637827b14e2ce6df7d034b0d8fb70 = 0, DBNull.Value, billInfo.c147637827b14e2ce6df7d034b0d8fb70)
-                    command.Parameters.Add("@ShPayTypeId", SqlDbType.Int).Value = If(billInfo.c1a046b01f34b94c7caafdde28742eb6e = 0, DBNull.Value, billInfo.c1a046b01f34b94c7caafdde28742eb6e)
+                    command.Parameters.Add("@PayTypeID", SqlDbType.Int).Value = If(billInfo.PayTypeCode = 0, DBNull.Value, billInfo.PayTypeCode)
+                    command.Parameters.Add("@ShPayTypeId", SqlDbType.Int).Value = If(billInfo.ShPayTypeCode = 0, DBNull.Value, billInfo.ShPayTypeCode)
                     command.Parameters.Add("@UserID", SqlDbType.Int)
                     command.Parameters("@UserID").Value = billInfo.InvoiceCustomer.CustomerNumber
 
@@ -148,23 +148,23 @@ Namespace A
                     command.Parameters("@isPaid").Value = IIf(paidFlags Is Nothing, DBNull.Value, paidFlags)
 
                     command.Parameters.Add("@Is114", SqlDbType.Bit)
-                    command.Parameters("@Is114").Value = billInfo.cf432154c52af8483f54e1ce6c604e0dc
+                    command.Parameters("@Is114").Value = billInfo.Is114Pay
                     command.Parameters.Add("@isHelper", SqlDbType.Bit)
                     ' @isHelper is always sent as NULL from here.
                     command.Parameters("@isHelper").Value = DBNull.Value
                     command.Parameters.Add("@DebtID", SqlDbType.BigInt)
                     command.Parameters("@DebtID").Value = billInfo.c40e3f2b71ebb5ab94080980a181985bb
                     command.Parameters.Add("@BarcodeIdentifier", SqlDbType.BigInt)
-                    command.Parameters("@BarcodeIdentifier").Value = billInfo.c60eafca228dd6070b42e438bb03300d1
+                    command.Parameters("@BarcodeIdentifier").Value = billInfo.BarcodeIdNumber
                     command.Parameters.Add("@FireInsTodayId", SqlDbType.BigInt)
-                    command.Parameters("@FireInsTodayId").Value = billInfo.ce4495e6d9ed93da38d4388905cbda645
+                    command.Parameters("@FireInsTodayId").Value = billInfo.FireInsTodayCode
                     command.Parameters.Add("@OtherDebtType", SqlDbType.TinyInt)
-                    command.Parameters("@OtherDebtType").Value = If(billInfo.cd0f1ad69dbcd659d8ab7422ac9f6f7d9 = 0, DBNull.Value, billInfo.cd0f1ad69dbcd659d8ab7422ac9f6f7d9)
+                    command.Parameters("@OtherDebtType").Value = If(billInfo.OtherDebtKind = 0, DBNull.Value, billInfo.OtherDebtKind)
 
                     command.Parameters.Add("@OtherDebtStatus", SqlDbType.TinyInt)
                     command.Parameters("@OtherDebtStatus").Value = If(billInfo.c721d57809c068ed7895efed83fc39d3d = 0, DBNull.Value, billInfo.c721d57809c068ed7895efed83fc39d3d)
                     command.Parameters.Add("@YearNo", SqlDbType.TinyInt)
-                    command.Parameters("@YearNo").Value = If(billInfo.c57f6f4a58927923209e5dd661080fba9 = 0, DBNull.Value, billInfo.c57f6f4a58927923209e5dd661080fba9)
+                    command.Parameters("@YearNo").Value = If(billInfo.YearNumber = 0, DBNull.Value, billInfo.YearNumber)
 
                     command.Parameters.Add("@AccountId", SqlDbType.Int)
                     command.Parameters("@AccountId").Value = billInfo.ceee7d19c818d3be54bc0ef497701db7f
@@ -175,25 +175,25 @@ Namespace A
                     ' is only a constant.
                     command.Parameters("@BillID").Value = IIf(billInfo.c492122916e71555a4cb39ac8976eb1dd Is Nothing, DBNull.Value, billInfo.c492122916e71555a4cb39ac8976eb1dd)
                     command.Parameters.Add("@PaymentID", SqlDbType.NVarChar)
-                    command.Parameters("@PaymentID").Value = IIf(billInfo.ccc4c140f42c921360d2b08c781f35d5a Is Nothing, DBNull.Value, billInfo.ccc4c140f42c921360d2b08c781f35d5a)
+                    command.Parameters("@PaymentID").Value = IIf(billInfo.PaymentCode Is Nothing, DBNull.Value, billInfo.PaymentCode)
 
                     command.Parameters.Add("@MunicipalID", SqlDbType.NVarChar)
                     ' A municipal id made only of "|" counts as missing.
-                    command.Parameters("@MunicipalID").Value = IIf(billInfo.cef0f6206c4cbf9e19dcf9d4bc0169847 Is Nothing OrElse billInfo.cef0f6206c4cbf9e19dcf9d4bc0169847.Replace("|", "") = "", DBNull.Value, billInfo.cef0f6206c4cbf9e19dcf9d4bc0169847)
+                    command.Parameters("@MunicipalID").Value = IIf(billInfo.MunicipalCode Is Nothing OrElse billInfo.MunicipalCode.Replace("|", "") = "", DBNull.Value, billInfo.MunicipalCode)
 
                     command.Parameters.Add("@PaymentID_Main", SqlDbType.BigInt)
                     command.Parameters("@PaymentID_Main").Value = billInfo.c5c2c81f763f82f0df4135063697901ef
                     command.Parameters.Add("@BarcodeOwner", SqlDbType.NVarChar)
-                    command.Parameters("@BarcodeOwner").Value = If(billInfo.c5a5c76a80dc1c61c2a2006cdb4c3d482 Is Nothing OrElse billInfo.c5a5c76a80dc1c61c2a2006cdb4c3d482.Replace(vbTab, "").Replace("|", "") = "", DBNull.Value, billInfo.c5a5c76a80dc1c61c2a2006cdb4c3d482)
+                    command.Parameters("@BarcodeOwner").Value = If(billInfo.BillBarcodeOwner Is Nothing OrElse billInfo.BillBarcodeOwner.Replace(vbTab, "").Replace("|", "") = "", DBNull.Value, billInfo.BillBarcodeOwner)
 
                     command.Parameters.Add("@BillInfoID", SqlDbType.BigInt)
-                    command.Parameters("@BillInfoID").Value = billInfo.cf804ee9922cc91be86c7dcfce86ec993
+                    command.Parameters("@BillInfoID").Value = billInfo.BillInfoCode
                     command.Parameters.Add("@BillID_Main", SqlDbType.BigInt)
-                    command.Parameters("@BillID_Main").Value = billInfo.cb8039c511258e34f0d781abc9ac4a9b4
+                    command.Parameters("@BillID_Main").Value = billInfo.MainBillCode
                     command.Parameters.Add("@PeyId", SqlDbType.NVarChar)
                     ' This uses the same source field as @PaymentID, but it is sent as NULL when
                     ' shorter than 5 characters.
-                    command.Parameters("@PeyId").Value = IIf(billInfo.ccc4c140f42c921360d2b08c781f35d5a Is Nothing OrElse billInfo.ccc4c140f42c921360d2b08c781f35d5a.Length < 5, DBNull.Value, billInfo.ccc4c140f42c921360d2b08c781f35d5a)
+                    command.Parameters("@PeyId").Value = IIf(billInfo.PaymentCode Is Nothing OrElse billInfo.PaymentCode.Length < 5, DBNull.Value, billInfo.PaymentCode)
 
                     command.CommandText = "set_PaymentBill"
                     ' Only the first result set is loaded into resultTable.

@@ -229,10 +229,10 @@ Namespace A
                     LanviRa.PrintDGV.Place = ""
                     ' The kind stored in c949f495256286928eb6e1150efe78634 is checked first and
                     ' takes precedence when both kinds are set.
-                    If ReceiptOptions.c1d30f847e8a37d83a7d41302ad54c1fe And placeScope.c949f495256286928eb6e1150efe78634 <> 0 Then
+                    If ReceiptOptions.PrintPlace And placeScope.c949f495256286928eb6e1150efe78634 <> 0 Then
                         Dim placeListIndex As Integer = PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf placeScope.cd2656d703361c54afa51a1d09231b9d6)
                         LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(placeListIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
-                    ElseIf ReceiptOptions.c1d30f847e8a37d83a7d41302ad54c1fe And placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
+                    ElseIf ReceiptOptions.PrintPlace And placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
                         Dim number As Integer = PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf placeScope.c3a4e9af1ed71deb824698dea942c9a98)
                         LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(number).cd1df65ba6e8aaae11cf757fe1338f4c2
                     End If
@@ -423,7 +423,7 @@ Namespace A
                     ' Not binds tighter than And, and And tighter than OrElse. Delivery time is
                     ' blank when both settings are off, or for service type 3 whatever the
                     ' settings.
-                    If Not ReceiptOptions.c841bc544051ea43aa4e3f391955b44dd And Not ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c OrElse orderScope.c4210a748f375104a030261bf0c41f6b7 = 3 Then
+                    If Not ReceiptOptions.PrintDeliveryTime And Not ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c OrElse orderScope.c4210a748f375104a030261bf0c41f6b7 = 3 Then
                         LanviRa.PrintDGV.DeliveryTime = ""
                     Else
                         If ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c Then
@@ -432,7 +432,7 @@ Namespace A
                             End If
                         End If
                         ' When both settings are on, this branch runs last and its value wins.
-                        If ReceiptOptions.c841bc544051ea43aa4e3f391955b44dd Then
+                        If ReceiptOptions.PrintDeliveryTime Then
                             If maxDeliveryMinutes = 0 Then
                                 LanviRa.PrintDGV.DeliveryTime = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(138)
                             Else
@@ -458,7 +458,7 @@ Namespace A
 
                     ' With this setting on, the daily number is printed only when some item has a
                     ' delivery time, and the number is blank otherwise.
-                    If ReceiptOptions.c24f80ebfa17b1eb1b998c2fb20112f3c Then
+                    If ReceiptOptions.UseDailyNumber Then
                         If maxDeliveryMinutes = 0 Then
                             LanviRa.PrintDGV.PrintNumber = ""
                         Else
@@ -487,7 +487,7 @@ Namespace A
                     LanviRa.PrintDGV.WaitingOnes = If(ReceiptOptions.PrintWaitingCount, waitingCount, 0)
                     LanviRa.PrintDGV.GuestNo = If(ReceiptOptions.PrintGuestCount, guestCount, 0)
                     LanviRa.PrintDGV.UserOnlineName = ""
-                    If ReceiptOptions.ccce6386419360ea2d80e5b6441d325aa Then
+                    If ReceiptOptions.PrintOnlineUser Then
                         LanviRa.PrintDGV.UserOnlineName = cf1ba40f93440b677e8a93a76e64cf086.c9360b7c89229d16590c1d62134467087
                     End If
 
@@ -514,7 +514,7 @@ Namespace A
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, "", PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2))
                         ' The first field is used unless it is Nothing, DBNull or blank, and the
                         ' second field is used in those cases.
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270582), CStr(If(CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot Nothing AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot DBNull.Value AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "", CurrentInvoice.cd0c01da607b822f078af45dab7bac1db, CurrentInvoice.c663ae979b42db207379d178f18d18ee3)))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270582), CStr(If(CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot Nothing AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot DBNull.Value AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "", CurrentInvoice.cd0c01da607b822f078af45dab7bac1db, CurrentInvoice.PaymentKind)))
                     Else
                         ' Without a usable template, the footer is built from parts, each ending
                         ' in the 61103 separator.
@@ -591,7 +591,7 @@ Namespace A
                     ' PackingDisCount is reset because it is shared state, and it is set again
                     ' once packingTotal is known.
                     LanviRa.PrintDGV.PackingDisCount = False
-                    If ReceiptOptions.c950c582a549dc2b6890ca26a14a53189 Then
+                    If ReceiptOptions.PrintItemCount Then
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(135)
@@ -600,7 +600,7 @@ Namespace A
                         table.Rows.Add(summaryRow)
                     End If
 
-                    If ReceiptOptions.cf9325b72cd359cd36f08684fb7a3debd Then
+                    If ReceiptOptions.PrintPriceSum Then
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850717)

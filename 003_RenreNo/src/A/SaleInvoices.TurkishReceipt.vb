@@ -225,11 +225,11 @@ Partial Module SaleInvoices
                 ' receipt's values would print again.
                 LanviRa.PrintDGV_En.Place = ""
                 ' When both place ids are set, the c949f495256286928eb6e1150efe78634 id is used.
-                If ReceiptOptions.c1d30f847e8a37d83a7d41302ad54c1fe = True And placeClosure.c949f495256286928eb6e1150efe78634 <> 0 Then
+                If ReceiptOptions.PrintPlace = True And placeClosure.c949f495256286928eb6e1150efe78634 <> 0 Then
                     Dim placeRowIndex As Int32
                     placeRowIndex = PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf placeClosure.cd2656d703361c54afa51a1d09231b9d6)
                     LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(placeRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
-                ElseIf ReceiptOptions.c1d30f847e8a37d83a7d41302ad54c1fe = True And placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
+                ElseIf ReceiptOptions.PrintPlace = True And placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
                     Dim vipPlaceRowIndex As Int32
                     vipPlaceRowIndex = PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf placeClosure.c3a4e9af1ed71deb824698dea942c9a98)
                     LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(vipPlaceRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
@@ -429,7 +429,7 @@ Partial Module SaleInvoices
                 Next
                 ' And binds tighter than Or. Delivery time stays blank when both settings are off,
                 ' or whenever the service type is 3.
-                If ReceiptOptions.c841bc544051ea43aa4e3f391955b44dd = False And ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c = False Or serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 3 Then
+                If ReceiptOptions.PrintDeliveryTime = False And ReceiptOptions.cd64817cc6d3e1c757b806d98d9ccd42c = False Or serviceClosure.c4210a748f375104a030261bf0c41f6b7 = 3 Then
                     LanviRa.PrintDGV_En.DeliveryTime = ""
                 Else
                     ' With only this setting on, the fixed text appears only when no item has a
@@ -439,7 +439,7 @@ Partial Module SaleInvoices
                             LanviRa.PrintDGV_En.DeliveryTime = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851136)
                         End If
                     End If
-                    If ReceiptOptions.c841bc544051ea43aa4e3f391955b44dd = True Then
+                    If ReceiptOptions.PrintDeliveryTime = True Then
                         If maxDeliveryMinutes = 0 Then
                             LanviRa.PrintDGV_En.DeliveryTime = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851136)
                         Else
@@ -463,7 +463,7 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.PagerNumber = pageNumber
                 ' With this setting on, the daily number is printed, or a blank when no item has a
                 ' delivery time. The barcode always carries factorNumber.
-                If ReceiptOptions.c24f80ebfa17b1eb1b998c2fb20112f3c = True Then
+                If ReceiptOptions.UseDailyNumber = True Then
                     If maxDeliveryMinutes = 0 Then
                         LanviRa.PrintDGV_En.PrintNumber = ""
                     Else
@@ -500,7 +500,7 @@ Partial Module SaleInvoices
 
 
                 LanviRa.PrintDGV_En.UserOnlineName = ""
-                If ReceiptOptions.ccce6386419360ea2d80e5b6441d325aa = True Then
+                If ReceiptOptions.PrintOnlineUser = True Then
                     LanviRa.PrintDGV_En.UserOnlineName =
                         cf1ba40f93440b677e8a93a76e64cf086.c9360b7c89229d16590c1d62134467087
                 End If
@@ -583,14 +583,14 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.TitleRowCount = 1
 
                 LanviRa.PrintDGV_En.PackingDisCount = False
-                If ReceiptOptions.c950c582a549dc2b6890ca26a14a53189 = True Then
+                If ReceiptOptions.PrintItemCount = True Then
                     LanviRa.PrintDGV_En.TitleRowCount = LanviRa.PrintDGV_En.TitleRowCount + 1
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851173)
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = rowCount
                     table.Rows.Add(summaryRow)
                 End If
-                If ReceiptOptions.cf9325b72cd359cd36f08684fb7a3debd = True Then
+                If ReceiptOptions.PrintPriceSum = True Then
                     LanviRa.PrintDGV.TitleRowCount = LanviRa.PrintDGV.TitleRowCount + 1
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851188)
