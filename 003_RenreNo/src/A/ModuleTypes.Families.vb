@@ -55,7 +55,7 @@ Namespace A
         End Structure
         Public ReceiptOptions As ReceiptSwitches
 
-        ' An order as the kitchen tickets and subtotal slips print it (c52080.3).
+        ' An order as the kitchen tickets and subtotal slips print it (SaleInvoices.OrderTickets.vb).
         Public Structure TicketOrder
             Public InvoiceNumber, c1c043cb512c7e2f259be468f71ec193c, OrderTime, c35d6e6f3535e88aa00216cd4111b82cd, c915ef25497d65f39d81d339ff9d8822e, c27076f9df4a5c85e927b039f9a167721 As Integer
             Public OrderDate As PosDatabase.c41148d6ff14d4defc473532f5fc0bf7c
