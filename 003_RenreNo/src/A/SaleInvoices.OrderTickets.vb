@@ -87,7 +87,7 @@ Partial Module SaleInvoices
                     ' step.
                     lastPrinterValue = order.OrderLines(itemIndex).PrinterIds(order.OrderLines(itemIndex).PrinterNames.Count - 1)
                 End If
-                ' When the group's list contains c168ce..., the item's last printer value is set
+                ' When the group's list contains NoSubtotalPrinterId, the item's last printer value is set
                 ' to -1, and the subtotal loop tests values against -1. Indexing with Count - 1
                 ' requires that the item was given a printer above.
                 If Not PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds.ToList.FindIndex(Function(n2) n2 = NoSubtotalPrinterId) > -1 Then order.OrderLines(itemIndex).PrinterIds(order.OrderLines(itemIndex).PrinterNames.Count - 1) = -1
@@ -105,7 +105,7 @@ Partial Module SaleInvoices
                     If assignedPrinterIndex > -1 Then Exit For
                 Next
                 ' An item whose printer has ca71... set is either cleared, with caa05... reset to
-                ' False, or moved to the last main printer, depending on c4ca28.... This happens
+                ' False, or moved to the last main printer, depending on ClearSecondaryPrinterLines. This happens
                 ' only when some item reached a main printer.
                 If assignedPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(assignedPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4 AndAlso hasMainPrinter Then
                     If ReceiptOptions.ClearSecondaryPrinterLines Then
