@@ -34,7 +34,7 @@ Namespace A
             CallEnded
         End Enum
 
-        ' The order tickets' switches (tblsystem's flag bytes, read by cdaf16's loader).
+        ' The order tickets' switches (tblsystem's flag bytes, read by PosDatabase's loader).
         Public Structure InvoiceSwitches
             Public c094869df42091f085e457ce7663022d4, c0d542c926386fd6316725a5cc16d9a58, c111e0a67cd377b689f17237ea9cc34e9, c14dc864b17da4e2b8834d54389de0137, c1f10b131e4a8f8ccb5e621e3b2f33cb4, TaxEnabled As Boolean
             Public c236afc3e85bbb9f67475625dda5f4835, c2b445146b05fd48e07d41ba32a629dd8, c2de34c182b4a5bbd2f61443517c76a11, c318355a5caa4dee25b603a12a1880a78, PrintSecondCopyForType3, AutoPrintReceipt As Boolean

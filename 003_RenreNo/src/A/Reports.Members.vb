@@ -2,7 +2,7 @@
 ' its code, payments, status and totals, and its goods as a table) names and no file holds, written
 ' from its callers. Its order list form OrdersIndex is the touch screen (its DGVOrdersIndex,
 ' DGVPayBillOrders and OrderTimeTxt); an order's goods are the order module's lines, read from the
-' row by c52080's line builder and laid out by its order table (NewMdiParent.Print, the same job
+' row by SaleInvoices' line builder and laid out by its order table (NewMdiParent.Print, the same job
 ' under hidden names, reads them the same way); its texts are the language table.
 Namespace A
     Partial Module Reports

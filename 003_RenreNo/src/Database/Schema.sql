@@ -414,7 +414,7 @@ CREATE TABLE Item (
 GO
 
 -- The users' identity cards whose signature, reader and printer the order module's settings update
--- (cdaf16….9, by card data and id).
+-- (PosDatabase.UserIdentSignature, by card data and id).
 CREATE TABLE users_ident (
     id bigint NOT NULL PRIMARY KEY, card_data nvarchar(200) NULL, signature varbinary(max) NULL,
     is_house bit NULL, watch_reader_id int NULL, code_reader_id int NULL, printer_id int NULL,
@@ -485,7 +485,7 @@ BEGIN
 END
 GO
 
--- A paid bill as the order module's bill payment (cdaf16….2, set_PaymentBill) sends it: its
+-- A paid bill as the order module's bill payment (PosDatabase.SavePaymentBill, set_PaymentBill) sends it: its
 -- lines as comma lists, its payments as "type|amount|rrn|..." records.
 CREATE TABLE PaymentBills (
     ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
