@@ -766,7 +766,6 @@ Namespace AldaNix
                                 Throw New Exception(ex.Message & ResourceStrings.ReadString(12682))
                             End Try
 
-                            xml = New XmlDocument
                             xml = JsonConvert.DeserializeXmlNode(ResourceStrings.ReadString(12747) & responseText & ResourceStrings.ReadString(8497), ResourceStrings.ReadString(12764))
                             stepNo += 1
 
@@ -774,7 +773,7 @@ Namespace AldaNix
                                 Dim payroll As New SharedHelpers.PayrollSettings
                                 Dim item As New SharedHelpers.LineItem
                                 Dim payment As New Payment
-                                payment.TypeID = 3
+                                payment.TypeID = PayType.Internet
                                 payroll.TaxYear = 3
                                 payroll.Address = ResourceStrings.ReadString(10309)
                                 payroll.Phone = ResourceStrings.ReadString(10309)

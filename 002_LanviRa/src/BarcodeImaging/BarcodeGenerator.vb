@@ -744,13 +744,13 @@ Public Module BarcodeGenerator
         Try
             qrCodeEncoder.QRCodeScale = scale
         Catch ex As Exception
-            Dim result As DialogResult = MessageBox.Show(StringPool.ReadString(2834))
+            MessageBox.Show(StringPool.ReadString(2834))
             Return Nothing
         End Try
         Try
             qrCodeEncoder.QRCodeVersion = version
         Catch ex As Exception
-            Dim result As DialogResult = MessageBox.Show(StringPool.ReadString(2861))
+            MessageBox.Show(StringPool.ReadString(2861))
             Return Nothing
         End Try
         If errorCorrection = StringPool.ReadString(2896) Then
@@ -866,10 +866,10 @@ Public Module BarcodeGenerator
             If showMessage Then
                 ' MsgBoxRight with MsgBoxRtlReading right-aligns the text and lays it out right to
                 ' left.
-                Dim result As MsgBoxResult = MsgBox(If(messageOnly, message, location + message), MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, StringPool.ReadString(3028))
+                MsgBox(If(messageOnly, message, location + message), MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, StringPool.ReadString(3028))
             End If
         Catch logError As Exception
-            Dim result4 As MsgBoxResult = MsgBox(logError.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, StringPool.ReadString(3028))
+            MsgBox(logError.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, StringPool.ReadString(3028))
         End Try
 
     End Sub

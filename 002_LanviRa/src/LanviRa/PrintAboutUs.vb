@@ -49,7 +49,7 @@ Public Class PrintAboutUs
             ' A printer with no paper sizes is treated as unavailable, and PaperSizes(0) below
             ' would fail on it.
             If PrintDoc.PrinterSettings.PaperSizes.Count = 0 Then
-                Dim mgb As MsgBoxResult = MsgBox("The printer you chose is not available.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Print")
+                MsgBox("The printer you chose is not available.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Print")
                 Exit Sub
             End If
 

@@ -344,7 +344,7 @@ Partial Public Class PrintDGVCopy
                 PrintDoc.PrinterSettings.PrinterName = pageSetup.PrinterSettings.PrinterName
                 If FastPrint = False Then
                     Dim previewDialog As New PrintPreviewDialog With {.Document = PrintDoc}
-                    Dim x = previewDialog.ShowDialog()
+                    previewDialog.ShowDialog()
                 Else : PrintDoc.Print()
                 End If
             End If

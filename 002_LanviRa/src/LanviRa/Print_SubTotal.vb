@@ -115,7 +115,7 @@ Public Class Print_SubTotal
             ' A printer that reports no paper sizes is treated as not found, and the job stops
             ' before any handler or paper change.
             If CInt(PrintDoc.PrinterSettings.PaperSizes.Count) = 0 Then
-                Dim result As MsgBoxResult = MsgBox("プリンタの検出に失敗しました", Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRight Or Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRtlReading Or Microsoft.VisualBasic.MsgBoxStyle.Exclamation, "エラー")
+                MsgBox("プリンタの検出に失敗しました", Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRight Or Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRtlReading Or Microsoft.VisualBasic.MsgBoxStyle.Exclamation, "エラー")
                 Exit Sub
             End If
 

@@ -54,11 +54,11 @@ Module ErrorLogger
                 End Using
             End Using
             If FlagShowMsg Then
-                Dim Ans = MsgBox(If(ShowAllInMsg, SourceStr, Msg & SourceStr), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Errors")
+                MsgBox(If(ShowAllInMsg, SourceStr, Msg & SourceStr), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Errors")
             End If
         Catch ex As Exception
             ' Failures while logging or showing the message end here and are never rethrown.
-            Dim Ans = MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Errors")
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Errors")
         End Try
 
     End Sub

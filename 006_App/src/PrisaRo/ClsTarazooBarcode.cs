@@ -96,7 +96,7 @@ namespace PrisaRo
         {
             try
             {
-                DialogResult msid = MessageBox.Show(ErrorMessage, "بارکد ترازو");
+                MessageBox.Show(ErrorMessage, "بارکد ترازو");
             }
             catch{}
             finally
@@ -111,7 +111,7 @@ namespace PrisaRo
             if (Started) return true;
             else
             {
-                DialogResult msid = MessageBox.Show("سرويس اولیه فراخوانی نشده است");
+                MessageBox.Show("سرويس اولیه فراخوانی نشده است");
                 return false;
             }
         }
