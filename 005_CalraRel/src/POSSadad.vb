@@ -13,7 +13,7 @@ Public Class POSSadad
 
     Private V_PortName As _PortType
 
-    Private POSResponse1 As POS.POS.POSResponseData
+    Private SaleResponse As POS.POS.POSResponseData
     Public Event POSResponse(ByVal thePOSResponseData As POS.POS.POSResponseData)
     Public Event POSWaitforAck(ByVal thePOSResponseData As POS.POS.POSResponseData)
     Private V_Port_PosStauscodes As String = ""
@@ -42,8 +42,8 @@ Public Class POSSadad
     End Structure
     Private Structure ResponseMessage
         Public Code As Integer
-        Public PersianMessage As String
-        Public EnglishMessage As String
+        Public StatusText As String
+        Public ShownText As String
     End Structure
     Private Structure TextPair
         Public Name As String
@@ -61,15 +61,15 @@ Public Class POSSadad
         dispose_Port = False
         PosStatuscodes = New List(Of ResponseMessage)
         For i As Integer = 0 To POSStatusCodeValues.Length - 1
-            Dim cuPosStatuscode As New ResponseMessage
-            cuPosStatuscode.Code = POSStatusCodeValues(i)
-            If POSStatuses_Real.Length > i Then cuPosStatuscode.PersianMessage = POSStatuses_Real(i)
-            If POSStatuses_Show.Length > i Then cuPosStatuscode.EnglishMessage = POSStatuses_Show(i)
-            PosStatuscodes.Add(cuPosStatuscode)
+            Dim statusMessage As New ResponseMessage
+            statusMessage.Code = POSStatusCodeValues(i)
+            If POSStatuses_Real.Length > i Then statusMessage.StatusText = POSStatuses_Real(i)
+            If POSStatuses_Show.Length > i Then statusMessage.ShownText = POSStatuses_Show(i)
+            PosStatuscodes.Add(statusMessage)
         Next
 
 
-        POSResponse1 = New POS.POS.POSResponseData
+        SaleResponse = New POS.POS.POSResponseData
         V_PortName = _PortType.LAN
         Dim IP As Byte() = New Byte(3) {}
 
@@ -92,16 +92,15 @@ Public Class POSSadad
     ''' reversal is attempted and code 100 is reported.
     ''' </summary>
     Public Sub PayAmount(ByVal __Amount() As Int64, ByVal _PrintTitle() As String, ByVal _PrintText() As String)
-        Dim xdoc As New System.Xml.XmlDocument
         Try
             ' An unreachable terminal is reported as code 107, and no sale is started.
             If Not My.Computer.Network.Ping(PCPOS.IP) Then
-                POSResponse1.ResponseCode = 107
-                POSResponse1.ResponseFa = "دستگاه پوز متصل نمی باشد"
-                POSResponse1.ResponseEn = "Pcpos Not Available"
+                SaleResponse.ResponseCode = 107
+                SaleResponse.ResponseFa = "دستگاه پوز متصل نمی باشد"
+                SaleResponse.ResponseEn = "Pcpos Not Available"
                 ' POSResponse is raised at most once until the caller sets Raised back to False.
                 If Raised = False Then
-                    RaiseEvent POSResponse(POSResponse1)
+                    RaiseEvent POSResponse(SaleResponse)
                     Raised = True
                 End If
             Else
@@ -113,23 +112,23 @@ Public Class POSSadad
                 If _Synchronize Then
                     PCPOS.AsyncSaleTransaction()
                 Else
-                    Dim pr1 As PosResult = PCPOS.SyncSaleTransaction()
+                    Dim saleResult As PosResult = PCPOS.SyncSaleTransaction()
 
-                    POSResponse1.CardNumber = pr1.CardNo
-                    POSResponse1.Date = pr1.TransactionDate
-                    POSResponse1.RRN = pr1.Rrn
-                    POSResponse1.TerminalID = pr1.TerminalId
-                    POSResponse1.Time = pr1.TransactionTime
-                    POSResponse1.TraceNumber = 0
+                    SaleResponse.CardNumber = saleResult.CardNo
+                    SaleResponse.Date = saleResult.TransactionDate
+                    SaleResponse.RRN = saleResult.Rrn
+                    SaleResponse.TerminalID = saleResult.TerminalId
+                    SaleResponse.Time = saleResult.TransactionTime
+                    SaleResponse.TraceNumber = 0
                     ' Status 4 is handled the same as 0.
-                    If pr1.PcPosStatusCode = 4 Or pr1.PcPosStatusCode = 0 Then
-                        pr1.PcPosStatusCode = 0
-                        POSResponse1.ResponseFa = pr1.ResponseCodeMessage
+                    If saleResult.PcPosStatusCode = 4 Or saleResult.PcPosStatusCode = 0 Then
+                        saleResult.PcPosStatusCode = 0
+                        SaleResponse.ResponseFa = saleResult.ResponseCodeMessage
                     Else
-                        POSResponse1.ResponseCode = pr1.PcPosStatusCode
-                        POSResponse1.ResponseFa = pr1.PcPosStatus
+                        SaleResponse.ResponseCode = saleResult.PcPosStatusCode
+                        SaleResponse.ResponseFa = saleResult.PcPosStatus
                     End If
-                    If POSResponse1.ResponseCode = 0 AndAlso Me.NewVerification = True Then
+                    If SaleResponse.ResponseCode = 0 AndAlso Me.NewVerification = True Then
                         WaitVal = True
                         __ProcessName = OperationState.AwaitingAck
                         Ack = False
@@ -140,7 +139,7 @@ Public Class POSSadad
                         Dim Ack_iteration As Integer = 0
                         Dim Ack_Amaks As Integer = 100
 
-                        RaiseEvent POSWaitforAck(POSResponse1)
+                        RaiseEvent POSWaitforAck(SaleResponse)
 
                         ' Polls every 200 ms and gives up once Ack_iteration passes 100, which is
                         ' about 20.4 s over 102 sleeps. The caller must set Ack_Result before
@@ -162,39 +161,39 @@ Public Class POSSadad
                         If DoTransaction = True Then
                             PCPOS.AdviceTransaction()
                             If Raised = False Then
-                                RaiseEvent POSResponse(POSResponse1)
+                                RaiseEvent POSResponse(SaleResponse)
                                 Raised = True
                             End If
                         Else
                             PCPOS.ReverseTransaction()
                             'پذيرنده تراکنش را لغو نموده است
-                            POSResponse1.ResponseCode = 107
+                            SaleResponse.ResponseCode = 107
                             If Ack_Result Is Nothing OrElse Ack_Result = "" Then
                                 ' On timeout the iteration count comes first, as in "101loop:...".
-                                POSResponse1.ResponseFa = Ack_iteration & "loop:کاربر انصراف داد"
+                                SaleResponse.ResponseFa = Ack_iteration & "loop:کاربر انصراف داد"
                             Else
-                                POSResponse1.ResponseFa = Ack_Result
+                                SaleResponse.ResponseFa = Ack_Result
                             End If
                             If Ack_Result Is Nothing OrElse Ack_Result = "" Then
-                                POSResponse1.ResponseEn = "Transaction Declined By User"
+                                SaleResponse.ResponseEn = "Transaction Declined By User"
                             Else
-                                POSResponse1.ResponseEn = Ack_Result
+                                SaleResponse.ResponseEn = Ack_Result
                             End If
                             If Raised = False Then
-                                RaiseEvent POSResponse(POSResponse1)
+                                RaiseEvent POSResponse(SaleResponse)
                                 Raised = True
                             End If
                         End If
-                    ElseIf POSResponse1.ResponseCode = 0 Then
+                    ElseIf SaleResponse.ResponseCode = 0 Then
                         If Raised = False Then
-                            RaiseEvent POSResponse(POSResponse1)
+                            RaiseEvent POSResponse(SaleResponse)
                             Raised = True
                         End If
                     Else
                         ' A failed sale is reversed only under NewVerification.
                         If Me.NewVerification = True Then PCPOS.ReverseTransaction()
                         If Raised = False Then
-                            RaiseEvent POSResponse(POSResponse1)
+                            RaiseEvent POSResponse(SaleResponse)
                             Raised = True
                         End If
                     End If
@@ -245,24 +244,24 @@ Public Class POSSadad
 
     Public NewVerification As Boolean
     Private Sub PCPOS_OnSaleResult(sender As Object, posResult As PosResult) Handles PCPOS.OnSaleResult
-        POSResponse1.CardNumber = posResult.CardNo
-        POSResponse1.Date = posResult.TransactionDate
+        SaleResponse.CardNumber = posResult.CardNo
+        SaleResponse.Date = posResult.TransactionDate
 
 
         ' An empty bank response code is shown as success.
-        POSResponse1.ResponseFa = If(posResult.ResponseCode = "", "با موفقیت انجام شد", posResult.ResponseCodeMessage)
-        POSResponse1.RRN = posResult.Rrn
-        POSResponse1.TerminalID = posResult.TerminalId
-        POSResponse1.Time = posResult.TransactionTime
-        POSResponse1.TraceNumber = 0
+        SaleResponse.ResponseFa = If(posResult.ResponseCode = "", "با موفقیت انجام شد", posResult.ResponseCodeMessage)
+        SaleResponse.RRN = posResult.Rrn
+        SaleResponse.TerminalID = posResult.TerminalId
+        SaleResponse.Time = posResult.TransactionTime
+        SaleResponse.TraceNumber = 0
 
         ' The bank code is kept only when it is non-empty and the RRN has at least 5 characters.
         ' Otherwise it becomes -1, which takes the failure branch. A non-empty code must be
         ' numeric, or the Integer conversion throws.
         Dim responsecode As Integer = If(posResult.ResponseCode <> "" AndAlso posResult.Rrn IsNot Nothing AndAlso posResult.Rrn.Length >= 5, posResult.ResponseCode, -1)
 
-        POSResponse1.ResponseCode = responsecode
-        If POSResponse1.ResponseCode = 0 AndAlso NewVerification Then
+        SaleResponse.ResponseCode = responsecode
+        If SaleResponse.ResponseCode = 0 AndAlso NewVerification Then
 
             WaitVal = True
             __ProcessName = OperationState.AwaitingAck
@@ -272,7 +271,7 @@ Public Class POSSadad
             Dim Ack_iteration As Integer = 0
             Dim Ack_Amaks As Integer = 100
 
-            RaiseEvent POSWaitforAck(POSResponse1)
+            RaiseEvent POSWaitforAck(SaleResponse)
             ' Waits an extra second before polling, so the whole window is about 21.4 s.
             Thread.Sleep(1000)
             While Ack = False
@@ -293,30 +292,30 @@ Public Class POSSadad
                 ' Lets pending window messages be handled before the result is raised.
                 Application.DoEvents()
                 If Raised = False Then
-                    RaiseEvent POSResponse(POSResponse1)
+                    RaiseEvent POSResponse(SaleResponse)
                     Raised = True
                 End If
             Else
 
                 PCPOS.ReverseTransaction()
-                POSResponse1.ResponseCode = 107
-                POSResponse1.ResponseFa = If(Ack_Result IsNot Nothing AndAlso Ack_Result <> "", Ack_Result, Ack_iteration.ToString + "loop:کاربر انصراف داد")
-                POSResponse1.ResponseEn = If(Ack_Result Is Nothing OrElse Ack_Result = "", "Transaction Declined By User", Ack_Result)
+                SaleResponse.ResponseCode = 107
+                SaleResponse.ResponseFa = If(Ack_Result IsNot Nothing AndAlso Ack_Result <> "", Ack_Result, Ack_iteration.ToString + "loop:کاربر انصراف داد")
+                SaleResponse.ResponseEn = If(Ack_Result Is Nothing OrElse Ack_Result = "", "Transaction Declined By User", Ack_Result)
                 If Raised = False Then
-                    RaiseEvent POSResponse(POSResponse1)
+                    RaiseEvent POSResponse(SaleResponse)
                     Raised = True
                 End If
             End If
-        ElseIf POSResponse1.ResponseCode = 0 Then
+        ElseIf SaleResponse.ResponseCode = 0 Then
             If Raised = False Then
-                RaiseEvent POSResponse(POSResponse1)
+                RaiseEvent POSResponse(SaleResponse)
                 Raised = True
             End If
         Else
             ' As in PayAmount, a failed sale is reversed only under NewVerification.
             If Me.NewVerification = True Then PCPOS.ReverseTransaction()
             If Raised = False Then
-                RaiseEvent POSResponse(POSResponse1)
+                RaiseEvent POSResponse(SaleResponse)
                 Raised = True
             End If
         End If
