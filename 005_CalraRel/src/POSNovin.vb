@@ -9,7 +9,7 @@ Imports System.Xml
 
 Public Class POSNovin
 
-    Dim WithEvents ti As System.Timers.Timer
+    Dim WithEvents ShiftTimer As System.Timers.Timer
 
 
 #Region "Class Variables"
@@ -29,7 +29,7 @@ Public Class POSNovin
 
     Private IP As String
 
-    Private TiPort As String
+    Private PortText As String
 
     Private theResponseData As POS.POS.POSResponseData
 
@@ -109,18 +109,18 @@ Public Class POSNovin
         ' The description arrays are matched to ResCodes by position. A shorter array leaves that
         ' description as Nothing.
         For inc As Integer = 0 To ResCodes.Length - 1
-            Dim InList As _ResponseCode = New _ResponseCode()
-            InList.Code = ResCodes(inc)
+            Dim codeEntry As _ResponseCode = New _ResponseCode()
+            codeEntry.Code = ResCodes(inc)
 
             If ResFaDesc.Length > inc Then
-                InList.FaDesc = ResFaDesc(inc)
+                codeEntry.FaDesc = ResFaDesc(inc)
             End If
 
             If ResEnDesc.Length > inc Then
-                InList.EnDesc = ResEnDesc(inc)
+                codeEntry.EnDesc = ResEnDesc(inc)
             End If
 
-            ResponseCodes.Add(InList)
+            ResponseCodes.Add(codeEntry)
 
         Next
 
@@ -131,7 +131,7 @@ Public Class POSNovin
         PCPOS.baudRate = 19200
         PCPOS.ConnectionType = PCPOS.cnType.Serial
         PCPOS.ComPort = _COMName
-        Dim ConStatus = PCPOS.TestConnection()
+        PCPOS.TestConnection()
 
         NewVerification = _NewVerification
 
@@ -143,18 +143,18 @@ Public Class POSNovin
         WaitVal = False
         ResponseCodes = New List(Of _ResponseCode)()
         For inc As Integer = 0 To ResCodes.Length - 1
-            Dim InList As _ResponseCode = New _ResponseCode()
-            InList.Code = ResCodes(inc)
+            Dim codeEntry As _ResponseCode = New _ResponseCode()
+            codeEntry.Code = ResCodes(inc)
 
             If ResFaDesc.Length > inc Then
-                InList.FaDesc = ResFaDesc(inc)
+                codeEntry.FaDesc = ResFaDesc(inc)
             End If
 
             If ResEnDesc.Length > inc Then
-                InList.EnDesc = ResEnDesc(inc)
+                codeEntry.EnDesc = ResEnDesc(inc)
             End If
 
-            ResponseCodes.Add(InList)
+            ResponseCodes.Add(codeEntry)
 
         Next
 
@@ -178,7 +178,7 @@ Public Class POSNovin
         PCPOS.Port = _Port
         PCPOS.ConnectionType = PCPOS.cnType.LAN
         IP = _IP
-        TiPort = _Port
+        PortText = _Port
         Dim TestCon = PCPOS.TestConnection()
 
         If TestCon = True Then
@@ -196,7 +196,6 @@ Public Class POSNovin
     ''' amounts.
     ''' </summary>
     Public Sub PayAmount_SSP1126(ByVal __Amount() As Long, ByVal _PrintTitle() As String, ByVal _PrintText() As String)
-        Dim XmlResp As New XmlDocument()
         Try
             _PosMethodType_Final = _PosMethodType._TrxAdvice
             PCPOS.Amount = CStr(__Amount(0))
@@ -255,9 +254,9 @@ Public Class POSNovin
         If Resp IsNot Nothing Then
             RawResp = Resp
             ' The stored IP and port are applied again before PCPOS is used, because this handler
-            ' is attached only by the LAN constructor. TiPort holds the port as a string.
+            ' is attached only by the LAN constructor. PortText holds the port as a string.
             PCPOS.Ip = IP
-            PCPOS.Port = CInt(TiPort)
+            PCPOS.Port = CInt(PortText)
             PCPOS.ConnectionType = PCPOS.cnType.LAN
             ParsedResp = PCPOS.Response.GetParsedResp(Resp)
             Code = New _ResponseCode()
@@ -371,12 +370,12 @@ Public Class POSNovin
                         Succeed = False
                     End If
 
-                    ' Assigning to a WithEvents field attaches ti_Elapsed to this new timer. It
+                    ' Assigning to a WithEvents field attaches ShiftTimer_Elapsed to this new timer. It
                     ' fires on a thread-pool thread, so a POSResponse raised from there is not on
                     ' the caller's thread.
-                    ti = New System.Timers.Timer(1000)
-                    ti.Enabled = True
-                    ti.Start()
+                    ShiftTimer = New System.Timers.Timer(1000)
+                    ShiftTimer.Enabled = True
+                    ShiftTimer.Start()
 
                     If Succeed Then
                         Req = PCPOS.Request
@@ -403,11 +402,11 @@ Public Class POSNovin
         End If
     End Sub
 
-    Private Sub ti_Elapsed(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles ti.Elapsed
+    Private Sub ShiftTimer_Elapsed(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles ShiftTimer.Elapsed
         ' Disabling on the first tick makes the timer fire once; otherwise AutoReset would keep
         ' changing the shift every second.
-        ti.Enabled = False
-        ti.Stop()
+        ShiftTimer.Enabled = False
+        ShiftTimer.Stop()
         ' The shift is opened only when the final code is still 0. A failed confirmation (code
         ' 107) or any other code closes it.
         If theResponseData.ResponseCode = 0 Then
