@@ -20,8 +20,8 @@ Public Class POSOmidPay
     Private _POSErrorList As List(Of _POSError)
     Private _TraceNo As List(Of _POSTraceCRC) = New List(Of _POSTraceCRC)
 
-    Private _ENC_IR As Encoding
-    Private _ENC_US As Encoding
+    Private _Utf8Text As Encoding
+    Private _Ibm437Text As Encoding
 
     Private _LAC_Error_Code() As Integer
     Private _LAC_Error_FA() As String
@@ -70,8 +70,8 @@ Public Class POSOmidPay
         Raised = False
         WaitVal = False
 
-        _ENC_IR = Encoding.GetEncoding(65001)
-        _ENC_US = Encoding.GetEncoding("IBM437")
+        _Utf8Text = Encoding.GetEncoding(65001)
+        _Ibm437Text = Encoding.GetEncoding("IBM437")
         _POSErrorList = New List(Of _POSError)
 
         ReDim _LAC_Error_Code(9)
@@ -225,7 +225,6 @@ Public Class POSOmidPay
 
 
         Dim _Result As OmidPayPcPos.ResponseJson
-        Dim _Doc As XmlDocument = New XmlDocument
 
         Try
             _PrintStep = _printStepEnums.PrintStart
@@ -278,12 +277,12 @@ Public Class POSOmidPay
                 ' The loop runs 200 ms per pass and exits once i passes 300, which is about a
                 ' minute. Ack and Ack_Result are cleared first so that a value left over from an
                 ' earlier call cannot end the wait.
-                Dim t As Integer = 300
+                Dim maxWaitPolls As Integer = 300
                 RaiseEvent POSWaitforAck(_TheBasePOSResponseData)
 
                 While Ack = False
                     Thread.Sleep(200)
-                    If i > t Then
+                    If i > maxWaitPolls Then
                         Exit While
                     Else
                         i = i + 1
@@ -291,7 +290,7 @@ Public Class POSOmidPay
                 End While
                 ' Any Ack_Result that is not Nothing reverses the charge, even when Ack is True,
                 ' and so does a timeout. To confirm, set Ack and leave Ack_Result as Nothing.
-                If i > t OrElse Ack_Result IsNot Nothing Then
+                If i > maxWaitPolls OrElse Ack_Result IsNot Nothing Then
                     verify = False
                 End If
 
