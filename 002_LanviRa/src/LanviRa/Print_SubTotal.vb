@@ -360,8 +360,8 @@ Public Class Print_SubTotal
                     myTextList.Add(onePrintText)
                     ' The box reaches back over the number, date and time rows already placed
                     ' above topIndex1.
-                    Dim tt As Integer = topIndex1 - If(PagerNumber <> "0", 30, 25)
-                    e.Graphics.DrawRectangle(Pens.Black, New Rectangle(e.MarginBounds.Left, tt, e.MarginBounds.Width, If(PagerNumber <> "0", 70, 65)))
+                    Dim boxTop As Integer = topIndex1 - If(PagerNumber <> "0", 30, 25)
+                    e.Graphics.DrawRectangle(Pens.Black, New Rectangle(e.MarginBounds.Left, boxTop, e.MarginBounds.Width, If(PagerNumber <> "0", 70, 65)))
                     topIndex1 += 50
 
                 End If
@@ -397,13 +397,13 @@ Public Class Print_SubTotal
             ' overflowed the previous one.
             Do While listIndex <= GroupScopeStructList.Count - 1
 
-                Dim graphicsScope As GroupScopeStruct = GroupScopeStructList(listIndex)
+                Dim currentItem As GroupScopeStruct = GroupScopeStructList(listIndex)
 
                 '=================================================
                 '商品名Line
                 Dim stCount As Integer = 0
 
-                onePrintText.Text = graphicsScope.Name & If(graphicsScope.Dish IsNot Nothing AndAlso graphicsScope.Dish <> "", "（" & graphicsScope.Dish & "）", "")
+                onePrintText.Text = currentItem.Name & If(currentItem.Dish IsNot Nothing AndAlso currentItem.Dish <> "", "（" & currentItem.Dish & "）", "")
                 onePrintText.Font = New Font("Meiryo", 13, FontStyle.Bold)
 
                 Dim titleHeight As Integer = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
@@ -411,52 +411,52 @@ Public Class Print_SubTotal
                 onePrintText.rect = New RectangleF(e.MarginBounds.Left + leftColumnWidth, topIndex1, e.MarginBounds.Width - leftColumnWidth, titleHeight)
                 onePrintText.TextFormat = tfstr6
                 myTextList.Add(onePrintText)
-                Dim allHeigh As Integer = 0
-                ' The option text starts empty for each item. allHeigh is also 0 unless options or
+                Dim optionsHeight As Integer = 0
+                ' The option text starts empty for each item. optionsHeight is also 0 unless options or
                 ' requests exist, so the quantity cell then spans only the title height.
                 onePrintText.Text = ""
                 ' A non-zero Length counts as True here, so an empty array prints no option line.
-                If graphicsScope.Scoop IsNot Nothing AndAlso graphicsScope.Scoop IsNot DBNull.Value AndAlso graphicsScope.Scoop.Length Then
+                If currentItem.Scoop IsNot Nothing AndAlso currentItem.Scoop IsNot DBNull.Value AndAlso currentItem.Scoop.Length Then
 
-                    Dim nameNShow As String = ""
+                    Dim optionsText As String = ""
 
-                    Dim llist As New List(Of Integer)
-                    Dim lstDishName As New List(Of String)
+                    Dim optionCounts As New List(Of Integer)
+                    Dim optionNames As New List(Of String)
 
                     ' Repeated options are counted while keeping first-appearance order. For
                     ' example, {"A","B","A"} prints as "A.count:2）┃B".
-                    For si As Integer = 0 To graphicsScope.Scoop.Length - 1
-                        Dim dfIndex As Integer = lstDishName.FindIndex(Function(s As String) s = graphicsScope.Scoop(si))
-                        If dfIndex > -1 Then
-                            llist(dfIndex) += 1
+                    For si As Integer = 0 To currentItem.Scoop.Length - 1
+                        Dim optionPosition As Integer = optionNames.FindIndex(Function(s As String) s = currentItem.Scoop(si))
+                        If optionPosition > -1 Then
+                            optionCounts(optionPosition) += 1
                         Else
-                            lstDishName.Add(graphicsScope.Scoop(si))
-                            llist.Add(1)
+                            optionNames.Add(currentItem.Scoop(si))
+                            optionCounts.Add(1)
                         End If
                     Next
 
-                    For si As Integer = 0 To llist.Count - 1
-                        nameNShow &= If(si > 0, "┃", "") & lstDishName(si) & If(llist(si) = 1, "", ".count:" & llist(si) & "）")
+                    For si As Integer = 0 To optionCounts.Count - 1
+                        optionsText &= If(si > 0, "┃", "") & optionNames(si) & If(optionCounts(si) = 1, "", ".count:" & optionCounts(si) & "）")
                     Next
 
-                    onePrintText.Text &= "(" & nameNShow & ")"
+                    onePrintText.Text &= "(" & optionsText & ")"
 
                     onePrintText.Font = New Font("Meiryo", 10, FontStyle.Bold)
-                    allHeigh = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
+                    optionsHeight = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
                     onePrintText.Brushes = Brushes.Black
-                    onePrintText.rect = New Rectangle(e.MarginBounds.Left + leftColumnWidth, topIndex1 + titleHeight, e.MarginBounds.Width - leftColumnWidth, allHeigh)
+                    onePrintText.rect = New Rectangle(e.MarginBounds.Left + leftColumnWidth, topIndex1 + titleHeight, e.MarginBounds.Width - leftColumnWidth, optionsHeight)
                     onePrintText.TextFormat = tfstr6
                     VisibleQty = True
                 End If
 
-                If graphicsScope.Bespoken IsNot Nothing AndAlso graphicsScope.Bespoken IsNot DBNull.Value AndAlso graphicsScope.Bespoken.Length Then
+                If currentItem.Bespoken IsNot Nothing AndAlso currentItem.Bespoken IsNot DBNull.Value AndAlso currentItem.Bespoken.Length Then
                     ' Requests are appended to the same text as the options. The block is
                     ' re-measured with the 14 point font, which then applies to the whole block.
-                    onePrintText.Text &= "(" & String.Join("┃", graphicsScope.Bespoken) & ")"
+                    onePrintText.Text &= "(" & String.Join("┃", currentItem.Bespoken) & ")"
                     onePrintText.Font = New Font("Meiryo", 14, FontStyle.Bold)
-                    allHeigh = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
+                    optionsHeight = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width - leftColumnWidth).Height)
                     onePrintText.Brushes = Brushes.Black
-                    onePrintText.rect = New Rectangle(e.MarginBounds.Left + leftColumnWidth, topIndex1 + titleHeight, e.MarginBounds.Width - leftColumnWidth, allHeigh)
+                    onePrintText.rect = New Rectangle(e.MarginBounds.Left + leftColumnWidth, topIndex1 + titleHeight, e.MarginBounds.Width - leftColumnWidth, optionsHeight)
                     onePrintText.TextFormat = tfstr6
                     VisibleQty = True
                 End If
@@ -465,10 +465,10 @@ Public Class Print_SubTotal
 
                 ' The quantity cell spans the title plus the option block, so its box matches the
                 ' row height.
-                onePrintText.Text = graphicsScope.Number
+                onePrintText.Text = currentItem.Number
                 onePrintText.Font = New Font("Meiryo", 16, FontStyle.Bold)
                 onePrintText.Brushes = Brushes.Black
-                onePrintText.rect = New RectangleF(e.MarginBounds.Left, topIndex1, leftColumnWidth, titleHeight + allHeigh)
+                onePrintText.rect = New RectangleF(e.MarginBounds.Left, topIndex1, leftColumnWidth, titleHeight + optionsHeight)
                 onePrintText.TextFormat = tfstr3
                 myTextList.Add(onePrintText)
 
@@ -477,7 +477,7 @@ Public Class Print_SubTotal
                 rectInner = New Rectangle(e.MarginBounds.Left, CInt(onePrintText.rect.Top), e.MarginBounds.Width, CInt(onePrintText.rect.Height))
                 e.Graphics.DrawRectangle(Pens.Black, rectInner)
 
-                topIndex1 += titleHeight + allHeigh
+                topIndex1 += titleHeight + optionsHeight
 
                 ' When the running top passes the bottom margin, the text gathered so far is drawn
                 ' and another page is requested. listIndex is not advanced, so the item that
@@ -629,34 +629,34 @@ Public Class Print_SubTotal
 
             topIndex1 += 40
             Dim rectInner As Rectangle = New Rectangle
-            For Each graphicsScope As GroupScopeStruct In GroupScopeStructList
+            For Each currentItem As GroupScopeStruct In GroupScopeStructList
                 Dim stCount As Integer = 0
-                onePrintText.Text = graphicsScope.Name & If(graphicsScope.Dish IsNot Nothing AndAlso graphicsScope.Dish <> "", "（" & graphicsScope.Dish & "）", "")
-                If graphicsScope.Scoop IsNot Nothing AndAlso graphicsScope.Scoop IsNot DBNull.Value AndAlso graphicsScope.Scoop.Length Then
+                onePrintText.Text = currentItem.Name & If(currentItem.Dish IsNot Nothing AndAlso currentItem.Dish <> "", "（" & currentItem.Dish & "）", "")
+                If currentItem.Scoop IsNot Nothing AndAlso currentItem.Scoop IsNot DBNull.Value AndAlso currentItem.Scoop.Length Then
 
-                    Dim nameNShow As String = ""
-                    Dim llist As New List(Of Integer)
-                    Dim lstDishName As New List(Of String)
+                    Dim optionsText As String = ""
+                    Dim optionCounts As New List(Of Integer)
+                    Dim optionNames As New List(Of String)
 
-                    For i As Integer = 0 To graphicsScope.Scoop.Length - 1
-                        Dim dfIndex As Integer = lstDishName.FindIndex(Function(s As String) s = graphicsScope.Scoop(i))
-                        If dfIndex > -1 Then
-                            llist(dfIndex) += 1
+                    For i As Integer = 0 To currentItem.Scoop.Length - 1
+                        Dim optionPosition As Integer = optionNames.FindIndex(Function(s As String) s = currentItem.Scoop(i))
+                        If optionPosition > -1 Then
+                            optionCounts(optionPosition) += 1
                         Else
-                            lstDishName.Add(graphicsScope.Scoop(i))
-                            llist.Add(1)
+                            optionNames.Add(currentItem.Scoop(i))
+                            optionCounts.Add(1)
                         End If
                     Next
 
-                    For i As Integer = 0 To llist.Count - 1
-                        nameNShow &= If(i > 0, "┃", "") & lstDishName(i) & If(llist(i) = 1, "", ".count:" & llist(i) & "）")
+                    For i As Integer = 0 To optionCounts.Count - 1
+                        optionsText &= If(i > 0, "┃", "") & optionNames(i) & If(optionCounts(i) = 1, "", ".count:" & optionCounts(i) & "）")
                     Next
 
-                    onePrintText.Text &= "（" & nameNShow & "）"
+                    onePrintText.Text &= "（" & optionsText & "）"
                 End If
 
-                If graphicsScope.Bespoken IsNot Nothing AndAlso graphicsScope.Bespoken IsNot DBNull.Value AndAlso graphicsScope.Bespoken.Length Then
-                    onePrintText.Text &= "（" & String.Join("|", graphicsScope.Bespoken) & "）"
+                If currentItem.Bespoken IsNot Nothing AndAlso currentItem.Bespoken IsNot DBNull.Value AndAlso currentItem.Bespoken.Length Then
+                    onePrintText.Text &= "（" & String.Join("|", currentItem.Bespoken) & "）"
                 End If
 
                 onePrintText.Font = New Font("MeiryoUI", 20, FontStyle.Bold)
@@ -666,7 +666,7 @@ Public Class Print_SubTotal
                 onePrintText.TextFormat = tfstr6
                 myTextList.Add(onePrintText)
 
-                onePrintText.Text = graphicsScope.Number
+                onePrintText.Text = currentItem.Number
                 onePrintText.Font = New Font("Meiryo", 20, FontStyle.Bold)
                 onePrintText.Brushes = Brushes.Black
                 onePrintText.rect = New RectangleF(0, topIndex1, leftColumnWidth, titleHeight)
@@ -819,12 +819,12 @@ Public Class Print_SubTotal
             Dim rectInner As Rectangle = New Rectangle
             Dim topCounts As Integer = 0
 
-            For Each graphicsScope As GroupScopeStruct In GroupScopeStructList
+            For Each currentItem As GroupScopeStruct In GroupScopeStructList
 
                 ' The column box takes its left edge from leftIndex. At close it extends back by
                 ' the column width and spans the full margin width across the page.
                 rectInner = New Rectangle(leftIndex, CInt(onePrintText.rect.Top), 0, CInt(onePrintText.rect.Height))
-                onePrintText.Text = graphicsScope.Name & "　" & graphicsScope.Number & "　" & If(graphicsScope.Dish IsNot Nothing, graphicsScope.Dish, "")
+                onePrintText.Text = currentItem.Name & "　" & currentItem.Number & "　" & If(currentItem.Dish IsNot Nothing, currentItem.Dish, "")
                 onePrintText.Font = New Font("MeiryoUI", 18, FontStyle.Bold)
                 onePrintText.Brushes = Brushes.Black
                 onePrintText.rect = New RectangleF(leftIndex - 15, topIndex1 + 5, e.MarginBounds.Width, 50)
@@ -836,7 +836,7 @@ Public Class Print_SubTotal
                 Dim nameHeight As Integer = CInt(e.Graphics.MeasureString(onePrintText.Text, onePrintText.Font, e.MarginBounds.Width * 2).Width)
                 If maxWidth < nameHeight Then maxWidth = nameHeight
 
-                onePrintText.Text = CStr(graphicsScope.Number)
+                onePrintText.Text = CStr(currentItem.Number)
                 onePrintText.Font = New Font("Meiryo", 20, FontStyle.Bold)
                 onePrintText.Brushes = Brushes.Black
                 onePrintText.rect = New RectangleF(leftIndex + 15, topIndex1, e.MarginBounds.Width, 50)
