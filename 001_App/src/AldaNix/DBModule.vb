@@ -1255,8 +1255,7 @@ recountOrder:
                 ' raising an error.
                 Dim theAdapter As New SqlDataAdapter("SET ANSI_WARNINGS OFF; " & _Command & "; SET ANSI_WARNINGS ON;", theCommand1.Connection)
                 theCommand1.CommandType = CommandType.Text
-                Dim theCMDBuilder1 As New SqlCommandBuilder
-                theCMDBuilder1 = New SqlCommandBuilder(theAdapter)
+                Dim commandBuilder As New SqlCommandBuilder(theAdapter)
                 myCon.Open()
                 If Insert Then
                     theAdapter.Update(DT)

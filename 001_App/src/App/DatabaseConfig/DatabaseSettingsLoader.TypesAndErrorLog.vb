@@ -409,11 +409,10 @@ Partial Module DatabaseSettingsLoader
                 ' builder uses to generate the insert, update and delete commands.
                 lAdapter = New SqlClient.SqlDataAdapter("SELECT * FROM [" & Replace(tableName, "]", "]]") & "]", lCommand.Connection)
                 lCommand.CommandType = CommandType.Text
-                Dim lbuilder As New SqlClient.SqlCommandBuilder
                 ' Binding the builder to the adapter is what gives Update its commands for changed
                 ' rows. Update and delete commands can only be generated when the SQL Server table
                 ' has a primary key or unique column.
-                lbuilder = New SqlClient.SqlCommandBuilder(lAdapter)
+                Dim commandBuilder As New SqlClient.SqlCommandBuilder(lAdapter)
                 oConnect.Open()
                 If countRows Then
                     Dim updatedRows = lAdapter.Update(table)
