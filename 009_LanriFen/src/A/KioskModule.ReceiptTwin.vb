@@ -631,7 +631,7 @@ Namespace A
                 End If
 
             Catch ex As Exception
-                ex.Source = gcErrSrcFname1 & ":KioskModule:Public Function SendToPrint"
+                ex.Source = gcErrSrcFname1 & ":c37305d5e78dc1217ff6dc7284aa61855:Public Function SendToPrint"
                 Call ShowError(ex, True)
                 Return False
             End Try
