@@ -15,7 +15,7 @@ Public Class POS
     End Structure
     Private PortType As String
     Private IPValorCOMName As String
-    Private PortValorBoudrate As String
+    Private PortValorBaudrate As String
     Private ProtocolType As String
     Event OnDone(ByVal SamanData As POSResponseData)
 
@@ -31,7 +31,7 @@ Public Class POS
     Public WithEvents theSadad As POSSadad
 
     Dim NewVerification As Boolean
-    Dim WithEvents tim As New Timers.Timer(10000)
+    Dim WithEvents ResponseTimer As New Timers.Timer(10000)
     Public Count As Integer
     Public Raised As Boolean
     Public ExitPayBill As Boolean
@@ -45,12 +45,12 @@ Public Class POS
     Dim writer As StreamWriter
     Dim oFileStream As FileStream
 
-    Public Sub New(ByVal _PortType As String, ByVal _IPValorCOMName As String, ByVal _PortValorBoudrate As Integer, ByVal _BankName As String, ByVal _ProtocolType As String, ByVal _NewVerification As Boolean, ByVal _Line_QR As Boolean, ByVal _PurchaseID As String, ByVal _RegistrationID As String, ByVal _TerminalNo As String, ByVal _AcceptorID As String, ByVal _SerialNo As String)
+    Public Sub New(ByVal _PortType As String, ByVal _IPValorCOMName As String, ByVal _PortValorBaudrate As Integer, ByVal _BankName As String, ByVal _ProtocolType As String, ByVal _NewVerification As Boolean, ByVal _Line_QR As Boolean, ByVal _PurchaseID As String, ByVal _RegistrationID As String, ByVal _TerminalNo As String, ByVal _AcceptorID As String, ByVal _SerialNo As String)
         Try
             Raised = False : Count = 0 : ExitPayBill = False
             ' The baud rate is stored as a String and turned back into an Integer with CInt when a
             ' COM terminal is created.
-            PortType = _PortType : IPValorCOMName = _IPValorCOMName : PortValorBoudrate = _PortValorBoudrate : BankName = _BankName : ProtocolType = _ProtocolType : NewVerification = _NewVerification : Line_QR = _Line_QR : PurchaseID = _PurchaseID : RegistrationID = _RegistrationID : SerialNo = _SerialNo : TerminalNo = _TerminalNo : AcceptorID = _AcceptorID
+            PortType = _PortType : IPValorCOMName = _IPValorCOMName : PortValorBaudrate = _PortValorBaudrate : BankName = _BankName : ProtocolType = _ProtocolType : NewVerification = _NewVerification : Line_QR = _Line_QR : PurchaseID = _PurchaseID : RegistrationID = _RegistrationID : SerialNo = _SerialNo : TerminalNo = _TerminalNo : AcceptorID = _AcceptorID
         Catch ex As Exception
             ex.Source = "نمایه 6" : KioskModule.LogError(ex, False)
         End Try
@@ -167,7 +167,7 @@ Public Class POS
                 Thread.Start(PayList.ToArray)
                 ' The timer is started only after the worker thread, and Count is not cleared
                 ' here.
-                tim.Enabled = True : tim.Start()
+                ResponseTimer.Enabled = True : ResponseTimer.Start()
 
                 globals.log = globals.log & vbNewLine & "مبلغ نهایی خرید ارسال به پوز : " & Amount1
             End If
@@ -216,19 +216,19 @@ Public Class POS
                     Call theSamanPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, IBANSList.ToArray, RegistrationID, PurchaseIDList.ToArray)
                 Else
                     ' "IR" is a terminal on the network: IPValorCOMName is its address and
-                    ' PortValorBoudrate its TCP port.
-                    theSamanPOS = New POSSaman(IPValorCOMName, CInt(PortValorBoudrate), PurchaseID, NewVerification, BarcodeAmount_1, Line_QR, CInt(globals.DateFa), Now.Hour)
+                    ' PortValorBaudrate its TCP port.
+                    theSamanPOS = New POSSaman(IPValorCOMName, CInt(PortValorBaudrate), PurchaseID, NewVerification, BarcodeAmount_1, Line_QR, CInt(globals.DateFa), Now.Hour)
                     Call theSamanPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, IBANSList.ToArray, RegistrationID, PurchaseIDList.ToArray)
                 End If
             ElseIf BankName = "Bank3" Then
-                theMellatPOS = New POSMellat(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
+                theMellatPOS = New POSMellat(IPValorCOMName, CInt(PortValorBaudrate), NewVerification)
                 Call theMellatPOS.PayAmount(AmountsList.ToArray, New String() {}, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, False)
             ElseIf BankName = "Bank1" Then
                 If PortType <> "IR" Then
                     theParsianPOS = New POSParsian(IPValorCOMName, PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
                     Call theParsianPOS.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, IBANSList.ToArray, RegistrationID, PurchaseIDList.ToArray)
                 Else
-                    theParsianPOS = New POSParsian(IPValorCOMName, CInt(PortValorBoudrate), PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
+                    theParsianPOS = New POSParsian(IPValorCOMName, CInt(PortValorBaudrate), PurchaseID, NewVerification, BarcodeAmount_1, Line_QR)
                     Call theParsianPOS.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1, IBANSList.ToArray, RegistrationID, PurchaseIDList.ToArray)
                 End If
 
@@ -237,7 +237,7 @@ Public Class POS
                     thePasargadPOS = New POSPasargad(IPValorCOMName, NewVerification)
                     thePasargadPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 Else
-                    thePasargadPOS = New POSPasargad(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
+                    thePasargadPOS = New POSPasargad(IPValorCOMName, CInt(PortValorBaudrate), NewVerification)
                     thePasargadPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
 
@@ -246,7 +246,7 @@ Public Class POS
                     theIranKishPOS = New POSIranKish(IPValorCOMName, NewVerification, SerialNo, AcceptorID, TerminalNo)
                     Call theIranKishPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 Else
-                    theIranKishPOS = New POSIranKish(IPValorCOMName, CInt(PortValorBoudrate), NewVerification, SerialNo, AcceptorID, TerminalNo)
+                    theIranKishPOS = New POSIranKish(IPValorCOMName, CInt(PortValorBaudrate), NewVerification, SerialNo, AcceptorID, TerminalNo)
                     Call theIranKishPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
 
@@ -255,14 +255,14 @@ Public Class POS
                     theOmidPay = New POSOmidPay(IPValorCOMName, NewVerification, SerialNo, AcceptorID, TerminalNo)
                     theOmidPay.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 Else
-                    theOmidPay = New POSOmidPay(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
+                    theOmidPay = New POSOmidPay(IPValorCOMName, CInt(PortValorBaudrate), NewVerification)
                     theOmidPay.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
             ElseIf BankName = "Bank9" Then
                 ' Bank9 is handled only on the network. With any other PortType, no terminal
                 ' object is created for it.
                 If PortType = "IR" Then
-                    theSadad = New POSSadad(IPValorCOMName, CInt(PortValorBoudrate), NewVerification)
+                    theSadad = New POSSadad(IPValorCOMName, CInt(PortValorBaudrate), NewVerification)
                     theSadad.PayAmount(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
             ElseIf BankName = "Bank7" Then
@@ -275,7 +275,7 @@ Public Class POS
                     theNovinPOS = New POSNovin(IPValorCOMName, NewVerification, SerialNo, AcceptorID, TerminalNo)
                     theNovinPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 Else
-                    theNovinPOS = New POSNovin(IPValorCOMName, CInt(PortValorBoudrate), NewVerification, SerialNo, AcceptorID, TerminalNo)
+                    theNovinPOS = New POSNovin(IPValorCOMName, CInt(PortValorBaudrate), NewVerification, SerialNo, AcceptorID, TerminalNo)
                     theNovinPOS.PayAmount_SSP1126(AmountsList.ToArray, TitleInvoiceNumberArray_1, InvoiceNumberArray_1)
                 End If
             End If
@@ -285,7 +285,7 @@ Public Class POS
 
     End Sub
 
-    Private Sub tim_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tim.Elapsed
+    Private Sub tim_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles ResponseTimer.Elapsed
         Try
             Count = Count + 1
             ' The timer ticks every 10 s, so the 18th tick is 18 × 10 = 180 s after the start. The
@@ -341,7 +341,7 @@ Public Class POS
 
     Public Sub PortClose(ByVal _message As String)
         Try
-            tim.Stop() : tim.Enabled = False
+            ResponseTimer.Stop() : ResponseTimer.Enabled = False
             If BankName = "Bank2" Then
                 theSamanPOS.PortClose()
             ElseIf BankName = "Bank3" Then
@@ -384,7 +384,7 @@ Public Class POS
         Try
             ' The timer is stopped before anything else so the timeout cannot close the port or
             ' raise OnDone after a real result has arrived.
-            tim.Stop() : tim.Enabled = False
+            ResponseTimer.Stop() : ResponseTimer.Enabled = False
 
             If BankName = "Bank2" Then
                 theSamanPOS.WaitVal = False
