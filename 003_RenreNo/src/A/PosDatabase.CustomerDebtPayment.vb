@@ -87,7 +87,7 @@ Partial Module PosDatabase
                     End If
                     If Not request.InvoiceLines.Item(z).LineOptions Is Nothing Then
                         ' Several nested codes share one slot, joined by " & ", as in "[x & y|z]".
-                        For x = 0 To CInt(request.InvoiceLines.Item(z).LineOptions.Count) - 1
+                        For x = 0 To request.InvoiceLines.Item(z).LineOptions.Count - 1
                             bscode &= request.InvoiceLines.Item(z).LineOptions.Item(x).EntryId
 
                             If x < request.InvoiceLines.Item(z).LineOptions.Count - 1 Then
@@ -100,7 +100,7 @@ Partial Module PosDatabase
                     If request.InvoiceLines.Item(z).LineExtras Is Nothing OrElse request.InvoiceLines.Item(z).LineExtras.Count = 0 Then
                         Debtsamount &= request.InvoiceLines.Item(z).ccc897a05e559c6e9c349ba57accc34e7
                     Else
-                        For x = 0 To CInt(request.InvoiceLines.Item(z).LineExtras.Count) - 1
+                        For x = 0 To request.InvoiceLines.Item(z).LineExtras.Count - 1
                             ' With numeric values this packs two numbers into one: 7 and 2 give
                             ' 2000007. The first value must stay below 1000000 for the two to stay
                             ' apart.

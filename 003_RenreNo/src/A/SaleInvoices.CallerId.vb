@@ -164,7 +164,7 @@ Partial Module SaleInvoices
                     CallerLines(ids).LineChanged = True
 
                     Dim aa As Int64 = Convert.ToInt64(rez)
-                    CallerLines(ids).PhoneNumber = CStr(rez)
+                    CallerLines(ids).PhoneNumber = rez
 
                     If rez.Substring(0, 1) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781) Then
                         dt = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(855326) & CallerLines(ids).PhoneNumber.Substring(3) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276547) _
