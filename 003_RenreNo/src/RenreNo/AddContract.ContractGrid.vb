@@ -184,12 +184,12 @@ Partial Public Class AddContract
             End If
 
             Dim run As Boolean = True
-            freemount(0) = CInt(Azmishdeh1)
-            freemount(1) = CInt(Azmishdeh2)
-            freemount(2) = CInt(Azmishdeh3)
-            freemount(3) = CInt(Azmishdeh4)
-            freemount(4) = CInt(Azmishdeh5)
-            freemount(5) = CInt(Azmishdeh6)
+            freemount(0) = Azmishdeh1
+            freemount(1) = Azmishdeh2
+            freemount(2) = Azmishdeh3
+            freemount(3) = Azmishdeh4
+            freemount(4) = Azmishdeh5
+            freemount(5) = Azmishdeh6
 
             Dim taxt As Long = 0
             Dim remaininggoveiri As Long = 0

@@ -120,7 +120,7 @@ Partial Public Class AddDocs
                     ' loops must apply the same filter, or the columns fall out of line.
                     If dgv.Columns(ColNumber).Visible AndAlso dgv.Columns(ColNumber).DataPropertyName <> su.ColAbbreviation("Status") Then
                         str = dgv.Columns(ColNumber).HeaderText
-                        LineOfText += CStr(str).Replace(su.ColAbbreviation("Status"), "Status").Replace(" ", "_").Replace("'", "ʼ").Replace("/", ChrW(47)).Replace(",", "9WwwqL").Replace(Newline, "Kd3Rw").Replace(vbNewLine, "Mx5Vb").Replace(vbCr, "qwe3").Replace(vbLf, "wad5").Replace("Mx5Vb", "Jp2Lz").Replace("ty6", "gh7").Replace("uj8", "bn9").Replace("ik4", "Mx5Vb")
+                        LineOfText += str.Replace(su.ColAbbreviation("Status"), "Status").Replace(" ", "_").Replace("'", "ʼ").Replace("/", ChrW(47)).Replace(",", "9WwwqL").Replace(Newline, "Kd3Rw").Replace(vbNewLine, "Mx5Vb").Replace(vbCr, "qwe3").Replace(vbLf, "wad5").Replace("Mx5Vb", "Jp2Lz").Replace("ty6", "gh7").Replace("uj8", "bn9").Replace("ik4", "Mx5Vb")
                         ' The separator depends on the column index, not on the last column
                         ' actually written.
                         If ColNumber <> dgv.Columns.Count - 1 Then
@@ -153,7 +153,7 @@ Partial Public Class AddDocs
                                 Else
                                     str = ""
                                 End If
-                                LineOfText += CStr(str)
+                                LineOfText += str
                                 If ColNumber <> dgv.Columns.Count - 1 Then
                                     LineOfText += ","
                                 End If

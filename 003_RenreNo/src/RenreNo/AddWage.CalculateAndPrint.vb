@@ -122,7 +122,7 @@ Partial Public Class AddWage
                 D1 = Customer.MonthlySalary * (WorkDays / 30)
                 D = Over * Customer.HourlyWages * Customer.OvertimeFactor + Customer.MonthlySalary * (WorkDays / 30) + (NUD_MissionHours.Value + NUD_VacationHours.Value) * Customer.HourlyWages * Customer.MissionFactor
             End If
-            Txt_Wage1.Text = CLng(D1)
+            Txt_Wage1.Text = D1
             Txt_Wage.Text = CLng(D)
             If dtTotalTaxes.Rows.Count > 0 Then
                 For I = 0 To O.Length - 1

@@ -195,7 +195,7 @@ Partial Public Class MenuAccounting
                             Dim st = dt
                             Dim IntX As Integer = dtLedgeraccounts.Rows(i)("LedgerAccountID")
                             ' ToString("000") pads to three digits, so 7 prints as 007.
-                            dt = st & CStr(" سرفصل شماره:") & IntX.ToString("000") & vbCrLf
+                            dt = st & " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
                         Next
                         dt = "سرفصل های زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & dt
                         MsgBox(dt, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
@@ -211,7 +211,7 @@ Partial Public Class MenuAccounting
                             dt &= "'" & dtLedgeraccounts.Rows(i)("Fullname") & "',"
                             Dim st = dt
                             Dim IntX As Integer = dtLedgeraccounts.Rows(i)("CustomerID")
-                            dt = st & CStr(" سرفصل شماره:") & IntX.ToString("000") & vbCrLf
+                            dt = st & " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
                         Next
                         MsgBox("مشتریان زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & dt, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
 
@@ -224,7 +224,7 @@ Partial Public Class MenuAccounting
                             dt &= "'" & dtLedgeraccounts.Rows(i)("Fullname") & "',"
                             Dim st = dt
                             Dim IntX As Integer = dtLedgeraccounts.Rows(i)("CustomerID")
-                            dt = st & CStr(" سرفصل شماره:") & IntX.ToString("000") & vbCrLf
+                            dt = st & " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
                         Next
                         MsgBox("اشخاص زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & dt, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
 

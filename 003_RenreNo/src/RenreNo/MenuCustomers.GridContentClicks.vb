@@ -50,7 +50,7 @@ Partial Public Class MenuCustomers
                     DGVCustomerReport.Columns(e.ColumnIndex).DataPropertyName = Langs.TxtPDF Then
                     ' The search rerun below rebinds the grid and loses the scroll position, so it
                     ' is saved here.
-                    previousScrollIndex = CType(DGVCustomerReport.FirstDisplayedScrollingRowIndex, Integer)
+                    previousScrollIndex = DGVCustomerReport.FirstDisplayedScrollingRowIndex
                     MDL.MDIParentForm.pcuPhoneMessageHistory.Close()
                     ' Single quotes are doubled so the customer code stays inside the SQL string
                     ' literal.

@@ -22,7 +22,7 @@ Partial Public Class TouchView
             Dim dr As DataRow = dt.Rows(0)
             ' The first two characters of Name are dropped before parsing. For example, a Name of
             ' "ab12.5" gives "12.50".
-            sName = CStr(13) & (CDbl(dr("Name").ToString.Substring(2)) / 1.0).ToString("0.00") & CStr(vbTab)
+            sName = CStr(13) & (CDbl(dr("Name").ToString.Substring(2)) / 1.0).ToString("0.00") & vbTab
 
             ' Line breaks are stripped so the split values match matrixitemid exactly.
             dr("Optionen") = dr("Optionen").ToString.Replace(vbCr, "").Replace(vbLf, "")
@@ -40,7 +40,7 @@ Partial Public Class TouchView
                     Dim cPosition As Integer = mArticle.ToList. _
                         FindIndex(Function(w) w.matrixitemid = cChoice(cName0))
 
-                    sName = sName & mArticle(cPosition).name & CStr(vbTab) & CStr(cName(cName0)) & CStr(vbCrLf)
+                    sName = sName & mArticle(cPosition).name & vbTab & cName(cName0) & vbCrLf
                 Catch ex As Exception
                     ex.Source = "TouchView:GetArticleName" : PublicSub.Messagebox(ex, True)
                 End Try

@@ -33,7 +33,7 @@ Partial Public Class TouchView
             ' Before closing starts, "today" means the next working day; Close_Start is multiplied
             ' by 100 to compare with Now_Time.
             If DKP.Now_Time < DKP.Store_Setting.Close_Start * 100 And SelectedDate = DKP.Now_Date Then
-                SelectedDate = Now_Next_Day(CInt(SelectedDate))
+                SelectedDate = Now_Next_Day(SelectedDate)
             End If
         Else
             ' The items are joined as text, then converted to Integer, so month and day need two
