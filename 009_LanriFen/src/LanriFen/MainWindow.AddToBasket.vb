@@ -467,7 +467,7 @@ Partial Public Class MainWindow
             ' used here; the ByRef subtotal, discount, tax and count values are not read
             ' afterwards.
             Current_Price = CULng(KioskModule.BasketTotal(theFoodCart.ToArray, theSecuritySettings.TaxPercent, nSubTotal, nDiscount, nTax, nItemCount, nLineCount, 0, nTotalPoint))
-            ShowTotalPrice(CDec(Current_Price))
+            ShowTotalPrice(Current_Price)
 
             stTempFoodWidth = Convert.ToInt32(dcBasketStartWidth)
             stBasketSlideInWidth = Convert.ToInt32(scvBasketAllWidth)

@@ -266,7 +266,7 @@ Partial Public Class MainWindow
                     End If
                     RightArrowDegital.Visibility = Visibility.Visible
                     ' Once the right edge reaches ProductCenter, the left arrow is hidden.
-                    If Made_Right_Brush <= CInt(ProductCenter) Then LeftArrowDegital.Visibility = Visibility.Hidden
+                    If Made_Right_Brush <= ProductCenter Then LeftArrowDegital.Visibility = Visibility.Hidden
                     Brush_Side = -ProductMiddle
                 ElseIf Sender.Name = "arrow_left" Then
                     MyDispatcher.Invoke(DispatcherPriority.Background, New DispatchHelper.LoadDelegate(AddressOf Scroll_Left_Load), DispatchHelper.LoadPart.Scroll)
@@ -275,7 +275,7 @@ Partial Public Class MainWindow
                         Exit Sub
                     End If
                     LeftArrowDegital.Visibility = Visibility.Visible
-                    If Made_Left_Brush >= -CInt(ProductMiddle) Then RightArrowDegital.Visibility = Visibility.Hidden
+                    If Made_Left_Brush >= -ProductMiddle Then RightArrowDegital.Visibility = Visibility.Hidden
                     Brush_Side = ProductMiddle
                 End If
                 ' Reset to opposite bounds so the loop rebuilds both extremes. They are taken from

@@ -179,13 +179,13 @@ Partial Public Class MainWindow
                     Else
                         ' This layout stacks one canvas per row at EndOfTotal − counter ×
                         ' SpaceBetweenPreview.
-                        item.Margin = New Thickness(0, (CDec(EndOfTotal)) - (counter * CDec(SpaceBetweenPreview)), 0, 0)
-                        If ((CDec(EndOfTotal)) - (counter * CDec(SpaceBetweenPreview))) < CanvasTotalTopPointer Then
-                            CanvasTotalTopPointer = CInt((CDec(EndOfTotal)) - (counter * CDec(SpaceBetweenPreview)))
+                        item.Margin = New Thickness(0, EndOfTotal - (counter * SpaceBetweenPreview), 0, 0)
+                        If (EndOfTotal - (counter * SpaceBetweenPreview)) < CanvasTotalTopPointer Then
+                            CanvasTotalTopPointer = CInt(EndOfTotal - (counter * SpaceBetweenPreview))
                         End If
 
-                        If ((CDec(EndOfTotal)) - (counter * CDec(SpaceBetweenPreview))) > Total_Price Then
-                            Total_Price = CInt((CDec(EndOfTotal)) - (counter * CDec(SpaceBetweenPreview)))
+                        If (EndOfTotal - (counter * SpaceBetweenPreview)) > Total_Price Then
+                            Total_Price = CInt(EndOfTotal - (counter * SpaceBetweenPreview))
                         End If
 
                     End If
@@ -202,7 +202,7 @@ Partial Public Class MainWindow
                 Dim xTemp() = theFoodCart.ToArray()
                 Dim p = theSecuritySettings.TaxPercent
                 Current_Price = KioskModule.BasketTotal(xTemp, p, 0UL, 0UL, 0UL, 0, 0, 0, 0L)
-                ShowTotalPrice(CDec(Current_Price))
+                ShowTotalPrice(Current_Price)
             End If
             ' This is set even when no basket entry matched the tag.
             Select_Item.Numbered = itemid
