@@ -211,8 +211,7 @@ Partial Module Reports
                 LogError(ex, True)
             End Try
             ' The result is Nothing when the order has no items.
-            Dim dt = If(CurrentOrder.Items Is Nothing, Nothing, ItemsToTable(CurrentOrder.Items.ToArray, True))
-            Return dt
+            Return If(CurrentOrder.Items Is Nothing, Nothing, ItemsToTable(CurrentOrder.Items.ToArray, True))
         Catch ex As Exception
             ex.Source = "Reports-Module PrintBarcode-Function"
             LogError(ex, True)
