@@ -184,8 +184,7 @@ Partial Public Class MenuAccounting
             ' null or zero. Such rows raise a warning but stay in the result.
             If (DocumentsDataViewReports.Rows(intDocumentRow)("DebitAmount") Is DBNull.Value OrElse DocumentsDataViewReports.Rows(intDocumentRow)("DebitAmount") = 0) AndAlso (DocumentsDataViewReports.Rows(intDocumentRow)("CreditAmount") Is DBNull.Value OrElse DocumentsDataViewReports.Rows(intDocumentRow)("CreditAmount") = 0) AndAlso (DocumentsDataViewReports.Rows(intDocumentRow)("DetailAccountID") Is DBNull.Value OrElse DocumentsDataViewReports.Rows(intDocumentRow)("DetailAccountID") = 0) AndAlso (If(DocumentsDataViewReports.Rows(intDocumentRow)("DetailAccountID1") IsNot DBNull.Value, DocumentsDataViewReports.Rows(intDocumentRow)("DetailAccountID1") = 0, True)) Then
                 MsgBox(strMessage, vbOKOnly)
-                Dim exX = New Exception(strMessage)
-                ShowErrorMessage(exX, True)
+                ShowErrorMessage(New Exception(strMessage), True)
             End If
         Next
         Dim BalAmountInt As Long

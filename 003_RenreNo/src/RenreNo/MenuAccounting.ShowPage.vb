@@ -130,8 +130,7 @@ Partial Public Class MenuAccounting
                 CBRecorder.SelectedValue = DBNull.Value
             End If
             Dim xSearch As Predicate(Of AccountChargeItem) = Function(sItem As AccountChargeItem) As Boolean
-                                                                 Dim Success As Boolean = If(sItem.InterKindID = PaySalaryInteracKind, True, If(sItem.InterKindID = PaySalaryDetailInteracKind, True, If(sItem.InterKindID = PaySalaryMarketingInteracKind, True, If(sItem.InterKindID = PaySalarySellingInteracKind, True, If(sItem.InterKindID = PaySalaryDetailMarketingInteracKind, True, If(sItem.InterKindID = PaySalaryDetailSellingInteracKind, True, If(sItem.InterKindID = PrizeInteracKind, True, If(sItem.InterKindID = PaySalaryDamageInteracKind, True, If(sItem.InterKindID = PaySalaryDetaildamageInteracKind, True, If(sItem.InterKindID = PaySalaryDetailPrizeInteracKind, True, If(sItem.InterKindID = PaySalaryDetailDamage_MarketingInteracKind, True, If(sItem.InterKindID = PaySalaryDetailPrize_MarketingInteracKind, True, False))))))))))))
-                                                                 Return Success
+                                                                 Return If(sItem.InterKindID = PaySalaryInteracKind, True, If(sItem.InterKindID = PaySalaryDetailInteracKind, True, If(sItem.InterKindID = PaySalaryMarketingInteracKind, True, If(sItem.InterKindID = PaySalarySellingInteracKind, True, If(sItem.InterKindID = PaySalaryDetailMarketingInteracKind, True, If(sItem.InterKindID = PaySalaryDetailSellingInteracKind, True, If(sItem.InterKindID = PrizeInteracKind, True, If(sItem.InterKindID = PaySalaryDamageInteracKind, True, If(sItem.InterKindID = PaySalaryDetaildamageInteracKind, True, If(sItem.InterKindID = PaySalaryDetailPrizeInteracKind, True, If(sItem.InterKindID = PaySalaryDetailDamage_MarketingInteracKind, True, If(sItem.InterKindID = PaySalaryDetailPrize_MarketingInteracKind, True, False))))))))))))
                                                              End Function
             FindedRows = StuffAccountChargeBank.ToList.FindAll(xSearch).ToArray
             IsClosedTreasury = False
@@ -322,8 +321,7 @@ Partial Public Class MenuAccounting
         CBIngredientType.SelectedValue = DBNull.Value
         '
         FindedRows = StuffAccountChargeBank.ToList.FindAll(Function(sItem As AccountChargeItem) As Boolean
-                                                               Dim Success As Boolean = If(sItem.InterKindID = PayInteracKind1, True, If(sItem.InterKindID = PayInteracKind2, True, If(sItem.InterKindID = PayInteracKind3, True, If(sItem.InterKindID = PayInteracKind4, True, If(sItem.InterKindID = PayInteracKind5, True, If(sItem.InterKindID = PayInteracKind6, True, False))))))
-                                                               Return Success
+                                                               Return If(sItem.InterKindID = PayInteracKind1, True, If(sItem.InterKindID = PayInteracKind2, True, If(sItem.InterKindID = PayInteracKind3, True, If(sItem.InterKindID = PayInteracKind4, True, If(sItem.InterKindID = PayInteracKind5, True, If(sItem.InterKindID = PayInteracKind6, True, False))))))
                                                            End Function).ToArray
         dtPers = New DataTable
         Dim dcAccountGroup1 As DataColumn = dtPers.Columns.Add(Col_Name.Name)

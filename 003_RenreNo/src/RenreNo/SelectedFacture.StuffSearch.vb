@@ -129,8 +129,7 @@ Partial Public Class SelectedFacture
                 ResetRadif(DGV_SelectedStuffs)
                 If FactoreTypeID = 2 Then
                     For i As Integer = 0 To DTPurchase.Rows.Count - 1
-                        Dim arg = New DataGridViewCellEventArgs(DGV_SelectedStuffs.Columns(StoreIDCol.Name).Index, i)
-                        FactorDtgr_CellValueChanged(DGV_SelectedStuffs, arg)
+                        FactorDtgr_CellValueChanged(DGV_SelectedStuffs, New DataGridViewCellEventArgs(DGV_SelectedStuffs.Columns(StoreIDCol.Name).Index, i))
                     Next
                 End If
                 CalFacture(0)
