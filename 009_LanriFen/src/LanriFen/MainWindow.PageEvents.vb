@@ -112,8 +112,7 @@ Partial Public Class MainWindow
     ''' </summary>
     Private Sub theGuestNumberPage_DenyDown() Handles theGuestNumberPage.DenyDown
         Try
-            Dim theImage = New Image() With {.Name = ChrW(21633)}
-            ShopEnd_Down(theImage, Nothing)
+            ShopEnd_Down(New Image() With {.Name = ChrW(21633)}, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24546)
             KioskModule.LogError(ex, False)
@@ -165,8 +164,7 @@ Partial Public Class MainWindow
     End Sub
     Private Sub theTableNumberPage_DenyDown() Handles theTableNumberPage.DenyDown
         Try
-            Dim theImage = New Image() With {.Name = ChrW(21633)}
-            ShopEnd_Down(theImage, Nothing)
+            ShopEnd_Down(New Image() With {.Name = ChrW(21633)}, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24646)
             KioskModule.LogError(ex, False)
@@ -183,8 +181,7 @@ Partial Public Class MainWindow
         Try
             ' The named image routes this close through the same exit handler the screen's own
             ' exit uses.
-            Dim theImage = New Image() With {.Name = ChrW(8700)}
-            ExiteIma_Down(theImage, Nothing)
+            ExiteIma_Down(New Image() With {.Name = ChrW(8700)}, Nothing)
         Catch ex As Exception
             ex.Source = ChrW(24701)
             KioskModule.LogError(ex, False)

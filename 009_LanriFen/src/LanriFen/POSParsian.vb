@@ -940,11 +940,9 @@ Public Class POSParsian
             Console.WriteLine(FullData)
             Request = FullData
             Dim encoding As Text.Encoding = Text.Encoding.GetEncoding("ISO-8859-1")
-            Dim bytes As Byte() = encoding.GetBytes(FullData.Length.ToString.PadLeft(4, "0") & FullData)
-            Return bytes
+            Return encoding.GetBytes(FullData.Length.ToString.PadLeft(4, "0") & FullData)
         Catch ex As Exception
-            Dim t As Byte() = Nothing
-            Return t
+            Return Nothing
         End Try
     End Function
 
