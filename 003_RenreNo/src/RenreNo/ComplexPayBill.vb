@@ -49,19 +49,19 @@ Public Class ComplexPayBill
         ' shows the earlier split.
         If CalraRel.User.Payment IsNot Nothing Then
             Dim pl As List(Of Payment) = CalraRel.User.Payment.ToList()
-            Dim posi As Integer = pl.FindIndex(Function(b) b.PayBillTypeID = 5)
+            Dim posi As Integer = pl.FindIndex(Function(b) b.PayBillTypeID = PayBillType.Credit)
             If posi > -1 Then PayCreditTxt.Text = CStr(CalraRel.User.Payment(posi).Amount / If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
             pl = CalraRel.User.Payment.ToList()
-            posi = pl.FindIndex(Function(b) b.PayBillTypeID = 2)
+            posi = pl.FindIndex(Function(b) b.PayBillTypeID = PayBillType.Card)
             If posi > -1 Then PayCardTxt.Text = CStr(CalraRel.User.Payment(posi).Amount / If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
             pl = CalraRel.User.Payment.ToList()
-            posi = pl.FindIndex(Function(b) b.PayBillTypeID = 1)
+            posi = pl.FindIndex(Function(b) b.PayBillTypeID = PayBillType.Cash)
             If posi > -1 Then PayCashTxt.Text = CStr(CalraRel.User.Payment(posi).Amount / If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
             pl = CalraRel.User.Payment.ToList()
-            posi = pl.FindIndex(Function(b) b.PayBillTypeID = 4)
+            posi = pl.FindIndex(Function(b) b.PayBillTypeID = PayBillType.Bon)
             If posi > -1 Then PayBonTxt.Text = CStr(CalraRel.User.Payment(posi).Amount / If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
             pl = CalraRel.User.Payment.ToList()
-            posi = pl.FindIndex(Function(b) b.PayBillTypeID = 3)
+            posi = pl.FindIndex(Function(b) b.PayBillTypeID = PayBillType.Internet)
             If posi > -1 Then PayInternetTxt.Text = CStr(CalraRel.User.Payment(posi).Amount / If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
             pl = CalraRel.User.Payment.ToList()
             posi = pl.FindIndex(Function(b) b.PayBillTypeID = 6)
@@ -113,7 +113,7 @@ Public Class ComplexPayBill
             PayCardErore = False
             If CourierCost > 0 Then
                 Dim D As New Payment
-                D.PayBillTypeID = 1
+                D.PayBillTypeID = PayBillType.Cash
                 ' CourierCost and AddedValueTax are used as stored amounts, without the Currency
                 ' factor that is applied to typed amounts.
                 D.Amount = CType(CourierCost, Long)
@@ -122,7 +122,7 @@ Public Class ComplexPayBill
             End If
             If CDbl(PayCashTxt.Text) > 0 Then
                 Dim cash As New Payment
-                cash.PayBillTypeID = 1
+                cash.PayBillTypeID = PayBillType.Cash
                 ' Amounts are typed in display units and stored multiplied by Currency, unless the
                 ' owner is CustomerCAT. Example: "12,500" with a Currency of 10 gives 125000. Load
                 ' divides by the same factor to show stored amounts.
@@ -182,7 +182,7 @@ Public Class ComplexPayBill
                     End If
                 Else
                     Dim card As New Payment
-                    card.PayBillTypeID = 2
+                    card.PayBillTypeID = PayBillType.Card
                     card.Amount = CLng(CDbl(PayCardTxt.Text.Replace(",", "")) * If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
                     If Me.Owner Is CustomerCAT Then
                         card.AccountID = POSAccountID(2)
@@ -208,7 +208,7 @@ Public Class ComplexPayBill
                     Exit Sub
                 End If
                 Dim bon As New Payment
-                bon.PayBillTypeID = 4
+                bon.PayBillTypeID = PayBillType.Bon
                 bon.Amount = CLng(CDbl(PayBonTxt.Text.Replace(",", "")) * If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
                 bon.RRN = RRN
                 _Payment.Add(bon)
@@ -253,7 +253,7 @@ Public Class ComplexPayBill
                         End If
 
                         Dim bon As New Payment
-                        bon.PayBillTypeID = 5
+                        bon.PayBillTypeID = PayBillType.Credit
                         bon.Amount = CLng(CDbl(PayCreditTxt.Text.Replace(",", "")) * If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
                         bon.RRN = RRN
                         _Payment.Add(bon)
@@ -265,7 +265,7 @@ Public Class ComplexPayBill
                     Dim card As New Payment
                     card.AccountID = POSAccountID(5)
                     card.RRN = POSRRN(5)
-                    card.PayBillTypeID = 5
+                    card.PayBillTypeID = PayBillType.Credit
                     card.Amount = CLng(CDbl(PayCreditTxt.Text.Replace(",", "")) * If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency)))
                     _Payment.Add(card)
 
@@ -275,7 +275,7 @@ Public Class ComplexPayBill
             If CDbl(PayInternetTxt.Text) > 0 Then
                 Dim RRN As String = ""
                 Dim bon As New Payment
-                bon.PayBillTypeID = 3
+                bon.PayBillTypeID = PayBillType.Internet
                 bon.Amount = CLng(CDbl(PayInternetTxt.Text.Replace(",", "")) * If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency))))
                 bon.RRN = RRN
                 _Payment.Add(bon)
@@ -402,7 +402,7 @@ Public Class ComplexPayBill
     Public Sub PayCard_Done(ByVal _RRN As String, _Val As Boolean, _Amount As Long)
         If _Val Then
             Dim B As New Payment
-            B.PayBillTypeID = 2
+            B.PayBillTypeID = PayBillType.Card
             B.Amount = _Amount
             B.RRN = _RRN
             _Payment.Add(B)

@@ -53,7 +53,7 @@ Partial Public Class SetPayBill
                         _payment_.Amount = CourierCost
                         _payment_.RRN = ""
                         _payment_.AccountID = 1
-                        _payment_.PayBillTypeID = 1
+                        _payment_.PayBillTypeID = PayBillType.Cash
                         _Payment.Add(_payment_)
                     End If
                     If AddedValueTax > 0 Then
@@ -63,7 +63,7 @@ Partial Public Class SetPayBill
                         _payment_.Amount = AddedValueTaxTxt.Text * CurrencyFactor
                         _payment_.RRN = ""
                         _payment_.AccountID = 2
-                        _payment_.PayBillTypeID = 1
+                        _payment_.PayBillTypeID = PayBillType.Cash
                         _Payment.Add(_payment_)
                     End If
 
@@ -72,7 +72,7 @@ Partial Public Class SetPayBill
                     Dim FinalTPayBone As Integer = (SellTable.Rows(0).Item("TPrice") - If(SellTable.Rows(0).Item("LastPay") Is DBNull.Value, 0, SellTable.Rows(0).Item("LastPay")) + _LastTPayBone)
                     'Get Sell Payment
                     _payment_ = New Payment
-                    _payment_.PayBillTypeID = 4
+                    _payment_.PayBillTypeID = PayBillType.Bon
                     _payment_.Amount = FinalTPayBone
                     _payment_.RRN = _RRN
                     _Payment.Add(_payment_)
@@ -81,7 +81,7 @@ Partial Public Class SetPayBill
                     ' unrecorded.
                     If SellPriceAmount.thePayType = 5 Then
                         _payment_ = New Payment
-                        _payment_.PayBillTypeID = 5
+                        _payment_.PayBillTypeID = PayBillType.Credit
 
                         _payment_.Amount = _TPayBone - FinalTPayBone
 
@@ -89,7 +89,7 @@ Partial Public Class SetPayBill
                         _Payment.Add(_payment_)
                     ElseIf SellPriceAmount.thePayType = 1 Then
                         _payment_ = New Payment
-                        _payment_.PayBillTypeID = 1
+                        _payment_.PayBillTypeID = PayBillType.Cash
                         _payment_.Amount = _TPayBone - FinalTPayBone
                         _payment_.RRN = _RRN
                         _Payment.Add(_payment_)
@@ -137,7 +137,7 @@ Partial Public Class SetPayBill
                         _payment_.Amount = CourierCost
                         _payment_.RRN = ""
                         _payment_.AccountID = 1
-                        _payment_.PayBillTypeID = 1
+                        _payment_.PayBillTypeID = PayBillType.Cash
                         _Payment.Add(_payment_)
                     End If
                     If AddedValueTax > 0 Then
@@ -147,11 +147,11 @@ Partial Public Class SetPayBill
                         ' branch it is left empty.
                         _payment_.RRN = _RRN
                         _payment_.AccountID = 2
-                        _payment_.PayBillTypeID = 1
+                        _payment_.PayBillTypeID = PayBillType.Cash
                         _Payment.Add(_payment_)
                     End If
                     _payment_ = New Payment
-                    _payment_.PayBillTypeID = 4
+                    _payment_.PayBillTypeID = PayBillType.Bon
                     ' The sale amount here comes from PayPriceTxt rather than from _TPayBone.
                     _payment_.Amount = PayPriceTxt.Text * CurrencyFactor
                     _payment_.RRN = _RRN

@@ -329,7 +329,7 @@ Partial Public Class SetPayBill
                 Dim index As Integer
                 ' When the sale already holds a payment of type 5, the existing payments are
                 ' reused as they are, and no courier, tax or amount entries are built here.
-                If BigMarket.TheSales.Payments IsNot Nothing AndAlso BigMarket.TheSales.Payments.ToList().FindIndex(Function(m) m.PayBillTypeID = 5) <> -1 Then
+                If BigMarket.TheSales.Payments IsNot Nothing AndAlso BigMarket.TheSales.Payments.ToList().FindIndex(Function(m) m.PayBillTypeID = PayBillType.Credit) <> -1 Then
                     _Payment = BigMarket.TheSales.Payments.ToList()
                 Else
                     Dim TempPayment As New Payment
@@ -368,7 +368,7 @@ Partial Public Class SetPayBill
 
                         ' Copies type 5 from the existing payment, so the new entry keeps that
                         ' type and takes no AccountID.
-                        index = BigMarket.TheSales.Payments.ToList().FindIndex(Function(m) m.PayBillTypeID = 5)
+                        index = BigMarket.TheSales.Payments.ToList().FindIndex(Function(m) m.PayBillTypeID = PayBillType.Credit)
                         TempPayment.PayBillTypeID = BigMarket.TheSales.Payments(index).PayBillTypeID
                     Else
                         If OnlyCourier Then

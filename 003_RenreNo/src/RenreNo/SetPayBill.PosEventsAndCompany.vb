@@ -68,7 +68,7 @@ Partial Public Class SetPayBill
                         Dim _PayBill As Payment
                         _PayBill = New Payment
                         _PayBill.AccountID = ValtetecSession.User.AccUserID
-                        _PayBill.PayBillTypeID = 2
+                        _PayBill.PayBillTypeID = PayBillType.Card
                         _PayBill.Amount = PosObj.Amount
 
                         _PayBill.RRN = PosObj.RRN
@@ -222,7 +222,7 @@ Partial Public Class SetPayBill
             Dim _PayBill As Payment
             _PayBill = New Payment
             _PayBill.AccountID = ValtetecSession.User.AccUserID
-            _PayBill.PayBillTypeID = 2
+            _PayBill.PayBillTypeID = PayBillType.Card
             _PayBill.Amount = POSResData.Amount
 
             _PayBill.RRN = POSResData.RRN
