@@ -210,7 +210,7 @@ Partial Public Class AddWage
                                              i + 1) * 100 + 1
             ' A block running past month 12 is clamped to day 29 of month 12, so several passes
             ' can land on that same month.
-            If MonthDate > EffectiveYear * 10000 + 1300 Then MonthDate = EffectiveYear * 10000 + 1229
+            If MonthDate > EffectiveYear * 10000 + 1300 Then MonthDate = EffectiveYear * 10000 + ExcSQLsrv.YearEndMonthDay
             If i = 0 Then
                 FirstMonth = MonthDate \ 100
             End If

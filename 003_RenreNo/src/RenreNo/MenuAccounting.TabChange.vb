@@ -50,7 +50,7 @@ Partial Public Class MenuAccounting
                     For i As Integer = 0 To 10
                         If YearMonth Mod 100 = 1 Then
                             If YearMonth \ 100 Mod 100 = 1 Then
-                                YearMonth = (YearMonth \ 10000 - 1) * 10000 + 1229
+                                YearMonth = (YearMonth \ 10000 - 1) * 10000 + ExcSQLsrv.YearEndMonthDay
                             Else
                                 Dim PrevMonth As Integer = (YearMonth \ 100 - 1) Mod 100
                                 YearMonth = (YearMonth \ 100 - 1) * 100 + If(PrevMonth > 6, 30, 31)
@@ -132,7 +132,7 @@ Partial Public Class MenuAccounting
                         For i As Integer = 0 To 10
                             If DG Mod 100 = 1 Then
                                 If DG \ 100 Mod 100 = 1 Then
-                                    DG = (DG \ 10000 - 1) * 10000 + 1229
+                                    DG = (DG \ 10000 - 1) * 10000 + ExcSQLsrv.YearEndMonthDay
                                 Else
                                     Dim PrevMonth As Integer = (DG \ 100 - 1) Mod 100
                                     DG = (DG \ 100 - 1) * 100 + If(PrevMonth > 6, 30, 31)
