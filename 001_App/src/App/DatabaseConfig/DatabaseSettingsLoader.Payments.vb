@@ -204,7 +204,7 @@ retry:
                 command.Parameters.Add(ResourceStrings.ReadString(2551), SqlDbType.Int)
                 command.Parameters(ResourceStrings.ReadString(2551)).Value = IIf(operatorId = 0, DBNull.Value, operatorId)
 
-                command.Parameters.Add(ResourceStrings.ReadString(2578), SqlDbType.Int)
+                command.Parameters.Add(ResourceStrings.ReadString(2578), SqlDbType.BigInt)
                 command.Parameters(ResourceStrings.ReadString(2578)).Value = IIf(orderId = 0, DBNull.Value, orderId)
 
                 command.Parameters.Add(ResourceStrings.ReadString(2607), SqlDbType.NVarChar)
