@@ -38,7 +38,7 @@ Partial Module DatabaseSettingsLoader
                     ' the only one here that sets ErrorTitle.
                     ErrorTitle = ResourceStrings.ReadString(1)
                     ErrorMessage = ResourceStrings.ReadString(1886)
-                    DialogStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    DialogStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return False
                 End Try
 
