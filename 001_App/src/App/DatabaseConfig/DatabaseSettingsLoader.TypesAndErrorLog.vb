@@ -444,11 +444,11 @@ Partial Module DatabaseSettingsLoader
     Sub LogException(ByVal sourceException As Exception)
         Dim lineNumber As Integer
         If sourceException.Message.Contains("Ошибка обмена с неуправляемым отделением") Then
-            DialogStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+            DialogStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
             ErrorMessage = SharedHelpers.LabelOption.Primary.ToString
         ElseIf sourceException.Message.Contains("Ошибка связи с внешним источником из-за отсутствия установленного для него подключения") Or _
                 sourceException.Message.Contains("Удаленный сервер не отвечает из-за сбоя настройки сервера NAT") Then
-            DialogStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+            DialogStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
             ErrorMessage = SharedHelpers.LabelOption.Secondary.ToString
         Else
             DialogStyle = MsgBoxStyle.Exclamation
@@ -476,9 +476,13 @@ Partial Module DatabaseSettingsLoader
             Dim mFile As String = My.Application.Info.DirectoryPath + "\error.txt"
 
             ' Once the log passes 10,000,000 bytes it is renamed with the version as a suffix, so
-            ' writing starts a new file. Any failure here, including the rename, goes to the catch
-            ' below and the entry is not written.
-            If File.Exists(mFile) AndAlso File.ReadAllBytes(mFile).Length > 10000000 Then Rename(mFile, mFile + "_" + MajorVersion.ToString() + "_" + MinorVersion.ToString() + ".szz")
+            ' writing starts a new file. An earlier rotated file with the same name is replaced.
+            ' Any failure here, including the rename, goes to the catch below and the entry is not written.
+            Dim rotatedFile As String = mFile + "_" + MajorVersion.ToString() + "_" + MinorVersion.ToString() + ".szz"
+            If File.Exists(mFile) AndAlso File.ReadAllBytes(mFile).Length > 10000000 Then
+                If File.Exists(rotatedFile) Then File.Delete(rotatedFile)
+                Rename(mFile, rotatedFile)
+            End If
 
             ' Append creates the file when it is missing. StreamWriter writes the UTF-8 byte-order
             ' mark only at position 0, so it appears once, at the start of a new file.
