@@ -22,7 +22,7 @@ Public Module BarcodeGenerator
 
     Private Function EncodeText(ByVal text As String)
 
-        Dim pattern As String = CType(0, String)
+        Dim pattern As String = ""
         ' charValue is not reset for each character. A character that matches no case keeps the
         ' value from the one before it.
         Dim charValue As Integer = 0
@@ -122,7 +122,7 @@ Public Module BarcodeGenerator
                 Case ChrW(58)
                     pattern += StringPool.ReadString(647)
                     charValue = 26
-                Case ChrW(160)
+                Case ChrW(59)
                     pattern += StringPool.ReadString(670)
                     charValue = 27
                 Case ChrW(60)
@@ -134,6 +134,9 @@ Public Module BarcodeGenerator
                 Case ChrW(62)
                     pattern += StringPool.ReadString(739)
                     charValue = 30
+                Case ChrW(63)
+                    pattern += StringPool.ReadString(2413)
+                    charValue = 31
                 Case ChrW(64)
                     pattern += StringPool.ReadString(762)
                     charValue = 32
@@ -587,14 +590,18 @@ Public Module BarcodeGenerator
         y1 = y1 + CInt(barHeight)
         For Each bit As String In pattern
             x1 = x1 + barWidth
+            Dim xc As Single = x1 - barWidth / 2.0F
             ' Every pattern character must convert with CDbl, or this throws InvalidCastException.
             ' Only "1" draws black, and any other digit draws white.
             If CDbl(bit) = 1 Then
-                g.DrawLine(penBlack, x1, 1, x1, y1)
+                g.DrawLine(penBlack, xc, 1, xc, y1)
             Else
-                g.DrawLine(penWhite, x1, 1, x1, y1)
+                g.DrawLine(penWhite, xc, 1, xc, y1)
             End If
         Next
+        g.Dispose()
+        penBlack.Dispose()
+        penWhite.Dispose()
         Return bmp
 
     End Function
@@ -636,6 +643,9 @@ Public Module BarcodeGenerator
         ' Source and destination rectangles are both 300x60, so the copy drops the top 40 rows
         ' without scaling.
         croppedGraphics.DrawImage(fullImage, New Rectangle(0, 0, 300, 60), New Rectangle(0, 40, 300, 60), GraphicsUnit.Pixel)
+        croppedGraphics.Dispose()
+        fullGraphics.Dispose()
+        fullImage.Dispose()
 
         Return croppedImage
 
@@ -686,6 +696,9 @@ Public Module BarcodeGenerator
         ' The source rectangle starts at y = height, so the top half of the canvas is discarded.
         ' The source and destination are the same size, so no scaling happens.
         croppedGraphics.DrawImage(fullImage, New Rectangle(0, 0, width, height), New Rectangle(0, height, width, height), GraphicsUnit.Pixel)
+        croppedGraphics.Dispose()
+        fullGraphics.Dispose()
+        fullImage.Dispose()
 
         Return croppedImage
 
@@ -718,6 +731,9 @@ Public Module BarcodeGenerator
         Dim croppedGraphics As Graphics = Graphics.FromImage(croppedImage)
 
         croppedGraphics.DrawImage(fullImage, New Rectangle(0, 0, fullImage.Width, height), New Rectangle(0, height, fullImage.Width, height), GraphicsUnit.Pixel)
+        croppedGraphics.Dispose()
+        fullImage.Dispose()
+        stream.Dispose()
 
         Return croppedImage
 
@@ -775,7 +791,7 @@ Public Module BarcodeGenerator
     Public Sub LogException(ByVal ex As Exception, Optional ByVal showMessage As Boolean = False)
 
         Dim messageOnly As Boolean = False
-        Dim message As String
+        Dim message As String = ex.Message
 
         Dim trace As New System.Diagnostics.StackTrace(ex, True)
 
