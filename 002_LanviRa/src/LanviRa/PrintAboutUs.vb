@@ -28,8 +28,9 @@ Public Class PrintAboutUs
     End Structure
 
     Public Shared Sub Print_AboutUs()
+        Dim MyPrintPrev As PrintPreviewDialog = Nothing
         Try
-            Dim MyPrintPrev As New PrintPreviewDialog
+            MyPrintPrev = New PrintPreviewDialog
             MyPrintPrev.Document = PrintDoc
 
             Dim myMargins As Printing.Margins = New Printing.Margins
@@ -79,6 +80,7 @@ Public Class PrintAboutUs
         Catch ex As Exception
             BarcodeGenerator.LogException(ex, True)
         Finally
+            If MyPrintPrev IsNot Nothing Then MyPrintPrev.Dispose()
         End Try
     End Sub
 
@@ -239,6 +241,9 @@ Public Class PrintAboutUs
 
         Catch ex As Exception : BarcodeGenerator.LogException(ex, True)
         Finally
+            For Each PrintedRow As PrintTex In MyPrintTex
+                If PrintedRow.Font IsNot Nothing Then PrintedRow.Font.Dispose()
+            Next
 
         End Try
     End Sub
