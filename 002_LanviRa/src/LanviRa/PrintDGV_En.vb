@@ -132,20 +132,20 @@ Partial Public Class PrintDGV_En
             ListPrint.Clear()
             tryIndex = 0
             tryName = 0
-            Dim PrintPreviewDialog As New PrintPreviewDialog
+            Using PrintPreviewDialog As New PrintPreviewDialog
             PrintPreviewDialog.Document = PrintDoc ' Set the document
             PrintDoc.DefaultPageSettings.Margins = margins
             PrintDoc.PrinterSettings.PrinterName = PrinterName
             ' A printer that reports no paper sizes gets an error message and no print job.
             If PrintDoc.PrinterSettings.PaperSizes.Count = 0 Then
-                MsgBox("فقط با پرینتر نصب شده اقدام به پرینت نمائید", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "پرینتر")
+                MsgBox("فقط با پرینتر نصب شده اقدام به پرینت نمائید", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "پرینتر")
                 Exit Sub
             End If
             ' Removing the handler before adding it keeps exactly one PrintPage subscription,
             ' however many times this method is called on the shared document.
             RemoveHandler PrintDoc.PrintPage, AddressOf PrintDoc_PrintPage
             AddHandler PrintDoc.PrintPage, AddressOf PrintDoc_PrintPage
-            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(1)
+            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(Math.Min(1, PrintDoc.PrinterSettings.PaperSizes.Count - 1))
             ' Only the first paper size whose name matches is taken. If none matches, the default
             ' chosen above stays.
             For size1 = 0 To PrintDoc.PrinterSettings.PaperSizes.Count - 1
@@ -168,6 +168,7 @@ Partial Public Class PrintDGV_En
                 ' Fast mode prints to the printer without a preview.
                 PrintDoc.Print()
             End If
+            End Using
         Catch ex As Exception
             BarcodeGenerator.LogException(ex, False)
         Finally
@@ -183,10 +184,12 @@ Partial Public Class PrintDGV_En
         Try
             ' A missing file leaves the logo from any earlier job in place.
             If File.Exists(System.AppDomain.CurrentDomain.BaseDirectory & "Logo.png") Then
+                If LogoImage IsNot Nothing Then LogoImage.Dispose()
                 LogoImage = Image.FromFile(System.AppDomain.CurrentDomain.BaseDirectory & "Logo.png")
             End If
 
             If File.Exists(System.AppDomain.CurrentDomain.BaseDirectory & "Print.png") Then
+                If LogoImagePrint IsNot Nothing Then LogoImagePrint.Dispose()
                 LogoImagePrint = Image.FromFile(System.AppDomain.CurrentDomain.BaseDirectory & "Print.png")
             End If
 
