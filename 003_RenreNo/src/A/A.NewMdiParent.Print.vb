@@ -216,7 +216,7 @@ Partial Module NewMdiParent
 
                 If Not DtvRow(gLanguage.TextByid(148891)) Is DBNull.Value Then TotalCount = CType(DtvRow(gLanguage.TextByid(148891)), Boolean)
                 If Not DtvRow(gLanguage.TextByid(148855)) Is DBNull.Value Then ReturnCount = CType(DtvRow(gLanguage.TextByid(148855)), Boolean)
-                If DtvRow.ItemArray.Contains(gLanguage.TextByid(852068)) AndAlso Not DtvRow(gLanguage.TextByid(852068)) Is DBNull.Value Then BonusCardNumber = CType(DtvRow(gLanguage.TextByid(852068)), Integer)
+                If DtvRow.Table.Columns.Contains(gLanguage.TextByid(852068)) AndAlso Not DtvRow(gLanguage.TextByid(852068)) Is DBNull.Value Then BonusCardNumber = CType(DtvRow(gLanguage.TextByid(852068)), Integer)
 
                 ' Priority is TotalCount, then a bonus card, then ReturnCount, then the default
                 ' state. Each state has its own colour, and the Tag chooses which text source is
