@@ -26,7 +26,7 @@ Partial Module DatabaseAccess
                     ActivationClass.IsConnected = False
                     DB_ERROR_MESSAGE = "Ndodhi nje gabim gjate lidhjes me te dhenat"
                     DB_ERROR_CAPTION = "Gabim"
-                    DB_ERROR_BUTTONS = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or vbMsgBoxRtlReading
+                    DB_ERROR_BUTTONS = MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical
                     Return False
                 End Try
                 ' Set only after the connection opened, so it reflects this call's connection
@@ -37,7 +37,7 @@ Partial Module DatabaseAccess
                 dbCommand.Parameters.Item("@IsService").Value = blnIsService
                 ' The photo's SQL type is fixed here rather than inferred from the byte array.
                 Dim PhotoBytesParam = dbCommand.Parameters.Add("@ServicePhoto", SqlDbType.VarBinary)
-                dbCommand.Parameters.Item("@ServicePhoto").Value = bytServicePhoto
+                dbCommand.Parameters.Item("@ServicePhoto").Value = If(bytServicePhoto IsNot Nothing, CObj(bytServicePhoto), DBNull.Value)
                 ' Nothing for a text field is stored as an empty string, not NULL.
                 dbCommand.Parameters.AddWithValue("@Code", If(strCode, ""))
                 dbCommand.Parameters.AddWithValue("@Description_A", If(strDescription_Albanian, ""))
