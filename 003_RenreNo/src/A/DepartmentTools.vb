@@ -49,6 +49,17 @@ Partial Module DepartmentTools
         ThisPage.IsAmount = False
         ThisPage.IsNumber = False
         ThisPage.IsPrintSeparately = False
+        ThisPage.IsProvince = False
+        ThisPage.IsMelliCodePrintSeparately = False
+        ThisPage.IsFatherNamePrintSeparately = False
+        ThisPage.IsFullNamePrintSeparately = False
+        ThisPage.IsAgePrintSeparately = False
+        ThisPage.IsMobilePrintSeparately = False
+        ThisPage.IsImmitationPrintSeparately = False
+        ThisPage.IsAmountPrintSeparately = False
+        ThisPage.IsNumberPrintSeparately = False
+        ThisPage.IsPrintSeparatelyPrintSeparately = False
+        ThisPage.IsProvincePrintSeparately = False
 
         If Json Is Nothing OrElse Json.Length < 10 Then Return False
 
