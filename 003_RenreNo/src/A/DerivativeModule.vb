@@ -52,20 +52,24 @@ Partial Module DerivativeModule
                 If img Is Nothing Then
                     myCommand.Parameters.Item(My.Resources.torn_image).Value = DBNull.Value
                 Else
-                    Dim bmp As New Bitmap(img, img.Width, img.Height)
-                    Dim stream_ As New IO.MemoryStream
-                    bmp.Save(stream_, Drawing.Imaging.ImageFormat.Png)
-                    myCommand.Parameters.Item(My.Resources.torn_image).Value = stream_.ToArray
+                    Using bmp As New Bitmap(img, img.Width, img.Height)
+                        Using stream_ As New IO.MemoryStream
+                            bmp.Save(stream_, Drawing.Imaging.ImageFormat.Png)
+                            myCommand.Parameters.Item(My.Resources.torn_image).Value = stream_.ToArray
+                        End Using
+                    End Using
                 End If
 
                 Dim torn_image_right_param As SqlParameter = myCommand.Parameters.Add(My.Resources.torn_image_right, SqlDbType.VarBinary)
                 If img_right Is Nothing Then
                     myCommand.Parameters.Item(My.Resources.torn_image_right).Value = DBNull.Value
                 Else
-                    Dim bmp As New Bitmap(img_right, img_right.Width, img_right.Height)
-                    Dim stream_ As New IO.MemoryStream
-                    bmp.Save(stream_, Drawing.Imaging.ImageFormat.Png)
-                    myCommand.Parameters.Item(My.Resources.torn_image_right).Value = stream_.ToArray
+                    Using bmp As New Bitmap(img_right, img_right.Width, img_right.Height)
+                        Using stream_ As New IO.MemoryStream
+                            bmp.Save(stream_, Drawing.Imaging.ImageFormat.Png)
+                            myCommand.Parameters.Item(My.Resources.torn_image_right).Value = stream_.ToArray
+                        End Using
+                    End Using
                 End If
 
                 Dim parent_id_param As SqlParameter = myCommand.Parameters.Add(My.Resources.parent_id, SqlDbType.NVarChar)
@@ -192,10 +196,10 @@ Partial Module DerivativeModule
                 myCommand.Parameters.Item(My.Resources.buy_barcode).Value = IIf(buyBarcode Is Nothing, DBNull.Value, buyBarcode)
 
                 Dim buyQty_param As SqlParameter = myCommand.Parameters.Add(My.Resources.buy_qty, SqlDbType.VarBinary)
-                myCommand.Parameters.Item(My.Resources.buy_qty).Value = IIf(buyBarcode Is Nothing, DBNull.Value, buyQty)
+                myCommand.Parameters.Item(My.Resources.buy_qty).Value = IIf(buyBarcode Is Nothing OrElse buyQty Is Nothing, DBNull.Value, buyQty)
 
                 Dim buyFromDate_param As SqlParameter = myCommand.Parameters.Add(My.Resources.buy_from_date, SqlDbType.VarBinary)
-                myCommand.Parameters.Item(My.Resources.buy_from_date).Value = IIf(buyBarcode Is Nothing, DBNull.Value, buyFromDate)
+                myCommand.Parameters.Item(My.Resources.buy_from_date).Value = IIf(buyBarcode Is Nothing OrElse buyFromDate Is Nothing, DBNull.Value, buyFromDate)
 
                 myCommand.Parameters.Add(My.Resources.buy_to_date, SqlDbType.VarBinary)
                 myCommand.Parameters.Item(My.Resources.buy_to_date).Value = IIf(buyToDate Is Nothing, DBNull.Value, buyToDate)
