@@ -64,10 +64,10 @@ Partial Module Functions
 
             For ay As Integer = 0 To products_costs_str.Length - 1
                 ' The For bound was fixed at the start, but Substring shortens the string, so the
-                ' index can pass its end.
-                If Not (ay < products_costs_str.Length) Then Exit For
-                If products_costs_str(ay) = StringStore.Get(3485) Then
-                    products_costs_str = products_costs_str.Substring(ay + 1)
+                ' first character is checked each pass until the string is empty.
+                If products_costs_str.Length = 0 Then Exit For
+                If products_costs_str(0) = StringStore.Get(3485) Then
+                    products_costs_str = products_costs_str.Substring(1)
                 Else
                     Exit For
                 End If
@@ -122,9 +122,8 @@ Partial Module Functions
                 Dim item_index As Integer
 
                 ' The last digit of a code marks a service when it is 0, and the rest is the
-                ' service ID. If the column exists but holds DBNull, every code takes this branch
-                ' whatever its last digit.
-                If (theRow.Table.Columns.Contains(StringStore.Get(51832)) AndAlso ((theRow(StringStore.Get(51832)) IsNot DBNull.Value AndAlso theRow(StringStore.Get(51832)) >= Globals.Settings.CodedIDsStart AndAlso products_codes_arr(i) Mod 10 = 0) OrElse theRow(StringStore.Get(51832)) Is DBNull.Value)) OrElse
+                ' service ID. If the column exists but holds DBNull, the last digit also decides.
+                If (theRow.Table.Columns.Contains(StringStore.Get(51832)) AndAlso ((theRow(StringStore.Get(51832)) IsNot DBNull.Value AndAlso theRow(StringStore.Get(51832)) >= Globals.Settings.CodedIDsStart AndAlso products_codes_arr(i) Mod 10 = 0) OrElse (theRow(StringStore.Get(51832)) Is DBNull.Value AndAlso products_codes_arr(i) Mod 10 = 0))) OrElse
                    (Not theRow.Table.Columns.Contains(StringStore.Get(51832)) AndAlso products_codes_arr(i) Mod 10 = 0) OrElse
                    (theRow.Table.Columns.Contains(StringStore.Get(48746)) AndAlso products_codes_arr(i) Mod 10 = 0) Then
 
