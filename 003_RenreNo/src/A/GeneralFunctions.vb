@@ -53,10 +53,10 @@ Partial Module GeneralFunctions
                     If RestaurantBrandLogo IsNot Nothing Then
                         ' The image is redrawn into a new Bitmap at its own size and saved as PNG,
                         ' so the stored bytes are PNG whatever the source format.
-                        Dim myBitmapR As New Bitmap(RestaurantBrandLogo, RestaurantBrandLogo.Width, RestaurantBrandLogo.Height)
-                        Dim ms As New MemoryStream()
-                        myBitmapR.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
-                        SqlComm.Parameters("@Param1").Value = ms.ToArray
+                        Using myBitmapR As New Bitmap(RestaurantBrandLogo, RestaurantBrandLogo.Width, RestaurantBrandLogo.Height), ms As New MemoryStream()
+                            myBitmapR.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
+                            SqlComm.Parameters("@Param1").Value = ms.ToArray
+                        End Using
                     Else
                         SqlComm.Parameters("@Param1").Value = DBNull.Value
                     End If
@@ -67,7 +67,7 @@ Partial Module GeneralFunctions
                     .Add("@Param3", SqlDbType.Int)
                     SqlComm.Parameters("@Param3").Value = ServiceChargeMode
                     .Add("@Param4", SqlDbType.Int)
-                    SqlComm.Parameters("@Param4").Value = ServiceChargeMode
+                    SqlComm.Parameters("@Param4").Value = CalculationDiscount
                     Dim RestaurantNameP As SqlParameter = .Add("@Param5", SqlDbType.NVarChar)
                     SqlComm.Parameters("@Param5").Value = RestaurantName
                     Dim PhoneP As SqlParameter = .Add("@Param6", SqlDbType.VarChar)
@@ -187,11 +187,11 @@ Partial Module GeneralFunctions
                     .Clear()
                     .Add("@Param1", SqlDbType.VarBinary)
                     If RestaurantBrandLogo IsNot Nothing Then
-                        Dim myBitmapR As New Bitmap(RestaurantBrandLogo, RestaurantBrandLogo.Width, RestaurantBrandLogo.Height)
-                        Dim ms As New MemoryStream()
-                        ' JPEG keeps no transparency from the logo.
-                        myBitmapR.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
-                        SqlComm.Parameters("@Param1").Value = ms.ToArray
+                        Using myBitmapR As New Bitmap(RestaurantBrandLogo, RestaurantBrandLogo.Width, RestaurantBrandLogo.Height), ms As New MemoryStream()
+                            ' JPEG keeps no transparency from the logo.
+                            myBitmapR.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+                            SqlComm.Parameters("@Param1").Value = ms.ToArray
+                        End Using
                     Else
                         SqlComm.Parameters("@Param1").Value = DBNull.Value
                     End If
