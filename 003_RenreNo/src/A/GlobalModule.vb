@@ -174,8 +174,8 @@ Partial Module GlobalModule
         Try
 
             If FileIO.FileSystem.FileExists(sourcePath) Then
-                Dim [read] As New FileStream(sourcePath, FileMode.Open)
-                Dim [write] As New FileStream(targetPath, FileMode.Create)
+                Using [read] As New FileStream(sourcePath, FileMode.Open)
+                Using [write] As New FileStream(targetPath, FileMode.Create)
                 ' Upper bound is Length+1, so the buffer holds Length+2 bytes; a 10-byte source
                 ' gives a 12-byte file.
                 Dim buffer As Byte() = New Byte((CInt(read.Length + 1L) + 1) - 1) {}
@@ -188,6 +188,8 @@ Partial Module GlobalModule
                 [write].Write(buffer, 0, buffer.Length)
                 [write].Flush()
                 [write].Close()
+                End Using
+                End Using
             End If
         Catch ex As Exception
             ex.Source = StringResource.GetText(850381)
@@ -199,8 +201,8 @@ Partial Module GlobalModule
         Try
 
             If FileIO.FileSystem.FileExists(encodedPath) Then
-                Dim [read] As New FileStream(encodedPath, FileMode.Open)
-                Dim [write] As New FileStream(targetPath, FileMode.Create)
+                Using [read] As New FileStream(encodedPath, FileMode.Open)
+                Using [write] As New FileStream(targetPath, FileMode.Create)
                 ' Upper bound is Length-1, so the buffer is exactly the file size.
                 Dim buffer As Byte() = New Byte((CInt(read.Length - 1L) + 1) - 1) {}
                 Dim bytesRead As Integer = read.Read(buffer, 0, CInt(read.Length))
@@ -211,6 +213,8 @@ Partial Module GlobalModule
                 [write].Write(buffer, 1, buffer.Length - 2)
                 [write].Flush()
                 [write].Close()
+                End Using
+                End Using
             End If
         Catch ex As Exception
             ex.Source = StringResource.GetText(850422)
