@@ -93,7 +93,7 @@ Partial Module Globals
                     ActivationClass.IsConnected = False
                     MessageTitle = ""
                     MessageText = ""
-                    MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' Reached only after the connection opened.
