@@ -48,6 +48,7 @@ Namespace A
             ' contents stay in place.
             If dt Is Nothing OrElse dt.Rows.Count = 0 Then
                 Options.EnableMeatPowerPoints = False
+                If Not (Options.EnableCustomerPicture Or Options.EnableCustomerBarcode Or Options.EnableTableItems Or Options.EnableMeatPowerPoints) Then Options.EnableOptionsPanel = False
             Else
                 Options.EnableMeatPowerPoints = True
                 If Not (Options.EnableCustomerPicture Or Options.EnableCustomerBarcode Or Options.EnableTableItems Or Options.EnableMeatPowerPoints) Then Options.EnableOptionsPanel = False
@@ -83,8 +84,10 @@ Namespace A
 
             Dim dt = CType(GetData(StringTable.GetText(543125), True, checkRow, cvFromFiredIsFlippedPlaceFrom, 30, False, True), DataTable)
 
+            If dt Is Nothing Then Exit Sub
+
             ' Zero rows gives an upper bound of -1, which makes an empty array. Unlike the other
-            ' loaders, Groups is replaced even when nothing comes back.
+            ' loaders, Groups is replaced even when no rows come back.
             ReDim Groups(dt.Rows.Count - 1)
 
             Dim r As Integer = 0
@@ -127,9 +130,9 @@ Namespace A
                         ActivationClass.IsConnected = False
                         msgTitle = StringTable.GetText(3478)
                         msg = StringTable.GetText(776151)
-                        ' These style values are separate bits, so + acts as Or: 16 + 32 + 1048576
-                        ' = 1048624.
-                        _MsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                        ' These style values are separate bits, so + acts as Or: 16 + 1048576
+                        ' = 1048592.
+                        _MsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                         Return False
                     End Try
                     ActivationClass.IsConnected = True
@@ -189,10 +192,12 @@ Namespace A
 
                 If File.Exists(filePath) Then
                     ' Past 10,000,000 bytes the file is renamed with the terminal and salesman
-                    ' numbers, and a fresh file is started. If a file with that name already
-                    ' exists, Rename throws, the catch below takes over, and this entry is lost.
+                    ' numbers, and a fresh file is started. An older file with that name is
+                    ' replaced.
                     If System.IO.File.ReadAllBytes(filePath).Length > 10000000 Then
-                        Rename(filePath, filePath & StringTable.GetText(215881) & TerminalNumber & StringTable.GetText(215881) & SalesmanNumber & StringTable.GetText(826149))
+                        Dim rotatedPath As String = filePath & StringTable.GetText(215881) & TerminalNumber & StringTable.GetText(215881) & SalesmanNumber & StringTable.GetText(826149)
+                        If File.Exists(rotatedPath) Then File.Delete(rotatedPath)
+                        Rename(filePath, rotatedPath)
                     End If
                 End If
 
@@ -261,7 +266,9 @@ Namespace A
 
                 If File.Exists(filePath) Then
                     If System.IO.File.ReadAllBytes(filePath).Length > 10000000 Then
-                        Rename(filePath, filePath & StringTable.GetText(215881) & TerminalNumber & StringTable.GetText(215881) & SalesmanNumber & StringTable.GetText(826149))
+                        Dim rotatedPath As String = filePath & StringTable.GetText(215881) & TerminalNumber & StringTable.GetText(215881) & SalesmanNumber & StringTable.GetText(826149)
+                        If File.Exists(rotatedPath) Then File.Delete(rotatedPath)
+                        Rename(filePath, rotatedPath)
                     End If
                 End If
                 ' Append creates the file when it is missing, so a file that was just rotated
