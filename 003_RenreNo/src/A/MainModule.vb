@@ -251,7 +251,7 @@ Partial Module MainModule
                 ' Any ";Password='" inside UserPassword is removed before the value is wrapped in
                 ' quotes. For example, ";Password='abc" becomes Password='abc'.
                 ConnectionString = "Provider=Microsoft.jet.OLEDB.4.0" & ";" & "Data Source=" + DataPath & ";Password='" & UserPassword.Replace(";Password='", "") & "'" & ";Jet OLEDB:Database Password=" + DatabasePassword + ";Jet OLEDB:System Database=" + SystemDatabasePath + ";User ID=" + DatabaseUserId + ";Jet OLEDB:Compact Without Replica Repair=False"
-                If ConnectionString = "" Then
+                If String.IsNullOrEmpty(DataPath) OrElse String.IsNullOrEmpty(DatabaseUserId) Then
                     MessageTitle = "خطا"
                     MessageText = "خطا در خواندن اطلاعات بانک دیتای فاکتور"
                     MessageStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
@@ -272,7 +272,9 @@ SkipSettings:
                     Dim response As System.Net.WebResponse = request.GetResponse()
 
                     Using fileReader As IO.StreamReader = New IO.StreamReader(response.GetResponseStream())
-                        DataPath = fileReader.ReadToEnd()
+                        Dim resolvedPath As String = fileReader.ReadToEnd()
+                        ConnectionString = ConnectionString.Replace("Data Source=" + DataPath & ";", "Data Source=" + resolvedPath & ";")
+                        DataPath = resolvedPath
                     End Using
 
                 Catch ex As Exception
