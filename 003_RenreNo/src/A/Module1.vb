@@ -43,7 +43,7 @@ Partial Friend Module Module1
                     b_Connected = False
                     MsgBoxTitle = "Fehler"
                     MsgBoxText = "Keine Verbindung zur Datenbank."
-                    MsgBoxStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    MsgBoxStyle = MsgBoxStyle.Critical
                     ' Returning inside Using still disposes the connection. MsgBoxTitle,
                     ' MsgBoxText and MsgBoxStyle are left for the caller to show.
                     Return Nothing
