@@ -46,7 +46,7 @@ Partial Module ModuleMain
                 _CommaDelimitedListMotivo = _CommaDelimitedListMotivo & fil.PorcentajeIva
                 _CommaDelimitedListVrTotal = _CommaDelimitedListVrTotal & fil.PorcentajeDescuento
                 _CommaDelimitedListDesctoLinea1 = _CommaDelimitedListDesctoLinea1 & fil.CodigoBarras
-                _CommaDelimitedListDesctoLinea2 = _CommaDelimitedListDesctoLinea2 & fil.Observacion
+                _CommaDelimitedListDesctoLinea2 = _CommaDelimitedListDesctoLinea2 & Replace(fil.Observacion, StringTable.GetString(3485), " ")
                 ' This adds the tax on the discounted line amount. For example, price 1000,
                 ' quantity 2, discount 10 and tax 19 give 1000*2*0.9 = 1800, and a tax of 342.
                 _UNIDADESTotal_real = _UNIDADESTotal_real + (fil.ValorUnitario * fil.Cantidad * (1 - (fil.PorcentajeDescuento / 100)) * (fil.PorcentajeIva / 100))
