@@ -197,7 +197,7 @@ Namespace A
                                 lastPrintedOrder.OrderID = selectedOrderID.OrderID
                                 lastPrintedOrder.MemberNo = selectedOrderTemp.MemberNo
                             End If
-                            rowOrderNo = CInt(dr(0))
+                            If Not dr(0) Is DBNull.Value Then rowOrderNo = CInt(dr(0))
                             If Not dr(1) Is DBNull.Value Then tableID = CInt(dr(1))
                             If Not dr(4) Is DBNull.Value Then orderHallID = CInt(dr(4))
                             If Not dr(5) Is DBNull.Value Then hallNo = CInt(dr(5))
