@@ -55,7 +55,7 @@ Namespace A
                     ' The deleted count is read only while the canceled label is in the Texts(159)
                     ' mode and the row has a seventh column.
                     If (OrdersForm.CanceledOrderTxt.Text.Contains(Lang.Texts(159))) Then
-                        If statRow.ItemArray.Length > 6 Then
+                        If statRow.ItemArray.Length > 6 AndAlso Not (statRow(6) Is DBNull.Value) Then
                             OrderStats.DeletedCount = CLng(statRow(6))
                         End If
                     End If
@@ -139,7 +139,7 @@ Namespace A
                     OrderStats.ReportMode = StringTable.GetString(51866)
                 End If
 
-                If Not (extraInfo Is Nothing) Then
+                If extraInfo Is Nothing Then
                     extraInfo = CStr(OrderStats.CanceledCount) + StringTable.GetString(3402) + Lang.Texts(30)
                 End If
 
