@@ -141,7 +141,7 @@ Partial Module PrintCenter
 					theSerialSub.PrintDate = theSerial.OrderDate.DateText & StringPool.GetString(3402) & theSerial.OrderDate.WeekText
 					' OrderTime holds hours and minutes as one number. For example, 1435 gives 14,
 					' the separator, then 35.
-					theSerialSub.PrintTime = Math.Floor(theSerial.OrderTime / 100) & StringPool.GetString(135191) & (theSerial.OrderTime Mod 100)
+					theSerialSub.PrintTime = Math.Floor(theSerial.OrderTime / 100) & StringPool.GetString(135191) & (theSerial.OrderTime Mod 100).ToString("00")
 					theSerialSub.FastPrint = PosData.FastPrint
 					' The ticket number is blanked only when this option is on and every item has
 					' PageCount 0.
@@ -279,7 +279,7 @@ Partial Module PrintCenter
 				End If
 				' A 0 in the goods' PrinterIds list marks the item's last id as -1. The
 				' per-printer pass then keeps the item off every PrintKind 2 printer.
-				If theGoodsIndex > -1 AndAlso PosData.GoodsPrinters(theGoodsIndex).PrinterIds IsNot Nothing AndAlso PosData.GoodsPrinters(theGoodsIndex).PrinterIds.ToList.FindIndex(Function(x) x = 0) > -1 Then
+				If theGoodsIndex > -1 AndAlso theSerial.PRTOrders(Index).PrinterNames.Count > 0 AndAlso PosData.GoodsPrinters(theGoodsIndex).PrinterIds IsNot Nothing AndAlso PosData.GoodsPrinters(theGoodsIndex).PrinterIds.ToList.FindIndex(Function(x) x = 0) > -1 Then
 					theSerial.PRTOrders(Index).PrinterIds(theSerial.PRTOrders(Index).PrinterNames.Count - 1) = -1
 				End If
 				Index += 1
@@ -371,7 +371,7 @@ Partial Module PrintCenter
 					thePrint.thePrintType.WaitingOnes = PrintOptions.WaitingOnes
 					thePrint.thePrintType.WaitingTimeShow = PrintOptions.WaitingTimeShow
 					thePrint.PrintDate = theSerial.OrderDate.DateText & StringPool.GetString(3402) & theSerial.OrderDate.WeekText
-					thePrint.PrintTime = Math.Floor(theSerial.OrderTime / 100) & StringPool.GetString(135191) & (theSerial.OrderTime Mod 100)
+					thePrint.PrintTime = Math.Floor(theSerial.OrderTime / 100) & StringPool.GetString(135191) & (theSerial.OrderTime Mod 100).ToString("00")
 					thePrint.FastPrint = PosData.FastPrint
 					If PrintOptions.NotShowReadyforDeliveryOrderNo Then
 						If MaxPageCount = 0 Then
@@ -465,7 +465,8 @@ Partial Module PrintCenter
 							' characters. The last three are dropped when they contain the
 							' separator, so the list does not end on one.
 							If ChildText.Length > 2 AndAlso ChildText.Substring(ChildText.Length - 3).Contains(StringPool.GetString(11942)) Then ChildText = ChildText.Substring(0, ChildText.Length - 3)
-							thePrint.PrintFooter &= StringPool.GetString(851412) & ChildText
+							thePrint.PrintFooter = StringPool.GetString(851412) & ChildText
+							ChildText = ""
 						End If
 						' The other-categories footer needs more than two characters. A two-space
 						' gap separates it from the sub-item footer when both are shown.
@@ -538,7 +539,7 @@ Partial Module PrintCenter
 						thePrint.thePrintType.WaitingOnes = PrintOptions.WaitingOnes
 						thePrint.thePrintType.WaitingTimeShow = PrintOptions.WaitingTimeShow
 						thePrint.PrintDate = theSerial.OrderDate.DateText & StringPool.GetString(3402) & theSerial.OrderDate.WeekText
-						thePrint.PrintTime = Math.Floor(theSerial.OrderTime / 100) & StringPool.GetString(135191) & (theSerial.OrderTime Mod 100)
+						thePrint.PrintTime = Math.Floor(theSerial.OrderTime / 100) & StringPool.GetString(135191) & (theSerial.OrderTime Mod 100).ToString("00")
 						thePrint.FastPrint = PosData.FastPrint
 						If PrintOptions.NotShowReadyforDeliveryOrderNo Then
 							If MaxPageCount = 0 Then
@@ -578,8 +579,8 @@ Partial Module PrintCenter
 										ReDim tmp.Bespoken(theItem.Choices.Count - 1)
 										For k = 0 To theItem.Choices.Count - 1
 											tmp.Bespoken(k) = theItem.Choices(k).Name
-											Dim ChoiceIndex = PosData.Choices.ToList.FindIndex(Function(x) x.PrinterId > 0)
-											If ChoiceIndex > -1 Then ChoiceList.Add(PosData.Choices(ChoiceIndex))
+											Dim ChoiceIndex = PosData.Choices.ToList.FindIndex(Function(x) x.PrinterId > 0 AndAlso x.Guid = theItem.Choices(k).Guid)
+											If ChoiceIndex > -1 AndAlso ChoiceList.FindIndex(Function(x) x.Guid = PosData.Choices(ChoiceIndex).Guid) = -1 Then ChoiceList.Add(PosData.Choices(ChoiceIndex))
 										Next
 									End If
 								End If
