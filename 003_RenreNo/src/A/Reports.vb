@@ -152,7 +152,7 @@ Partial Module Reports
                 Dim payedFlag As Boolean = False
                 If orderRow("ordCheckPayedAmount") IsNot DBNull.Value Then payedFlag = orderRow("ordCheckPayedAmount")
                 Dim manualCount As Integer = 0
-                If orderRow.ItemArray.Contains("ordPropertyOrderManualCount") AndAlso orderRow("ordPropertyOrderManualCount") IsNot DBNull.Value Then manualCount = orderRow("ordPropertyOrderManualCount")
+                If orderRow.Table.Columns.Contains("ordPropertyOrderManualCount") AndAlso orderRow("ordPropertyOrderManualCount") IsNot DBNull.Value Then manualCount = orderRow("ordPropertyOrderManualCount")
                 ' Status priority is barcode flag first (red), then a positive manual count, then
                 ' paid (green), and otherwise unpaid (blue-violet).
                 If barcodeFlag Then
@@ -186,7 +186,7 @@ Partial Module Reports
                         tax += item.Count * item.Price * (1 - (item.DiscountPercent / 100)) * item.TaxPercent / 100
                     Next
                 End If
-                If orderRow.ItemArray.Contains("ordManualDiscount") AndAlso PosOptions.ManualDiscountEnabled Then
+                If orderRow.Table.Columns.Contains("ordManualDiscount") AndAlso PosOptions.ManualDiscountEnabled Then
                     If Not PosOptions.ManualDiscountIncluded Then
                         tax += orderRow("ordManualDiscount")
                     End If
