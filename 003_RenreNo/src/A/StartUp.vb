@@ -38,10 +38,11 @@ Partial Module StartUp
             sOut.DayName = CalendarDays((pc.GetDayOfWeek(dt2) + 1) Mod 7)
 
 
-            ' In this branch nothing is added, so payments stays empty, index is -1 and p is 0.
+            ' In this branch one default payment of type 1 is added, so index is -1 and p is 0.
             If (taccRow("TaccPayBillTypeIDs") Is Nothing OrElse taccRow("TaccPayBillTypeIDs") Is DBNull.Value) Then
                 Dim pbt As New Payment()
                 pbt.PayBillTypeID = 1
+                payments.Add(pbt)
             Else
                 ' Entries are comma-separated, fields colon-separated: type:amount:rrn:account,
                 ' then optional dueDate, description and payType. For example, "1:50000:abc:12"
