@@ -43,12 +43,12 @@ Partial Module StaticFunctions
 
             For i As Integer = 0 To keys.Length - 1
                 Dim MyDataTable As New DataTable
-                myCmd.CommandText = "" + keys(i) + ""
+                myCmd.CommandText = "" + keys(i).Replace("'", "''") + ""
                 myDa.Fill(MyDataTable)
                 If MyDataTable.Rows.Count = 0 Then
-                    myCmd.CommandText = "" + values(i) + "" + keys(i) + ""
+                    myCmd.CommandText = "" + values(i).Replace("'", "''") + "" + keys(i).Replace("'", "''") + ""
                 Else
-                    myCmd.CommandText = "" + values(i) + "" + keys(i) + ""
+                    myCmd.CommandText = "" + values(i).Replace("'", "''") + "" + keys(i).Replace("'", "''") + ""
                 End If
                 myCmd.ExecuteNonQuery()
             Next
@@ -207,8 +207,19 @@ Partial Module StaticFunctions
             Loop
             dayPart = 0
             monthPart = 1
+            Try
+                result.HijriYear = hijriDate.Split("/"c)(2)
+                result.HijriMonth = hijriDate.Split("/"c)(monthPart)
+                result.HijriDay = hijriDate.Split("/"c)(dayPart)
+                result.HijriMonthName = HijriMonthNames(CInt(CDbl(result.HijriMonth) - 1))
+                result.HijriDaysInMonth = hijriCal.GetDaysInMonth(CInt(result.HijriYear), CInt(result.HijriMonth))
+                result.HijriDaysInYear = hijriCal.GetDaysInYear(CInt(result.HijriYear))
+            Catch ex As Exception
+            End Try
         Else
             Dim d As DateTime = New DateTime(persianDate \ 10000, (persianDate Mod 10000) \ 100, persianDate Mod 100, New PersianCalendar())
+            dayPart = 1
+            monthPart = 0
             Try
                 hijriDate = CStr(New DateTime(hijriCal.GetYear(d), hijriCal.GetMonth(d), hijriCal.GetDayOfMonth(d)))
                 result.HijriYear = hijriDate.Split("/"c)(2)
