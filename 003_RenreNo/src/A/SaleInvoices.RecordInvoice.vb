@@ -172,7 +172,7 @@ Partial Friend Module SaleInvoices
                                 .EntryId = CurrentInvoice.EntryId,
                                 .ChargeKind = cd8cf5b27c7649629a18a1881dffe0ee9.CustomerNumber}
                         End If
-                        packageNo = dataRow(0)
+                        If Not (dataRow(0) Is DBNull.Value) Then packageNo = dataRow(0)
                         If Not (dataRow(1) Is DBNull.Value) Then invoice.cddce862dc86f75f148f8ab9f938edb8d = dataRow(1)
                         If Not (dataRow(4) Is DBNull.Value) Then
                             invoice.c86bf9c6366cc1833974872fbb02b199d = dataRow(4)
