@@ -97,7 +97,7 @@ Partial Module cDatabase
         Catch ex As Exception
             ex.Source = "usp_GetVoucher"
             ShowError(ex, True)
-            Return MessageCaption
+            Return Nothing
         End Try
     End Function
     Function GetBillBytes(ByVal BillId As Guid, ByVal LanguageId As Integer) As String
@@ -132,14 +132,13 @@ Partial Module cDatabase
                 If StatusTbl Is Nothing OrElse StatusTbl.Rows.Count = 0 Then
                     Return i18n("et0010")
                 Else
-                    MessageCaption = StatusTbl.Rows(0).Item(0)
                     Return StatusTbl.Rows(0).Item(0)
                 End If
             End Using
         Catch ex As Exception
             ex.Source = "usp_GetBill"
             ShowError(ex, False)
-            Return MessageCaption
+            Return Nothing
         End Try
     End Function
     Function GetCreditBytes(ByVal BillId As Guid, ByVal LanguageId As Integer) As String
@@ -180,7 +179,7 @@ Partial Module cDatabase
         Catch ex As Exception
             ex.Source = "usp_GetCredit"
             ShowError(ex, False)
-            Return MessageCaption
+            Return Nothing
         End Try
     End Function
     Function SaveBytes(ByVal Bytes As Byte(), ByVal BranchId As Integer, ByVal RegisterNo As Integer) As Object
@@ -217,7 +216,7 @@ Partial Module cDatabase
         Catch ex As Exception
             ex.Source = ""
             ShowError(ex, True)
-            Return MessageCaption
+            Return Nothing
         End Try
     End Function
     Function GetFilteredTable(ByVal Condition As String, Optional ByVal Detailed As Boolean = False) As Object
