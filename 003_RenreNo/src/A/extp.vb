@@ -92,7 +92,7 @@ Partial Module extp
                     ' Only columns named like "4:key:name" are plotted. The third part is the
                     ' series name, and the second part points to a companion "List:key" column
                     ' that holds each point's label.
-                    If ct.Series.FindByName(dc.ColumnName) Is Nothing AndAlso dc.ColumnName.Split(":")(0) = "4" Then
+                    If dc.ColumnName.Split(":")(0) = "4" AndAlso ct.Series.FindByName(dc.ColumnName.Split(":")(2)) Is Nothing Then
                         Dim SerName As String
 
                         SerName = dc.ColumnName.Split(":")(2)
@@ -155,6 +155,8 @@ Partial Module extp
 
     <System.Runtime.CompilerServices.Extension()>
     Public Function SendMail(ByVal My_Subject As String, ByVal My_MailFrom As String, ByVal My_body As String, ByVal AttachFile As String, ByVal image() As Image)
+        Dim SmtpMail As Net.Mail.SmtpClient = Nothing
+        Dim Message As System.Net.Mail.MailMessage = Nothing
         Try
             SystemSettings.ValtetecMail1 = SystemSettings.ValtetecMail1
             SystemSettings.ValtetecMailUser1 = SystemSettings.ValtetecMailUser1
@@ -166,8 +168,8 @@ Partial Module extp
 
             End If
 
-            Dim SmtpMail As New Net.Mail.SmtpClient
-            Dim Message As New System.Net.Mail.MailMessage
+            SmtpMail = New Net.Mail.SmtpClient
+            Message = New System.Net.Mail.MailMessage
             SmtpMail.UseDefaultCredentials = False
             SmtpMail.Credentials = New NetworkCredential(SystemSettings.ValtetecMailUser1, SystemSettings.ValtetecMailPass1)
             ' With EnableSsl the connection is upgraded with STARTTLS.
@@ -199,8 +201,12 @@ Partial Module extp
             If image IsNot Nothing Then
                 If image.Length > 0 Then
 
-                    ' Each image adds its own HTML view carrying the footer and one linked
-                    ' resource with content ID "pic".
+                    ' One HTML view carries the footer, a reference to each image and one
+                    ' linked resource per image, each with its own content ID.
+                    For i As Integer = 0 To image.Length - 1
+                        htmltbl &= "<img src='cid:pic" & i & "' />"
+                    Next
+                    Dim attachment As AlternateView = AlternateView.CreateAlternateViewFromString(htmltbl, New System.Net.Mime.ContentType("text/html; charset=utf-8"))
                     For i As Integer = 0 To image.Length - 1
                         m = New MemoryStream()
                         image(i).Save(m, ImageFormat.Jpeg)
@@ -209,12 +215,11 @@ Partial Module extp
                         Buffer = CType(ic.ConvertTo(image(i), GetType(Byte())), Byte())
 
                         m = New MemoryStream(Buffer)
-                        Dim attachment As AlternateView = AlternateView.CreateAlternateViewFromString(htmltbl, New System.Net.Mime.ContentType("text/html; charset=utf-8"))
                         Dim link As LinkedResource = New LinkedResource(m, "image/jpeg")
-                        link.ContentId = "pic"
+                        link.ContentId = "pic" & i
                         attachment.LinkedResources.Add(link)
-                        Message.AlternateViews.Add(attachment)
                     Next
+                    Message.AlternateViews.Add(attachment)
                 End If
             End If
             ' Send throws on failure, so the catch shows the error message and the function
@@ -249,6 +254,9 @@ Partial Module extp
             End If
             Return False
 
+        Finally
+            If Message IsNot Nothing Then Message.Dispose()
+            If SmtpMail IsNot Nothing Then SmtpMail.Dispose()
         End Try
 
     End Function
