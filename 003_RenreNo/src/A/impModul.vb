@@ -50,7 +50,7 @@ Partial Module impModul
 
                     _judul = "Notifikasi Online Server Error"
                     _pesan = "STATUS Online : False"
-                    _style = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                    _style = MsgBoxStyle.Critical
 
                     Return False
                 End Try
