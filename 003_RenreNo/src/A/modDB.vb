@@ -68,7 +68,7 @@ Partial Module modDB
         ' this order: type, amount, RRN, account, due date, description, pay type.
         sPayments = ""
         Try
-            For i = 0 To obSale.Payments.Length - 1
+            For i = 0 To If(obSale.Payments Is Nothing, -1, obSale.Payments.Length - 1)
                 If i > 0 Then sPayments &= "|"
                 sPayments &= obSale.Payments(i).PayBillTypeID
                 sPayments &= "," & obSale.Payments(i).Amount
@@ -95,7 +95,7 @@ Partial Module modDB
                     ActivationClass.IsConnected = False
                     MessageTitle = "Error"
                     MessageText = "Connection to the database failed."
-                    MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' Set only after the open succeeds.
