@@ -2,16 +2,18 @@ Namespace A
 Partial Module modNiku
     Private Function ParseEncodedItem(text As String) As modDefinitions.EncodedItem
         Dim result As New modDefinitions.EncodedItem
-        Dim marker As Char = ""
+        Dim marker As String = ""
         Dim pos1 = 0
         For i As Integer = 0 To text.Length - 1
-            ' Keeps text(i + 1) within the string on the last character.
-            If i + 1 < text.Length Then
-                'a two-character marker found
-                Select Case text(i) & text(i + 1)
+            ' Keeps text(i + 2) within the string on the last characters.
+            If i + 2 < text.Length Then
+                'a three-character marker found
+                Select Case text.Substring(i, 3)
                     Case "^@^", "^@#", "^@&", "^@+", "^@*", "^@-", "^@/"
-                        marker = text(i)
-                        pos1 = i
+                        marker = text.Substring(i, 3)
+                        pos1 = i + 1
+                        i += 2
+                        Continue For
 
                 End Select
             End If
