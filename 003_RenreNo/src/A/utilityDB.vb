@@ -24,7 +24,7 @@ Partial Module utilityDB
                     isConnectionAvailable = False
                     errorTitle = reff.invalidNetwork
                     errorMessage = reff.invalidNetworkMessage
-                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question
+                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical
                     Return Nothing
                 End Try
 
@@ -74,7 +74,7 @@ Partial Module utilityDB
                     isConnectionAvailable = False
                     errorTitle = reff.invalidNetwork
                     errorMessage = reff.invalidNetworkMessage
-                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question
+                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical
                     Return Nothing
                 End Try
 
@@ -124,7 +124,7 @@ Partial Module utilityDB
                     isConnectionAvailable = False
                     errorTitle = reff.invalidNetwork
                     errorMessage = reff.invalidNetworkMessage
-                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question
+                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical
                     Return Nothing
                 End Try
 
@@ -175,12 +175,13 @@ Partial Module utilityDB
                     isConnectionAvailable = False
                     errorTitle = reff.invalidNetwork
                     errorMessage = reff.invalidNetworkMessage
-                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question
+                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical
                     Return Nothing
                 End Try
 
                 isConnectionAvailable = True
                 Dim title As String = reff.titleSubMonitoring
+                par = reff.parMonitoring
 
                 cmd.CommandText = reff.sqlSubMonitoringStart & title & reff.sqlSubMonitoring & _where & reff.sqlMonitoringEnd
                 result = New DataTable
@@ -223,7 +224,7 @@ Partial Module utilityDB
                     isConnectionAvailable = False
                     errorTitle = reff.invalidNetwork
                     errorMessage = reff.invalidNetworkMessage
-                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question
+                    errorButton = MsgBoxStyle.DefaultButton1 Or MsgBoxStyle.Critical
                     Return Nothing
                 End Try
 
