@@ -59,7 +59,9 @@ Partial Module InvoiceTables
                     End If
                     Slots(index).Kind = SlotKinds.Customer
                     table = PageData.ExecuteQuery(LocalizedText.GetText(855413) & phone & LocalizedText.GetText(4769) & If(Slots(index).Version = 0, LocalizedText.GetText(25895), CObj(Slots(index).Version)) & LocalizedText.GetText(3485) & index & LocalizedText.GetText(3485) & Replace(code, "'", "''") & LocalizedText.GetText(3485) & PageData.CurrentUser & PageData.CurrentShift & LocalizedText.GetText(13310), True, True, True, 30UI, False, True)
-                    Slots(index).Id = table.Rows(0)(0)
+                    If table IsNot Nothing AndAlso table.Rows.Count > 0 Then
+                        Slots(index).Id = table.Rows(0)(0)
+                    End If
                 Case "$"
                     Slots(index).IsResolved = True
                     Slots(index).Kind = SlotKinds.Cash
