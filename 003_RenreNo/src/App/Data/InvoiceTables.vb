@@ -45,7 +45,7 @@ Namespace App.Data
                     row(LocalizedText.GetString(188532)) = item.DiscountPercent * item.Quantity / 100
                     row(LocalizedText.GetString(188592)) = item.DiscountPercent * item.Price * item.Quantity / 100
                     row(LocalizedText.GetString(148923)) = item.TaxPercent
-                    row(LocalizedText.GetString(188779)) = (item.Quantity - item.DiscountPercent / 100 * item.Quantity) / 100 * item.TaxPercent
+                    row(LocalizedText.GetString(188779)) = (item.Price * item.Quantity - item.DiscountPercent / 100 * item.Price * item.Quantity) / 100 * item.TaxPercent
                     row(LocalizedText.GetString(89136)) = item.ListPrice
                     row(LocalizedText.GetString(188867)) = item.Surcharge
                     row(LocalizedText.GetString(89345)) = item.Cost
