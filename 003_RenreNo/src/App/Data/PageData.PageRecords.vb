@@ -48,6 +48,7 @@ Namespace App.Data
                 ' last row read in full keep their default values.
                 For Each row As DataRow In table.Rows
                     Try
+                        PageRecords(index) = New PageRecord()
                         PageRecords(index).Id = CInt(row(LocalizedText.GetString(88795)))
                         PageRecords(index).Name = CStr(row(LocalizedText.GetString(10565)))
                         PageRecords(index).Caption = CStr(row(LocalizedText.GetString(823199)))
@@ -95,7 +96,7 @@ Namespace App.Data
                         If row(LocalizedText.GetString(823218)) IsNot DBNull.Value Then PageRecords(index).TextBytes = textBytes.ToArray()
                         If row(LocalizedText.GetString(569698)) IsNot DBNull.Value Then PageRecords(index).ImageData = CType(row(LocalizedText.GetString(569698)), Byte())
                         If row(LocalizedText.GetString(567890)) IsNot DBNull.Value Then PageRecords(index).ImageMode = CInt(row(LocalizedText.GetString(567890)))
-                        If row(LocalizedText.GetString(823239)) IsNot DBNull.Value Then PageRecords(index).ImageSize = CInt(row(LocalizedText.GetString(570188)))
+                        If row(LocalizedText.GetString(570188)) IsNot DBNull.Value Then PageRecords(index).ImageSize = CInt(row(LocalizedText.GetString(570188)))
                         If row(LocalizedText.GetString(89345)) IsNot DBNull.Value Then
                             PageRecords(index).Quantity = CInt(row(LocalizedText.GetString(89345)))
                         Else
@@ -169,6 +170,7 @@ Namespace App.Data
                         LogError(ex, True)
                     End Try
                 Next
+                If index < PageRecords.Length Then PageRecords(index) = New PageRecord()
             End If
         End Sub
 
