@@ -22,7 +22,7 @@ Partial Module PageData
                     ActivationClass.IsConnected = False
                     ErrorTitle = "Erro servidor."
                     ErrorMessage = "Erro servidor."
-                    ErrorStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                    ErrorStyle = MsgBoxStyle.Critical
                     Return False
                 End Try
                 ActivationClass.IsConnected = True
@@ -32,10 +32,12 @@ Partial Module PageData
                 comando.Parameters.Add(New SqlParameter("@configLogo1", SqlDbType.VarBinary))
                 If Not Permissions.Clogo1 Is Nothing Then
                     If (Permissions.Clogo1.Height > 0) Then
-                        Dim ajustar As Bitmap = New Bitmap(Permissions.Clogo1, New Size(CInt(Permissions.Clogo1.Width / Permissions.Clogo1.Height * 400), 400))
-                        Dim ms As New IO.MemoryStream
+                        Using ajustar As Bitmap = New Bitmap(Permissions.Clogo1, New Size(CInt(Permissions.Clogo1.Width / Permissions.Clogo1.Height * 400), 400))
+                        Using ms As New IO.MemoryStream
                         ajustar.Save(ms, Imaging.ImageFormat.Png)
                         comando.Parameters.Item("@configLogo1").Value = ms.ToArray()
+                        End Using
+                        End Using
 
                     Else
                         comando.Parameters.Item("@configLogo1").Value = DBNull.Value
@@ -46,10 +48,12 @@ Partial Module PageData
                 comando.Parameters.Add(New SqlParameter("@configLogo2", SqlDbType.VarBinary))
                 If Not Permissions.Clogo2 Is Nothing Then
                     If (Permissions.Clogo2.Height > 0) Then
-                        Dim ajustar As Bitmap = New Bitmap(Permissions.Clogo2, New Size(CInt(Permissions.Clogo2.Width / Permissions.Clogo2.Height * 400), 400))
-                        Dim ms As New IO.MemoryStream
+                        Using ajustar As Bitmap = New Bitmap(Permissions.Clogo2, New Size(CInt(Permissions.Clogo2.Width / Permissions.Clogo2.Height * 400), 400))
+                        Using ms As New IO.MemoryStream
                         ajustar.Save(ms, Imaging.ImageFormat.Png)
                         comando.Parameters.Item("@configLogo2").Value = ms.ToArray()
+                        End Using
+                        End Using
 
                     Else
                         comando.Parameters.Item("@configLogo2").Value = DBNull.Value
