@@ -10,7 +10,7 @@ Public Class theInputBox
     Private Sub theInputBox_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
-        ElseIf e.KeyCode = Keys.Enter Then
+        ElseIf e.KeyCode = Keys.Enter AndAlso EnterActive AndAlso Not InputTxt.Focused Then
             OKButt_Click(OKButt, Nothing)
         End If
     End Sub
