@@ -90,8 +90,12 @@ Public Class AddBoneCodes
 
     Private Sub MaxValTxt_TextChanged(sender As TextBox, e As EventArgs) Handles MaxValTxt.TextChanged
         If sender.Text.Length > 3 Then
-            sender.Text = (CDbl(sender.Text) * 1).ToString(StrFormatThousandComma)
-            sender.SelectionStart = sender.Text.Length
+            Try
+                sender.Text = (CDbl(sender.Text) * 1).ToString(StrFormatThousandComma)
+                sender.SelectionStart = sender.Text.Length
+            Catch ex As Exception
+                ' Text that is not a number is left as typed; SaveButt_Click reports it.
+            End Try
         Else
             sender.Text = sender.Text.Replace(txtQuotes, "")
         End If
