@@ -111,7 +111,7 @@ Partial Public Class AddContract
             ' finishes.
             ShouldLockDataEntry = True
             CurrentDirectoryPath = "Years/" & Year & iniFN & StaffCode
-            Dim TblStaff As DataTable = DBM.ReadAllData("Years/" & CurrentDirectoryPath & "/StaffContract", True, True, True, 30, False, True)
+            Dim TblStaff As DataTable = DBM.ReadAllData(CurrentDirectoryPath & "/StaffContract", True, True, True, 30, False, True)
             DGVContracts.DataSource = TblStaff
             DGV_Contract_Info = DBM.ReadAllData("Years/Info", True, True, True, 30, False, True)
             ' The handler is called directly with a Nothing EventArgs, so it must not read e.
