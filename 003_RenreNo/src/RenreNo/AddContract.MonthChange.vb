@@ -15,19 +15,19 @@ Partial Public Class AddContract
         If CB_Month_End.SelectedIndex < CB_Month.SelectedIndex Then CB_Month_End.SelectedIndex = CB_Month.SelectedIndex
 
         month_ids = "" & Year & sender.SelectedValue & "01" & StaffCode
-        Dim dtCheck As DataTable = Sql("select id from staff_month_salary where id = '" & month_ids, True, True, True, 30UI, False, True)
+        Dim dtCheck As DataTable = Sql("select id from staff_month_salary where id = '" & month_ids & "'", True, True, True, 30UI, False, True)
         If dtCheck Is Nothing Then
-            MsgBox(ErrSQLMsg, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا در دریافت اطلاعات")
+            MsgBox(ErrSQLMsg, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا در دریافت اطلاعات")
         ElseIf dtCheck.Rows.Count = 0 Then
             month_ids = "" & Year & "_" & Year & sender.SelectedValue & "_" & Year & "_" & Year & "" & "_" & Year & "_" & Year & sender.SelectedValue & "01" & StaffCode
-            dtCheck = Sql("select id from staff_month_salary where id = '" & month_ids, True, True, True, 30UI, False, True)
+            dtCheck = Sql("select id from staff_month_salary where id = '" & month_ids & "'", True, True, True, 30UI, False, True)
             If dtCheck Is Nothing Then
-                MsgBox(ErrSQLMsg, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا در دریافت اطلاعات")
+                MsgBox(ErrSQLMsg, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا در دریافت اطلاعات")
             ElseIf dtCheck.Rows.Count = 0 Then
                 staff_id = Nothing 'guid
-                MsgBox("شخص مورد نظر در ماه " & CB_Month.Text & " دارای قرارداد نمی باشد !", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا در دریافت اطلاعات")
+                MsgBox("شخص مورد نظر در ماه " & CB_Month.Text & " دارای قرارداد نمی باشد !", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا در دریافت اطلاعات")
             Else
-                Dim dtContract As DataTable = Sql("select staff.id, Staff.fullname , Staff.Mospand_Id ,contract.id, contract.start_from, contract.Date_Added_By, contract.Added_By_User, contract.Project_Code from contract,staff where staff.Date_Leave < contract.start_from and contract.id like '" & month_ids, True, True, True, 30UI, False, True)
+                Dim dtContract As DataTable = Sql("select staff.id, Staff.fullname , Staff.Mospand_Id ,contract.id, contract.start_from, contract.Date_Added_By, contract.Added_By_User, contract.Project_Code from contract,staff where staff.Date_Leave < contract.start_from and contract.id like '" & month_ids & "'", True, True, True, 30UI, False, True)
                 DGV_ContractArchives.DataSource = dtContract
             End If
         Else
@@ -35,7 +35,7 @@ Partial Public Class AddContract
             UserIDColArchive.ValueMember = "UserID"
             UserIDColArchive.DisplayMember = "UserLogin"
             UserIDColArchive.DataSource = dtUsers
-            dtUsers = Sql("select staff.id, Staff.fullname , Staff.Mospand_Id ,contract.id, contract.start_from, contract.Date_Added_By, contract.Added_By_User, contract.Project_Code from contract,staff where staff.Date_Leave < contract.start_from and contract.id like '" & month_ids, True, True, True, 30UI, False, True)
+            dtUsers = Sql("select staff.id, Staff.fullname , Staff.Mospand_Id ,contract.id, contract.start_from, contract.Date_Added_By, contract.Added_By_User, contract.Project_Code from contract,staff where staff.Date_Leave < contract.start_from and contract.id like '" & month_ids & "'", True, True, True, 30UI, False, True)
             DGV_ContractArchives.DataSource = dtUsers
         End If
         ShowMonthSalary(dtCheck)
