@@ -378,7 +378,7 @@ Partial Class AddContract
         Me.NUD_F_4.Name = "NUD_F_4"
         Me.NUD_F_4.RightToLeft = System.Windows.Forms.RightToLeft.Yes
         Me.NUD_F_4.Size = New System.Drawing.Size(51, 30)
-        Me.NUD_F_4.TabIndex = 2
+        Me.NUD_F_4.TabIndex = 22
         Me.NUD_F_4.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.NUD_F_4.Value = New Decimal(New Integer() {11, 0, 0, 0})
         '
