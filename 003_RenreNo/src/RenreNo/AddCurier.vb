@@ -23,7 +23,7 @@ Public Class AddCurier
 
     End Sub
     Private Sub SaveButt_Click(sender As Object, e As EventArgs) Handles SaveButt.Click
-        If MobileTxt.Text.Replace(" ", "") = "" And MobileTxt.Text.Replace(" ", "") = "" Then
+        If MobileTxt.Text.Replace(" ", "") = "" And PhoneTxt.Text.Replace(" ", "") = "" Then
             MsgBox("شماره تلفن همراه یا ثابت را بررسی کنید", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Error")
             Exit Sub
         End If
