@@ -775,7 +775,7 @@ Partial Class AddCustomer
         Me.CB_I_Insurance_Month.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CB_I_Insurance_Month.Font = New System.Drawing.Font("Shabnam FD", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.CB_I_Insurance_Month.FormattingEnabled = True
-        Me.CB_I_Insurance_Month.Items.AddRange(New Object() {"-", "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11"})
+        Me.CB_I_Insurance_Month.Items.AddRange(New Object() {"-", "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12"})
         Me.CB_I_Insurance_Month.Location = New System.Drawing.Point(60, 35)
         Me.CB_I_Insurance_Month.Name = "CB_I_Insurance_Month"
         Me.CB_I_Insurance_Month.Size = New System.Drawing.Size(37, 26)
@@ -821,7 +821,7 @@ Partial Class AddCustomer
         Me.CB_I_Word_Month.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CB_I_Word_Month.Font = New System.Drawing.Font("Shabnam FD", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.CB_I_Word_Month.FormattingEnabled = True
-        Me.CB_I_Word_Month.Items.AddRange(New Object() {"-", "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11"})
+        Me.CB_I_Word_Month.Items.AddRange(New Object() {"-", "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12"})
         Me.CB_I_Word_Month.Location = New System.Drawing.Point(60, 4)
         Me.CB_I_Word_Month.Name = "CB_I_Word_Month"
         Me.CB_I_Word_Month.Size = New System.Drawing.Size(37, 26)
