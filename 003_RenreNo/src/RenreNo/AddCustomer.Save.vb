@@ -84,7 +84,7 @@ Partial Public Class AddCustomer
                 Exit Sub
             End If
             If NationalIDTxt.Text.Replace("_", "") <> "" And NationalIDTxt.Text.Length < 10 Then
-                MsgBox(My.Resources._09, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.Resources._0)
+                MsgBox(My.Resources._10, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.Resources._0)
                 Exit Sub
             End If
             If Txt_Email.Text IsNot DBNull.Value = True Then
