@@ -54,6 +54,7 @@ Partial Public Class AddCustomer
                 Dim CompanyRow As DataRow = CompanyTable.NewRow()
                 CompanyRow(Protection.Tamper(118)) = DBNull.Value
                 CompanyRow(Protection.Tamper(119)) = Protection.Tamper(116)
+                CompanyTable.Rows.Add(CompanyRow)
                 CBCompany.DataSource = CompanyTable
                 CBCompany.ValueMember = Protection.Tamper(118)
                 CBCompany.DisplayMember = Protection.Tamper(119)
@@ -63,6 +64,7 @@ Partial Public Class AddCustomer
                 Dim NeighbourhoodRow As DataRow = NeighbourhoodTable.NewRow()
                 NeighbourhoodRow(Protection.Tamper(121)) = DBNull.Value
                 NeighbourhoodRow(Protection.Tamper(115)) = Protection.Tamper(116)
+                NeighbourhoodTable.Rows.Add(NeighbourhoodRow)
                 CBNeighbourhood.DataSource = NeighbourhoodTable
                 CBNeighbourhood.ValueMember = Protection.Tamper(121)
                 CBNeighbourhood.DisplayMember = Protection.Tamper(115)
@@ -74,7 +76,7 @@ Partial Public Class AddCustomer
                 MobileTxt.Text = ""
                 PhoneTxt.Text = ""
                 CBCompany.Text = ""
-                If IsNothing(CBCompany.SelectedValue) = False Then CBCompany.SelectedValue = Nothing
+                If IsNothing(CBCompany.SelectedValue) = False Then CBCompany.SelectedValue = DBNull.Value
                 CBCompany.SelectedText = ""
                 ' The caller's number is filled in only when the form was shown with an owner that
                 ' is the incoming-call window.
