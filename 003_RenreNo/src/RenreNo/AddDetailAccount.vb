@@ -60,6 +60,8 @@ Public Class AddDetailAccount
             CBSpecification4.Visible = True
             CBSpecification3.Text = "شبا"
             CBSpecification4.Text = "مشترک کم‌مصرف"
+            CBSpecification3.Checked = SpecificationArray.Get(2)
+            CBSpecification4.Checked = SpecificationArray.Get(3)
             CBActive.Location = New Point(CBSpecification3.Location.X - CBActive.Size.Width, CBSpecification3.Location.Y)
 
         ElseIf CBParent.SelectedValue IsNot DBNull.Value AndAlso CBParent.SelectedValue = DetailAccountsTopics.Warehouses Then
@@ -95,11 +97,11 @@ Public Class AddDetailAccount
             Dim qare As MsgBoxResult
             qare = MsgBox("موضوع فراموش شده است", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
             Exit Sub
-        ElseIf Not CBParent.SelectedValue Is DBNull.Value And Not CBParent.SelectedValue Is Nothing AndAlso DetailAccountIDTxt.Text.Substring(0, 1) <> CBParent.SelectedValue Then
+        ElseIf Not CBParent.SelectedValue Is DBNull.Value And Not CBParent.SelectedValue Is Nothing AndAlso (DetailAccountIDTxt.Text = "" OrElse DetailAccountIDTxt.Text.Substring(0, 1) <> CBParent.SelectedValue) Then
             Dim qare As MsgBoxResult
             qare = MsgBox("اولین عدد شناسه حساب با نوع حساب همخوانی ندارد", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
             Exit Sub
-        ElseIf CBParent.SelectedValue IsNot DBNull.Value AndAlso DetailAccountID = 0 AndAlso DetailAccountIDTxt.Text.Length > 5 Then
+        ElseIf CBParent.SelectedValue IsNot DBNull.Value AndAlso DetailAccountID = 0 AndAlso DetailAccountIDTxt.Text.Length > 6 Then
             Dim qare As MsgBoxResult
             qare = MsgBox("حداکثر تعداد ارقام شناسه حساب 6 است", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
             Exit Sub
@@ -114,7 +116,7 @@ Public Class AddDetailAccount
 
         Specifications = Math.Pow(CInt(CBSpecification1.Checked), 2) + 2 * Math.Pow(CInt(CBSpecification2.Checked), 2) + 4 * Math.Pow(CInt(CBSpecification3.Checked), 2) + 8 * Math.Pow(CInt(CBSpecification4.Checked), 2)
 
-        Dim InsertionSuccess As Boolean
+        Dim InsertionSuccess As Boolean = True
         Dim RelatedID As Integer = If(CBRelatedID.SelectedValue Is DBNull.Value, 0, CBRelatedID.SelectedValue)
         Dim DT As New DataTable
         If Me.DetailAccountID = 0 Then
@@ -144,11 +146,11 @@ Public Class AddDetailAccount
             If RelatedID = 0 Then RelatedID = ClassBasicOperation.DetailAccounts(Index).RelatedID
             If RelatedID = 0 Then
 
-                If CBParent.SelectedValue = DetailAccountsTopics.BankAccounts Then
+                If CBParent.SelectedValue IsNot DBNull.Value AndAlso CBParent.SelectedValue = DetailAccountsTopics.BankAccounts Then
                     'insert a row for the bank account
                     DT = FillDataTable("EXECUTE [SPAddBankAccount] " & CBBankID.SelectedValue & ", " & CBAccountTypeID.SelectedValue & ", " & AccountNumberTxt.Text & ", " & ToNVarCharLiteral(TopicTxt.Text) & ", " & If(CBSpecification3.Checked, "True", "False") & ", " & If(CBSpecification4.Checked, "True", "False") & "", True, True, True, 30, False, True)
                     RelatedID = DT.Rows(0)("ID")
-                ElseIf CBParent.SelectedValue = DetailAccountsTopics.Cashes Then
+                ElseIf CBParent.SelectedValue IsNot DBNull.Value AndAlso CBParent.SelectedValue = DetailAccountsTopics.Cashes Then
                     'insert a row for the cash
                     DT = FillDataTable("EXECUTE [SPAddCash] " & CBAccountTypeID.SelectedValue & ", " & ToNVarCharLiteral(TopicTxt.Text), True, True, True, 30, False, True)
                     RelatedID = DT.Rows(0)("ID")
@@ -161,12 +163,12 @@ Public Class AddDetailAccount
                     'update the cash
                     InsertionSuccess = FillDataTable("EXECUTE [SPAddDetailAccount] @DetailAccountID = " & CBAccountTypeID.SelectedValue & ", @Topic = " & ToNVarCharLiteral(TopicTxt.Text) & ", @RelatedDetailAccount2ID = " & RelatedID, False, True, True, 30, False, True)
                 ElseIf CBParent.SelectedValue = DetailAccountsTopics.Companies Then
-                    InsertionSuccess = FillDataTable("exec [SPAddDetailAccount] @Topic = حقوقی" & If(CBSpecification2.Checked, "True", "False") & " سابقه حقیقی " & If(CBSpecification1.Checked, "True", "False") & "  سابقه حقیقی و حقوقی مرتبط با کارمند به شماره  " & RelatedID, False, True, True, 30, False, True)
+                    InsertionSuccess = FillDataTable("exec [SPAddDetailAccount] @Topic = " & ToNVarCharLiteral("حقوقی" & If(CBSpecification2.Checked, "True", "False") & " سابقه حقیقی " & If(CBSpecification1.Checked, "True", "False") & "  سابقه حقیقی و حقوقی مرتبط با کارمند به شماره  " & RelatedID), False, True, True, 30, False, True)
                 End If
             End If
 
             'save
-            InsertionSuccess = FillDataTable("EXECUTE [SPAddDetailAccount] @Topic = " & ToNVarCharLiteral(TopicTxt.Text) & ", @DetailAccount1ID = " & LevelID & ", @ParentID = " & If(CBParent.SelectedValue Is DBNull.Value Or CBParent.SelectedValue Is Nothing, "NULL", CBParent.SelectedValue) & ", @LedgerID = " & If(CBLedgerID.SelectedValue Is DBNull.Value, "NULL", CBLedgerID.SelectedValue) & ", @RelatedID = " & If(RelatedID = 0, "NULL", RelatedID.ToString) & ", @Active = " & If(CBActive.Checked, "True", "False") & ", @Specifications = " & IIf(Specifications = 0, "NULL", Specifications) & ", @DetailAccount2ID = " & Me.DetailAccountIDTxt.Text, False, True, True, 30, False, True)
+            InsertionSuccess = FillDataTable("EXECUTE [SPAddDetailAccount] @Topic = " & ToNVarCharLiteral(TopicTxt.Text) & ", @DetailAccount1ID = " & LevelID & ", @ParentID = " & If(CBParent.SelectedValue Is DBNull.Value Or CBParent.SelectedValue Is Nothing, "NULL", CBParent.SelectedValue) & ", @LedgerID = " & If(CBLedgerID.SelectedValue Is DBNull.Value, "NULL", CBLedgerID.SelectedValue) & ", @RelatedID = " & If(RelatedID = 0, "NULL", RelatedID.ToString) & ", @Active = " & If(CBActive.Checked, "True", "False") & ", @Specifications = " & IIf(Specifications = 0, "NULL", Specifications) & ", @DetailAccount2ID = " & Me.DetailAccountIDTxt.Text, False, True, True, 30, False, True) AndAlso InsertionSuccess
         End If
         If InsertionSuccess Then
             MsgBox("شناسه حساب در سرفصل اصلی ثبت گردید", Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRight + Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRtlReading, "پیام")
@@ -230,7 +232,7 @@ Public Class AddDetailAccount
                     CBRelatedID.DisplayMember = "Topic"
                     CBRelatedID.ValueMember = "CustomerCode"
                     CBRelatedID.SelectedValue = SelectCustomer.CustomerCode
-                    TopicTxt.Text = SelectCustomer.ro("NationalCode")
+                    TopicTxt.Text = CBRelatedID.Text
                     TopicTxt.ReadOnly = False
                 End If
             Else
