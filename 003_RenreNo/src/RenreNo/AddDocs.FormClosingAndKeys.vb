@@ -170,9 +170,9 @@ Partial Public Class AddDocs
                 Dim RowIndex As Integer = DGVDoc.SelectedCells(0).RowIndex
                 Dim ColIndex As Integer = DGVDoc.SelectedCells(0).ColumnIndex
                 If RowIndex > 0 Then
-                    ' On the last grid row, the current cell moves one column left and pending
-                    ' messages are processed before any value is written.
-                    If RowIndex = DGVDoc.RowCount - 1 Then
+                    ' On the last grid row, unless the first column is selected, the current cell moves
+                    ' one column left and pending messages are processed before any value is written.
+                    If RowIndex = DGVDoc.RowCount - 1 AndAlso ColIndex > 0 Then
                         DGVDoc.CurrentCell = DGVDoc.Item(ColIndex - 1, RowIndex)
                         Application.DoEvents()
                     End If
