@@ -42,10 +42,13 @@ Partial Public Class AddDocs
         Dim rows() As String = Clipboard.GetText.Split(Environment.NewLine)
         CurRow = DGVDoc.SelectedCells(0).RowIndex
         CurCol = DGVDoc.SelectedCells(0).ColumnIndex
+        ' Line 0 is the header line, which the grids' copy mode (EnableAlwaysIncludeHeaderText) always puts first.
         For i = 1 To rows.Length - 1
+            If CurRow >= DGVDoc.Rows.Count Then Exit For
             ColIndex = CurCol
             ColVals = rows(i).Split(vbTab)
             For ci = 0 To ColVals.Length - 1
+                If ColIndex >= DGVDoc.Columns.Count Then Exit For
                 With DGVDoc.Item(ColIndex, CurRow)
                     ' TrimStart drops leading whitespace, including any line-break character left
                     ' at the start of a pasted line.
@@ -59,6 +62,7 @@ Partial Public Class AddDocs
     End Sub
 
     Public Sub CopyData()
+        Dim headersVisible As Boolean = DGVDoc.RowHeadersVisible
         Try
             If DGVDoc.Rows.Count = 0 Then
                 Exit Sub
@@ -77,6 +81,7 @@ Partial Public Class AddDocs
             FF.LogEvents(ex, True)
         Finally
             ' Runs even when copying fails, so the grid's layout is always resumed.
+            DGVDoc.RowHeadersVisible = headersVisible
             DGVDoc.ResumeLayout()
         End Try
     End Sub
