@@ -201,6 +201,7 @@ Partial Public Class AddDocs
             Dim isRestored As Boolean = False
             Dim isFindAWarning As Boolean = False
             Dim isSaved As Boolean
+            Dim isInserted As Boolean = False
             ' Moving the current cell to the new row ends any pending cell edit, so typed values
             ' reach the data source before saving.
             If Not DGVDoc.CurrentRow Is Nothing Then
@@ -241,6 +242,7 @@ Partial Public Class AddDocs
                         DocumentNumberTxt.Text = theDataTable.Rows(0)(Doc_Tbl.Num)
                     Next
                     isRestored = True
+                    isInserted = True
                 End If
                 isSaved = True
             Else
@@ -277,16 +279,16 @@ Partial Public Class AddDocs
                 theRowsOfDoc = "("
                 For itr2 As Integer = 0 To theDocument.IDs.Length - 1
                     If theDocument.IDs(itr2) = theDocument.ID Then Continue For
+                    If theRowsOfDoc <> "(" Then theRowsOfDoc &= " OR "
                     theRowsOfDoc = theRowsOfDoc & "ID='" & theDocument.IDs(itr2).ToString & "'"
-                    If itr2 < theDocument.IDs.Length - 1 Then theRowsOfDoc &= " OR "
                 Next
                 theRowsOfDoc &= ")"
-                If Query("DELETE FROM Doc_Tbl WHERE Draft > 0 AND " & theRowsOfDoc, False, True, True, 30, False, True) Then
+                If theRowsOfDoc <> "()" AndAlso Query("DELETE FROM Doc_Tbl WHERE Draft > 0 AND " & theRowsOfDoc, False, True, True, 30, False, True) Then
                     isSaved = True
                 End If
             Else
-                ' Without an ID list, only this document's draft rows are removed.
-                If Query("DELETE FROM Doc_Tbl WHERE Draft > 0 AND ID='" & theDocument.ID.ToString & "'", False, True, True, 30, False, True) Then
+                ' Without an ID list, a non-draft save removes only this document's draft rows.
+                If Draft OrElse Query("DELETE FROM Doc_Tbl WHERE Draft > 0 AND ID='" & theDocument.ID.ToString & "'", False, True, True, 30, False, True) Then
                     isSaved = True
                 End If
             End If
@@ -299,7 +301,7 @@ Partial Public Class AddDocs
             ' pass 5 falls through to the cleanup and logging. Exit Do ends the loop on any path
             ' that does not continue.
             Dim tryDelDoc As Integer = 0
-            Do
+            Do While Not isFindAWarning
                 ' After the grid rows are written, the document is read back by ID. No rows counts
                 ' as a failed save. A first Val of 0 asks for a recheck and closes the form. Any
                 ' other result reloads the grid and throws.
@@ -316,7 +318,7 @@ Partial Public Class AddDocs
                         ' Each failure entry is tab-separated, and the relative path resolves
                         ' against the process's current directory.
                         If Not IO.File.Exists("MyError.txt") Then IO.File.Create("MyError.txt").Close()
-                        IO.File.AppendAllText("MyError.txt", theDocument.IDs.ToString & vbTab & theDocument.Number & vbTab & theDocument.RegDate)
+                        IO.File.AppendAllText("MyError.txt", If(theDocument.IDs Is Nothing, "", String.Join(",", theDocument.IDs.Select(Function(x) x.ToString))) & vbTab & theDocument.Number & vbTab & theDocument.RegDate & vbNewLine)
                     ElseIf dtMustBeDeleted.Rows(0)(0) = 0 Then
                         Dim Result As MsgBoxResult = MsgBox("شماره سند : " & DocumentNumberTxt.Text & vbNewLine & " برای ثبت نیاز به کنترل مجدد دارد. در صورتی که پیغام تکرار شد با مدیر گروه خود تماس حاصل فرمایید.", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
                         DialogResult = Windows.Forms.DialogResult.OK
@@ -338,14 +340,14 @@ Partial Public Class AddDocs
                         Dim result2 As Object = Query("Select Num From Doc_Tbl WHERE Num=" & CLng(DocumentNumberTxt.Text.Replace(",", "")) & Condition, True, True, True, 30, False, True)
                     Else
                         Dim Result As MsgBoxResult = MsgBox("شماره سند : " & DocumentNumberTxt.Text & vbNewLine & " قابلیت ذخیره کردن سند نمی باشد. لطفا با مدیر گروه خود ارتباط برقرار کنید.", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
-                        Query("Delete From Doc_Tbl WHERE ID='" & theDocument.ID.ToString & "'", False, True, True, 30, False, True)
+                        If isInserted Then Query("Delete From Doc_Tbl WHERE ID='" & theDocument.ID.ToString & "'", False, True, True, 30, False, True)
                     End If
                     Dim ResultError As MsgBoxResult = MsgBox("اشکال در ذخیره کردن سند قابل پیگیری است." & vbNewLine & LastError, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
                     If Not IO.File.Exists("MyError.txt") Then
                         Dim fileCreated As IO.FileStream = IO.File.Create("MyError.txt")
                         fileCreated.Close()
                     End If
-                    IO.File.AppendAllText("MyError.txt", theDocument.IDs.ToString & vbTab & theDocument.Number & vbTab & theDocument.RegDate)
+                    IO.File.AppendAllText("MyError.txt", If(theDocument.IDs Is Nothing, "", String.Join(",", theDocument.IDs.Select(Function(x) x.ToString))) & vbTab & theDocument.Number & vbTab & theDocument.RegDate & vbNewLine)
                 End If
                 Exit Do
             Loop
