@@ -45,19 +45,18 @@ Partial Public Class AddDocs
                         "LEFT join Company as c on c.ID=d.Acc " & _
                         "LEFT join Company_Type as ctd on ctd.id=a.CostCenterID " & _
                          "LEFT join Company as fi on fi.id=a.FourthLevelRowID " & _
-                        "where d.Number=" & theDocument.Number & " and RegDate>=" & theDocument.RegDate \ 10000, True, True, True, 30UI, False, True)
-            result.DefaultView.Sort = "Number"
+                        "where d.TYPE=70978 and d.Number=" & theDocument.Number & " and RegDate>=" & theDocument.RegDate \ 10000, True, True, True, 30UI, False, True)
+            result.DefaultView.Sort = "SortKey"
             DGVDoc.DataSource = result
             CBDay.Text = (FinalYearMonth Mod 100).ToString("00")
             CBMonth.Text = ((FinalYearMonth \ 100) Mod 100).ToString("00")
             CBYear.Text = FinalYearMonth \ 10000
         End If
         'ارشيو اسناد
-        result = GetDT("Select y_m_d AS 'Year Month Day',Number,Construction.Namefamily AS 'Operator' ,ID From Documents,Construction where TYPE=70978 and Number=" & i & " and RegDate>=" & theDocument.RegDate \ 10000 & " and Documents.UID=Construction.Code", True, True, True, 30UI, False, True)
-        ' The archive grid and tab caption use the requested number i even when the step failed,
-        ' so they can show a number other than the voucher on screen.
+        result = GetDT("Select y_m_d AS 'Year Month Day',Number,Construction.Namefamily AS 'Operator' ,ID From Documents,Construction where TYPE=70978 and Number=" & theDocument.Number & " and RegDate>=" & theDocument.RegDate \ 10000 & " and Documents.UID=Construction.Code", True, True, True, 30UI, False, True)
+        ' The archive grid and tab caption use the number of the voucher on screen.
         DGV_DocArchives.DataSource = result
-        AddDoc.TabControl_Docs.SelectedTab.Text = "ویرایش سند" & " شماره " & i
+        AddDoc.TabControl_Docs.SelectedTab.Text = "ویرایش سند" & " شماره " & theDocument.Number
     End Sub
 
     Private Sub VerifyButt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerifyButt.Click
@@ -83,18 +82,20 @@ Partial Public Class AddDocs
         ' YearMonth * 100 gives day 00, and adding 32 keeps every day 01 to 31 of the final month
         ' inside the upper bound.
         Dim DateFilter As String = " and d.Y_M_D>=" & AddDoc.Initial_YearMonth * 100 & " and d.Y_M_D<" & AddDoc.Final_YearMonth * 100 + 32
-        ' Only the first matching row is compared, so if it belongs to this voucher the save goes
-        ' ahead even when other vouchers in the month use the ledger.
+        ' Every matching row is compared, so another voucher in the month using the ledger stops
+        ' the save.
         Dim result As DataTable = GetDT("Select d.Number,d.Y_M_D From DocAccount as a,Documents as d where a.DocNumber=d.ID and a.LedgeCode=" & LedgerID & " and (d.Y_M_D\100)=" & AddDoc.Final_YearMonth, True, True, True, 30UI, False, True)
         Dim TempCleared As Boolean
         Dim LedgerValue, TypeValue As Integer
         Dim LedgerInGrid As Boolean
         If result.Rows.Count > 0 Then
-            If result.Rows(0)("Number") <> theDocument.Number Then
-                ' Y_M_D \ 10000 gives the year, and column 0 is the voucher Number.
-                Dim MR As MsgBoxResult = MsgBox("سرفصل انتخاب شده در سال " & result.Rows(0)("Y_M_D") \ 10000 & " در سند شماره " & result.Rows(0)(0) & " ثبت شده است." & Chr(13) & Chr(10) & "امکان ذخیره این سند وجود ندارد.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تایید سند")
-                Exit Sub
-            End If
+            For Each row As DataRow In result.Rows
+                If row("Number") <> theDocument.Number Then
+                    ' Y_M_D \ 10000 gives the year, and column 0 is the voucher Number.
+                    Dim MR As MsgBoxResult = MsgBox("سرفصل انتخاب شده در سال " & row("Y_M_D") \ 10000 & " در سند شماره " & row(0) & " ثبت شده است." & Chr(13) & Chr(10) & "امکان ذخیره این سند وجود ندارد.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تایید سند")
+                    Exit Sub
+                End If
+            Next
         Else
             ' This is reached only when LedgerID is unused in the final month, and it checks
             ' TypeID across the whole range.
@@ -138,6 +139,7 @@ Partial Public Class AddDocs
 
             'Try Insert 
             Dim Inserted As Object = GetDT("INSERT INTO DocAccount_Temp SELECT * FROM DocAccount WHERE AccountType<>" & My.Settings.Salary & " and DocNumber='" & theDocument.ID.ToString & "'", False, True, True, 30UI, False, True)
+            If Inserted Is Nothing OrElse Not CBool(Inserted) Then Exit Sub
             ' This runs after the copy into DocAccount_Temp, which was emptied for this voucher
             ' first, so the removed rows stay in the temp table; rows of the Salary account type
             ' are neither copied nor deleted.
