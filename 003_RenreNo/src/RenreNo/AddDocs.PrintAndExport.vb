@@ -81,7 +81,7 @@ Partial Public Class AddDocs
         If theDocument.ID <> Nothing Then
             Dim substr0 As String = " DocAcceptID = D.ID "
             Dim substr1 As String = " DocHesabRecord = "
-            docTable = CType(LoadrowstoData(BaseSelect + substr0 + substr1 + " Number from Acc.L where ID = " + theDocument.ID.ToString + Closer_, True, True, True, 30UI, False, True), DataTable)
+            docTable = CType(LoadrowstoData(BaseSelect + substr0 + "," + substr1 + " Number from Acc.L where ID = " + theDocument.ID.ToString + Closer_, True, True, True, 30UI, False, True), DataTable)
             ' The row count is read before the merge, so the second query receives the number of
             ' rows the first query returned.
             docTable.Merge(CType(LoadrowstoData(BaseSelect2 & docTable.Rows.Count & In_ & theDocument.ID.ToString & ")", True, True, True, 30UI, False, True), DataTable))
@@ -105,7 +105,7 @@ Partial Public Class AddDocs
                 DGVDoc.Columns.Item(SelectCol.Name).Visible = False
                 ' append:=False overwrites any existing file. Encoding.Unicode writes UTF-16 with
                 ' a byte order mark.
-                Dim Fi As New StreamWriter(SaveFileDialog.FileName, append:=False, Encoding:=Encoding.Unicode)
+                Using Fi As New StreamWriter(SaveFileDialog.FileName, append:=False, Encoding:=Encoding.Unicode)
                 ' A grid with no parent gets no binding context and builds no columns from
                 ' DataSource. Adding it to a form gives it one, so the columns appear.
                 dgv = New DataGridView
@@ -144,7 +144,7 @@ Partial Public Class AddDocs
                                     str = ""
                                     Try
                                         If dgv(ColNumber, loopnumber).FormattedValue IsNot System.DBNull.Value AndAlso
-                                        dgv(ColNumber, loopnumber).FormattedValue.ToString() <> "" Then str = dgv(ColNumber, loopnumber).FormattedValue.ToString.Replace(",", "").Replace(vbCr, ",").Replace(vbLf, ",").Replace(",", ",")
+                                        dgv(ColNumber, loopnumber).FormattedValue.ToString() <> "" Then str = dgv(ColNumber, loopnumber).FormattedValue.ToString.Replace(",", "").Replace(vbCr, " ").Replace(vbLf, " ").Replace(",", ",")
                                     Catch ex As Exception
                                         ' A formatting error is logged and that field stays empty.
                                         ' The export carries on with the next column.
@@ -165,6 +165,7 @@ Partial Public Class AddDocs
                 Next
 
                 Fi.Close()
+                End Using
 
                 Dim fresult4 As MsgBoxResult
                 fresult4 = MsgBox("عملیات استخراج اطلاعات با موفقیت انجام شد", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "ایجاد فایل اکسل")
@@ -206,10 +207,10 @@ Partial Public Class AddDocs
             rowNumber = DGVDoc.CurrentCell.RowIndex
             ' A value entered in Debit sets Credit on the same row to 0, so each line carries only
             ' one side. Commas are stripped first, so a formatted amount still counts as a value.
-            If sender.Columns(ColNumber).Name = DebitCol.Name AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value IsNot System.DBNull.Value AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value.ToString.Replace(",", "") <> "" Then sender.Rows(rowNumber).Cells(CreditCol.Name).Value = 0
+            If sender.Columns(ColNumber).Name = DebitCol.Name AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value IsNot Nothing AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value IsNot System.DBNull.Value AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value.ToString.Replace(",", "") <> "" Then sender.Rows(rowNumber).Cells(CreditCol.Name).Value = 0
             ' This mirrors the Debit rule: a value entered in Credit sets Debit on the same row to
             ' 0.
-            If sender.Columns(ColNumber).Name = CreditCol.Name AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value IsNot System.DBNull.Value AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value.ToString.Replace(",", "") <> "" Then sender.Rows(rowNumber).Cells(DebitCol.Name).Value = 0
+            If sender.Columns(ColNumber).Name = CreditCol.Name AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value IsNot Nothing AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value IsNot System.DBNull.Value AndAlso sender.Rows(rowNumber).Cells(ColNumber).Value.ToString.Replace(",", "") <> "" Then sender.Rows(rowNumber).Cells(DebitCol.Name).Value = 0
             ' Enter moves the cursor in this order: Ledger, Debit, Credit, Description,
             ' DetailAccountID, DetailAccountID1, then Ledger on the next row. On the last row the
             ' cursor stays put after DetailAccountID1.
