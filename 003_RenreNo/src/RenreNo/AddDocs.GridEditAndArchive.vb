@@ -119,9 +119,9 @@ Partial Public Class AddDocs
         ElseIf sender.Columns(sender.SortedColumn.Name).Name = CreditCol.Name Then
             Dim Dtre As DataTable = sender.DataSource
             If sender.SortOrder = SortOrder.Ascending Then
-                Dtre.DefaultView.Sort = DebitCol.Name & " asc"
+                Dtre.DefaultView.Sort = CreditCol.DataPropertyName & " asc"
             Else
-                Dtre.DefaultView.Sort = DebitCol.Name & " desc"
+                Dtre.DefaultView.Sort = CreditCol.DataPropertyName & " desc"
             End If
             CBSort.Checked = False
             sender.DataSource = Dtre
