@@ -148,6 +148,8 @@ Partial Public Class AddGood
                     formGraphics = Graphics.FromImage(myBitmap)
 
                     formGraphics.FillRectangle(myBrush, New RectangleF(0, 0, myBitmap.Width, myBitmap.Height))
+                    formGraphics.Dispose()
+                    myBrush.Dispose()
                     PicM.Image = myBitmap
                 End If
 
