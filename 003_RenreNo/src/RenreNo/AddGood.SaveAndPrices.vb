@@ -119,8 +119,8 @@ Partial Public Class AddGood
 
         If GoodIDTxt.Text = "" Then
             ' Only active goods are compared. The stored topic is trimmed and lower-cased, the
-            ' typed topic is only lower-cased, and the brand must match too.
-            If ServerGoods IsNot Nothing AndAlso ServerGoods.ToList.FindIndex(Function(T) T.Active AndAlso T.Topic.Trim(" ").ToLower = TopicTxt.Text.ToLower AndAlso T.BrandID = BrandTxt.Text) > -1 Then
+            ' typed topic is trimmed and lower-cased too, and the brand must match too.
+            If ServerGoods IsNot Nothing AndAlso ServerGoods.ToList.FindIndex(Function(T) T.Active AndAlso T.Topic.Trim(" ").ToLower = TopicTxt.Text.Trim(" ").ToLower AndAlso T.BrandID = BrandTxt.Text) > -1 Then
                 MsgBox("لا يمكنك ادخال سلعة متكررة ولها نفس المعلومات.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Title)
                 Exit Sub
             End If
@@ -129,7 +129,7 @@ Partial Public Class AddGood
             Dim NextIncrementNum As Integer = 1
             ' The next barcode number is the highest prefix before '-' in Goods.BarCode, or @Zero
             ' when the table is empty. This relies on every stored barcode containing '-'.
-            DT = GetDataTableTimeout("SELECT coalesce((MAX(LEFT(G.BarCode, CHARINDEX('-', G.BarCode) - 1))), @Zero) FROM Goods G", True, True, True, 30, False, True)
+            DT = GetDataTableTimeout("SELECT coalesce((MAX(CAST(LEFT(G.BarCode, CHARINDEX('-', G.BarCode) - 1) AS INT))), @Zero) FROM Goods G", True, True, True, 30, False, True)
             If DT IsNot Nothing AndAlso DT.Rows.Count > 0 Then
                 ' For example, a highest prefix of 41 gives 42.
                 NextIncrementNum = DT.Rows(0).Item(0) + 1
@@ -152,7 +152,7 @@ Partial Public Class AddGood
                     Exit Sub
                 End If
             Else
-                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic, SharedModule.General_Error_Message_English, SharedModule.General_Error_Message_Title)
+                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic & vbCrLf & SharedModule.General_Error_Message_English, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, SharedModule.General_Error_Message_Title)
             End If
 
         Else
@@ -167,7 +167,7 @@ Partial Public Class AddGood
                 Me.Close()
                 Exit Sub
             Else
-                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic, SharedModule.General_Error_Message_English, SharedModule.General_Error_Message_Title)
+                Dim Result As MsgBoxResult = MsgBox(SharedModule.General_Error_Message_Arabic & vbCrLf & SharedModule.General_Error_Message_English, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, SharedModule.General_Error_Message_Title)
             End If
 
         End If
@@ -206,8 +206,8 @@ Partial Public Class AddGood
             ' Reformats with grouping and two decimals, for example "12345" becomes "12,345.00".
             ' This assignment re-fires the handler on the already formatted text.
             sender.Text = CDbl(Text).ToString("n2")
-            ' Replacing Text moves the caret, so it is put back at the end.
-            sender.SelectionStart = sender.TextLength
+            ' Replacing Text moves the caret, so it is put back just before the decimal part.
+            sender.SelectionStart = sender.TextLength - 3
         End If
     End Sub
 
