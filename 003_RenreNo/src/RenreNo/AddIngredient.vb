@@ -46,7 +46,7 @@ Public Class AddIngredient
         If TopicTxt.Text.Replace("'", "") = "" Then
             MsgBox("من فضلك ادخل الاسم", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.MsgBoxRight, ProjectName)
             Return
-        ElseIf (CBUnit.SelectedValue Is Nothing OrElse (Not TypeOf (CBUnit.SelectedValue) Is Integer AndAlso CBUnit.SelectedValue > 0 AndAlso CBUnit.Text <> "")) Then
+        ElseIf (CBUnit.SelectedValue Is Nothing OrElse Not (TypeOf (CBUnit.SelectedValue) Is Integer AndAlso CBUnit.SelectedValue > 0 AndAlso CBUnit.Text <> "")) Then
             MsgBox("من فضلك اختر الوحدة", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.MsgBoxRight, ProjectName)
             Return
         Else
@@ -66,7 +66,7 @@ Public Class AddIngredient
             If dt.Rows.Count > 0 Then
                 Dim aMsg = MsgBox("الاسم مسجل قبل ذلك", MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.MsgBoxRight, ProjectName)
             Else
-                If DB.ExecuteSynchronously("INSERT INTO [products]([ID_unit],[NAME],[PRICE_BUY] ,[BARCODE],[MinSold],[ID_Parent],[ID_SUPPLIER])VALUES('" & CBUnit.SelectedValue & "','" & TopicTxt.Text.Replace("'", "''") & "','" & (PriceTxt.Text.Replace("'", "") * DB.PriceConversionValue) & "','" & BarcodeTxt.Text.Replace("'", "''") & "','" & NUDLevel.Value & "','" & If(CBParentID.SelectedValue Is DBNull.Value Or CBParentID.SelectedValue Is Nothing, DBNull.Value, CBParentID.SelectedValue) & "',0)", False, True, True, 30UI, False, True) Then
+                If DB.ExecuteSynchronously("INSERT INTO [products]([ID_unit],[NAME],[PRICE_BUY] ,[BARCODE],[MinSold],[ID_Parent],[ID_SUPPLIER])VALUES('" & CBUnit.SelectedValue & "','" & TopicTxt.Text.Replace("'", "''") & "','" & (PriceTxt.Text.Replace("'", "") * DB.PriceConversionValue) & "','" & BarcodeTxt.Text.Replace("'", "''") & "','" & NUDLevel.Value & "'," & If(CBParentID.SelectedValue Is DBNull.Value Or CBParentID.SelectedValue Is Nothing, "NULL", "'" & CBParentID.SelectedValue & "'") & ",0)", False, True, True, 30UI, False, True) Then
                     Dim aMsg = MsgBox("تمت الاضافة بنجاح" & vbNewLine & "هل تريد الاضافة اخري؟", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.MsgBoxRight, ProjectName)
                     DB.CommitTransaction(True, True)
                     If aMsg = MsgBoxResult.Yes Then
@@ -97,9 +97,10 @@ Public Class AddIngredient
                 Return
             End Try
             Dim lastPosition As Integer = sender.SelectionStart
+            Dim lastLength As Integer = sender.TextLength
             Dim aPriceString As String = sender.Text.Replace("'", "")
             sender.Text = (aPriceString * CDbl(1)).ToString("#,##0")
-            sender.SelectionStart = sender.TextLength
+            sender.SelectionStart = Math.Max(0, lastPosition + sender.TextLength - lastLength)
         End If
     End Sub
 
