@@ -55,7 +55,7 @@ Public Class AddIngredientType
 
     End Sub
 
-    Private Sub TopicTxt_LostFocus(sender As Object, e As System.EventArgs)
+    Private Sub TopicTxt_LostFocus(sender As Object, e As System.EventArgs) Handles TopicTxt.LostFocus
         VKClass.DefaultKeyboard()
     End Sub
 
