@@ -70,13 +70,17 @@ Public Class AddKiosk
             'Load StoreID
             If GlobalProgram.HasFunctionality("Store") Then
                 Dim DTStoreID As DataTable = SQLExec("SELECT StoreID 'ID', StoreID 'StoreID' FROM Store WHERE IsActive = 'true'", True, True, True, 30, False, True)
-                Dim dataRow As DataRow = DTStoreID.NewRow
-                dataRow("ID") = "..."
-                dataRow("StoreID") = DBNull.Value
-                DTStoreID.Rows.Add(dataRow)
-                CBStoreID.DataSource = DTStoreID
-                CBStoreID.DisplayMember = "ID"
-                CBStoreID.ValueMember = "StoreID"
+                If DTStoreID Is Nothing Then
+                    MsgBox(BaseDataTable.ErrorMessage)
+                Else
+                    Dim dataRow As DataRow = DTStoreID.NewRow
+                    dataRow("ID") = "..."
+                    dataRow("StoreID") = DBNull.Value
+                    DTStoreID.Rows.Add(dataRow)
+                    CBStoreID.DataSource = DTStoreID
+                    CBStoreID.DisplayMember = "ID"
+                    CBStoreID.ValueMember = "StoreID"
+                End If
             Else
                 CBStoreID.Visible = False
                 LabStoreID.Visible = False
@@ -107,6 +111,8 @@ Public Class AddKiosk
                     Txt_RemoteID.Text = If(DT.Rows(0)("RemoteID") Is DBNull.Value, "", DT.Rows(0)("RemoteID"))
                     Txt_RemoteID2.Text = If(DT.Rows(0)("RemoteID2") Is DBNull.Value, "", DT.Rows(0)("RemoteID2"))
                     Txt_KioskAppVersion.Text = If(DT.Rows(0)("KioskAppVersion") Is DBNull.Value, "", DT.Rows(0)("KioskAppVersion"))
+                    Txt_IPPOS.Text = If(DT.Rows(0)("IP_PosServer") Is DBNull.Value, "", DT.Rows(0)("IP_PosServer"))
+                    Txt_IPPrinter.Text = If(DT.Rows(0)("IPPrinter") Is DBNull.Value, "", DT.Rows(0)("IPPrinter"))
 
                     ' A DBNull column here selects the "..." row of that list.
                     CBDetailAccount.SelectedValue = DT.Rows(0)("DetailAccountID")
@@ -176,6 +182,10 @@ Public Class AddKiosk
         ' every existing kiosk is compared. Single quotes are doubled to keep the name inside the
         ' SQL literal.
         Dim DT As DataTable = SQLExec("SELECT KioskID FROM Kiosk WHERE InstanceName='" & InstanceNameTxt.Text.Replace("'", "''") & "' AND NOT KioskID=" & KioskID, True, True, True, 30, False, True)
+        If DT Is Nothing Then
+            MsgBox(BaseDataTable.ErrorMessage, BaseDataTable.ErrorStyle, BaseDataTable.Alert)
+            Exit Sub
+        End If
         If DT.Rows.Count > 0 Then
             MsgBox("ناوی پێکهاتەکە دووبارە کراوەتەوە، تکایە جارێکی تر هەوڵ بدەوە", vbExclamation + vbMsgBoxRight + vbMsgBoxRtlReading, GlobalSetting.GarageName)
             Exit Sub
