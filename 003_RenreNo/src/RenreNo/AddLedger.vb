@@ -73,8 +73,6 @@ Public Class AddLedger
 
                 End If
             End If
-            DialogResult = Windows.Forms.DialogResult.OK
-            Close()
         End If
     End Sub
 
