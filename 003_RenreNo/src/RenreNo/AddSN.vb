@@ -91,8 +91,8 @@ Public Class AddSN
             End If
         Next
 
-        ' 0>1 is always false, so this query returns only MyStuffs' columns and no rows.
-        If SaveDgv(DGVSNs.DataSource, "SELECT * FROM MyStuffs WHERE 0>1", False, Nothing) Then
+        ' 0>1 is always false, so this query returns only StarS' columns and no rows.
+        If SaveDgv(DGVSNs.DataSource, "SELECT * FROM StarS WHERE 0>1", False, Nothing) Then
             Dim dr = MsgBox(My.Resources.RecordSaved, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.Resources.caption)
         Else
             Dim dr = MsgBox(My.Resources.SaveError, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question, My.Resources.caption)
@@ -106,9 +106,10 @@ Public Class AddSN
                 Dim dt As New DataTable
                 ' Quotes are doubled so the text stays inside the SQL literal, e.g. O'Neil becomes
                 ' O''Neil.
-                Dim Q = " " & sender.Text.Replace("'", "''") & "% '%" & sender.Text.Replace("'", "''") & "'"
+                Dim Q = "%" & sender.Text.Replace("'", "''") & "%"
                 dt = DB_Con_Select("SELECT StuffId,MaterialName as Stuff FROM Material,StuffTypeT WHERE Materiall like '" & Q & "'", True, True, True, 30, False, True)
-                dt.Merge(DB_Con_Select("SELECT StuffId,Stuff FROM MyStuffs WHERE Stuff like '" & Q & "'", True, True, True, 30, False, True))
+                Dim dt2 As DataTable = DB_Con_Select("SELECT StuffId,Stuff FROM MyStuffs WHERE Stuff like '" & Q & "'", True, True, True, 30, False, True)
+                If dt IsNot Nothing AndAlso dt2 IsNot Nothing Then dt.Merge(dt2) Else dt = Nothing
                 If dt Is Nothing And DBError <> "" Then
                     MsgBox(DBError, DBErrorStyle, DBErrorCaption)
                 Else
@@ -149,9 +150,9 @@ Public Class AddSN
                 ' waits for the user's next pick.
                 CBType.SelectedValue = DBNull.Value
             End If
-            If CBType.SelectedValue IsNot DBNull.Value Then
-                Dim dt As DataTable = DB_Con_Select("SELECT * FROM Material WHERE MaterialWeight is not null and TypeId=" & CBType.SelectedValue & "'", True, True, True, 30, False, True)
-                dt.Merge(DB_Con_Select("SELECT * FROM Material WHERE MaterialWeight is null and TypeId=" & CBType.SelectedValue & "'", True, True, True, 30, False, True))
+            If sender.Name <> CBStuff.Name AndAlso CBType.SelectedValue IsNot DBNull.Value Then
+                Dim dt As DataTable = DB_Con_Select("SELECT * FROM Material WHERE MaterialWeight is not null and TypeId=" & CBType.SelectedValue, True, True, True, 30, False, True)
+                dt.Merge(DB_Con_Select("SELECT * FROM Material WHERE MaterialWeight is null and TypeId=" & CBType.SelectedValue, True, True, True, 30, False, True))
                 CBStuff.DisplayMember = "Stuff"
                 CBStuff.ValueMember = "StuffId"
                 CBStuff.DataSource = dt
