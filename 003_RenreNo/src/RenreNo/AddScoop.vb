@@ -12,6 +12,7 @@ Public Class AddScoop
         End If
     End Sub
     Private Sub AddScoop_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If vK IsNot Nothing Then vK.Dispose()
     End Sub
 
     Private Sub clearFields()
@@ -22,6 +23,7 @@ Public Class AddScoop
             ' Fields are reset only when no scoop ID is loaded, which is the add path.
             If ScoopIDTxt.Text = "" Then
                 PicM.Image = Nothing
+                PicFruit.Image = Nothing
                 TopicTxt.Text = ""
                 CBActive.Checked = False
             End If
@@ -33,7 +35,7 @@ Public Class AddScoop
     End Sub
 
     Private Sub AttachButtClick(sender As Button, e As EventArgs) Handles AttachM.Click, AttachL.Click
-        Dim DialogBrowse As New OpenFileDialog With {
+        Using DialogBrowse As New OpenFileDialog With {
             .Filter = "JPEG files(*.jpg;*.gif;*.png;*.bmp)|*.jpg;*.gif;*.png;*.bmp|PDF files(*.pdf)|*.pdf",
             .FilterIndex = 3,
             .RestoreDirectory = True
@@ -56,6 +58,7 @@ Public Class AddScoop
                 End If
             End If
         End If
+        End Using
     End Sub
 
     Private Sub SaveButtClick(sender As Object, e As EventArgs) Handles SaveButt.Click
@@ -94,7 +97,8 @@ Public Class AddScoop
     End Sub
     Private Sub VirtualKeyboardButtClick(sender As Object, e As EventArgs) Handles VirtualKeyboardButt.Click
         ' Each click starts another on-screen keyboard process.
-        Dim vK As Diagnostics.Process = Diagnostics.Process.Start("osk")
+        If vK IsNot Nothing Then vK.Dispose()
+        vK = Diagnostics.Process.Start("osk")
     End Sub
     Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         clearFields()
