@@ -24,7 +24,7 @@ Public Class AddTablet
             Me.KeyPreview = True
             ShowKeyboard()
             If Valid("Maintains.DetailAccount") Then
-                Dim DetailAccount As DataTable = GetDataTable("Select 0 AS AccountID, 'All' AS Name union Select AccountID, dbo.AccountName(AccountID) as Name From Maintains.DetailAccount Where DetailAccountType=1 and ActivityType->>4='1' and Active=1", True, True, True, 30, False, True)
+                Dim DetailAccount As DataTable = GetDataTable("Select 0 AS AccountID, 'All' AS Name union Select AccountID, dbo.AccountName(AccountID) as Name From Maintains.DetailAccount Where DetailAccountType=1 and SUBSTRING(ActivityType,4,1)='1' and Active=1", True, True, True, 30, False, True)
                 If DetailAccount Is Nothing Then
                     MsgBox(LastError)
                 Else
@@ -63,13 +63,17 @@ Public Class AddTablet
 
             If Valid("Stores.Store") Then
                 Dim Stores As DataTable = GetDataTable("Select 0 AS StoreID,'All' AS Name Union Select StoreID,dbo.StoreName(StoreID) as Name From Stores.Store ", True, True, True, 30, False, True)
-                Dim Row As DataRow = Stores.NewRow
-                Row.Item("Name") = "All"
-                Row.Item("StoreID") = DBNull.Value
-                Stores.Rows.Add(Row)
-                CBStoreID.DataSource = Stores
-                CBStoreID.DisplayMember = "Name"
-                CBStoreID.ValueMember = "StoreID"
+                If Stores Is Nothing Then
+                    MsgBox(LastError)
+                Else
+                    Dim Row As DataRow = Stores.NewRow
+                    Row.Item("Name") = "All"
+                    Row.Item("StoreID") = DBNull.Value
+                    Stores.Rows.Add(Row)
+                    CBStoreID.DataSource = Stores
+                    CBStoreID.DisplayMember = "Name"
+                    CBStoreID.ValueMember = "StoreID"
+                End If
             Else
                 CBStoreID.Visible = False
                 LabStoreID.Visible = False
@@ -150,6 +154,10 @@ Public Class AddTablet
         ' Single quotes are doubled to keep the name inside the SQL literal. Excluding PosID =
         ' TabletID lets an edited record keep its own name.
         Dim dt2 As DataTable = GetDataTable("select * From POSTerminals.POSTerminal Where InstanceName='" & InstanceNameTxt.Text.Replace("'", "''") & "' And PosID<>" & TabletID, True, True, True, 30, False, True)
+        If dt2 Is Nothing Then
+            MsgBox(LastError, NotificationError, TitleError)
+            Exit Sub
+        End If
         If dt2.Rows.Count > 0 Then
             MsgBox("this name Exists on Another Record.", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Application.ProductName)
             Exit Sub
