@@ -259,10 +259,9 @@ Partial Public Class AddTreasury
                     CBDetailAccountFacture.Enabled = False
                     Txt_Amount.ReadOnly = True
                     CB_Disciplinary.Visible = False
-                    ' ANDing ID=Completed onto the existing IN filter keeps only Completed. This
-                    ' holds only if the type's IN list already contains Completed, otherwise the
-                    ' list is empty.
-                    DV.RowFilter = DV.RowFilter & " AND ID=" & MenuAccounting.TreasuryStatus.Completed
+                    ' The filter is replaced by ID=Completed, so only Completed is listed,
+                    ' whatever the type's IN list held.
+                    DV.RowFilter = " ID=" & MenuAccounting.TreasuryStatus.Completed
                     CB_TreasuryStatus.DataSource = DV
                 End If
 
