@@ -19,7 +19,7 @@ Partial Public Class AddWage
     ''' throws if the file cannot be found.
     ''' </summary>
     Private Sub Form_Shown22(ByVal sender As Object, ByVal e As System.EventArgs)
-        Process.Start(Component.DBFolder + Component.BackNamesFolder + "'بنود المركز الرئيسي و الوظيفة.pdf'")
+        Process.Start(Component.DBFolder + Component.BackNamesFolder + "بنود المركز الرئيسي و الوظيفة.pdf")
     End Sub
 End Class
 End Namespace
