@@ -85,7 +85,7 @@ Partial Public Class AddWage
 
             Dt = Clinic.GetDataTable("select * from WorkDays Where FiscalYear=" & Year, True, True, True, 30UI, False, True)
             Dim b() As Byte
-            If Dt IsNot Nothing And Dt.Rows.Count > 0 Then
+            If Dt IsNot Nothing AndAlso Dt.Rows.Count > 0 Then
 
                 b = Dt.Rows(0).Item("Number")
                 For i As Integer = 0 To 11
