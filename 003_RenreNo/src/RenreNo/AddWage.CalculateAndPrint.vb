@@ -24,7 +24,7 @@ Partial Public Class AddWage
             MsgBox("LeaveMissionsMoreThanTotalMonthHours", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec")
         Else
             Dim O() As TextBox = {Txt_LeaveHoursInMonth, Txt_RemainLeaveHours, Txt_DeductionHours, Txt_OvertimeHours, Txt_DutyHours, Txt_NetPay, Txt_Wage, Txt_Wage1, Txt_Reward, Txt_LeaveBalance, Txt_RentRebate, Txt_FamilyAllowance, Txt_ChildrenAllowance, Txt_FreightAllowance, Txt_GroceryRight, Txt_SeverancePay, Txt_LoanDeduction, Txt_InsuranceDeduction, Txt_InsuranceEmployer, Txt_ComplementaryInsuranceDeduction, Txt_MeritPay, Txt_OtherDeduction, Txt_OtherBenefits, Txt_AdvancePayment, Txt_AdvancePaymentDeduction, Txt_AllowOvertimeHours, Txt_Loan, Txt_TaxDeduction, Txt_OfficialSalary, Txt_OfficialJobAllowance, Txt_OverTime, Txt_Delay, Txt_Mission, Txt_Deduction, Txt_Porsant, Txt_PositionAllowance, Txt_ResponsibilityRight, Txt_BasicYears, Txt_RemainingBefore, Txt_Remaining}
-            Dim W, M As Integer
+            Dim W, M As Long
             W = 0
             M = 0
             Dim Deduction As Double = 0
@@ -47,10 +47,10 @@ Partial Public Class AddWage
                     Over = 0
                     Deduction = -Hours + NUD_MissionHours.Value + NUD_VacationHours.Value + Txt_DutyHours.Text
                 End If
-                ' This reduces to WorkHours + LeaveHours + VacationHours − DutyHours. With 160
-                ' work, 10 leave, 30 vacation and 192 duty hours, Over = 8.
-                If Hours + NUD_VacationHours.Value - Txt_DutyHours.Text - NUD_MissionHours.Value - NUD_VacationHours.Value > 0 Then
-                    Over = Hours + NUD_VacationHours.Value - Txt_DutyHours.Text - NUD_MissionHours.Value - NUD_VacationHours.Value
+                ' This reduces to WorkHours + LeaveHours − DutyHours. With 190 work, 10 leave,
+                ' 30 vacation and 192 duty hours, Over = 8.
+                If Hours - Txt_DutyHours.Text - NUD_MissionHours.Value - NUD_VacationHours.Value > 0 Then
+                    Over = Hours - Txt_DutyHours.Text - NUD_MissionHours.Value - NUD_VacationHours.Value
                 End If
             End If
 
