@@ -84,12 +84,13 @@ Partial Public Class BalanceSheet
                         If dgv.Columns(c).Visible = True AndAlso dgv.Columns(c).Width > 5 AndAlso dgv.Columns(c).DataPropertyName <> EditCol_Doc.DataPropertyName Then
                             ' DBNull cells export as empty text.
                             If Not TypeOf (dgv(c, r).Value) Is DBNull Then
+                                cad = ""
                                 Try
                                     ' Tabs inside a value become spaces so that one cell can never
                                     ' spill into extra columns. Percent signs are dropped and
                                     ' dollar signs become spaces.
                                     If dgv(c, r).FormattedValue IsNot System.DBNull.Value AndAlso dgv(c, r).FormattedValue.ToString <> "" Then _
-                                        cad = dgv(c, r).FormattedValue.ToString.Replace("%", "").Replace("$", " ").Replace("U$S", " ").Replace(vbTab, " ")
+                                        cad = dgv(c, r).FormattedValue.ToString.Replace("%", "").Replace("U$S", " ").Replace("$", " ").Replace(vbTab, " ")
                                 Catch ex As Exception
                                     MostrarError(ex, True)
                                 End Try
@@ -113,10 +114,12 @@ Partial Public Class BalanceSheet
                 file.Close()
 
                 Dim Msj As MsgBoxResult = MsgBox("¿Abrir archivo a exportar?",
-                                     vbMsgBoxRight + vbMsgBoxRtlReading, "Exportación completada")
+                                     MsgBoxStyle.YesNo + vbMsgBoxRight + vbMsgBoxRtlReading, "Exportación completada")
 
                 ' Opens the file with whatever program the shell has linked to .txt.
-                Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(SaveFD.FileName)
+                If Msj = MsgBoxResult.Yes Then
+                    Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(SaveFD.FileName)
+                End If
             End If
         Catch ex As Exception
             ' An access error usually means another program has the file open, so the message is
@@ -179,9 +182,9 @@ Partial Public Class BalanceSheet
         If sender.SelectedValue IsNot Nothing Then
             Dim dt As DataTable = CType(TriggerCB.DataSource, DataTable)
             If dt IsNot Nothing Then
-                ' The filter uses TriggerCB's name as the column name. The combo is set only when
+                ' The filter uses TriggerCB's value column. The combo is set only when
                 ' at least one row matches.
-                Dim cantfiltered As Integer = dt.Select(Me.TriggerCB.Name & " = " & sender.SelectedValue).Length
+                Dim cantfiltered As Integer = dt.Select("[" & Me.TriggerCB.ValueMember & "] = '" & sender.SelectedValue.ToString.Replace("'", "''") & "'").Length
                 If cantfiltered > 0 Then
                     ' This is set before any selection changes, so later list index changes do not
                     ' call back into the click handler.
@@ -230,12 +233,12 @@ Partial Public Class BalanceSheet
         Return scbtable
     End Function
     Private Sub CB_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles CBLedger.GotFocus, CBParentCode.GotFocus, CBParentDetail.GotFocus
-        ' The data source is copied even while UpdatingCB is set.
-        Me.TriggerCB.DataSource = sender.DataSource
+        ' The trigger is pointed at the sender even while UpdatingCB is set.
+        Dim previousName As String = If(Me.TriggerCB Is Nothing, Nothing, Me.TriggerCB.Name)
+        Me.TriggerCB = sender
         ' A search is run only when the change comes from a different combo than the last one, and
         ' not during updates.
-        If Not UpdatingCB And Me.TriggerCB.Name <> sender.Name Then
-            Me.TriggerCB.Name = sender.Name
+        If Not UpdatingCB And previousName <> sender.Name Then
             CBDetailAccounts1_Leave(sender, Nothing)
         End If
     End Sub
