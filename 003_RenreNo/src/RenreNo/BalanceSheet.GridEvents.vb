@@ -147,7 +147,7 @@ Partial Public Class BalanceSheet
 
     Private Sub DGVDoc_CellMouseDown(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As DataGridViewCellMouseEventArgs)
 
-        If e.Button = MouseButtons.Right Then
+        If e.Button = MouseButtons.Right AndAlso e.ColumnIndex >= 0 Then
             Search_DocFunc_Name = sender.Name
             ' The header stays green while the search popup is open. Exit sets it back to gray.
             sender.Columns(e.ColumnIndex).HeaderCell.Style.BackColor = Color.LightGreen
@@ -185,7 +185,6 @@ Partial Public Class BalanceSheet
             If sender.Columns(e.ColumnIndex).Name = RecorderIDCol.Name Then
                 sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = DBNull.Value
             Else
-                MsgBox(sender.Columns(e.ColumnIndex).Name + "خطا در ستون" + e.Exception.Message + sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString)
                 sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = DBNull.Value
             End If
         Catch ex As Exception
@@ -211,7 +210,10 @@ Partial Public Class BalanceSheet
         If sender.SelectedCells.Count > 0 AndAlso sender.Columns(sender.SelectedCells(sender.SelectedCells.Count - 1).ColumnIndex).DataPropertyName.Replace("Debtor", "").Replace("Creditor", "").Replace("ByCurrency", "").Replace("Currency_Value", "") = "" Then
             Txt_Sum.Visible = True
             Dim Sum As Long = 0
+            Dim SummedRows As New System.Collections.Generic.List(Of Integer)
             For I As Integer = 0 To sender.SelectedCells.Count - 1
+                If SummedRows.Contains(sender.SelectedCells(I).RowIndex) Then Continue For
+                SummedRows.Add(sender.SelectedCells(I).RowIndex)
                 Sum += sender.Rows(sender.SelectedCells(I).RowIndex).Cells(sender.SelectedCells(sender.SelectedCells.Count - 1).ColumnIndex).Value
             Next
             Txt_Sum.Text = Sum.ToString("N0")
