@@ -86,7 +86,11 @@ Partial Public Class BalanceSheet
         ' TodayNumber is treated as yyyymmdd, so Final_YearMonth * 100 compares as yyyymm00. For
         ' example, TodayNumber 20240315 selects month "03" when the period runs past March 2024.
         If (ValtetecData.Init.Final_YearMonth * 100) > DateHelper.TodayNumber Then
-            CB_Final_Month.SelectedItem = ((DateHelper.TodayNumber \ 100) Mod 100).ToString("00")
+            If (DateHelper.TodayNumber \ 10000) < (ValtetecData.Init.Final_YearMonth \ 100) Then
+                CB_Final_Month.SelectedItem = -CDbl((DateHelper.TodayNumber \ 100) Mod 100)
+            Else
+                CB_Final_Month.SelectedItem = ((DateHelper.TodayNumber \ 100) Mod 100).ToString("00")
+            End If
         Else
             CB_Final_Month.SelectedIndex = CB_Final_Month.Items.Count - 1
         End If
@@ -184,18 +188,19 @@ Partial Public Class BalanceSheet
         If (e.RowIndex > -1) Then
             If DetAcb.Name = DGVDoc.Name Then
                 Dim LastGoRec As Integer = -1
+                Dim LastScrollRowIndex As Integer = DetAcb.FirstDisplayedScrollingRowIndex
                 ' A double-click on the topic column drills one level down. The row's LedgerIDCol2
                 ' value becomes the filter for the next level.
                 If DetAcb.Columns(e.ColumnIndex).Name = TopicCol2.Name Then
                     DDBBackDoc = True
                     If RBTotalTotally.Checked Then
                         ' Rows with no topic cannot be opened.
-                        If DetAcb.Rows(e.RowIndex).Cells(TopicCol2.Name).Value Is DBNull.Value Then Exit Sub
+                        If DetAcb.Rows(e.RowIndex).Cells(TopicCol2.Name).Value Is DBNull.Value Then DDBBackDoc = False : Exit Sub
                         LastGoRec = 0
                         CBParentParentCode.SelectedValue = DetAcb.Rows(e.RowIndex).Cells(LedgerIDCol2.Name).Value
                         RBTotalBalance.Checked = True
                     ElseIf RBTotalBalance.Checked Then
-                        If DetAcb.Rows(e.RowIndex).Cells(TopicCol2.Name).Value Is DBNull.Value Then Exit Sub
+                        If DetAcb.Rows(e.RowIndex).Cells(TopicCol2.Name).Value Is DBNull.Value Then DDBBackDoc = False : Exit Sub
                         LastGoRec = 1
                         CBParentCode.SelectedValue = DetAcb.Rows(e.RowIndex).Cells(LedgerIDCol2.Name).Value
                         RBLedger.Checked = True
@@ -256,7 +261,7 @@ Partial Public Class BalanceSheet
 
                     ' LastGoRec stays -1 when no drill-down happened, so nothing is recorded.
                     If LastGoRec > -1 Then
-                        LastFirstDisplayedScrollingRowIndexInSearch(LastGoRec) = DetAcb.FirstDisplayedScrollingRowIndex
+                        LastFirstDisplayedScrollingRowIndexInSearch(LastGoRec) = LastScrollRowIndex
                         LastRowIndexInSearch(LastGoRec) = e.RowIndex
                     End If
                 ElseIf DetAcb.Columns(e.ColumnIndex).Name = DetailAccountID1Col2.Name Or DetAcb.Columns(e.ColumnIndex).Name = DetailAccountIDCol2.Name Then
@@ -286,7 +291,7 @@ Partial Public Class BalanceSheet
                     CBLedger.SelectedValue = DBNull.Value
                     CBParentDetail.SelectedValue = DBNull.Value
                     CBDetailAccounts1.SelectedValue = DBNull.Value
-                    CBParentParentCode.SelectedValue = DBNull.Value
+                    CBDetailAccounts2.SelectedValue = DBNull.Value
                 End If
 
                 IsActionCB = True
