@@ -31,7 +31,8 @@ Partial Public Class BalanceSheet
             End If
             If sender.Name = CBParentParentCode.Name Then
 
-                Dim DT As DataTable = DBMG.DT_Codding.Select(DBMG.kind_id & sender.SelectedValue).CopyToDataTable()
+                Dim Rows As DataRow() = DBMG.DT_Codding.Select(DBMG.kind_id & sender.SelectedValue)
+                Dim DT As DataTable = If(Rows.Length > 0, Rows.CopyToDataTable(), DBMG.DT_Codding.Clone())
                 CBParentCode.DataSource = DT
                 CBParentCode.ValueMember = "Id"
                 CBParentCode.DisplayMember = "Name"
@@ -39,7 +40,8 @@ Partial Public Class BalanceSheet
 
                 ' For a selected group of 3, the filter gets 300 after kind_id and 400 after
                 ' parent_id, so both bounds come from the one group value.
-                DT = DBMG.DT_Codding.Select(DBMG.kind_id & sender.SelectedValue * 100 & " And " & DBMG.parent_id & (sender.SelectedValue + 1) * 100).CopyToDataTable()
+                Rows = DBMG.DT_Codding.Select(DBMG.kind_id & sender.SelectedValue * 100 & " And " & DBMG.parent_id & (sender.SelectedValue + 1) * 100)
+                DT = If(Rows.Length > 0, Rows.CopyToDataTable(), DBMG.DT_Codding.Clone())
                 CBLedger.DataSource = DT
                 CBLedger.ValueMember = "Id"
                 CBLedger.DisplayMember = "Name"
@@ -54,8 +56,6 @@ Partial Public Class BalanceSheet
                     CBLedger.DisplayMember = "Name"
                     CBLedger.SelectedValue = DBNull.Value
                 End If
-            Else
-                CBLedger.DataSource = Nothing
             End If
             ' A stored 0 means nothing was chosen, so it is restored as DBNull rather than as the
             ' value 0.
@@ -91,7 +91,7 @@ Partial Public Class BalanceSheet
             End If
             Dim lastSelect = sender.SelectionStart
             Dim sdev As String = sender.Text.Replace("(", "")
-            sender.SelectionStart = sender.TextLength
+            sender.SelectionStart = lastSelect
         End If
     End Sub
     Private Sub Combo_TextUpdate(sender As ComboBox, e As EventArgs) Handles CBParentCode.Validated, CBParentParentCode.Validated
@@ -133,7 +133,8 @@ Partial Public Class BalanceSheet
                     DT_CB = DBMG.DT_Codding.Select(DBMG.parent_id & 000).CopyToDataTable()
 
                 Else
-                    DT_CB = DBMG.DT_Codding.Select(DBMG.kind_id & CBParentParentCode.SelectedValue * 100 & " And " & DBMG.parent_id & (CBParentParentCode.SelectedValue + 1) * 100).CopyToDataTable()
+                    Dim Rows As DataRow() = DBMG.DT_Codding.Select(DBMG.kind_id & CBParentParentCode.SelectedValue * 100 & " And " & DBMG.parent_id & (CBParentParentCode.SelectedValue + 1) * 100)
+                    DT_CB = If(Rows.Length > 0, Rows.CopyToDataTable(), DBMG.DT_Codding.Clone())
                 End If
                 CBLedger.DataSource = DT_CB
                 CBLedger.ValueMember = "Id"
@@ -159,10 +160,10 @@ Partial Public Class BalanceSheet
                 sender.Text = ""
                 Exit Sub
             End If
-            ' Builds the range value, with a dash only when both ends are present: 12 and 40 give
-            ' "12-40", and 12 alone gives "12".
-            DocumentNumberTxt.Text = Txt_DocNo_I.Text & If(Txt_DocNo_I.Text = "" OrElse Txt_DocNo_F.Text = "", "", "-") & Txt_DocNo_F.Text
         End If
+        ' Builds the range value, with a dash only when both ends are present: 12 and 40 give
+        ' "12-40", and 12 alone gives "12".
+        DocumentNumberTxt.Text = Txt_DocNo_I.Text & If(Txt_DocNo_I.Text = "" OrElse Txt_DocNo_F.Text = "", "", "-") & Txt_DocNo_F.Text
     End Sub
     Private Sub TextBox_Input_KeyUp(sender As TextBox, e As KeyEventArgs) Handles DocumentNumberTxt.KeyDown, Txt_DocDes.KeyDown, Txt_DocNo_F.KeyDown, Txt_DocNo_I.KeyDown
         If e.KeyCode = Keys.Enter Then
