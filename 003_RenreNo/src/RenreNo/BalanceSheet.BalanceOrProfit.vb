@@ -87,7 +87,7 @@ Partial Public Class BalanceSheet
                         BalanceSheetOrP_L = 2
                         CBParentParentCode.DataSource = FinancialMenu.DB.DT_Codding.Select("[KindOfDoc]>1 AND Father_Code is null").CopyToDataTable
                         CBParentCode.DataSource = FinancialMenu.DB.DT_Codding.Select("[KindOfDoc]>1 AND Father_Code =32").CopyToDataTable
-                        CBLedger.DataSource = FinancialMenu.DB.DT_Codding.Select("[KindOfDoc]>1 AND Father_Code =36 OR Father_Code=40").CopyToDataTable
+                        CBLedger.DataSource = FinancialMenu.DB.DT_Codding.Select("[KindOfDoc]>1 AND (Father_Code =36 OR Father_Code=40)").CopyToDataTable
                     End If
                 Catch ex As Exception
                     MsgBox(ex.Message)
