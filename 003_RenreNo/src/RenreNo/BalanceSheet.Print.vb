@@ -17,7 +17,7 @@ Namespace RenreNo
                 ' The empty-grid check applies only to PrintButt. The totals step further down
                 ' reads the last data row and relies on it.
                 If sender.Name = PrintButt.Name AndAlso DGVDoc.RowCount = 0 Then
-                    MsgBox(NoRowsMsg, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, MsgTitle)
+                    MsgBox(NoRowsMsg, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, MsgTitle)
                     Exit Sub
                 End If
 
@@ -142,7 +142,7 @@ Namespace RenreNo
 
                     ' Placing the grid on a form gives it a BindingContext. Without one, binding
                     ' it to t2 creates no rows.
-                    Dim TF As New Form
+                    Dim TF As Form
                     TF = New Form
                     TF.Controls.Add(Temp_DGV)
 
@@ -301,6 +301,7 @@ Namespace RenreNo
                     Pprinter.ColumnCount = t2.Columns.Count - 1
 
                     Pprinter.PrintTheDataGridView(Temp_DGV, Nothing)
+                    TF.Dispose()
                 End If
 
             Catch ex As Exception
