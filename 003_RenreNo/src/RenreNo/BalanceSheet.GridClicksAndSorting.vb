@@ -18,7 +18,9 @@ Partial Public Class BalanceSheet
     ''' balance so it follows the new row order.
     ''' </summary>
     Private Sub DGVDoc_ColumnHeaderMouseClick(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.EventArgs) Handles DGVDoc.ColumnHeaderMouseClick
-        If RBTotalTotally.Checked Then
+        If DGVDoc.SortedColumn Is Nothing Then
+            ' With no sorted column, each level keeps its stored sort.
+        ElseIf RBTotalTotally.Checked Then
             Ordering_Columns(0) = DGVDoc.SortedColumn.Name
             ' If the grid reports SortOrder.None, the level keeps its previous direction.
             If DGVDoc.SortOrder = SortOrder.Ascending Then
@@ -66,7 +68,7 @@ Partial Public Class BalanceSheet
                 Dim DF As DataView = DGVDoc.DataSource
                 DT = DF.ToTable
             Else
-                DT = DGVDoc.DataSource
+                DT = CType(DGVDoc.DataSource, DataTable).DefaultView.ToTable
             End If
 
             ' Debit adds and credit subtracts. For debits 100 then 0 and credits 0 then 30, the
@@ -187,7 +189,8 @@ Partial Public Class BalanceSheet
                 ' If a tab with this key already exists, a message is shown and no second tab is
                 ' added.
                 If ME_SettingsPanel.TabControl_Docs.TabPages.IndexOfKey(T_TabPage.Name) > -1 Then
-                    Dim Mr = MsgBox("سند موردنظر باز می باشد.", CType(MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxStyle), "خطا")
+                    AddDoc.Dispose()
+                    Dim Mr = MsgBox("سند موردنظر باز می باشد.", CType(MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxStyle), "خطا")
                 Else
                     ' The form is parented to the page before the page joins the TabControl. Dock
                     ' and Width are then set so it fills the page.
