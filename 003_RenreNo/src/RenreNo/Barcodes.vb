@@ -8,7 +8,9 @@ Public Class Barcodes
     End Sub
 
     Private Sub Barcodes_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Me.DialogResult = DialogResult.Cancel
+        If Me.DialogResult <> DialogResult.OK Then
+            Me.DialogResult = DialogResult.Cancel
+        End If
     End Sub
 
     Private Sub Barcodes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -105,10 +107,15 @@ Public Class Barcodes
         If updated = True Then
             Dim msg As MsgBoxResult = MsgBox("با موفقیت تخصیص یافت", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, nicp)
             DBC.GetAllTablesData(True, True)
+            Me.DialogResult = DialogResult.OK
         Else
             Dim msg As MsgBoxResult = MsgBox("مشکلی در ذخیره بارکد ها به وجود آمده است" & DBC.LastError, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, nicp)
+            For i = 0 To DGVBarcodes.RowCount - 1
+                If Not DGVBarcodes.Rows(i).IsNewRow AndAlso DGVBarcodes.Rows(i).Cells(BarcodeCol.Name).Value IsNot DBNull.Value AndAlso DGVBarcodes.Rows(i).Cells(PriceCol.Name).Value IsNot DBNull.Value Then
+                    DGVBarcodes.Rows(i).Cells(PriceCol.Name).Value = DGVBarcodes.Rows(i).Cells(PriceCol.Name).Value / UserInfo.Currency.Unit
+                End If
+            Next
         End If
-        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub SaveButt_GotFocus(sender As Object, e As EventArgs)
@@ -118,9 +125,9 @@ Public Class Barcodes
     Private Sub DGV_CellClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVBarcodes.CellClick
         ' Header clicks (RowIndex -1) and the new-row placeholder are ignored, so only committed
         ' rows can be removed.
-        If e.RowIndex > -1 AndAlso sender.Columns(e.ColumnIndex).Name = DelCol.Name AndAlso Not sender.Rows(e.RowIndex).IsNewRow Then
+        If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 AndAlso sender.Columns(e.ColumnIndex).Name = DelCol.Name AndAlso Not sender.Rows(e.RowIndex).IsNewRow Then
             sender.Rows().RemoveAt(e.RowIndex)
-        ElseIf e.RowIndex > -1 AndAlso sender.Columns(e.ColumnIndex).Name = BarcodeCol.Name Then
+        ElseIf e.RowIndex > -1 AndAlso e.ColumnIndex > -1 AndAlso sender.Columns(e.ColumnIndex).Name = BarcodeCol.Name Then
             Helpers.BarCodeDGV_DoubleClick()
         Else
             Helpers.SaveButt_Click()
