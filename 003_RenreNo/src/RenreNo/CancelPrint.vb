@@ -38,9 +38,10 @@ Public Class CancelPrint
 
 
     Public Sub Print_DataGridView()
+        Dim MyPrint As PrintPreviewDialog = Nothing
         Try
             IsPrintAll = True
-            Dim MyPrint As New PrintPreviewDialog()
+            MyPrint = New PrintPreviewDialog()
             MyPrint.Document = PrintDoc
             Dim m As New System.Drawing.Printing.Margins()
             'For margin adjustment
@@ -69,7 +70,7 @@ Public Class CancelPrint
         Catch ex As Exception
             ErrHand.WriteErr(ex, True)
         Finally
-
+            If MyPrint IsNot Nothing Then MyPrint.Dispose()
         End Try
     End Sub
 
@@ -169,7 +170,10 @@ Public Class CancelPrint
             Tex.rect = New RectangleF(0, 50, e.MarginBounds.Width, 50)
             ' TextW is the measured width of the store name. TextR centers that width on the page
             ' so the frame border behind the name can be blanked out.
-            Dim TextW As Integer = e.Graphics.MeasureString(MyName, New System.Drawing.Font("Tahoma", 16, FontStyle.Bold), e.MarginBounds.Width).Width
+            Dim TextW As Integer
+            Using measureFont As New System.Drawing.Font("Tahoma", 16, FontStyle.Bold)
+                TextW = e.Graphics.MeasureString(MyName, measureFont, e.MarginBounds.Width).Width
+            End Using
             Dim TextR As New Rectangle(e.MarginBounds.Width / 2 - (TextW / 2), Tex.rect.Top, TextW, Tex.rect.Height)
             Tex.TextFormat = MyStringFormat2
             texts.Add(Tex)
@@ -212,7 +216,9 @@ Public Class CancelPrint
                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(5, 130, e.MarginBounds.Width - 10, 135))
             End If
             Dim pathPen As Pen = New Pen(Color.Black, 3)
-            e.Graphics.DrawPath(pathPen, RoundedRect(0, 75, e.MarginBounds.Width, 300, 20))
+            Using roundPath As GraphicsPath = RoundedRect(0, 75, e.MarginBounds.Width, 300, 20)
+                e.Graphics.DrawPath(pathPen, roundPath)
+            End Using
             ' This runs after the frame is drawn, which opens a gap in the frame's top edge where
             ' the store name sits.
             e.Graphics.FillRectangle(Brushes.White, TextR)
@@ -222,6 +228,11 @@ Public Class CancelPrint
             For i As Integer = 0 To texts.Count - 1
                 e.Graphics.DrawString(texts(i).Text, texts(i).Font, texts(i).Brushes, texts(i).rect, texts(i).TextFormat)
             Next
+            For i As Integer = 0 To texts.Count - 1
+                texts(i).Font.Dispose()
+            Next
+            pathPen.Dispose()
+            bmp2.Dispose()
 
             ' The slip is always a single page.
             e.HasMorePages = False
