@@ -168,11 +168,11 @@ Public Class ComplexPayBill
                             cm.Show(CType(sender, Control), New System.Drawing.Point(0, 0))
                         End If
                     End If
-                    Dim R2 = FCustomerMode.PayCard_Func(CInt(CDbl(PayCardTxt.Text.Replace(",", "")) * If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency))))
                     ' Blocks this handler until PayCard_Done sets PayCardDone back to True. On
                     ' this path the card payment is added to _Payment by PayCard_Done, not here,
                     ' so PayCard_Done must run once for every terminal request.
                     While PayCardDone = False
+                        Application.DoEvents()
                         System.Threading.Thread.Sleep(100)
                     End While
 
@@ -201,7 +201,7 @@ Public Class ComplexPayBill
                 Dim BookingID As Long = 0
                 If CalraRel.User.CurrentBooking <> 0 Then
 
-                    Dim DSBR As DataTable = getdata("select AccCustomerID from Booking where ID =" & CalraRel.User.ID.ToString() & "", True, True, True, 30, False, True)
+                    Dim DSBR As DataTable = getdata("select AccCustomerID from Booking where ID =" & CalraRel.User.CurrentBooking.ToString() & "", True, True, True, 30, False, True)
                     BookingID = CLng(DSBR.Rows(0)(0))
                 End If
                 If Not FCustomerMode.PayBon_func(CInt(CDbl(PayBonTxt.Text.Replace(",", "")) * If(Me.Owner Is CustomerCAT, 1, If(Me.Owner Is CustomerCAT, 1, Currency))), RRN, CInt(BookingID), PayComplex) Then
