@@ -8,6 +8,7 @@ Public Class ComplexPayBillFacture
     Public AddedValueTax As ULong
     Public Shared _Payment As New List(Of Payment)
     Dim flagPreLoad As Boolean
+    Dim cmsPayBillType As ContextMenuStrip
     ''' <summary>
     ''' Starts True so the first CellValidated after the grid is filled is skipped and only then
     ''' turns the checks on.
@@ -17,6 +18,10 @@ Public Class ComplexPayBillFacture
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
+    End Sub
+    Private Sub ComplexPayBillFacture_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If cmsPayBillType IsNot Nothing Then cmsPayBillType.Dispose()
+        cmsPayBillType = Nothing
     End Sub
     Private Sub ComplexPayBillFacture_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         flagPreLoad = True
@@ -374,6 +379,8 @@ Public Class ComplexPayBillFacture
                     Exit Sub
                 End If
                 Dim cms As New ContextMenuStrip
+                If cmsPayBillType IsNot Nothing Then cmsPayBillType.Dispose()
+                cmsPayBillType = cms
                 cms.AutoClose = True
                 Dim PayBillTypeMenuItem As ToolStripMenuItem
                 Dim sender1 As Account()
@@ -446,7 +453,7 @@ Public Class ComplexPayBillFacture
                     ' Only an edit that passes every check above updates the remaining amount.
                     RemainTxt.Text = (CDbl(TPriceTxt.Text.Replace(",", "")) - Width).ToString("#,#")
                 End If
-            ElseIf sender.Columns(e.ColumnIndex).Name = Col_Description.Name AndAlso Not sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is DBNull.Value AndAlso sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.Contains(",") Then
+            ElseIf sender.Columns(e.ColumnIndex).Name = Col_Description.Name AndAlso Not sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing AndAlso Not sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is DBNull.Value AndAlso sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.Contains(",") Then
                 sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.Replace(",", "")
             End If
         Catch ex As Exception
