@@ -20,15 +20,15 @@ Public Class CustomerOrders
             Label4.Text = DefaultCurrencyTitle
             Label6.Text = DefaultCurrencyTitle
             DGVOrder.Columns(TPriceCol.Name).HeaderText = StringTable.GetString(145132) & DefaultCurrencyTitle & StringTable.GetString(13310)
-            ' The first search runs before boxes are hidden. A hidden box stays checked, so its
-            ' pay type remains in the filter.
-            SearchOrder_Click(Nothing, Nothing)
-            If Not CheckBills.PayCardItem Then CBPayCard.Visible = False
-            If Not CheckBills.CardItem Then CBPayBone.Visible = False
-            ' The single-line If applies to both statements, so the pay button is hidden too.
-            If Not CheckBills.CreditItem Then CBPayCredit.Visible = False : DGVOrder.Columns(PayCol.Name).Visible = False
+            If Not CheckBills.PayCardItem Then CBPayCard.Visible = False : CBPayCard.Checked = False
+            If Not CheckBills.CardItem Then CBPayBone.Visible = False : CBPayBone.Checked = False
+            ' The single-line If applies to all statements, so the pay button is hidden too.
+            If Not CheckBills.CreditItem Then CBPayCredit.Visible = False : CBPayCredit.Checked = False : DGVOrder.Columns(PayCol.Name).Visible = False
             If Not CheckBills.PayInternetItem Then CBPayInternet.Visible = False
             CBPayInternet.Checked = CBPayInternet.Visible And FBillDetails.CB_InternetOrder.Visible And FBillDetails.CB_InternetOrder.Checked
+            ' The first search runs after boxes are hidden. A hidden box is unchecked, so its
+            ' pay type is left out of the filter.
+            SearchOrder_Click(Nothing, Nothing)
 
         Catch ex As Exception
             LogException(ex, True)
