@@ -6,7 +6,9 @@ Public Class EditeBespoken
     Public BespokenIDs As String
     Dim SavedBespokenIDs As String
     Private Sub EditeBespoken_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        End If
     End Sub
 
     Private Sub EditeBespoken_Load(sender As Object, e As EventArgs) Handles MyBase.Load
