@@ -194,6 +194,7 @@ Partial Public Class FactureForm
 
 
                 Dim re2 = MsgBox(cond, MsgBoxStyle.OkOnly)
+                Return
 
             End If
             For i As Integer = 0 To table.Rows.Count - 1
@@ -202,8 +203,8 @@ Partial Public Class FactureForm
                 ' their cost columns keep any DBNull values.
                 If Row("GoneTable").ToString.Replace(", ", "").Replace(",", "") = "" Then Continue For
 
-                Row("GoneCode") = Row("GoneCode").ToString.Replace(",", "").Replace(", ", "")
-                Row("GoneValue") = Row("GoneValue").ToString.Replace(",", "").Replace(", ", "")
+                Row("GoneCode") = Row("GoneCode").ToString.Replace(", ", ",")
+                Row("GoneValue") = Row("GoneValue").ToString.Replace(", ", ",")
                 Dim Codes = Row("GoneCode").ToString.Split(","c)
                 Dim Values = Row("GoneValue").ToString.Split(","c)
                 Dim Dd As Integer = 0
