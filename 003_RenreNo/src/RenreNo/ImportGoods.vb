@@ -62,7 +62,11 @@ Public Class ImportGoods
                         Next
                         dt.Rows.Add(Goods_dr)
                     Next
-                    DGV_Good.DataSource = dt
+                    If i = 0 Then
+                        DGV_Good.DataSource = dt
+                    Else
+                        DirectCast(DGV_Good.DataSource, DataTable).Merge(dt)
+                    End If
                 Next
                 Dim GoodTypeList As XmlNodeList = xmlDoc.GetElementsByTagName("GOODTYPE")
                 For i As Integer = 0 To CInt(GoodTypeList.Count - 1)
@@ -97,6 +101,7 @@ Public Class ImportGoods
                                 ParentText = Type_dr.Item("GoodTypeID")
                             End If
                         Next
+                        Type_dt.Rows.Add(Type_dr)
                         Dim ChildGoodTypeList_Node As String = "<root>" + GoodsType_xmlDoc.ChildNodes(0).ChildNodes(j).InnerXml + "</root>"
                         Dim ChildGoodTypeList_xmlDoc As New Xml.XmlDocument
                         ChildGoodTypeList_xmlDoc.LoadXml(ChildGoodTypeList_Node)
@@ -116,6 +121,8 @@ Public Class ImportGoods
                                         ChildParentText = Type_dr.Item("good_typeID")
                                     End If
                                 Next
+                                Type_dr.Item("goodParentID") = ParentID
+                                Type_dr.Item("goodParentTopic") = ParentText
                                 Type_dt.Rows.Add(Type_dr)
                                 Dim GrandChildGoodTypeList_Node As String = "<root>" + ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(l).InnerXml + "</root>"
                                 Dim GrandChildGoodTypeList_xmlDoc As New Xml.XmlDocument
@@ -142,7 +149,11 @@ Public Class ImportGoods
                             End If
                         Next
                     Next
-                    DGV_GoodType.DataSource = Type_dt
+                    If i = 0 Then
+                        DGV_GoodType.DataSource = Type_dt
+                    Else
+                        DirectCast(DGV_GoodType.DataSource, DataTable).Merge(Type_dt)
+                    End If
                 Next
             End If
         End If
@@ -189,22 +200,22 @@ Public Class ImportGoods
                 For Each row_goodtype As DataGridViewRow In DGV_GoodType.Rows
 
                     Dim GoodType_Record As DataTable
-                    GoodType_Record = MySQL_Account.Connect(ResourceManager.GetString("i0167") & row_goodtype.Cells(GoodTypeIDCol_1.Name).Value & ResourceManager.GetString("i0049"), True, False, False, 30UI, False, True)
+                    GoodType_Record = MySQL_Account.Connect(ResourceManager.GetString("i0167") & SqlText(row_goodtype.Cells(GoodTypeIDCol_1.Name).Value) & ResourceManager.GetString("i0049"), True, False, False, 30UI, False, True)
 
                     'บันทึกสินค้า
                     If GoodType_Record.Rows.Count = 0 Then
                         Dim SQL_ResualtInsert_GoodType As DataTable = MySQL_Account.Connect(ResourceManager.GetString("m0117") &
                                    If(row_goodtype.Cells(ParentGoodTypeIDCol.Name).Value Is DBNull.Value,
                                    "",
-                                   row_goodtype.Cells(ParentGoodTypeIDCol.Name).Value) & ResourceManager.GetString("m0070") &
-                                    row_goodtype.Cells(Good_TypeCol.Name).Value & ResourceManager.GetString("m0070") & If(MySQL_Account.Connect_SQL.fRound_Money = 0, "", MySQL_Account.Connect_SQL.fRound_Money) & ResourceManager.GetString("i0168") &
-                                    row_goodtype.Cells(GoodTypeIDCol_1.Name).Value & ResourceManager.GetString("i0169") & row_goodtype.Cells(GoodTypeTopicCol.Name).Value & ResourceManager.GetString("i0170"), True, False, False, 30UI, False, True)
+                                   SqlText(row_goodtype.Cells(ParentGoodTypeIDCol.Name).Value)) & ResourceManager.GetString("m0070") &
+                                    SqlText(row_goodtype.Cells(Good_TypeCol.Name).Value) & ResourceManager.GetString("m0070") & If(MySQL_Account.Connect_SQL.fRound_Money = 0, "", MySQL_Account.Connect_SQL.fRound_Money) & ResourceManager.GetString("i0168") &
+                                    SqlText(row_goodtype.Cells(GoodTypeIDCol_1.Name).Value) & ResourceManager.GetString("i0169") & SqlText(row_goodtype.Cells(GoodTypeTopicCol.Name).Value) & ResourceManager.GetString("i0170"), True, False, False, 30UI, False, True)
                         Dim SQL_ResualtSelectITEMStype As DataTable = MySQL_Account.Connect(ResourceManager.GetString("i0171") &
                                 If(row_goodtype.Cells(ParentGoodTypeIDCol.Name).Value Is DBNull.Value,
                                 "",
-                                row_goodtype.Cells(ParentGoodTypeIDCol.Name).Value) & ResourceManager.GetString("m0070") &
-                                row_goodtype.Cells(Good_TypeCol.Name).Value & ResourceManager.GetString("i0168") &
-                                row_goodtype.Cells(GoodTypeTopicCol.Name).Value & ResourceManager.GetString("i0170"), True, False, False, 30UI, False, True)
+                                SqlText(row_goodtype.Cells(ParentGoodTypeIDCol.Name).Value)) & ResourceManager.GetString("m0070") &
+                                SqlText(row_goodtype.Cells(Good_TypeCol.Name).Value) & ResourceManager.GetString("i0168") &
+                                SqlText(row_goodtype.Cells(GoodTypeTopicCol.Name).Value) & ResourceManager.GetString("i0170"), True, False, False, 30UI, False, True)
                     End If
                     import_dgv_goodtype_count += 1
                 Next
@@ -227,37 +238,37 @@ Public Class ImportGoods
                     End If
                 Next
                 Dim SQL_GoodsRecord As DataTable = MySQL_Account.Connect(ResourceManager.GetString("m0118") &
-                 row_good.Cells(GoodIDCol.Name).Value &
+                 SqlText(row_good.Cells(GoodIDCol.Name).Value) &
                   ResourceManager.GetString("i0172") &
-                  row_good.Cells(GoodTypeIDCol.Name).Value &
+                  SqlText(row_good.Cells(GoodTypeIDCol.Name).Value) &
                    ResourceManager.GetString("i0173") &
-                row_good.Cells(GoodTopicCol.Name).Value & ResourceManager.GetString("i0049"), True, False, False, 30UI, False, True)
+                SqlText(row_good.Cells(GoodTopicCol.Name).Value) & ResourceManager.GetString("i0049"), True, False, False, 30UI, False, True)
 
                 Dim SQL_GoodsRecord_BarcodeL1 As DataTable
                 If SQL_GoodsRecord.Rows.Count = 0 Then
                     'BarcodeDup
                     Dim SQL_Good As DataTable = MySQL_Account.Connect(ResourceManager.GetString("i0174") &
-                     row_good.Cells(GoodIDCol.Name).Value &
+                     SqlText(row_good.Cells(GoodIDCol.Name).Value) &
                      "','" &
-                     row_good.Cells(GoodTopicCol.Name).Value &
+                     SqlText(row_good.Cells(GoodTopicCol.Name).Value) &
                      ResourceManager.GetString("i0169") &
-                     row_good.Cells(BarcodeCol.Name).Value &
+                     SqlText(row_good.Cells(BarcodeCol.Name).Value) &
                      ResourceManager.GetString("i0169") &
-                     row_good.Cells(GoodTypeIDCol.Name).Value &
+                     SqlText(row_good.Cells(GoodTypeIDCol.Name).Value) &
                      "'," &
                       GoodType_id &
                        ResourceManager.GetString("i0175"), True, False, False, 30UI, False, True)
                     'IF BARCODE INSERT NOT DUP
                     If row_good.Cells(BarcodeCol.Name).Value Is DBNull.Value OrElse row_good.Cells(BarcodeCol.Name).Value.ToString() = "" Then
 
-                    ElseIf Not MySQL_Account.Connect(ResourceManager.GetString("m0119") & row_good.Cells(BarcodeCol.Name).Value & "'," &
+                    ElseIf Not MySQL_Account.Connect(ResourceManager.GetString("m0119") & SqlText(row_good.Cells(BarcodeCol.Name).Value) & "'," &
                       SQL_Good.Rows(0).Item("GoodID") & ResourceManager.GetString("i0175"), False, True, False, 30UI, False, False) Then
                         MsgBox(ResourceManager.GetString("m0121") & row_good.Cells(BarcodeCol.Name).Value, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, ResourceManager.GetString("t0013"))
                     End If
                     Select Case result
                         Case MsgBoxResult.Yes
                             SQL_GoodsRecord_BarcodeL1 = MySQL_Account.Connect(ResourceManager.GetString("i0176") &
-                              row_good.Cells(GoodTopicCol.Name).Value &
+                              SqlText(row_good.Cells(GoodTopicCol.Name).Value) &
                               ResourceManager.GetString("i0184") &
                                GoodType_id &
                                ResourceManager.GetString("i0177"), True, True, False, 30UI, False, True)
@@ -271,6 +282,7 @@ Public Class ImportGoods
                 End If
             Catch ex As Exception
                 MsgBox(import_dgv_good_count.ToString + ResourceManager.GetString("m0070") + ex.Message, MsgBoxStyle.OkOnly)
+                ImportDatagrid = False
             End Try
             import_dgv_good_count += 1
         Next
@@ -286,6 +298,11 @@ Public Class ImportGoods
 
 
         Return True
+    End Function
+
+    Private Function SqlText(value As Object) As String
+        If value Is Nothing OrElse value Is DBNull.Value Then Return ""
+        Return value.ToString().Replace("'", "''")
     End Function
 End Class
 End Namespace
