@@ -31,7 +31,7 @@ Public Class IngredientList
                                 If .Columns(iCols).Visible Then
                                     text = .Columns(iCols).HeaderText
 
-                                    If iCols <> (.Columns.Count - 1) Then
+                                    If iCols <> LastVisibleColumnIndex() Then
                                         line = line & text & ","
                                     Else
                                         line = line & text
@@ -57,10 +57,11 @@ Public Class IngredientList
                                             Try
                                                 If .Item(iCols, iRows).FormattedValue IsNot DBNull.Value Then
                                                     If .Item(iCols, iRows).FormattedValue.ToString <> "" Then
-                                                        ' Fields are written without quoting, so quote marks
-                                                        ' are dropped, and tatweel and the Arabic thousands
-                                                        ' separator become spaces.
+                                                        ' Quote marks are dropped, tatweel and the Arabic thousands
+                                                        ' separator become spaces, and a field holding a comma
+                                                        ' is wrapped in quotes.
                                                         text = .Item(iCols, iRows).FormattedValue.ToString.Replace("""", "").Replace("ـ", " ").Replace("٬", " ")
+                                                        If text.Contains(",") Then text = """" & text & """"
                                                     End If
                                                 End If
                                             Catch e1 As Exception
@@ -73,7 +74,7 @@ Public Class IngredientList
                                         End If
 
 
-                                        If iCols <> (.Columns.Count - 1) Then
+                                        If iCols <> LastVisibleColumnIndex() Then
                                             line = line & text & ","
                                         Else
                                             line = line & text
@@ -108,12 +109,19 @@ Public Class IngredientList
                 ex = New Exception("این فایل قبلا باز شده و مجدد قادر به بازنویسی آن نمی‌باشید، ابتدا فایل قبلی را بسته و مجدد تلاش کنید.")
             End If
             LogException(ex, False)
-            MsgBox("خطای در حین عملیات" & vbCrLf & "پیام باگ: " & ex.ToString, MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.MsgBoxRight Or vbCritical Or vbQuestion, ProgramName)
+            MsgBox("خطای در حین عملیات" & vbCrLf & "پیام باگ: " & ex.ToString, MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.MsgBoxRight Or vbCritical, ProgramName)
         Finally
             FileClose(1)
         End Try
 
     End Sub
+
+    Private Function LastVisibleColumnIndex() As Int32
+        For i As Int32 = DGVStore.Columns.Count - 1 To 0 Step -1
+            If DGVStore.Columns(i).Visible Then Return i
+        Next
+        Return -1
+    End Function
 
     Private Sub FrmAddFood_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim HighlightStyle As New DataGridViewCellStyle() With {
