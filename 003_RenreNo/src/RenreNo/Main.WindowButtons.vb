@@ -116,10 +116,7 @@ Partial Public Class Main
             Dim headColor As Color = Color.FromArgb(255, 148, 190, 228)
             Dim tailColor As Color = Color.FromArgb(255, 204, 248, 255)
             loc += 1
-            If Code >= 6 And Code <= 8 Then
-                headColor = Color.FromArgb(255, 148, 190, 228)
-                tailColor = Color.FromArgb(255, 204, 248, 255)
-            ElseIf Code >= 6 And Code < 8 Then
+            If Code >= 6 And Code < 8 Then
                 headColor = Color.FromArgb(255, 110, 174, 233)
                 tailColor = Color.FromArgb(255, 235, 249, 255)
             ElseIf Code >= 8 And Code < 10 Then
@@ -155,6 +152,8 @@ Partial Public Class Main
             Dim backBrush As LinearGradientBrush = New LinearGradientBrush(head, tail, headColor, tailColor)
             Dim gfx As Graphics = Graphics.FromImage(bmp)
             gfx.FillRectangle(backBrush, New RectangleF(0, 0, bmp.Width, bmp.Height))
+            gfx.Dispose()
+            backBrush.Dispose()
             loc += 1
             ' Disposing a control also removes it from the form's Controls, so adding the new
             ' container below does not leave a second one on the form.
@@ -228,15 +227,15 @@ Partial Public Class Main
     ''' </summary>
     Private Function ButtBack(ByVal pbb As Object, ByVal Back_C As Color, ByVal aR As Double, ByVal aG As Double, ByVal aB As Double, ByVal W As Integer, ByVal H As Integer) As Image
         ' Channel value at the control's left edge: head R 148, aR 0.56 and X 100 give 148 + 56 =
-        ' 204. Color.FromArgb throws above 255, and PageColor's handler logs that with its loc.
-        Dim R As Integer = CInt(Back_C.R) + (aR * pbb.Location.X)
-        Dim G As Integer = CInt(Back_C.G) + (aG * pbb.Location.X)
-        Dim B As Integer = CInt(Back_C.B) + (aB * pbb.Location.X)
+        ' 204. Values are capped at 255, the most Color.FromArgb accepts.
+        Dim R As Integer = Math.Min(255, CInt(CInt(Back_C.R) + (aR * pbb.Location.X)))
+        Dim G As Integer = Math.Min(255, CInt(CInt(Back_C.G) + (aG * pbb.Location.X)))
+        Dim B As Integer = Math.Min(255, CInt(CInt(Back_C.B) + (aB * pbb.Location.X)))
         ' Same value at the control's right edge. It becomes the bottom colour, since the brush
         ' runs top to bottom.
-        Dim R1 As Integer = CInt(Back_C.R) + (aR * (pbb.Location.X + pbb.Width))
-        Dim G1 As Integer = CInt(Back_C.G) + (aG * (pbb.Location.X + pbb.Width))
-        Dim B1 As Integer = CInt(Back_C.B) + (aB * (pbb.Location.X + pbb.Width))
+        Dim R1 As Integer = Math.Min(255, CInt(CInt(Back_C.R) + (aR * (pbb.Location.X + pbb.Width))))
+        Dim G1 As Integer = Math.Min(255, CInt(CInt(Back_C.G) + (aG * (pbb.Location.X + pbb.Width))))
+        Dim B1 As Integer = Math.Min(255, CInt(CInt(Back_C.B) + (aB * (pbb.Location.X + pbb.Width))))
         Dim Back_C1 As New Color
         Back_C1 = Color.FromArgb(255, R, G, B)
         Dim Back_C2 As New Color
@@ -251,8 +250,11 @@ Partial Public Class Main
         gradient = New LinearGradientBrush(New PointF(0.0F, 0.0F), New PointF(0.0F, bi.Height), Back_C1, Back_C2)
 
 
+        gr.Dispose()
         gr = Graphics.FromImage(bi)
         gr.FillRectangle(gradient, New RectangleF(0.0F, 0.0F, bi.Width, bi.Height))
+        gr.Dispose()
+        gradient.Dispose()
 
         Return bi
     End Function
