@@ -56,7 +56,7 @@ Partial Public Class Main
                             CustomEditButton(i).Visible = False
 
                             CustomerButton(i).Text = Resource1.Japanese(106)
-                            CustomerButton(i).Tag = Wording.ResourceUtil.Translate(Wording.CheckInText, Wording.Msg.COUSTOMERCODE) & TelBox(i).Text
+                            CustomerButton(i).Tag = Wording.ResourceUtil.Translate(Wording.CheckInText, Wording.Msg.COUSTOMERCODE) & If(Defines.CheckInVisitManager(index).CouseheCode = Defines.AddSystemStr, "", Defines.CheckInVisitManager(index).CouseheCode)
                             CouCode(i).BackColor = Color.Lime
                         Else
                             ' LoadChDB is cleared before querying, so the lookup runs once per
