@@ -192,7 +192,9 @@ Namespace RenreNo
                     If Data.Rows(0)(0) = 0 Then
                         Using FS As New IO.FileStream(System.AppDomain.CurrentDomain.BaseDirectory() & "\red.png",
                                                                IO.FileMode.Open)
-                            sender.Image = System.Drawing.Image.FromStream(FS)
+                            Using Img = System.Drawing.Image.FromStream(FS)
+                                sender.Image = New System.Drawing.Bitmap(Img)
+                            End Using
                         End Using
                         ' The two options differ only in message layout: right-aligned and
                         ' right-to-left, or the default.
@@ -203,7 +205,9 @@ Namespace RenreNo
                     ElseIf Data.Rows(0)(0) = 1 Then
                         Using FS As New IO.FileStream(System.AppDomain.CurrentDomain.BaseDirectory() & "\green.png",
                                                                IO.FileMode.Open)
-                            sender.Image = System.Drawing.Image.FromStream(FS)
+                            Using Img = System.Drawing.Image.FromStream(FS)
+                                sender.Image = New System.Drawing.Bitmap(Img)
+                            End Using
                         End Using
                         If GLOBALPROGRAMMING.Options.MemoryOptionFastUpSafeDown Then MsgBox(LangTexts.Texts(52), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LangTexts.Texts(103))
                         If Not GLOBALPROGRAMMING.Options.MemoryOptionFastUpSafeDown Then
