@@ -87,18 +87,18 @@ Partial Public Class MainSetting
 
     Private Sub DetachTax(sender As Button, e As EventArgs)
         Dim ReqCont As Boolean
-        ' The caption swaps between S.S(507) and S.S(508) whatever the user answers.
+        ' The caption swaps between S.S(507) and S.S(508) only when the request succeeds.
         If sender.Text = S.S(507) Then
             ReqCont = MsgBoxRInput(S.S(2), False, True, True, 30, False, True)
-            sender.Text = S.S(508)
+            If ReqCont Then sender.Text = S.S(508)
         Else
             ReqCont = MsgBoxRInput(S.S(4), False, True, True, 30, False, True)
-            sender.Text = S.S(507)
+            If ReqCont Then sender.Text = S.S(507)
         End If
         If ReqCont Then
             MsgBox(S.S(465), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, S.S(103))
         Else
-            Dim result As MsgBoxResult = MsgBox(S.S(473), MsgBoxStyle.Critical + MsgBoxStyle.Question +
+            Dim result As MsgBoxResult = MsgBox(S.S(473), MsgBoxStyle.Critical +
                                                 MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, S.S(102))
         End If
 
