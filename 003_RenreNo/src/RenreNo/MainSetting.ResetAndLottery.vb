@@ -63,7 +63,7 @@ Partial Public Class MainSetting
         If Flag Then
             MsgBox(SectionStore5(509), MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, SectionStore5(103))
         Else
-            MsgBox(SectionStore5(510), MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, SectionStore5(102))
+            MsgBox(SectionStore5(510), MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, SectionStore5(102))
         End If
 
         ' The running searches are stopped whether or not the reset succeeded, so every search
@@ -94,10 +94,10 @@ Partial Public Class MainSetting
 
     '套用稅率至全部商品
     Private Sub TaxtoAllGoodsButt_Click(sender As Object, e As EventArgs) Handles TaxtoAllGoodsButt.Click
-        ' The rate is appended to the statement text as the NumericUpDown's Decimal value. Only on
+        ' The rate is appended to the statement text as the NumericUpDown's value in invariant format. Only on
         ' success does this stop the order search and show the same message as the reset. A failed
         ' call shows nothing from this handler.
-        If InSQL(SectionStore2(300363) & NUDTax.Value, False, True, True, 30UI, False, True) Then
+        If InSQL(SectionStore2(300363) & NUDTax.Value.ToString(System.Globalization.CultureInfo.InvariantCulture), False, True, True, 30UI, False, True) Then
             OrderStopSearch(True, True)
             MsgBox(SectionStore5(509), MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, SectionStore5(103))
         End If
