@@ -134,9 +134,10 @@ Where Con.RowNum_<=@GrantNum"
                         selectedPersons.Add(listPersons(valueIndex))
                         ' A CGiftID of 0 is stored as NULL.
                         General.Select_Command("INSERT INTO GiftLottery(CTID, CUserID, CGiftID, CRCount, CMID) VALUES(" & General.CurrentTransactionID & "," & General.UserID & "," & IIf(tempObj.CGiftID = 0, "NULL", tempObj.CGiftID) & "," & tempObj.CAmount & "," & listPersons(valueIndex).CMID & ")", False, True, True, 30UI, False, True)
-                        ' Only one entry is removed, so the winner's other CCount copies stay in
-                        ' the pool.
-                        listPersons.Remove(listPersons(valueIndex))
+                        ' Every entry of the winner is removed, so none of the other CCount
+                        ' copies stay in the pool.
+                        Dim winnerCMID = listPersons(valueIndex).CMID
+                        listPersons.RemoveAll(Function(p) p.CMID = winnerCMID)
                         MsgBox(General.msgOutput("0710"), 1048576, General.msgOutput("0103"))
                         If listPersons.Count = 0 Then
                             MsgBox(General.msgOutput("0711"), 16 + 32 + 1048576, General.msgOutput("0000")) : Exit Sub
@@ -154,7 +155,7 @@ Where Con.RowNum_<=@GrantNum"
                 End If
 
                 ' The INNER JOIN on VPC leaves out wins whose CGiftID is NULL.
-                Dim tblLottery As DataTable = General.Select_Command("SELECT Lot.CMID, MO.CCountryCode, MO.CCode, " & General.ValueofPoint & " * VPC.CRCount As Amount, Lot.CGiftID, Trans.CTimeDate AS 'EndWork' FROM
+                Dim tblLottery As DataTable = General.Select_Command("SELECT Lot.CMID, MO.CCountryCode, MO.CCode, Lot.CRCount / " & General.ValueofPoint & " As Amount, Lot.CGiftID, Trans.CTimeDate AS 'EndWork' FROM
 GiftLottery as Lot
 INNER JOIN MO ON Lot.CMID = MO.CMID
 INNER JOIN VPC ON Lot.CGiftID = VPC.CPGiftID
@@ -199,8 +200,10 @@ WHERE Trans.CTimeDate BETWEEN " & Start & " AND " & Final & Condition, True, Tru
         '__________________________________________________SMSCode______________________________________________-
         Private Sub Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SMSTrackingButt.Click
 
-            Dim s As Razpayamak.SendSoapClient = New Razpayamak.SendSoapClient
-            Dim Send As String = s.GetDelivery(SMSCode.Text)
+            Dim Send As String
+            Using s As Razpayamak.SendSoapClient = New Razpayamak.SendSoapClient
+                Send = s.GetDelivery(SMSCode.Text)
+            End Using
 
             MsgBox(Send)
         End Sub
