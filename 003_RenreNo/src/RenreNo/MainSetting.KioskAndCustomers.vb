@@ -111,6 +111,7 @@ Partial Public Class MainSetting
                 If Not dt.Rows(0)(tblAdminSetting.MinimumSpaceForSendAward) Is DBNull.Value Then
                     WinSpaceVal.Value = dt.Rows(0)(tblAdminSetting.MinimumSpaceForSendAward)
                 End If
+                If Not dt.Rows(0)(tblAdminSetting.GetAwardDay) Is DBNull.Value Then
                 Dim DAY As String = dt.Rows(0)(tblAdminSetting.GetAwardDay)
                 Dim Bu() As Button = {DayofWeek1, DayofWeek2, DayofWeek3, DayofWeek4, DayofWeek5, DayofWeek6, DayofWeek7}
                 For i = 0 To 6
@@ -124,6 +125,7 @@ Partial Public Class MainSetting
                         Bu(i).BackColor = Color.Lime
                     End If
                 Next
+                End If
             End If
 
         ElseIf RBDiscount.Checked Then
@@ -135,7 +137,7 @@ Partial Public Class MainSetting
                         For i = 0 To 6
                             ' DayAndHour is read as an array: element 0 decides the seven day
                             ' buttons, and elements 1 and 2 become the start and end hour.
-                            If Math.Abs((ro(tblAdminDiscount.DayAndHour)(0) Mod (2 ^ (i + 1))) / (2 ^ i)) Then
+                            If Math.Abs((ro(tblAdminDiscount.DayAndHour)(0) Mod (2 ^ (i + 1))) \ (2 ^ i)) Then
                                 Bu(i).BackColor = Color.Lime
                             Else
                                 Bu(i).BackColor = Me.BackColor
