@@ -171,9 +171,10 @@ Partial Public Class MainSetting
             DeliveryTypeIDCol.ValueMember = DeliveryIDKey
 
             ' The grid gets a separate copy of the delivery types with ID above zero, so grid
-            ' edits do not change the combo column's list. CopyToDataTable throws if no row
-            ' matches.
-            DGV_DeliveryTypes.DataSource = ty.Select("ID > 0").CopyToDataTable
+            ' edits do not change the combo column's list. When no row matches, an empty table
+            ' with the same columns is used.
+            Dim deliveryRows As DataRow() = ty.Select("ID > 0")
+            DGV_DeliveryTypes.DataSource = If(deliveryRows.Length > 0, deliveryRows.CopyToDataTable, ty.Clone())
 
 
             GetDataAryaButt.Visible = myStore.ConnectServer
