@@ -295,6 +295,7 @@ Partial Public Class MainSetting
         ElseIf TabControl_Main.SelectedTab.Name = TabPrinterManager.Name Then
             PrinterNameList = New List(Of Integer)
             ' INSTALLED PRINTERS.
+            PrinterNameCol.Items.Clear()
             For Each StrPrinter As Object In Printing.PrinterSettings.InstalledPrinters
                 ' A printer name stored in the Printer table that is not installed on this machine
                 ' will not be in this list. The combo column then raises DataError for that cell.
