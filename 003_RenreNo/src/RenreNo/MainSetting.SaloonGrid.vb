@@ -13,10 +13,10 @@ Partial Public Class MainSetting
     Private Sub BindDGVSaloon()
         Dim dt As DataTable = getdata(sqlallsaloon, True, True, True, 30UI, False, True)
         ' CopyToDataTable builds a separate table, so the all-areas row added below never shows in
-        ' the area grid. If every row has del = 1, it throws.
+        ' the area grid. If every row has del = 1, an empty copy of the table is shown.
         If dt.Rows.Count > 0 Then
             'แสดงเฉพาะข้อมูลที่ไม่ถูกลบ
-            Me.DGVSaloon.DataSource = dt.Select("del = 0").CopyToDataTable()
+            Me.DGVSaloon.DataSource = If(dt.Select("del = 0").Length > 0, dt.Select("del = 0").CopyToDataTable(), dt.Clone())
         Else
             Dim dti As DataTable = getdata(sqlallsaloon, True, True, True, 30UI, False, True)
 
@@ -43,7 +43,7 @@ Partial Public Class MainSetting
         ' The count includes the all-areas row, so 1 means no areas.
         If dt.Rows.Count = 1 Then
             Me.CBSaloon.Enabled = False
-        ElseIf dt.Rows.Count = 1 Then
+        ElseIf dt.Rows.Count = 2 Then
             Me.CBSaloon.SelectedIndex = 0
             Me.CBSaloon.Enabled = False
 
