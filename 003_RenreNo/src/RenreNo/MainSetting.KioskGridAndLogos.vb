@@ -13,7 +13,7 @@ Partial Public Class MainSetting
     If e.RowIndex > -1 Then
       If sender.Columns(e.ColumnIndex).Name = IPCol.Name Then
         Dim st As String = e.FormattedValue
-        If st.Split(".").Length <> 4 Or Not IsNumeric(st.Replace(".", "")) Then
+        If st.Split(".").Length <> 4 Or Not Array.TrueForAll(st.Split("."), AddressOf _IsIPv4Part) Then
           MsgBox(ANGStru(488), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
           ' Reverts the cell to the value it had before this edit.
           sender.CancelEdit()
@@ -21,6 +21,11 @@ Partial Public Class MainSetting
       End If
     End If
   End Sub
+
+  Private Function _IsIPv4Part(part As String) As Boolean
+    Dim b As Byte
+    Return Byte.TryParse(part, Globalization.NumberStyles.None, Globalization.CultureInfo.InvariantCulture, b)
+  End Function
 
   Dim _IsEditing As Boolean
   Private Sub _BeginEdit(sender As DataGridView, e As DataGridViewCellEventArgs)
@@ -200,7 +205,7 @@ Partial Public Class MainSetting
           If Info.Length > 500000 Then
             MsgBox(ANGStru(495), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
           Else
-            Dim FileStream As System.IO.FileStream = New System.IO.FileStream(theDialog.FileName, System.IO.FileMode.Open,
+            Using FileStream As System.IO.FileStream = New System.IO.FileStream(theDialog.FileName, System.IO.FileMode.Open,
                                            System.IO.FileAccess.Read)
             Dim BinReader As System.IO.BinaryReader = New System.IO.BinaryReader(FileStream)
             ' VB array bounds are inclusive, so Length - 1 gives exactly Length bytes; a
@@ -213,6 +218,7 @@ Partial Public Class MainSetting
             Dim ms As System.IO.MemoryStream = New System.IO.MemoryStream(data)
             sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = System.Drawing.Image.FromStream(ms)
             FileStream.Close()
+            End Using
           End If
         End If
 
