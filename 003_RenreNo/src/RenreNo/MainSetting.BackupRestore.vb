@@ -58,7 +58,7 @@ Partial Public Class MainSetting
                     cmd.CommandText = "USE master" + vbNewLine + _
                     "BACKUP DATABASE " & DBName & vbNewLine + _
                     "TO DISK=@BackupFile" & vbNewLine + _
-                    "WITH CHECKSUM, ABORT_AFTER_WAIT=BLOCKERS"
+                    "WITH CHECKSUM"
                     cmd.Parameters.AddWithValue("@BackupFile", folderPath & "\" & PostInfo(0).PostNo.Replace(":", "") & PostInfo(0).PostName.Replace(".", "") & "_Backup.bak")
                     Dim re As Integer = cmd.ExecuteNonQuery
                     MsgBox(Lp_Response(496), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Lp_Response(101))
@@ -157,10 +157,6 @@ Partial Public Class MainSetting
             ' afterwards and replaces whatever this one restored.
             Try
 
-                da.CommandText = "Drop database " & DBName & "  "
-                Dim dff As Integer = da.ExecuteNonQuery
-                da.CommandText = "Drop database " & DBName & "   "
-                Dim dff1 As Integer = da.ExecuteNonQuery
                 ' Single quotes are removed so the path cannot close the string literal early.
                 da.CommandText = "use master" + vbNewLine + "Restore database " & DBName & " from disk='" & backupFile.Replace("'", "") & "' WITH REPLACE"
                 Dim dff2 As Integer = da.ExecuteNonQuery
