@@ -89,6 +89,7 @@ Partial Public Class MenuAccounting
                 If Jindex = -1 Then Exit Sub
                 Dim Rightmenu As New ContextMenuStrip
                 Rightmenu.AutoClose = True
+                AddHandler Rightmenu.Closed, AddressOf DisposeRightMenu
                 ' Sub accounts can only be added while PartTotal is below 3.
                 If TreeviewItemAccount(Jindex).PartTotal < 3 Then
                     Dim NewFY As ToolStripItem = Rightmenu.Items.Add("Add new sub account")
@@ -142,11 +143,12 @@ Partial Public Class MenuAccounting
 
                 Dim Rightmenu As New ContextMenuStrip
                 Rightmenu.AutoClose = True
+                AddHandler Rightmenu.Closed, AddressOf DisposeRightMenu
                 ' Items with PartType 2 never get the add option.
                 If Not (Jindex > -1 AndAlso TreeviewItemDetailAccount(Jindex).PartType = 2) Then
                     ' Adding is offered whenever ShowStockBalance is set; otherwise only when
                     ' PartTotal is above 2.
-                    If ShowStockBalance OrElse TreeviewItemDetailAccount(Jindex).PartTotal > 2 Then
+                    If ShowStockBalance OrElse (Jindex > -1 AndAlso TreeviewItemDetailAccount(Jindex).PartTotal > 2) Then
                         Dim NewFY As ToolStripItem = Rightmenu.Items.Add("Add new sub account")
                         NewFY.Name = "Add"
                         NewFY.Tag = e.Node.Name
@@ -183,6 +185,12 @@ Partial Public Class MenuAccounting
                 Rightmenu.Show(TreeView_DetailAccount, e.Location)
             End If
         End If
+    End Sub
+
+    Private Sub DisposeRightMenu(sender As Object, e As ToolStripDropDownClosedEventArgs)
+        Dim menu As ContextMenuStrip = DirectCast(sender, ContextMenuStrip)
+        ' Deferred so that any item Click handlers finish before the menu goes away.
+        BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))
     End Sub
 
 #End Region
