@@ -62,11 +62,11 @@ Partial Public Class MenuAccounting
 
                 CodingFrm.CBParent.DataSource = dt
 
-                ' CodingDatas cannot be empty here because idx2 was found, so Max has a value.
-                Dim maxCode As Integer = CodingDatas.ToList.Max(Function(f) f.LedgerID)
+                ' Only the codes directly under the selected entry are considered; with none, Max is 0.
+                Dim maxCode As Integer = CodingDatas.ToList.FindAll(Function(f) Int(f.LedgerID / 100) = CodingDatas(idx2).LedgerID).Select(Function(f) f.LedgerID).DefaultIfEmpty(0).Max()
 
                 CodingFrm.CBParent.SelectedValue = CodingDatas(idx2).LedgerID
-                ' The new code is one past the largest code overall. Only when that maximum is 0
+                ' The new code is one past the largest child code. Only when that maximum is 0
                 ' is it derived from the selected entry instead, e.g. LedgerID 5 gives 501.
                 CodingFrm.LedgerIDTxt.Text = If(maxCode = 0, 100 * CodingDatas(idx2).LedgerID + 1, maxCode + 1)
                 CodingFrm.CategoryID = CodingDatas(idx2).CategoryID + 1
