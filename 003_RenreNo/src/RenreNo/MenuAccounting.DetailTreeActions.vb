@@ -46,7 +46,7 @@ Partial Public Class MenuAccounting
                     Dim Serial As Integer = 0
                     Dim NSerial As Integer = 0
                     If sender.Name = "Mnu1Parent" Then
-                        SDetailAccount.Text = Mnu1Parent.Text
+                        SLedgerAccount.Text = Mnu1Parent.Text
                         If NodeIndex > -1 Then
                             cashstatus = CurrentAccount(NodeIndex).DetailAccountID
                             Serial = CurrentAccount(NodeIndex).LevelID
@@ -68,7 +68,7 @@ Partial Public Class MenuAccounting
                         SLedgerAccount.CBParent.DataSource = LedgerAccounts
                         ' Highest DetailAccountID among the children of cashstatus, or 0 when it
                         ' has none, because every non-child counts as 0.
-                        Dim Pserial As Integer = CurrentAccount.ToList().Max(Function(r) If(r.ParentID = cashstatus, r.DetailAccountID, 0))
+                        Dim Pserial As Integer = If(CurrentAccount.ToList().Count = 0, 0, CurrentAccount.ToList().Max(Function(r) If(r.ParentID = cashstatus, r.DetailAccountID, 0)))
 
                         SLedgerAccount.CBLedgerID.SelectedValue = DBNull.Value
                         SLedgerAccount.CBParent.SelectedValue = IIf(cashstatus = 0, DBNull.Value, cashstatus)
@@ -180,9 +180,9 @@ Partial Public Class MenuAccounting
 
 
                 Case "Mnu2Edit"
-                    ' Collects the account itself plus its direct children, which are what the
+                    ' Collects the account's direct children, which are what the
                     ' first warning lists.
-                    Dim dtLedgeraccounts As DataTable = SQLConnectCheck(Customerstatement.sELEDGERACCOUNTStr & " Where DetailAccountID=" & CurrentAccount(NodeIndex).DetailAccountID & " Or ParentDetailAccountID=" & CurrentAccount(NodeIndex).DetailAccountID, True, True, True, 30, False, True)
+                    Dim dtLedgeraccounts As DataTable = SQLConnectCheck(Customerstatement.sELEDGERACCOUNTStr & " Where ParentDetailAccountID=" & CurrentAccount(NodeIndex).DetailAccountID, True, True, True, 30, False, True)
                     Dim dt As String = ""
 
                     If dtLedgeraccounts.Rows.Count > 0 Then
@@ -216,7 +216,7 @@ Partial Public Class MenuAccounting
                         MsgBox("مشتریان زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & dt, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
 
                     End If
-                    dtLedgeraccounts = SQLConnectCheck(CustomerAccount.sCUSTOMERSTr & " Where (CustomerTypeID=" & Customers & " Or CustomerTypeID=" & Companies & ") And CurrentAccountID=" & CurrentAccount(NodeIndex).DetailAccountID, True, True, True, 30, False, True)
+                    dtLedgeraccounts = SQLConnectCheck(CustomerAccount.sCUSTOMERSTr & " Where CustomerTypeID=" & Staff & " And CurrentAccountID=" & CurrentAccount(NodeIndex).DetailAccountID, True, True, True, 30, False, True)
                     If dtLedgeraccounts.Rows.Count > 0 Then
                         dt = ""
                         Dim r As Integer = If(dtLedgeraccounts.Rows.Count > 10, 10, dtLedgeraccounts.Rows.Count - 1)
@@ -276,9 +276,10 @@ Partial Public Class MenuAccounting
                        " declare @NewSubDetailAccountID int=" &
                        "(select max(DetailAccountID)+1 FROM LedgerAccount) " &
                        "declare @ParentDetailAccountID int=" & CurrentAccount(NodeIndex).DetailAccountID & " " &
-                    "INSERT INTO [dbo].[LedgerAccount]([LedgerAccountID],[Topic],[ParentDetailAccountID],[LevelID],[Active],[ModifyDate]) " &
+                    "INSERT INTO [dbo].[LedgerAccount]([DetailAccountID],[Topic],[ParentDetailAccountID],[LevelID],[Active],[ModifyDate]) " &
                     " VALUES(@NewSubDetailAccountID,(SELECT Topic FROM LedgerAccount WHERE DetailAccountID=@ParentDetailAccountID),@DetailAccountID,3,1,GETDATE())"
                         If SQLConnectCheck(sSql, False, True, True, 30, False, True) Then
+                            ReloadTreeview = True
                             MsgBox("ورود اطلاعات با موفقیت به پایان رسید.", MsgBoxStyle.MsgBoxRtlReading, "اطلاع")
                         Else
                             MsgBox("خطایی در ثبت نهایی اطلاعات رخ داد.", MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRtlReading, "خطا")
