@@ -27,9 +27,9 @@ Partial Public Class MenuAccounting
                     MONTHCOMBOS.SelectedItem = (100 + Math.Floor(SelectedDate / 100) Mod 100).ToString.Substring(1)
                     MONTHCOMBOF.SelectedItem = (100 + Math.Floor(SelectedDate / 100) Mod 100).ToString.Substring(1)
 
-                    ' Integer division drops the month, e.g. 202403 \ 100 = 2024.
-                    YEARCOMBOS.SelectedItem = Initial_YearMonth \ 100
-                    YEARCOMBOF.SelectedItem = Final_YearMonth \ 100
+                    ' Integer division drops the month and day, e.g. 20240305 \ 10000 = 2024; the items are text.
+                    YEARCOMBOS.SelectedItem = (SelectedDate \ 10000).ToString
+                    YEARCOMBOF.SelectedItem = (SelectedDate \ 10000).ToString
 
                     ' Hours and minutes span 00:00 to 23:59, so the whole of the chosen day is
                     ' covered.
