@@ -82,6 +82,8 @@ Partial Public Class MenuAccounting
             CLB_Included.Visible = False
 
             CB_Docs.Visible = True
+            CB_DocRegistered.Visible = CB_Docs.Checked
+            CB_StoreRegistered.Visible = CB_Store.Checked
             If ISRealRymak(GetTxt(329080)) = False AndAlso (CBFactoreType.SelectedValue = DocType.Exp_Inp Or CBFactoreType.SelectedValue = DocType.PSP_Exp) Then
                 CB_Docs.Visible = False
                 CB_DocRegistered.Visible = False
@@ -291,6 +293,7 @@ Partial Public Class MenuAccounting
                 LBCost.Text = FDateP
             Else
                 LBSellPrice.Text = ""
+                LBCost.Text = ""
 
             End If
             ' The totals row goes into the table itself, so it shows as the last grid row and is
