@@ -224,7 +224,7 @@ Namespace RenreNo
                                     & Library.Texts.Get(22166)
                             End If
                         End If
-                        If CB_StoreRegistered.Visible AndAlso CB_Official.Checked Then
+                        If CB_StoreRegistered.Visible AndAlso CB_Store.Checked Then
                             If CB_StoreRegistered.Checked Then
                                 whereFacture &= Library.Texts.Get(390193)
                             Else
@@ -535,11 +535,11 @@ Namespace RenreNo
                     Dim groupClause As String = Library.Texts.Get(402173)
                     whereFacture = whereFacture & Library.Texts.Get(398919) & CStr(8)
                     result = Library.DataAccess.Query(Library.Texts.Get(38052) & issuedQuery & Library.Texts.Get(403767) & caseSelect & Library.Texts.Get(399302) & whereFacture & groupClause & whereExtra & Library.Texts.Get(157618), True, False, False, 60, False, False)
-                ElseIf CBFactoreType.SelectedValue = Library.DataAccess.RegistryType.ReceivedType7 Then
+                ElseIf registryType = Library.DataAccess.RegistryType.ReceivedType7 Then
                     Dim groupClause As String = Library.Texts.Get(400580)
                     whereFacture = whereFacture & Library.Texts.Get(158542) & CStr(7) & Library.Texts.Get(158619)
                     result = Library.DataAccess.Query(Library.Texts.Get(38052) & receivedQuery & Library.Texts.Get(406810) & whereFacture & groupClause & whereExtra & Library.Texts.Get(159088), True, False, False, 60, False, False)
-                ElseIf CBFactoreType.SelectedValue = Library.DataAccess.RegistryType.ReceivedType8 Then
+                ElseIf registryType = Library.DataAccess.RegistryType.ReceivedType8 Then
                     Dim groupClause As String = Library.Texts.Get(400580)
                     whereFacture = whereFacture & Library.Texts.Get(407466) & CStr(8)
                     result = Library.DataAccess.Query(Library.Texts.Get(38052) & receivedQuery & Library.Texts.Get(406810) & whereFacture & groupClause & whereExtra & Library.Texts.Get(159088), True, False, False, 60, False, False)
