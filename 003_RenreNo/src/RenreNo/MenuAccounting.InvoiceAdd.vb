@@ -102,6 +102,8 @@ Partial Public Class MenuAccounting
             If TabControl_Factures.TabPages.IndexOfKey(Newtp.Name) > -1 Then
                 MsgBox(My.Resources.SelectedFactureExist, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.Resources.Important_message)
                 TabControl_Factures.SelectedIndex = TabControl_Factures.TabPages.IndexOfKey(Newtp.Name)
+                Transfering_Facture.Dispose()
+                Newtp.Dispose()
 
             Else
                 Newtp.Controls.Add(Transfering_Facture)
