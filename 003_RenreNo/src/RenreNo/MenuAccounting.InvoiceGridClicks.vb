@@ -155,7 +155,7 @@ Namespace RenreNo
                                 End If
 
                             Case Col_POS.Name
-                                If _Query("Update tblFactures Set POS=" & If(DGV_Facture.Rows(e.RowIndex).Cells(Col_POS.Name).Value, "1", "0") & " WHERE FactureID='" & DGV_Facture.Rows(e.RowIndex).Cells(FactureIDCol.Name).Value.ToString & "'", False, True, True, 30, False, True) Then
+                                If _Query("Update tblFactures Set POS=" & If(CBool(DGV_Facture.Rows(e.RowIndex).Cells(Col_POS.Name).EditedFormattedValue), "1", "0") & " WHERE FactureID='" & DGV_Facture.Rows(e.RowIndex).Cells(FactureIDCol.Name).Value.ToString & "'", False, True, True, 30, False, True) Then
                                     MsgBox("POS زخیره شد", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
                                     SearchFactureButt_Click(SearchFactureButt, Nothing)
                                 Else
@@ -280,10 +280,14 @@ Namespace RenreNo
                                     CustomerDefaultData = Nothing
                                     Dim CurrentFacture As SelectedFacture = New SelectedFacture
                                     CurrentFacture.FactoreTypeID = CBFactoreType.SelectedValue
+                                    If sender.Columns(e.ColumnIndex).Name = ConvertCol.Name Then
+                                        CurrentFacture.Convert_Facture = True
+                                        If CBFactoreType.SelectedValue = enumFactureType.Post_Official Then CurrentFacture.FactoreTypeID = 2
+                                    End If
                                     Dim DT As DataTable
                                     Dim DTT As DataTable
                                     If CurrentFacture.FactoreTypeID = 2 Then
-                                        DT = _Query("SELECT FacturePostNoOfDetails.StuffID FROM FacturePostNoOfDetails WHERE FacturePostNoOfDetails.FactureID='" & sender.Rows(e.RowIndex).Cells(FactureIDCol.Name).Value.ToString & "'", True, True, True, 30, False, True)
+                                        DT = _Query("SELECT FacturePostNoOfDetails.* FROM FacturePostNoOfDetails WHERE FacturePostNoOfDetails.FactureID='" & sender.Rows(e.RowIndex).Cells(FactureIDCol.Name).Value.ToString & "'", True, True, True, 30, False, True)
                                         If DT.Rows.Count > 0 AndAlso (DT.Rows(0).Item("Value") < enumCostLimit.MinValue Or Not DT.Rows(0).Item("IsPure")) Then
                                             MsgBox("امکان کسر هزینه روی این صورت حساب وجود ندارد", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                                             CurrentFacture.Butt_SaveFacture.Visible = False : CurrentFacture.Butt_Reset.Visible = False
@@ -306,7 +310,7 @@ Namespace RenreNo
                                         If If(Not sender.Rows(e.RowIndex).Cells(CancelCol.Name).Value Is DBNull.Value, CBool(sender.Rows(e.RowIndex).Cells(CancelCol.Name).Value), False) Then
                                             DTT = _Query("SELECT FactureNumber,FluencyMonth,FluencyYear FROM Factures WHERE FactureID='" & sender.Rows(e.RowIndex).Cells(FactureIDCol.Name).Value.ToString & "'", True, True, True, 30, False, True)
                                             If DTT.Rows.Count > 0 Then
-                                                MsgBox("فاکتور انتخاب شده مربوط به سال مالی " & CInt(DTT.Rows(0).Item(0)).ToString("####") & " میباشد", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
+                                                MsgBox("فاکتور انتخاب شده مربوط به سال مالی " & CInt(DTT.Rows(0).Item("FluencyYear")).ToString("####") & " میباشد", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
                                             Else
                                                 MsgBox("فاکتور انتخاب شده برای کارتخوان متعلق به رمز یا کارت شهروندی شما نمیباشد", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
                                             End If
@@ -548,7 +552,7 @@ Namespace RenreNo
                                     CurrentFacture.TotalAmountChanged = False
                                     Dim MyTPP_Facture As TabPage = New TabPage()
                                     MyTPP_Facture.Text = "" & CBFactoreType.Text & "-" & CustomerDefaultData.Customer_Facture_Number_Year
-                                    MyTPP_Facture.Name = "TP_" & (CustomerDefaultData.Customer_Facture_Number_Year * 10) + CBFactoreType.SelectedValue
+                                    MyTPP_Facture.Name = "TP_" & CustomerDefaultData.Customer_Facture_Number_Year & "_" & CBFactoreType.SelectedValue
                                     CurrentFacture.Parent_Tab = MyTPP_Facture
                                     If TabControl_Factures.TabPages.IndexOfKey(MyTPP_Facture.Name) > -1 Then
                                         MsgBox("فاکتور انتخاب شده در صفحه دیگری باز میباشد", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا")
@@ -601,7 +605,7 @@ Namespace RenreNo
                                             MsgBox("", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                                         End If
                                         CheckTable = _Query("" & FactureID.ToString & "'", True, True, True, 30, False, True)
-                                        If CheckTable.Rows.Count > 0 Then
+                                        If CheckTable.Rows.Count > 0 AndAlso Result = Windows.Forms.DialogResult.Yes Then
                                             Result = Windows.Forms.DialogResult.No
                                             Result = MsgBox("", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
                                         End If
