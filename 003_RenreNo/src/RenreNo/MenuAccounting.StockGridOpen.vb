@@ -48,7 +48,7 @@ Partial Public Class MenuAccounting
                 Dim ShowType As FactureType = FactureType.Add_After_Delete
                 ' An ID cell that is empty once CR, LF and tabs are removed opens nothing.
                 If sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value Is Nothing OrElse sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value Is DBNull.Value OrElse sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString.Replace(vbCrLf, "").Replace(vbTab, "") = "" Then Return
-                Dim dt As DataTable = GetData("Exec [GetFactures] " & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
+                Dim dt As DataTable = GetData("Exec [GetFactures] '" & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
                 ' A DeletedDate above zero picks the delete kinds, and a true FactureStatus picks
                 ' the "After" variant of each pair. A null status counts as false.
                 If dt.Rows.Count > 0 Then
@@ -66,7 +66,7 @@ Partial Public Class MenuAccounting
                         End If
                     End If
                 Else
-                    dt = GetData("Exec [GetFactures] " & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
+                    dt = GetData("Exec [GetFactures] '" & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
                     If dt.Rows.Count > 0 Then
                         If dt.Rows(0)("DeletedDate") > 0 Then
                             If dt.Rows(0)("FactureStatus") IsNot DBNull.Value AndAlso (dt.Rows(0)("FactureStatus")) Then
@@ -82,19 +82,19 @@ Partial Public Class MenuAccounting
                             End If
                         End If
                     Else
-                        dt = GetData("Exec [GetFactures] " & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
+                        dt = GetData("Exec [GetFactures] '" & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
                         If dt.Rows.Count > 0 Then
                             ShowType = FactureType.Add_Before_Buy
                         Else
-                            dt = GetData("Exec [GetFactures] " & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
+                            dt = GetData("Exec [GetFactures] '" & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
                             If dt.Rows.Count > 0 Then
                                 ShowType = FactureType.Add_Pre_Factor
                             Else
-                                dt = GetData("Exec [GetFactures] " & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
+                                dt = GetData("Exec [GetFactures] '" & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
                                 If dt.Rows.Count > 0 Then
                                     ShowType = FactureType.Add_Pre
                                 Else
-                                    dt = GetData("Exec [GetFactures] " & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
+                                    dt = GetData("Exec [GetFactures] '" & sender.Rows(e.RowIndex).Cells(FactureID_Col.Name).Value.ToString() & "'", True, True, True, 30, False, True)
                                     If dt.Rows.Count > 0 Then
                                         ShowType = FactureType.Add_Pre_Before_Buy
                                     Else
