@@ -46,6 +46,7 @@ Partial Public Class MenuAccounting
                     If TabControl_Docs.TabPages.IndexOfKey(newpage.Name) > -1 Then
                         Dim theres As MsgBoxResult = MsgBox("تب مربوطه باز است.", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, msg_Er)
                         TabControl_Docs.SelectedIndex = TabControl_Docs.TabPages.IndexOfKey(newpage.Name)
+                        editfrm.Dispose()
                     Else
                         newpage.Controls.Add(editfrm)
                         TabControl_Docs.TabPages.Add(newpage)
@@ -108,7 +109,7 @@ Partial Public Class MenuAccounting
     Private Sub dgv_Treasury_CellEndEdit(ByVal dgv As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         If e.RowIndex > -1 Then
             If dgv.Columns(e.ColumnIndex).Name = TreasuryStatusIDCol.Name AndAlso dgv.Columns(AccountIDCol.Name).Visible Then
-                If RBRecievable.Checked AndAlso DGV_Treasury.Rows(e.RowIndex).Cells(TreasuryStatusIDCol.Name).Value <> 2 Then
+                If RBRecievable.Checked AndAlso (IsDBNull(DGV_Treasury.Rows(e.RowIndex).Cells(TreasuryStatusIDCol.Name).Value) OrElse DGV_Treasury.Rows(e.RowIndex).Cells(TreasuryStatusIDCol.Name).Value <> 2) Then
                     DGV_Treasury.Rows(e.RowIndex).Cells(AccountIDCol.Name).Value = DBNull.Value
                 End If
             End If
