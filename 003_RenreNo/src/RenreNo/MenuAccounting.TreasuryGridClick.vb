@@ -91,7 +91,7 @@ Partial Public Class MenuAccounting
                 If sender.Rows(e.RowIndex).Cells(FactureIDColTreasury.Name).Value Is DBNull.Value Then
 
                 Else
-                    Dim ID As String = "Select  Dbo.SanadHesab.ID from Accounting_Hesab_Tbl" & _
+                    Dim ID As String = "Select  SanadHesab.ID from Accounting_Hesab_Tbl" & _
                                        "  INNER JOIN Accounting_Sanad_Tbl on Accounting_Sanad_Tbl.ID = Accounting_Hesab_Tbl.Sanad_ID" & _
                                        "  INNER JOIN Accounting_SanadHesab_Tbl SanadHesab on SanadHesab.Sanad_ID = Accounting_Sanad_Tbl.ID" & _
                                        "   where Accounting_Hesab_Tbl.Reference = " & sender.Rows(e.RowIndex).Cells(FactureIDColTreasury.Name).Value.ToString & ""
@@ -270,6 +270,9 @@ Partial Public Class MenuAccounting
                 If sender.Rows(e.RowIndex).Cells(Col_TreasuryTypeID.Name).Value = TreasuryTpe.Credit Then
                     If sender.Rows(e.RowIndex).Cells(Col_DepositedAmount_Treasury.Name).Value Is DBNull.Value Then
                         Dim Mes = MsgBox("مقداري براي سپرده‌ای شدن وارد نشده است", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+                        If sender.Columns(Col_DepositedAmount_Treasury.Name).Visible Then
+                            Exit Sub
+                        End If
 
                     Else
                         ' A deposited amount that differs from the row amount needs confirmation;
@@ -432,15 +435,19 @@ Partial Public Class MenuAccounting
                     End If
 
                 End If
-                ' Only the clicked row's amount is captured here. Any other selected row whose
-                ' amount is replaced below is not restored by the cancel branch.
+                ' The clicked row's amount and the amount of every selected row are captured here,
+                ' so the cancel branch can restore any amount replaced below.
                 Dim TheAmount As ULong = sender.Rows(e.RowIndex).Cells(AmountColTreasury.Name).Value
+                Dim TheAmounts(AddDocs.Selected_Rows.Count - 1) As Object
+                For kol = 0 To AddDocs.Selected_Rows.Count - 1
+                    TheAmounts(kol) = AddDocs.Selected_Rows(kol).Cells(AmountColTreasury.Name).Value
+                Next
                 If sender.Columns(Col_DepositedAmount_Treasury.Name).Visible Then
 
                     For kol = 0 To AddDocs.Selected_Rows.Count - 1
-                        ' The type test reads the clicked row, not row kol. Whether deposited
-                        ' amounts are copied is decided once for the whole selection.
-                        If sender.Rows(e.RowIndex).Cells(Col_TreasuryTypeID.Name).Value = TreasuryTpe.Credit Then
+                        ' The type test reads row kol, so deposited amounts are copied only into
+                        ' credit rows.
+                        If AddDocs.Selected_Rows(kol).Cells(Col_TreasuryTypeID.Name).Value = TreasuryTpe.Credit Then
                             If AddDocs.Selected_Rows(kol).Cells(Col_DepositedAmount_Treasury.Name).Value Is DBNull.Value Then
                                 ' A credit selection needs a deposited amount on every row; the
                                 ' first missing one stops the post.
@@ -459,6 +466,9 @@ Partial Public Class MenuAccounting
                 If AddDocs.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Butt_SearchTreasury_Click(Butt_SearchTreasury, Nothing)
                 Else
+                    For kol = 0 To AddDocs.Selected_Rows.Count - 1
+                        AddDocs.Selected_Rows(kol).Cells(AmountColTreasury.Name).Value = TheAmounts(kol)
+                    Next
                     sender.Rows(e.RowIndex).Cells(AmountColTreasury.Name).Value = TheAmount
                 End If
 
@@ -502,7 +512,7 @@ Partial Public Class MenuAccounting
 
 
                 ' The print grid is hosted in a form that the shown code never displays.
-                Dim PrintForm As New Form
+                Dim PrintForm As Form
                 PrintForm = New Form
                 PrintForm.Controls.Add(PrintDGV)
                 Dim PrintDT As New DataTable
@@ -553,9 +563,9 @@ Partial Public Class MenuAccounting
                                     Newrow(Col.DataPropertyName) = TheRow.Cells(Col.Name).FormattedValue
                                 End If
                             ElseIf Col.DataPropertyName = "RegDate" Then
-                                ' RegDate is a yyyymmdd integer, so N0 groups it as digits, for
-                                ' example 14020705 prints as "14,020,705".
-                                Newrow(Col.DataPropertyName) = CInt(TheRow.Cells(Col.Name).Value).ToString("N0")
+                                ' RegDate is a yyyymmdd integer, so the mask splits it, for
+                                ' example 14020705 prints as "1402/07/05".
+                                Newrow(Col.DataPropertyName) = CInt(TheRow.Cells(Col.Name).Value).ToString("####/##/##")
                             Else
                                 Newrow(Col.DataPropertyName) = TheRow.Cells(Col.Name).Value
                             End If
@@ -586,6 +596,8 @@ Partial Public Class MenuAccounting
 
                 Catch ex As Exception
                     ErrorBox(ex, True)
+                Finally
+                    PrintForm.Dispose()
                 End Try
 
             ElseIf sender.Columns(e.ColumnIndex).Name = Col_Transform.Name Then
