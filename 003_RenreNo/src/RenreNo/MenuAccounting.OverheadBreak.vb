@@ -64,7 +64,7 @@ Partial Public Class MenuAccounting
                     Exit Sub
                 End If
                 For i As Integer = 0 To DGV_Facture.Rows.Count - 1
-                    If Not DGV_Facture.Rows(i).Cells(Col_Manhour.Name).Value Is DBNull.Value Then
+                    If Not DGV_Facture.Rows(i).Cells(Col_Manhour.Name).Value Is DBNull.Value AndAlso Not DGV_Facture.Rows(i).Cells(FactureIDCol.Name).Value Is DBNull.Value Then
                         ' Each row gets its share of the entered amount, in the same unit the user
                         ' typed, e.g. 100 entered and 3 hours out of a total 12 gives 25. The /
                         ' makes this a Double, so shares are not rounded.
@@ -84,7 +84,7 @@ Partial Public Class MenuAccounting
                     Exit Sub
                 End If
                 For i As Integer = 0 To DGV_Facture.Rows.Count - 1
-                    If Not DGV_Facture.Rows(i).Cells(Col_Cost.Name).Value Is DBNull.Value Then
+                    If Not DGV_Facture.Rows(i).Cells(Col_Cost.Name).Value Is DBNull.Value AndAlso Not DGV_Facture.Rows(i).Cells(FactureIDCol.Name).Value Is DBNull.Value Then
                         DGV_Facture.Rows(i).Cells(Col_WagesCost.Name).Value = (Value * DGV_Facture.Rows(i).Cells(Col_Cost.Name).Value) / sum
                     End If
                 Next
@@ -122,7 +122,7 @@ Partial Public Class MenuAccounting
                     Exit Sub
                 End If
                 For i As Integer = 0 To DGV_Facture.Rows.Count - 1
-                    If Not DGV_Facture.Rows(i).Cells(Col_Cost.Name).Value Is DBNull.Value Then
+                    If Not DGV_Facture.Rows(i).Cells(Col_Cost.Name).Value Is DBNull.Value AndAlso Not DGV_Facture.Rows(i).Cells(FactureIDCol.Name).Value Is DBNull.Value Then
                         DGV_Facture.Rows(i).Cells(Col_OverHeadCost.Name).Value = (Value * DGV_Facture.Rows(i).Cells(Col_Cost.Name).Value) / sum
                     End If
                 Next
@@ -142,7 +142,7 @@ Partial Public Class MenuAccounting
                 End If
                 For i As Integer = 0 To DGV_Facture.Rows.Count - 1
                     If DGV_Facture.Rows(i).Cells(Col_Cost.Name).Value IsNot DBNull.Value Then
-                        If Not DGV_Facture.Rows(i).Cells(TPriceCol.Name).Value Is DBNull.Value Then
+                        If Not DGV_Facture.Rows(i).Cells(TPriceCol.Name).Value Is DBNull.Value AndAlso Not DGV_Facture.Rows(i).Cells(FactureIDCol.Name).Value Is DBNull.Value Then
                             DGV_Facture.Rows(i).Cells(Col_OverHeadCost.Name).Value = (Value * DGV_Facture.Rows(i).Cells(TPriceCol.Name).Value) / sum
                         End If
                     End If
@@ -193,7 +193,7 @@ Partial Public Class MenuAccounting
             CBStoreInventory.DataSource = mDataTable
             CBStoreInventory.ValueMember = "AccountID"
             CBStoreInventory.DisplayMember = "AccountName"
-            CBStoreInventory.SelectedIndex = 0
+            If mDataTable.Rows.Count > 0 Then CBStoreInventory.SelectedIndex = 0
             ' If picking by index leaves no value, the first row's ID is selected directly.
             If CBStoreInventory.SelectedValue Is Nothing Then
                 If mDataTable.Rows.Count > 0 Then CBStoreInventory.SelectedValue = mDataTable.Rows(0).Item("AccountID")
@@ -201,6 +201,8 @@ Partial Public Class MenuAccounting
             ' With a single entry there is nothing to choose, so the selector is locked.
             If mDataTable.Rows.Count = 1 Then
                 CBStoreInventory.Enabled = False
+            Else
+                CBStoreInventory.Enabled = True
             End If
 
         End If
