@@ -38,6 +38,7 @@ Partial Public Class MenuAccounting
                     A.Texts.Read(430143) & fromDate & A.Texts.Read(424859) & toDate & A.Texts.Read(430345) & fromDate &
                     A.Texts.Read(424859) & toDate & A.Texts.Read(430607) & goodBalanceQuery
                 inventoryTable = A.Database.GetDataTable(A.Texts.Read(38052) & goodQuery & A.Texts.Read(430769) & filter & goodPartA & goodPartB, True, True, True, 30UI, False, True)
+                If inventoryTable Is Nothing Then Return
             Else
                 Dim storePartA As String = A.Texts.Read(431231)
                 Dim storePartB As String = A.Texts.Read(431282)
