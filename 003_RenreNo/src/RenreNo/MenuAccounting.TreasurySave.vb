@@ -27,7 +27,7 @@ Partial Public Class MenuAccounting
             ' When called with e = Nothing, the All choice shows no message and opens the dialog
             ' without setting a type or status.
             If e IsNot Nothing Then
-                MsgBox(GetLang(453426), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, GetLang(22715))
+                MsgBox(GetLang(453426), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, GetLang(22715))
                 Return
             End If
         End If
