@@ -26,7 +26,7 @@ Partial Public Class MenuAccounting
                 ' The start key may equal the end key but not exceed it. Otherwise the grid is
                 ' left unchanged.
                 If Year_Month_Day_inventory_I > Year_Month_Day_inventory Then
-                    Dim result As MsgBoxResult = MsgBox("Ngày kiểm đầu kỳ phải trước hay trùng với ngày kiểm cuối kỳ", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Chú ý!")
+                    Dim result As MsgBoxResult = MsgBox("Ngày kiểm đầu kỳ phải trước hay trùng với ngày kiểm cuối kỳ", MsgBoxStyle.Critical, "Chú ý!")
                     Exit Sub
                 End If
                 Dim Store_ID As Integer = CBStoreInventory.SelectedValue
@@ -179,12 +179,12 @@ Partial Public Class MenuAccounting
                     If tableX.Rows(i)("@YearAmOutStore_") IsNot DBNull.Value Then sumrowInventory("@YearAmOutStore_") += tableX.Rows(i)("@YearAmOutStore_")
 
                     ' "Zero" drops rows whose detail outgoing and store incoming are both 0.
-                    If CB_Zero.Checked AndAlso (tableX.Rows(i)("@YearAmOutDetail_") = 0 And
-                        tableX.Rows(i)("@YearAmInpStore_") = 0) Then
+                    If CB_Zero.Checked AndAlso (IsZeroOrNull(tableX.Rows(i)("@YearAmOutDetail_")) And
+                        IsZeroOrNull(tableX.Rows(i)("@YearAmInpStore_"))) Then
 
                         tableX.Rows.RemoveAt(i)
                     ElseIf CB_NonZero.Checked AndAlso
-                        (tableX.Rows(i)("@YearAmOutDetail_") = 0 And tableX.Rows(i)("@YearAmInpStore_") = 0 And tableX.Rows(i)("@YearAmOutStore_") = 0 And tableX.Rows(i)("@YearAmInpDetail_") = 0) Then
+                        (IsZeroOrNull(tableX.Rows(i)("@YearAmOutDetail_")) And IsZeroOrNull(tableX.Rows(i)("@YearAmInpStore_")) And IsZeroOrNull(tableX.Rows(i)("@YearAmOutStore_")) And IsZeroOrNull(tableX.Rows(i)("@YearAmInpDetail_"))) Then
                         tableX.Rows.RemoveAt(i)
                     End If
                 Next
@@ -246,5 +246,9 @@ Partial Public Class MenuAccounting
 
 
     End Sub
+
+    Private Function IsZeroOrNull(value As Object) As Boolean
+        Return IsDBNull(value) OrElse value = 0
+    End Function
 End Class
 End Namespace
