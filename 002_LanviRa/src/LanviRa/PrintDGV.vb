@@ -146,7 +146,7 @@ Partial Public Class PrintDGV
             ' A printer with no paper sizes is taken as unreachable, and printing is abandoned
             ' before any handler is attached.
             If PrintDoc.PrinterSettings.PaperSizes.Count = 0 Then
-                MsgBox("لطفا اتصال برای پرینتر نمایندگی را بررسی نمائید", +vbCritical + vbQuestion + vbMsgBoxRight + vbMsgBoxRtlReading, "خطا")
+                MsgBox("لطفا اتصال برای پرینتر نمایندگی را بررسی نمائید", +vbCritical + vbMsgBoxRight + vbMsgBoxRtlReading, "خطا")
                 Exit Sub
             End If
             ' PrintDoc is Shared and outlives each call, so all four handlers are detached first.
@@ -167,9 +167,8 @@ Partial Public Class PrintDGV
                     AddHandler PrintDoc.PrintPage, AddressOf PrintDocument_PrintPage
                 End If
             End If
-            ' This needs at least two paper sizes. With only one, the index throws, and the
-            ' exception is logged by the Catch below.
-            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(1)
+            ' The second listed size, or the only one.
+            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(Math.Min(1, PrintDoc.PrinterSettings.PaperSizes.Count - 1))
 
             ' A paper size named "PaATypes" replaces the chosen size and sets half-inch margins.
             ' This also overwrites the Shared margins field, so later calls start from these

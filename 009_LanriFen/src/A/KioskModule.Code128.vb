@@ -16,7 +16,7 @@ Partial Module KioskModule
     ''' </summary>
     Private Function EncodeCode128(ByVal text As String)
 
-        Dim d As String = 0
+        Dim d As String = ""
         Dim w As Integer = 0
         Dim weight As Integer = 0
         Dim gweight As Integer = 0
@@ -110,7 +110,7 @@ Partial Module KioskModule
                 Case ":"
                     d &= Chr(138)
                     w = 26
-                Case ChrW(160)
+                Case ";"
                     d &= Chr(139)
                     w = 27
                 Case "<"
@@ -122,6 +122,9 @@ Partial Module KioskModule
                 Case ">"
                     d &= Chr(142)
                     w = 30
+                Case "?"
+                    d &= Chr(143)
+                    w = 31
                 Case "@"
                     d &= Chr(144)
                     w = 32

@@ -46,10 +46,10 @@ Partial Module KioskModule
                     ' The whole file is read just to measure it. Past 10,000,000 bytes it is
                     ' renamed aside and a new file starts.
                     If System.IO.File.ReadAllBytes(ERRORFILEADDRESS).Length > 10000000 Then
-                        ' Rollover uses the VB Rename, which throws if the target name already
-                        ' exists. The two stamp values must differ between rollovers, or the inner
-                        ' catch shows a box and this entry is not written.
-                        Rename(ERRORFILEADDRESS, ERRORFILEADDRESS & "@" & c2365ce7a35342e3934ec4f170c5176bb & "@" & c261c1b32e895c552e7751329f5bb88ad & ".log")
+                        ' An earlier rolled-over file with the same name is replaced.
+                        Dim rolledFile As String = ERRORFILEADDRESS & "@" & c2365ce7a35342e3934ec4f170c5176bb & "@" & c261c1b32e895c552e7751329f5bb88ad & ".log"
+                        If System.IO.File.Exists(rolledFile) Then System.IO.File.Delete(rolledFile)
+                        Rename(ERRORFILEADDRESS, rolledFile)
                     End If
                 End If
 
@@ -91,7 +91,9 @@ Partial Module KioskModule
 
             If System.IO.File.Exists(FILELOCATION) Then
                 If System.IO.File.ReadAllBytes(FILELOCATION).Length > 10000000 Then
-                    Rename(FILELOCATION, FILELOCATION & "@" & c2365ce7a35342e3934ec4f170c5176bb & "@" & c261c1b32e895c552e7751329f5bb88ad & ".log")
+                    Dim rolledFile As String = FILELOCATION & "@" & c2365ce7a35342e3934ec4f170c5176bb & "@" & c261c1b32e895c552e7751329f5bb88ad & ".log"
+                    If System.IO.File.Exists(rolledFile) Then System.IO.File.Delete(rolledFile)
+                    Rename(FILELOCATION, rolledFile)
                 End If
             End If
 

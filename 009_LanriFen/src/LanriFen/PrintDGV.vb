@@ -103,7 +103,7 @@ Partial Public Class PrintDGV
             ' An empty paper size list is taken as an unusable printer, and the method stops
             ' before any handler or paper size is set.
             If PrintDoc.PrinterSettings.PaperSizes.Count = 0 Then
-                Dim dialog = MsgBox("خطا در پرینتر", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Question + MsgBoxStyle.Critical, "خطا")
+                Dim dialog = MsgBox("خطا در پرینتر", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical, "خطا")
                 Exit Sub
             End If
             ' Detach all three page routines first, so repeated calls never stack handlers and
@@ -133,9 +133,9 @@ Partial Public Class PrintDGV
             End If
 
 
-            ' This is the fallback when no size named LordaLix_primary is found. It reads index 1,
-            ' so it relies on the printer listing at least two sizes.
-            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(1)
+            ' This is the fallback when no size named LordaLix_primary is found: the second listed
+            ' size, or the only one.
+            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(Math.Min(1, PrintDoc.PrinterSettings.PaperSizes.Count - 1))
             ' The first size whose name matches wins. Only that case sets 50/50/50/50 margins
             ' (hundredths of an inch). Because the shared field is replaced, those margins also
             ' apply on later calls.

@@ -123,7 +123,7 @@ Partial Public Class PrintDGV_En
             If PrintDoc.PrinterSettings.PaperSizes.Count = 0 Then
                 MsgBox($"چاپگر اطلاعاتی ذخیره نکرده است
 
- " & vbCrLf & " یک بار چاپ متنی انجام دهید و مجدد اقدام کنید", MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+ " & vbCrLf & " یک بار چاپ متنی انجام دهید و مجدد اقدام کنید", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                 Exit Sub
             End If
             ' PrintDoc is shared and lives across calls, so the handler is removed before it is
@@ -132,7 +132,7 @@ Partial Public Class PrintDGV_En
             RemoveHandler PrintDoc.PrintPage, AddressOf PrintText_Management
             AddHandler PrintDoc.PrintPage, AddressOf PrintText_Management
             ' The second listed size is the fallback when no CHS80 entry is found below.
-            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(1)
+            PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(Math.Min(1, PrintDoc.PrinterSettings.PaperSizes.Count - 1))
 
             ' The first size named exactly CHS80 wins; the name match is case-sensitive.
             For index As Integer = 0 To PrintDoc.PrinterSettings.PaperSizes.Count - 1
