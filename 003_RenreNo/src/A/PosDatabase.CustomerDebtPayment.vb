@@ -167,7 +167,7 @@ Partial Module PosDatabase
                     SaleInvoices.DatabaseConnected = False
                     DbFailureTitle = "بدی های مشتری"
                     DbFailureMessage = "خطایی در اتصال به پایگاه داده رخ داده است. لطفا با پشتیبانی نرم افزار تماس بگیرید."
-                    DbFailureStyle = vbCritical + vbQuestion + vbMsgBoxRtlReading
+                    DbFailureStyle = vbCritical + vbMsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' The flag turns True as soon as the connection opens. It stays True if the

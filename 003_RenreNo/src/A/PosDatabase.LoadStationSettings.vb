@@ -50,9 +50,8 @@ Partial Module PosDatabase
                     SaleInvoices.DatabaseConnected = False
                     DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-                    ' Critical (16) Or Question (32) gives 48, which is the value of
-                    ' MsgBoxStyle.Exclamation. MsgBoxRtlReading adds right-to-left text.
-                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    ' MsgBoxRtlReading adds right-to-left text.
+                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return False
                 End Try
                 ' This flag is set as soon as Open succeeds. It stays True even if the query, the

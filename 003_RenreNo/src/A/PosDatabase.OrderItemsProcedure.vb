@@ -157,7 +157,7 @@ Partial Module PosDatabase
                     SaleInvoices.DatabaseConnected = False
                     DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ' The flag is set True only once the connection has opened.

@@ -33,7 +33,7 @@ Partial Module PosDatabase
                     ActivationClass.IsConnected = False
                     DbFailureTitle = msgTitle
                     DbFailureMessage = msgNoConnection2
-                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     ' Returning inside Using still disposes the connection.
                     Return Nothing
                 End Try
@@ -137,7 +137,7 @@ Partial Module PosDatabase
                     ActivationClass.IsConnected = False
                     DbFailureTitle = msgTitle
                     DbFailureMessage = msgNoConnection2
-                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                    DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ActivationClass.IsConnected = True

@@ -14,7 +14,7 @@ Partial Module PosDatabase
                WriteErrorLog(ex, False)
                DatabaseConnected = False
                DbFailureTitle = "กระบบงานขัดข้อง" : DbFailureMessage = "การเชื่อมต่อฐานข้อมูลผิดปกติ"
-               DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+               DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                Return False
             End Try
 
@@ -130,7 +130,7 @@ Partial Module PosDatabase
                WriteErrorLog(ex, False)
                DatabaseConnected = False
                DbFailureTitle = "กระบบงานขัดข้อง" : DbFailureMessage = "การเชื่อมต่อฐานข้อมูลผิดปกติ"
-               DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+               DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                Return False
             End Try
 

@@ -105,7 +105,7 @@ Namespace A
                         SaleInvoices.DatabaseConnected = False
                         DbFailureTitle = "خطای سرور"
                         DbFailureMessage = "متاسفانه در برقراری ارتباط با سرور خطایی رخ داده است لطفا مجددا تست کنید"
-                        DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                        DbFailureStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
 
                         Return Nothing
 

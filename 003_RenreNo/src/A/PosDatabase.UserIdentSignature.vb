@@ -33,7 +33,7 @@ Namespace A
                         DbFailureTitle = "Fehler"
                         DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
-                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
+                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical
                         Return False
                     End Try
 
@@ -110,7 +110,7 @@ Namespace A
                         DbFailureTitle = "Fehler"
                         DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
-                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
+                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical
                         Return False
                     End Try
 
@@ -183,7 +183,7 @@ Namespace A
                         DbFailureTitle = "Fehler"
                         DbFailureMessage = "Konnte Einstellungen nicht speichern.Tritt der Fehler erneut auf,wenden " &
                                                 "Sie sich bitte an den Support !"
-                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question
+                        DbFailureStyle = MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical
                         Return False
                     End Try
 

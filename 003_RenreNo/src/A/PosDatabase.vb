@@ -12,7 +12,7 @@ Partial Module PosDatabase
 	''' </summary>
 	Public DbFailureMessage As String
 	''' <summary>
-	''' Dialog style set beside the title and message when a connection fails: Critical, Question
+	''' Dialog style set beside the title and message when a connection fails: Critical
 	''' and right-to-left reading combined.
 	''' </summary>
 	Public DbFailureStyle As MsgBoxStyle
@@ -141,7 +141,7 @@ Partial Module PosDatabase
 					SaleInvoices.DatabaseConnected = False
 					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
 					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
 					Return Nothing
 				End Try
 				' The flag is set to True only after the open succeeds, so it reflects the outcome
@@ -185,7 +185,7 @@ Partial Module PosDatabase
 					SaleInvoices.DatabaseConnected = False
 					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
 					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
 					Return Nothing
 				End Try
 				SaleInvoices.DatabaseConnected = True
@@ -254,7 +254,7 @@ Partial Module PosDatabase
 					SaleInvoices.DatabaseConnected = False
 					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
 					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
 					Return False
 				End Try
 				SaleInvoices.DatabaseConnected = True
@@ -292,7 +292,7 @@ Partial Module PosDatabase
 					SaleInvoices.DatabaseConnected = False
 					DbFailureTitle = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3478)
 					DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776151)
-					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+					DbFailureStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
 					Return False
 				End Try
 				SaleInvoices.DatabaseConnected = True

@@ -198,7 +198,7 @@ Partial Module StaticFunctions
                         LogError(ex, False)
                         MessageTitle = ""
                         MessageText = ""
-                        MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading
+                        MessageStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                         My.Forms.Main.Cursor = Cursors.Default
                         Return Nothing
                     End Try

@@ -128,7 +128,7 @@ Partial Module mdlUtama
                     isOnline = False
                     ErrMsg = ""
                     ErrTitle = ""
-                    ErrBtn = vbCritical + vbQuestion + vbMsgBoxRtlReading
+                    ErrBtn = vbCritical + vbMsgBoxRtlReading
                     Return Nothing
                 End Try
                 isOnline = True
