@@ -188,7 +188,7 @@ Partial Class KioskData
                     KioskModule.LogError(ex, False)
                     KioskModule.ErrorTitle = StringTable.GetString(1142)
                     KioskModule.ErrorText = StringTable.GetString(32921)
-                    KioskModule.ErrorStyle = MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
+                    KioskModule.ErrorStyle = MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
 

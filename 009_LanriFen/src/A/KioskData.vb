@@ -32,7 +32,7 @@ Partial Friend Class KioskData
                     LogError(ex, False)
                     ErrorTitle = StringTable.GetString(1142)
                     ErrorText = StringTable.GetString(29424)
-                    ErrorStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                    ErrorStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                     Return False
                 End Try
                 sqlcom.CommandText = StringTable.GetString(29467)
@@ -253,7 +253,7 @@ Partial Friend Class KioskData
             ' Any other error shows its raw message with an exclamation style.
             If ex.Message.Contains(StringTable.GetString(10420)) Then
                 ErrorText = StringTable.GetString(10435)
-                ErrorStyle = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                ErrorStyle = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                 Return False
             End If
             ErrorText = ex.Message
