@@ -948,7 +948,7 @@ recountOrder:
                     ConnecttoServer = False
                     title = "خطا"
                     msg = "به سرور وصل نمی‌باشد!"
-                    Style = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                    Style = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                     Return Nothing
                 End Try
                 ConnecttoServer = True
@@ -1106,7 +1106,7 @@ recountOrder:
                     ConnecttoServer = False
                     title = "خطا"
                     msg = "به سرور وصل نمی‌باشد!"
-                    Style = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+                    Style = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
                     Return False
                 End Try
                 ConnecttoServer = True
@@ -1281,10 +1281,10 @@ recountOrder:
     ''' </summary>
     Sub Exception_Sub(ByVal ex As Exception)
         If ex.Message.Contains("Timeout expired") Then
-            Style = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+            Style = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
             msg = DBError.TimeOut.ToString
         ElseIf ex.Message.Contains("server was not found") Or ex.Message.Contains("transport-level") Then
-            Style = MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading
+            Style = MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading
             msg = DBError.ServerNotFound.ToString
         Else
             Style = MsgBoxStyle.Exclamation
