@@ -22,7 +22,7 @@ Partial Module SaleInvoices
                                 ' This splits the value into its hundreds part and its last two
                                 ' digits. For example, 1435 gives 14 and 35, joined by a separator
                                 ' from the text table.
-                                printJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
+                                printJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100).ToString("00")
                                 printJob.TotalPrice = ComputeLinesTotal(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                                 printJob.FastPrint = PosDatabase.UseFastPrint
                                 printJob.PrinterMargin = PosDatabase.PrinterEntries(i).PrintMargin
@@ -148,7 +148,7 @@ Partial Module SaleInvoices
                         If Not PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then subtotalJob.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
                         subtotalJob.PrintNumber = CurrentInvoice.PriceAmount
                         subtotalJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
-                        subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100)
+                        subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100).ToString("00")
                         subtotalJob.TotalPrice = ComputeLinesTotal(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                         subtotalJob.FastPrint = PosDatabase.UseFastPrint
                         subtotalJob.PrinterMargin = PosDatabase.PrinterEntries(p).PrintMargin

@@ -96,9 +96,9 @@ Namespace A
                     Try
                         Dim PrintSubTotal As New Print_SubTotal
                         PrintSubTotal.PrintDate = Order.OrderDate.DayName & " " & Order.OrderDate.DateText
-                        ' OrderTime is stored as HHMM. For example, 1405 becomes "14" & ":" & "5",
-                        ' which gives "14:5" because the minutes get no leading zero.
-                        PrintSubTotal.PrintTime = CStr(Math.Floor(Order.OrderTime / 100)) & ":" & CStr(Order.OrderTime Mod 100)
+                        ' OrderTime is stored as HHMM. For example, 1405 becomes "14" & ":" & "05",
+                        ' which gives "14:05" because the minutes are padded to two digits.
+                        PrintSubTotal.PrintTime = CStr(Math.Floor(Order.OrderTime / 100)) & ":" & (Order.OrderTime Mod 100).ToString("00")
                         PrintSubTotal.FastPrint = SubTotalFastPrint
                         If (AppConfig.UseDailyNumber) Then
                             ' In daily-number mode, an order whose items all have Numerator 0
