@@ -89,8 +89,8 @@ Partial Module SaleInvoices
                 End If
                 ' When the group's list contains NoSubtotalPrinterId, the item's last printer value is set
                 ' to -1, and the subtotal loop tests values against -1. Indexing with Count - 1
-                ' requires that the item was given a printer above.
-                If Not PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds.ToList.FindIndex(Function(n2) n2 = NoSubtotalPrinterId) > -1 Then order.OrderLines(itemIndex).PrinterIds(order.OrderLines(itemIndex).PrinterNames.Count - 1) = -1
+                ' needs a printer given above, so an item without one is left alone.
+                If order.OrderLines(itemIndex).PrinterNames.Count > 0 AndAlso Not PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds Is Nothing AndAlso PosDatabase.GoodsGroups(groupIndex).GroupPrinterIds.ToList.FindIndex(Function(n2) n2 = NoSubtotalPrinterId) > -1 Then order.OrderLines(itemIndex).PrinterIds(order.OrderLines(itemIndex).PrinterNames.Count - 1) = -1
                 itemIndex += 1
             Next
             ' This pass must come after the first pass has gone over every item. It depends on
