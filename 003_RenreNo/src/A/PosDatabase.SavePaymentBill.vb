@@ -71,9 +71,8 @@ Namespace A
                 End If
 
                 Dim payments = ""
-                ' This reads .Length without the Nothing check used above. A Nothing payment array
-                ' throws here, and the outer Catch logs it and returns Nothing.
-                For i = 0 To billInfo.InvoicePayments.Length - 1
+                ' A Nothing payment array gives no payment lines, as the check above allows.
+                For i = 0 To If(billInfo.InvoicePayments Is Nothing, -1, billInfo.InvoicePayments.Length - 1)
                     If i > 0 Then payments &= ","
                     ' Each payment line is seven fields joined by "|" in the order type, amount,
                     ' RRN, account, due date, description, pay type. Lines are separated by ",",
