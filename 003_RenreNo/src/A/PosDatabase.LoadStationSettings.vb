@@ -345,7 +345,9 @@ Partial Module PosDatabase
                         imageFileName = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(276978)
                     End If
                     Using fs = New FileStream(AppDomain.CurrentDomain.BaseDirectory + imageFileName, FileMode.Open)
-                        MainWindowAccess.ProgramWindows.PictureScreen.PictureBox1.Image = Image.FromStream(fs)
+                        Using img = Image.FromStream(fs)
+                            MainWindowAccess.ProgramWindows.PictureScreen.PictureBox1.Image = New Bitmap(img)
+                        End Using
                     End Using
                 End If
 
