@@ -24,6 +24,7 @@ Namespace A
         CustomRow = CustomDT.NewRow
         CustomRow(StringTable.GetText(538445)) = DBNull.Value
         CustomRow(StringTable.GetText(4394)) = Str_Language_Txt(104)
+        CustomDT.Rows.Add(CustomRow)
 
         My.Forms.AddCustomer.CBCompany.DataSource = CustomDT
         My.Forms.AddCustomer.CBCompany.ValueMember = StringTable.GetText(538445)
@@ -33,6 +34,7 @@ Namespace A
         CustomRow = CustomDT.NewRow
         CustomRow(StringTable.GetText(20683)) = DBNull.Value
         CustomRow(StringTable.GetText(10565)) = Str_Language_Txt(104)
+        CustomDT.Rows.Add(CustomRow)
         My.Forms.AddCustomer.CBNeighbourhood.DataSource = CustomDT
         My.Forms.AddCustomer.CBNeighbourhood.ValueMember = StringTable.GetText(20683)
         My.Forms.AddCustomer.CBNeighbourhood.DisplayMember = StringTable.GetText(10565)
