@@ -25,8 +25,8 @@ Partial Public Class MenuAccounting
         End If
     End Sub
     Private Sub DGV_Treasury_CellDoubleClick(sender As DataGridView, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVFactureType.CellClick, DGVPrimaryCode.CellClick, DGVPrimaryCodeDetail.CellClick
-        ' A header click gives RowIndex -1, and Rows(-1) would throw.
-        If e.RowIndex = -1 Then
+        ' A header click gives RowIndex or ColumnIndex -1, and Rows(-1) or Columns(-1) would throw.
+        If e.RowIndex = -1 OrElse e.ColumnIndex = -1 Then
             Exit Sub
         End If
         My.Forms.SearchJorName.Close()

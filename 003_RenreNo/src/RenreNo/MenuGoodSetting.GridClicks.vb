@@ -16,8 +16,9 @@ Partial Public Class MenuGoodSetting
     ''' Columns.Contains before the update date is stamped.
     ''' </summary>
     Private Sub GridCellClick(ByVal grid As DataGridView, ByVal e As DataGridViewCellEventArgs) Handles DGVGood.CellClick, DGVGoodType.CellClick, DGVIngredient.CellClick, DGVIngredientType.CellClick, DGVPackageGood.CellClick
-        ' RowIndex is -1 for header clicks, and those are ignored.
-        If e.RowIndex > -1 Then
+        ' RowIndex is -1 for column header clicks and ColumnIndex is -1 for row header clicks,
+        ' and those are ignored.
+        If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 Then
             If grid.Columns(e.ColumnIndex).Name = DelCol.Name Then
                 ' The Del column clears the child list rather than removing the row. The row keeps
                 ' existing and is only marked as updated.

@@ -55,8 +55,8 @@ Partial Public Class MenuReport
     End Sub
 
     Private Sub DGWOrder_CellDoubleClick(sender As System.Windows.Forms.DataGridView, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVReport.CellClick, DGVOrders.CellClick
-        ' Header clicks have row index -1 and are ignored.
-        If e.RowIndex <= -1 Then Exit Sub
+        ' Header clicks have row or column index -1 and are ignored.
+        If e.RowIndex <= -1 OrElse e.ColumnIndex <= -1 Then Exit Sub
         If sender.Columns(e.ColumnIndex).Name = OrderNumberCol.Name Then
             SelectedOrder.Close()
             SelectedOrder.OrderID = sender.Rows(e.RowIndex).Cells(OrderIDCol.Name).Value

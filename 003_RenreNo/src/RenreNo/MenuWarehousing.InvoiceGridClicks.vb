@@ -13,8 +13,8 @@ Partial Public Class MenuWarehousing
 
     Private Sub DGVFactures_CellContentDoubleClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVFacture_.CellClick, DGVStoreGood.CellClick, DGVStoreIngredient.CellClick
         Dim DGV = sender
-        ' The header row reports index -1 and is ignored.
-        If e.RowIndex > -1 Then
+        ' The header row and the row headers report index -1 and are ignored.
+        If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 Then
             If DGV.Columns(e.ColumnIndex).Name = UserIDsCol.Name Then
                 ' The list form is a shared instance. It is closed first so that ShowDialog can
                 ' open it again for this cell.
