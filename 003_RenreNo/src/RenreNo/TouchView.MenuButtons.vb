@@ -87,7 +87,9 @@ Partial Public Class TouchView
                 If LTmpTable.Rows(0)("Image") IsNot DBNull.Value Then
                     Dim imageBytes As Byte() = LTmpTable.Rows(0)("Image")
                     Using ms1 As MemoryStream = New MemoryStream(imageBytes)
-                        LoadForm.MidPic.Image = Image.FromStream(ms1)
+                        Using Img = Image.FromStream(ms1)
+                            LoadForm.MidPic.Image = New Bitmap(Img)
+                        End Using
                     End Using
                 End If
                 LoadForm.Gif_Bytes = If(LTmpTable.Rows(0)("Gif_Bytes") Is DBNull.Value, Nothing, LTmpTable.Rows(0)("Gif_Bytes"))
