@@ -108,9 +108,9 @@ Partial Public Class AddDocs
         If sender.Columns(sender.SortedColumn.Name).Name = DebitCol.Name Then
             Dim Dtre As DataTable = sender.DataSource
             If sender.SortOrder = SortOrder.Ascending Then
-                Dtre.DefaultView.Sort = DebitCol.Name & " desc"
+                Dtre.DefaultView.Sort = DebitCol.DataPropertyName & " desc"
             Else
-                Dtre.DefaultView.Sort = DebitCol.Name & " asc"
+                Dtre.DefaultView.Sort = DebitCol.DataPropertyName & " asc"
             End If
             ' If the box was checked, unchecking it raises CheckedChanged, which saves and sorts
             ' by row number.
