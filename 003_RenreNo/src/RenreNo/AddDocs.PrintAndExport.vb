@@ -89,7 +89,7 @@ Partial Public Class AddDocs
             Dim substr0 As String = AndReportTime
             Dim substr1 As String = " DocHesabRecord = "
             Dim substr2 As String = For_Alias
-            docTable = CType(LoadrowstoData(BaseSelect & substr0 & substr1 & " JOIN [Acc].[L] EL ON (EL.Number = " & theDocument.Number & " AND EL.RegDate = " & theDocument.RegDate & "AND EL.Deleted = 0 AND EL.DocTypeID = @DocType" & substr2 & " AND EL.Verified = 1)) ", True, True, True, 30UI, False, True), DataTable)
+            docTable = CType(LoadrowstoData(BaseSelect & substr0 & "," & substr1 & " JOIN [Acc].[L] EL ON (EL.Number = " & theDocument.Number & " AND EL.RegDate = " & theDocument.RegDate & "AND EL.Deleted = 0 AND EL.DocTypeID = @DocType" & substr2 & " AND EL.Verified = 1)) ", True, True, True, 30UI, False, True), DataTable)
             ' Each later query embeds the row count as it stands after the earlier merges, so
             ' these queries must stay in this order.
             docTable.Merge(CType(LoadrowstoData(BaseSelect2 & docTable.Rows.Count & AndnumCo & docTable.Rows.Count & " FROM Acc.L Main_Service" & substr1 & " and Main_Service.DocRefService = " & theDocument.Number & " AND EL.RegDate = " & theDocument.RegDate & "AND EL.Deleted = 0 AND EL.DocTypeID = @DocType" & substr2 & " AND EL.Verified = 1)) ", True, True, True, 30UI, False, True), DataTable))
