@@ -141,8 +141,8 @@ Partial Public Class TouchView
                 End If
                 MyCancelPrint.PrintNumber = CStr(Order.Cur_Order.cOrder_ID)
                 MyCancelPrint.PrintDate = CurDate.YearStr & " - " & CurDate.MonthStr & " - " & CurDate.DayStr
-                ' CurTime 905 prints as "9:5" because minutes are not padded.
-                MyCancelPrint.PrintTime = CStr(Math.Floor(CurTime / 100)) & ":" & CStr(CurTime Mod 100)
+                ' Minutes are padded to two digits, so CurTime 905 prints as "9:05".
+                MyCancelPrint.PrintTime = CStr(Math.Floor(CurTime / 100)) & ":" & CInt(CurTime Mod 100).ToString("00")
 
                 MyCancelPrint.TotalPrice = CStr(PrintBasketTotal(Order.Cur_Order.Goods.ToArray, Sys_Info.PType, 0, 0, 0, 0, 0, 0, 0))
 
