@@ -144,9 +144,8 @@ Public Class AddTablet
         End If
         Dim EnteredIP As String = IPTxt.Text
         If Not EnteredIP = "" Then
-            ' Only the shape is checked: four dot-separated parts whose characters, with dots
-            ' removed, read as a number. An empty IP is allowed.
-            If Not (EnteredIP.Split("."c).Length = 4 And IsNumeric(EnteredIP.Replace(".", ""))) Then
+            ' Four dot-separated parts, each a number from 0 to 255. An empty IP is allowed.
+            If Not (EnteredIP.Split("."c).Length = 4 And Array.TrueForAll(EnteredIP.Split("."c), AddressOf _IsIPv4Part)) Then
                 Dim MsgBoxResult As MsgBoxResult = MsgBox("IP Not Valied.", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Application.ProductName)
                 Exit Sub
             End If
@@ -191,6 +190,10 @@ Public Class AddTablet
         End If
     End Sub
 
+    Private Function _IsIPv4Part(part As String) As Boolean
+        Dim b As Byte
+        Return Byte.TryParse(part, Globalization.NumberStyles.None, Globalization.CultureInfo.InvariantCulture, b)
+    End Function
 
     Private Sub VirtualKeyboardButt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VirtualKeyboardButt.Click
         Dim KeyboardProcess As Process = Process.Start("\Cyrenix\CyrenixSoft\Uni.exe")
