@@ -68,8 +68,8 @@ Partial Public Class MenuAccounting
                     End If
 
 
-                    YEARCOMBOS.SelectedItem = Math.Floor(SelectedDate / 10000)
-                    YEARCOMBOF.SelectedItem = Math.Floor(SelectedDate / 10000)
+                    YEARCOMBOS.SelectedItem = (SelectedDate \ 10000).ToString
+                    YEARCOMBOF.SelectedItem = (SelectedDate \ 10000).ToString
 
                     HourI.Value = 0
                     HourF.Value = 23
