@@ -136,7 +136,7 @@ Partial Public Class PrintDGV
             _HeightPrinting = 0
             _WhiteRow = 0
 
-            Dim PRT As New PrintPreviewDialog
+            Using PRT As New PrintPreviewDialog
             PRT.Document = PrintDoc
 
             PrintDoc.DefaultPageSettings.Margins = margins
@@ -191,6 +191,7 @@ Partial Public Class PrintDGV
                 ' above.
                 PrintDoc.Print()
             End If
+            End Using
         Catch ex As Exception
             ' Exceptions are logged and not rethrown, so the caller gets no sign that printing
             ' failed.
@@ -201,7 +202,7 @@ Partial Public Class PrintDGV
     Private Shared Sub PrintDoc_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintDoc.BeginPrint
         Try
             If File.Exists(AppDomain.CurrentDomain.BaseDirectory & "PrintLogo3.png") Then
-
+                If signImage IsNot Nothing Then signImage.Dispose()
                 signImage = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & "PrintLogo3.png")
             End If
 

@@ -94,7 +94,7 @@ Partial Public Class PrintDGV
             NewPageRowCount = 0
 
 
-            Dim PrintPrev As New PrintPreviewDialog
+            Using PrintPrev As New PrintPreviewDialog
             PrintPrev.Document = PrintDoc
 
             PrintDoc.DefaultPageSettings.Margins = margins
@@ -162,6 +162,7 @@ Partial Public Class PrintDGV
             Else
                 PrintDoc.Print()
             End If
+            End Using
 
         Catch ex As Exception
 
@@ -186,9 +187,11 @@ Partial Public Class PrintDGV
 
             ' A missing file leaves the previously loaded image, or Nothing, in place.
             If File.Exists(AppDomain.CurrentDomain.BaseDirectory & LordaLix_BackGround) Then
+                If X2myicon_icon IsNot Nothing Then X2myicon_icon.Dispose()
                 X2myicon_icon = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & LordaLix_BackGround)
             End If
             If File.Exists(AppDomain.CurrentDomain.BaseDirectory & LordaLix_ValtetecSignatureBlack) Then
+                If LogoRect IsNot Nothing Then LogoRect.Dispose()
                 LogoRect = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & LordaLix_ValtetecSignatureBlack)
             End If
 

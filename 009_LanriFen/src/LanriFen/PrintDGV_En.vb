@@ -114,7 +114,7 @@ Partial Public Class PrintDGV_En
             RowsHeightCalcArray.Clear()
             rx = 0
             TextY = 0
-            Dim printPreview As New PrintPreviewDialog()
+            Using printPreview As New PrintPreviewDialog()
             printPreview.Document = PrintDoc
             PrintDoc.DefaultPageSettings.Margins = margins
             PrintDoc.PrinterSettings.PrinterName = PrinterName
@@ -155,6 +155,7 @@ Partial Public Class PrintDGV_En
             Else
                 PrintDoc.Print()
             End If
+            End Using
         Catch ex As Exception
             Class_Error.Error_log(ex, False)
         Finally
@@ -172,10 +173,12 @@ Partial Public Class PrintDGV_En
             ' A missing logo file leaves the field as it was, either Nothing or the image from an
             ' earlier job.
             If System.IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "KIOSK_Logo.PNG") Then
+                If LogoImage IsNot Nothing Then LogoImage.Dispose()
                 LogoImage = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & "KIOSK_Logo.PNG")
             End If
 
             If System.IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "KIOSK_Logo_Header.Png") Then
+                If KIOSK_Logo_Header IsNot Nothing Then KIOSK_Logo_Header.Dispose()
                 KIOSK_Logo_Header = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & "KIOSK_Logo_Header.Png")
             End If
 
