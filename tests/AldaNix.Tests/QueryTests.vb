@@ -29,4 +29,20 @@ Public Class QueryTests
         ' A read is retried, then logged, and gives Nothing.
         Assert.Null(DatabaseSettingsLoader.ExecuteQuery("SELECT * FROM Config", True))
     End Sub
+
+    <Fact>
+    Public Sub LogExceptionStartsANewLogOverAnEarlierRotatedOne()
+        ' A full log and the file that an earlier rotation of the same version left behind.
+        Dim log As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "error.txt")
+        File.WriteAllBytes(log, New Byte(10000000) {})
+        File.WriteAllText(log & "_" & DatabaseSettingsLoader.MajorVersion & "_" & DatabaseSettingsLoader.MinorVersion & ".szz", "earlier")
+        ' A failed write shows a box: close it.
+        Using closer As New Windows.Forms.Timer With {.Interval = 500}
+            AddHandler closer.Tick, Sub() Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().ToList().ForEach(Sub(f) f.Close())
+            closer.Start()
+            DatabaseSettingsLoader.LogException(New Exception("probe"))
+        End Using
+        Assert.Contains("probe", File.ReadAllText(log))
+        Assert.True(New FileInfo(log).Length < 1000)
+    End Sub
 End Class

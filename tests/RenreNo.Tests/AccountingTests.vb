@@ -68,6 +68,16 @@ Public Class AccountingTests
             dialog.Dispose()
         End Try
 
+        ' The same code again: the database refuses it, and the dialog stays open without OK.
+        dialog = NewLedgerDialog(group, (group * 100 + 1).ToString(), "ledger " & Guid.NewGuid().ToString("N"))
+        Try
+            MessageBoxes.Answer(Sub() dialog.SaveButt.PerformClick())
+            Assert.NotEqual(DialogResult.OK, dialog.DialogResult)
+            Assert.False(dialog.IsDisposed)
+        Finally
+            dialog.Dispose()
+        End Try
+
         topic = "ledger " & Guid.NewGuid().ToString("N")
         dialog = NewLedgerDialog(group, ((group + 1) * 100 + 1).ToString(), topic)
         Try
@@ -136,6 +146,47 @@ Public Class AccountingTests
             Assert.Equal(3, menu.CBStoreInventory.SelectedValue)
             Assert.Equal(1, menu.CBStoreInventory.Tag)
         Finally
+            menu.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Wage_break_shares_the_amount_among_the_invoices_and_not_their_totals_row()
+        Dim menu As New MenuAccounting
+        ' The amount to share, then the overhead's prompt is cancelled.
+        Dim prompts As Integer = 0
+        Dim filler As New Timer With {.Interval = 200}
+        AddHandler filler.Tick,
+            Sub()
+                Dim prompt As theInputBox = Application.OpenForms.OfType(Of theInputBox)().FirstOrDefault()
+                If prompt Is Nothing OrElse Not prompt.Visible Then Return
+                prompts += 1
+                If prompts = 1 Then prompt.InputTxt.Text = "100" : prompt.OKButt.PerformClick() Else prompt.Close()
+            End Sub
+        Try
+            ' A year picked fills its months (with no fiscal years kept, from 1 to 12).
+            GetType(MenuAccounting).GetField("DatesDt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(menu, New DataTable)
+            For Each box As ComboBox In {menu.YEARCOMBOS, menu.YEARCOMBOF}
+                box.Items.Add("1403") : box.SelectedIndex = 0
+            Next
+            menu.MONTHCOMBOS.SelectedIndex = 0 : menu.MONTHCOMBOF.SelectedIndex = 11
+            menu.DAYCOMBOS.Text = "01" : menu.DAYCOMBOF.Text = "30"
+            Dim factures As New DataTable
+            For Each column As DataGridViewColumn In {menu.FactureIDCol, menu.Col_Manhour, menu.Col_Cost, menu.Col_WagesCost, menu.TPriceCol, menu.Col_OverHeadCost}
+                factures.Columns.Add(column.DataPropertyName, GetType(Object))
+            Next
+            ' Two invoices' costs and the totals row, which has no invoice.
+            factures.Rows.Add(Guid.NewGuid(), DBNull.Value, 1) : factures.Rows.Add(Guid.NewGuid(), DBNull.Value, 3) : factures.Rows.Add(DBNull.Value, DBNull.Value, 4)
+            ' A list of invoices, with no row for a new one.
+            menu.DGV_Facture.AllowUserToAddRows = False
+            menu.DGV_Facture.DataSource = factures
+            filler.Start()
+            ' Not by hours: by cost.
+            MessageBoxes.Answer(Sub() Press(menu.Butt_HeadBreak))
+            Assert.Equal({25.0, 75.0}, {CDbl(factures.Rows(0)(3)), CDbl(factures.Rows(1)(3))})
+            Assert.True(IsDBNull(factures.Rows(2)(3)))
+        Finally
+            filler.Dispose()
             menu.Dispose()
         End Try
     End Sub

@@ -76,6 +76,10 @@ Public Class ModulesTests
         Assert.Equal("|100|250|", saved("Amount"))
         Assert.Equal("5,350,r1,7,0,,0", saved("Payments"))
         Assert.False(CBool(saved("Paid")))
+        ' A sale without payments is saved too, with none listed.
+        sale.ctBill_ID = Guid.NewGuid() : sale.Payments = Nothing
+        MessageBoxes.Answer(Sub() saved = modDB.SetBillAmountOfSale(sale).Rows(0))
+        Assert.Equal("", saved("Payments"))
     End Sub
 
     <Fact>

@@ -83,6 +83,13 @@ Public Class PayrollTests
             Assert.Equal({"LeaveMissionsMoreThanTotalMonthHours"}, shown)
             Assert.Equal("0", frm.Txt_Wage.Text)
 
+            ' 170 work and 10 vacation hours of 176: 6 hours are deducted and none is overtime.
+            frm.NUD_MissionHours.Value = 0
+            frm.NUD_VacationHours.Value = 10
+            frm.NUD_WorkHours.Value = 170
+            Answer(Sub() frm.CalculateWageButt.PerformClick())
+            Assert.Equal({6D, 0D}, {CDec(frm.Txt_DeductionHours.Text), CDec(frm.Txt_OvertimeHours.Text)})
+
             frm.NUD_MissionHours.Value = 0
             frm.NUD_VacationHours.Value = 0
             frm.NUD_WorkHours.Value = 186
