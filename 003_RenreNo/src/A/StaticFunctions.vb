@@ -207,27 +207,10 @@ Partial Module StaticFunctions
             Loop
             dayPart = 0
             monthPart = 1
-            Try
-                result.HijriYear = hijriDate.Split("/"c)(2)
-                result.HijriMonth = hijriDate.Split("/"c)(monthPart)
-                result.HijriDay = hijriDate.Split("/"c)(dayPart)
-                result.HijriMonthName = HijriMonthNames(CInt(CDbl(result.HijriMonth) - 1))
-                result.HijriDaysInMonth = hijriCal.GetDaysInMonth(CInt(result.HijriYear), CInt(result.HijriMonth))
-                result.HijriDaysInYear = hijriCal.GetDaysInYear(CInt(result.HijriYear))
-            Catch ex As Exception
-            End Try
         Else
             Dim d As DateTime = New DateTime(persianDate \ 10000, (persianDate Mod 10000) \ 100, persianDate Mod 100, New PersianCalendar())
-            dayPart = 1
-            monthPart = 0
             Try
                 hijriDate = CStr(New DateTime(hijriCal.GetYear(d), hijriCal.GetMonth(d), hijriCal.GetDayOfMonth(d)))
-                result.HijriYear = hijriDate.Split("/"c)(2)
-                result.HijriMonth = hijriDate.Split("/"c)(monthPart)
-                result.HijriDay = hijriDate.Split("/"c)(dayPart)
-                result.HijriMonthName = HijriMonthNames(CInt(CDbl(result.HijriMonth) - 1))
-                result.HijriDaysInMonth = hijriCal.GetDaysInMonth(CInt(result.HijriYear), CInt(result.HijriMonth))
-                result.HijriDaysInYear = hijriCal.GetDaysInYear(CInt(result.HijriYear))
             Catch ex As Exception
             End Try
             gregorianDate = CStr(d.Year) + "" + d.Month.ToString("") + "" + d.Day.ToString("")
@@ -236,6 +219,16 @@ Partial Module StaticFunctions
             dayPart = 1
             monthPart = 0
         End If
+        ' The Hijri parts are read from either branch's date, with that branch's part order.
+        Try
+            result.HijriYear = hijriDate.Split("/"c)(2)
+            result.HijriMonth = hijriDate.Split("/"c)(monthPart)
+            result.HijriDay = hijriDate.Split("/"c)(dayPart)
+            result.HijriMonthName = HijriMonthNames(CInt(CDbl(result.HijriMonth) - 1))
+            result.HijriDaysInMonth = hijriCal.GetDaysInMonth(CInt(result.HijriYear), CInt(result.HijriMonth))
+            result.HijriDaysInYear = hijriCal.GetDaysInYear(CInt(result.HijriYear))
+        Catch ex As Exception
+        End Try
 
         result.PersianYear = persianDateText.Substring(0, 4)
         result.PersianMonth = persianDateText.Substring(4, 2)

@@ -172,7 +172,7 @@ Public Class AddKiosk
         Select Case IPTxt.Text
             Case ""
             Case Else
-                If Not (IPTxt.Text.Split(".").Length = 4 And Array.TrueForAll(IPTxt.Text.Split("."), AddressOf _IsIPv4Part)) Then
+                If Not (IPTxt.Text.Split(".").Length = 4 And Array.TrueForAll(IPTxt.Text.Split("."), AddressOf MainSetting._IsIPv4Part)) Then
                     MsgBox("ناونیشانی کۆمپیوتەرەکەت بە تەواوی دروست بکە", vbExclamation + vbMsgBoxRight + vbMsgBoxRtlReading, GlobalSetting.GarageName)
                     Exit Sub
                 End If
@@ -241,11 +241,6 @@ Public Class AddKiosk
             MsgBox(BaseDataTable.ErrorMessage, BaseDataTable.ErrorStyle, BaseDataTable.Alert)
         End If
     End Sub
-
-    Private Function _IsIPv4Part(part As String) As Boolean
-        Dim b As Byte
-        Return Byte.TryParse(part, Globalization.NumberStyles.None, Globalization.CultureInfo.InvariantCulture, b)
-    End Function
 
     ''' <summary>
     ''' The PC name and IP boxes hide the virtual keyboard. The instance name and place boxes show

@@ -145,7 +145,7 @@ Public Class AddTablet
         Dim EnteredIP As String = IPTxt.Text
         If Not EnteredIP = "" Then
             ' Four dot-separated parts, each a number from 0 to 255. An empty IP is allowed.
-            If Not (EnteredIP.Split("."c).Length = 4 And Array.TrueForAll(EnteredIP.Split("."c), AddressOf _IsIPv4Part)) Then
+            If Not (EnteredIP.Split("."c).Length = 4 And Array.TrueForAll(EnteredIP.Split("."c), AddressOf MainSetting._IsIPv4Part)) Then
                 Dim MsgBoxResult As MsgBoxResult = MsgBox("IP Not Valied.", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Application.ProductName)
                 Exit Sub
             End If
@@ -189,11 +189,6 @@ Public Class AddTablet
 
         End If
     End Sub
-
-    Private Function _IsIPv4Part(part As String) As Boolean
-        Dim b As Byte
-        Return Byte.TryParse(part, Globalization.NumberStyles.None, Globalization.CultureInfo.InvariantCulture, b)
-    End Function
 
     Private Sub VirtualKeyboardButt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VirtualKeyboardButt.Click
         Dim KeyboardProcess As Process = Process.Start("\Cyrenix\CyrenixSoft\Uni.exe")

@@ -22,7 +22,8 @@ Partial Public Class MainSetting
     End If
   End Sub
 
-  Private Function _IsIPv4Part(part As String) As Boolean
+  ''' <summary>One part of an IPv4 address: a number from 0 to 255, without a sign.</summary>
+  Friend Shared Function _IsIPv4Part(part As String) As Boolean
     Dim b As Byte
     Return Byte.TryParse(part, Globalization.NumberStyles.None, Globalization.CultureInfo.InvariantCulture, b)
   End Function
