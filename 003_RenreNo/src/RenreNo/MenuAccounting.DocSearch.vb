@@ -17,6 +17,7 @@ Partial Public Class MenuAccounting
                     ' The grid reuses its editing control, so removing the handler before adding
                     ' it keeps each commit from firing more than once.
                     RemoveHandler comboBox.SelectionChangeCommitted, AddressOf DGV_Treasury_SelectionChangeCommittedAccounting
+                    RemoveHandler comboBox.SelectionChangeCommitted, AddressOf DGV_Treasury_SelectionChangeCommitted
                     AddHandler comboBox.SelectionChangeCommitted, AddressOf DGV_Treasury_SelectionChangeCommitted
                 End If
             End If
@@ -56,16 +57,16 @@ Partial Public Class MenuAccounting
 
         If CBParentDetail_Doc.SelectedValue IsNot Nothing AndAlso CBParentDetail_Doc.SelectedValue IsNot DBNull.Value AndAlso CBParentDetail_Doc.Text <> "" Then
             If query_Flag Then
-                query_Addition &= " and " & Layer1_Col & "=" & CBParentDetail_Doc.SelectedValue & " and " & query_Base & "=" & CBParentDetail_Doc.SelectedValue & ")"
+                query_Addition &= " and (" & Layer1_Col & "=" & CBParentDetail_Doc.SelectedValue & " and " & query_Base & "=" & CBParentDetail_Doc.SelectedValue & ")"
             Else
                 query_Addition &= " and " & query_Base & "=" & CBParentDetail_Doc.SelectedValue
             End If
         End If
         If CBDetailAccounts1_Doc.SelectedValue IsNot Nothing AndAlso CBDetailAccounts1_Doc.Text <> "" Then
-            query_Addition &= " and " & Layer2_Col & "=" & CBDetailAccounts1_Doc.SelectedValue & " and " & query_Base & "=" & CBDetailAccounts1_Doc.SelectedValue & ")"
+            query_Addition &= " and (" & Layer2_Col & "=" & CBDetailAccounts1_Doc.SelectedValue & " and " & query_Base & "=" & CBDetailAccounts1_Doc.SelectedValue & ")"
         End If
         If CBDetailAccounts2_Doc.SelectedValue IsNot Nothing AndAlso CBDetailAccounts2_Doc.Text <> "" Then
-            query_Addition &= " and " & Layer2_Col & "=" & CBDetailAccounts2_Doc.SelectedValue & " and " & query_Base & "=" & CBDetailAccounts2_Doc.SelectedValue & ")"
+            query_Addition &= " and (" & Layer2_Col & "=" & CBDetailAccounts2_Doc.SelectedValue & " and " & query_Base & "=" & CBDetailAccounts2_Doc.SelectedValue & ")"
         End If
         ' When "all" is chosen with no account selected, like '%' keeps every line with a non-null
         ' Layer2 value.
