@@ -66,7 +66,7 @@ Partial Public Class MenuAccounting
         End If
         If CBDetailAccounts1_Doc.SelectedValue IsNot Nothing AndAlso
             CBDetailAccounts1_Doc.Text <> "" Then
-            strSQL += "AND almost.AccountID IN (SELECT DISTINCT LedgerID FROM BLedger WHERE BLedger.DetailAccounts1=" & CBDetailAccounts1_Doc.SelectedValue & "AND BLedger.DetailAccounts2=" & CBDetailAccounts1_Doc.SelectedValue & ") "
+            strSQL += "AND almost.AccountID IN (SELECT DISTINCT LedgerID FROM BLedger WHERE BLedger.DetailAccounts1=" & CBDetailAccounts1_Doc.SelectedValue & ") "
         End If
         If CBDetailAccounts2_Doc.SelectedValue IsNot Nothing AndAlso
             CBDetailAccounts2_Doc.Text <> "" Then
@@ -108,7 +108,7 @@ Partial Public Class MenuAccounting
             Dim strSearchNoForDocDelete As String = ""
             For intdocdocCount0 As Integer = 0 To DocumentNumberTxt_Doc.Text.Split(",").Length - 1 Step 1
                 If intdocdocCount0 > 0 Then strSearchNoForDocDelete += " OR "
-                strSearchNoForDocDelete += "(almost." & DocForDeleteSetting & "=" & Val(DocumentNumberTxt_Doc.Text.Split(",")(intdocdocCount0))
+                strSearchNoForDocDelete += "(almost." & DocForDeleteSetting & "=" & Val(DocumentNumberTxt_Doc.Text.Split(",")(intdocdocCount0)) & ")"
             Next
             strSQL += "AND (" & strSearchNoForDocDelete & ") "
         ElseIf DocumentNumberTxt_Doc.Visible AndAlso DocumentNumberTxt_Doc.Text.Replace(NAME_KEY, "") <> "" Then
@@ -228,7 +228,7 @@ Partial Public Class MenuAccounting
         BalanceCreditTxt_Doc.Text = If(BalAmount > 0, BalAmount.ToString(FNt), NoSign)
 
         ' The new table is bound unsorted, so the stored sort is applied again after binding.
-        If GridSortColumns(5) IsNot Nothing Then DGVDoc_Doc.Sort(DGVDoc_Doc.Columns(GridSortColumns(5)), GridSortDirections(4))
+        If GridSortColumns(5) IsNot Nothing Then DGVDoc_Doc.Sort(DGVDoc_Doc.Columns(GridSortColumns(5)), GridSortDirections(5))
     End Sub
 
 #End Region
