@@ -36,8 +36,8 @@ Partial Public Class MenuAccounting
         Dim NextYear As Integer = CDbl(sender.Text) * 100 + EndMont
         If DatesDt.Rows.Count > 0 Then
             Dim dr As DataTable
-            If DatesDt.Select("COL_DateValue " & ThisYear \ 100).Length > 0 Then
-                dr = DatesDt.Select("COL_DateValue " & ThisYear \ 100).CopyToDataTable()
+            If DatesDt.Select("COL_DateValue = " & ThisYear \ 100).Length > 0 Then
+                dr = DatesDt.Select("COL_DateValue = " & ThisYear \ 100).CopyToDataTable()
                 If dr.Rows.Count > 0 Then
                     CB_FiscalYear.SelectedValue = dr.Rows(0)("COL_Month")
                     StartMont = dr.Rows(0)("COL_Month")
@@ -46,8 +46,8 @@ Partial Public Class MenuAccounting
                     End If
                 End If
             End If
-            If DatesDt.Select("COL_DateValue " & ThisYear \ 100 + 1).Length > 0 Then
-                dr = DatesDt.Select("COL_DateValue " & ThisYear \ 100 + 1).CopyToDataTable()
+            If DatesDt.Select("COL_DateValue = " & ThisYear \ 100 + 1).Length > 0 Then
+                dr = DatesDt.Select("COL_DateValue = " & ThisYear \ 100 + 1).CopyToDataTable()
                 If dr.Rows.Count > 0 Then
                     ' The month before the fiscal start month ends the list, e.g. a start of 9
                     ' gives (9 + 11) Mod 12 = 8. A start of 1 gives 0, which maps to 12.
@@ -156,14 +156,14 @@ Partial Public Class MenuAccounting
             ' example, 140109 * 100 = 14010900 and 140208 * 100 + 32 = 14020832, which covers
             ' every day from the first day of the start month through the last day of EndMont.
             If CurrentDate > ThisYear * 100 AndAlso CurrentDate < NextYear * 100 + 32 Then
-                MONTHCOMBOS.SelectedItem = ((CurrentDate \ 100) Mod 100).ToString("00")
+                MONTHCOMBOS.SelectedItem = If(CurrentDate \ 10000 < CDbl(sender.Text), CObj(-CDbl((CurrentDate \ 100) Mod 100)), ((CurrentDate \ 100) Mod 100).ToString("00"))
             Else
                 MONTHCOMBOS.SelectedItem = MONTHCOMBOS.Items(MONTHCOMBOS.Items.Count - 1)
             End If
         End If
         If sender.Name = YEARCOMBOF.Name Then
             If CurrentDate > ThisYear * 100 AndAlso CurrentDate < NextYear * 100 + 32 Then
-                MONTHCOMBOF.SelectedItem = ((CurrentDate \ 100) Mod 100).ToString("00")
+                MONTHCOMBOF.SelectedItem = If(CurrentDate \ 10000 < CDbl(sender.Text), CObj(-CDbl((CurrentDate \ 100) Mod 100)), ((CurrentDate \ 100) Mod 100).ToString("00"))
             Else
                 MONTHCOMBOF.SelectedItem = MONTHCOMBOF.Items(MONTHCOMBOF.Items.Count - 1)
             End If
