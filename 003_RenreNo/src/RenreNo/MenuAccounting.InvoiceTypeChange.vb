@@ -45,6 +45,7 @@ Partial Public Class MenuAccounting
                 CBRecorder.Enabled = False
             Else
                 CBRecorder.SelectedValue = DBNull.Value
+                CBRecorder.Enabled = True
             End If
             If DT_FactureTypes IsNot Nothing AndAlso DT_FactureTypes.Select("NotBalanced" & CBFactoreType.SelectedValue).Length = 0 Then
                 Balanced = False
