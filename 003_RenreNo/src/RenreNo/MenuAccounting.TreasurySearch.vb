@@ -38,7 +38,7 @@ Partial Public Class MenuAccounting
         End If
 
         If CBDetailAccountFacture_Treasury.SelectedValue IsNot Nothing AndAlso CBDetailAccountFacture_Treasury.SelectedValue IsNot DBNull.Value Then
-            WhereClause &= " AND T_DetailAccountFacture.PK_And_DetailAccountFacture_ID=" & CBDetailAccountFacture_Treasury.SelectedValue.ToString & ")"
+            WhereClause &= " AND T_DetailAccountFacture.PK_And_DetailAccountFacture_ID=" & CBDetailAccountFacture_Treasury.SelectedValue.ToString
         Else
             If CB_PSP.Visible = True AndAlso CB_PSP.Checked = True Then
                 WhereClause &= " AND (T_DetailAccountToBank.FK_TPS_ID IS NULL)"
@@ -55,7 +55,7 @@ Partial Public Class MenuAccounting
         If CBL_PayTypes.CheckedItems.Count > 0 And CBL_PayTypes.CheckedItems.Count < CBL_PayTypes.Items.Count Then
             For j As Integer = 0 To CBL_PayTypes.CheckedItems.Count - 1
                 If j = 0 Then
-                    WhereClause &= " AND"
+                    WhereClause &= " AND ("
                 Else
                     WhereClause &= " OR"
                 End If
@@ -93,14 +93,14 @@ Partial Public Class MenuAccounting
             If CB_PayFacture.Checked = True And CB_NotPayFacture.Checked = False Then
                 WhereClause &= " AND T_DetailAccountFacture.FactureDate<=" & DateFIn
             ElseIf CB_NotPayFacture.Checked = True And CB_PayFacture.Checked = False Then
-                WhereClause &= " AND T_DetailAccountFacture.FactureDate>" & DateFIn & ")"
+                WhereClause &= " AND T_DetailAccountFacture.FactureDate>" & DateFIn
             End If
         ElseIf RB_InvoiceDate.Checked = True Then
             DateType = "T_DetailAccountFacture_Imported.Imported_Date"
             If CB_PayFacture.Checked = True And CB_NotPayFacture.Checked = False Then
                 WhereClause &= " AND T_DetailAccountFacture.FactureDate<=" & DateFIn
             ElseIf CB_NotPayFacture.Checked = True And CB_PayFacture.Checked = False Then
-                WhereClause &= " AND T_DetailAccountFacture.FactureDate>" & DateFIn & ")"
+                WhereClause &= " AND T_DetailAccountFacture.FactureDate>" & DateFIn
             End If
         End If
 
@@ -117,7 +117,7 @@ Partial Public Class MenuAccounting
             If currentCheck = "PayRecieved" Then
                 WhereClause = " AND T_Treasury.PK_And_Treasury_ID IN (SELECT T_EmpCheque.FK_And_Treasury_ID FROM T_EmpCheque WHERE T_EmpCheque.NoSanad='" & currentBank & "')"
             ElseIf currentCheck = "T1" Then
-                WhereClause = " AND T_DetailAccountToBank.FK_TPS_ID=2 AND T_DetailAccountToBank.March='" & currentBank
+                WhereClause = " AND T_DetailAccountToBank.FK_TPS_ID=2 AND T_DetailAccountToBank.March='" & currentBank & "'"
             ElseIf currentCheck = "RecieveFacture" Then
                 If currentBank = "" Then
                     SumBankClause = ""
@@ -137,12 +137,12 @@ Partial Public Class MenuAccounting
                     SumBankClause = ""
                 End If
             ElseIf currentCheck = "OpenningDeposite" Then
-                WhereClause = " AND T_DetailAccountToBank.FK_TPS_ID=104478 AND T_DetailAccountToBank.OrderNo='" & currentBank & "')"
+                WhereClause = " AND T_DetailAccountToBank.FK_TPS_ID=104478 AND T_DetailAccountToBank.OrderNo='" & currentBank & "'"
             ElseIf currentCheck = "OpenningDeposites" Then
                 If RBRecievable.Checked Then
-                    WhereClause = " AND ((T_DetailAccountToBank.FK_TPS_ID=148390) OR (T_DetailAccountToBank.FK_TPS_ID=148366)) AND T_DetailAccountToBank.OrderNo='" & currentBank
+                    WhereClause = " AND ((T_DetailAccountToBank.FK_TPS_ID=148390) OR (T_DetailAccountToBank.FK_TPS_ID=148366)) AND T_DetailAccountToBank.OrderNo='" & currentBank & "'"
                 ElseIf RBPayable.Checked Then
-                    WhereClause = " AND ((T_DetailAccountToBank.FK_TPS_ID=194000) OR (T_DetailAccountToBank.FK_TPS_ID=193972))) AND T_DetailAccountToBank.OrderNo='" & currentBank
+                    WhereClause = " AND ((T_DetailAccountToBank.FK_TPS_ID=194000) OR (T_DetailAccountToBank.FK_TPS_ID=193972)) AND T_DetailAccountToBank.OrderNo='" & currentBank & "'"
                 End If
             ElseIf currentCheck = "Donation_OutSide" Then
                 WhereClause = " AND T_DetailAccountFacture.PK_And_DetailAccountFacture_ID = " & currentBank
@@ -157,7 +157,7 @@ Partial Public Class MenuAccounting
                 WhereClause &= " AND T_DetailAccountToBank.FK_And_DetailAccountBank_ID NOT IN (SELECT T_DetailAccountBank.PK_And_DetailAccount_ID FROM T_DetailAccountBank WHERE T_DetailAccountBank.FK_And_DetailAccountType_ID=251407)"
             End If
             If CB_Staff.Visible = True AndAlso CB_Staff.Checked = True Then              'Pay_Staff
-                StaffClause = " AND (T_DetailAccountToBank.Except LIKE '%" & Initial_YearMonth & ")"
+                StaffClause = " AND (T_DetailAccountToBank.Except LIKE '%" & Initial_YearMonth & "')"
                 WhereClause &= " AND T_Treasury.FK_And_TreasuryStatus_ID NOT IN (43,327)"
             End If
             If Txt_InvoiceNumber.Text IsNot Nothing AndAlso Txt_InvoiceNumber.Text <> "" Then
@@ -187,7 +187,7 @@ Partial Public Class MenuAccounting
             If CB_OfficialNumber_Treasury.Checked = True Then
                 Dim OrderClause As String = ",T_DetailAccountToBank.OrderNo"
 
-                DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderClause & "" & SelectColumns & "" & StaffClause & "" & BankClause & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
+                DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderClause & "" & SelectColumns & "" & StaffClause & "" & BankClause & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
 
             ElseIf CB_Aggregate_Treasury.Checked = True AndAlso CB_Contradiction.Checked = True Then
 
@@ -224,11 +224,11 @@ Partial Public Class MenuAccounting
                     DateType = "DueDate"
                     DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
                 ElseIf RB_Cheque.Checked = True Then
-                    WhereClause = " AND FK_And_DetailAccountType_ID=" & 1 & " OR FK_And_DetailAccountType_ID=" & 3
+                    WhereClause = " AND (FK_And_DetailAccountType_ID=" & 1 & " OR FK_And_DetailAccountType_ID=" & 3 & ")"
                     DateType = "PayDateTP"
                     DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
                 ElseIf RB_Credit.Checked = True Then
-                    WhereClause = " AND FK_And_DetailAccountType_ID=" & 4 & " OR FK_And_DetailAccountType_ID=" & 3
+                    WhereClause = " AND (FK_And_DetailAccountType_ID=" & 4 & " OR FK_And_DetailAccountType_ID=" & 3 & ")"
                     DateType = "PayDate"
                     DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
                 End If
