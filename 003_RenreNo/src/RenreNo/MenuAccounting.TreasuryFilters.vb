@@ -52,7 +52,8 @@ Partial Public Class MenuAccounting
             If Not CB_Aggregate_Treasury.Checked Then CB_Contradiction.Checked = False
             If Not CB_Aggregate_Treasury.Checked Then CB_Prereceived.Checked = False
             If Not CB_Aggregate_Treasury.Checked Then CB_InsuranceDeposite.Checked = False
-            If Not CB_Aggregate_Treasury.Checked Then CB_NoOfficialFacture.Checked = False
+            ' This box is hidden by the next line's rule instead, so the same rule unchecks it.
+            If Not (RBRecievable.Checked And Not CB_BankAccount.Checked) Then CB_NoOfficialFacture.Checked = False
             CB_NoOfficialFacture.Visible = RBRecievable.Checked And Not CB_BankAccount.Checked
             RB_InvoiceDate.Visible = RBRecievable.Checked
 
@@ -133,7 +134,7 @@ Partial Public Class MenuAccounting
             CB_Pay.Visible = RBRecievable.Checked
             CB_NotPay.Visible = RBRecievable.Checked
             CB_Marketer.Visible = RBRecievable.Checked
-            CB_OfficialNumber_Treasury.Visible = RBRecievable.Checked
+            CB_OfficialNumber_Treasury.Visible = RBRecievable.Checked And Not (CB_Aggregate_Treasury.Checked And CB_BankAccount.Checked)
             Lb_Marketer.Visible = RBRecievable.Checked
             ' An aggregated list cannot be narrowed to one invoice detail account, so that filter
             ' is cleared. The restore step at the end then finds DBNull and leaves it empty.
@@ -357,7 +358,7 @@ Partial Public Class MenuAccounting
                 If CBDetailAccountFacture_Treasury.SelectedValue IsNot Nothing AndAlso CBDetailAccountFacture_Treasury.SelectedValue IsNot DBNull.Value Then FactureDetailID_Treasury = CType(CBDetailAccountFacture_Treasury.SelectedValue, Guid)
                 ' A type or direction change rebinds the status list, so its old selection is
                 ' cleared. Switching grouping keeps the same list and keeps the status filter.
-                If sender.Name <> CB_OfficialNumber_Treasury.Name And sender.Name <> CB_Aggregate_Treasury.Name Then CB_TreasuryStatus.SelectedValue = DBNull.Value
+                If sender.Name <> CB_OfficialNumber_Treasury.Name And sender.Name <> CB_Aggregate_Treasury.Name And sender.Name <> CB_BankAccount.Name Then CB_TreasuryStatus.SelectedValue = DBNull.Value
                 Reset_Click(But_Reset, Nothing)
                 ' The selection is restored only when one existed, so an empty choice stays empty.
                 If FactureDetailID_Treasury <> Guid.Empty Then CBDetailAccountFacture_Treasury.SelectedValue = FactureDetailID_Treasury
