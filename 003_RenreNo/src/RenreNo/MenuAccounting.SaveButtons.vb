@@ -77,19 +77,20 @@ DUp:
             End If
             Dim listID As New List(Of Guid)
             Dim listRows As New List(Of DataRow)
+            Dim MinDate As Integer = Integer.MaxValue
             For i As Integer = 0 To DGV_Facture.RowCount - 1
                 ' An unchecked cell can hold Nothing, so it is tested before CBool.
                 If DGV_Facture.Rows(i).Cells(Col_SelFacture.Name).Value IsNot Nothing AndAlso CBool(DGV_Facture.Rows(i).Cells(Col_SelFacture.Name).Value) Then
                     ' listID and listRows are filled together, so their indexes stay aligned.
                     listID.Add(DGV_Facture.Rows(i).Cells(FactureIDCol.Name).Value)
                     listRows.Add(CType(DGV_Facture.Rows(i).DataBoundItem, DataRowView).Row)
+                    MinDate = Math.Min(MinDate, CInt(DGV_Facture.Rows(i).Cells(FactureDateCol.Name).Value))
                 End If
             Next
             If listID.Count = 0 Then
                 MsgBox(getST(505349), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, getST(3478))
                 Exit Sub
             End If
-            Dim MinDate = CInt(DGV_Facture.Rows(0).Cells(FactureDateCol.Name).Value)
             With ListChequeInCash
                 ' The dialog instance is reused. Closing it first avoids calling ShowDialog on a
                 ' form that is already visible, which throws.
