@@ -65,23 +65,24 @@ Partial Public Class MenuAccounting
         Do While theInputBox.ShowDialog() = Windows.Forms.DialogResult.OK
             IsDateDateChange = True
             SelectedDate = Today_Date
-            ' The setting takes the picked year before any of the checks below run.
-            _ClientSetting.Wide_Date = theInputBox.CB_Initial_Year.SelectedItem
+            ' The setting takes the picked year only once that year is accepted.
 
-            If theInputBox.CB_Initial_Year.SelectedItem = SelectedDate / 10000.0 Then
+            If theInputBox.CB_Initial_Year.SelectedItem = SelectedDate \ 10000 Then
+                _ClientSetting.Wide_Date = theInputBox.CB_Initial_Year.SelectedItem
                 Exit Do
             End If
 
             If theInputBox.CB_Initial_Year.SelectedItem < Today_Date / 10000.0 Then
                 Dim temppp As Integer = theInputBox.CB_Initial_Year.SelectedItem
+                _ClientSetting.Wide_Date = theInputBox.CB_Initial_Year.SelectedItem
                 If theInputBox.CB_Initial_Year.SelectedItem = Today_Date / 10000.0 Then
                     SelectedDate = theInputBox.CB_Initial_Year.SelectedItem * Today_Date
                 Else
 
-                    ' Year times 100 plus month. With SelectedDate 20240315 and Initial_Month 1
+                    ' Year times 100 plus month. With the picked year 2024 and Initial_Month 1
                     ' this gives 2024 * 100 + 1 = 202401.
-                    Initial_YearMonth = (SelectedDate \ 10000 * 100) + Initial_Month
-                    Final_YearMonth = (SelectedDate \ 10000 * 100) + Final_Month
+                    Initial_YearMonth = (temppp * 100) + Initial_Month
+                    Final_YearMonth = (temppp * 100) + Final_Month
 
                     ' Builds a yyyymmdd end date from the final month. For example, 202412 becomes
                     ' 20241200, and the branch below adds 29 to give 20241229. Months 1 to 6 add
@@ -161,11 +162,12 @@ Partial Public Class MenuAccounting
         Dim saveDB As New SaveFileDialog()
         saveDB.Filter = getresstr(84779)
         If saveDB.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim OutputFile As StreamWriter = Nothing
             Try
 
                 ' False overwrites any existing file. Encoding.Unicode writes UTF-16 with a byte
                 ' order mark.
-                Dim OutputFile As New StreamWriter(saveDB.FileName, False, System.Text.Encoding.Unicode)
+                OutputFile = New StreamWriter(saveDB.FileName, False, System.Text.Encoding.Unicode)
 
 
                 Dim New_Datagridview As New DataGridView
@@ -200,6 +202,7 @@ Partial Public Class MenuAccounting
                     If New_Datagridview.Rows(jcq).IsNewRow = True Then Continue For
                     For mcq As Integer = 0 To New_Datagridview.Columns.Count - 1 'Columns
                         If New_Datagridview.Columns(mcq).Visible = False Then Continue For
+                        tempcell = ""
 
                         If Not New_Datagridview.Item(mcq, jcq).Value Is DBNull.Value Then
                             Try
@@ -231,6 +234,7 @@ Partial Public Class MenuAccounting
                 Dim Shell_ As Process = Process.Start(saveDB.FileName)
 
             Catch ex As Exception
+                If OutputFile IsNot Nothing Then OutputFile.Close()
 
                 ' Messages holding a known text are replaced with a different message before
                 ' logging.
