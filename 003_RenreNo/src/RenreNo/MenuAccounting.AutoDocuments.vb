@@ -120,10 +120,13 @@ againUserToDate_produce:
             If theInputBox.ShowDialog() = DialogResult.OK Then
                 If IsNumeric(theInputBox.CB_Initial_Month.SelectedItem) Then
                     DocumentShowing.Payroll_Date = CInt(theInputBox.CB_Initial_Year.SelectedItem & theInputBox.CB_Initial_Month.SelectedItem)
-                    ' Find returns Nothing when no account has this name, and reading Code then
-                    ' throws.
-                    Dim LID_Cost_s As Integer = AccountsList.ToList().Find(Function(account) account.Name = ns(317196)).Code
-                    Dim Cost_BenefitAccountCode_s As Integer = AccountsList.ToList().Find(Function(account) account.Name = ns(317343)).Code
+                    ' Find returns Nothing when no account has this name; the sub is then left
+                    ' without opening the viewer.
+                    Dim LID_Cost_acc = AccountsList.ToList().Find(Function(account) account.Name = ns(317196))
+                    Dim Cost_Benefit_acc = AccountsList.ToList().Find(Function(account) account.Name = ns(317343))
+                    If LID_Cost_acc Is Nothing OrElse Cost_Benefit_acc Is Nothing Then Exit Sub
+                    Dim LID_Cost_s As Integer = LID_Cost_acc.Code
+                    Dim Cost_BenefitAccountCode_s As Integer = Cost_Benefit_acc.Code
 
                     Dim DT_Serial As DataTable = getdatatable(ns(512120) & LID_Cost_s & ns(53813) & DocumentShowing.Payroll_Date, True, True, True, 30, False, True)
                     If DT_Serial.Rows.Count > 0 Then
@@ -167,9 +170,9 @@ againUserToDate_produce:
 again_SelectedDate:
             If theInputBox.ShowDialog() = DialogResult.OK Then
                 If IsNumeric(theInputBox.CB_Initial_Month.SelectedItem) Then
-                    ' The year comes from SelectedDate, not from the year box. With 20240515 and
-                    ' month "06" the result is 202406.
-                    DocumentShowing.Facture_Date = CInt(SelectedDate \ 10000 & theInputBox.CB_Initial_Month.SelectedItem)
+                    ' The year comes from the year box. With 2024 and month "06" the result is
+                    ' 202406.
+                    DocumentShowing.Facture_Date = CInt(theInputBox.CB_Initial_Year.SelectedItem & theInputBox.CB_Initial_Month.SelectedItem)
                     DocumentShowing.theDocument.Number = -11
                 Else
                     MsgBox(ns(512067), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, ns(3478))
