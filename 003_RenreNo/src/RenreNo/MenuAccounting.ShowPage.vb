@@ -39,14 +39,14 @@ Partial Public Class MenuAccounting
         ' Set_Fiscial_Year must run first, because it sets Initial_YearMonth and Final_YearMonth,
         ' which the following lines read.
         Set_Fiscial_Year(SelectedDate)
-        CB_FiscalYear.SelectedValue = Initial_YearMonth \ 10000
+        CB_FiscalYear.SelectedValue = Initial_YearMonth Mod 100
         ' When SelectedDate falls on month-day 1229, it is moved to the last day of
         ' Final_YearMonth. Months 1 to 6 get 31, months 7 to 11 get 30 and month 12 gets 29. For
         ' example, Final_YearMonth 140208 gives 14020830.
         If SelectedDate Mod 10000 = 1229 Then SelectedDate = (Final_YearMonth * 100) + (If(Final_YearMonth Mod 100 < 12, If(Final_YearMonth Mod 100 < 7, 31, 30), 29))
         CB_Month_Inventory_I.SelectedItem = (Initial_YearMonth Mod 100).ToString(TwoDigitFormat)
         CB_Month_Inventory.SelectedItem = (Final_YearMonth Mod 100).ToString(TwoDigitFormat)
-        CB_Year_Inventory_I.SelectedItem = (Final_YearMonth \ 100).ToString
+        CB_Year_Inventory_I.SelectedItem = (Initial_YearMonth \ 100).ToString
         CB_Year_Inventory.SelectedItem = (Final_YearMonth \ 100).ToString
         ' If the fiscal range ends after FiscalYear, the end month and day are taken from
         ' FiscalYear instead. For example, FiscalYear 14021229 gives month "12" and day "29".
@@ -114,9 +114,9 @@ Partial Public Class MenuAccounting
             CBDetailAccountFacture_Treasury.DataSource = dtPers
             CBDetailAccountFacture_Treasury.SelectedValue = DBNull.Value
             '----------------------------
-            dtPers = Update_My_Project("ID, Name, PapperKindID from DetailAccount where InterKindID = " & InterKind1 & " or InterKindID = " & InterKind2 & " or InterKindID = " & InterKind3 & " or InterKindID = " & InterKind4 & " or InterKindID = " & InterKind5 & " or InterKindID = " & InterKind6 & " or (InterKindID = 10030001 and Name <> N'شکسته' and Name <> N'پاداش') or InterKindID = " & InterKind8 & " or InterKindID = " & InterKind9, True, False, False, 30UI, False, True)
-            dtPers.Merge(Update_My_Project("ID, Name, PapperKindID from DetailAccount where InterKindID = " & InterKind10 & " or InterKindID = " & InterKind11, True, False, False, 30UI, False, True))
-            dtPers.Merge(Update_My_Project("ID, Name, PapperKindID from DetailAccount where InterKindID = " & InterKind12, True, False, False, 30UI, False, True))
+            dtPers = Update_My_Project("Select ID, Name, PapperKindID from DetailAccount where InterKindID = " & InterKind1 & " or InterKindID = " & InterKind2 & " or InterKindID = " & InterKind3 & " or InterKindID = " & InterKind4 & " or InterKindID = " & InterKind5 & " or InterKindID = " & InterKind6 & " or (InterKindID = 10030001 and Name <> N'شکسته' and Name <> N'پاداش') or InterKindID = " & InterKind8 & " or InterKindID = " & InterKind9, True, False, False, 30UI, False, True)
+            dtPers.Merge(Update_My_Project("Select ID, Name, PapperKindID from DetailAccount where InterKindID = " & InterKind10 & " or InterKindID = " & InterKind11, True, False, False, 30UI, False, True))
+            dtPers.Merge(Update_My_Project("Select ID, Name, PapperKindID from DetailAccount where InterKindID = " & InterKind12, True, False, False, 30UI, False, True))
             CBRecorder.DisplayMember = Col_Name.Name
             CBRecorder.ValueMember = Col_ID.Name
             CBRecorder.DataSource = dtPers
@@ -282,7 +282,8 @@ Partial Public Class MenuAccounting
         End If
         CB_Final_Year_Doc.SelectedItem = (SelectedDate \ 10000).ToString
         '
-        dtPers = DT_Codding.Select("IsForSave = True").CopyToDataTable
+        Dim savedCodingRows() As DataRow = DT_Codding.Select("IsForSave = True")
+        dtPers = If(savedCodingRows.Length > 0, savedCodingRows.CopyToDataTable, DT_Codding.Clone)
         DTCODINGACCOUNT = New DataTable
         DTCODINGACCOUNT.Columns.Add(Col_Name.Name)
         Dim dclCoding2_ As DataColumn = DTCODINGACCOUNT.Columns.Add(Col_ID.Name, GetType(Integer))
