@@ -22,7 +22,9 @@ Partial Public Class MenuAccounting
             ' Answering No exits the sub before the update below, so no document numbers are
             ' cleared.
             If MsgBox("سند یا اسنادی برای سال مالی مذکور در دیتابیس وجود دارد و در صورت حذف شماره سند جدید تسویه سال اشتباه درج خواهد شد، در صورتی که سال مالی جدید تسویه شده است، تنها شماره سند اجزای سند سال جدید را حذف کنید شماره اسناد: " & vbCrLf & LastYearAccounts & vbCrLf & " آیا شماره اسناد جدید حذف گردد؟", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "حذف شماره اسناد سال مالی جدید") = MsgBoxResult.Yes Then
-                If SGTM.SGTMSQLRunBackup("delete from Accounting_Document_Items Where Account_ID in (Select Account_ID From Accounting_Document WHERE LEFT(Account_ID,4)=" & SelectedDate \ 10000, False, True, True, 30UI, False, True) Then
+                If Not SGTM.SGTMSQLRunBackup("delete from Accounting_Document_Items Where Account_ID in (Select Account_ID From Accounting_Document WHERE LEFT(Account_ID,4)=" & SelectedDate \ 10000 & ")", False, True, True, 30UI, False, True) Then
+                    MsgBox(SGTM.NewErrorText, MsgBoxStyle.Exclamation, "خطا")
+                    Exit Sub
                 End If
             Else
                 Exit Sub
@@ -32,7 +34,7 @@ Partial Public Class MenuAccounting
         ' The upper bound is the last day of Final_YearMonth: months 1–6 get 31, 7–11 get 30 and
         ' 12 gets 29, so 140307 gives '14030730'. Both bounds compare strings, so they rely on
         ' Account_ID starting with this fixed-width date.
-        Msgg = "update Accounting_Document_Items set Account_ID = '' , Account_Items_Line= 0 where Account_ID like '" & Initial_YearMonth * 100 & "%' " & vbCrLf &
+        Msgg = "update Accounting_Document_Items set Account_ID = '' , Account_Items_Line= 0 where Account_ID >= '" & Initial_YearMonth * 100 & "' " & vbCrLf &
                     "and Account_ID <= '" & Final_YearMonth * 100 + If(Final_YearMonth Mod 100 < 12, If(Final_YearMonth Mod 100 < 7, 31, 30), 29) & "' "
 
         If SGTM.SGTMSQLRunBackup(Msgg, False, True, True, 1000UI, False, True) Then
