@@ -53,13 +53,13 @@ Partial Public Class MenuAccounting
                 If AccessTabelSQL(_PrintSetting_Insert_YearDefault & SelectedDate \ 10000 & _Co & CB_FiscalYear.SelectedValue & _Parentr, False, True, True, 30UI, False, True) Then
                     MsgBox(_SaveSettings, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, _AddNewData)
                 Else
-                    MsgBox(_Error_Sql, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, _Error)
+                    MsgBox(_Error_Sql, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, _Error)
                 End If
             Else
                 If AccessTabelSQL(_PrintSetting_UPEdit_YearDefault & CB_FiscalYear.SelectedValue & _WherePrint_Setting & SelectedDate \ 10000, False, True, True, 30UI, False, True) Then
                     MsgBox(_SaveSettings, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, _AddNewData)
                 Else
-                    MsgBox(_Error_Sql, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, _Error)
+                    MsgBox(_Error_Sql, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, _Error)
                 End If
             End If
 
