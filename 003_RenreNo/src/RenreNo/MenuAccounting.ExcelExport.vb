@@ -14,6 +14,7 @@ Partial Public Class MenuAccounting
         Dim str1 As String, report$ = ""
 
         Dim dgv As DataGridView
+        Dim myFile As StreamWriter = Nothing
 
         Try
             Dim dlg As New SaveFileDialog
@@ -25,7 +26,7 @@ Partial Public Class MenuAccounting
                 ' Encoding.Unicode writes UTF-16 with a byte-order mark, so non-Latin header and
                 ' cell text keeps its characters. False means an existing file is overwritten, not
                 ' appended to.
-                Dim myFile = New StreamWriter(dlg.FileName, False, System.Text.Encoding.Unicode)
+                myFile = New StreamWriter(dlg.FileName, False, System.Text.Encoding.Unicode)
 
                 ' The grid is chosen by comparing control names, so each export button needs a
                 ' distinct Name.
@@ -89,6 +90,7 @@ Partial Public Class MenuAccounting
                                 Dim Prices = ds.Rows(j)(PricesCol.DataPropertyName).ToString.Replace("}", "").Replace("{", "").Split(",")
                                 Dim Taxes = ds.Rows(j)(TaxesCol.DataPropertyName).ToString.Replace("}", "").Replace("{", "").Split(",")
                                 Dim Discounts = ds.Rows(j)(DiscountPersCol.DataPropertyName).ToString.Replace("}", "").Replace("{", "").Split(",")
+                                Dim inserted As Integer = 0
                                 For i = 0 To stuffids.Length - 1
                                     ' An ID that is not in StuffB.produtos gets no row and no
                                     ' amounts.
@@ -132,24 +134,26 @@ Partial Public Class MenuAccounting
                                                 myrow("اضافه") = StuffB.produtos(index).StuffName
                                                 myrow(TaxMoreCol.DataPropertyName) = Prices(i)
                                                 myrow(DiscountMoreCol.DataPropertyName) = (Prices(i) * If(Discounts.Length > i, If(Discounts(i) <> "", Discounts(i), 0), 0)) / 100
-                                                ' For later items, tax is taken on the full price.
-                                                ' Example: 1000 × 9 / 100 = 90, so the total is 1000
-                                                ' − 100 + 90 = 990.
+                                                ' For later items, tax is also taken on the discounted
+                                                ' price. Example: (1000 − 100) × 9 / 100 = 81, so the
+                                                ' total is 1000 − 100 + 81 = 981.
                                                 myrow(PriceMoreDiscountCol.DataPropertyName) =
-                                                    (Prices(i) * If(Taxes.Length > i, If(Taxes(i) <> "", Taxes(i), 0), 0)) / 100
+                                                    ((Prices(i) - myrow(DiscountMoreCol.DataPropertyName)) * If(Taxes.Length > i, If(Taxes(i) <> "", Taxes(i), 0), 0)) / 100
                                                 myrow(TPriceMoreCol.DataPropertyName) = (myrow(TaxMoreCol.DataPropertyName) - myrow(DiscountMoreCol.DataPropertyName)) + myrow(PriceMoreDiscountCol.DataPropertyName)
-                                                ' Inserting at j + i keeps each invoice's items
-                                                ' directly below it and in list order.
-                                                ds.Rows.InsertAt(myrow, j + i)
+                                                ' Inserting after the rows already added keeps each
+                                                ' invoice's items directly below it and in list order.
+                                                ds.Rows.InsertAt(myrow, j + inserted + 1)
+                                                inserted += 1
                                             End If
                                         End If
                                     End If
                                 Next
-                                j += stuffids.Length
+                                j += inserted + 1
                             Else
                                 j += 1
                             End If
                         Catch ex As Exception
+                            j += 1
                         End Try
                     End While
                     ' Rebinding shows the expanded table, so the export below writes one line per
@@ -236,22 +240,25 @@ Partial Public Class MenuAccounting
                 If sender.Name = Butt_ReportByDeatail.Name Then
                     SearchFactureButt_Click(SearchFactureButt, Nothing)
                 End If
-                Dim Clens As MsgBoxResult = MsgBox("Export to Excel was successful" + vbCrLf + "Do you want to open it?", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Export to Excel")
+                Dim Clens As MsgBoxResult = MsgBox("Export to Excel was successful" + vbCrLf + "Do you want to open it?", MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Export to Excel")
 
                 ' Opens the file with the program registered for its extension.
-                Dim Prc As Process = Process.Start(dlg.FileName)
+                If Clens = MsgBoxResult.Yes Then
+                    Dim Prc As Process = Process.Start(dlg.FileName)
+                End If
 
             End If
         Catch ex As Exception
             ' A missing-file error gets a local-language message and keeps the inner exception,
             ' then goes through the usual logging.
-            If ex.Message.Contains("System.IO.FileNotFoundException") Then
+            If TypeOf ex Is FileNotFoundException Then
                 ex = New Exception("اشکال در نرم افزار اکسل وجود دارد. ", ex.InnerException)
             End If
             SaveError(ex, False)
             Dim Clens As MsgBoxResult = MsgBox("خطا در ارسال به اکسل : " & ex.ToString, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "Error")
 
         Finally
+            If myFile IsNot Nothing Then myFile.Close()
             FileClose(1)
         End Try
     End Sub
