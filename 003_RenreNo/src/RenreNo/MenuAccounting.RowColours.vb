@@ -185,8 +185,8 @@ Partial Public Class MenuAccounting
                 ' sum-versus-paid check below.
                 If Not CB_Fast.Checked AndAlso (CBFactoreType.SelectedValue = Doc_Type.Doc_Factore Or CBFactoreType.SelectedValue = Doc_Type.Doc_Factore_Feroshi) Then
                     For I = 0 To sender.Rows.Count - 1
-                        ' Rows without a pager number keep their current colour.
-                        If sender.Rows(I).Cells(Col_PagerNumber.Name).Value Is DBNull.Value Then Continue For
+                        ' Rows without a pager number or an invoice ID keep their current colour.
+                        If sender.Rows(I).Cells(Col_PagerNumber.Name).Value Is DBNull.Value OrElse sender.Rows(I).Cells(FactureIDCol.Name).Value Is DBNull.Value Then Continue For
 
                         ' A null payment flag is read as unpaid (blue). A paid row is green when
                         ' its pager number is 1 and red for any other value.
