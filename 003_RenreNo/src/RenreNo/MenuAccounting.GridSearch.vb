@@ -62,8 +62,8 @@ Partial Public Class MenuAccounting
                         If FileInfos.Length > 1000000 Then
                             MsgBox(app.p_i18n(494), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, app.p_i18n(102))
                         Else
-                            Dim FileStreams As New FileStream(openFile.FileName, FileMode.Open, FileAccess.Read)
-                            Dim Reader As New BinaryReader(FileStreams)
+                            Using FileStreams As New FileStream(openFile.FileName, FileMode.Open, FileAccess.Read)
+                            Using Reader As New BinaryReader(FileStreams)
                             Dim byt() As Byte
                             ' VB arrays take an upper bound, so Length - 1 gives exactly Length
                             ' bytes: a 500-byte file gives indices 0 to 499.
@@ -76,6 +76,8 @@ Partial Public Class MenuAccounting
 
                             sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Image.FromStream(stream)
                             FileStreams.Close()
+                            End Using
+                            End Using
                         End If
                     End If
                 End If
