@@ -37,16 +37,16 @@ Partial Public Class MenuAccounting
             End With
         Next
 
-        ' Each field takes the TypeElement of the first detail row whose type is 10 to 17, and
+        ' Each field takes the Number of the first detail row whose type is 10 to 17, and
         ' these lookups see only the rows just loaded.
-        Me.Cashes = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 10).TypeElement
-        Me.BankAccounts = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 11).TypeElement
-        Me.Companies = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 12).TypeElement
-        Me.Customers = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 13).TypeElement
-        Me.Staff = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 14).TypeElement
-        Me.CostCenter = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 15).TypeElement
-        Me.Stuffs = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 16).TypeElement
-        Me.Warehouses = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 17).TypeElement
+        Me.Cashes = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 10).Number
+        Me.BankAccounts = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 11).Number
+        Me.Companies = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 12).Number
+        Me.Customers = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 13).Number
+        Me.Staff = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 14).Number
+        Me.CostCenter = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 15).Number
+        Me.Stuffs = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 16).Number
+        Me.Warehouses = Fncts.PrimaryCodingDetail.ToList.Find(Function(r) r.TypeElement = 17).Number
     End Sub
 
 #Region "Treeview"
