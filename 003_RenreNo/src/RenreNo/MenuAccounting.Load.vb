@@ -85,8 +85,8 @@ Partial Public Class MenuAccounting
             DGV_Inventory.Columns(CalCol_Stuff.Name).Visible = False
             Butt_ResetWarehouse.Visible = False
         End If
-        ' This reads the Visible flags set above, so it must run after the 328881 check.
-        If Not (ProfitandLossButt.Visible) And Not (BalanceButt.Visible) Then TabControl1.TabPages.Remove(TabPage_BalanceCostBenefit)
+        ' This uses the same 328881 access that hides both balance and profit buttons above.
+        If Not ANS.HaveAccess(LangLocalLine(328881)) Then TabControl1.TabPages.Remove(TabPage_BalanceCostBenefit)
 
         If ANS.HaveAccess(LangLocalLine(194324)) Then
             bgrid_Warehouse = BRCSD.selectA(LangLocalLine(329121), True, True, True, 30, False, True)
