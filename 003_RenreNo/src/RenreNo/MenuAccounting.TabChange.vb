@@ -163,7 +163,7 @@ Partial Public Class MenuAccounting
                         UpdateCalendarChk(Nothing, Nothing)
 
                         Dim YearValueMember As DataTable = SearchInTable(tb_Borderotypes & _
-                                   " WHERE " & DN_Borderotype & " = " & 2 & " AND " & DN_FactureTypeID & " <= " & DG & " AND " & DN_FactureTypeID & " <= " & Final_Date, True, True, True, 30UI, False, True)
+                                   " WHERE " & DN_Borderotype & " = " & 2 & " AND " & DN_FactureTypeID & " >= " & DG & " AND " & DN_FactureTypeID & " <= " & Final_Date, True, True, True, 30UI, False, True)
                         If HasPermission("GL_Type") Then
                             ' Rows from this second query are added only for users with the
                             ' GL_Type permission.
@@ -287,20 +287,20 @@ Partial Public Class MenuAccounting
                         CBParentDetail_Doc.Text = ""
                         ' Each combo gets its own copy. CopyToDataTable throws if the filter
                         ' matches nothing.
-                        CBParentParentCode_Doc.DataSource = (From DR As DataRow In DT_Codding.Select("ParentCode = Null")).CopyToDataTable
+                        CBParentParentCode_Doc.DataSource = (From DR As DataRow In DT_Codding.Select("ParentCode IS NULL")).CopyToDataTable
                         CBParentParentCode_Doc.DisplayMember = "Name"
                         CBParentParentCode_Doc.ValueMember = "ID"
                         CBParentParentCode_Doc.SelectedValue = DBNull.Value
-                        CBParentCode_Doc.DataSource = (From DR As DataRow In DT_Codding.Select("ParentCode = Null")).CopyToDataTable
+                        CBParentCode_Doc.DataSource = (From DR As DataRow In DT_Codding.Select("ParentCode IS NULL")).CopyToDataTable
                         CBParentCode_Doc.DisplayMember = "Name"
                         CBParentCode_Doc.ValueMember = "ID"
                         CBParentCode_Doc.SelectedValue = DBNull.Value
-                        CBLedger_Doc.DataSource = (From DR As DataRow In DT_Codding.Select("DetailAccountID = Null")).CopyToDataTable
+                        CBLedger_Doc.DataSource = (From DR As DataRow In DT_Codding.Select("DetailAccountID IS NULL")).CopyToDataTable
                         CBLedger_Doc.ValueMember = "ID"
                         CBLedger_Doc.DisplayMember = "Name"
                         CBLedger_Doc.SelectedValue = DBNull.Value
 
-                        Dim DTDetailAccount = (From DR As DataRow In DT_DetailAccount.Select("ParentDetailAccountID = Null")).CopyToDataTable
+                        Dim DTDetailAccount = (From DR As DataRow In DT_DetailAccount.Select("ParentDetailAccountID IS NULL")).CopyToDataTable
                         CBDetailAccounts1_Doc.DataSource = DTDetailAccount
                         CBDetailAccounts1_Doc.DisplayMember = "Name"
                         CBDetailAccounts1_Doc.ValueMember = "ID"
