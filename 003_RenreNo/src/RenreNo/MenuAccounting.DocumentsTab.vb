@@ -85,9 +85,10 @@ Partial Public Class MenuAccounting
                     ' for example a DataRowView during data binding.
                     If CBDetailAccount.SelectedValue IsNot Nothing AndAlso TypeOf CBDetailAccount.SelectedValue Is Integer AndAlso CBDetailAccount.Text <> "" Then
                         F_select = "IDParent = " & CBDetailAccount.SelectedValue
-                        ' CopyToDataTable throws when the filter matches no rows. The Catch below
-                        ' then reports it and restores the cursor.
-                        MYDT = DT_DetailAccount.Select(F_select).CopyToDataTable
+                        ' When the filter matches no rows, an empty table with the same columns
+                        ' is used, because CopyToDataTable throws on an empty selection.
+                        Dim rows As DataRow() = DT_DetailAccount.Select(F_select)
+                        MYDT = If(rows.Length > 0, rows.CopyToDataTable, DT_DetailAccount.Clone())
                     Else
                         MYDT = DT_DetailAccount.Select.CopyToDataTable
                     End If
@@ -214,7 +215,8 @@ Partial Public Class MenuAccounting
 
                 Dim MYDT As DataTable
                 Dim F_select As String = "select Top 200 * From Codding "
-                MYDT = DT_Codding.Select("select *From Codding Where (IDParentParent = " & sender.SelectedValue).CopyToDataTable
+                Dim rows As DataRow() = DT_Codding.Select("IDParentParent = " & sender.SelectedValue)
+                MYDT = If(rows.Length > 0, rows.CopyToDataTable, DT_Codding.Clone())
                 CBtotal.DataSource = MYDT
                 CBtotal.ValueMember = "ID"
                 CBtotal.DisplayMember = "NameCodding"
@@ -299,19 +301,19 @@ Partial Public Class MenuAccounting
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.Mostarjei_Forosh_Item Then
                     Title = Title & "ی مستردی فروش کالا"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.Mostarjei_Forosh_trinet Then
-                    Title = "ی مستردی فروش تریپ"
+                    Title = Title & "ی مستردی فروش تریپ"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.Mostarjei_Kharid_Item Then
-                    Title = "ی مستردی خرید کالا"
+                    Title = Title & "ی مستردی خرید کالا"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.Mostarjei_kharid_trinet Then
-                    Title = "ی مستردی خرید تریپ"
+                    Title = Title & "ی مستردی خرید تریپ"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.Barg_girandegan_trinet Then
-                    Title = "ی برگ گیرندگان تریپ"
+                    Title = Title & "ی برگ گیرندگان تریپ"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.Barg_Kharidari_Darayi Then
-                    Title = "ی برگ خریداری دارایی"
+                    Title = Title & "ی برگ خریداری دارایی"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.Barg_Faroghe_Ghatei_Darayi Then
-                    Title = "ی برگ فروش قطعی دارایی"
+                    Title = Title & "ی برگ فروش قطعی دارایی"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.Hazineha Then
-                    Title = "ی هزینه ها"
+                    Title = Title & "ی هزینه ها"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.ENTERY_OBJECT Then
                     Title = "برگ ورودی انبار"
                 ElseIf CBFactoreType.SelectedValue = EnumFactureType.OUTPUT_OBJECT Then
@@ -362,18 +364,21 @@ Partial Public Class MenuAccounting
                 visiblety(1) = DGV_Facture.Columns(EditCol.Name).Visible
                 visiblety(2) = DGV_Facture.Columns(ConvertCol.Name).Visible
                 visiblety(3) = DGV_Facture.Columns(DocRegCol.Name).Visible
-                DGV_Facture.Columns(DelCol.Name).Visible = False
-                DGV_Facture.Columns(EditCol.Name).Visible = False
-                DGV_Facture.Columns(ConvertCol.Name).Visible = False
-                DGV_Facture.Columns(DocRegCol.Name).Visible = False
-                printDGV.FastPrint = False
-                printDGV.ColumnCount = DGV_Facture.Columns.Count
-                printDGV.TitleRowCount = 1
-                printDGV.PrintTheDataGridView(DGV_Facture, Nothing)
-                DGV_Facture.Columns(DelCol.Name).Visible = visiblety(0)
-                DGV_Facture.Columns(EditCol.Name).Visible = visiblety(1)
-                DGV_Facture.Columns(ConvertCol.Name).Visible = visiblety(2)
-                DGV_Facture.Columns(DocRegCol.Name).Visible = visiblety(3)
+                Try
+                    DGV_Facture.Columns(DelCol.Name).Visible = False
+                    DGV_Facture.Columns(EditCol.Name).Visible = False
+                    DGV_Facture.Columns(ConvertCol.Name).Visible = False
+                    DGV_Facture.Columns(DocRegCol.Name).Visible = False
+                    printDGV.FastPrint = False
+                    printDGV.ColumnCount = DGV_Facture.Columns.Count
+                    printDGV.TitleRowCount = 1
+                    printDGV.PrintTheDataGridView(DGV_Facture, Nothing)
+                Finally
+                    DGV_Facture.Columns(DelCol.Name).Visible = visiblety(0)
+                    DGV_Facture.Columns(EditCol.Name).Visible = visiblety(1)
+                    DGV_Facture.Columns(ConvertCol.Name).Visible = visiblety(2)
+                    DGV_Facture.Columns(DocRegCol.Name).Visible = visiblety(3)
+                End Try
             ElseIf sender.Name = PrintButt_Doc.Name Then
                 printDGV.FastPrint = False
                 printDGV.ColumnCount = DGVDoc_Doc.Columns.Count
