@@ -48,8 +48,9 @@ Partial Public Class MenuCustomers
 
                 End If
                 ' The select cell is tested against DBNull before CBool, because CBool throws on
-                ' DBNull. Only 11-character numbers starting with "69" are collected here.
-                If card.Cells(SelectCol.Name).Value IsNot DBNull.Value AndAlso CBool(card.Cells(SelectCol.Name).Value) AndAlso card.Cells(MobileCol.Name).Value IsNot DBNull.Value AndAlso card.Cells(MobileCol.Name).Value.ToString.Length = 11 AndAlso card.Cells(MobileCol.Name).Value.ToString.Substring(0, 2) = "69" Then
+                ' DBNull. Only 11-character numbers starting with "69" and 13-character numbers
+                ' starting with "+305" are collected here.
+                If card.Cells(SelectCol.Name).Value IsNot DBNull.Value AndAlso CBool(card.Cells(SelectCol.Name).Value) AndAlso card.Cells(MobileCol.Name).Value IsNot DBNull.Value AndAlso ((card.Cells(MobileCol.Name).Value.ToString.Length = 11 AndAlso card.Cells(MobileCol.Name).Value.ToString.Substring(0, 2) = "69") OrElse (card.Cells(MobileCol.Name).Value.ToString.Length = 13 AndAlso card.Cells(MobileCol.Name).Value.ToString.StartsWith("+305"))) Then
                     PhoneList.Add(card.Cells(MobileCol.Name).Value)
                     If card.Cells(FullNameCol.Name).Value IsNot Nothing AndAlso card.Cells(FullNameCol.Name).Value IsNot DBNull.Value Then
                         FullNameList.Add(card.Cells(FullNameCol.Name).Value)
@@ -158,7 +159,8 @@ Partial Public Class MenuCustomers
             Dim dt As New DataTable
             ' With HDR=YES the first row supplies column names, and IMEX=1 reads mixed-type
             ' columns as text.
-            Dim conn = New OleDbConnection("provider=Microsoft.ACE.OLEDB.12.0;data source=" & dialog.FileName & ";Extended Properties=""Excel 12.0;HDR=YES;IMEX=1;""")
+            Dim csvTable As String = If(System.IO.Path.GetExtension(dialog.FileName).Equals(".csv", StringComparison.OrdinalIgnoreCase), System.IO.Path.GetFileName(dialog.FileName), Nothing)
+            Dim conn = New OleDbConnection(If(csvTable Is Nothing, "provider=Microsoft.ACE.OLEDB.12.0;data source=" & dialog.FileName & ";Extended Properties=""Excel 12.0;HDR=YES;IMEX=1;""", "provider=Microsoft.ACE.OLEDB.12.0;data source=" & System.IO.Path.GetDirectoryName(dialog.FileName) & ";Extended Properties=""text;HDR=YES;FMT=Delimited;"""))
             Try
                 conn.Open()
             Catch ex As Exception
@@ -168,7 +170,7 @@ Partial Public Class MenuCustomers
 
 
             For Each schemaRow As DataRow In conn.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New [Object]() {Nothing, Nothing, Nothing, "TABLE"}).Rows
-                Dim tableName As String = schemaRow("TABLE_NAME").ToString()
+                Dim tableName As String = If(csvTable, schemaRow("TABLE_NAME").ToString())
                 ' Excel keeps AutoFilter ranges as hidden "_xlnm#_FilterDatabase" tables, and
                 ' those are not data sheets.
                 If Not tableName.EndsWith("_xlnm#_FilterDatabase") Then
@@ -182,11 +184,13 @@ Partial Public Class MenuCustomers
                         Exit For
                     Catch ex As Exception
                         Dim res = MsgBox(My.Resources.Import_Declare_Invoice_Parse_Excel_For_Items_Fail, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading)
+                        conn.Dispose()
                         Exit Sub
                     End Try
                 End If
 
             Next
+            conn.Dispose()
 
             If dt Is Nothing OrElse dt.Rows.Count = 0 Then
                 Dim res = MsgBox(My.Resources.Nothing_Selected, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading)
