@@ -19,7 +19,7 @@ Partial Public Class MenuCustomers
             Try
                 OleConnimpFile.Open()
             Catch ex As Exception
-                Dim rsx5 As MsgBoxResult = MsgBox(imOpenError, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, messerr)
+                Dim rsx5 As MsgBoxResult = MsgBox(imOpenError, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, messerr)
                 Exit Sub
             End Try
 
@@ -37,6 +37,7 @@ Partial Public Class MenuCustomers
                         Exit For
                     Catch ex As Exception
                         Dim rsx4 As MsgBoxResult = MsgBox(imOpenError, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, messerr)
+                        OleConnimpFile.Close()
                         Exit Sub
                     End Try
 
@@ -65,12 +66,12 @@ Partial Public Class MenuCustomers
 
                 ' A CS or H ID with no code becomes the code, with H added unless already present,
                 ' and the ID is cleared. For example, "CS12" gives code "HCS12".
-                If dtOldCust.Item("Customer_ID") IsNot DBNull.Value AndAlso dtOldCust.Item("Customer_ID").ToString.Replace(" ", "") <> "" AndAlso (dtOldCust.Item("Customer_ID").ToString.Substring(0, 2) = "CS" Or dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H") AndAlso (dtOldCust.Item("Customer_code") Is DBNull.Value OrElse dtOldCust.Item("Customer_code").ToString.Replace(" ", "") = "") Then
+                If dtOldCust.Item("Customer_ID") IsNot DBNull.Value AndAlso dtOldCust.Item("Customer_ID").ToString.Replace(" ", "") <> "" AndAlso (dtOldCust.Item("Customer_ID").ToString.StartsWith("CS", System.StringComparison.Ordinal) Or dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H") AndAlso (dtOldCust.Item("Customer_code") Is DBNull.Value OrElse dtOldCust.Item("Customer_code").ToString.Replace(" ", "") = "") Then
                     dtNewCust("Customer_code") = If(dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H", dtOldCust.Item("Customer_ID"), "H" & dtOldCust.Item("Customer_ID"))
                     dtNewCust("Customer_ID") = DBNull.Value
-                ElseIf dtOldCust.Item("Customer_ID") IsNot DBNull.Value AndAlso dtOldCust.Item("Customer_ID").ToString.Replace(" ", "") <> "" AndAlso dtOldCust.Item("Customer_code") IsNot DBNull.Value AndAlso (dtOldCust.Item("Customer_ID").ToString.Substring(0, 2) = "CS" Or dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H") AndAlso Convert.ToInt64(dtOldCust.Item("Customer_ID").ToString) = Convert.ToInt64(dtOldCust.Item("Customer_code").ToString) Then
+                ElseIf dtOldCust.Item("Customer_ID") IsNot DBNull.Value AndAlso dtOldCust.Item("Customer_ID").ToString.Replace(" ", "") <> "" AndAlso dtOldCust.Item("Customer_code") IsNot DBNull.Value AndAlso (dtOldCust.Item("Customer_ID").ToString.StartsWith("CS", System.StringComparison.Ordinal) Or dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H") AndAlso dtOldCust.Item("Customer_ID").ToString.Replace(" ", "") = dtOldCust.Item("Customer_code").ToString.Replace(" ", "") Then
                     dtNewCust("Customer_ID") = DBNull.Value
-                ElseIf dtOldCust.Item("Customer_ID") IsNot DBNull.Value AndAlso dtOldCust.Item("Customer_ID").ToString.Replace(" ", "") <> "" AndAlso dtOldCust.Item("Customer_code") IsNot DBNull.Value AndAlso (dtOldCust.Item("Customer_ID").ToString.Substring(0, 2) = "CS" Or dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H") Then
+                ElseIf dtOldCust.Item("Customer_ID") IsNot DBNull.Value AndAlso dtOldCust.Item("Customer_ID").ToString.Replace(" ", "") <> "" AndAlso dtOldCust.Item("Customer_code") IsNot DBNull.Value AndAlso (dtOldCust.Item("Customer_ID").ToString.StartsWith("CS", System.StringComparison.Ordinal) Or dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H") Then
                     dtNewCust("short_customer_name") = If(dtOldCust.Item("short_customer_name").ToString = "", If(dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H", dtOldCust.Item("Customer_ID"), "H" & dtOldCust.Item("Customer_ID")), dtOldCust.Item("short_customer_name").ToString & coma & If(dtOldCust.Item("Customer_ID").ToString.Substring(0, 1) = "H", dtOldCust.Item("Customer_ID"), "H" & dtOldCust.Item("Customer_ID")))
                     dtNewCust("Customer_ID") = DBNull.Value
                 ElseIf dtOldCust.Item("Customer_ID") IsNot DBNull.Value AndAlso dtOldCust.Item("Customer_ID").ToString.Replace(" ", "") <> "" AndAlso dtOldCust.Item("Customer_ID").ToString.Contains("-") Then
@@ -85,7 +86,7 @@ Partial Public Class MenuCustomers
                     Dim s As String = ""
                     ' A start above the end keeps only the end as a short name.
                     If fssr > fsssr Then
-                        dtNewCust("short_customer_name") = firs & fsssr
+                        dtNewCust("short_customer_name") = firs & fsssr.ToString.PadLeft(chfr, "0"c)
                     Else
                         ' The loop starts one past the start because the start itself stays as
                         ' Customer_ID below. "AB12-15" gives short names "AB13,AB14,AB15" and ID
@@ -95,13 +96,13 @@ Partial Public Class MenuCustomers
                             If Not i3 = fssr + 1 Then
                                 s &= coma
                             End If
-                            s &= firs & i3
+                            s &= firs & i3.ToString.PadLeft(chfr, "0"c)
                         Next
                         dtNewCust("short_customer_name") = If(dtOldCust.Item("short_customer_name").ToString = "", s, dtOldCust.Item("short_customer_name").ToString & coma & s)
                     End If
 
 
-                    dtNewCust("Customer_ID") = firs & fssr
+                    dtNewCust("Customer_ID") = firs & fssr.ToString.PadLeft(chfr, "0"c)
                 End If
 
                 If dtOldCust.Item("") IsNot DBNull.Value Then dtNewCust("") = CInt(dtOldCust.Item(""))
