@@ -23,6 +23,7 @@ Partial Public Class MenuCustomers
 
         Dim txts As String = ""
         Dim DGV As DataGridView
+        Dim sw As StreamWriter = Nothing
         Try
             If sender.Name = ExportExcelButt.Name Then
                 DGV = DGVBoneCode
@@ -36,19 +37,16 @@ Partial Public Class MenuCustomers
             Dialogue.Filter = "ÙÙŽØ§Ù„Ù Ø§Ú©Ø³Ù„(*.csv)|*.csv|ÙÙŽØ§Ù„Ù Ù…ØªÙ†ÛŒ(*.txt)|*.txt"
             If Dialogue.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
 
-            Dim sw As New StreamWriter(Dialogue.FileName, False, System.Text.Encoding.Unicode) 'False is for overwrite
+            sw = New StreamWriter(Dialogue.FileName, False, System.Text.Encoding.Unicode) 'False is for overwrite
 
             For i = 0 To DGV.Columns.Count - 1
                 If Not (DGV.Columns(i).Name = ChangedCol.Name Or DGV.Columns(i).Name = SelectCol.Name Or DGV.Columns(i).Name = SelectCol.Name Or DGV.Columns(i).Name = CustomerIDCol.Name Or DGV.Columns(i).Name = OrdersCol.Name Or DGV.Columns(i).Name = EditCol.Name) Then
                     Dim value As String = DGV.Columns(i).HeaderText
-                    If i <> DGV.Columns.Count - 1 Then
-                        txts = txts + value + ","
-                    Else
-                        txts = txts + value
-                    End If
+                    txts = txts + value + ","
                 End If
             Next
 
+            If txts.EndsWith(",") Then txts = txts.Remove(txts.Length - 1)
             sw.WriteLine(txts)
             txts = ""
             For We = 0 To DGV.Rows.Count - 1
@@ -60,13 +58,10 @@ Partial Public Class MenuCustomers
                         Else
                             value = ""
                         End If
-                        If j <> DGV.Columns.Count - 1 Then
-                            txts = txts + value + ","
-                        Else
-                            txts = txts + value
-                        End If
+                        txts = txts + value + ","
                     End If
                 Next
+                If txts.EndsWith(",") Then txts = txts.Remove(txts.Length - 1)
                 sw.WriteLine(txts)
                 txts = ""
             Next
@@ -81,6 +76,7 @@ Partial Public Class MenuCustomers
             MsgBox("Ù…Ø´Ú©Ù„ÛŒ Ø¯Ø± Ø®Ø±ÙˆØ¬ÛŒ ÙÙŽØ§ÛŒÙ„ Ø§Ú©Ø³Ù„ Ø¨ÙˆØ¬ÙˆØ¯ Ø¢Ù…Ø¯Ù‡ Ø§Ø³Øª: " + ex.ToString, MsgBoxStyle.Critical + Microsoft.VisualBasic.MsgBoxStyle.Question + Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRight + Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRtlReading, "")
         Finally
             FileClose(1)
+            If sw IsNot Nothing Then sw.Dispose()
         End Try
     End Sub
     Private Sub PayBillButt_Click(sender As Object, e As EventArgs) Handles PayBillButt.Click
