@@ -182,7 +182,7 @@ Partial Public Class MenuCustomers
 
                 ' A NUD_MaxNumber of 0 means no WHERE filter, so every customer is listed. Results
                 ' are always ordered by Code ascending.
-                Dim AllC As DataTable = GetDataTab(DataBase.Customer & If(NUD_MaxNumber.Value = 0, "", " WHERE " & Code1 & " = " & NUD_MaxNumber.Value & DA_Language.NoVAT) & " ORDER BY " & Customer.Code & " ASC", True, True, True)
+                Dim AllC As DataTable = GetDataTab(DataBase.Customer & If(NUD_MaxNumber.Value = 0, "", " WHERE " & Code1 & " = " & NUD_MaxNumber.Value) & " ORDER BY " & Customer.Code & " ASC", True, True, True)
                 SelectCustomer.DGVCustomer.DataSource = AllC
 
                 SelectCustomer.theTypeID = SelectCustomer.TypeID.Customer
