@@ -222,6 +222,18 @@ Partial Public Class MenuCustomers
 
                 DGVCustomer.DataSource = dt
 
+                ' The reloaded costs are divided back by TomToman, so the grid shows them in the
+                ' unit they were typed in and the next save scales them only once.
+                If DGVCustomer.RowCount > 0 Then
+
+                    For i As Integer = 0 To DGVCustomer.RowCount - 1 Step 1
+
+                        If Not DGVCustomer.Rows(i).IsNewRow AndAlso DGVCustomer.Rows(i).Cells(CourierCostColCustomer.Name).Value IsNot DBNull.Value Then
+                            DGVCustomer.Rows(i).Cells(CourierCostColCustomer.Name).Value /= TomToman
+                        End If
+                    Next
+                End If
+
                 Dim a = MsgBox(SucOperation, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "موفقیت آمیز")
 
             Else
@@ -392,6 +404,17 @@ WHERE        DeliveryTypeID = " & CBDeliveryType.SelectedValue, True, True, True
 
 
             Else
+                ' The costs scaled before the save are divided back, so the grid keeps the values
+                ' as entered for another attempt.
+                If DGVNeighbourhood.RowCount > 0 Then
+
+                    For i As Integer = 0 To DGVNeighbourhood.RowCount - 1 Step 1
+
+                        If Not DGVNeighbourhood.Rows(i).IsNewRow AndAlso DGVNeighbourhood.Rows(i).Cells(TopicCol5.Name).Value IsNot DBNull.Value AndAlso Not DGVNeighbourhood.Rows(i).Cells(CostCol5.Name).Value Is DBNull.Value Then
+                            DGVNeighbourhood.Rows(i).Cells(CostCol5.Name).Value /= TomToman
+                        End If
+                    Next
+                End If
                 Dim a = MsgBox(FailOperation, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبیه")
 
             End If
