@@ -59,7 +59,7 @@ Partial Public Class MenuCustomers
                             ' index.
                             Dim rowIndex As Integer = DirectCast(sender.DataSource, DataTable).Rows.IndexOf(DirectCast(sender.Rows(e.RowIndex).DataBoundItem, DataRowView).Row)
 
-                            sender.DataSource.Item(rowIndex).Item(ReservedTxt) = MenuElseTels.ElseTels
+                            DirectCast(sender.DataSource, DataTable).Rows(rowIndex).Item(ReservedTxt) = MenuElseTels.ElseTels
 
                         End If
                     Case EditCol.Name
