@@ -56,6 +56,7 @@ Partial Public Class MenuCustomers
                     ' literal.
                     Dim CTable As DataTable = GetTable(Langs.queSelectCustomerMessage & Convert.ToString(DGVCustomerReport.Rows(e.RowIndex).Cells(CustomerCodeColReport.Name).Value).Replace("'", "''"), True, True,
                                                                      True, 30, False, True)
+                    If CTable Is Nothing OrElse CTable.Rows.Count = 0 Then Exit Sub
                     ShowMessageReports(CTable.Rows(0), "")
                     Dim R As DialogResult = MDL.MDIParentForm.pcuPhoneMessageHistory.ShowDialog(Me)
                     ' The search reruns after the dialog closes so the grid shows any changes made
@@ -109,9 +110,9 @@ Partial Public Class MenuCustomers
             If CBPony.SelectedIndex = 0 Then
                 CTable = GetTable("qsrepSelectCustomerMessage '" & 3 & "'" & StrDateOrder & StrTimeOrder, True, True, True, 30, False, True)
             ElseIf (CBPony.SelectedIndex = 1) Then
-                CTable = GetTable("qsrepSelectCustomerMessage '" & 3 & "'" & StrDateOrder & StrTimeOrder, True, True, True, 30, False, True)
+                CTable = GetTable("qsrepSelectCustomerMessagePony '" & 3 & "'" & StrDateOrder & StrTimeOrder, True, True, True, 30, False, True)
             Else
-                CTable = GetTable("qsrepSelectCustomerMessage '" & 3 & "'" & StrDateOrder & StrTimeOrder, True, True, True, 30, False, True)
+                CTable = GetTable("qsrepSelectCustomerMessageNotPony '" & 3 & "'" & StrDateOrder & StrTimeOrder, True, True, True, 30, False, True)
             End If
 
         End If
