@@ -53,13 +53,12 @@ Partial Public Class MenuCustomers
             End Try
             For Each row As DataRow In Cn.GetOleDbSchemaTable(System.Data.OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"}).Rows
                 Dim TName As String = row("TABLE_NAME").ToString()
-                ' Entries ending in "$" are skipped. Only the first remaining entry is loaded, and
+                ' Only entries ending in "$" are considered. The first such entry is loaded, and
                 ' then the loop stops.
-                If Not TName.EndsWith("$") Then
+                If TName.EndsWith("$") Then
                     Try
                         Dim Dtp As New OleDbDataAdapter("SELECT * FROM [" & TName & "]", Cn)
                         Dim o As Integer = Dtp.Fill(Dt)
-                        MsgBox(Dt.Rows.Count)
                         Exit For
                     Catch ex As Exception
                         ' On a failed fill the connection is closed and the grid is left
@@ -70,6 +69,7 @@ Partial Public Class MenuCustomers
                     End Try
                 End If
             Next
+            Cn.Close()
             ' If no entry was loaded, the grid is bound to an empty table and the zero-rows
             ' warning follows.
             DGVBoneCode.DataSource = Dt
