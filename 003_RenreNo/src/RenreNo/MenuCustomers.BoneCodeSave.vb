@@ -22,7 +22,7 @@ Partial Public Class MenuCustomers
                 End Try
                 Dim CBCompanyVal As Integer = CBCompany.SelectedValue
                 If Not RunSQLReturnTable("UPDATE tblCompany SET CompanyName=N'" & CompanyNameTxt.Text.Replace("'", "''") & "',
-                                                      CompanyMaxValue=" & MaxValTxt.Text.Replace(",", "") & ",
+                                                      CompanyMaxValue=" & (MaxVal * WaterMarkEnter) & ",
                                                       HeaderName=N'" & HeaderNameTxt.Text.Replace("'", "''") & "',HeaderMobile=N'" & HeaderMobileTxt.Text.Replace("'", "''") & "'
                                                       WHERE CompanyID=" & CBCompanyVal, False, True, True, 30, False, True) Then
                     MsgBox(Form2.LngChng(294708), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Form2.LngChng(3478))
@@ -56,7 +56,9 @@ Partial Public Class MenuCustomers
                             If dr(Form2.LngChng(541721)) Is DBNull.Value OrElse dr(Form2.LngChng(541721)).ToString.Replace(",", "") = "" Then Continue For
                             Dim SeriPrice As String = dr(Form2.LngChng(541721))
                             Dim CountPriceSlash As String = dr(Form2.LngChng(15464)).ToString().Replace(Form2.LngChng(124265), Form2.LngChng(124268)).Replace(Form2.LngChng(124271), Form2.LngChng(124274))
-                            If Not RunSQLReturnTable(Form2.LngChng(547960) & Convert.ToInt64(SeriPrice) & Form2.LngChng(548100) & CountPriceSlash & Form2.LngChng(548161) & SelectWarehouse.CompanyID & Form2.LngChng(548186) & dr(Form2.LngChng(541834)) & Form2.LngChng(548223) & Convert.ToInt64(SeriPrice) & Form2.LngChng(548288) & Form2.LngChng(548301) & SeriPrice & Form2.LngChng(18061) & CountPriceSlash & Form2.LngChng(4769) & SelectWarehouse.CompanyID & Form2.LngChng(3485) & dr(Form2.LngChng(541834)) & Form2.LngChng(13310), False, True, True, 30, False, True) Then
+                            If Not RunSQLReturnTable(Form2.LngChng(547960) & Convert.ToInt64(SeriPrice) & Form2.LngChng(548100) & CountPriceSlash & Form2.LngChng(548161) & SelectWarehouse.CompanyID & Form2.LngChng(548186) & dr(Form2.LngChng(541834)).ToString.Replace("'", "''") & Form2.LngChng(548223) & Convert.ToInt64(SeriPrice) & Form2.LngChng(548288) & Form2.LngChng(548301) & SeriPrice & Form2.LngChng(18061) & CountPriceSlash & Form2.LngChng(4769) & SelectWarehouse.CompanyID & Form2.LngChng(3485) & dr(Form2.LngChng(541834)).ToString.Replace("'", "''") & Form2.LngChng(13310), False, True, True, 30, False, True) Then
+                                MsgBox(Form2.LngChng(294708), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Form2.LngChng(3478))
+                                Exit Sub
                             End If
                         Next
                         Dim CBTable As DataTable = RunSQLReturnTable("SELECT * FROM tblCompany", True, True, True, 30, False, True)
@@ -66,6 +68,7 @@ Partial Public Class MenuCustomers
                     Catch ex As Exception
                         MsgBox(Form2.LngChng(548449), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Form2.LngChng(3478))
                         SendError(ex, True)
+                        Exit Sub
                     End Try
                     MsgBox(Form2.LngChng(135946), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Form2.LngChng(3726))
                 ElseIf ShowWarehouse = Windows.Forms.DialogResult.Abort Then
@@ -81,7 +84,7 @@ Partial Public Class MenuCustomers
                     Dim DT As DataTable = RunSQLReturnTable("SELECT TOP (200) * , CONVERT(BIGINT, dbo.tblPriceWunt.PriceWunt_IDB1) AS PriceWunt_priceIDB1  FROM [tblCompany] LEFT OUTER JOIN tblPriceWunt ON tblCompany.PriceWuntID = tblPriceWunt.PriceWunt_IDB1 WHERE CompanyID = " & sender.SelectedValue, True, True, True, 30, False, True)
                     CompanyNameTxt.Text = sender.Text
                     MaxValTxt.Text = If(DT.Rows(0)(Form2.LngChng(5063)) Is DBNull.Value, "", DT.Rows(0)(Form2.LngChng(5063)) / WaterMarkEnter)
-                    If MaxValTxt.Text >= 1000 Then MaxValTxt.Text = (MaxValTxt.Text * 1).ToString(Form2.LngChng(3733))
+                    If MaxValTxt.Text <> "" AndAlso MaxValTxt.Text >= 1000 Then MaxValTxt.Text = (MaxValTxt.Text * 1).ToString(Form2.LngChng(3733))
                     HeaderNameTxt.Text = If(DT.Rows(0)(Form2.LngChng(5076)) Is DBNull.Value, "", DT.Rows(0)(Form2.LngChng(5076)))
                     HeaderMobileTxt.Text = If(DT.Rows(0)(Form2.LngChng(5097)) Is DBNull.Value, "", DT.Rows(0)(Form2.LngChng(5097)))
                     CheckChangeOrNew = True
