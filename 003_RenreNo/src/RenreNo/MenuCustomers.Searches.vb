@@ -166,7 +166,7 @@ Partial Public Class MenuCustomers
                     ' At least one threshold is required. Without one, the user is warned and the
                     ' grid keeps its current data.
                     If NUDMinOrder.Value <= 0 AndAlso Not MinBuy > 0 Then
-                        MsgBox("", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading, "")
+                        MsgBox("", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading, "")
                         Return
                     End If
                     If RBPassived.Checked Then
