@@ -31,6 +31,7 @@ Partial Public Class MenuGoodSetting
                         Dim result As MsgBoxResult = MsgBox("Image Moraja - تصویر برای تناسب استانداردسازی میشود - تصویر زیر پونصد کیلوبایت برای محصول", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, "Error")
                     Else
                         Dim fs = New IO.FileStream(OpenFile.FileName, IO.FileMode.Open, IO.FileAccess.Read)
+                        Try
                         Dim br = New IO.BinaryReader(fs)
                         ' New Byte(n - 1) holds n elements, so a 2048-byte file gives Byte(2047),
                         ' exactly the file's length.
@@ -41,9 +42,11 @@ Partial Public Class MenuGoodSetting
                         ' The MemoryStream is left open because GDI+ needs the source stream to
                         ' stay open for as long as the Image is in use.
                         sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Image.FromStream(ms)
-                        fs.Close()
+                        Finally
+                            fs.Close()
+                        End Try
                         For Each Column As DataGridViewColumn In sender.Columns
-                            If Column.DataPropertyName = "Photo" Then
+                            If Column.DataPropertyName = "IsChanged" Then
                                 sender.Rows(e.RowIndex).Cells(Column.Name).Value = Changed
                                 Exit For
                             End If
