@@ -35,7 +35,7 @@ Partial Public Class MenuGoodSetting
                     Dim row = CType(ListBox1.SelectedItems(K), DataRowView)
                     ' Items already linked to this dish are skipped. Selecting the same item twice
                     ' never creates a second row.
-                    Dim GoodRow As DataRow() = DGVGood_Ingredient.DataSource.Select($"{My.Resources.GoodIDCaption}={row(0)}")
+                    Dim GoodRow As DataRow() = DGVGood_Ingredient.DataSource.Select($"{My.Resources.GoodIDCaption}={CBGood.SelectedValue} AND {My.Resources.BespokenIDCaption}={row(My.Resources.BespokenIDCaption)}")
 
 
                     If GoodRow.Length = 0 Then
@@ -94,7 +94,7 @@ Partial Public Class MenuGoodSetting
                     ' in GoodTypeLst. Otherwise the user is warned.
                     Dim IndexNewSubscription = GoodTypeLst.ToList.FindIndex(Function(p) p.SubscriptionID = My.MySetting.BoxSubscriptionID)
                     If IndexNewSubscription > -1 Then
-                        Dim TotalCost = 0
+                        Dim TotalCost As Decimal = 0
                         For i = 0 To DGVPackageGood.RowCount - 1
                             ' Rows with a null price or number add nothing to the total.
                             If Not DGVPackageGood.Rows(i).Cells(PriceCol6.Name).Value Is DBNull.Value AndAlso Not DGVPackageGood.Rows(i).Cells(NumberCol6.Name).Value Is DBNull.Value Then
