@@ -36,9 +36,9 @@ Partial Public Class MenuGoodSetting
                 '###############################################################################################################
                 'Take Only First Sheet
                 '###############################################################################################################
-                If Not SheetName.EndsWith("$") Then
+                If SheetName.TrimEnd("'"c).EndsWith("$") Then
                     Try
-                        ' Only the first schema entry whose name does not end in "$" is read,
+                        ' Only the first schema entry whose name ends in "$" is read,
                         ' because Exit For stops the loop after the first successful Fill.
                         Dim CmdExcel As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter("Select * FROM [" & SheetName & "]", OleConn)
                         ' Fill appends to DtExcel, which is still empty here, so its columns and
@@ -48,6 +48,8 @@ Partial Public Class MenuGoodSetting
                         Exit For
                     Catch ex As Exception
                         Dim msp2 As Object = MsgBox("ไม่สามารถเปิดหน้าข้อมูลในไฟล์ Excel นี้ได้ !", vbQuestion + vbCritical + vbMsgBoxRight + vbMsgBoxRtlReading, "แจ้งเตือน")
+                        OleConn.Close()
+                        OleConn.Dispose()
                         Exit Sub
                     End Try
                 End If
@@ -250,7 +252,7 @@ Partial Public Class MenuGoodSetting
         If Not sender.SelectedValue Is Nothing Then
             Dim DT As DataTable = SelectedIngredient.DataSource
             If Not DT Is Nothing Then
-                Dim ListFound As DataRow() = DT.Select("IngredientCode=" & sender.SelectedValue)
+                Dim ListFound As DataRow() = DT.Select("IngredientCode='" & sender.SelectedValue.ToString().Replace("'", "''") & "'")
                 If ListFound.Length > 0 Then
                     SelectIng = True
                     SelectedIngredient.SelectedValue = sender.SelectedValue
