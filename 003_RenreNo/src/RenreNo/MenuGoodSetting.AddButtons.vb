@@ -19,7 +19,12 @@ Namespace RenreNo
                     ' tab stay. The loop walks a copied list, so removing controls does not skip
                     ' items.
                     If _buttlist.Item(i).Name.Contains(Language._Buttons.Name) Then
-                        TabGoodType.Controls.Remove(_buttlist.Item(i))
+                        Dim _oldButt As Button = _buttlist.Item(i)
+                        TabGoodType.Controls.Remove(_oldButt)
+                        Dim _oldFont As Font = _oldButt.Font
+                        If _oldButt.Image IsNot Nothing Then _oldButt.Image.Dispose()
+                        _oldButt.Dispose()
+                        _oldFont.Dispose()
                     End If
                 Next
                 ' An empty table gives -1, so both arrays become empty and no button is made.
@@ -39,11 +44,13 @@ Namespace RenreNo
                     ' A row with no picture gets a text-only button.
                     If Not _DT.Rows(i)("Pic") Is DBNull.Value Then
                         Dim picimg() As Byte = CType(_DT.Rows(i)("Pic"), Byte()) 'DB拿圖片
-                        Dim ms As New System.IO.MemoryStream(picimg) '來到Stream
-                        Dim i_m As Image = Image.FromStream(ms) '來到i_m
-                        ' The image is scaled to 45x45 so it fits inside the 70x58 button.
-                        Dim new_bm As New Bitmap(i_m, New Size(45, 45)) '來到new_bm
-                        _Butt.Image = new_bm
+                        Using ms As New System.IO.MemoryStream(picimg) '來到Stream
+                            Using i_m As Image = Image.FromStream(ms) '來到i_m
+                                ' The image is scaled to 45x45 so it fits inside the 70x58 button.
+                                Dim new_bm As New Bitmap(i_m, New Size(45, 45)) '來到new_bm
+                                _Butt.Image = new_bm
+                            End Using
+                        End Using
                     End If
                     _Butt.ImageAlign = ContentAlignment.MiddleCenter
                     _Butt.FlatStyle = FlatStyle.Flat
