@@ -7,6 +7,7 @@ Partial Public Class MenuGoodSetting
 
     Private Sub ConfirmDataButt_Click(sender As Button, e As EventArgs) Handles SaveBespoken.Click, SaveGood.Click, SaveGoodType.Click, SaveGood_Ingredient.Click, SaveIngredientButt.Click, SaveIngredientTypeButt.Click, SavePackage.Click, SavePackage_Good.Click, SavePacking.Click, SaveScoop.Click
         Me.Cursor = Cursors.WaitCursor
+        Try
         If sender.Name = SaveGoodType.Name Then
             For Each item As DataGridViewRow In DGVGoodType.Rows
                 If item.IsNewRow Then
@@ -147,6 +148,7 @@ Partial Public Class MenuGoodSetting
             Dim dgv As DataTable = DGVGood.DataSource
             If dgv.Rows.Count > 0 Then
                 For i As Integer = 0 To dgv.Rows.Count - 1
+                    If dgv.Rows(i).RowState = DataRowState.Deleted Then Continue For
                     If Not dgv.Rows(i).Item(PriceCol3.DataPropertyName) Is DBNull.Value Then
                         dgv.Rows(i).Item(PriceCol3.DataPropertyName) *= GlobalSetting.DigitShow
                     End If
@@ -349,7 +351,7 @@ Partial Public Class MenuGoodSetting
                         Exit Sub
                     End If
                 Catch ex As Exception
-                    MsgBox(item.Cells(TopicColPackage.Name).Value & " ราคาไม่ถูกต้อง", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "เกิดข้อผิดพลาด")
+                    MsgBox(item.Cells(PriceCol6.Name).Value & " ราคาไม่ถูกต้อง", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "เกิดข้อผิดพลาด")
                     Exit Sub
                 End Try
                 Try
@@ -377,7 +379,7 @@ Partial Public Class MenuGoodSetting
                 End Try
                 i += 1
             Next
-            Dim cbgood As Boolean = GlobalSetting.ReadDataTable("Call PackageGoodSet('" & BTxt.Replace("\", "\\").Replace("'", "''") & "','" & NTxt & "','" & PriceTxt & "','" & PerTxt & "', " & CBPackage.SelectedValue, False, True, True, 30, False, True)
+            Dim cbgood As Boolean = GlobalSetting.ReadDataTable("Call PackageGoodSet('" & BTxt.Replace("\", "\\").Replace("'", "''") & "','" & NTxt & "','" & PriceTxt & "','" & PerTxt & "', " & CBPackage.SelectedValue & ")", False, True, True, 30, False, True)
             If cbgood Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Package_DataGridView(True, True)
@@ -385,8 +387,10 @@ Partial Public Class MenuGoodSetting
                 MsgBox("ไม่มีการเปลี่ยนแปลง หรือไม่สามารถบันทึกได้ เนื่องจากรายการใหม่มีบาร์โค้ดซ้ำ", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "เกิดข้อผิดพลาด")
             End If
         End If
+        Finally
         Me.Cursor = Cursors.Default
         ConfirmDataButt_Run = False
+        End Try
     End Sub
 End Class
 End Namespace
