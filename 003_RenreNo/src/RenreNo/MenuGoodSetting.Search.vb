@@ -128,7 +128,7 @@ Partial Public Class MenuGoodSetting
                 IngredientTypeIDCol2.ValueMember = "ID"
 
                 ListIngredientType = (TMt.GetListTable("Select *" _
-                                                & " From TypeIngredient WHERE ParentTypeIngredientID is NULL", True, True, True, 30, False, True))
+                                                & " From TypeIngredient WHERE ParentTypeIngredientID is NULL And TypeIngredientName Like '%" & searchText & "%'", True, True, True, 30, False, True))
                 Dim idrgview As Integer = DGVIngredientType.Columns.Add(ParentIDIngredientType)
                 DGVIngredientType.Columns(ParentIDIngredientType.Name).DisplayIndex = i2
                 DGVIngredientType.DataSource = ListIngredientType
