@@ -28,15 +28,15 @@ Partial Class MenuGoodSetting
                         ' The checked radio button decides which table the ingredient rows are
                         ' joined to.
                         If RBGood.Checked Then
-                            Sql = "" & FacCurrency
+                            Sql = ""
                             dt = RecordSelect("select * from FoodDet JOIN Food On 
                                     Food.FoodID=FoodDet.FoodID where Food.FoodTypeID=" & Sql & "" & sender.SelectedValue, True, True, True, 30, False, True)
                         ElseIf RBBespoken.Checked Then
-                            Sql = "" & FacCurrency
+                            Sql = ""
                             dt = RecordSelect("select * from FoodDet JOIN AfterSalesService On 
                                     AfterSalesService.FoodID=FoodDet.FoodID where AfterSalesService.FoodTypeID=" & Sql & "" & sender.SelectedValue, True, True, True, 30, False, True)
                         ElseIf RBIngredient.Checked Then
-                            Sql = "" & FacCurrency & ""
+                            Sql = ""
                             dt = RecordSelect("select * from FoodDet JOIN Food On 
                                     Food.FoodID=FoodDet.FoodID where Food.FoodTypeName like N'%ماده خام%' And Food.FoodTypeID=" & Sql & "" & sender.SelectedValue, True, True, True, 30, False, True)
 
@@ -111,7 +111,7 @@ Partial Class MenuGoodSetting
                         Dim DVOffPercent = dtMain.Columns.Add("OffPercent", Type.GetType("System.String"))
                         Dim Index As Integer = UserPack.ToList.FindIndex(Function(x) x.UserID = sender.SelectedValue)
                         If Index > -1 Then
-                            Dim SumPackagePrice As Integer = 0
+                            Dim SumPackagePrice As Decimal = 0
                             If UserPack(Index).listFood IsNot Nothing Then
                                 For IndG As Integer = 0 To UserPack(Index).listFood.Length - 1
                                     Dim drMain As DataRow = dtMain.NewRow
@@ -139,7 +139,7 @@ Partial Class MenuGoodSetting
                             ' total label stays blank.
                             DGVPackageGood.DataSource = dtMain
                         Else
-                            MsgBox("پکیج خالی است - در صورت وجود پکیج نشان دهنده موارد تشکیل دهنده ان نیست", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
+                            MsgBox("پکیج خالی است - در صورت وجود پکیج نشان دهنده موارد تشکیل دهنده ان نیست", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
                         End If
                     End If
                 End If
