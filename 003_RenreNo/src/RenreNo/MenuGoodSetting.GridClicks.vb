@@ -228,6 +228,8 @@ Partial Public Class MenuGoodSetting
                         results.Add(BitConverter.ToUInt32(bytes, index))
                     Next
                     AddGood.Prices = results.ToArray()
+                Else
+                    AddGood.Prices = Nothing
                 End If
                 AddGood.DiscountPers = If(grid.Rows(e.RowIndex).Cells(DiscountPersCol3.Name).Value Is DBNull.Value, Nothing, grid.Rows(e.RowIndex).Cells(DiscountPersCol3.Name).Value)
                 If AddGood.ShowDialog(Me) = DialogResult.OK Then
@@ -280,6 +282,8 @@ Partial Public Class MenuGoodSetting
                 AddGoodType.CBPrinterIDKiosk.DisplayMember = TopicCol3.Name
                 AddGoodType.CBPrinterIDKiosk.ValueMember = IDCol3.Name
                 AddGoodType.MidPic.Image = Nothing
+                If AddGoodType.GifPic.Image IsNot Nothing Then AddGoodType.GifPic.Image.Dispose()
+                AddGoodType.GifPic.Image = Nothing
                 AddGoodType.TopicTxt.Text = ""
                 table = LoadDataGrid(GetStores, True, True, True, 30, False, True)
                 AddGoodType.CLB_Stores.DataSource = table
@@ -302,9 +306,8 @@ Partial Public Class MenuGoodSetting
                         grid.Rows(e.RowIndex).Cells(ImaCol1.Name).Value = Nothing
                     Else
                         Dim fileBytes As Byte() = grid.Rows(e.RowIndex).Cells(ImaCol1.Name).Value
-                        Using ms As New MemoryStream(fileBytes)
-                            AddGoodType.MidPic.Image = Image.FromStream(ms)
-                        End Using
+                        Dim ms As New MemoryStream(fileBytes)
+                        AddGoodType.MidPic.Image = Image.FromStream(ms)
                     End If
 
                     .Gif_Bytes = If(grid.Rows(e.RowIndex).Cells(GifCol1.Name).Value Is DBNull.Value, Nothing, grid.Rows(e.RowIndex).Cells(GifCol1.Name).Value)
@@ -374,6 +377,8 @@ Partial Public Class MenuGoodSetting
                 End If
                 If grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot DBNull.Value Then
                     SelectItem.IDs = grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+                Else
+                    SelectItem.IDs = Nothing
                 End If
                 If SelectItem.ShowDialog() = DialogResult.OK Then
                     ' Nothing and an empty array are both stored as DBNull, so a cleared selection
@@ -387,7 +392,7 @@ Partial Public Class MenuGoodSetting
                 End If
             ElseIf grid.Columns(e.ColumnIndex).Name = Col_Defect.Name Then
                 SelectItem.Close()
-                If grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot DBNull.Value Then SelectItem.IDs = grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+                If grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot DBNull.Value Then SelectItem.IDs = grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Else SelectItem.IDs = Nothing
                 SelectItem.theFormType = SelectItem.FormType.Bespoken
                 If SelectItem.ShowDialog() = DialogResult.OK Then
                     If SelectItem.IDs Is Nothing OrElse SelectItem.IDs.Length = 0 Then
@@ -401,6 +406,8 @@ Partial Public Class MenuGoodSetting
                 SelectPrinters.Close()
                 If grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot DBNull.Value Then
                     SelectPrinters.PrinterIDs = grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+                Else
+                    SelectPrinters.PrinterIDs = Nothing
                 End If
                 If SelectPrinters.ShowDialog() = DialogResult.OK Then
                     If SelectPrinters.PrinterIDs Is Nothing OrElse SelectPrinters.PrinterIDs.Length = 0 Then
