@@ -123,6 +123,7 @@ Partial Public Class MenuPayroll
             ' These settings are kept on the form for later printing.
             _PrintPageSetting = _Print._PrintPageSetting
         End If
+        _Form_1.Dispose()
         Return _Print.Images.ToArray
     End Function
 
