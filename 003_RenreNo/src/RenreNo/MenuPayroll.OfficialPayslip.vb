@@ -47,7 +47,7 @@ Partial Public Class MenuPayroll
         Dim lo = {"ايام الحضور", "الراتب الرسمي", "بدل الوظيفة", "أجر يوم", "أجر ساعة", "ساعات استقطاع", "مهمات"}
         ' The integer divisions truncate. With a salary of 3000 and an allowance of 840, 3840 \ 30
         ' = 128 and 3840 \ 192 = 20.
-        Dim ld = {_Wage.DutyHours, (_Contract.OfficialSalary + _Contract.OfficialJobAllowance) \ 30, (_Contract.OfficialSalary + _Contract.OfficialJobAllowance) \ 192, _Wage.DeductionHours, _Wage.MissionHours, _Contract.OfficialSalary, _Wage.InsuranceEmployer}
+        Dim ld = {_Wage.DutyHours, _Contract.OfficialSalary, _Contract.OfficialJobAllowance, (_Contract.OfficialSalary + _Contract.OfficialJobAllowance) \ 30, (_Contract.OfficialSalary + _Contract.OfficialJobAllowance) \ 192, _Wage.DeductionHours, _Wage.MissionHours}
 
         Dim lp = {"راتب اساسي", "إضافي", "بدل الوظيفة", "مهمات", "إعاشة", "رشوة عيد", "رشوة اطفال", "تموين", "سنوات خدمة", "منافع اخرى"}
         ' The enable checks below zero entries by fixed index, so reordering lp or lpValues breaks
@@ -68,7 +68,7 @@ Partial Public Class MenuPayroll
         If Table_Calc.Select("ID='PundWage'").Length = 0 Then lpValues(1) = 0
         If Table_Calc.Select("ID='POWage'").Length = 0 Then lpValues(2) = 0
         If Table_Calc.Select("ID='POffic'").Length = 0 Then lpValues(0) = 0
-        If Table_Calc.Select("ID='DSocial'").Length = 0 Then lpValues_Ducted(3) = 0
+        If Table_Calc.Select("ID='DSocial'").Length = 0 Then lpValues_Ducted(1) = 0
         If Table_Calc.Select("ID='DLoan'").Length = 0 Then lpValues_Ducted(4) = 0
 
         Dim SumValues As Integer = 0
@@ -155,7 +155,9 @@ Partial Public Class MenuPayroll
             MyDGV_PrintCopy.LogoShow = False
             MyDGV_PrintCopy.PrintTheDataGridView(DataGridCopy2, Nothing)
         End If
-        Return MyDGV_PrintCopy.Images.ToArray
+        Dim Result = MyDGV_PrintCopy.Images.ToArray
+        MyForm.Dispose()
+        Return Result
     End Function
 End Class
 End Namespace
