@@ -93,6 +93,7 @@ Partial Public Class MenuPayroll
                 ' Writes UTF-16 with a byte order mark, so Persian headers and values survive.
                 ' False overwrites an existing file.
                 Dim fw As New System.IO.StreamWriter(dlg.FileName, False, Encoding.Unicode)
+                Dim LastExport As Integer = LastExportedColumn(MyDataGrid)
                 For i = 0 To MyDataGrid.Columns.Count - 1
                     Dim cn As Boolean
                     If MyDataGrid.Columns(i).Visible Then
@@ -104,7 +105,7 @@ Partial Public Class MenuPayroll
                     End If
                     If cn Then
                         s = MyDataGrid.Columns(i).HeaderText
-                        If i <> MyDataGrid.Columns.Count - 1 Then
+                        If i <> LastExport Then
                             Str = Str & s & ","
                         Else
                             Str = Str & s
@@ -138,7 +139,7 @@ Partial Public Class MenuPayroll
                             Else
                                 s = ""
                             End If
-                            If c <> MyDataGrid.Columns.Count - 1 Then
+                            If c <> LastExport Then
                                 Str &= s & ","
                             Else
                                 Str = Str & s
@@ -165,6 +166,14 @@ Partial Public Class MenuPayroll
             FileClose(1)
         End Try
     End Sub
+
+    Private Function LastExportedColumn(ByVal Grid As DataGridView) As Integer
+        For i = Grid.Columns.Count - 1 To 0 Step -1
+            Dim nm As String = Grid.Columns(i).Name
+            If Grid.Columns(i).Visible AndAlso Not (nm = EditCol.Name Or nm = PrintCol.Name Or nm = PrintOfficialCol.Name Or nm = DelCol.Name Or nm = WageIDCol.Name) Then Return i
+        Next
+        Return -1
+    End Function
 
     ''' <summary>
     ''' While True, header clicks do not renumber the wages grid.
@@ -228,6 +237,7 @@ Partial Public Class MenuPayroll
                         ColumnCount += 1
                     End If
                 Next
+                PrDGV.ColumnCount = ColumnCount
                 PrDGV.PrintTheDataGridView(DGV_Wages, Nothing)
             End If
 
@@ -238,6 +248,7 @@ Partial Public Class MenuPayroll
                         ColumnCount += 1
                     End If
                 Next
+                PrDGV.ColumnCount = ColumnCount
                 PrDGV.PrintTheDataGridView(DGV_Contract, Nothing)
             End If
 
