@@ -69,7 +69,7 @@ Partial Public Class MenuPayroll
         Butt_ExcelExport_C.Visible = DGV_Contract.Visible
         Butt_ColSelect_C.Visible = DGV_Contract.Visible
         Butt_Print_C.Visible = DGV_Contract.Visible
-        Butt_Show.Visible = DGV_Contract.Visible
+        Butt_Show.Visible = True
     End Sub
     Private Sub CB_CostCenter_SelectedValueChanged(sender As ComboBox, e As EventArgs) Handles CB_CostCenter.SelectedValueChanged, CB_HeadlineCostCenter.SelectedValueChanged
         ' A cost center change refreshes the data through the month handler.
@@ -82,7 +82,7 @@ Partial Public Class MenuPayroll
             LeaveHoursInYear = NUD_LeaveHuorseInYear.Value
             Dim Answer As MsgBoxResult = MsgBox(S(14780), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, S(3726))
         Else
-            MsgBox(S(610809), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, S(3478))
+            MsgBox(S(610809), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, S(3478))
         End If
     End Sub
     Private Sub DGV_Wages_DataSourceChanged(sender As Object, e As EventArgs) Handles DGV_Wages.DataSourceChanged, DGV_Wages.DataMemberChanged
