@@ -118,9 +118,9 @@ Namespace RenreNo
                 End If
 
                 'Leave hours in year
-                DATACLBC = LN_Module.ReadTextProcess("SELECT RowID,EmployeeID,Item,ItemValue,Number FROM ENGINE_DEPARTMENT_STAFF_REPORT WHERE EMPLOYEEID=0 ORDER BY Condition,RowID", True, True, True, 30UI, False, True)
+                DATACLBC = LN_Module.ReadTextProcess("SELECT RowID,EmployeeID,Name,Item,ItemValue,Number FROM ENGINE_DEPARTMENT_STAFF_REPORT WHERE EMPLOYEEID=0 ORDER BY Condition,RowID", True, True, True, 30UI, False, True)
                 ' Rows whose Name is DBNull are skipped. If several rows match, the last one wins.
-                For x As Integer = 0 To DATACLBC.Rows.Count - 1
+                For x As Integer = 0 To If(DATACLBC Is Nothing, -1, DATACLBC.Rows.Count - 1)
                     If DATACLBC.Rows(x)("Name") IsNot DBNull.Value Then
                         If DATACLBC.Rows(x)("Name") = "Leaveinyear" Then
                             If DATACLBC.Rows(x)("Number") IsNot DBNull.Value Then
