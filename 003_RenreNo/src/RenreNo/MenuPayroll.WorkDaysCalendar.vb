@@ -143,21 +143,28 @@ Partial Public Class MenuPayroll
         Next
         For x As Integer = 0 To List.Count - 1
             TabControl1.TabPages(Tab_PrimarySetting.Name).Controls.Remove(List(x))
+            ' Only the day buttons drawn here (their Tag holds the day) own their font; any other
+            ' button shows the shared default one, which must stay.
+            If List(x).Tag IsNot Nothing Then
+                Dim DayFont As Font = List(x).Font
+                List(x).Dispose()
+                DayFont.Dispose()
+            End If
         Next
     End Sub
 
     Private Sub TimerConn_Tick(ByVal sender As Button, ByVal e As EventArgs) Handles Butt_Save_WorkDays.Click
 
-        Dim SQLL = "update Time_TBL set "
+        Dim SQLL = ""
         For X As Integer = 0 To HolidayBits.Length - 1
-            SQLL &= (HolidayBits(X).ToString(""))
+            SQLL &= If(X = 0, "", ",") & (HolidayBits(X).ToString(""))
         Next
         ' An existing row for PreYear decides between insert and update.
-        Dim Tb1 As DataTable = ExecuteSQL("Select * from Holiday_Tbl where Year = " & PreYear, True, True, True, 30, False, True)
+        Dim Tb1 As DataTable = ExecuteSQL("Select * from Time_TBL where Year = " & PreYear, True, True, True, 30, False, True)
 
         If Tb1 Is Nothing OrElse Tb1.Rows.Count = 0 Then
-            If (ExecuteSQL("INSERT INTO [Time_TBL] ([Holiday] ,[Year]) VALUES ( '" & SQLL & "','" & PreYear & "')" & " IF " & "OBJECT_ID" &
-             " Is NULL " & " " & "SELECT" & "1" & "" & " ELSE " & " " & "SELECT" & " " & "0", False, True, True, 30, False, True)) Then
+            If (ExecuteSQL("INSERT INTO [Time_TBL] ([Holiday] ,[Year]) VALUES ( '" & SQLL & "','" & PreYear & "')" & " IF " & "OBJECT_ID('Time_TBL')" &
+             " Is NULL " & " " & "SELECT" & " 1" & "" & " ELSE " & " " & "SELECT" & " " & "0", False, True, True, 30, False, True)) Then
                 MsgBox("تغییرات با موفقیت انجام شد",
                                     MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "تایید")
 
