@@ -39,6 +39,7 @@ Partial Public Class MenuPayroll
                     Return
                 End Try
             Next
+            con.Close()
             If dtbl Is Nothing OrElse dtbl.Rows.Count = 0 Then
                 Dim result As MsgBoxResult
                 result = MsgBox("لا يوجد بيانات في الملف", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MSG_Caption)
@@ -107,7 +108,7 @@ Partial Public Class MenuPayroll
                         Dim _AlreadyExist As String = " AND dbo.Payroll." & PayrollColums._PayrollYear & " = " & SelectedYear & CB_Month.SelectedValue & _
                                                       " AND dbo.Payroll." & PayrollColums._ValtetecID & " = " & dtbl.Rows(RowIndex)(PayrollColums.NamedIn640)
                         Dim AlreadyExist As DataTable = ClsMain.ReturnDataTable("SELECT * FROM Payroll WHERE dbo.Payroll.Sum19 = 1" & _AlreadyExist, True, True, True, 30, False, True)
-                        If AlreadyExist.Rows(0)(0) > 0 Then
+                        If AlreadyExist.Rows.Count > 0 AndAlso AlreadyExist.Rows(0)(0) > 0 Then
                             _Result = MsgBox("(" & dtbl.Rows(RowIndex)(PayrollColums.EmployeeCode) & ")" & " لم يتم العثور عليه (N) لرقم " & MONTH_NAME_ARABIC(CInt(CB_Month.SelectedValue) - 1) & " راتب شهر  ، هل تريد الاستمرار بدون حال الموظف؟", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MSG_Caption)
                             If _Result = MsgBoxResult.Yes Then
                                 dtbl.Rows.RemoveAt(RowIndex)
