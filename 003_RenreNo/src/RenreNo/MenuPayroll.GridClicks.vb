@@ -78,9 +78,10 @@ Partial Public Class MenuPayroll
             If e.ColumnIndex = sender.Columns(EditCol_C.Name).Index Then
                 If sender.Rows(e.RowIndex).Cells(ContractIDCol_C.Name).Value IsNot DBNull.Value Then
                     Try
-                        ' Any exception from removing the old editor is ignored, so opening the
-                        ' contract editor always goes ahead.
+                        ' Any exception from removing and disposing the old editor is ignored, so
+                        ' opening the contract editor always goes ahead.
                         Tab_Staff.Controls.Remove(NewMDIChild)
+                        NewMDIChild.Dispose()
                     Catch ex As Exception
 
                     End Try
@@ -319,8 +320,13 @@ Partial Public Class MenuPayroll
                                 MsgBox("قراردادی یافت نشد لطفا زنگ تفریح قرارداد خود را ویرایش کرده و از صحت اطلاعات مطمئن شوید", vbMsgBoxRtlReading + vbMsgBoxRight + vbExclamation + MsgBoxStyle.OkOnly, "هشدار")
                             Else
                                 Dim C As Contract = Read_Contract(DT)
+                                Dim OvertimePayment As Decimal = W.OvertimeHours * C.HourlyWages * C.OvertimeFactor
+                                Dim MissionPayment As Decimal = W.MissionHours * C.HourlyWages * (C.MissionFactor - 1)
+                                Dim DeductionPayment As Decimal = W.DeductionHours * C.HourlyWages
+                                Dim DelayPayment As Decimal = W.DelayHours * C.HourlyWages * (C.DelayFactor - 1)
+                                W.WageAmount -= DeductionPayment + DelayPayment - OvertimePayment - MissionPayment
                                 '#Print
-                                If e.ColumnIndex = sender.Columns(PrintCol.Name).Index Then
+                                If e.ColumnIndex <> sender.Columns(PrintOfficialCol.Name).Index Then
                                     Dim Img() As Image = Print_Payslip(W, C, True, IsOfficial)
                                 ElseIf e.ColumnIndex = sender.Columns(PrintOfficialCol.Name).Index Then
                                     Dim Img() As Image = Print_Payslip_Official(W, C, True, IsOfficial)
