@@ -68,6 +68,8 @@ Partial Public Class MenuPayroll
                                     If DGV_Wages.Columns.Contains(column.ColumnName & "_Append") Then
                                         DGV_Wages.Columns(column.ColumnName & "_Append").Visible = False
                                     End If
+                                ElseIf DGV_Wages.Columns.Contains(column.ColumnName & "_Append") Then
+                                    DGV_Wages.Columns(column.ColumnName & "_Append").Visible = True
                                 End If
                             End If
                         Next
