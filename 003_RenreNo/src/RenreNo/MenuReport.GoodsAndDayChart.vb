@@ -68,9 +68,11 @@ Partial Public Class MenuReport
             ' decides whether the cash column is shown.
             Dim exist As Long = 0
             ' DataSource is read late-bound here and must expose Rows of DataRow.
-            For Each RowItem As DataRow In DGVReportByDay.DataSource.Rows
-                exist += (RowItem(TotalGetFromInvoiceGood) / 10000)
-            Next
+            If Not IsNothing(DGVReportByDay.DataSource) Then
+                For Each RowItem As DataRow In DGVReportByDay.DataSource.Rows
+                    exist += (RowItem(TotalGetFromInvoiceGood) / 10000)
+                Next
+            End If
 
             ' This must run before the column checks below, because the cash series is added only
             ' when this column is visible.
