@@ -33,7 +33,10 @@ Partial Public Class MenuReport
                 Dim column As DataColumn = dt_temp.Columns.Add("Column1")
                 column = dt_temp.Columns.Add("Label1")
             Else
-                If (TabControl2.SelectedTab Is TabGood And (CBTimeSeverance.Checked Or CBDateSeverance.Checked)) Or
+                If CBGoodType.Checked Or CBIngredientType.Checked Then
+                    Dim column As DataColumn = dt_temp.Columns.Add("Column")
+                    column = dt_temp.Columns.Add("Label1")
+                ElseIf (TabControl2.SelectedTab Is TabGood And (CBTimeSeverance.Checked Or CBDateSeverance.Checked)) Or
                  (TabControl2.SelectedTab Is TabIngredient And (CBTimeSeveranceIngredient.Checked Or CBDateSeveranceIngredient.Checked)) Then
                     For i_temp As Integer = 0 To col_Name.Count - 1
                         ' This name must match, character for character, the one built when values
@@ -42,9 +45,6 @@ Partial Public Class MenuReport
                         Dim column As DataColumn = dt_temp.Columns.Add("Column" & i_temp + 1 & ": " & col_Name(i_temp) & ": Column")
                         column = dt_temp.Columns.Add("Label" & i_temp + 1)
                     Next
-                ElseIf CBIngredientType.Checked Then
-                    Dim column As DataColumn = dt_temp.Columns.Add("Column")
-                    column = dt_temp.Columns.Add("Label1")
                 Else
                     Dim column As DataColumn = dt_temp.Columns.Add("Column1")
                     column = dt_temp.Columns.Add("Label1")
