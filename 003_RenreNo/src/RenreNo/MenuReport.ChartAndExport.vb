@@ -73,6 +73,7 @@ Partial Public Class MenuReport
     Private Sub ExportOrderReportButt_Click(sender As Button, e As EventArgs) Handles ExportDateReportButt.Click, ExportGoodSellReportButt.Click, ExportIngredientSellReportButt.Click, ExportOrderReportButt.Click
         Dim columnValue As String = ""
         Dim stringBuilder As String = ""
+        Dim myFile As StreamWriter = Nothing
         Try
             Dim DGV As DataGridView
 
@@ -91,7 +92,7 @@ Partial Public Class MenuReport
             If stock_file.ShowDialog() = DialogResult.OK Then
                 ' False overwrites an existing file. Encoding.Unicode writes UTF-16 with a
                 ' byte-order mark.
-                Dim myFile As New StreamWriter(stock_file.FileName, False, Encoding.Unicode)
+                myFile = New StreamWriter(stock_file.FileName, False, Encoding.Unicode)
                 For i As Integer = 0 To DGV.Columns.Count - 1 Step 1
                     ' Hidden columns and columns 5 px wide or narrower are skipped in the header
                     ' and in every data row alike, so headers and values stay aligned.
@@ -112,7 +113,7 @@ Partial Public Class MenuReport
                     For i As Integer = 0 To DGV.Columns.Count - 1 Step 1
                         If DGV.Columns(i).Visible AndAlso DGV.Columns(i).Width > 5 Then
                             If Not TypeOf DGV.Item(i, j).Value Is DBNull AndAlso Not DGV.Item(i, j).FormattedValue Is DBNull.Value Then
-                                columnValue = DGV.Item(i, j).FormattedValue.ToString.Replace(1000, "").Replace(8402, ",").Replace(8403, ",")
+                                columnValue = DGV.Item(i, j).FormattedValue.ToString.Replace(ChrW(1000), "").Replace(ChrW(8402), ",").Replace(ChrW(8403), ",")
                             Else
                                 columnValue = DGV.Item(i, j).FormattedValue.ToString
                             End If
@@ -138,8 +139,9 @@ Partial Public Class MenuReport
                 ex = New Exception("Fermer d’abord le fichier de votre tableur puis réessayer")
             End If
             Tool.DebugMsg(ex, False)
-            MsgBox("Error: " & ex.ToString, vbCritical + vbQuestion + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "Erreur")
+            MsgBox("Error: " & ex.ToString, vbCritical + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "Erreur")
         Finally
+            If myFile IsNot Nothing Then myFile.Close()
             FileClose(1)
         End Try
     End Sub
