@@ -19,7 +19,7 @@ Partial Public Class MenuReport
         'so stop changinging of selection row
 
         Me.SuspendLayout()
-        DGVReport.ClearSelection()
+        dgv.ClearSelection()
         Me.ResumeLayout()
         Application.DoEvents()
 
@@ -167,7 +167,7 @@ Partial Public Class MenuReport
     Private Sub DGVReportTotal_DataSourceChanged(sender As DataGridView, e As EventArgs) Handles DGVTotalReport.DataSourceChanged
         ' Unlike the sort handler, this styles every matching row, not just the first.
         For i = 0 To sender.RowCount - 1
-            If sender.Rows(i).Cells(Col_Topic_TotalReporrt.Name).Value = ActionByProcess.TotalPriceScaplesTotal.GetString Then
+            If sender.Rows(i).Cells(Col_Topic_TotalReporrt.Name).Value IsNot DBNull.Value AndAlso sender.Rows(i).Cells(Col_Topic_TotalReporrt.Name).Value = ActionByProcess.TotalPriceScaplesTotal.GetString Then
                 sender.Rows(i).DefaultCellStyle = FirstCol
             End If
         Next
