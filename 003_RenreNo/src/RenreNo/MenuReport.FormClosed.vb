@@ -14,10 +14,10 @@ Partial Public Class MenuReport
 
     ''' <summary>
     ''' Draws the profit column's text right-aligned in place of the grid's default painting. Other
-    ''' columns, and rows with index 0 or below, keep the default painting.
+    ''' columns, and the header row (index below 0), keep the default painting.
     ''' </summary>
     Private Sub GoodsSectionDataGrid_CellPainting(sender As DataGridView, e As DataGridViewCellPaintingEventArgs) Handles DGVReport.CellPainting
-        If sender.Columns(e.ColumnIndex).Name = BenefitCol_.Name AndAlso e.RowIndex > 0 Then
+        If e.ColumnIndex >= 0 AndAlso sender.Columns(e.ColumnIndex).Name = BenefitCol_.Name AndAlso e.RowIndex >= 0 Then
             ' Passing True also paints the selection colour, so a selected row still looks
             ' selected in this column.
             e.PaintBackground(e.CellBounds, True)
