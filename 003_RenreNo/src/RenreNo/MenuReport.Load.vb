@@ -56,6 +56,7 @@ Partial Public Class MenuReport
             Dim GoodsDR As DataRow = GoodsDT.NewRow
             GoodsDR.Item("Id") = DBNull.Value
             GoodsDR.Item("Topic") = ""
+            GoodsDT.Rows.Add(GoodsDR)
 
             CBGood.DataSource = GoodsDT
             CBGood.DisplayMember = "Topic"
@@ -114,7 +115,7 @@ Partial Public Class MenuReport
 
             Dim CustomersDT As DataTable = ConectToSql("Select Id, FullName From Members", True, True, True, 30UI, False, True)
 
-            CB_Customers.DisplayMember = "Title"
+            CB_Customers.DisplayMember = "FullName"
             CB_Customers.ValueMember = "Id"
             CB_Customers.DataSource = CustomersDT
             CB_Customers.SelectedValue = DBNull.Value
@@ -271,7 +272,7 @@ Partial Public Class MenuReport
             ' The warning depends on the query result, not the license filter. An order type list
             ' emptied by the filters below does not raise it.
             If OrderTypeStr = "" Then
-                Dim MyAns = MsgBox(PoeleDTSefareshathayMojodNistChekoneidBefrestidBadAzBarnamPoshtibaniShavidDotamsD, vbMsgBoxRtlReading + vbCritical + vbQuestion, "!فو...ری باش")
+                Dim MyAns = MsgBox(PoeleDTSefareshathayMojodNistChekoneidBefrestidBadAzBarnamPoshtibaniShavidDotamsD, vbMsgBoxRtlReading + vbCritical, "!فو...ری باش")
             End If
             CLOrderType.DataSource = OrderTypeDT
             CLOrderType.DisplayMember = "Topic"
@@ -317,7 +318,7 @@ Partial Public Class MenuReport
             CBOrderType.DataSource = OrderTypeDT
             CBOrderType.SelectedValue = DBNull.Value
             Dim OrderChannelDT As DataTable = ConectToSql("SELECT ID, Title From Place WHERE ShortTitle = '" & TypePlace.Application & "'", True, True, True, 30UI, False, True)
-            OrderChannelDT.Merge(ConectToSql("SELECT Id, Topic From Place WHERE Deleted = 0 AND ShortTitle LIKE '%" & TypePlace.WebSite & "%'", True, True, True, 30UI, False, True))
+            OrderChannelDT.Merge(ConectToSql("SELECT Id, Topic AS Title From Place WHERE Deleted = 0 AND ShortTitle LIKE '%" & TypePlace.WebSite & "%'", True, True, True, 30UI, False, True))
             ' Row with a null ID, so orders with no channel show this title in Col_OrderChannel.
             Dim OrderChannelDT_DR As DataRow = OrderChannelDT.NewRow
             OrderChannelDT_DR("Title") = "معمولي"
