@@ -340,7 +340,7 @@ Partial Public Class MenuReport
                     NewRow(AfterDiscountCol_.Name) = r(SmallPrice_.Name) - If(r(Abrisham_.Name) Is DBNull.Value, 0, r(Abrisham_.Name))
                     NewRow(SmallPrice_.Name) = r(SmallPrice_.Name) - If(r(Abrisham_.Name) Is DBNull.Value, 0, r(Abrisham_.Name)) + If(r(WeightCol_.Name) Is DBNull.Value, 0, r(WeightCol_.Name))
                     NewRow(SerialNumberCol_.Name) = NewRow(AfterDiscountCol_.Name) - If(NewRow(TotalPurchaseCol_.Name) Is DBNull.Value, 0, NewRow(TotalPurchaseCol_.Name))
-                    If Convert.ToInt64(NewRow(Cost_.Name) * NewRow(Price_.Name) / 1000) <> Convert.ToInt64(NewRow(PrePriceCol_.Name) / 1000) Then
+                    If NewRow(Price_.Name) <> 0 AndAlso Convert.ToInt64(NewRow(Cost_.Name) * NewRow(Price_.Name) / 1000) <> Convert.ToInt64(NewRow(PrePriceCol_.Name) / 1000) Then
                         NewRow(Cost_.Name) = Convert.ToInt64(NewRow(PrePriceCol_.Name) / NewRow(Price_.Name))
                     End If
                     If CBGoodType.Checked AndAlso (CB_GoodType.SelectedValue Is DBNull.Value Or CB_GoodType.SelectedValue Is Nothing) Then
@@ -435,7 +435,7 @@ Partial Public Class MenuReport
                 MoneyItem.AllCash = GPrice
                 MoneyItem.AllKasb = GPrice - GBone + GCard
                 MoneyItem.ErsalPouleKol = GPrice - GBone + GCard
-                MoneyItem.AllCostDiscount = GPrice - GBone - GTax
+                MoneyItem.AllCostDiscount = CLng(GPrice) - CLng(GBone) - CLng(GTax)
                 MoneyItem.CostAllFactor = GTax
                 TCash.Visible = True
                 TCorierCost.Visible = False
@@ -569,12 +569,12 @@ Partial Public Class MenuReport
                                         Continue For
                                     End If
                                 End If
-                                Dim SubTitle As String = "T" & Ingredients(j)
+                                Dim SubTitle As String = "[" & GoodsID_.Name & "] = " & Ingredients(j)
                                 If CBLedger.Checked Then
-                                    SubTitle &= " AND CustomerName = " & DT.Rows(i)(CustomerNameCol_.Name)
+                                    SubTitle &= " AND [" & GoodTypeID_.Name & "] = '" & DT.Rows(i)(CustomerNameCol_.Name).ToString.Replace("'", "''") & "'"
                                 End If
                                 If CBDateSeveranceIngredient.Checked Then
-                                    SubTitle &= " AND Date = " & DT.Rows(i)("Date") \ 100 * 100
+                                    SubTitle &= " AND [" & OrderDateCol_.Name & "] = " & DT.Rows(i)("Date") \ 100 * 100
                                 End If
 
                                 Dim Rows = T1.Select(SubTitle)
@@ -613,7 +613,9 @@ Partial Public Class MenuReport
                 Else
                     T1 = GetDGVPurchaseByCriteria(RBIngredient.Checked, S, F, fromT, toT, OrderType, CB_Delivered.Checked, CBIngredientType.Checked, CBLedger.Checked, If(CBPersonalKioskTabletID.SelectedValue Is Nothing, DBNull.Value, CBPersonalKioskTabletID.SelectedValue), ReportType, CustomerCodeVal.Value, CompanyPartnerID, CompanyID, -1, -1, CB_Official.Checked, NUD_ContractNumber.Value, If(CB_IngredientType.SelectedValue Is Nothing, If(CBIngredient.SelectedValue Is Nothing, 0, CBIngredient.SelectedValue), CB_IngredientType.SelectedValue), If(CB_Ledger.SelectedValue Is Nothing, 0, CB_Ledger.SelectedValue), CB_Purchase.Checked)
 
-                    Dim C2 = T1.Columns.Add(BesMargin.Name)
+                    If T1 IsNot Nothing Then
+                        Dim C2 = T1.Columns.Add(BesMargin.Name)
+                    End If
                 End If
 
                 If T1 Is Nothing And ErrMsg <> "" Then
@@ -882,7 +884,7 @@ Partial Public Class MenuReport
                                 If WPrinting = "" Then
                                     WPrinting &= "AND ("
                                 Else
-                                    WPrinting &= ","
+                                    WPrinting &= " OR"
                                 End If
                                 WPrinting &= " LastEvent.PayChoice Like '%" & CLPayBillType.Items(i)("Title") & ",%'"
                             End If
@@ -983,11 +985,11 @@ Partial Public Class MenuReport
                         End If
 
                         If CBPay.Checked Then
-                            If StateSt <> "" Then StateSt &= ","
+                            If StateSt <> "" Then StateSt &= " OR"
                             StateSt &= " LastEvent.Balance <=0"
                         End If
                         If CBNotPay.Checked Then
-                            If StateSt <> "" Then StateSt &= ","
+                            If StateSt <> "" Then StateSt &= " OR"
                             StateSt &= " LastEvent.Balance>0 AND LastEvent.Date<>20000000"
                         End If
 
@@ -996,7 +998,7 @@ Partial Public Class MenuReport
                     WWorkTime &= " Order By "
                     Dim IsChanged As String = ""
                     If CBChangedOrder.Checked Then
-                        WWorkTime &= " SelectedValue"
+                        WWorkTime &= " SelectedValue,"
                     End If
 
                     Dim IsFull As Boolean = CB_full.Checked
@@ -1037,6 +1039,7 @@ Partial Public Class MenuReport
                         End If
                     End If
                     If DT Is Nothing And ErrMsg <> "" Then
+                        Cursor = Cursors.Default
                         MsgBox(vbCrLf & ErrMsg, ErrMsgStyle, ErrMsgTitle)
                         Dim RS As MsgBoxResult = MsgBox(WWorkTime)
 
@@ -1150,7 +1153,7 @@ Partial Public Class MenuReport
                         DateColumn = "WorkDate / 100 * 100"
                         GroupBy = " GROUP BY WorkDate / 100 * 100"
                     Else
-                        DateColumn = "Date"
+                        DateColumn = "WorkDate"
                         GroupBy = " GROUP BY WorkDate"
                     End If
                 Else
@@ -1172,7 +1175,7 @@ Partial Public Class MenuReport
                                 If OT = "" Then
                                     OT &= ""
                                 Else
-                                    OT &= ","
+                                    OT &= " OR"
                                 End If
                                 OT &= " P.OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
                             End If
@@ -1206,7 +1209,7 @@ Partial Public Class MenuReport
                                 If OT = "" Then
                                     OT &= ""
                                 Else
-                                    OT &= ","
+                                    OT &= " OR"
                                 End If
                                 OT &= " OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
                             End If
