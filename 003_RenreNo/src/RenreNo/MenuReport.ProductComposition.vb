@@ -114,12 +114,12 @@ Partial Public Class MenuReport
                 linesfound = DtCompositionGroup.Select(cerca)
                 If linesfound.Count > 0 Then
                     DtCompositionGroup.Rows(DtCompositionGroup.Rows.IndexOf(linesfound(0)))("Qty") += Qty(j)
-                    DtCompositionGroup.Rows(DtCompositionGroup.Rows.IndexOf(linesfound(0)))("Qty") += Qty(j)
                 Else
                     Dim NewRowP = DtCompositionGroup.NewRow
                     NewRowP("FatherId") = Prodotti(j)
+                    NewRowP("FS_OIDProduct") = Prodotti(j)
                     NewRowP("Qty") = Qty(j)
-                    NewRowP("Product") = Prezzi(j)
+                    NewRowP("Product") = Prodotti(j)
                     ' Price scaled by the category entry as a percentage. For example, 250 * 10 /
                     ' 100 = 25. The column is Int64, so a fractional result is rounded when
                     ' stored.
