@@ -48,7 +48,7 @@ Partial Public Class MenuReport
             Else
                 o = o & " or "
             End If
-            o = o & "  ( ISNULL(ct1,0)=NetPAyCashAMount) " & 0
+            o = o & "  ( ISNULL(ct1,0)=NetPAyCashAMount) "
         End If
 
         If CBCancel.Checked Then
@@ -77,7 +77,7 @@ Partial Public Class MenuReport
         ' Only one customer filter applies. The customer code wins over the company, which wins
         ' over the any-customer checkbox.
         If Not Me.CustomerCodeVal.Value = 0 Then
-            ab = ab + " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =T.BASKETGUID and TCUSTOMERCODE=" & CustomerCodeVal.Value & ")"
+            ab = ab + " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =basketguid and TCUSTOMERCODE=" & CustomerCodeVal.Value & ")"
         ElseIf Not Me.CBCompany.Text = "" AndAlso Not CBCompany.SelectedValue Is Nothing Then
             ab = ab & " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =basketguid and  TCOMPANY=" & CBCompany.SelectedValue & ")"
 
@@ -123,7 +123,7 @@ Partial Public Class MenuReport
 
         If CBPersonalKioskTabletID.Visible Then
             If Not CBPersonalKioskTabletID.SelectedValue Is Nothing Then
-                ab = ab & " AND Exists (select top 1 1 from baskethistory with(nolock) where CUSTID=PayBills.BASKETGUID AND CASHIERSID=" & CBOrderType.SelectedValue & ") AND PayBills.TCASHIERSID=" & CBPersonalKioskTabletID.SelectedValue
+                ab = ab & " AND Exists (select top 1 1 from baskethistory with(nolock) where CUSTID=PayBills.BASKETGUID AND CASHIERSID=" & CBPersonalKioskTabletID.SelectedValue & ") AND PayBills.TCASHIERSID=" & CBPersonalKioskTabletID.SelectedValue
             End If
 
         End If
@@ -131,7 +131,7 @@ Partial Public Class MenuReport
             ab = ab + " and isnull(official,0)=1"
         End If
         If CBDeliver.Checked Then
-            ab = ab + " and isnull( b.Delivered,0)=1   "
+            ab = ab + " and isnull( Delivered,0)=1   "
         End If
         ' Status choices are OR-ed: cancelled is SALE=200, paid is SALE=500 and not paid is
         ' SALE>1000.
@@ -153,10 +153,10 @@ Partial Public Class MenuReport
             ab = ab & tmps & ")"
         End If
 
+        If CBChangedOrder.Checked Then ab += " and (Prepcate=0 or  exists(select top 1 1 from BasketOrders O with(nolock) where O.TOrderGuid=Paybills.BasketGuid and O.TPrepCat=0))"
+
         ab = ab & " group by paybills.      TCASHIERSID,           paybills.   TRESTNO,              paybills.    TTABLENO,                 paybills. CD,                PayBills.CT1  order by cd "
         p = ""
-
-        If CBChangedOrder.Checked Then ab += " and (Prepcate=0 or  exists(select top 1 1 from BasketOrders O with(nolock) where O.TOrderGuid=Paybills.BasketGuid and O.TPrepCat=0))"
 
         ad = ""
         ad &= ""
@@ -231,12 +231,12 @@ Partial Public Class MenuReport
         dr = Dtkat.NewRow
 
         dr("TrestNo") = "סהכ"
-        dr("TRestno") = ReportData.Totals.totprice - ReportData.Totals.totcustomer - ReportData.Totals.SendToPrepCat
-        dr("HH") = ReportData.Totals.totcustomer
+        dr("TRestno") = (ReportData.Totals.totprice - ReportData.Totals.totcustomer - ReportData.Totals.SendToPrepCat) / MulEuroCon
+        dr("HH") = ReportData.Totals.totcustomer / MulEuroCon
         dr("QUANCALITY") = ReportData.Totals.ONComplete
-        dr("QT") = ReportData.Totals.NumberOrdersPrep
-        dr("QUANCality") = ReportData.Totals.SendToPrepCat
-        dr("TPrice") = ReportData.Totals.totprice - ReportData.Totals.totcustomer
+        dr("QT") = ReportData.Totals.NumberOrdersPrep / MulEuroCon
+        dr("QUANCality") = ReportData.Totals.SendToPrepCat / MulEuroCon
+        dr("TPrice") = (ReportData.Totals.totprice - ReportData.Totals.totcustomer) / MulEuroCon
         Dtkat.Rows.Add(dr)
         DGVOrders.DataSource = Dtkat
 
