@@ -212,16 +212,16 @@ Partial Public Class MenuWarehousing
             Dim Condition As String
             If InLoadThread = True Then
                 If StuffID = 0 Then
-                    Condition = " AND Stuff.Barcode='" & Replace(Barcode, "'", "''") & "' "
+                    Condition = " AND vwWarehousing_KartableStuffOrder.Barcode='" & Replace(Barcode, "'", "''") & "' "
                 Else
-                    Condition = " AND Stuff.StuffID=" & StuffID
+                    Condition = " AND vwWarehousing_KartableStuffOrder.StuffID=" & StuffID
                 End If
                 _searchStuff = DataModule.DoStandardProcedure("Select Top 1 * From vwWarehousing_KartableStuffOrder where vwWarehousing_KartableStuffOrder.StoreID=" & _StoreID & " " & Condition, True, True, True, 30, False, True)
             Else
                 If StuffID = 0 Then
-                    Condition = " AND Stuff.Barcode='" & Replace(Barcode, "'", "''") & "' "
+                    Condition = " AND vwWarehousing_KartableStuffInvoiceStore.Barcode='" & Replace(Barcode, "'", "''") & "' "
                 Else
-                    Condition = " AND Stuff.StuffID=" & StuffID
+                    Condition = " AND vwWarehousing_KartableStuffInvoiceStore.StuffID=" & StuffID
                 End If
                 _searchStuff = DataModule.DoStandardProcedure("Select Top 1 * From vwWarehousing_KartableStuffInvoiceStore where vwWarehousing_KartableStuffInvoiceStore.StoreID=" & _StoreID & " " & Condition, True, True, True, 30, False, True)
             End If
