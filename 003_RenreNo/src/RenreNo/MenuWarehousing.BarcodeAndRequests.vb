@@ -82,6 +82,7 @@ Partial Public Class MenuWarehousing
     ''' </summary>
     Private Sub SetItem(StoreID As Integer, BarcodeString As String, StuffID As Integer)
         Dim StuffTbl As DataTable = GetStuffID(StoreID, BarcodeString, StuffID)
+        Dim ingID As Integer = StuffID
         BarcodeText.Text = ""
         If StuffTbl Is Nothing OrElse StuffTbl.Rows.Count = 0 Then
             If _RB_Good Then
@@ -92,7 +93,7 @@ Partial Public Class MenuWarehousing
 
             End If
         Else
-            Dim ingID As Integer = StuffTbl.Rows(0)("IngredientID")
+            ingID = StuffTbl.Rows(0)("IngredientID")
             Dim uName As String = StuffTbl.Rows(0)("Topic")
             Dim BName As ULong
             ' BName stays 0 when Barcode is null, so PriceTxt then shows "0".
@@ -128,8 +129,8 @@ Partial Public Class MenuWarehousing
             BarcodeText1.Text = BarcodeText.Text
         End If
         BarcodeText.Text = ""
-        ' Keyed by the StuffID argument, which is 0 on the barcode path.
-        Dim Tbl2 As DataTable = GetData("SELECT * FROM Inventory_PO WHERE IsManaged = 1 AND IngredientID = " & StuffID, True, True, True, 30UI, False, True)
+        ' Keyed by the found ingredient, or by the StuffID argument when nothing is found.
+        Dim Tbl2 As DataTable = GetData("SELECT * FROM Inventory_PO WHERE IsManaged = 1 AND IngredientID = " & ingID, True, True, True, 30UI, False, True)
         If Tbl2.Rows.Count > 0 And CB_Teammate.Visible = True Then CB_Teammate.Checked = True Else CB_Teammate.Checked = False
 
     End Sub
