@@ -40,13 +40,16 @@ Partial Public Class MenuWarehousing
             ElseIf combobox.Name = CBStore.Name Or combobox.Name = CBStoreTo.Name Then
                 If CBStuffID_AddPage Is Nothing Then
                     Dim Ris As MsgBoxResult = MsgBox(My.Resources.Strings.AddPageNotLoaded, MsgBoxStyle.Exclamation, My.Resources.Strings.Attention)
+                    Return
                 End If
 
                 ' This flag is set only while the add-page item list is rebound and is cleared at
                 ' the end of this branch.
                 aggiorna_GS_DGV = True
-                ' Both CBStore and CBStoreTo take the store from CBStoreTo.
-                Dim CBStoreIDSelected As Integer = CBStoreTo.SelectedValue
+                ' The list is read from the store that picking an item in it looks in
+                ' (CB_fromStore_Request_SelectedIndexChanged): CBStoreTo in transfer mode, CBStore
+                ' otherwise.
+                Dim CBStoreIDSelected As Integer = If(RB_Transfer.Checked, CBStoreTo.SelectedValue, CBStore.SelectedValue)
                 Dim BindingDTAddPage As DataTable
                 If FinishedLoading Then
                     Dim queryText As String = ""
