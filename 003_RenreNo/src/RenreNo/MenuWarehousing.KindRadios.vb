@@ -32,6 +32,10 @@ Partial Public Class MenuWarehousing
                     Stores = Warehouse_Ingredient
                     If Not Main.IsAdmin Then UserStores = CType(Common.ExecuteQuery("" & Hex(Main.CurrentUser.ID) & "", True, True, True, 30UI, False, True), DataTable)
                 End If
+                ' A private BindingContext keeps CBStore from sharing a position with CBStoreTo
+                ' when both are bound to the same table. Otherwise, picking in one would move the
+                ' other.
+                CBStore.BindingContext = New BindingContext()
                 ' UserStores is only filled for non-admins, so the AndAlso guard keeps an admin
                 ' off the Nothing table.
                 If Not Main.IsAdmin AndAlso RB_Return.Checked Then
@@ -56,10 +60,6 @@ Partial Public Class MenuWarehousing
                     TimerCBStore.Enabled = True
                     TimerCBStore.Start()
                 End If
-                ' A private BindingContext keeps CBStore from sharing a position with CBStoreTo
-                ' when both are bound to the same table. Otherwise, picking in one would move the
-                ' other.
-                CBStore.BindingContext = New BindingContext()
                 If Not Main.IsAdmin AndAlso RB_Transfer.Checked Then
                     CBStoreTo.DataSource = UserStores
                     If UserStores.Rows.Count = 1 Then CBStoreTo.Enabled = False
@@ -196,7 +196,7 @@ Partial Public Class MenuWarehousing
                 CBStoreInventory.DisplayMember = ""
                 CBStoreInventory.SelectedIndex = 0
                 If CBStoreInventory.SelectedValue Is Nothing AndAlso InventoryStores IsNot Nothing AndAlso InventoryStores.Rows.Count > 0 Then CBStoreInventory.SelectedValue = InventoryStores.Rows(0)("")
-                If InventoryStores.Rows.Count = 1 Then CBStoreInventory.Enabled = False
+                CBStoreInventory.Enabled = InventoryStores.Rows.Count <> 1
             End If
         End If
     End Sub
