@@ -14,10 +14,11 @@ Partial Public Class MenuWarehousing
         If e.RowIndex > -1 AndAlso
             Not Table.Rows(e.RowIndex).IsNewRow Then
 
-            ' Any column whose name contains "Col_" or "Txt_" takes this numeric branch first,
-            ' before the status branch is tested.
-            If Table.Columns(e.ColumnIndex).Name.ToString.Contains("Col_") Or _
-                Table.Columns(e.ColumnIndex).Name.ToString.Contains("Txt_") Then
+            ' Any column other than the status ID whose name contains "Col_" or "Txt_" takes this
+            ' numeric branch; the status ID column goes to the status branch.
+            If (Table.Columns(e.ColumnIndex).Name.ToString.Contains("Col_") Or _
+                Table.Columns(e.ColumnIndex).Name.ToString.Contains("Txt_")) AndAlso _
+                Table.Columns(e.ColumnIndex).Name <> Col_StatusID.Name Then
                 ' FormattedValue is the text the user typed, tested before it is parsed into the
                 ' cell.
                 If Not IsNumeric(e.FormattedValue) Then
@@ -34,7 +35,7 @@ Partial Public Class MenuWarehousing
                 ' row still waiting for approval.
                 If Not AuthAdmin AndAlso e.FormattedValue = "1" And _
                     Table.Rows(e.RowIndex).Cells.Item(Col_Status.Name).FormattedValue = "Menunggu Disetujui" And _
-                    Table.Rows(e.RowIndex).Cells.Item(Col_StatusID.Name).FormattedValue.ToString.Replace("_", "") = "1".Replace("_", "") Then
+                    Table.Rows(e.RowIndex).Cells.Item(Col_StatusID.Name).FormattedValue.ToString.Replace("_", "") <> "1".Replace("_", "") Then
 
                     Dim result As MsgBoxResult = MsgBox("Anda belum mempunyai Hak Akses untuk menyetujui, Silahkan Ubah Kehalaman Pengguna" & Chr(13) & _
                     "You don't have access to Approve, Please Change to Admin Access or User Access", 16 + 32 + 524288 + 1048576, "Warning")
