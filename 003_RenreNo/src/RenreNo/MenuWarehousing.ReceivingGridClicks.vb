@@ -76,7 +76,7 @@ Partial Public Class MenuWarehousing
 
                         CBStoreTo.SelectedValue = dgv.Rows(e.RowIndex).Cells(FromStoreIDCol.Name).Value
 
-                        Dim storeRows() As DataRow = StoresTable.Select(TextStore.GetText(215980) & dgv.Rows(e.RowIndex).Cells(StoreTopic_Col.Name).Value & TextStore.GetText(3647))
+                        Dim storeRows() As DataRow = StoresTable.Select(TextStore.GetText(215980) & dgv.Rows(e.RowIndex).Cells(StoreTopic_Col.Name).Value.ToString.Replace("'", "''") & TextStore.GetText(3647))
                         CBStore.SelectedValue = storeRows(0)(TextStore.GetText(89136))
                         System.Windows.Forms.Application.DoEvents()
 
@@ -311,7 +311,7 @@ Partial Public Class MenuWarehousing
                         My.Forms.SelectedFacture.CBDetailAccountFacture.SelectedValue = DBNull.Value
                         My.Forms.SelectedFacture.CBDetailAccountFacture.Enabled = False
 
-                        accountTable = DBModule.ExecuteQuery(TextStore.GetText(416666) & factureTable.Rows(0).Item(CustomerNameCol.DataPropertyName).ToString & TextStore.GetText(3647), True, True, True, 30UI, False, True)
+                        accountTable = DBModule.ExecuteQuery(TextStore.GetText(416666) & factureTable.Rows(0).Item(CustomerNameCol.DataPropertyName).ToString.Replace("'", "''") & TextStore.GetText(3647), True, True, True, 30UI, False, True)
                         If factureTable.Rows(0).Item(Col_DeliveryDate.DataPropertyName) IsNot DBNull.Value Then
                             My.Forms.SelectedFacture.Txt_SendDatePredection.Text = CInt(factureTable.Rows(0).Item(Col_DeliveryDate.DataPropertyName)).ToString(TextStore.GetText(8171))
                         Else
