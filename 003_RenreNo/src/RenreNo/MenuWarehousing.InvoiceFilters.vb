@@ -84,7 +84,9 @@ Namespace RenreNo
                     Dim msgresult As MsgBoxResult = MsgBox("تعداد ثبت نشده ، آیا قصد گذاشتن 0 رادارید؟", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
                     If msgresult = MsgBoxResult.Yes Then
                         If CBool(ExecuteQuery("Select *  from [dbo].[RegistrerdInv_Zero]  where RegisterId =" & CBStoreInventory.SelectedValue & " ", False, True, True, 30, False, True)) Then
-                            msgresult = MsgBox("برای بعضی از محصولات متسفانه شرکت تعریف نشده است، لطفا شرکت را در بخش کالا تعریف کنید", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تایید")
+                            msgresult = MsgBox("ثبت با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "موفق")
+                        Else
+                            msgresult = MsgBox("ثبت نشده است", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                         End If
 
                     End If
@@ -154,6 +156,7 @@ Namespace RenreNo
             Dim cellText As String
             Dim line As String = ""
             Dim grid As DataGridView = Nothing
+            Dim writer As System.IO.StreamWriter = Nothing
             Try
                 ' Any other button leaves grid as Nothing, so the export fails inside the Try
                 ' after the file name is chosen.
@@ -172,7 +175,7 @@ Namespace RenreNo
                 ' which Excel opens as delimited text.
                 saveDialog.Filter = "Excel Files (*.xls)|*.xls"
                 If saveDialog.ShowDialog() = DialogResult.OK Then
-                    Dim writer As New System.IO.StreamWriter(saveDialog.FileName, False, System.Text.Encoding.Unicode)
+                    writer = New System.IO.StreamWriter(saveDialog.FileName, False, System.Text.Encoding.Unicode)
                     For columnIndex As Integer = 0 To grid.Columns.Count - 1
                         If grid.Columns(columnIndex).Visible Then
                             cellText = grid.Columns(columnIndex).HeaderText
@@ -224,6 +227,7 @@ Namespace RenreNo
                 LogError(ex, False)
                 Dim msgresult As MsgBoxResult = MsgBox("خطا در ایجاد فایل: " & ex.ToString(), MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا")
             Finally
+                If writer IsNot Nothing Then writer.Close()
                 FileClose(1)
             End Try
         End Sub
