@@ -170,35 +170,36 @@ Partial Public Class MenuWarehousing
             Dim DT As DataTable = ComboLoadReference.DataSource
             ' When the list has no value member, SelectedValue is a DataRowView, and its first
             ' column is used as the id.
-            Dim DTR As Integer = DT.Select("id=" & If(TypeOf sender.SelectedValue Is DataRowView, sender.SelectedValue(0), sender.SelectedValue)).Length
+            Dim SelId As Object = If(TypeOf sender.SelectedValue Is DataRowView, sender.SelectedValue(0), sender.SelectedValue)
+            Dim DTR As Integer = DT.Select("id=" & SelId).Length
             ' A value is copied into the combo only if that id exists in the combo's own table.
             If DTR > 0 Then
 
                 ' The flag is set before assigning, so the following Enter on the list does not
                 ' repeat the selection.
                 selectIndexSelected = True
-                ComboLoadReference.SelectedValue = sender.SelectedValue
+                ComboLoadReference.SelectedValue = SelId
 
                 If ComboLoadReference.Name = CBSpecificStuff.Name Then
 
-                    CBSpecificStuff.SelectedValue = sender.SelectedValue
+                    CBSpecificStuff.SelectedValue = SelId
                     sender.Visible = False
 
                 ElseIf ComboLoadReference.Name = CBSpecificStuffInventory.Name Then
 
-                    CBSpecificStuffInventory.SelectedValue = sender.SelectedValue
+                    CBSpecificStuffInventory.SelectedValue = SelId
                     sender.Visible = False
                 ElseIf ComboLoadReference.Name = CBStuffID_AddPage.Name Then
 
-                    CBStuffID_AddPage.SelectedValue = sender.SelectedValue
+                    CBStuffID_AddPage.SelectedValue = SelId
                     sender.Visible = False
                 ElseIf ComboLoadReference.Name = CBDetailAccountFacture.Name Then
 
-                    CBDetailAccountFacture.SelectedValue = sender.SelectedValue
+                    CBDetailAccountFacture.SelectedValue = SelId
                     sender.Visible = False
                 ElseIf ComboLoadReference.Name = CBDetailAccountFacture_.Name Then
 
-                    CBDetailAccountFacture_.SelectedValue = sender.SelectedValue
+                    CBDetailAccountFacture_.SelectedValue = SelId
                     sender.Visible = False
                 Else
 
@@ -217,7 +218,7 @@ Partial Public Class MenuWarehousing
         For Each row As DataRow In CCDataTable.Rows _
           .Cast(Of Object) _
           .Select(Function(r) TryCast(r, DataRow)) _
-          .Where(Function(r) r.Field(Of String)(SortVamp) Like WHCl & "%")
+          .Where(Function(r) r.Field(Of String)(SortVamp) Like WHCl & "*")
             Dt.ImportRow(row)
         Next
         Return Dt
@@ -243,7 +244,7 @@ Partial Public Class MenuWarehousing
     End Sub
 
     Private Sub DGV_CellMouseClick(ByVal Sender As DataGridView, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DGVRecieveGood.ColumnHeaderMouseClick
-        If e.Button = System.Windows.Forms.MouseButtons.Right Then
+        If e.Button = System.Windows.Forms.MouseButtons.Right AndAlso e.ColumnIndex >= 0 Then
             ' The grid name is kept so UCSearch_Exit knows which grid's header to restore.
             LastMouseCombo = Sender.Name
             Sender.Columns(e.ColumnIndex).HeaderCell.Style.BackColor = Color.LightGreen
