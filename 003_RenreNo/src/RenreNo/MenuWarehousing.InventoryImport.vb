@@ -37,8 +37,11 @@ Partial Public Class MenuWarehousing
 
                 Try
                     Dim Adp As New OleDbDataAdapter("SELECT * FROM [" + sheet + "]", Conn)
-                    ' Fill adds to the same DT on every sheet, so rows from sheets read earlier
-                    ' stay in it.
+                    ' DT and the header names are cleared before each sheet, so only the current
+                    ' sheet is in it.
+                    DT.Reset()
+                    ColSN = Nothing
+                    ColRealQuantity = Nothing
                     Dim RowNum As Integer = Adp.Fill(DT)
 
                     If DT.Columns.Contains("سریال") Then
@@ -65,6 +68,7 @@ Partial Public Class MenuWarehousing
                     End If
                 Catch ex As Exception
                     MsgBox("فایل انتخاب شده فاقد ساختار استاندارد است، خواهشمند است مجدد تلاش نمایید.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطا")
+                    Conn.Close()
                     Exit Sub
                 End Try
             Next
@@ -102,8 +106,9 @@ Partial Public Class MenuWarehousing
                     End If
                 Next
 
-                ' A serial that is in the grid but not in the file counts as a real stock of 0.
-                If Not (Findedrow) Then
+                ' A serial that is in the grid but not in the file, or has an empty quantity,
+                ' counts as a real stock of 0.
+                If Not (Findedrow) OrElse ShowedDT.Rows(Num)("موجودی واقعی") Is DBNull.Value Then
                     ShowedDT.Rows(Num)("موجودی واقعی") = 0
                 End If
 
