@@ -87,9 +87,9 @@ Partial Public Class MenuWarehousing
             dtGoodStore = LoadDatatable(_ListGoodStore & " WHERE UserID='" & Hex(_Buser.UserID) & "' " & _PostPaidRunningCode, True, True, True, 30, False, True)
             dtCorrectionStore = LoadDatatable(_ListGoodStore & " WHERE UserID='" & Hex(_Buser.UserID) & "' " & _PostPaidRunningCode, True, True, True, 30, False, True)
         End If
-        ' _IsIngredientBeLoaded depends only on dtGoodStore having rows. It is also False when
+        ' _IsIngredientBeLoaded depends only on dtIngredientStore having rows. It is also False when
         ' that load returned Nothing.
-        If dtGoodStore Is Nothing OrElse dtGoodStore.Rows.Count = 0 Then _IsIngredientBeLoaded = False Else _IsIngredientBeLoaded = True
+        If dtIngredientStore Is Nothing OrElse dtIngredientStore.Rows.Count = 0 Then _IsIngredientBeLoaded = False Else _IsIngredientBeLoaded = True
 
     End Sub
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.TabIndexChanged, TabControl1.SelectedIndexChanged
@@ -124,10 +124,10 @@ Partial Public Class MenuWarehousing
                             RBIngredient.Checked = True
                         End If
                     End If
-                    ' On this tab _StoreTypeCorr is set only on the first visit. The Report and
-                    ' Store tabs set it on every visit.
-                    _StoreTypeCorr = RBGood.Checked
                 End If
+                ' On this tab _StoreTypeCorr is set on every visit, as on the Report and
+                ' Store tabs.
+                _StoreTypeCorr = RBGood.Checked
             ElseIf TabControl1.SelectedTab.Name = TabReport.Name Then
                 If Not _granted(1) Then
                     _granted(1) = True
