@@ -212,12 +212,13 @@ Go_Throgh_Price:
                     Else
                         Dim bu As String() = Message.Replace(MConvertCurrency(161194), "").Replace(MConvertCurrency(161191), "").Split(","c)
                         For bdi As Integer = 0 To bu.Length - 1
-                            Dim bdy As Integer = bu(bdi) / 1000000
+                            Dim bdy As Integer = bu(bdi) \ 1000000
                             Dim bd6 As Integer = bu(bdi) Mod 1000000
                             Tbl = GetConfirmedData(sourceIscenter & MConvertCurrency(703045) & sourceTarget & MConvertCurrency(703316) & desTarget & MConvertCurrency(703141) & desIscenter & MConvertCurrency(703226) & bdy / 1000 & MConvertCurrency(3485) &
                                 LastInputDate & MConvertCurrency(198482) & bd6 & MConvertCurrency(3485) &
                                 CBStoreTo.SelectedValue & MConvertCurrency(703363) & bd6 & MConvertCurrency(703476) & CBStore.SelectedValue & MConvertCurrency(703503) &
                                 Business_MDL.UserInfo.DistributionCenter & MConvertCurrency(3485) & InputTextMessage & MConvertCurrency(13310) & lastInputDateDescription, True, True, True, 30UI, False, True)
+                            If Tbl Is Nothing OrElse Tbl.Rows.Count = 0 Then GoTo Show_Result
                             Dim returnTbl As DataTable = GetConfirmedData(sourceIscenter & MConvertCurrency(703045) & sourceTarget & MConvertCurrency(703316) & desTarget & MConvertCurrency(703508) & desIscenter & MConvertCurrency(703226) & -bdy / 1000 & MConvertCurrency(3485) &
                                 LastInputDate & MConvertCurrency(198482) & bd6 & MConvertCurrency(3485) &
                                 CBStore.SelectedValue & MConvertCurrency(703363) & bd6 & MConvertCurrency(703476) & CBStore.SelectedValue & MConvertCurrency(703503) &
@@ -313,7 +314,7 @@ Go_Throgh_Price:
                                 MsgBox(dt.Rows(0)(MConvertCurrency(419)), MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, MConvertCurrency(3478))
                                 Exit Sub
                             End If
-                            Dim asal_price_2 As Long = Math.Abs(Convert.ToInt64(If(dt.Rows(0)(MConvertCurrency(51855)) Is DBNull.Value,
+                            Dim asal_price_2 As Long = Math.Abs(Convert.ToInt64(If(dt.Rows(0)(MConvertCurrency(51855)) Is DBNull.Value OrElse Quantity = 0,
                                 PriceTxt.Text,
                                 dt.Rows(0)(MConvertCurrency(51855)) / Math.Abs(Quantity))))
                             PriceTxt.Text = asal_price_2.ToString(MConvertCurrency(11873))
@@ -334,7 +335,7 @@ Go_Throgh_Price:
                         End If
                     End If
                     GoodReceiptID = Nothing
-                    d_GoodReceiptID = Tbl.Rows(0)(MConvertCurrency(237))
+                    If Tbl IsNot Nothing AndAlso Tbl.Rows.Count > 0 Then d_GoodReceiptID = Tbl.Rows(0)(MConvertCurrency(237))
 
                 End If
 Show_Result:
