@@ -34,7 +34,7 @@ Partial Public Class MenuWarehousing
             Dim stoReLisT As String = ""
             ' vv is placed inside the innermost WHERE, so it narrows the movements before they are
             ' summed per product and store.
-            vv = " AND    StoreID=" & -CInt(mainadmin) & " * " & Hex(ID_Store) & " "
+            vv = " AND    StoreID=" & -CInt(mainadmin) & " * " & ID_Store & " "
             If DailyOrMonthly Then
                 ' Rows with USED = 1 are negated before SUM. For example, 10 received and 3 used
                 ' up to @moveDate gives quan = 7 for that product and store.
@@ -46,7 +46,7 @@ Partial Public Class MenuWarehousing
 
             ' DBNull quantities count as 0, so a product with no movements does not break the
             ' total.
-            Dim id As Long = 0
+            Dim id As Decimal = 0
 
             For i = 0 To tdt.Rows.Count - 1
 
@@ -55,7 +55,7 @@ Partial Public Class MenuWarehousing
             ' The total row is appended after the loop so its own value is not counted in the sum.
             ' StoreTitle carries the label in place of a store name.
             Dim nRow As DataRow = tdt.NewRow
-            nRow("ProductID") = 0
+            nRow("ProductsID") = 0
             nRow("StoreTitle") = "مجموع الكلي"
             nRow("quan") = id
             tdt.Rows.Add(nRow)
@@ -153,11 +153,14 @@ Partial Public Class MenuWarehousing
                     If dtg.Rows.Count > 0 Then
                         Prnt.NewFontRows = New Font("Blue Highway Linocut", 12, FontStyle.Regular)
                         Prnt.PrintTheDataGridView(dtg, Nothing)
+                        Prnt.NewFontRows.Dispose()
                     Else
                         MsgBox("لايوجد الى عمليات بيع بالجملة في هذا الفترة الزمنية", MsgBoxStyle.MsgBoxRtlReading, "تنبيه")
                     End If
+                    frm.Dispose()
                 End If
             End If
+            Using_frmMainPOS.Visible = True
             Using_frmMainPOS.BringToFront()
         Catch ex As Exception
             Danger_Corner(ex, True)
@@ -185,15 +188,15 @@ Partial Public Class MenuWarehousing
                 ' clears the box and shows a warning.
                 Dim theValue = Convert.ToDecimal(nText.Replace(".", ""))
 
-                If nText.Split("."c)(0).Length > 3 Then
-                    If nText.Split("."c).Length > 1 Then
-                        If nText.Split("."c)(1).Length = 0 Then
+                If nText.Split(","c)(0).Length > 3 Then
+                    If nText.Split(","c).Length > 1 Then
+                        If nText.Split(","c)(1).Length = 0 Then
                             sender.Text = (nText * 1).ToString("N0") & ","
-                        ElseIf nText.Split("."c)(1).Length = 1 Then
+                        ElseIf nText.Split(","c)(1).Length = 1 Then
                             sender.Text = (nText * 1).ToString("N1")
-                        ElseIf nText.Split("."c)(1).Length = 2 Then
+                        ElseIf nText.Split(","c)(1).Length = 2 Then
                             sender.Text = (nText * 1).ToString("N2")
-                        ElseIf nText.Split("."c)(1).Length = 3 Then
+                        ElseIf nText.Split(","c)(1).Length = 3 Then
                             sender.Text = (nText * 1).ToString("N3")
                         Else
                             sender.Text = (nText * 1).ToString("N4")
@@ -207,7 +210,7 @@ Partial Public Class MenuWarehousing
                 sender.SelectionStart = sender.TextLength
             Catch ex As Exception
                 sender.Text = ""
-                MsgBox("يجب ان تكون البيانات رقمية فقط !! ", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبيه")
+                MsgBox("يجب ان تكون البيانات رقمية فقط !! ", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبيه")
             End Try
 
         End If
@@ -254,6 +257,9 @@ Partial Public Class MenuWarehousing
         Dim dst As New Bitmap(200, 60, Imaging.PixelFormat.Format24bppRgb)
         Dim gg As Graphics = Drawing.Graphics.FromImage(dst)
         gg.DrawImage(img, New Rectangle(0, 0, 200, 60), New Rectangle(0, 40, 200, 60), GraphicsUnit.Pixel)
+        gg.Dispose()
+        g.Dispose()
+        img.Dispose()
         Return dst
     End Function
     Private Sub DGV_Inventory_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DGV_Inventory.DataBindingComplete
