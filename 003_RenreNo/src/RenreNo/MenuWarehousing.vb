@@ -129,10 +129,14 @@ Partial Public Class MenuWarehousing
     ''' <summary>
     ''' Win32 SetActiveWindow activates the given top-level window only if it is attached to the
     ''' calling thread's message queue, and returns the handle of the window that was active before,
-    ''' or zero on failure. In VB.NET, Long is 64 bits, so both the handle argument and the result
-    ''' are passed as 64-bit values.
+    ''' or zero on failure. In VB.NET, Long is 64 bits, so the handle argument and the result are
+    ''' converted to and from a pointer-sized handle for the native call.
     ''' </summary>
-    Public Declare Function SetActiveWindow Lib "user32" (ByVal hwnd As Long) As Long
+    Public Shared Function SetActiveWindow(ByVal hwnd As Long) As Long
+        Return SetActiveWindowNative(New IntPtr(hwnd)).ToInt64()
+    End Function
+
+    Private Declare Function SetActiveWindowNative Lib "user32" Alias "SetActiveWindow" (ByVal hwnd As IntPtr) As IntPtr
 
 End Class
 
