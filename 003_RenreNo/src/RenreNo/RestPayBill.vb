@@ -14,7 +14,7 @@ Public Class RestPayBill
     Private Sub RestPayBill_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not mdiGlobal.systeminfo.IsConnector Then
 
-            If mdiGlobal.MySecurity.CreditPermmision Then
+            If Not mdiGlobal.MySecurity.CreditPermmision Then
                 ' Picks cash at once, closing the dialog during Load.
                 Call PayTypeClick(PayCash, Nothing)
             End If
