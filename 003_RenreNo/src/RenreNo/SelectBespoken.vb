@@ -62,6 +62,8 @@ Public Class SelectBespoken
                     btn.Font = New Font(fontFamily, i2, fontStyle)
                     stringWidth = graphicsImage.MeasureString(btn.Text, btn.Font, mainBitmap.Width).Width
                 End While
+                graphicsImage.Dispose()
+                mainBitmap.Dispose()
                 btn.Tag = DataMdl.AllBespoken(j).Code
                 Me.Controls.Add(btn)
                 btn.BringToFront()
@@ -97,7 +99,7 @@ Public Class SelectBespoken
 
     Private Sub EnterButt_Click(sender As Object, e As EventArgs) Handles EnterButt.Click
         If BespokenID = "" And SpecialBespokenTxt.Text.Replace(JGEC, "") = "" Then
-            Dim ans As MsgBoxResult = MsgBox("ابتدا بسته مطلوب را انتخاب و یا شماره آنرا وارد نمایید.", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "توجه")
+            Dim ans As MsgBoxResult = MsgBox("ابتدا بسته مطلوب را انتخاب و یا شماره آنرا وارد نمایید.", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical, "توجه")
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Else
             ' Non-blank text box input overrides digits collected from key presses and clicked
