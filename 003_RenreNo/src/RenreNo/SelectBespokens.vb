@@ -32,7 +32,7 @@ Public Class SelectBespokens
         Dim Result As String = ""
         For Each BCRow As DataRow In TBConDates.Rows
             If ReserveCompensationDays > 0 Then
-                Dim TFromReserve As DataTable = TableFromSql("SELECT * FROM vFacturesInfoCumulated WHERE FactureTypeID < 4 AND (BespokenID = " & BespokenID & " AND StartDate <= " & ReserveCompensationDays & " AND EndDate >= " & BCRow("StartDate") & " AND IsInitialCondition = 0)", True, True, True, 30, False, True)
+                Dim TFromReserve As DataTable = TableFromSql("SELECT * FROM vFacturesInfoCumulated WHERE FactureTypeID < 4 AND (BespokenID = " & BConID & " AND StartDate <= " & BespokenID & " AND EndDate >= " & BCRow("StartDate") & " AND IsInitialCondition = 0)", True, True, True, 30, False, True)
                 If Result <> "" Then
                     Result += " + "
                 Else
