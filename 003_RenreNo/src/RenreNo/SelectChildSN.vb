@@ -66,7 +66,7 @@ Public Class SelectChildSN
                                 queryStr &= ", "
                             End If
                             queryStr = queryStr & " " & BesIngreIDsSplits(j)
-                            If j = BesIngreIDsSplits.Count - 1 Then
+                            If Not BesIngreIDsSplits.Skip(j + 1).Any(Function(s) IsNumeric(s)) Then
                                 queryStr = queryStr & ")"
                             End If
                             ji += 1
@@ -104,27 +104,32 @@ Public Class SelectChildSN
                         If Not ChildSNs Is Nothing AndAlso ChildSNs.Replace(vbTab, "") <> "" Then
                             Dim ary() = ChildSNs.Split(Chr(9))
                             For j = 0 To dg.Rows.Count - 1
+                                ' Rows of one StuffID are filled together from the first of them.
+                                If j > 0 AndAlso dg.Rows(j).Item("StuffID") = dg.Rows(j - 1).Item("StuffID") Then Continue For
                                 ' VB names are case-insensitive, so this reuses queryStr. It
                                 ' builds " and SN in ('a', 'b')" from the non-empty ChildSNs
                                 ' fields, with quotes doubled.
                                 querySTr = " and SN in ("
                                 For j0 = 0 To UBound(ary)
                                     If ary(j0) = "" Then Continue For
-                                    querySTr &= "'" & SqlText(ary(j0)) & "'"
-                                    If j0 < UBound(ary) AndAlso querySTr <> " and SN in (" Then
+                                    If querySTr <> " and SN in (" Then
                                         querySTr &= ", "
                                     End If
+                                    querySTr &= "'" & SqlText(ary(j0)) & "'"
                                 Next
                                 querySTr &= ")"
                                 querySTr = querySTr.Replace("/", ")")
 
                                 Dim dr2 As DataTable = GetDataTable_MODATATABLE("select * from GetSNBalance where StuffID=" & dg.Rows(j).Item("StuffID") & querySTr, True, True, True, 30, False, True)
+                                Dim GroupStuffID = dg.Rows(j).Item("StuffID")
                                 For jo = 0 To dr2.Rows.Count - 1
+                                    If j > dg.Rows.Count - 1 OrElse dg.Rows(j).Item("StuffID") <> GroupStuffID Then Exit For
                                     dg.Rows(j).Item("SN") = dr2.Rows(jo).Item("SN")
                                     ' Writing to j also moves the outer loop forward, so each
                                     ' returned serial goes into a following row of dg.
                                     j += 1
                                 Next
+                                If dr2.Rows.Count > 0 Then j -= 1
                             Next
                         End If
                         DGVSNs.DataSource = dg
@@ -213,10 +218,10 @@ Public Class SelectChildSN
                     If Dgdd.Rows.Count > sourTable.Rows.Count Then
                         For j = 0 To Dgdd.Rows.Count - 1
                             If sourTable.Select("StuffID=" & Dgdd.Rows(j).Item("StuffID")).Length > 0 Then
-                                Dgdd.Rows(j).Item("SN") = sourTable.Select("StuffID=" & Dgdd.Rows(j).Item("StuffID"))(0)
+                                Dgdd.Rows(j).Item("SN") = sourTable.Select("StuffID=" & Dgdd.Rows(j).Item("StuffID"))(0).Item("SN")
                             End If
                         Next
-                        DGVSNs.DataSource = sourTable
+                        DGVSNs.DataSource = Dgdd
                     Else
                         DGVSNs.DataSource = sourTable
                     End If
@@ -251,7 +256,7 @@ Public Class SelectChildSN
             ' position in the returned string.
             qstr = qstr & DGVSNs.Rows(i).Cells("SNCol").Value
             If i < DGVSNs.RowCount - 1 Then
-                qstr = qstr & "     "
+                qstr = qstr & vbTab
             End If
         Next
         ' OrElse short-circuits, so the prompt appears only when a blank SN exists. Answering No
@@ -367,16 +372,16 @@ Public Class SelectChildSN
                 If sourTable.Rows.Count = 0 Then
                     Dim msgarr As MsgBoxResult = MsgBox("يجب كتابة إسم مضاف مسبقاً أولاً", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
                     sender.CancelEdit()
+                Else
+                    For i As Integer = 0 To sender.Rows.Count - 1
+                        If i <> e.RowIndex AndAlso sender.Rows(i).Cells(e.ColumnIndex).FormattedValue <> "" _
+                            AndAlso e.FormattedValue = sender.Rows(i).Cells(e.ColumnIndex).FormattedValue Then
+                            MsgBox("رقم التسلسل مكرر",
+                                   MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
+                            Dim IsComplete = sender.CancelEdit()
+                        End If
+                    Next
                 End If
-            Else
-                For i As Integer = 0 To sender.Rows.Count - 1
-                    If i <> e.RowIndex AndAlso sender.Rows(i).Cells(e.ColumnIndex).FormattedValue <> "" _
-                        AndAlso e.FormattedValue = sender.Rows(i).Cells(e.ColumnIndex).FormattedValue Then
-                        MsgBox("رقم التسلسل مكرر",
-                               MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
-                        Dim IsComplete = sender.CancelEdit()
-                    End If
-                Next
             End If
         End If
     End Sub
