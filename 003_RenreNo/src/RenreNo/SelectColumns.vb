@@ -76,7 +76,7 @@ Public Class SelectColumns
         End Try
     End Sub
     Private Sub DGVColumns_CellClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVColumns.CellClick
-        If e.RowIndex = -1 And sender.Columns(e.ColumnIndex).Name = SelectCol.Name Then
+        If e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 AndAlso sender.Columns(e.ColumnIndex).Name = SelectCol.Name Then
             ' Clicking the select header toggles every row to the opposite of the first row's
             ' state. Load guarantees at least one row.
             If CBool(DGVColumns.Rows(0).Cells(SelectCol.Name).Value) Then
@@ -95,12 +95,6 @@ Public Class SelectColumns
 
         Dim ValueExist As Boolean = False
         Dim TempDisplayIndexes As New List(Of Integer), TempDisplayIndexSuc As Boolean = True
-        ' Everything is hidden first, so marker columns and unlisted columns end up hidden.
-        If DGV IsNot Nothing Then
-            For i As Integer = 0 To DGV.ColumnCount - 1
-                DGV.Columns(i).Visible = False
-            Next
-        End If
 
         For i As Integer = 0 To DGVColumns.Rows.Count - 1
             ' Rows with a null Frozen value (no DGV) are only checked for a selection.
@@ -130,16 +124,6 @@ Public Class SelectColumns
                         TempDisplayIndexes.Add(CInt(Col_DisplayIndexes(ColumnIndex)))
                     End If
 
-                    If DGV IsNot Nothing Then
-                        If DGV.Columns(Col_ColumnIndexes(ColumnIndex)).HeaderText.Contains("عدم نمایش") Then
-                            DGV.Columns(Col_ColumnIndexes(ColumnIndex)).Visible = False
-                        Else
-                            DGV.Columns(Col_ColumnIndexes(ColumnIndex)).Visible = CBool(DGVColumns.Rows(i).Cells(SelectCol.Name).Value)
-                        End If
-                        DGV.Columns(Col_ColumnIndexes(ColumnIndex)).DisplayIndex = CInt(DGVColumns.Rows(i).Cells(Col_DisplayIndex.Name).Value)
-                        DGV.Columns(Col_ColumnIndexes(ColumnIndex)).Frozen = CBool(DGVColumns.Rows(i).Cells(Col_Freez.Name).Value)
-                    End If
-
                     Col_Values(ColumnIndex) = CBool(DGVColumns.Rows(i).Cells(SelectCol.Name).Value)
                     If Col_Values(ColumnIndex) Then
                         ValueExist = Col_Values(ColumnIndex)
@@ -156,6 +140,26 @@ Public Class SelectColumns
         If Not ValueExist Then
             MsgBox("باید حداقل یک فیلد انتخاب شود", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical Or MsgBoxStyle.Question)
             Exit Sub
+        End If
+
+        ' Everything is hidden first, so marker columns and unlisted columns end up hidden.
+        If DGV IsNot Nothing Then
+            For i As Integer = 0 To DGV.ColumnCount - 1
+                DGV.Columns(i).Visible = False
+            Next
+
+            For i As Integer = 0 To DGVColumns.Rows.Count - 1
+                If Not DGVColumns.Rows(i).Cells(Col_Freez.Name).Value Is DBNull.Value Then
+                    Dim ColumnIndex As Integer = (Col_ColumnIndexes.FindIndex(Function(x As Integer) (x = DGVColumns.Rows(i).Cells(Col_ColumnIndex.Name).Value)))
+                    If DGV.Columns(Col_ColumnIndexes(ColumnIndex)).HeaderText.Contains("عدم نمایش") Then
+                        DGV.Columns(Col_ColumnIndexes(ColumnIndex)).Visible = False
+                    Else
+                        DGV.Columns(Col_ColumnIndexes(ColumnIndex)).Visible = CBool(DGVColumns.Rows(i).Cells(SelectCol.Name).Value)
+                    End If
+                    DGV.Columns(Col_ColumnIndexes(ColumnIndex)).DisplayIndex = CInt(DGVColumns.Rows(i).Cells(Col_DisplayIndex.Name).Value)
+                    DGV.Columns(Col_ColumnIndexes(ColumnIndex)).Frozen = CBool(DGVColumns.Rows(i).Cells(Col_Freez.Name).Value)
+                End If
+            Next
         End If
 
         ' OK is returned only here. Escape and the error exits leave the result as a cancel.
