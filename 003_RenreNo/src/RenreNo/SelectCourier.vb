@@ -18,7 +18,7 @@ Public Class SelectCourier
             ' Lets Escape reach the form while the grid has focus.
             Me.KeyPreview = True
 
-            Dim DT As DataTable = GetDataTable("WITH TT AS (SELECT TOP 1 CourierFactorID FROM Selling.Factors WHERE Phone='' AND CourierID<>NULL ORDER BY CourierFactorID DESC)" &
+            Dim DT As DataTable = GetDataTable("WITH TT AS (SELECT TOP 1 CourierFactorID FROM Selling.Factors WHERE Phone='' AND CourierID IS NOT NULL ORDER BY CourierFactorID DESC)" &
                                                " SELECT Curier.CourierID,Curier.FullName,Curier.Phone,Curier.NumberPlate,Curier.Mobile, Curier.Address FROM Curier " &
                                                "INNER JOIN Selling.Factors ON Curier.CourierID=Selling.Factors.CourierID " &
                                                "INNER JOIN TT ON TT.CourierFactorID=Selling.Factors.CourierFactorID" _
