@@ -85,7 +85,7 @@ Public Class SelectItem
                     If Not SaveButt.Visible Then
                         ' Walks backward so RemoveAt does not shift rows not yet visited.
                         For i = DT.Rows.Count - 1 To 0 Step -1
-                            If (DT.Rows.Item(i).Item("Select") Is DBNull.Value OrElse Not DT.Rows.Item(i).Item("Select") = 1) Then
+                            If (DT.Rows.Item(i).Item("Select") Is DBNull.Value OrElse Not CBool(DT.Rows.Item(i).Item("Select"))) Then
                                 DT.Rows.RemoveAt(i)
                             End If
                         Next
