@@ -23,7 +23,7 @@ Public Class SelectKiosk
             Dim KiosksDT As DataTable = M.ReadRecordsOf("SELECT * FROM dbo.Kiosk WHERE IsActive = 1", True, True, True, 30, False, True)
 
             If KiosksDT.Rows.Count = 0 Then
-                Dim msgrslt = MsgBox("دستگاهی یافت نشد.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading)
+                Dim msgrslt = MsgBox("دستگاهی یافت نشد.", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading)
                 Me.Close()
                 Exit Sub
             End If
@@ -61,7 +61,7 @@ Public Class SelectKiosk
         ' A header click on the select column flips every row to the opposite of the first row's
         ' tick.
         If e.RowIndex = -1 And sender.Columns(e.ColumnIndex).Name = SelectCol.Name Then
-            If CType(DGVKiosk.Rows(0).Cells(SelectCol.Name).Value, Boolean) Then
+            If DGVKiosk.Rows(0).Cells(SelectCol.Name).Value IsNot DBNull.Value AndAlso CType(DGVKiosk.Rows(0).Cells(SelectCol.Name).Value, Boolean) Then
                 For i = 0 To DGVKiosk.Rows.Count - 1
                     DGVKiosk.Rows(i).Cells(SelectCol.Name).Value = False
                 Next
@@ -86,7 +86,7 @@ Public Class SelectKiosk
                 ' IDs above 255 do not fit the Byte array, so the row is left out entirely,
                 ' keeping all four lists the same length.
                 If DGVKiosk.Rows(row).Cells(KioskIDCol.Name).Value > CByte(255) Then
-                    Dim msgrslt = MsgBox("Kiosk یافت نشد.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, Nothing)
+                    Dim msgrslt = MsgBox("Kiosk یافت نشد.", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, Nothing)
                 Else
 
                     KioskIDsTmp.Add(DGVKiosk.Rows(row).Cells(KioskIDCol.Name).Value)
