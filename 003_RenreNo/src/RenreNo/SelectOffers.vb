@@ -34,19 +34,19 @@ Public Class SelectOffers
                 xmlDoc = Newtonsoft.Json.JsonConvert.DeserializeXmlNode(JSON_Str, "Offers")
                 ' Children with other names are ignored, and a missing one leaves that cell
                 ' DBNull. Text the typed column can't convert throws into the Catch.
-                If xmlDoc.GetElementsByTagName("OffersStruct").Count > 0 Then
-                    For i = 0 To xmlDoc.GetElementsByTagName("OffersStruct").Count - 1
+                If xmlDoc.DocumentElement.GetElementsByTagName("Offers").Count > 0 Then
+                    For i = 0 To xmlDoc.DocumentElement.GetElementsByTagName("Offers").Count - 1
                         Dim dr As DataRow
                         dr = dt.NewRow()
-                        For ii = 0 To xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes.Count - 1
-                            If xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes(ii).Name = "FromAmount" Then
-                                dr("ColFromAmount") = xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes(ii).InnerText
-                            ElseIf xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes(ii).Name = "ToAmount" Then
-                                dr("ColToAmount") = xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes(ii).InnerText
-                            ElseIf xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes(ii).Name = "Number" Then
-                                dr("ColNumber") = xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes(ii).InnerText
-                            ElseIf xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes(ii).Name = "ActiveCol" Then
-                                dr("ActiveCol") = xmlDoc.GetElementsByTagName("OffersStruct")(i).ChildNodes(ii).InnerText
+                        For ii = 0 To xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes.Count - 1
+                            If xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes(ii).Name = "FromAmount" Then
+                                dr("ColFromAmount") = xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes(ii).InnerText
+                            ElseIf xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes(ii).Name = "ToAmount" Then
+                                dr("ColToAmount") = xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes(ii).InnerText
+                            ElseIf xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes(ii).Name = "Number" Then
+                                dr("ColNumber") = xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes(ii).InnerText
+                            ElseIf xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes(ii).Name = "ActiveCol" Then
+                                dr("ActiveCol") = xmlDoc.DocumentElement.GetElementsByTagName("Offers")(i).ChildNodes(ii).InnerText
                             End If
                         Next
                         dt.Rows.Add(dr)
@@ -89,9 +89,14 @@ Public Class SelectOffers
 
                 Dim dr As DataRow
                 dr = dt.NewRow()
-                dr("FromAmount") = DGVPageManagement.Rows(i).Cells(ColFromAmount.Name).Value
-                dr("ToAmount") = DGVPageManagement.Rows(i).Cells(ColToAmount.Name).Value
-                dr("Number") = DGVPageManagement.Rows(i).Cells(ColNumber.Name).Value
+                Try
+                    dr("FromAmount") = DGVPageManagement.Rows(i).Cells(ColFromAmount.Name).Value
+                    dr("ToAmount") = DGVPageManagement.Rows(i).Cells(ColToAmount.Name).Value
+                    dr("Number") = DGVPageManagement.Rows(i).Cells(ColNumber.Name).Value
+                Catch ex As Exception
+                    NewError(ex, True)
+                    Exit Sub
+                End Try
                 ' A blank active cell is stored as False rather than rejected.
                 If (DGVPageManagement.Rows(i).Cells(ActiveCol.Name).Value Is DBNull.Value Or DGVPageManagement.Rows(i).Cells(ActiveCol.Name).Value Is Nothing) Then
                     dr("ActiveCol") = False
