@@ -88,8 +88,8 @@ Public Class SelectPages
             If DGVPageManagement.Rows(i).IsNewRow Then Continue For
             ' A single row without a name or title aborts the whole save. JSON_Str is left
             ' unchanged and the dialog stays open.
-            If DGVPageManagement.Rows(i).Cells(Me.ColName.Name).Value Is DBNull.Value OrElse DGVPageManagement.Rows(i).Cells(Me.ColTitle.Name).Value Is DBNull.Value Then
-                Dim R = MsgBox("نام یا عنوانی انتخاب نشده است!", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, vbNullString)
+            If DGVPageManagement.Rows(i).Cells(Me.ColName.Name).Value Is DBNull.Value OrElse DGVPageManagement.Rows(i).Cells(Me.ColName.Name).Value Is Nothing OrElse DGVPageManagement.Rows(i).Cells(Me.ColTitle.Name).Value Is DBNull.Value OrElse DGVPageManagement.Rows(i).Cells(Me.ColTitle.Name).Value Is Nothing Then
+                Dim R = MsgBox("نام یا عنوانی انتخاب نشده است!", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, vbNullString)
                 Exit Sub
             End If
             Dim Row As DataRow = DT_Pages.NewRow
@@ -141,7 +141,7 @@ Public Class SelectPages
     End Sub
     Private Sub DGVPageManagement_CellClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVPageManagement.CellClick
         If sender.Name = Me.DGVPageManagement.Name AndAlso e.RowIndex > -1 Then
-            If sender.Columns(e.ColumnIndex).Name = Me.Col_Del.Name Then Me.DGVPageManagement.Rows.RemoveAt(e.RowIndex)
+            If sender.Columns(e.ColumnIndex).Name = Me.Col_Del.Name AndAlso Not sender.Rows(e.RowIndex).IsNewRow Then Me.DGVPageManagement.Rows.RemoveAt(e.RowIndex)
         End If
     End Sub
 
