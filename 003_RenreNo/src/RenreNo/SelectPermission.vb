@@ -61,7 +61,7 @@ Public Class SelectPermission
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Else
-            MsgBox("لم يتم الحفظ :", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "الرجاء التأكد من المعلومات المحفوظة")
+            MsgBox("لم يتم الحفظ :", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "الرجاء التأكد من المعلومات المحفوظة")
         End If
     End Sub
 End Class
