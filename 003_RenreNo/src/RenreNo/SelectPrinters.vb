@@ -19,7 +19,7 @@ Public Class SelectPrinters
             Me.KeyPreview = True
             Dim DTF As DataTable = GetData("SELECT * FROM Printers_View", True, True, True, 30UI, False, True)
             If DTF.Rows.Count = 0 Then
-                Dim d As MsgBoxResult = MsgBox("هشدار : پرینتری تعریف نشده است", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading)
+                Dim d As MsgBoxResult = MsgBox("هشدار : پرینتری تعریف نشده است", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading)
                 Me.Close()
             Else
                 If PrinterIDs IsNot Nothing Then
@@ -41,7 +41,7 @@ Public Class SelectPrinters
         If e.RowIndex = -1 And sender.Columns.Item(e.ColumnIndex).Name = Me.SelectCol.Name Then
             ' The first row's tick decides the toggle: ticked clears every row, otherwise ticks
             ' every row.
-            If CBool(Me.DGVStore.Rows(0).Cells(Me.SelectCol.Name).Value) = True Then
+            If Me.DGVStore.Rows.Count > 0 AndAlso Me.DGVStore.Rows(0).Cells(Me.SelectCol.Name).Value IsNot DBNull.Value AndAlso CBool(Me.DGVStore.Rows(0).Cells(Me.SelectCol.Name).Value) = True Then
                 For i As Integer = 0 To Me.DGVStore.Rows.Count - 1 Step 1
                     Me.DGVStore.Rows(i).Cells(Me.SelectCol.Name).Value = False
                 Next
