@@ -191,8 +191,8 @@ Public Class SelectSN
         Next
         If CorrectedIf(dt, My.MyDictionary.Trans(255324), False, Nothing) Then
             If RepairedDoing = True Then
-                For k = 0 To SNs.Count - 1
-                    Dim ds As Boolean = SQL.SQLDo(My.MyDictionary.Trans(252915) & Comfirmed_StuffIDs(k) & My.MyDictionary.Trans(255381) & SqlText(SNs(k)) & My.MyDictionary.Trans(3647), False, True, True, 30, False, True)
+                For k = 0 To Comfirmed.Count - 1
+                    Dim ds As Boolean = SQL.SQLDo(My.MyDictionary.Trans(252915) & Comfirmed_StuffIDs(k) & My.MyDictionary.Trans(255381) & SqlText(Comfirmed(k)) & My.MyDictionary.Trans(3647), False, True, True, 30, False, True)
                 Next
             End If
             Me.DialogResult = DialogResult.OK
@@ -386,7 +386,7 @@ Public Class SelectSN
                             sender.CancelEdit()
                         Else
                             RepairedDoing = True
-                            Comfirmed.Add(DSN)
+                            Comfirmed.Add(e.FormattedValue.ToString)
                             Comfirmed_StuffIDs.Add(StuffID)
                         End If
                     End If
@@ -430,7 +430,7 @@ Public Class SelectSN
 
 
             ElseIf sender.Columns(e.ColumnIndex).Name = ChildSNsCol.Name Then
-                Dim opp = e.FormattedValue.ToString.Split({","}, StringSplitOptions.None)
+                Dim opp = e.FormattedValue.ToString.Split({vbTab}, StringSplitOptions.None)
                 If opp.Length > 0 Then
                     For i = 0 To opp.Length - 1
                         Dim dt3 As DataTable = SQL.SQLDo(My.MyDictionary.Trans(260532) & StuffID & My.MyDictionary.Trans(178593) & SqlText(opp(i)) & My.MyDictionary.Trans(3647), True, True, True, 30, False, True)
@@ -493,6 +493,7 @@ Public Class SelectSN
                             Exit For
                         Catch ex As Exception
                             Dim r As MsgBoxResult = MsgBox(My.MyDictionary.Trans(215918), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.MyDictionary.Trans(3478))
+                            oledbConn.Close()
                             Exit Sub
                         End Try
                     End If
