@@ -13,7 +13,7 @@ Public Class SelectTeammate
             ' The second argument is a year times 10000 plus YearEndMonthDay. When RecieveDate is
             ' 0 the server year is used instead. The query only runs when the caller did not
             ' supply DT beforehand.
-            DT = ExcSQLsrv.Runsql("select IngredientTypeID,Inventory,Topic,Cost,Quantity,Teammatable,Store,IngredientID,'بستن' as SelectCol from GetTableUseTypeID(" & StoreID & "," & (If(RecieveDate = 0, CLng(ExcSQLsrv.ServerYear) * 10000 + ExcSQLsrv.YearEndMonthDay, CLng(RecieveDate) * 10000 + ExcSQLsrv.YearEndMonthDay)) & ",0," & StoreID & "," & ParentIngredientID, True, True, True, 30UI, False, True)
+            DT = ExcSQLsrv.Runsql("select IngredientTypeID,Inventory,Topic,Cost,Quantity,Teammatable,Store,IngredientID,'بستن' as SelectCol from GetTableUseTypeID(" & StoreID & "," & (If(RecieveDate = 0, CLng(ExcSQLsrv.ServerYear) * 10000 + ExcSQLsrv.YearEndMonthDay, CLng(RecieveDate) * 10000 + ExcSQLsrv.YearEndMonthDay)) & ",0," & StoreID & "," & ParentIngredientID & ")", True, True, True, 30UI, False, True)
         End If
         DGV_Teammate.DataSource = DT
         ' Without BuyFreeIs the price column and total are hidden, but Calculate still computes
@@ -47,9 +47,9 @@ Public Class SelectTeammate
         ' empty or not above zero are skipped and keep their old producible value.
         For cj As Integer = 0 To DGV_Teammate.RowCount - 1
             If DGV_Teammate.Rows(cj).Cells(Col_Inventory.Name).Value IsNot DBNull.Value AndAlso DGV_Teammate.Rows(cj).Cells(Col_Quantity.Name).Value IsNot DBNull.Value AndAlso DGV_Teammate.Rows(cj).Cells(Col_Quantity.Name).Value > 0 Then
-                ' Assigning the quotient to an Integer rounds to the nearest whole number, with
-                ' ties going to even, rather than truncating. So 5 / 2 gives 2 and 7 / 2 gives 4.
-                Dim CountRest As Integer = DGV_Teammate.Rows(cj).Cells(Col_Inventory.Name).Value / DGV_Teammate.Rows(cj).Cells(Col_Quantity.Name).Value
+                ' The quotient is rounded down to a whole number. So 5 / 2 gives 2 and 7 / 2
+                ' gives 3.
+                Dim CountRest As Integer = CInt(Math.Floor(CDec(DGV_Teammate.Rows(cj).Cells(Col_Inventory.Name).Value) / CDec(DGV_Teammate.Rows(cj).Cells(Col_Quantity.Name).Value)))
                 If CountRest < CountProducible Then
                     CountProducible = CountRest
                 End If
@@ -109,8 +109,8 @@ Public Class SelectTeammate
         ' The note is kept only if it holds the header and has more than 5 characters. Otherwise
         ' Message becomes Nothing.
         If Message.Length > 5 AndAlso Message.Contains(MsgHeckName) Then
-            If Message(Message.Length - 1) = " و " Then
-                Message = Message.Substring(0, Message.Length - 1)
+            If Message.EndsWith(" و ") Then
+                Message = Message.Substring(0, Message.Length - 3)
             End If
             Message &= MsgHeck
         Else
@@ -140,7 +140,7 @@ Public Class SelectTeammate
             If sender.Columns(e.ColumnIndex).Name = SelectCol.Name Then
                 Dim ID As Integer = sender.Rows(e.RowIndex).Cells(IngredientIDCol.Name).Value
                 Dim Type As Integer = sender.Rows(e.RowIndex).Cells(IngredientTypeIDCol.Name).Value
-                Dim Quantity As Integer = sender.Rows(e.RowIndex).Cells(Col_Quantity.Name).Value
+                Dim Quantity As Decimal = sender.Rows(e.RowIndex).Cells(Col_Quantity.Name).Value
                 If CBool(sender.Rows(e.RowIndex).Cells(TeammatableCol.Name).Value) Then
                     Dim dt As DataTable = ExcSQLsrv.Runsql("select IngredientTypeID,Inventory,Topic,cost,Quantity,Teammatable,Store,IngredientID,SelectCol,GlymeID from GetTableUseTypeID(" & StoreID & "," & (If(RecieveDate = 0, CLng(ExcSQLsrv.ServerYear) * 10000 + ExcSQLsrv.YearEndMonthDay, CLng(RecieveDate) * 10000 + ExcSQLsrv.YearEndMonthDay)) & "," & (If(RecieveDate = 0, ExcSQLsrv.ServerYear, RecieveDate)) & "," & StoreID & "," & Type & ")", True, True, True, 30UI, False, True)
                     My.Forms.SelectParent.Close()
@@ -182,10 +182,10 @@ Public Class SelectTeammate
                 If Not If(sender.Rows(e.RowIndex).Cells(IngredientTypeIDCol.Name).Value IsNot Nothing AndAlso sender.Rows(e.RowIndex).Cells(IngredientTypeIDCol.Name).Value IsNot DBNull.Value AndAlso sender.Rows(e.RowIndex).Cells(TeammatableCol.Name).Value IsNot Nothing AndAlso sender.Rows(e.RowIndex).Cells(TeammatableCol.Name).Value IsNot DBNull.Value, sender.Rows(e.RowIndex).Cells(TeammatableCol.Name).Value, False) Then
                     Dim chd = sender.CancelEdit
                 Else
-                    If sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot DBNull.Value Then
+                    If Not String.IsNullOrEmpty(Convert.ToString(e.FormattedValue)) Then
                         Try
                             ' A value that cannot convert to Integer cancels the edit.
-                            Dim gh As Integer = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+                            Dim gh As Integer = e.FormattedValue
                         Catch ex As Exception
                             sender.CancelEdit()
                             Exit Sub
