@@ -16,11 +16,12 @@ Public Class SelectUsers
             ' leaves those columns empty.
             Dim DTUSERS As DataTable = DesignUtils.SelectDataTable("select distinct [PersonalID] as 'کاربر شماره',[FullName] as 'کاربر'  from [vw_Users]", True, True, True, 30, False, True)
             If DTUSERS.Rows.Count = 0 Then
-                MsgBox("هیچ کاربری برای انتخاب وجود ندارد.", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + MsgBoxStyle.Question)
+                MsgBox("هیچ کاربری برای انتخاب وجود ندارد.", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical)
                 Me.Close()
                 Exit Sub
             End If
             If UserIDs IsNot Nothing Then
+                If Not DTUSERS.Columns.Contains("انتخاب") Then DTUSERS.Columns.Add("انتخاب", GetType(Boolean))
                 For i = 0 To DTUSERS.Rows.Count - 1
                     If UserIDs.ToList.Exists(Function(x As Short) x = DTUSERS.Rows(i)("کاربر شماره")) Then
                         DTUSERS.Rows(i)("انتخاب") = True
@@ -38,8 +39,8 @@ Public Class SelectUsers
     ''' every row, otherwise every row is ticked.
     ''' </summary>
     Private Sub DGVUsers_CellContentClick(sender As DataGridView, e As DataGridViewCellEventArgs) Handles DGVUsers.CellClick
-        If e.RowIndex = -1 And sender.Columns(e.ColumnIndex).Name = Me.SelectCol.Name Then
-            If DGVUsers.Rows(0).Cells(SelectCol.Name).Value Then
+        If e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 AndAlso sender.Columns(e.ColumnIndex).Name = Me.SelectCol.Name Then
+            If DGVUsers.Rows(0).Cells(SelectCol.Name).Value IsNot DBNull.Value AndAlso DGVUsers.Rows(0).Cells(SelectCol.Name).Value Then
                 For i = 0 To DGVUsers.Rows.Count - 1
                     DGVUsers.Rows(i).Cells(SelectCol.Name).Value = False
                 Next
