@@ -22,6 +22,7 @@ Partial Public Class SelectedFacture
                 If sender.ReadOnly = True Or Convert_Facture = True Then Exit Sub
                 Dim dcmenu As New ContextMenuStrip
                 dcmenu.AutoClose = True
+                AddHandler dcmenu.Closed, Sub(s, a) BeginInvoke(New MethodInvoker(AddressOf dcmenu.Dispose))
                 Dim RowID As Integer = sender.Rows(e.RowIndex).Cells(StuffIDCol.Name).Value
                 Dim rows As DataRow()
                 ' The last digit of the stuff ID picks the list. A 0 looks the row up in
@@ -118,7 +119,7 @@ Partial Public Class SelectedFacture
                         For i = 0 To DbListStoreOfficial(ind).SNs.Length - 1
                             If i = 0 Then SNIDs += "[en]207786"
                             If i > 0 Then SNIDs += ","
-                            SNIDs += "[en]" & DbListStoreOfficial(ind).SNs(i) * 10
+                            SNIDs += "[en]" & (DbListStoreOfficial(ind).SNs(i) * 10) + 1
                             If i = DbListStoreOfficial(ind).SNs.Length - 1 Then SNIDs += ")"
                         Next
                         rows = DB.StuffStoresAll.Select("ValueID In (1" & SNIDs)
@@ -156,6 +157,7 @@ Partial Public Class SelectedFacture
                 If sender.ReadOnly = True Or Convert_Facture = True Then Exit Sub
                 Dim dcmenu As New ContextMenuStrip
                 dcmenu.AutoClose = True
+                AddHandler dcmenu.Closed, Sub(s, a) BeginInvoke(New MethodInvoker(AddressOf dcmenu.Dispose))
                 Dim RowID As Integer = sender.Rows(e.RowIndex).Cells(StuffIDCol.Name).Value
                 Dim rows As DataRow()
                 Dim StoreID As Integer
@@ -255,9 +257,9 @@ Partial Public Class SelectedFacture
                                 Else
                                     If ShowSNButton Or BespokenSNButt Then
                                         ' The selections are joined with commas and then split on
-                                        ' backticks. Empty or non-numeric pieces are skipped by
+                                        ' commas. Empty or non-numeric pieces are skipped by
                                         ' the test below.
-                                        Dim BespokenIDs() As String = Join(BespokenForm.SelectedBespokenIDs.ToArray, ",").Split("`")
+                                        Dim BespokenIDs() As String = Join(BespokenForm.SelectedBespokenIDs.ToArray, ",").Split(",")
                                         For i = 0 To BespokenIDs.Length - 1
                                             ' Stock is checked only when the row has a store value
                                             ' above 0.
@@ -274,14 +276,14 @@ Partial Public Class SelectedFacture
                                                     ' BespokenDataReceive is passed into the check
                                                     ' above, and its text is what this box shows. The
                                                     ' loop stops at the first failing ID.
-                                                    MsgBox(BespokenDataReceive, MsgBoxStyle.Critical + MsgBoxStyle.Question + vbMsgBoxRight + vbMsgBoxRtlReading, "خطا")
+                                                    MsgBox(BespokenDataReceive, MsgBoxStyle.Critical + vbMsgBoxRight + vbMsgBoxRtlReading, "خطا")
                                                     sender.CancelEdit()
-                                                    Exit For
+                                                    Exit Sub
                                                 End If
                                             End If
                                         Next
                                     End If
-                                    DGV_SelectedStuffs.Rows(e.RowIndex).Cells(BespokenIDsCol.Name).Value = Join(BespokenForm.SelectedBespokenIDs.ToArray, ",")
+                                    DGV_SelectedStuffs.Rows(e.RowIndex).Cells(BespokenIDsCol.Name).Value = Join(BespokenForm.SelectedBespokenIDs.ToArray, "`")
                                     ' The line price is the list price plus the form's total. For
                                     ' example, 100 plus 25 gives 125.
                                     DGV_SelectedStuffs.Rows(e.RowIndex).Cells(PriceCol.Name).Value = CDec(DbListStoreOfficial(itemIndex).Price) + CDec(BespokenForm.TPrice)
