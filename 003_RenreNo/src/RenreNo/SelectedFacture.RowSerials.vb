@@ -19,7 +19,7 @@ Partial Public Class SelectedFacture
         If DTT.Rows.Count > 0 Then
             For i = 0 To DTT.Rows.Count - 1
                 If DTT.Rows(i)(My.Resources.ID) Is DBNull.Value Then
-                    MsgBox(My.Resources.LoadStuffsSn_Error, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, My.Resources.Alert)
+                    MsgBox(My.Resources.LoadStuffsSn_Error, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.Resources.Alert)
                     Exit Sub
                 Else
                     ' The same dialog instance is reused for every row, so each property is set
@@ -30,6 +30,8 @@ Partial Public Class SelectedFacture
                     ' Negative quantities are passed as their size, e.g. -3 becomes 3.
                     SelectSN.Number = Math.Abs(CInt(DTT.Rows(i)(My.Resources.Number)))
                     SelectSN.BesIngreIDs = Nothing
+                    SelectSN.BesNumbers = Nothing
+                    SelectSN.fromStoreID = Nothing
                     SelectSN.StuffName = DTT.Rows(i)(My.Resources.StuffName)
                     SelectSN.IDRecieve = DTT.Rows(i)(My.Resources.ID)
                     ' Item 42 gives 421 here, while the second pass gives 420 for Bes_ID 42. CInt
@@ -73,7 +75,7 @@ Partial Public Class SelectedFacture
         If DTT.Rows.Count > 0 Then
             For i = 0 To DTT.Rows.Count - 1
                 If DTT.Rows(i)(My.Resources.ID) Is DBNull.Value Then
-                    Dim answer_Msg_Btn1 As MsgBoxResult = MsgBox(My.Resources.LoadStuffsSn_Error, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, My.Resources.Alert)
+                    Dim answer_Msg_Btn1 As MsgBoxResult = MsgBox(My.Resources.LoadStuffsSn_Error, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.Resources.Alert)
                     Exit Sub
                 Else
                     SelectSN.Close()
@@ -84,6 +86,8 @@ Partial Public Class SelectedFacture
                     SelectSN.StuffName = DTT.Rows(i)(My.Resources.StuffName)
                     SelectSN.IDRecieve = DTT.Rows(i)(My.Resources.ID)
                     SelectSN.StuffID = CInt(DTT.Rows(i)(My.Resources.Bes_ID) * 10)
+                    SelectSN.BesNumbers = Nothing
+                    SelectSN.fromStoreID = Nothing
                     ' A source store is passed only for outgoing rows (negative quantity) with a
                     ' positive store ID.
                     If DTT.Rows(i)(My.Resources.Number) < 0 AndAlso DTT.Rows(i)(My.Resources.StoreID) > 0 Then
