@@ -36,7 +36,11 @@ Partial Public Class SelectedFacture
                         _IsInTDiscount = True
                         ' Percent = value / price * 100, rounded to 10 decimals: value 25, price
                         ' 200 gives 1.25E11 / 10^10 = 12.5.
-                        sender.Rows(e.RowIndex).Cells(DiscountPerCol.Name).Value = Convert.ToInt64(1000000000000L * sender.Rows(e.RowIndex).Cells(DiscountValueCol.Name).Value / sender.Rows(e.RowIndex).Cells(PriceCol.Name).Value) / 10000000000                   '10^10
+                        If sender.Rows(e.RowIndex).Cells(PriceCol.Name).Value = 0 Then
+                            sender.Rows(e.RowIndex).Cells(DiscountPerCol.Name).Value = 0
+                        Else
+                            sender.Rows(e.RowIndex).Cells(DiscountPerCol.Name).Value = Convert.ToInt64(1000000000000L * sender.Rows(e.RowIndex).Cells(DiscountValueCol.Name).Value / sender.Rows(e.RowIndex).Cells(PriceCol.Name).Value) / 10000000000                   '10^10
+                        End If
                         _IsInTDiscount = False
                     ElseIf Not _IsInTDiscount Then
                         _IsInTDiscount = True
@@ -97,7 +101,7 @@ Partial Public Class SelectedFacture
                                     If Not _IsStoreCostSupport OrElse
                                (ManagePos.GetCost(stuffIDs(stuffIndex) * 10 + 2, storeIDTmp \ 10, numCountr * stuffCounts(stuffIndex), errMSeg, itemCost, FactureDate, FactureTime) AndAlso
                                ManagePos.GetCost(stuffIDs(stuffIndex) * 10 + 2, storeIDTmp \ 10, numCountr * stuffCounts(stuffIndex), errMSeg, itemCost, 0, 0)) Then
-                                        currCost += itemCost * stuffCounts(stuffIndex)
+                                        currCost += itemCost * (bespokenIDs(tmpBespokenID) \ 1000000 + 1)
                                     Else
                                         ' If any component lookup fails, the whole line cost is 0.
                                         currCost = 0
