@@ -44,7 +44,7 @@ Partial Public Class SelectedFacture
     Private Sub DGV_SelectedStuffs_DataError(ByVal sender As System.Windows.Forms.DataGridView, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGV_SelectedStuffs.DataError
         ' These two messages get one generic dialog, and the cell value is left unchanged.
         If e.Exception.Message = "مشخصه های مورد نظر وارد نشده اند." Or e.Exception.Message = "مشخصه های وارد شده از قبل در سیستم وجود دارند." Then
-            Dim Action As MsgBoxResult = MsgBox("امکان انجام عملیات وجود ندارد.", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question, "خطای سیستمی")
+            Dim Action As MsgBoxResult = MsgBox("امکان انجام عملیات وجود ندارد.", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطای سیستمی")
             e.Cancel = False
         Else
             If sender.Columns(e.ColumnIndex).Name = StuffIDCol.Name AndAlso e.Exception.Message = "مقدار نامعتبر است. " Then
