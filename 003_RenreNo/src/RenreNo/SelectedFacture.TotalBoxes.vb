@@ -105,6 +105,7 @@ Partial Public Class SelectedFacture
         ' Cells whose NullValue is "12345" skip the digit filter. The handler is removed for them
         ' because the grid reuses its editing controls.
         If e.CellStyle.NullValue <> "12345" Then
+            RemoveHandler e.Control.KeyDown, AddressOf EditingControl_KeyDown
             AddHandler e.Control.KeyDown, AddressOf EditingControl_KeyDown
         Else
             RemoveHandler e.Control.KeyDown, AddressOf EditingControl_KeyDown
@@ -123,14 +124,14 @@ Partial Public Class SelectedFacture
             ' amount is only rewritten when it differs, so a typed amount that already matches
             ' stays as typed.
             If PriceTotal <> 0 AndAlso sender.Value <> CLng(1000 * CDbl(TDiscountTxt.Text) / PriceTotal) / 10 Then
-                TDiscountTxt.Text = CInt(PriceTotal * sender.Value / 100).ToString("0")
+                TDiscountTxt.Text = CLng(PriceTotal * sender.Value / 100).ToString("0")
                 UD6 = PriceTotal * sender.Value / 100
             End If
         ElseIf sender.Name = NUDTax.Name Then
             CalFacture(PriceTotal)
             If PriceTotal <> 0 AndAlso sender.Value <> CLng(1000 * CDbl(TTaxTxt.Text) / PriceTotal) / 10 Then
                 If FactoreTypeID = 16 Then
-                    TTaxTxt.Text = CInt(PriceTotal * sender.Value / 100).ToString("0")
+                    TTaxTxt.Text = CLng(PriceTotal * sender.Value / 100).ToString("0")
                     UD1 = PriceTotal * sender.Value / 100
                 Else
                     ' Outside type 16, tax applies to the price minus the discount.
