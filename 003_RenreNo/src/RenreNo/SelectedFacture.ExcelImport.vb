@@ -24,8 +24,9 @@ Partial Public Class SelectedFacture
                     Else
                         Exit Sub
                     End If
+                Else
+                    Result = CBool(Database.ExecuteQuery("UPDATE GoodsOutput SET OutputFactorIDBuy=NULL WHERE OutputFactorIDBuy='" + ro(Col_Output_Mony).ToString + "'", False, True, True, 30, False, True))
                 End If
-                Result = CBool(Database.ExecuteQuery("UPDATE GoodsOutput SET OutputFactorIDBuy=NULL WHERE OutputFactorIDBuy='" + ro(Col_Output_Mony).ToString + "'", False, True, True, 30, False, True))
             End If
         ElseIf FactoreTypeID = 15 Then
             If ro(Col_input_IsRequestOff) IsNot DBNull.Value AndAlso ro(Col_input_IsRequestOff) Then
@@ -80,10 +81,12 @@ Partial Public Class SelectedFacture
                         Exit For
                     Catch ex As Exception
                         Dim dr As MsgBoxResult = MsgBox("Can not Read this file , please select anoher file", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, C_DabMalPardakht)
+                        oledbConn.Dispose()
                         Exit Sub
                     End Try
                 End If
             Next
+            oledbConn.Dispose()
             For i As Integer = 0 To exceltb.Rows.Count - 1
                 Dim Ro1 As DataRow = DT_SelectedStuffs.NewRow
                 Ro1(Col_Stuff_Cmn_Radif) = i + 1
@@ -111,7 +114,7 @@ Partial Public Class SelectedFacture
                 If exceltb.Columns.Contains(Col_Sanad_RagmBaseMablagh) Then
                     Ro1(Col_Sanad_RagmBaseMablagh) = exceltb.Rows(i).Item(Col_Sanad_RagmBaseMablagh)
                 Else
-                    Ro1(Col_Sanad_RagmBaseMablagh) = Ro1(Col_InputOutput_Count) * Ro1(Col_InputOutput_ProductName)
+                    Ro1(Col_Sanad_RagmBaseMablagh) = Ro1(Col_InputOutput_Count) * If(Ro1("PriceOfOneProduct") Is DBNull.Value, 0, Ro1("PriceOfOneProduct"))
                 End If
                 Ro1(Col_InputOutput_PriceWithOffActually) = If(exceltb.Columns.Contains(Col_InputOutput_PriceWithOffActually), exceltb.Rows(i).Item(Col_InputOutput_PriceWithOffActually), 0)
                 Ro1(Col_InputOutput_TotalPrice) = If(exceltb.Columns.Contains(Col_InputOutput_TotalPrice), exceltb.Rows(i).Item(Col_InputOutput_TotalPrice), 0)
