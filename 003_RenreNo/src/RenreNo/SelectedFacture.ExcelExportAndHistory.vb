@@ -32,7 +32,7 @@ Partial Public Class SelectedFacture
 
                 ' Encoding.Unicode writes UTF-16 with a byte-order mark, so the Arabic labels and
                 ' values keep their characters.
-                Dim sw As New IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Unicode)
+                Using sw As New IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Unicode)
                 For i As Integer = 0 To grd.Columns.Count - 1
                     ' Only visible, non-button columns are exported. The row loop applies the same
                     ' filter, so cells line up under their headers.
@@ -76,6 +76,7 @@ Partial Public Class SelectedFacture
                     DataText = ""
                 Next
                 sw.Close()
+                End Using
                 Dim msgboxR As MsgBoxResult = MsgBox("تم التصدير لتنسيق Excel بنجاح", vbMsgBoxRight + vbMsgBoxRtlReading, "معلومة")
             End If
 
