@@ -10,6 +10,7 @@ Partial Public Class SelectedFacture
     Public Sub PrintButt_Click(sender As Button, e As EventArgs) Handles Butt_Print.Click, Butt_ReceiptInfo.Click
 
 
+        Dim AmountAccessCleared As Boolean = False
         Try
 
             ' Types 2, 7 and 12 may use the receipt button without a loaded row.
@@ -42,6 +43,7 @@ Partial Public Class SelectedFacture
                     Dim ans As DialogResult = MsgBox("آدرس به داده های فاکتور ذخیره شده. آیا میخواهید داده هذف کنید؟", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "سوال")
                     If ans = DialogResult.Yes Then
                         AmountAccess = False
+                        AmountAccessCleared = True
                     End If
                 End If
 
@@ -79,9 +81,9 @@ Partial Public Class SelectedFacture
                         End If
                     End If
                 ElseIf Address = "" AndAlso ConID > 0 Then
-                    ' The fallback query is keyed on the detail account list value divided by 10.
+                    ' The fallback query is keyed on ConID.
                     ' Its first cell then becomes the key for the address lookup.
-                    Dim dtCon As DataTable = cms(THIS_ADDRESS_ACCOUNT & " AND AccountID=" & CBDetailAccountFacture.SelectedValue \ 10, True, True, True, 30, False, True)
+                    Dim dtCon As DataTable = cms(THIS_ADDRESS_ACCOUNT & " AND AccountID=" & ConID, True, True, True, 30, False, True)
                     If dtCon.Rows.Count > 0 Then
                         Dim ConGuid As Guid = If(dtCon.Rows(0)(0), New Guid)
                         AddressDetailAccountForm.Close()
@@ -780,7 +782,7 @@ Partial Public Class SelectedFacture
                     printCopy.Top_Print_List.Add(Print_Obj)
 
                     If Not PrintFooterText Is Nothing AndAlso Not PrintFooterText = "" Then
-                        Dim Footer() As String = PrintFooterText.Split({vbNewLine}, StringSplitOptions.RemoveEmptyEntries)
+                        Dim Footer() As String = {PrintFooterText}
                         For Line As Integer = 0 To Footer.Length - 1
                             Dim FooterLine() As String = Footer(Line).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
                             For f As Integer = 0 To FooterLine.Length - 1
@@ -788,12 +790,12 @@ Partial Public Class SelectedFacture
                                 Print_Text_Obj.Alignment = PrintDGVCopy.Alignment.Right
                                 Print_Text_Obj.Direction = PrintDGVCopy.RTLDirection.RTL
                                 Print_Text_Obj.Rect = False
-                                If FooterLine(f).Contains("متن اول صفحه") Then
+                                If FooterLine(f).Contains("متن صفحه اول: ") Then
                                     Print_Text_Obj.Font = New Font("B Titre", 10, FontStyle.Bold)
                                 Else
                                     Print_Text_Obj.Font = New Font("B Titre", 10, FontStyle.Regular)
                                 End If
-                                Print_Text_Obj.Text = FooterLine(f).Replace("متن اول صفحه", "")
+                                Print_Text_Obj.Text = FooterLine(f).Replace("متن صفحه اول: ", "")
                                 Print_Obj.Text_Left = Print_Text_Obj
                                 ' The first line of each block gets a top rule, the last a bottom
                                 ' rule, and every line a vertical rule.
@@ -852,6 +854,8 @@ Partial Public Class SelectedFacture
                             ' FromStream needs its stream for its whole life, and the copy does
                             ' not.
                             Dim bmp = New Bitmap(img, img.Size)
+                            img.Dispose()
+                            ms.Dispose()
                             printCopy.Sign_ima = bmp
                         End If
                     End If
@@ -1039,7 +1043,7 @@ Partial Public Class SelectedFacture
                     DGV.DefaultCellStyle = DGV_SelectedStuffs.DefaultCellStyle
                     DGV.AlternatingRowsDefaultCellStyle = DGV_SelectedStuffs.AlternatingRowsDefaultCellStyle
                     DGV.RowHeadersVisible = False
-                    Dim DGV_Form As New Form
+                    Dim DGV_Form As Form
                     DGV_Form = New Form
                     DGV_Form.Controls.Add(DGV)
 
@@ -1070,7 +1074,7 @@ Partial Public Class SelectedFacture
                         Next
                     End If
 
-                    ' The on-screen visibility of nine columns is saved in slots 1 to 9 and
+                    ' The on-screen visibility of twelve columns is saved in slots 1 to 12 and
                     ' restored just before printing, because the print layout is set up by
                     ' changing those same columns on DGV_SelectedStuffs.
                     Dim PrintHideColumnsVisibility(14) As Boolean
@@ -1083,7 +1087,11 @@ Partial Public Class SelectedFacture
                     PrintHideColumnsVisibility(7) = DGV_SelectedStuffs.Columns(Col_HideUnitCost.Name).Visible
                     PrintHideColumnsVisibility(8) = DGV_SelectedStuffs.Columns(Col_Porsant.Name).Visible
                     PrintHideColumnsVisibility(9) = DGV_SelectedStuffs.Columns(TDiscountValueCol.Name).Visible
+                    PrintHideColumnsVisibility(10) = DGV_SelectedStuffs.Columns(TotalPriceBeforeCol.Name).Visible
+                    PrintHideColumnsVisibility(11) = DGV_SelectedStuffs.Columns(Col_ConsumerCode.Name).Visible
+                    PrintHideColumnsVisibility(12) = DGV_SelectedStuffs.Columns(PriceCol.Name).Visible
 
+                    Try
                     DGV_SelectedStuffs.Columns(Col_Porsant.Name).Visible = False
 
                     DGV_SelectedStuffs.Columns(TotalPriceCol.Name).Visible = True
@@ -1395,6 +1403,7 @@ Partial Public Class SelectedFacture
                         printCopy.NonOfficial = True
                     End If
                     printCopy.AllPage = True
+                    Finally
                     ' Visibility is restored before the print call, which reads only the separate
                     ' DGV. A failure inside that call therefore does not leave the on-screen grid
                     ' in its print layout.
@@ -1407,21 +1416,27 @@ Partial Public Class SelectedFacture
                     DGV_SelectedStuffs.Columns(Col_HideUnitCost.Name).Visible = PrintHideColumnsVisibility(7)
                     DGV_SelectedStuffs.Columns(Col_Porsant.Name).Visible = PrintHideColumnsVisibility(8)
                     DGV_SelectedStuffs.Columns(TDiscountValueCol.Name).Visible = PrintHideColumnsVisibility(9)
+                    DGV_SelectedStuffs.Columns(TotalPriceBeforeCol.Name).Visible = PrintHideColumnsVisibility(10)
+                    DGV_SelectedStuffs.Columns(Col_ConsumerCode.Name).Visible = PrintHideColumnsVisibility(11)
+                    DGV_SelectedStuffs.Columns(PriceCol.Name).Visible = PrintHideColumnsVisibility(12)
+                    End Try
 
                     printCopy.PrintTheDataGridView(DGV, Nothing)
+                    DGV_Form.Dispose()
                 Else
                     Dim m = MsgBox("جنس یافت نشد", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, "خطا")
                 End If
 
                 ' Undoes the AmountAccess = False chosen at the start for this print. It runs only
                 ' when the handler reaches the end; the Exit Sub returns above skip it.
-                If sender.Name = Butt_Print.Name AndAlso Butt_ReceiptInfo.Visible AndAlso Not Txt_Address.Text = "" Then
+                If AmountAccessCleared Then
                     AmountAccess = True
                 End If
             End If
         Catch ex As Exception
             ' Any failure in the handler ends here, including the index and lookup failures noted
             ' above.
+            If AmountAccessCleared Then AmountAccess = True
             DebugError(ex, True)
         End Try
 
