@@ -19,7 +19,9 @@ Partial Public Class SelectedFacture
         ' Tag is cleared first so it holds a contract ID only after a successful check.
         Txt.Tag = Nothing
         ' Type 16 skips the contract lookup; empty text and 0 count as no contract.
-        If FactoreTypeID <> 16 AndAlso Txt.Name = Txt_ContractNumber.Name AndAlso Txt.Text IsNot Nothing AndAlso Txt.Text <> "" AndAlso Txt.Text <> 0 Then
+        If FactoreTypeID <> 16 AndAlso Txt.Name = Txt_ContractNumber.Name AndAlso Txt.Text IsNot Nothing AndAlso Txt.Text <> "" AndAlso Not IsNumeric(Txt.Text) Then
+            e.Cancel = True
+        ElseIf FactoreTypeID <> 16 AndAlso Txt.Name = Txt_ContractNumber.Name AndAlso Txt.Text IsNot Nothing AndAlso Txt.Text <> "" AndAlso Txt.Text <> 0 Then
             ' Invariant culture keeps a dot as decimal separator in the filter whatever the UI
             ' culture, and CDec turns "0012" into "12".
             Dim contractNumber As String = CDec(Txt.Text).ToString(CultureInfo.InvariantCulture)
@@ -42,7 +44,7 @@ Partial Public Class SelectedFacture
 
             End If
         ElseIf FactoreTypeID <> 14 AndAlso Txt.Name = Txt_InvoiceNumber.Name Then
-            If Txt.Text Is Nothing OrElse Txt.Text = "" OrElse Txt.Text = 0 Then
+            If Txt.Text Is Nothing OrElse Txt.Text = "" OrElse (IsNumeric(Txt.Text) AndAlso Txt.Text = 0) Then
                 If FactoreTypeID = 14 Then
                     Dim ress As MsgBoxResult = MsgBox("جهت اضافه کردن شماره فاکتور جدید لطفا، ابتدا از فرم خرید یا فروش همین شماره فاکتور را اضافه نمایید", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, My.Application.Info.Title)
 
@@ -51,6 +53,8 @@ Partial Public Class SelectedFacture
                     ' An empty invoice number clears any previously linked invoice.
                     InvoiceID = Nothing
                 End If
+            ElseIf Not IsNumeric(Txt.Text) Then
+                e.Cancel = True
             Else
                 Dim invoiceNumber As String = CDec(Txt.Text).ToString(CultureInfo.InvariantCulture)
                 ' FactureDate \ 10000 gives the year, e.g. 14020315 \ 10000 = 1402; the next and
@@ -176,8 +180,8 @@ Partial Public Class SelectedFacture
         ' Net price without group separators, e.g. 1,500,000 - 200,000 gives "1,300,000"; "0,0"
         ' pads to two digits, so 0 shows as "00".
         FOtherCalculations.TPriceTxt.Text = (CDbl(TPriceTxt.Text.Replace(",", "")) - CDbl(TDiscountTxt.Text.Replace(",", ""))).ToString("0,0")
-        ' CInt limits each tax to the Int32 range.
-        FOtherCalculations.RemainTxt.Text = (CInt(TaxTxt.Text.Replace(",", "")) + CInt(TTaxTxt.Text.Replace(",", ""))).ToString("0,0")
+        ' CDec takes each tax as a decimal amount.
+        FOtherCalculations.RemainTxt.Text = (CDec(TaxTxt.Text.Replace(",", "")) + CDec(TTaxTxt.Text.Replace(",", ""))).ToString("0,0")
         If FOtherCalculations.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
         End If
