@@ -107,19 +107,20 @@ Partial Public Class SelectedFacture
             ChangePayment.Reg_Doc_Facture = ro(NikuAccounting.CN.Reg_Doc_Facture)
         End If
         If ro(NikuAccounting.CN.PaymentTypeID) IsNot DBNull.Value AndAlso ro(NikuAccounting.CN.PaymentTypeID) Then
-            Dim result As MsgBoxResult = MsgBox("این فاکتور به مدت مشخصی بصورت قسطی ثبت شده است که در صورت تغییر وضعیت به این صورت نیاز خواهد بود که برای این فاکتور دوباره یک طرح پرداختی تهیه کنید که برای این مدت متفاوت نسبت به مدت جدید باشد", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Caption.Warning)
+            Dim result As MsgBoxResult = MsgBox("این فاکتور به مدت مشخصی بصورت قسطی ثبت شده است که در صورت تغییر وضعیت به این صورت نیاز خواهد بود که برای این فاکتور دوباره یک طرح پرداختی تهیه کنید که برای این مدت متفاوت نسبت به مدت جدید باشد", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Caption.Warning)
+            If result <> MsgBoxResult.Ok Then Exit Sub
         Else
             If ro(NikuAccounting.CN.Reg_Doc_Treasury) IsNot DBNull.Value Then
                 Dim result As MsgBoxResult = MsgBox("این فاکتور به مدت مشخصی بصورت قسطی ثبت شده است که در صورت تغییر وضعیت به این صورت نیاز خواهد بود که برای این فاکتور دوباره یک طرح پرداختی تهیه کنید که برای این مدت متفاوت نسبت به مدت جدید باشد", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Caption.Warning)
                 ChangePayment.Reg_Doc_Treasury = ro(NikuAccounting.CN.Reg_Doc_Treasury)
             End If
-            ChangePayment.TAmount = CLng(TotalPriceTxt.Text.Replace(",", ""))
-            ChangePayment.Added_Tax = CLng(TaxTxt.Text.Replace(",", ""))
-            ChangePayment.Added_Tax += TTaxTxt.Text.Replace(",", "")
-            If ChangePayment.ShowDialog = DialogResult.OK Then
-                Me.DialogResult = DialogResult.OK
-                Me.Close()
-            End If
+        End If
+        ChangePayment.TAmount = CLng(TotalPriceTxt.Text.Replace(",", ""))
+        ChangePayment.Added_Tax = CLng(TaxTxt.Text.Replace(",", ""))
+        ChangePayment.Added_Tax += TTaxTxt.Text.Replace(",", "")
+        If ChangePayment.ShowDialog = DialogResult.OK Then
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
         End If
     End Sub
 
@@ -143,7 +144,7 @@ Partial Public Class SelectedFacture
 
         Txt_ContractNumber.Tag = Selected_Guid
         Txt_ContractNumber.Text = Selected_ID
-        Call_ShowList.Show()
+        Call_ShowList.Close()
     End Sub
 
     Private Sub Txt_ContractNumber_Click(sender As Object, e As EventArgs) Handles Txt_ContractNumber.Click
