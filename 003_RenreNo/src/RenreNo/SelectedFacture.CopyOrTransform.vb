@@ -62,7 +62,7 @@ Partial Public Class SelectedFacture
                 ' consumer. Conversion is refused unless the consumer is registered there.
                 Dim consumerExist = False
                 For i = 0 To CBDetailAccountFacture.Items.Count - 1
-                    If CBDetailAccountFacture.Items(i)(1) = CB_ConsumerID.SelectedValue Then
+                    If CB_ConsumerID.SelectedValue IsNot DBNull.Value AndAlso CBDetailAccountFacture.Items(i)(1) IsNot DBNull.Value AndAlso CBDetailAccountFacture.Items(i)(1) = CB_ConsumerID.SelectedValue Then
                         consumerExist = True
                         Exit For
                     End If
