@@ -12,7 +12,8 @@ Partial Public Class SelectedFacture
         ' DBNull or Nothing means the blank entry; those cases fall to the clearing branch.
         If firstload = True AndAlso sender.Text <> "" AndAlso TypeOf sender.SelectedValue IsNot DataRowView AndAlso sender.SelectedValue IsNot DBNull.Value AndAlso sender.SelectedValue IsNot Nothing Then
             If sender.Name = CBParentType.Name Then
-                Dim dt As DataTable = MainModule.StuffTypeTable.Select("Type = " & sender.SelectedValue).CopyToDataTable
+                Dim typeRows As DataRow() = MainModule.StuffTypeTable.Select("Type = " & sender.SelectedValue)
+                Dim dt As DataTable = If(typeRows.Length > 0, typeRows.CopyToDataTable, MainModule.StuffTypeTable.Clone())
 
                 ' A blank row with a null ID allows an empty subcategory choice.
                 Dim row As DataRow = dt.NewRow
