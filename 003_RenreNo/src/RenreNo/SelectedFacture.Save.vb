@@ -18,7 +18,7 @@ Partial Public Class SelectedFacture
                 Dim mres As MsgBoxResult = MsgBox("فاکتور دارای کالا ثبت نشده ", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, "خطر")
                 Exit Sub
             End If
-            If TotalAmountChanged AndAlso CB_SupportStatus.SelectedValue IsNot Nothing AndAlso CB_SupportStatus.SelectedValue IsNot DBNull.Value Then
+            If TotalAmountChanged AndAlso (CB_SupportStatus.SelectedValue Is Nothing OrElse CB_SupportStatus.SelectedValue Is DBNull.Value) Then
                 Dim mres As MsgBoxResult = MsgBox("نوع بک آپ مشخص نشده", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, "خطر")
                 Exit Sub
             End If
@@ -154,10 +154,9 @@ Partial Public Class SelectedFacture
                                             Continue For
                                         End If
                                         Dim oldMellats As Cus_OPMellat() = MainFacture.Selected_Cus_OP_List(x).Mellats.FindAll(AddressOf Selected_Cus_Op.Mellats(i).CalculateCusOP_Serial).ToArray()
-                                        Old_Count = 0
                                         If Not oldMellats Is Nothing AndAlso oldMellats.Length > 0 Then
                                             For y As Integer = 0 To oldMellats.Length - 1
-                                                Old_Count += (Selected_Cus_Op.Count * oldMellats(y).Count)
+                                                Old_Count += (MainFacture.Selected_Cus_OP_List(x).Count * oldMellats(y).Count)
                                             Next
                                         End If
                                     Next
@@ -183,10 +182,11 @@ Partial Public Class SelectedFacture
                         ' would make the row count against itself in the running totals above.
                         MainFacture.Selected_Cus_OP_List.Add(Selected_Cus_Op)
                     Catch ex As Exception
-                        ' A failing row is reported and then skipped. It never reaches the Add
-                        ' above, and the loop moves on to the next row. The save can therefore go
-                        ' ahead with fewer items than the grid shows.
+                        ' A failing row is reported and the save stops here. It never reaches the
+                        ' Add above, so the invoice is not registered with fewer items than the
+                        ' grid shows.
                         MoneyBox(ex, True)
+                        Exit Sub
                     End Try
                 Next
                 ' Types 14, 15 and 16 never ask about the missing upgrade serials.
@@ -292,7 +292,7 @@ Partial Public Class SelectedFacture
                 Else
                     MainFacture.OfficialNumber = 0
                 End If
-            ElseIf Txt_OfficialNumber.Visible AndAlso Txt_OfficialNumber.Text IsNot Nothing AndAlso Txt_OfficialNumber.Text <> "" AndAlso Txt_OfficialNumber.Text <> "در انتظار" AndAlso IsNumeric(Txt_OfficialNumberPrim.Text) Then
+            ElseIf Txt_OfficialNumber.Visible AndAlso Txt_OfficialNumber.Text IsNot Nothing AndAlso Txt_OfficialNumber.Text <> "" AndAlso Txt_OfficialNumber.Text <> "در انتظار" AndAlso IsNumeric(Txt_OfficialNumber.Text) Then
                 MainFacture.OfficialNumber = Txt_OfficialNumber.Text
             Else
                 MainFacture.OfficialNumber = 0
