@@ -43,7 +43,7 @@ Partial Public Class SelectedFacture
                     If sender.Text IsNot Nothing AndAlso sender.Text <> "" Then SearchStr = " and (Barcode.Barcode = '" & UCase(SearchText) & "' OR UCASE(Barcode.Barcode)='" & UCase(SearchText) & "' OR [Stuff Units].UnitCaption='" & SearchText & "')"
                     dt = ValtetecDataBase.GetData(DefaultQueries(2) & " where StuffCategories.TypeID ='2' and Isnull([Stuff Units].UnatLevel,1)=1 and [Stuff].typeid=2 and [stuff].active=1 " & SearchStr, True, True, True, 30, False, True)
                     If sender.Text IsNot Nothing AndAlso sender.Text <> "" Then SearchStr = " and (Barcode.Barcode = '" & UCase(SearchText) & "' OR UCASE(Barcode.Barcode)='" & UCase(SearchText) & "' OR [Stuff].stuffcaption='" & SearchText & "')"
-                    dt.Merge(CType(ValtetecDataBase.GetData(DefaultQueries(2) & " where StuffCategories.TypeID ='2' and Isnull([Stuff Units].UnatLevel,1)>1 and Active=1 and unitid=1 " & SearchStr, True, True, True, 30, False, True), DataTable))
+                    If dt IsNot Nothing Then dt.Merge(CType(ValtetecDataBase.GetData(DefaultQueries(2) & " where StuffCategories.TypeID ='2' and Isnull([Stuff Units].UnatLevel,1)>1 and Active=1 and unitid=1 " & SearchStr, True, True, True, 30, False, True), DataTable))
                 Else
                     If CompanySetting.EnableMultiBarcodes Then
                         If sender.Text IsNot Nothing AndAlso sender.Text <> "" Then SearchStr &= " and (Barcode.Barcode = '" & UCase(SearchText) & "' OR UCASE(Barcode.Barcode)='" & UCase(SearchText) & "' OR [Stuff Units].UnitCaption='" & SearchText & "')"
@@ -90,7 +90,7 @@ Partial Public Class SelectedFacture
                                 Dr("AmountDiff") = 0
                                 Dr("UnitPrice") = dt.Rows(0)("Amount")
                                 Dr("NewPrice") = dt.Rows(0)("Amount")
-                                If blnWithOutBarcode AndAlso (FactoreTypeID = 2 Or FactoreTypeID = 3 Or FactoreTypeID = 5 Or FactoreTypeID = 7 Or FactoreTypeID = 8 Or FactoreTypeID = 12) AndAlso ((FactureDate <> TodayDate AndAlso CheckStock(dt.Rows(0)("StuffID"), Barcode(0), 1, msgType, 0, FactureDate, FactureTime) = False) OrElse CheckStock(dt.Rows(0)("StuffID"), Barcode(0), 1, msgType, 0, 0, 0) = False) Then
+                                If blnWithOutBarcode AndAlso (FactoreTypeID = 2 Or FactoreTypeID = 3 Or FactoreTypeID = 5 Or FactoreTypeID = 7 Or FactoreTypeID = 8 Or FactoreTypeID = 12 Or FactoreTypeID = 11) AndAlso ((FactureDate <> TodayDate AndAlso CheckStock(dt.Rows(0)("StuffID"), Barcode(0), 1, msgType, 0, FactureDate, FactureTime) = False) OrElse CheckStock(dt.Rows(0)("StuffID"), Barcode(0), 1, msgType, 0, 0, 0) = False) Then
                                     Dim result As MsgBoxResult = MsgBox(msgType, vbCritical + vbQuestion + vbMsgBoxRight + vbMsgBoxRtlReading, MsgCaption)
                                     Exit Sub
                                 End If
