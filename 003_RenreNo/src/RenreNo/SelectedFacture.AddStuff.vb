@@ -55,7 +55,7 @@ Partial Public Class SelectedFacture
                             If i > 0 Then
                                 ItemsSubTotal = ItemsSubTotal & ","
                             End If
-                            ItemsSubTotal = ItemsSubTotal & "'" & StuffTypes(TypeCodeIndex).KharidItemsList(i) * 10
+                            ItemsSubTotal = ItemsSubTotal & "'" & (StuffTypes(TypeCodeIndex).KharidItemsList(i) * 10 + 1) & "'"
                         Next
                     End If
                     If ItemsSubTotal <> "" Then
@@ -69,7 +69,7 @@ Partial Public Class SelectedFacture
                         ' If no return entry exists, the entry keyed '0' is used.
                         StackInfoes = StackInfo.Select(Scm.SubTotalKharidColName & "='0'")
                     End If
-                ElseIf TypeCodeIndex > -1 AndAlso StuffTypes(TypeCodeIndex).KharidItemsList.Length > 0 Then
+                ElseIf TypeCodeIndex > -1 AndAlso StuffTypes(TypeCodeIndex).KharidItemsList IsNot Nothing AndAlso StuffTypes(TypeCodeIndex).KharidItemsList.Length > 0 Then
                     Dim ItemsSubTotal As String = ""
                     If StuffTypes(TypeCodeIndex).KharidItemsList IsNot Nothing Then
                         For i = 0 To StuffTypes(TypeCodeIndex).KharidItemsList.Length - 1
@@ -79,7 +79,7 @@ Partial Public Class SelectedFacture
                             If i > 0 Then
                                 ItemsSubTotal = ItemsSubTotal & ","
                             End If
-                            ItemsSubTotal = ItemsSubTotal & "'" & StuffTypes(TypeCodeIndex).KharidItemsList(i) * 10
+                            ItemsSubTotal = ItemsSubTotal & "'" & StuffTypes(TypeCodeIndex).KharidItemsList(i) * 10 & "'"
                             If i = StuffTypes(TypeCodeIndex).KharidItemsList.Length - 1 Then
                                 ItemsSubTotal = ItemsSubTotal & ")"
                             End If
@@ -115,7 +115,7 @@ Partial Public Class SelectedFacture
                             If i > 0 Then
                                 ItemsSubTotal = ItemsSubTotal & ","
                             End If
-                            ItemsSubTotal = ItemsSubTotal & "'" & SubStuffTypes(TypeCodeIndex).KharidItemsList(i) * 10 + 1 'Return kharid have +1 because of returning kharid
+                            ItemsSubTotal = ItemsSubTotal & "'" & (SubStuffTypes(TypeCodeIndex).KharidItemsList(i) * 10 + 1) & "'" 'Return kharid have +1 because of returning kharid
                         Next
                     End If
                     If ItemsSubTotal <> "" Then
@@ -124,7 +124,7 @@ Partial Public Class SelectedFacture
                     ItemsSubTotal = ItemsSubTotal & "'" & (CurrentRow(Scm.SubTotalKharidColName) * 10 + 1) & "'"
                     StackInfoes = SubStackInfo.Select(Scm.SubTotalKharidColName & " in(" & ItemsSubTotal & ")")
                     If StackInfoes.Count = 0 Then
-                        StackInfoes = StackInfo.Select(Scm.SubTotalKharidColName & "='0'")
+                        StackInfoes = SubStackInfo.Select(Scm.SubTotalKharidColName & "='0'")
                     End If
                 ElseIf TypeCodeIndex > -1 AndAlso SubStuffTypes(TypeCodeIndex).KharidItemsList IsNot Nothing AndAlso SubStuffTypes(TypeCodeIndex).KharidItemsList.Length > 0 Then
                     Dim ItemsSubTotal As String = ""
@@ -137,7 +137,7 @@ Partial Public Class SelectedFacture
                             If i > 0 Then
                                 ItemsSubTotal = ItemsSubTotal & ","
                             End If
-                            ItemsSubTotal = ItemsSubTotal & "'" & SubStuffTypes(TypeCodeIndex).KharidItemsList(i) * 10
+                            ItemsSubTotal = ItemsSubTotal & "'" & SubStuffTypes(TypeCodeIndex).KharidItemsList(i) * 10 & "'"
                             If i = SubStuffTypes(TypeCodeIndex).KharidItemsList.Length - 1 Then
                                 ItemsSubTotal = ItemsSubTotal & ")"
                             End If
@@ -207,7 +207,7 @@ Partial Public Class SelectedFacture
                     ((FactureDate <> TodayDate AndAlso Not CheckIfBillOfLandingNumberIsValidOrNot(SelectedStuffsRow(Scm.SubTotalKharidColName), SelectedStuffsRow(Scm.StackColName) \ 10, SelectedStuffsRow(Scm.WezinColName), bn, , FactureDate, FactureTime)) OrElse
                     Not CheckIfBillOfLandingNumberIsValidOrNot(SelectedStuffsRow(Scm.SubTotalKharidColName), SelectedStuffsRow(Scm.StackColName) \ 10, SelectedStuffsRow(Scm.WezinColName), bn)) Then
                     ' The message reads right to left, to match the form's own text.
-                    MsgBox(bn, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, titles)
+                    MsgBox(bn, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, titles)
                     ' On failure the new row has not been added to SelectedStuffs yet, so it is
                     ' dropped and the totals stay as they were.
                     Return
