@@ -181,7 +181,7 @@ Public Class SelectChildSN
                                 queryStr &= ", "
                             End If
                             queryStr = queryStr & " " & BesIngreIDsSplits(ii)
-                            If ii = BesIngreIDsSplits.Count - 1 Then
+                            If Not BesIngreIDsSplits.Skip(ii + 1).Any(Function(s) IsNumeric(s)) Then
                                 queryStr = queryStr & ")"
                             End If
                             ji += 1
