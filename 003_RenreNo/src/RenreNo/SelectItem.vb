@@ -76,6 +76,7 @@ Public Class SelectItem
                 Me.Close()
             Else
                 If Not IsNothing(IDs) Then
+                    If Not DT.Columns.Contains("Select") Then DT.Columns.Add("Select", GetType(Boolean))
                     For i = 0 To DT.Rows.Count - 1
                         ' Ticks each row whose ID is among the preselected IDs.
                         If IDs.ToList.Exists(Function(x As Short) x = DT.Rows(i).Item("ID")) Then
