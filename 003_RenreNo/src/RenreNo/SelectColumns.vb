@@ -102,7 +102,7 @@ Public Class SelectColumns
                 ' Frozen rows must come first in row order. For example, T,T,F passes but T,F,T is
                 ' rejected, because a frozen grid column also freezes the columns before it.
                 If (TempDisplayIndexSuc = False) AndAlso CBool(DGVColumns.Rows(i).Cells(Col_Freez.Name).Value) Then
-                    MsgBox("اگر ستونی ثابت شده باشد باید در ابتدای جدول نمایش داده شود", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical Or MsgBoxStyle.Question)
+                    MsgBox("اگر ستونی ثابت شده باشد باید در ابتدای جدول نمایش داده شود", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical)
                     Exit Sub
                 End If
 
@@ -112,12 +112,12 @@ Public Class SelectColumns
                 Dim ColumnIndex As Integer = (Col_ColumnIndexes.FindIndex(Function(x As Integer) (x = DGVColumns.Rows(i).Cells(Col_ColumnIndex.Name).Value)))
 
                 If (DGVColumns.Rows(i).Cells(Col_DisplayIndex.Name).Value Is DBNull.Value) OrElse (DGVColumns.Rows(i).Cells(Col_DisplayIndex.Name).Value < 0) Then
-                    MsgBox("خطای انتخاب ترتیب نمایش ستون", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical Or MsgBoxStyle.Question)
+                    MsgBox("خطای انتخاب ترتیب نمایش ستون", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical)
                     Exit Sub
                 Else
                     ' Each display index may be used by only one of the rows checked so far.
                     If (TempDisplayIndexes.FindIndex(Function(x) (x = DGVColumns.Rows(i).Cells(Col_DisplayIndex.Name).Value))) > -1 Then
-                        MsgBox("یک ترتیب نمایشی نمی تواند برای دو ستون باشد", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical Or MsgBoxStyle.Question)
+                        MsgBox("یک ترتیب نمایشی نمی تواند برای دو ستون باشد", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical)
                         Exit Sub
                     Else
                         Col_DisplayIndexes(ColumnIndex) = DGVColumns.Rows(i).Cells(Col_DisplayIndex.Name).Value
@@ -138,7 +138,7 @@ Public Class SelectColumns
 
         ' At least one column must stay visible.
         If Not ValueExist Then
-            MsgBox("باید حداقل یک فیلد انتخاب شود", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical Or MsgBoxStyle.Question)
+            MsgBox("باید حداقل یک فیلد انتخاب شود", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical)
             Exit Sub
         End If
 
