@@ -248,7 +248,7 @@ Partial Public Class MenuAccounting
             ' Rebinding the grid drops any earlier sort, so the stored sort column and order are
             ' applied again.
             If sortAct(5) IsNot Nothing Then
-                DGVDoc_Doc.Sort(DGVDoc_Doc.Columns(sortAct(5)), sortActOrder(4))
+                DGVDoc_Doc.Sort(DGVDoc_Doc.Columns(sortAct(5)), sortActOrder(5))
             End If
         End If
     End Sub
