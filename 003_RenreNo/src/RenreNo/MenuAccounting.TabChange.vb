@@ -168,7 +168,7 @@ Partial Public Class MenuAccounting
                             ' Rows from this second query are added only for users with the
                             ' GL_Type permission.
                             YearValueMember.Merge(SearchInTable(tb_Borderotypes & _
-                                  " WHERE " & DN_Borderotype & " = " & 2 & " AND " & DN_FactureTypeID & " <= " & Final_Date & " AND " & DN_FactureTypeID & " <= " & DG2, True, True, True, 30UI, False, True))
+                                  " WHERE " & DN_Borderotype & " = " & 2 & " AND " & DN_FactureTypeID & " >= " & Final_Date & " AND " & DN_FactureTypeID & " <= " & DG2, True, True, True, 30UI, False, True))
                         End If
 
                         If YearValueMember.Rows.Count > 0 Then
