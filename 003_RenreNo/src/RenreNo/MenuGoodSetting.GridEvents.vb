@@ -112,10 +112,9 @@ Partial Public Class MenuGoodSetting
                 ' not when a price changes.
                 If sender.Columns(e.ColumnIndex).Name = DiscountPerCol6.Name OrElse sender.Columns(e.ColumnIndex).Name = NumberCol6.Name Then
                     If sender.RowCount > 0 Then
-                        Dim Total As Long
+                        Dim Total As Decimal
                         For Index As Integer = 0 To sender.RowCount - 1
                             ' Price 20000, number 3, discount 10 gives 20000 * 3 * 0.9 = 54000.
-                            ' The running sum is rounded to a whole number after each row.
                             Total += sender.Rows(Index).Cells(Me.PriceCol6.Name).Value * sender.Rows(Index).Cells(Me.NumberCol6.Name).Value * (1 - (sender.Rows(Index).Cells(Me.DiscountPerCol6.Name).Value / 100))
                         Next
                         ' "#,#0" groups thousands, so 54000 shows as "54,000" under a
