@@ -206,7 +206,7 @@ Partial Public Class MenuAccounting
 
                 DepositeClause = " AND T_DetailAccountFacture.FactureDate<=" & DateFIn & " AND (T_DetailAccountFacture.FactureType_ID=" & ContradictionID & " OR T_DetailAccountFacture.FactureType_ID=" & Prereceived & " OR T_DetailAccountFacture.FactureType_ID=" & Deposite & ")"
 
-                DT_Treasury = CType(PrintAggregateFactureTreasury("" & DepositeClause & "" & SelectColumns & "" & StaffClause & "" & BankClause & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "" & DateFIn & " AND (T_DetailAccountFacture.FactureType_ID=" & ContradictionID & "" & SumBankClause & "", True, True, True, 60UI, False, True), DataTable)
+                DT_Treasury = CType(PrintAggregateFactureTreasury("" & DepositeClause & "" & SelectColumns & "" & StaffClause & "" & BankClause & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & "" & DateFIn & " AND (T_DetailAccountFacture.FactureType_ID=" & ContradictionID & "" & SumBankClause & "", True, True, True, 60UI, False, True), DataTable)
 
             ElseIf CB_Aggregate_Treasury.Checked = True And CB_BankAccount.Checked = True Then
 
@@ -214,23 +214,23 @@ Partial Public Class MenuAccounting
 
                 If RB_ALL.Checked = True Then
                     DateType = "PayDateTP"
-                    WhereClause = " AND FK_And_DetailAccountType_ID=" & 1 & " OR FK_And_DetailAccountType_ID=" & 3 & "" & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & ")"
+                    WhereClause = " AND FK_And_DetailAccountType_ID=" & 1 & " OR FK_And_DetailAccountType_ID=" & 3 & "" & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & ")"
                     DateType = "PayDateTP"
-                    WhereClause &= "" & 4 & "" & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & ")"
+                    WhereClause &= "" & 4 & "" & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & ")"
                     DateType = "DueDate"
-                    WhereClause &= "" & 2 & "" & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & ""
+                    WhereClause &= "" & 2 & "" & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & ""
                     DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & "", True, True, True, 60UI, False, True), DataTable)
                 ElseIf RB_Bank.Checked = True Then
                     DateType = "DueDate"
-                    DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
+                    DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
                 ElseIf RB_Cheque.Checked = True Then
                     WhereClause = " AND (FK_And_DetailAccountType_ID=" & 1 & " OR FK_And_DetailAccountType_ID=" & 3 & ")"
                     DateType = "PayDateTP"
-                    DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
+                    DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
                 ElseIf RB_Credit.Checked = True Then
                     WhereClause = " AND (FK_And_DetailAccountType_ID=" & 4 & " OR FK_And_DetailAccountType_ID=" & 3 & ")"
                     DateType = "PayDate"
-                    DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
+                    DT_Treasury = CType(PrintAggregateFactureTreasury("" & OrderBanck & "" & SelectColumns & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
                 End If
 
             ElseIf CB_Aggregate_Treasury.Checked = True Then
@@ -240,12 +240,12 @@ Partial Public Class MenuAccounting
 
                 DepositeClause = " AND T_DetailAccountFacture.FactureDate<=" & DateFIn & " AND (T_DetailAccountFacture.FactureType_ID=" & FactureID & ")"
 
-                DT_Treasury = CType(PrintAggregateFactureTreasury("" & DepositeClause & "" & SelectColumns & "" & StaffClause & "" & BankClause & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
+                DT_Treasury = CType(PrintAggregateFactureTreasury("" & DepositeClause & "" & SelectColumns & "" & StaffClause & "" & BankClause & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & "", True, True, True, 60UI, False, True), DataTable)
 
             Else
                 Dim FactureJoin As String = "LEFT OUTER JOIN (SELECT FK_DetailAccountFacture_ID,FK_DetailAccountToBank_ID FROM T_DetailAccountToFacture WHERE FK_DetailAccountToBank_ID IS NOT NULL) AS T_Facture ON T_DetailAccountToBank.PK_And_DetailAccountToBank_ID=T_Facture.FK_DetailAccountToBank_ID "
 
-                DT_Treasury = CType(PrintAggregateFactureTreasury("" & FactureJoin & "" & SelectColumns & "" & StaffClause & "" & BankClause & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">" & DateDEB & " AND " & DateType & "<" & DateFIn & "" & FactureJoin & "" & SumBankClause & "", True, True, True, 60UI, False, True), DataTable)
+                DT_Treasury = CType(PrintAggregateFactureTreasury("" & FactureJoin & "" & SelectColumns & "" & StaffClause & "" & BankClause & "" & If(RBRecievable.Checked, 1, 0) & WhereClause & " AND " & DateType & ">=" & DateDEB & " AND " & DateType & "<=" & DateFIn & "" & FactureJoin & "" & SumBankClause & "", True, True, True, 60UI, False, True), DataTable)
 
             End If
             '================================================================================The Amounts are updated at this step===================================================================================:
