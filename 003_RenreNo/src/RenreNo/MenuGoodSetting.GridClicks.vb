@@ -353,13 +353,11 @@ Partial Public Class MenuGoodSetting
                 ' deleted row drops out of the bound view, so the loop below totals only the
                 ' remaining lines.
                 grid.DataSource.Rows(e.RowIndex).Delete()
-                Dim TotalCost As Integer = 0
+                Dim TotalCost As Decimal = 0
                 If grid.RowCount > 0 Then
                     For b = 0 To grid.RowCount - 1
                         ' Each line costs price × count × (1 − discount/100). For example, 10000 ×
-                        ' 2 × (1 − 15/100) = 17000. The Integer accumulator is rounded after each
-                        ' line rather than once at the end, and a total beyond Integer.MaxValue
-                        ' throws OverflowException.
+                        ' 2 × (1 − 15/100) = 17000.
                         TotalCost += grid.Rows(b).Cells(PriceCol6.Name).Value * grid.Rows(b).Cells(NumberCol6.Name).Value * (1 - (grid.Rows(b).Cells(DiscountPerCol6.Name).Value / 100))
                     Next
                 End If
