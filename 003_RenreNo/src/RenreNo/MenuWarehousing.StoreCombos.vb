@@ -154,10 +154,10 @@ Partial Public Class MenuWarehousing
             ElseIf combobox.Name = CB_toStore_Request.Name Then
                 Dim BindingDtRequest As DataTable
                 If Request.QueryStringReader_Action Then
-                    BindingDtRequest = ConnectToSqlAndFillDataTable("SELECT * FROM [" & TBName_Store_Request & "] Where ID_toStore_Request = " & Hex(CB_toStore_Request.SelectedValue) & "", True, True, True, 30UI, False, True)
+                    BindingDtRequest = ConnectToSqlAndFillDataTable("SELECT * FROM [" & TBName_Store_Request & "] Where ID_toStore_Request = " & CB_toStore_Request.SelectedValue & "", True, True, True, 30UI, False, True)
                 Else
                     BindingDtRequest = ConnectToSqlAndFillDataTable("" & Hex(Request.SerialReader.Company) _
-                                                                    & " And ID_Store = " & Hex(CB_toStore_Request.SelectedValue) & "", True, True, True, 30UI, False, True)
+                                                                    & " And ID_Store = " & CB_toStore_Request.SelectedValue & "", True, True, True, 30UI, False, True)
                 End If
 
                 DGVPurchase.DataSource = BindingDtRequest
