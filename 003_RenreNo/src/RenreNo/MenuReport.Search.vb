@@ -894,7 +894,7 @@ Partial Public Class MenuReport
                         If WPrinting = "" Then
                             WPrinting &= "AND ("
                         Else
-                            WPrinting &= ","
+                            WPrinting &= " OR"
                         End If
                         WPrinting &= " LastEvent.Date = 20000000"
                     End If
@@ -948,7 +948,7 @@ Partial Public Class MenuReport
                                     If TT = "" Then
                                         TT &= "AND ("
                                     Else
-                                        TT &= ","
+                                        TT &= " OR"
                                     End If
                                     TT &= " LastEvent.OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
                                 End If
@@ -962,7 +962,7 @@ Partial Public Class MenuReport
                             If TT = "" Then
                                 TT &= "AND ("
                             Else
-                                TT &= ","
+                                TT &= " OR"
                             End If
                             TT &= " LastEvent.OrderType Like '%" & OrderType.ToString.Substring(i, 1) & ",%'"
                         Next
@@ -1193,7 +1193,7 @@ Partial Public Class MenuReport
                             If PayWhere = "" Then
                                 PayWhere &= "AND ("
                             Else
-                                PayWhere &= ","
+                                PayWhere &= " OR"
                             End If
                             PayWhere &= " PayChoice Like '%" & CLPayBillType1.Items(i)("Title") & ",%'"
                         End If
@@ -1240,7 +1240,7 @@ Partial Public Class MenuReport
                             If PayWhere = "" Then
                                 PayWhere &= "AND ("
                             Else
-                                PayWhere &= ","
+                                PayWhere &= " OR"
                             End If
                             PayWhere &= " PayChoice Like '%" & CLPayBillType1.Items(i)("Title") & ",%'"
                         End If
