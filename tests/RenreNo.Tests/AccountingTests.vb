@@ -206,4 +206,24 @@ Public Class AccountingTests
             menu.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Codings_groups_box_lists_the_picked_group_s_ledgers()
+        Dim menu As New MenuAccounting
+        Try
+            Dim coding As New DataTable
+            coding.Columns.Add("ID", GetType(Integer)) : coding.Columns.Add("NameCodding") : coding.Columns.Add("IDParentParent", GetType(Integer))
+            coding.Rows.Add(101, "cash", 1) : coding.Rows.Add(201, "sales", 2) : coding.Rows.Add(202, "returns", 2)
+            menu.DT_Codding = coding
+            Dim groups As New DataTable
+            groups.Columns.Add("ID", GetType(Integer)) : groups.Columns.Add("Name")
+            groups.Rows.Add(1, "assets") : groups.Rows.Add(2, "income")
+            menu.CBGroups.DisplayMember = "Name" : menu.CBGroups.ValueMember = "ID"
+            menu.CBGroups.DataSource = groups
+            menu.CBGroups.SelectedValue = 2
+            Assert.Equal({"sales", "returns"}, menu.CBtotal.Items.Cast(Of Object)().Select(Function(item) menu.CBtotal.GetItemText(item)))
+        Finally
+            menu.Dispose()
+        End Try
+    End Sub
 End Class
