@@ -69,6 +69,22 @@ Public Class GoodsTests
     End Sub
 
     <Fact>
+    Public Sub GoodSetting_saves_after_a_good_is_deleted()
+        Dim name As String = "Soup " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Scalar("INSERT INTO Good (GoodName, Price_Co_Tax) VALUES (@p0, 20000)", name)
+        Dim frm As New MenuGoodSetting
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            OpenTab(frm, frm.GoodsButt)
+            CType(frm.DGVGood.DataSource, DataTable).Select("GoodName = '" & name & "'").Single().Delete()
+            MessageBoxes.Answer(Sub() frm.SaveGood.PerformClick())
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Good WHERE GoodName = @p0", name)))
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub GoodSetting_adds_an_ingredient_and_a_recipe_line()
         Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
         Dim goodID As Integer = CInt(Scalar("INSERT INTO Good (GoodName, Price_Co_Tax) VALUES (@p0, 30000); SELECT CAST(SCOPE_IDENTITY() AS int)", "Cake " & tag))
