@@ -49,6 +49,30 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Paid_and_not_paid_ticked_together_list_the_orders_of_the_day()
+        Dim day As Integer = DayWithTwoOrders()
+        Dim frm As New MenuReport
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            frm.CBWorkDate.Checked = False
+            frm.CB_Fast.Checked = True
+            frm.CBPay.Checked = True
+            frm.CBNotPay.Checked = True
+            For i As Integer = 0 To frm.CLPayBillType.Items.Count - 1
+                frm.CLPayBillType.SetItemChecked(i, False)
+            Next
+            frm.YEARCOMBOS.Text = (day \ 10000).ToString()
+            frm.MONTHCOMBOS.Text = ((day \ 100) Mod 100).ToString("00")
+            frm.DAYCOMBOS.Text = (day Mod 100).ToString("00")
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.SearchOrder.PerformClick()))
+
+            Assert.Equal(2, CType(frm.DGVOrders.DataSource, DataTable).Rows.Count)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub A_customer_named_in_the_report_is_picked_from_the_customer_list()
         Dim name As String = "report" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim code As Integer = CInt(Scalar("INSERT INTO Customer (FullName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", name))
