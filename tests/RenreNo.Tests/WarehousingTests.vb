@@ -12,7 +12,7 @@ Public Class WarehousingTests
         GB.LoginOK = True
     End Sub
 
-    ''' <summary>A new store; its number reads the same in hex, as the requests tab puts a receiving store's number in its SQL (Hex, MenuWarehousing.StoreCombos.vb).</summary>
+    ''' <summary>A new store, numbered with no hex letters (kept from when the requests tab put a receiving store's number in its SQL in hex, MenuWarehousing.StoreCombos.vb).</summary>
     Private Shared Function AddStore(ByVal name As String, ByVal goods As Boolean) As Integer
         Dim id As Integer = CInt(Scalar("SELECT COALESCE(MAX(ID), 0) + 1 FROM Stores"))
         While Hex(id).Any(AddressOf Char.IsLetter)
@@ -149,6 +149,55 @@ Public Class WarehousingTests
             Assert.Same(frm.TabReport, frm.TabControl1.SelectedTab)
             Assert.Equal("SN-" & tag, frm.SerialTxt.Text)
             Assert.True(frm.CBSN.Checked AndAlso frm.SpecificGood.Checked)
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Requests_of_a_store_numbered_with_hex_letters_are_listed()
+        Dim tag As String = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim id As Integer = CInt(Scalar("SELECT COALESCE(MAX(ID), 0) + 1 FROM Stores"))
+        While Not Hex(id).Any(AddressOf Char.IsLetter)
+            id += 1
+        End While
+        ' A goods store (type 2): the receiving store list holds those.
+        Scalar("INSERT INTO Stores (ID, Name, StoreType) VALUES (@p0, @p1, 2)", id, "Depot " & tag)
+        Scalar("INSERT INTO Store_Request (ID_toStore_Request, Topic) VALUES (@p0, @p1)", id, "Flour " & tag)
+        Dim frm As New MenuWarehousing
+        Try
+            ' The screen reads its store lists on a tab change before its first paint (the tabs'
+            ' drawing turns that off): the tabs get their window first, the form is shown after.
+            MessageBoxes.Answer(Sub()
+                                    Dim tabs As IntPtr = frm.TabControl1.Handle
+                                    frm.TabControl1.SelectedTab = frm.TabPurchase
+                                    frm.Show()
+                                    Application.DoEvents()
+                                End Sub)
+            MessageBoxes.Answer(Sub() frm.CB_toStore_Request.SelectedValue = id)
+            Assert.Single(CType(frm.DGVPurchase.DataSource, DataTable).Rows.Cast(Of DataRow)().Where(Function(r) CStr(r("Topic")) = "Flour " & tag))
+        Finally
+            MessageBoxes.Answer(Sub() frm.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Partner_screen_counts_only_whole_units_producible_from_the_stock()
+        ' The rows as the receipt's partner query reads them (GetTableUseTypeID): 7 in stock, 2 a unit.
+        Dim dt As New DataTable
+        For Each c As String In {"IngredientTypeID", "IngredientID", "Teammatable"}
+            dt.Columns.Add(c, GetType(Integer))
+        Next
+        dt.Columns.Add("Topic")
+        For Each c As String In {"Cost", "Quantity", "Store", "Inventory"}
+            dt.Columns.Add(c, GetType(Decimal))
+        Next
+        dt.Columns.Add("SelectCol")
+        dt.Rows.Add(1, 5, 1, "Flour", 0D, 2D, 7D, 7D, "x")
+        Dim frm As New SelectTeammate With {.DT = dt}
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            Assert.Equal("3", frm.Lb_ProducibleQuantity.Text)
         Finally
             MessageBoxes.Answer(Sub() frm.Dispose())
         End Try
