@@ -227,9 +227,8 @@ Partial Public Class MenuGoodSetting
                 Dim strNonCom As String = ""
 
                 If Not _IsAdmin Then
-                    ' Non-admin users see only their own store's rows. The store ID is written in
-                    ' hex, so Login_StoreID 255 adds " and belongCo = FF".
-                    strNonCom = " and belongCo = " & Hex(AppSetting.Login_StoreID) & ""
+                    ' Non-admin users see only their own store's rows.
+                    strNonCom = " and belongCo = " & AppSetting.Login_StoreID & ""
                 End If
                 Dim dtb As DataTable
                 dtb = LoadNoChooseCompany(_Tablenoncompany.tb_GoodsType & strNonCom, True, True, True, 30, False, True)
