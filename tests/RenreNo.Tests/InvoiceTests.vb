@@ -111,7 +111,8 @@ Public Class InvoiceTests
         Scalar("INSERT INTO Withdrawal_Ingredient (ID, FactureID, IngredientID, Topic, Price, Quantity, TPrice, RecieveDate_Farsi) VALUES (@p0, @p1, @p2, 'Flour', 100, 2, 200, 14050101), (@p3, @p1, @p2, 'Flour', 200, 3, 600, 14050101)", Id, facture, Id, Id + 1)
         Using cost As New SelectedFactureCost With {.FactureID = facture, ._FactureNumber = 12}
             MessageBoxes.Answer(Sub() cost.Show())
-            Assert.Equal(2, cost.DGVCost.Rows.Count)
+            ' The two withdrawals, then the total row.
+            Assert.Equal(3, cost.DGVCost.Rows.Count)
             Assert.EndsWith("800", cost.Lb_Total.Text)
             cost.CB_Group.Checked = True
             Assert.Empty(MessageBoxes.Answer(Sub() cost.CB_BaseIntegration.Checked = True))

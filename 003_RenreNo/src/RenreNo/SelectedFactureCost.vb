@@ -36,6 +36,7 @@ Public Class SelectedFactureCost
             Dim Row As DataRow = DT_CostItems.NewRow()
             Row("Topic") = "جمع"
             Row("TPrice") = Total
+            DT_CostItems.Rows.Add(Row)
             DGVCost.DataSource = DT_CostItems
             Lb_Total.Text = "جمع کل: " & Total.ToString("N0")
 
@@ -97,10 +98,10 @@ Public Class SelectedFactureCost
                                 ' 5.
                                 dt_CostItems_Group.Rows(x)("Price") = ((dt_CostItems_Group.Rows(x)("Price") * dt_CostItems_Group.Rows(x)("Quantity")) + (dt_CostItems.Rows(i)("Price") * dt_CostItems.Rows(i)("Quantity"))) / (dt_CostItems_Group.Rows(x)("Quantity") + dt_CostItems.Rows(i)("Quantity"))
                                 dt_CostItems_Group.Rows(x)("Quantity") = dt_CostItems_Group.Rows(x)("Quantity") + dt_CostItems.Rows(i)("Quantity")
-                                dt_CostItems_Group.Rows(x)("TPrice") = dt_CostItems.Rows(i)("Price") * dt_CostItems.Rows(i)("Quantity")
+                                dt_CostItems_Group.Rows(x)("TPrice") = dt_CostItems_Group.Rows(x)("TPrice") + dt_CostItems.Rows(i)("Price") * dt_CostItems.Rows(i)("Quantity")
                                 ' Only this row's own amount is added, so the grand total equals
                                 ' the ungrouped sum.
-                                Total += dt_CostItems_Group.Rows(x)("TPrice")
+                                Total += dt_CostItems.Rows(i)("Price") * dt_CostItems.Rows(i)("Quantity")
                                 Found = False
                                 Exit For
                             End If
@@ -157,7 +158,7 @@ Public Class SelectedFactureCost
         Try
             Dim dgv As DataGridView = DGVCost
             Dim DialogSave As New SaveFileDialog
-            DialogSave.Filter = "Excel (*.xlsx)|*.xlsx"
+            DialogSave.Filter = "Excel (*.xls)|*.xls"
             If DialogSave.ShowDialog = DialogResult.OK Then
                 ' The file is written as UTF-16 text with one tab-separated line per grid row.
                 ' Hidden columns are left out.
@@ -182,6 +183,7 @@ Public Class SelectedFactureCost
                             ' A DBNull cell is written as an empty field. Formatted values are
                             ' used so the N0 and N2 number formats carry into the file.
                             If Not (TypeOf (dgv.Item(j, i).Value) Is System.DBNull) Then
+                                sHeaders = ""
                                 Try
                                     If Not dgv.Item(j, i).FormattedValue Is DBNull.Value Then
                                         If Not dgv.Item(j, i).FormattedValue.ToString = "" Then
@@ -217,7 +219,7 @@ Public Class SelectedFactureCost
                 ex = New Exception("برنامه اکسل در حال اجرا است ابتدا این برنامه را ببندید")
             End If
             ShowException(ex, False)
-            Dim result = MsgBox("خطا: " & ex.ToString, MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical, "خروجی اکسل")
+            Dim result = MsgBox("خطا: " & ex.ToString, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical, "خروجی اکسل")
         Finally
             FileClose(1)
         End Try
