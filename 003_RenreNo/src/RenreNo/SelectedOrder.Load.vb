@@ -156,9 +156,9 @@ Partial Public Class SelectedOrder
             ' bindings. Any column left unbound here keeps the DataPropertyName it had in the
             ' designer.
             DGVOrderArchive.Columns(Col_Param1.Name).HeaderText = "وزن خرید"
-            DGVOrderArchive.Columns(Col_Param2.Name).HeaderText = "وزن خرید"
-            DGVOrderArchive.Columns(Col_Param3.Name).HeaderText = "کالای خریداری شده"
-            DGVOrderArchive.Columns(Col_Param4.Name).HeaderText = "کالای خریداری شده"
+            DGVOrderArchive.Columns(Col_Param2.Name).HeaderText = "کالای خریداری شده"
+            DGVOrderArchive.Columns(Col_Param3.Name).HeaderText = "مقدار خرید"
+            DGVOrderArchive.Columns(Col_Param4.Name).HeaderText = "شماره کالا"
 
             DGVOrderArchive.Columns(Col_Param5.Name).HeaderText = "شماره کالا"
             DGVOrderArchive.Columns(Col_Param6.Name).HeaderText = "قیمت کالا"
@@ -241,7 +241,7 @@ Partial Public Class SelectedOrder
                     ' PayTypeTxt and the loop goes on. A non-numeric amount makes Convert.ToInt64
                     ' throw a FormatException out of this Load handler.
                     If Convert.ToInt64(PayAll(k).Split(":")(1)) < 0 Then
-                        Dim myret As MsgBoxResult = MsgBox("لطفا نوع پرداخت را انتخاب کنید", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question, "خطا")
+                        Dim myret As MsgBoxResult = MsgBox("لطفا نوع پرداخت را انتخاب کنید", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
                     Else
                         ' Credit entries are skipped entirely, with no text and no "<br>". Only
                         ' non-credit payments with a non-negative amount are listed.
@@ -401,7 +401,7 @@ Partial Public Class SelectedOrder
             ' before Load returns.
             Application.DoEvents()
         Else
-            MsgBox("اطلاعاتی برای نمایش یافت نشد", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question, "خطا")
+            MsgBox("اطلاعاتی برای نمایش یافت نشد", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
         End If
     End Sub
 
