@@ -179,7 +179,7 @@ Partial Public Class SelectedOrder
             ' The total is the sum of Number times CustomerPrice, e.g. 2 × 15000 + 1 × 8000 =
             ' 38000. It is only recomputed when items were deserialized here.
             Dim tmpPrice As Int64 = 0
-            If tmpGoodFactureItem.Count > 0 Then
+            If tmpGoodFactureItem IsNot Nothing AndAlso tmpGoodFactureItem.Count > 0 Then
                 For index = 0 To tmpGoodFactureItem.Count - 1
                     tmpPrice += tmpGoodFactureItem.Item(index).Number * tmpGoodFactureItem.Item(index).CustomerPrice
                 Next
@@ -246,7 +246,9 @@ Partial Public Class SelectedOrder
         End If
         ' Multiplying by 1 converts the text to a number, and the empty format then writes it back
         ' without "###" formatting.
-        Me.TotalPriceTxt.Text = (Me.TotalPriceTxt.Text * 1).ToString("")
+        If Me.TotalPriceTxt.Text <> "" Then
+            Me.TotalPriceTxt.Text = (Me.TotalPriceTxt.Text * 1).ToString("")
+        End If
     End Sub
 
     Private Sub ShowSearchSpecialOrder(ByVal BespokenIDs As String)
