@@ -161,7 +161,7 @@ Partial Public Class SetPayBill
                 If fnd = -1 Then
                     Dim list = New CalraRel.POS.POS.PayStruct
                     list.AccountID = item.PayBillTypeID
-                    list.Amount = _Price
+                    list.Amount = CLng(CDec(item.Amount))
                     lstPaybacks.Add(list)
                 Else
                     Dim list = New CalraRel.POS.POS.PayStruct
