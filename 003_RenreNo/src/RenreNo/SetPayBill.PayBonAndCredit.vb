@@ -36,7 +36,7 @@ Partial Public Class SetPayBill
             ' and it is less than what is being paid. For example, TPrice 500, LastPay 200 and
             ' _LastTPayBone 50 leave 350 owed, so a payment of 400 leaves 50 extra.
             If SellTable.Rows(0).Item("TPrice") Is DBNull.Value OrElse (SellTable.Rows(0).Item("TPrice") - If(SellTable.Rows(0).Item("LastPay") Is DBNull.Value, 0, SellTable.Rows(0).Item("LastPay")) + _LastTPayBone) < _TPayBone Then
-                If MsgBox("The amount you owe is " & (SellTable.Rows(0).Item("TPrice") / CurrencyFactor) & CurrencySign & "." & ControlChars.Cr & "The amount you want to pay is " & ((SellTable.Rows(0).Item("TPrice") - If(SellTable.Rows(0).Item("LastPay") Is DBNull.Value, 0, SellTable.Rows(0).Item("LastPay")) + _LastTPayBone) / CurrencyFactor) & CurrencySign & "." & ControlChars.Cr & ControlChars.Lf & "Do you agree?", vbRtlReading + vbYesNo + vbRight, "System message") = vbYes Then
+                If MsgBox("The amount you owe is " & ((SellTable.Rows(0).Item("TPrice") - If(SellTable.Rows(0).Item("LastPay") Is DBNull.Value, 0, SellTable.Rows(0).Item("LastPay")) + _LastTPayBone) / CurrencyFactor) & CurrencySign & "." & ControlChars.Cr & "The amount you want to pay is " & (_TPayBone / CurrencyFactor) & CurrencySign & "." & ControlChars.Cr & ControlChars.Lf & "Do you agree?", vbRtlReading + vbYesNo + vbRight, "System message") = vbYes Then
                 Else
                     Return False
                 End If
