@@ -23,10 +23,14 @@ Partial Public Class SetPayBill
             'حذف مالیات  متناسب با تخفیف اعمال شده
             AddedValueTaxTxt.Text = Convert.ToUInt64((AddedValueTax - ((AddedValueTax * sender.Value / 100))) / UnitDivision).ToString("N0")
 
-            ' The pay price is reset to the full total only when the discount rounds to zero.
-            ' Otherwise this handler leaves it unchanged.
+            ' The pay price is reset to the full total when the discount rounds to zero.
+            ' Otherwise a shown pay price becomes the total minus the displayed discount, never
+            ' below zero. An empty one stays empty for the cashier to fill in.
             If Discount = 0 Then
                 PayPriceTxt.Text = TPriceTxt.Text
+                pricechange()
+            ElseIf PayPriceTxt.Text <> "" Then
+                PayPriceTxt.Text = Math.Max(0, TPriceTxt.Text.Replace(",", "") - DiscountTxt.Text.Replace(",", "")).ToString("N0")
                 pricechange()
             End If
         Catch ex As Exception
@@ -54,6 +58,8 @@ Partial Public Class SetPayBill
                 ElseIf rows(0)(StringTable.GetText(21794)) IsNot Nothing AndAlso rows(0)(StringTable.GetText(21794)) IsNot DBNull.Value AndAlso rows(0)(StringTable.GetText(21794)) <> "" Then
                     SelectedCustomer.Phone = rows(0)(StringTable.GetText(21794))
                 End If
+            Else
+                Return
             End If
         Else
             SelectCustomer.DGVCustomer.DataSource = dt
@@ -77,11 +83,11 @@ Partial Public Class SetPayBill
                 Return
             End If
         End If
-        NUDCustomerCode.Value = SelectCustomer.CustomerCode
+        If NUDCustomerCode.Value = 0 Then NUDCustomerCode.Value = SelectCustomer.CustomerCode
         FullNameTxt.Text = SelectedCustomer.FullName
         ' The mobile box is filled only when the phone, with those characters removed, starts with
         ' the given character.
-        If SelectedCustomer.Phone.Replace(StringTable.GetText(9781), "")(0) = StringTable.GetText(20714) Then MobileTxt.Text = SelectedCustomer.Phone
+        If Not String.IsNullOrEmpty(SelectedCustomer.Phone) AndAlso SelectedCustomer.Phone.Replace(StringTable.GetText(9781), "").Length > 0 AndAlso SelectedCustomer.Phone.Replace(StringTable.GetText(9781), "")(0) = StringTable.GetText(20714) Then MobileTxt.Text = SelectedCustomer.Phone
     End Sub
 
     Private Sub AddedValueTaxTxt_TextChanged(sender As System.Windows.Forms.TextBox, e As System.EventArgs) Handles AddedValueTaxTxt.TextChanged, CourierCostTxt.TextChanged
@@ -91,8 +97,13 @@ Partial Public Class SetPayBill
             sender.Text = 0
         Else
             ' This is an implicit string-to-Integer conversion. Non-numeric text or values beyond
-            ' Integer range throw.
-            Dim i As Integer = sender.Text.Replace(",", "")
+            ' Integer range are taken as 0.
+            Dim i As Integer
+            Try
+                i = sender.Text.Replace(",", "")
+            Catch ex As Exception
+                i = 0
+            End Try
             sender.Text = i.ToString("N0")
         End If
         pricechange()
