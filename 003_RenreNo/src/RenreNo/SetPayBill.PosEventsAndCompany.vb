@@ -84,8 +84,8 @@ Partial Public Class SetPayBill
 
                 If GetOption.SetPaybill.CusCredit Then
                     Dim _Notify As Object = ValtetecSession.ShowNotification("" & GetOption.SetPaybill.PayBillLocalID.ToString() & "", False, True, True, 30, False, True)
-                    GetOption.SetPaybill = Nothing
                     GetOption.SetPaybill.StatusID = 2
+                    GetOption.SetPaybill = Nothing
                 End If
                 _POSResponse = -2
                 _POSResoanseStr = PosObj.ResponseFa
@@ -247,7 +247,7 @@ Partial Public Class SetPayBill
 
             ' Reads the company name only when the combo has items.
             If CBCompany.Items.Count > 0 Then
-                GetOption.SetPaybill.CompanyNameBName = CBCompany.SelectedText
+                GetOption.SetPaybill.CompanyNameBName = CBCompany.Text
             End If
 
             Dim _OrderAgain As Boolean = False
