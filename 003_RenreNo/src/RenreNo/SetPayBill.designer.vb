@@ -427,7 +427,7 @@ Partial Class SetPayBill
         Me.FullNameTxt.Font = New System.Drawing.Font("B Kamran", 12.0!)
         Me.FullNameTxt.Location = New System.Drawing.Point(143, 413)
         Me.FullNameTxt.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
-        Me.FullNameTxt.MaxLength = 11
+        Me.FullNameTxt.MaxLength = 32767
         Me.FullNameTxt.Name = "FullNameTxt"
         Me.FullNameTxt.Size = New System.Drawing.Size(108, 31)
         Me.FullNameTxt.TabIndex = 23
@@ -439,7 +439,7 @@ Partial Class SetPayBill
         Me.FatherNameTxt.Font = New System.Drawing.Font("B Kamran", 12.0!)
         Me.FatherNameTxt.Location = New System.Drawing.Point(143, 450)
         Me.FatherNameTxt.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
-        Me.FatherNameTxt.MaxLength = 11
+        Me.FatherNameTxt.MaxLength = 32767
         Me.FatherNameTxt.Name = "FatherNameTxt"
         Me.FatherNameTxt.Size = New System.Drawing.Size(137, 31)
         Me.FatherNameTxt.TabIndex = 24
