@@ -61,7 +61,7 @@ Public Class SetPayBillFacture
             ' bPay is used only to pick the window title below. It needs at least two main lines
             ' and a matching sum.
             If vbnThiePays.Count > 1 Then
-                If Tot = (PayPriceTxt.Text.Replace(",", "") + BillFactureBasketItem.TollAmount + BillFactureBasketItem.TaxAmount + BillFactureBasketItem.CourierCost) Then
+                If Tot = ((TotalPrice - BillFactureBasketItem.Discount + BillFactureBasketItem.TaxAmount + BillFactureBasketItem.TollAmount + BillFactureBasketItem.CourierCost) + BillFactureBasketItem.TollAmount + BillFactureBasketItem.TaxAmount + BillFactureBasketItem.CourierCost) Then
                     bPay = True
                 End If
             End If
@@ -213,6 +213,7 @@ Public Class SetPayBillFacture
                 Else
                     Dim mnuStrip As New ContextMenuStrip
                     mnuStrip.AutoClose = True
+                    AddHandler mnuStrip.Closed, Sub(s As Object, ev As ToolStripDropDownClosedEventArgs) mnuStrip.BeginInvoke(New MethodInvoker(AddressOf mnuStrip.Dispose))
                     Dim vType As Integer
                     Dim vbnTip As PaymentAccountItem()
                     ' Accounts with DataID 1 and 2 are left out because those IDs mark the courier
