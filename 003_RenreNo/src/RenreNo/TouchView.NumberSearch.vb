@@ -23,7 +23,7 @@ Partial Public Class TouchView
                         Dim FactorDetail As String
                         Dim CustomerName As String = ""
                         Dim CustomerAddress As String = ""
-                        Dim FactorDate As String = ""
+                        Dim FactorDate As String = dateINT
 
                         ' Both parts are joined into the lookup text, so anything that is not
                         ' digits is rejected here. It then lands in the catch, which shows message
