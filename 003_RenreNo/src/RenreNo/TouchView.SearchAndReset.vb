@@ -14,7 +14,7 @@ Partial Public Class TouchView
             Dim showTable As DataTable = GetRow(sqlText, True)
             If showTable.Rows.Count > 0 Then
                 Dim showDGV As New DataGridView
-                Dim useDGV As New DataGridView
+                Dim useDGV As DataGridView
                 Dim foundIndex As String
 
                 ' The grid is placed on a form so that binding to showTable creates its rows;
@@ -50,6 +50,7 @@ Partial Public Class TouchView
                 Dim resultTable As DataTable = CType(DGVRow(foundIndex, showDGV.Rows(0), DGVSelectedGoods, StatusTxt, TotalPriceTxt, DiscountTxt, OrderNumberTxt, Nothing, False), DataTable)
                 ' If DGVRow returns Nothing, the previous ListTable stays bound.
                 ListTable = If(resultTable Is Nothing, ListTable, resultTable)
+                ShowForm.Dispose()
 
                 DGVSelectedGoods.DataSource = ListTable
 
@@ -90,7 +91,7 @@ Partial Public Class TouchView
                 End If
             Else
                 ' Exactly one of the two messages appears, chosen by SoundIsEnable.
-                If SystemSetting.SoundIsEnable Then MsgBox(Lang(70), vbCritical Or vbQuestion Or vbMsgBoxRight Or vbMsgBoxRtlReading, Lang(102))
+                If SystemSetting.SoundIsEnable Then MsgBox(Lang(70), vbCritical Or vbMsgBoxRight Or vbMsgBoxRtlReading, Lang(102))
                 If Not SystemSetting.SoundIsEnable Then MsgBox(Lang(70), vbExclamation, Lang(102))
             End If
             ' The search box is cleared whether or not the order was found.
