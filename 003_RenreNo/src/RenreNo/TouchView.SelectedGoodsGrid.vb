@@ -45,12 +45,13 @@ Partial Public Class TouchView
 
                 ' Subtract the discounted line total while the row still exists; after Remove its
                 ' cells can no longer be read.
-                TotalPriceTxt.Text -= sender.Rows(e.RowIndex).Cells(TotalPrice.Name).Value * _discount
+                TotalPriceTxt.Text -= sender.Rows(e.RowIndex).Cells(PriceCol_.Name).Value * sender.Rows(e.RowIndex).Cells(NumberCol_.Name).Value * _discount
                 sender.Rows.Remove(sender.Rows(e.RowIndex))
 
                 ResetRadif(DGVSelectedGoods)
 
                 FooterBottoms.CheckFooterBottoms = True
+                TotalPriceTxt.Text = (TotalPriceTxt.Text * 1).ToString("N0")
                 Exit Sub
 
             ElseIf sender.Columns(e.ColumnIndex).Name = "DecrementCol_" Then
