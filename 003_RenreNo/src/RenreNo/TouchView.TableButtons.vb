@@ -24,7 +24,6 @@ Partial Public Class TouchView
             ' FindIndex returns -1 when no table carries this Tag. Every step below is guarded on
             ' that.
             Dim iind As Integer = TablesList.ToList.FindIndex(Function(ByVal x As TableType) x.TableID = SendTextBox.Tag)
-            If iind > -1 Then TablesList(iind).TableStatus = 1
             If iind > -1 Then
                 ' Status 1: right-click asks to delete the table's rows in Tbl_PreOrders.
                 ' Left-click selects the table and gives its button a red border.
@@ -37,7 +36,7 @@ Partial Public Class TouchView
                             ans = MsgBox(Info(76), MsgBoxStyle.Question + MsgBoxStyle.YesNo, Info(100))
                         End If
                         If ans = Windows.Forms.DialogResult.Yes Then
-                            DoDatabaseWork("Delete From Tbl_PreOrders Where TableID='" & TablesList(iind).TableName, False, True, True, 30UI, False, True)
+                            DoDatabaseWork("Delete From Tbl_PreOrders Where TableID='" & TablesList(iind).TableName & "'", False, True, True, 30UI, False, True)
                             RefreshTablesList(True, True)
                             UpdateTables(Last_SaloonID)
                         End If
@@ -54,7 +53,7 @@ Partial Public Class TouchView
                             ans = MsgBox(Info(76), MsgBoxStyle.Question + MsgBoxStyle.YesNo, Info(100))
                         End If
                         If ans = Windows.Forms.DialogResult.Yes Then
-                            DoDatabaseWork("Delete From Tbl_PostOrders Where TableID='" & TablesList(iind).TableName, False, True, True, 30UI, False, True)
+                            DoDatabaseWork("Delete From Tbl_PostOrders Where TableID='" & TablesList(iind).TableName & "'", False, True, True, 30UI, False, True)
                             RefreshTablesList(True, True)
                             UpdateTables(Last_SaloonID)
                         End If
@@ -111,7 +110,6 @@ Partial Public Class TouchView
                                         RefreshTablesList(True, True)
                                         UpdateTables(Last_SaloonID)
                                     Else
-                                        MsgBox(Info(83), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading)
                                         If POS_Class.Settings.TouchDevice Then
                                             Dim ans As MsgBoxResult = MsgBox(Info(83), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading)
                                         End If
@@ -202,7 +200,6 @@ Partial Public Class TouchView
 
                                 End If
                             Else
-                                MsgBox(Info(70), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation, Info(102))
                                 If POS_Class.Settings.TouchDevice Then
                                     MsgBox(Info(70), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Exclamation, Info(102))
                                 End If
