@@ -7,6 +7,8 @@ Partial Public Class TouchView
     Inherits System.Windows.Forms.Form
 
     Private BtnNew As Button
+    Private BtnClrImage As Image
+    Private BtnClr1Image As Image
 
     Private Sub TouchView_Paint(ByVal sender As Button, ByVal e As System.EventArgs)
         Dim x, y As Integer
@@ -27,13 +29,15 @@ Partial Public Class TouchView
                 ' Group buttons are found by the BtnStt text in their names. All of them get the
                 ' plain image again before the picked one is highlighted.
                 If Obj.Name.Contains(Langguage.RecourceManager.GetString("BtnStt", Langguage.MyCul)) Then
-                    Obj.BackgroundImage = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Langguage.RecourceManager.GetString("BtnClr", Langguage.MyCul))
+                    If BtnClrImage Is Nothing Then BtnClrImage = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Langguage.RecourceManager.GetString("BtnClr", Langguage.MyCul))
+                    Obj.BackgroundImage = BtnClrImage
                     Obj.ForeColor = Color.Black
                     n = CDbl(Obj.Name.Replace(Langguage.RecourceManager.GetString("BtnStt", Langguage.MyCul), "")) - 1
                     Obj.BackColor = Color.Transparent
                 End If
             Next
-            sender.BackgroundImage = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Langguage.RecourceManager.GetString("BtnClr1", Langguage.MyCul))
+            If BtnClr1Image Is Nothing Then BtnClr1Image = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Langguage.RecourceManager.GetString("BtnClr1", Langguage.MyCul))
+            sender.BackgroundImage = BtnClr1Image
             sender.ForeColor = Color.White
 
             y = CInt(sender.Tag)
@@ -46,6 +50,7 @@ Partial Public Class TouchView
             Next
             ' If no product buttons exist yet, they are created in this pass. Otherwise the
             ' existing buttons are reused, and only their text, font, colour and tag change.
+            ' Slots that have no button yet are still created.
             If ListPbTinhTien.Count = 0 Then Stt = True
             j = 0
             x = 0
@@ -78,8 +83,9 @@ Partial Public Class TouchView
                 For Each Obj As Control In Me.Controls
                     If Obj.Name = Langguage.RecourceManager.GetString("PbTngMon", Langguage.MyCul) & j Then
                         Obj.Visible = True
-                        ' If no button has this slot's name, which happens on the first pass, the
-                        ' New Button above is used. It is set up in the Stt branch.
+                        ' If no button has this slot's name, which happens on the first pass or for a
+                        ' slot not made before, the New Button above is used. It is set up in the
+                        ' creation branch.
                         Btn = Obj
                         For Each Ctl As Control In Btn.Controls
                             If Ctl.Name = Langguage.RecourceManager.GetString("LblTngMon", Langguage.MyCul) & j Then
@@ -98,7 +104,7 @@ Partial Public Class TouchView
                 Else : lblTT.Text = Row(Langguage.RecourceManager.GetString("Gia", Langguage.MyCul)) 'Phiên bản Siêu Thị 
                 End If
 
-                If Stt Then
+                If Stt OrElse Btn.Parent Is Nothing Then
                     'Parent Buton
                     Btn.Name = Langguage.RecourceManager.GetString("PbTngMon", Langguage.MyCul) & CStr(j)
                     lblTT.Name = Langguage.RecourceManager.GetString("LblTngMon", Langguage.MyCul) & CStr(j)
@@ -142,6 +148,17 @@ Partial Public Class TouchView
                     Btn.Controls.Add(lblTT)
 
                     lblTT.BringToFront()
+                Else
+                    If j < 30 - NumOfColumnDefault * 2 Then
+                        ytintuyetdoi = Math.Floor(j / (15 - NumOfColumnDefault))
+                    ElseIf j >= 50 - NumOfColumnDefault * 7 Then
+                        ytintuyetdoi = Math.Floor((j - 50 + NumOfColumnDefault * 7) / (15 - NumOfColumnDefault)) + 7
+                    Else
+                        ytintuyetdoi = Math.Floor((j - 30 + NumOfColumnDefault * 2) / (4 - NumOfColumnDefault)) + 2
+                    End If
+                    If cvgs.PrintMabarcode And Row(Langguage.RecourceManager.GetString("MaSoNguyen", Langguage.MyCul)) > -1 Then
+                        ytintuyetdoi = Row(Langguage.RecourceManager.GetString("MaSoNguyen", Langguage.MyCul)) Mod (colors.Length - 9) + 9
+                    End If
                 End If
                 lblTT.Font = New System.Drawing.Font(Langguage.RecourceManager.GetString("FontBtn", Langguage.MyCul), 12.0!, System.Drawing.FontStyle.Bold)
                 objImage = New Bitmap(Btn.Width * 2, Btn.Height)
@@ -176,6 +193,8 @@ Partial Public Class TouchView
                 Else
                     lblTT.Font = New System.Drawing.Font(Langguage.RecourceManager.GetString("FontBtn", Langguage.MyCul), 10.0!, System.Drawing.FontStyle.Bold)
                 End If
+                objGraphics.Dispose()
+                objImage.Dispose()
 
                 If y = -1 Then 'Nhóm nào cũng có Tất toán chung
                     Btn.BackColor = colors(0)
