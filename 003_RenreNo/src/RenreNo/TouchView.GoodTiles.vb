@@ -188,6 +188,7 @@ Partial Public Class TouchView
                         Reset_Click()
 
                         Dim IsOkay = Utils.OpenKiosk(IsKg)
+                        If Not IsOkay Then Exit Sub
                         Utils.Kiosk.BespokenID = BespokenID
 
                     End If
