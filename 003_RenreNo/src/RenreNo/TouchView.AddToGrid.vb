@@ -27,7 +27,7 @@ Partial Public Class TouchView
             ' The chosen date is the year, month and day items joined and read as one number. For
             ' example, "1402", "05" and "09" give 14020509. It must equal today's date number
             ' unless the box for the current date is ticked.
-            If CBNowDate.Checked = False And If(StartOfTheFiscalYear < LocalSetting.FinYear * 100, ToPersianNumeric(TodayDateNumber), TodayDateNumber) <> CInt(YEARCOMBOS.SelectedItem & MONTHCOMBOS.SelectedItem & DAYCOMBOS.SelectedItem) Then
+            If CBNowDate.Checked = False AndAlso If(StartOfTheFiscalYear < LocalSetting.FinYear * 100, ToPersianNumeric(TodayDateNumber), TodayDateNumber) <> CInt(YEARCOMBOS.SelectedItem & MONTHCOMBOS.SelectedItem & DAYCOMBOS.SelectedItem) Then
                 If LocalSetting.MustTakeControl Then
                     MsgBox(VALTETECLoc(84), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Question + MsgBoxStyle.Critical, VALTETECLoc(102))
                 Else
@@ -134,6 +134,7 @@ Partial Public Class TouchView
                     MsgBox(VALTETECLoc(86), MsgBoxStyle.Exclamation, VALTETECLoc(102))
                 End If
             Else
+                If DGVSelectedGoods.SelectedCells.Count = 0 Then Exit Sub
                 FinalFactors.Add(tmpfact)
 
                 ' The text shows each factor's name when its amount is 0, otherwise its amount,
