@@ -36,22 +36,22 @@ Partial Public Class TouchView
             End If
             ' All three buttons are reset to their normal image first, so the active image set on
             ' sender afterwards is the one that stays.
-            ReportReciepcButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(880991))
-            ReportNumberButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(881050))
-            ReporPriceButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(881109))
-            sender.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(892656))
+            ReplaceButtonImage(ReportReciepcButt, Texts.Decode(880991))
+            ReplaceButtonImage(ReportNumberButt, Texts.Decode(881050))
+            ReplaceButtonImage(ReporPriceButt, Texts.Decode(881109))
+            ReplaceButtonImage(sender, Texts.Decode(892656))
             SendButtonColor(sender, Nothing)
         ElseIf sender.Name = ReportNumberButt.Name Then
-            ReportReciepcButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(880991))
-            ReportNumberButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(881050))
-            ReporPriceButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(881109))
-            sender.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(892713))
+            ReplaceButtonImage(ReportReciepcButt, Texts.Decode(880991))
+            ReplaceButtonImage(ReportNumberButt, Texts.Decode(881050))
+            ReplaceButtonImage(ReporPriceButt, Texts.Decode(881109))
+            ReplaceButtonImage(sender, Texts.Decode(892713))
             SendButtonColor(sender, Nothing)
         ElseIf sender.Name = ReportReciepcButt.Name Then
-            ReportReciepcButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(880991))
-            ReportNumberButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(881050))
-            ReporPriceButt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(881109))
-            sender.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & Texts.Decode(892770))
+            ReplaceButtonImage(ReportReciepcButt, Texts.Decode(880991))
+            ReplaceButtonImage(ReportNumberButt, Texts.Decode(881050))
+            ReplaceButtonImage(ReporPriceButt, Texts.Decode(881109))
+            ReplaceButtonImage(sender, Texts.Decode(892770))
             SendButtonColor(sender, Nothing)
         End If
         ' Passes 0 as the date, unlike the date handlers, which pass the chosen day.
@@ -82,6 +82,12 @@ Partial Public Class TouchView
         ElseIf sender.Name = CustomersButt.Name Then
             My.Forms.MainForm.OpenForm(My.Forms.FormCustomers)
         End If
+    End Sub
+
+    Private Sub ReplaceButtonImage(Butt As System.Windows.Forms.Button, FileName As String)
+        Dim OldImage As System.Drawing.Image = Butt.Image
+        Butt.Image = System.Drawing.Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & FileName)
+        If OldImage IsNot Nothing Then OldImage.Dispose()
     End Sub
 
     Private Sub SendButtonColor(sender As System.Windows.Forms.Button, e As System.EventArgs)
