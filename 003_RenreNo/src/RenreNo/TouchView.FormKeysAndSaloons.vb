@@ -111,7 +111,7 @@ Partial Public Class TouchView
             ElseIf e.KeyCode = Keys.Enter Then
 
 
-                If Txt_GoodTopic.Focus Then
+                If Txt_GoodTopic.Focused Then
                     SearchGoodTopic(Txt_GoodTopic, Nothing)
                     Txt_GoodTopic.Text = ""
                     Exit Sub
@@ -283,8 +283,8 @@ Partial Public Class TouchView
         If Not Publics.Saloons Is Nothing Then
 
             Dim rows = Publics.Saloons.ToList().FindAll(Function(saloon) saloon.IsActive = True)
-            ' Hall buttons are built only when more than one hall is active. Otherwise no tables
-            ' are loaded here unless Saloons is Nothing.
+            ' Hall buttons are built only when more than one hall is active. A single active hall
+            ' has its tables loaded without a button.
             If rows.Count > 1 Then
                 For i = 0 To Publics.Saloons.Length - 1
 
@@ -328,6 +328,8 @@ Partial Public Class TouchView
                 Next
 
                 ' The first active hall's tables are shown by default.
+                UpdateTables(rows(0).ID)
+            ElseIf rows.Count = 1 Then
                 UpdateTables(rows(0).ID)
             End If
         Else
