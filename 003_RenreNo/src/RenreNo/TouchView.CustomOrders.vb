@@ -85,7 +85,7 @@ Partial Public Class TouchView
                 TTMsg.TTEio.TTeRead.CustomerIndex = ItemCode
                 TTMsg.TTEio.TTeRead.CustomerAddress = If(dt5.Rows(0)(lngstr(21700)) Is DBNull.Value, "", dt5.Rows(0)(lngstr(21700)))
                 ' A null or blank piece value becomes 0.
-                TTMsg.TTEio.TTeRead.CustomerPiece = If(dt5.Rows(0)(lngstr(21763)) Is DBNull.Value And dt5.Rows(0)(lngstr(21763)).ToString.Replace(lngstr(3402), "") = "", 0, dt5.Rows(0)(lngstr(21763)))
+                TTMsg.TTEio.TTeRead.CustomerPiece = If(dt5.Rows(0)(lngstr(21763)) Is DBNull.Value OrElse dt5.Rows(0)(lngstr(21763)).ToString.Replace(lngstr(3402), "") = "", 0, dt5.Rows(0)(lngstr(21763)))
                 TTMsg.TTEio.TTeRead.TaxGroupID = If(dt5.Rows(0)(lngstr(8896)) Is DBNull.Value, "", dt5.Rows(0)(lngstr(8896)))
                 TTMsg.TTEio.TTeRead.CustomerMobile = If(dt5.Rows(0)(lngstr(21715)) Is DBNull.Value, "", dt5.Rows(0)(lngstr(21715)))
                 TTMsg.TTEio.TTeRead.CustomerGender = If(dt5.Rows(0)(lngstr(21740)) Is DBNull.Value, 0, dt5.Rows(0)(lngstr(21740)))
