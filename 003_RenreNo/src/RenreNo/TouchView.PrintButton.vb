@@ -73,7 +73,7 @@ Partial Public Class TouchView
                                         ' Catch turns that into IDX = -1, so the token is skipped
                                         ' instead of failing the whole row.
                                         Dim addKey As Integer = ROW.Cells(trvl(877073)).Value.ToString.Split("`"c)(i)
-                                        IDX = PlusItems.ToList.FindIndex(Function(itm) itm.Key = addKey)
+                                        IDX = AddGoods.ToList.FindIndex(Function(itm) itm.Key = addKey)
                                     Catch
                                         IDX = -1
                                     End Try
@@ -95,7 +95,7 @@ Partial Public Class TouchView
                                     Dim piIDX As Integer
                                     Try
                                         goodKeyPi = ROW.Cells(trvl(232362)).Value.ToString.Split("`"c)(i)
-                                        piIDX = PlusItems.ToList.FindIndex(Function(itm) itm.Key = goodKeyPi)
+                                        piIDX = PlusItems.ToList.FindIndex(Function(itm) itm.Key = goodKeyPi Mod 1000000)
                                     Catch
                                         piIDX = -1
                                     End Try
@@ -115,7 +115,7 @@ Partial Public Class TouchView
                                         Dim foundItem As PlusItem = PlusItems(piIDX)
                                         ' The integer division keeps only the part of the key
                                         ' above 1000000 as the extra's quantity, e.g. key 3000123
-                                        ' gives 3. The same key is also matched whole against
+                                        ' gives 3. The part below 1000000 is matched against
                                         ' PlusItems.Key.
                                         foundItem.Quantity = goodKeyPi \ 1000000
 
