@@ -51,7 +51,6 @@ Partial Public Class TouchView
 
             End If
 
-            sender.Text = ""
         End Try
     End Sub
     Private Sub RjButton4_Click(sender As Object, e As EventArgs) Handles VirtualKeyboardButt.Click
