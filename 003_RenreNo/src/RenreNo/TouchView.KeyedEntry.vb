@@ -68,7 +68,7 @@ Partial Public Class TouchView
                         ' two-character prefix.
                         If BarcodeNumber.Length = 13 AndAlso BarcodeNumber.Substring(0, 2) = GetString(754192) Then
 
-                            Dim DRGoods As Integer = DataGridViewGoodsList.ToList.FindIndex(Function(DR As DataGridViewGoods) DR.AllBarcode = Val(BarcodeNumber))
+                            Dim DRGoods As Integer = DataGridViewGoodsList.ToList.FindIndex(Function(DR As DataGridViewGoods) DR.AllBarcode = Val(BarcodeNumber.Substring(0, 7)))
 
                             If DRGoods > -1 Then
 
@@ -233,7 +233,9 @@ Partial Public Class TouchView
                         TotalPriceTxt.Text -=
                             DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(
                                 NumberCol_.Name).Value *
-                            DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(PriceCol_.Name).Value
+                            DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(PriceCol_.Name).Value *
+                            (1 - DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(
+                                DiscountPerCol_.Name).Value / 100)
 
                         DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(NumberCol_.Name).Value =
                             BarcodeNumber
@@ -241,12 +243,16 @@ Partial Public Class TouchView
                         DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(TotalPrice.Name).Value =
                             DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(
                                 NumberCol_.Name).Value *
-                            DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(PriceCol_.Name).Value
+                            DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(PriceCol_.Name).Value *
+                            (1 - DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(
+                                DiscountPerCol_.Name).Value / 100)
 
                         TotalPriceTxt.Text +=
                             DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(
                                 NumberCol_.Name).Value *
-                            DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(PriceCol_.Name).Value
+                            DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(PriceCol_.Name).Value *
+                            (1 - DGVSelectedGoods.Rows(DGVSelectedGoods.SelectedCells(0).RowIndex).Cells(
+                                DiscountPerCol_.Name).Value / 100)
                         ' Multiplying by 1 forces a numeric value before the total is formatted
                         ' back to text.
                         TotalPriceTxt.Text = (CDbl(TotalPriceTxt.Text) * 1).ToString(GetString(3733))
