@@ -43,9 +43,9 @@ Partial Public Class TouchView
                 Price2.Text = Price22
             End If
         Catch ex As Exception
-            ' Any conversion failure clears the box that raised the event instead of leaving stale
+            ' Any conversion failure clears the change box instead of leaving stale
             ' change showing.
-            sender.Text = ""
+            Price2.Text = ""
         End Try
     End Sub
 
@@ -72,9 +72,9 @@ Partial Public Class TouchView
         ElseIf Not SearchName.Text.Replace(ChrW(1540), "") = "" Then
             ShowCustomerSearch(SearchName, Nothing)
         Else
-            Dim DTC As DataTable = SelectFromDB("SELECT * FROM " & InternalOrderNumber & " ", True, True, True, 30UI, False, True)
+            Dim DTC As DataTable = SelectFromDB("SELECT * FROM " & Setting.DBO_Customer & " ", True, True, True, 30UI, False, True)
             ' No popup opens when the query returns zero rows.
-            If DTC.Rows.Count > 0 Then
+            If DTC IsNot Nothing AndAlso DTC.Rows.Count > 0 Then
                 Dim NewCustomer As UCList = New UCList(DTC)
                 Dim newPopup As New Popup(NewCustomer, sender, Popup.ePlacement.BottomLeft, 0)
                 newPopup.Show()
@@ -127,6 +127,9 @@ Partial Public Class TouchView
             i = 0
             While i <= LastLen
                 Me.Controls.Remove(TheButtons(i))
+                If TheButtons(i).BackgroundImage IsNot Nothing Then TheButtons(i).BackgroundImage.Dispose()
+                If TheButtons(i).Image IsNot Nothing Then TheButtons(i).Image.Dispose()
+                TheButtons(i).Dispose()
                 i += 1
             End While
             i = 0
@@ -149,6 +152,8 @@ Partial Public Class TouchView
                     Dim img As Image = Image.FromStream(stream)
                     ' The photo is scaled to 50x50 to match the button height.
                     Dim resizedImg As New Bitmap(img, New Size(50, 50))
+                    img.Dispose()
+                    stream.Dispose()
                     Temp_Butt.Image = resizedImg
                 End If
 
@@ -191,11 +196,14 @@ Partial Public Class TouchView
         i = 0
         While i <= LastLen
             Me.Controls.Remove(TheButtons(i))
+            If TheButtons(i).BackgroundImage IsNot Nothing Then TheButtons(i).BackgroundImage.Dispose()
+            If TheButtons(i).Image IsNot Nothing Then TheButtons(i).Image.Dispose()
+            TheButtons(i).Dispose()
             i += 1
         End While
         ' Empty text only clears the buttons; no query runs.
         If sender.Text <> "" Then
-            Dim DT As DataTable = SelectFromDB("SELECT * FROM " & Setting.DBO_Customer & " WHERE CustomerTel LIKE '" & sender.Text.Replace("'", "''") & "'", True, True, True, 30UI, False, True)
+            Dim DT As DataTable = SelectFromDB("SELECT * FROM " & Setting.DBO_Customer & " WHERE CustomerTel LIKE '" & sender.Text.Replace("'", "''") & "%'", True, True, True, 30UI, False, True)
             If DT Is Nothing Then
                 MsgBox(ApplicationGeneralErrorMessage, ErrorMsgStyle, ApplicationGeneralError)
 
@@ -214,6 +222,8 @@ Partial Public Class TouchView
                         Dim stream As New MemoryStream(bytes)
                         Dim img As Image = Image.FromStream(stream)
                         Dim resizedImg As New Bitmap(img, New Size(50, 50))
+                        img.Dispose()
+                        stream.Dispose()
                         Temp_Butt.Image = resizedImg
                     End If
                     Temp_Butt.ImageAlign = ContentAlignment.BottomRight
