@@ -15,6 +15,9 @@ Partial Public Class TouchView
         If Last_SaloonID <> SaloonID Then
             For i As Integer = 0 To Sg.TableButtons.Count - 1
                 PanelTable.Controls.Remove(Sg.TableButtons(i))
+                Dim OldFont As Font = Sg.TableButtons(i).Font
+                Sg.TableButtons(i).Dispose()
+                OldFont.Dispose()
             Next
             Sg.TableButtons = New List(Of Button)
         End If
@@ -40,6 +43,8 @@ Partial Public Class TouchView
                         AddHandler BTButton.MouseDown, AddressOf TableButtonMouseDown
                         Sg.TableButtons.Add(BTButton)
                         PanelTable.Controls.Add(Sg.TableButtons(Sg.TableButtons.Count - 1))
+                    ElseIf Not PanelTable.Controls.Contains(Sg.TableButtons(ButtonCount)) Then
+                        PanelTable.Controls.Add(Sg.TableButtons(ButtonCount))
                     End If
 
                     If Gv.DoubleList_Table(i).Alarm = 2 Then
