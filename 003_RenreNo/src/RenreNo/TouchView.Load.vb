@@ -207,6 +207,11 @@ Partial Public Class TouchView
             ' A null table with an error message shows that message, and loading then goes on.
             If table Is Nothing And AccessErrorEx <> "" Then
                 MsgBox(AccessErrorEx, MsgStyleCritical, Caption)
+                table = New DataTable
+                table.Columns.Add(fd_cnNodeParent, GetType(Integer))
+                table.Columns.Add(fd_cnNodeName)
+                table.Columns.Add(fdFCnNodeID, GetType(Integer))
+                table.Columns.Add(fd_cnNodeIDAppOption, GetType(Byte()))
             End If
             Dim CategoryAllCheck As Boolean
             If AllPLGoodAppOption IsNot Nothing Then
@@ -302,6 +307,8 @@ Partial Public Class TouchView
                         Dim MyStream As MemoryStream = New MemoryStream(ImageBytes)
                         Dim FromStrim As Image = Image.FromStream(MyStream)
                         Dim ResizeImage As Bitmap = New Bitmap(FromStrim, New Size(45, 45))
+                        FromStrim.Dispose()
+                        MyStream.Dispose()
                         GoBtn1.Image = ResizeImage
 
                     End If
