@@ -79,7 +79,7 @@ Partial Public Class TouchView
                     ' address, <<datein/>> the order type, <<tableName/>> the tax ID, <<taxId/>>
                     ' the second name, <<total/>> the company tax ID and <<servicecharge/>> the
                     ' VAT rate.
-                    addText = gc_clsOption.ConfigPrint.PrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID")).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
+                    addText = gc_clsOption.ConfigPrint.PrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
 
                 End If
 
@@ -144,9 +144,9 @@ Partial Public Class TouchView
                     ' Orders whose customer is the branch's own CusID use the VAT reprint
                     ' template, and all others use the plain reprint template.
                     If ds2.Rows(0).Item("cusID") = gc_clsBranch.CusID Then
-                        addText = gc_clsOption.ConfigPrint.VatRePrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID")).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
+                        addText = gc_clsOption.ConfigPrint.VatRePrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
                     Else
-                        addText = gc_clsOption.ConfigPrint.RePrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID")).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
+                        addText = gc_clsOption.ConfigPrint.RePrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
                     End If
 
                 End If
@@ -155,7 +155,7 @@ Partial Public Class TouchView
                 Mythread.Start(ds2.Rows(0).Item("cuscodeid") & vbTab & addText)
             Else
                 If gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(71), MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, gc_strMsgMessage(102))
-                If Not gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(71), MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, gc_strMsgMessage(102))
+                If Not gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(71), MsgBoxStyle.Exclamation, gc_strMsgMessage(102))
             End If
 
         Catch ex As Exception
