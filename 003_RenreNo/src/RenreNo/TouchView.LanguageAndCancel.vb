@@ -107,7 +107,7 @@ Partial Public Class TouchView
         End If
         Dim Res As MsgBoxResult
         If Sys_Info.IsArabic Then Res = MsgBox(LangString(82), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, LangString(99))
-        If Not Sys_Info.IsArabic Then Res = MsgBox(LangString(82), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, LangString(99))
+        If Not Sys_Info.IsArabic Then Res = MsgBox(LangString(82), MsgBoxStyle.YesNo + MsgBoxStyle.Question, LangString(99))
         If Res <> MsgBoxResult.Yes Then Exit Sub
         Dim NewDate As Integer
         If (CBNowDate.Checked) Then
