@@ -192,6 +192,8 @@ Partial Public Class TouchView
         Dim PictureBox5G = Graphics.FromImage(InnerRectangle)
         Dim PictureBox5Gb = New SolidBrush(Color.FromArgb(255, 232, 232, 232))
         PictureBox5G.FillRectangle(PictureBox5Gb, New RectangleF(0, 0, InnerRectangle.Width, InnerRectangle.Height))
+        PictureBox5Gb.Dispose()
+        PictureBox5G.Dispose()
         PictureBox5.Image = InnerRectangle
 
         LbOrderNo.Text = LanguageAPI.AllStringForLanguage(8)
