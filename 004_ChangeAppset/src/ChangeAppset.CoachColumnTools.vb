@@ -20,10 +20,12 @@ Partial Public Class ChangeAppset
     ''' changing any columns. These are the same closing steps the column buttons run.
     ''' </summary>
     Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
-        DeleteOriginalFile(FileAddress)
-        Me.BuildTelsarexFormatFile(FileAddress.Replace(".bak", ".bin"), FileAddress)
-        Me.DeleteOriginalFile(FileAddress.Replace(".bak", ".bin"))
-        MsgBox("عملیات انتخابی با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRtlReading, "")
+        If FileIO.FileSystem.FileExists(FileAddress.Replace(".bak", ".bin")) Then
+            DeleteOriginalFile(FileAddress)
+            Me.BuildTelsarexFormatFile(FileAddress.Replace(".bak", ".bin"), FileAddress)
+            Me.DeleteOriginalFile(FileAddress.Replace(".bak", ".bin"))
+            MsgBox("عملیات انتخابی با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRtlReading, "")
+        End If
     End Sub
 
     ''' <summary>
@@ -103,8 +105,15 @@ Partial Public Class ChangeAppset
                 End Try
                 contactsCommand.CommandText = "ALTER TABLE COACH ADD (SPC_SStr Numeric(" + TextBox54.Text + "))"
                 ' If the ALTER throws, the wrap steps below do not run. The .bak keeps its old
-                ' contents and the .bin copy remains.
-                Dim count As Integer = contactsCommand.ExecuteNonQuery()
+                ' contents and the .bin copy is removed once the connection is closed.
+                Try
+                    Dim count As Integer = contactsCommand.ExecuteNonQuery()
+                Catch ex As Exception
+                    contacts.Close()
+                    Me.DeleteOriginalFile(FileAddress.Replace(".bak", ".bin"))
+                    Dim res As MsgBoxResult = MsgBox(ex.ToString())
+                    Exit Sub
+                End Try
                 contacts.Close()
             End Using
             ' These steps run only after Using has closed the connection, so the provider has
@@ -259,7 +268,7 @@ Partial Public Class ChangeAppset
                     Exit Sub
                 End Try
                 Dim dtPassedCoach As New DataTable()
-                contactsCommand.CommandText = "select code from Coach"
+                contactsCommand.CommandText = "select * from Coach"
                 Dim fillCount As Integer = myAdapter.Fill(dtPassedCoach)
                 If dtPassedCoach.Rows.Count = 0 Then
                     contactsCommand.CommandText = "ALTER TABLE COACH ADD (Code Numeric(" & NumericUpDown17.Value & "))"
