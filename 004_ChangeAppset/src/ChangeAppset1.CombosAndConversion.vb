@@ -11,6 +11,8 @@ Partial Public Class ChangeAppset1
     ''' </summary>
     Dim aAddressOfConvertToTelsarexFormatFile As String
 
+    Private reverseFileFailed As Boolean
+
     Friend WithEvents S_tozihat_Button As System.Windows.Forms.Button
     Friend WithEvents Save1_Button As System.Windows.Forms.Button
     Friend WithEvents Select1_Button As System.Windows.Forms.Button
@@ -144,6 +146,7 @@ Partial Public Class ChangeAppset1
         ' Writes the stripped copy to the replaced path and leaves the file at the stored path in
         ' place.
         ReverseFile(aAddressOfConvertToTelsarexFormatFile, aAddressOfConvertToTelsarexFormatFile.Replace(StringTable.GetString(2300), StringTable.GetString(2321)))
+        If reverseFileFailed Then Return
         MsgBox(StringTable.GetString(8125), MsgBoxStyle.MsgBoxRtlReading, StringTable.GetString(10099))
     End Sub
 
@@ -163,21 +166,25 @@ Partial Public Class ChangeAppset1
     ''' file gives 10 bytes from offsets 1 to 10.
     ''' </summary>
     Public Sub ReverseFile(ByVal convertedFileAddress As String, ByVal originalFileAddress As String)
+        reverseFileFailed = False
         If FileIO.FileSystem.FileExists(convertedFileAddress) = True Then
             Try
-                Dim infilestream As New FileStream(convertedFileAddress, FileMode.Open)
-                ' The output is created and truncated before any bytes are read. If a later step
-                ' fails, an empty or partial output file remains.
-                Dim outfilestream As New FileStream(originalFileAddress, FileMode.Create)
-                Dim buff(CInt(infilestream.Length - 1)) As Byte
-                infilestream.Read(buff, 0, CInt(infilestream.Length))
-                infilestream.Close()
-                ' A file shorter than 2 bytes gives a negative count here. One longer than Integer
-                ' range fails in CInt. Both are caught below and shown in a message box.
-                outfilestream.Write(buff, 1, buff.Length - 2)
-                outfilestream.Flush()
-                outfilestream.Close()
+                Using infilestream As New FileStream(convertedFileAddress, FileMode.Open)
+                    ' The output is created and truncated before any bytes are read. If a later step
+                    ' fails, an empty or partial output file remains.
+                    Using outfilestream As New FileStream(originalFileAddress, FileMode.Create)
+                        Dim buff(CInt(infilestream.Length - 1)) As Byte
+                        infilestream.Read(buff, 0, CInt(infilestream.Length))
+                        infilestream.Close()
+                        ' A file shorter than 2 bytes gives a negative count here. One longer than Integer
+                        ' range fails in CInt. Both are caught below and shown in a message box.
+                        outfilestream.Write(buff, 1, buff.Length - 2)
+                        outfilestream.Flush()
+                        outfilestream.Close()
+                    End Using
+                End Using
             Catch ex As Exception
+                reverseFileFailed = True
                 MsgBox(ex.ToString)
             End Try
 
@@ -255,7 +262,11 @@ Partial Public Class ChangeAppset1
         Try
             ' Only DataSource, UserID and Password are taken from the builder. Other builder
             ' settings are not carried over to this connection.
-            Dim theconnection As New SqlConnection(StringTable.GetString(21277) + connectionBuilder.DataSource + StringTable.GetString(21347) + connectionBuilder.UserID + StringTable.GetString(21362) + connectionBuilder.Password)
+            Dim safeBuilder As New SqlConnectionStringBuilder(StringTable.GetString(21277) + "x" + StringTable.GetString(21347) + "x" + StringTable.GetString(21362) + "x")
+            safeBuilder.DataSource = connectionBuilder.DataSource
+            safeBuilder.UserID = connectionBuilder.UserID
+            safeBuilder.Password = connectionBuilder.Password
+            Dim theconnection As New SqlConnection(safeBuilder.ConnectionString)
             Try
                 theconnection.Open()
                 Dim aSqlCommand As New SqlCommand
