@@ -20,7 +20,7 @@ Partial Public Class ChangeAppset1
     ''' message is discarded.
     ''' </summary>
     Private Function TestAuthConnection(ByVal aBuilder As SqlConnectionStringBuilder) As Boolean
-        Using sqlConnection As SqlConnection = New SqlConnection("data source=" + aBuilder.DataSource + ";User Id=" + aBuilder.UserID + ";Password=" + aBuilder.Password)
+        Using sqlConnection As SqlConnection = New SqlConnection(New SqlConnectionStringBuilder() With {.DataSource = aBuilder.DataSource, .UserID = aBuilder.UserID, .Password = aBuilder.Password}.ConnectionString)
             Try
                 sqlConnection.Open()
                 sqlConnection.Close()
@@ -37,7 +37,7 @@ Partial Public Class ChangeAppset1
     ''' catalog.
     ''' </summary>
     Private Function TestSqlConnection(ByVal aBuilder As SqlConnectionStringBuilder) As Boolean
-        Using sqlConnection As SqlConnection = New SqlConnection("data source=" + aBuilder.DataSource + ";initial catalog=" + aBuilder.InitialCatalog + ";User Id=" + aBuilder.UserID + ";Password=" + aBuilder.Password)
+        Using sqlConnection As SqlConnection = New SqlConnection(New SqlConnectionStringBuilder() With {.DataSource = aBuilder.DataSource, .InitialCatalog = aBuilder.InitialCatalog, .UserID = aBuilder.UserID, .Password = aBuilder.Password}.ConnectionString)
             Try
                 sqlConnection.Open()
                 sqlConnection.Close()
