@@ -72,14 +72,14 @@ Partial Public Class ChangeAppset
                     AppsetFullPathFile = ImageOpenFileDialog.FileName
                     txtAppsetFullPathFile_p1.Text = AppsetFullPathFile
 
-                    ' This branch expects the chosen file to be named appset_p1.bin. Replace
-                    ' changes every occurrence in the full path, and leaves the path unchanged if
-                    ' the name is absent. The same expression is repeated at 67, 230 and 231 and
-                    ' must stay identical so all four point at the same temporary file.
-                    ReverseFile(AppsetFullPathFile, AppsetFullPathFile.Replace("appset_p1.bin", "acc.mdb"))
+                    ' The temporary path is built from the chosen file's own name. Replace
+                    ' changes every occurrence in the full path. The same expression is repeated
+                    ' at 67, 230 and 231 and must stay identical so all four point at the same
+                    ' temporary file.
+                    ReverseFile(AppsetFullPathFile, AppsetFullPathFile.Replace(ImageOpenFileDialog.SafeFileName, "acc.mdb"))
                     ' The Jet 4.0 provider is 32-bit only, so the process must run as x86 for Open
                     ' to succeed.
-                    Dim mypath As String = "Provider=Microsoft.Jet.OLEDB.4.0;" + "Data source=" + AppsetFullPathFile.Replace("appset_p1.bin", "acc.mdb") + ";Jet OLEDB:Database Password=1"
+                    Dim mypath As String = "Provider=Microsoft.Jet.OLEDB.4.0;" + "Data source=" + AppsetFullPathFile.Replace(ImageOpenFileDialog.SafeFileName, "acc.mdb") + ";Jet OLEDB:Database Password=1"
                     Using aConn As New OleDbConnection(mypath)
                         Dim myCmd As New OleDbCommand
                         myCmd.Connection = aConn
@@ -264,9 +264,9 @@ Partial Public Class ChangeAppset
                     ' The original is deleted first so the rebuilt file can take its path. From
                     ' here until the rebuild finishes, acc.mdb is the only copy of the data.
                     DeleteOriginalFile(AppsetFullPathFile)
-                    BuildTelsarexFormatFile(AppsetFullPathFile.Replace("appset_p1.bin", "acc.mdb"), AppsetFullPathFile)
+                    BuildTelsarexFormatFile(AppsetFullPathFile.Replace(ImageOpenFileDialog.SafeFileName, "acc.mdb"), AppsetFullPathFile)
                     ' The temporary database is removed only after the rebuild has returned.
-                    DeleteOriginalFile(AppsetFullPathFile.Replace("appset_p1.bin", "acc.mdb"))
+                    DeleteOriginalFile(AppsetFullPathFile.Replace(ImageOpenFileDialog.SafeFileName, "acc.mdb"))
 
                 Else
 
