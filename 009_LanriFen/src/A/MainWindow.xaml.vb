@@ -81,7 +81,7 @@ Namespace A
                             PrintHeaderText &= "-"
                         End If
                         PrintHeaderText &= "کلوپ"
-                        If (Order.ClubId <> 0) Then
+                        If (Order.ClubId <> 0 AndAlso Halls IsNot Nothing) Then
                             Dim ClubIndex As Integer = Halls.ToList.FindIndex(Function(c) c.Id = Order.ClubId)
                             ' The club name is appended only when more than one hall exists.
                             If (ClubIndex > -1 AndAlso Halls.Length > 1) Then
