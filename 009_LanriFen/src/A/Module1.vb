@@ -34,7 +34,7 @@ Partial Module Module1
     Public Function LoadImage(ByVal imageName As String, Optional ByVal rotation As System.Windows.Media.Imaging.Rotation = System.Windows.Media.Imaging.Rotation.Rotate0) As System.Windows.Media.Imaging.BitmapImage
         Try
             If Not (imageName.Contains("http")) Then
-                imageName = "pack://application:,,,/" & imageName & "http"
+                imageName = imageName.TrimStart("/"c, "\"c)
             End If
             Dim img = New System.Windows.Media.Imaging.BitmapImage()
             img.BeginInit()
@@ -173,6 +173,7 @@ Partial Module Module1
                 x.SendType = LanriFen.NikSMS.OperatorSmsSendType.Normal
                 x.SendOn = Now
                 Dim NiksmsWebserviceClient_PtpSmsResult As LanriFen.NikSMS.ReturnSmsResult = NiksmsWebserviceClient.PtpSms(user, x)
+                NiksmsWebserviceClient.Close()
 
 
             End If
