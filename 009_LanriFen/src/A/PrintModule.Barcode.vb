@@ -51,6 +51,9 @@ Namespace A
                 End If
             Next
 
+            g.Dispose()
+            blackPen.Dispose()
+            whitePen.Dispose()
             Return bmp
         End Function
 
@@ -90,6 +93,9 @@ Namespace A
             Dim resultGraphics As Graphics = Graphics.FromImage(result)
             Dim destRect As Rectangle = New Rectangle(0, 0, 300, 60)
             resultGraphics.DrawImage(source, destRect, New Rectangle(0, 40, 300, 60), GraphicsUnit.Pixel)
+            resultGraphics.Dispose()
+            g.Dispose()
+            source.Dispose()
             Return result
         End Function
 
@@ -132,6 +138,9 @@ Namespace A
             resultGraphics = Graphics.FromImage(result)
             Dim destRect As Rectangle = New Rectangle(0, 0, width, height)
             resultGraphics.DrawImage(source, destRect, New Rectangle(0, height, width, height), GraphicsUnit.Pixel)
+            resultGraphics.Dispose()
+            g.Dispose()
+            source.Dispose()
             Return result
         End Function
 
@@ -157,6 +166,9 @@ Namespace A
             g = Graphics.FromImage(result)
             Dim destRect As Rectangle = New Rectangle(0, 0, img.Width, height)
             g.DrawImage(img, destRect, New Rectangle(0, height, img.Width, height), GraphicsUnit.Pixel)
+            g.Dispose()
+            img.Dispose()
+            stream.Dispose()
             Return result
         End Function
 
