@@ -52,9 +52,8 @@ Partial Module PrintModule
             ' types 1 to 4, the matching configured name is used if there is one, and otherwise a
             ' fixed text for that type.
             Dim serviceTypeCount As Integer = Linq.Enumerable.ToList(Of ServiceTypeInfo)(ServiceTypes).FindAll(AddressOf IsActiveServiceType).Count
-            ' itemIndex is still 0 at this point, so this finds the service type whose TypeCode is
-            ' 0.
-            Dim serviceTypeIndex As Integer = Linq.Enumerable.ToList(Of ServiceTypeInfo)(ServiceTypes).FindIndex(Function(x As ServiceTypeInfo) x.TypeCode = itemIndex)
+            ' This finds the service type whose TypeCode equals the order's service type.
+            Dim serviceTypeIndex As Integer = Linq.Enumerable.ToList(Of ServiceTypeInfo)(ServiceTypes).FindIndex(Function(x As ServiceTypeInfo) x.TypeCode = order.ServiceType)
             If (serviceTypeCount > 1) Then
                 If (Result_String <> "") Then Result_String &= TextStore.GetText(25998)
                 If (order.ServiceType = 4) Then
@@ -84,7 +83,7 @@ Partial Module PrintModule
                 Else
                     ' Any other ServiceType drops the last two characters to remove the separator
                     ' appended just above. This relies on the separator being two characters long.
-                    Result_String = Result_String.Substring(0, Result_String.Length - 2)
+                    If (Result_String <> "") Then Result_String = Result_String.Substring(0, Result_String.Length - 2)
                 End If
             End If
             ' A table name is added only for orders with a table number, and only when more than
@@ -161,7 +160,7 @@ Partial Module PrintModule
                                 NewClass.GroupScopeStructList = ListGroupStruct.ToArray
                                 NewClass.PrintFooter = order.Footer
                                 Dim IndexOf_Code As Integer = Linq.Enumerable.ToList(Of PrinterInfo)(Printers).FindIndex(Function(x As PrinterInfo) (x.PrinterPath = NewClass.PrinterName))
-                                If Not ((IndexOf_Code <= -1) AndAlso (Printers(IndexOf_Code).Enabled)) Then
+                                If (IndexOf_Code <= -1) OrElse (Printers(IndexOf_Code).Enabled) Then
                                     NewClass.Print_Goods()
                                 End If
                             End If
@@ -203,7 +202,7 @@ Partial Module PrintModule
                             Next
                         End If
                     End If
-                    If (Products(categoryIndex)(productIndex).PrinterCodes IsNot Nothing) AndAlso (Linq.Enumerable.ToList(Of Byte)(Products(categoryIndex)(productIndex).PrinterCodes).FindIndex(Function(x As Byte) If((x > 0), True, False)) > -1) Then
+                    If (Products(categoryIndex)(productIndex).PrinterCodes IsNot Nothing) AndAlso (Linq.Enumerable.ToList(Of Byte)(Products(categoryIndex)(productIndex).PrinterCodes).FindIndex(Function(x As Byte) If((x > 0), True, False)) > -1) AndAlso (order.Items(itemIndex).PrinterTitles.Count > 0) Then
                         order.Items(itemIndex).PrinterGroups(order.Items(itemIndex).PrinterTitles.Count - 1) = -1
                     End If
                 Else
@@ -212,13 +211,13 @@ Partial Module PrintModule
                     productIndex = ExtraProducts.FindIndex(Function(x As Product) x.GroupCode = z.GroupCode)
                     Layout_Object = If(productIndex > -1, Linq.Enumerable.ToList(Of PrinterInfo)(Printers).FindIndex(Function(x As PrinterInfo) x.StationCode = z.StationCode), -1)
                     If (PrinterFlag.Count = 0) Then
-                        If (ExtraProducts(productIndex).PrinterCodes IsNot Nothing) AndAlso (ExtraProducts(productIndex).PrinterCodes.Length > 0) Then
+                        If (productIndex > -1) AndAlso (ExtraProducts(productIndex).PrinterCodes IsNot Nothing) AndAlso (ExtraProducts(productIndex).PrinterCodes.Length > 0) Then
                             For leng As Integer = 0 To ExtraProducts(productIndex).PrinterCodes.Length - 1
                                 PrinterFlag.Add(If(productIndex > -1, Linq.Enumerable.ToList(Of PrinterInfo)(Printers).FindIndex(Function(x As PrinterInfo) x.PrinterCode = ExtraProducts(productIndex).PrinterCodes(leng)), -1))
                             Next
                         End If
                     End If
-                    If (ExtraProducts(productIndex).PrinterCodes IsNot Nothing) AndAlso (Linq.Enumerable.ToList(Of Byte)(ExtraProducts(productIndex).PrinterCodes).FindIndex(Function(x As Byte) If((x > 0), True, False)) > -1) Then
+                    If (productIndex > -1) AndAlso (ExtraProducts(productIndex).PrinterCodes IsNot Nothing) AndAlso (Linq.Enumerable.ToList(Of Byte)(ExtraProducts(productIndex).PrinterCodes).FindIndex(Function(x As Byte) If((x > 0), True, False)) > -1) AndAlso (order.Items(itemIndex).PrinterTitles.Count > 0) Then
                         order.Items(itemIndex).PrinterGroups(order.Items(itemIndex).PrinterTitles.Count - 1) = -1
                     End If
                 End If
@@ -349,8 +348,8 @@ Partial Module PrintModule
                                 ' first is when the printer's positive GroupId is among the item's
                                 ' groups. The second is when the printer's positive Section equals
                                 ' the item's Section. The third is when the item's GroupCode names
-                                ' a known category.
-                                If (Printers(printerIndex).Enabled) AndAlso (((Printers(printerIndex).GroupId > 0) And (z.PrinterGroups.FindIndex(Function(x As Integer) x = Printers(printerIndex).GroupId) > -1)) Or ((Printers(printerIndex).Section > 0) And (Printers(printerIndex).Section = z.Section)) Or (Index > -1)) Then
+                                ' no known category.
+                                If (Printers(printerIndex).Enabled) AndAlso (((Printers(printerIndex).GroupId > 0) And (z.PrinterGroups.FindIndex(Function(x As Integer) x = Printers(printerIndex).GroupId) > -1)) Or ((Printers(printerIndex).Section > 0) And (Printers(printerIndex).Section = z.Section)) Or (Index = -1)) Then
                                     Dim NewGroupStruct As New Print_SubTotal.GroupScopeStruct
                                     NewGroupStruct.Name = z.Name
                                     NewGroupStruct.Number = z.Quantity
@@ -491,7 +490,7 @@ Partial Module PrintModule
                                 ' This adds one more rule to the grouped pass: an item with any
                                 ' group for which IsSkippedGroup returns True never goes on a
                                 ' ticket here. It is handled by the footer branch instead.
-                                If (Printers(printerIndex).Enabled) AndAlso ((z.PrinterGroups.FindIndex(AddressOf IsSkippedGroup) = -1) AndAlso (((Printers(printerIndex).GroupId > 0) And (z.PrinterGroups.FindIndex(Function(x As Integer) x = Printers(printerIndex).GroupId) > -1)) Or ((Printers(printerIndex).Section > 0) And (Printers(printerIndex).Section = z.Section)) Or (Index > -1))) Then
+                                If (Printers(printerIndex).Enabled) AndAlso ((z.PrinterGroups.FindIndex(AddressOf IsSkippedGroup) = -1) AndAlso (((Printers(printerIndex).GroupId > 0) And (z.PrinterGroups.FindIndex(Function(x As Integer) x = Printers(printerIndex).GroupId) > -1)) Or ((Printers(printerIndex).Section > 0) And (Printers(printerIndex).Section = z.Section)) Or (Index = -1))) Then
                                     Dim NewGroupStruct As New Print_SubTotal.GroupScopeStruct
                                     NewGroupStruct.Name = z.Name
                                     NewGroupStruct.Number = z.Quantity
@@ -507,7 +506,7 @@ Partial Module PrintModule
                                                 ' are matched against each later printer's GroupId
                                                 ' as well.
                                                 Dim IndexOf As Integer = Linq.Enumerable.ToList(Of ExtraItem)(AllExtras).FindIndex(AddressOf IsMatchingExtra)
-                                                If (IndexOf > -1) Then ExtrasList.Add(AllExtras(IndexOf))
+                                                If (IndexOf > -1) AndAlso (ExtrasList.FindIndex(Function(x As ExtraItem) x.Id = AllExtras(IndexOf).Id) = -1) Then ExtrasList.Add(AllExtras(IndexOf))
                                             Next
                                         End If
                                     End If
