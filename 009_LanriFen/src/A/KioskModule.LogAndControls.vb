@@ -36,8 +36,8 @@ Partial Module KioskModule
 
 
             Dim trace As StackTrace = New StackTrace(errorToLog, True)
-            ' Only the last five characters of the stack trace text are kept.
-            Dim MError As String = Right(trace.ToString, 5)
+            ' The whole stack trace text is kept.
+            Dim MError As String = trace.ToString
             Dim MAdditionalInfo As String = ""
             Try
 
@@ -58,7 +58,7 @@ Partial Module KioskModule
                 Using errStream As New FileStream(ERRORFILEADDRESS, System.IO.FileMode.Append)
                     Using errWriter As New StreamWriter(errStream, Encoding.UTF8)
                         ' One record per call: stamp, stamp, message, an always-empty info field,
-                        ' Source only when it is not Nothing, then the stack tail, ending in
+                        ' Source only when it is not Nothing, then the stack trace, ending in
                         ' "%&&&%". Messages may hold line breaks, so readers must split records on
                         ' that end marker rather than on lines.
                         errWriter.WriteLine(c2365ce7a35342e3934ec4f170c5176bb & "****" & c261c1b32e895c552e7751329f5bb88ad & "****" & errorToLog.Message & "****" & MAdditionalInfo & If(errorToLog.Source IsNot Nothing, "****" & errorToLog.Source, "") & "****" & MError & "%&&&%")
@@ -258,10 +258,10 @@ Partial Module KioskModule
                     Dim row As DataRow = .NewRow
                     row("Product") = ""
                     If ShopSettings.LanguageSetting = KioskModule.LanguageCode.En Then
-                        row("Row") = (n + 1).ToString & " - Other"
+                        row("Row") = n.ToString & " - Other"
                         row("Amount") = extraTotal.ToString("n0") & KioskModule.CurrencySuffixEn
                     Else
-                        row("Row") = (n + 1).ToString & " - سایر"
+                        row("Row") = n.ToString & " - سایر"
                         row("Amount") = extraTotal.ToString("n0") & KioskModule.CurrencySuffixFa
                     End If
                     .Rows.Add(row)
