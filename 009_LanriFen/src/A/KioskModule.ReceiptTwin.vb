@@ -303,11 +303,8 @@ Namespace A
                             Else
                                 serviceTypeInHeader = False
                             End If
-                        End If
-
-                        If salesPointId <> 0 AndAlso cSalesPoints.ToList.FindAll(AddressOf IsSalesPointVisible).Count > 1 Then
-                            Dim salesPointIndex As Integer = cSalesPoints.ToList.FindIndex(Function(salesPoint) IsSalesPointOf(salesPoint, salesPointId))
-                            If salesPointIndex > -1 Then headerText = headerText & cSystem.gcSepratorProduct2 & cSalesPoints(salesPointIndex).cmName
+                        Else
+                            serviceTypeInHeader = False
                         End If
 
                         ' Drops the last two characters, on the assumption that the separator just
@@ -315,6 +312,11 @@ Namespace A
                         ' text follows it.
                         If Not serviceTypeInHeader Then
                             If headerText.Length >= 2 Then headerText = headerText.Substring(0, headerText.Length - 2)
+                        End If
+
+                        If salesPointId <> 0 AndAlso cSalesPoints IsNot Nothing AndAlso cSalesPoints.ToList.FindAll(AddressOf IsSalesPointVisible).Count > 1 Then
+                            Dim salesPointIndex As Integer = cSalesPoints.ToList.FindIndex(Function(salesPoint) IsSalesPointOf(salesPoint, salesPointId))
+                            If salesPointIndex > -1 Then headerText = headerText & cSystem.gcSepratorProduct2 & cSalesPoints(salesPointIndex).cmName
                         End If
                     End If
 
