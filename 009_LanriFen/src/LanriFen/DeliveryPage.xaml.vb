@@ -64,10 +64,13 @@ Public Class DeliveryPage
             ' CShort(True) is -1 in VB, so the sum is minus the number of enabled options and
             ' Math.Abs turns it into the count. The AddCard term uses the same condition as the
             ' block that places AddCard, so the count matches the cards actually placed.
-            Dim SB As Integer = Math.Abs(CShort(Globals.settings.AyandehCard) + CShort(Globals.settings.CardsToAcc And Globals.SaloonList.Length > 0) + CShort(Globals.settings.VisaCard) + CShort(Globals.settings.BahamanCard))
+            Dim SB As Integer = Math.Abs(CShort(Globals.settings.AyandehCard) + CShort(Globals.settings.CardsToAcc AndAlso Globals.SaloonList IsNot Nothing AndAlso Globals.SaloonList.Length > 0) + CShort(Globals.settings.VisaCard) + CShort(Globals.settings.BahamanCard))
 
             Dim points As Point()
             Select Case SB
+                Case 1
+                    PicX = 1 : PicY = 1
+                    points = New Point() {New Point(0, HeightW)}
                 Case 2
                     ReDim points(1)
                     PicX = 1 : PicY = 1
@@ -88,7 +91,7 @@ Public Class DeliveryPage
             End Select
 
             Dim n As Integer = 0
-            If Globals.settings.CardsToAcc And Globals.SaloonList.Length > 0 Then
+            If Globals.settings.CardsToAcc AndAlso Globals.SaloonList IsNot Nothing AndAlso Globals.SaloonList.Length > 0 Then
                 AddCard = New Windows.Controls.Image
                 AddCard.Name = "card1"
                 AddCard.VerticalAlignment = Windows.VerticalAlignment.Top
@@ -201,7 +204,7 @@ Public Class DeliveryPage
                 theDeliveryType = 2
                 theSaloonID = 0
                 DataLayer.BindGritOnline(theSaloonID)
-                If Not DataLayer.GritOnline Is Nothing Then
+                If Not DataLayer.GritOnline Is Nothing AndAlso DataLayer.GritOnline.Length > 0 Then
                     AyandehCard.Visibility = Windows.Visibility.Hidden
                     BahmanCard.Visibility = Windows.Visibility.Hidden
                     VisaCard.Visibility = Windows.Visibility.Hidden
@@ -257,7 +260,7 @@ Public Class DeliveryPage
                 ' if GritOnline is empty, or later combined with a GritOnline tag.
                 theSaloonID = sender.Tag
                 DataLayer.BindGritOnline(theSaloonID)
-                If Not DataLayer.GritOnline Is Nothing Then
+                If Not DataLayer.GritOnline Is Nothing AndAlso DataLayer.GritOnline.Length > 0 Then
                     Dim Listcanvas = (From canvas In MainGrid.Children.OfType(Of Canvas)() Select canvas).ToList()
                     For Each Canvas As Canvas In Listcanvas
                         MainGrid.Children.Remove(Canvas)
@@ -448,11 +451,15 @@ Public Class DeliveryPage
                         textSize = New System.Drawing.SizeF
                         textSize = gr.MeasureString(tb.Text, fnt, 2200)
                         If Not textSize.Width >= tb.Width Then Exit Do
+                        fnt.Dispose()
                         tb.FontSize -= 1
                     Loop
                     ' This measures again with a wide layout box to get the text height, which is
                     ' used to place the text near the card's vertical middle.
                     textSize = gr.MeasureString(tb.Text, fnt, CInt(tb.Width * 20))
+                    fnt.Dispose()
+                    gr.Dispose()
+                    bmp.Dispose()
                     tb.Margin = New Thickness(AddImg.Width / 2 - tb.Width / 2, AddImg.Height / 2 - textSize.Height / 2.6, 0, 0)
                     Dim tb1 = A1.Children.Add(tb)
 
