@@ -10,15 +10,16 @@ Public Class EthernetInterface
     Dim ConnSocket As System.Threading.Thread
     Dim ConnectionKeepAlive As Boolean
     ''' <summary>
-    ''' Abort is Shared, so all instances read and write one flag. True lets the receive loop in
+    ''' Each instance has its own Abort flag. True lets the receive loop in
     ''' ConnThread run, and False ends it.
     ''' </summary>
-    Shared Abort As Boolean = False
+    Dim Abort As Boolean = False
     Public Event DataRecieved(ByVal SenderIP As String, ByVal SenderPort As Integer, ByVal dataPcket() As Byte)
     Public Event ClientDisconnected(ByVal ClientIP As String, ByVal _port As String)
     Public Sub New(ByVal IPAdd As String, ByVal port As Integer)
         'Set KeepAlive
         ConnectionKeepAlive = False
+        SenderPort = port
         Try
             Dim IPAddress(3) As Byte
 
@@ -56,6 +57,7 @@ Public Class EthernetInterface
                 ClientSocket.Close()
                 Throw New ApplicationException("Failed to connect server.")
             End If
+            ClientSocket.EndConnect(result)
 
             ConnSocket = New Thread(AddressOf ConnThread)
             ConnSocket.Start()
@@ -84,6 +86,12 @@ Public Class EthernetInterface
                     ClientSocket.Close()
                     Throw New ApplicationException("Failed to connect server.")
                 End If
+                ClientSocket.EndConnect(result)
+                Abort = True
+                If ConnSocket Is Nothing OrElse Not ConnSocket.IsAlive Then
+                    ConnSocket = New Thread(AddressOf ConnThread)
+                    ConnSocket.Start()
+                End If
             End If
             ' A _size of 0 sends the whole array. Any other value sends only the first _size bytes
             ' and must not exceed PacketToSend.Length.
@@ -110,7 +118,7 @@ Public Class EthernetInterface
                 Try
                     If ClientSocket.Connected = False Then
                         Abort = False
-                        RaiseEvent ClientDisconnected(ClientSocket.RemoteEndPoint.ToString().Split(":")(0), SenderPort)
+                        RaiseEvent ClientDisconnected(RemoteEndPoint.ToString().Split(":")(0), SenderPort)
 
                         Threading.Thread.Sleep(100)
                     Else
