@@ -15,9 +15,9 @@ Public Class EthernetInterface_POS
     Dim ConnSocket As System.Threading.Thread
     Dim ConnectionKeepAlive As Boolean
     ''' <summary>
-    ''' Shared, so one flag serves every instance. True keeps ConnThread reading and False stops it.
+    ''' Each instance has its own flag. True keeps ConnThread reading and False stops it.
     ''' </summary>
-    Shared Abort As Boolean = False
+    Dim Abort As Boolean = False
     Public Event DataRecieved(ByVal SenderIP As String, ByVal SenderPort As Integer, ByVal dataPcket() As Byte)
     Public Event ClientDisconnected(ByVal ClientIP As String, ByVal _port As String)
     Public Sub New(ByVal IPAdd As String, ByVal port As Integer)
@@ -32,17 +32,19 @@ Public Class EthernetInterface_POS
             IPAddress(3) = CByte(IPAdd.Split(".")(3))
             'Set RemoteEndPoint
             RemoteEndPoint = New System.Net.IPEndPoint(New System.Net.IPAddress(IPAddress), port)
+            SenderPort = port
         Catch ex As Exception
             KioskModule.LogError(ex, False)
         End Try
     End Sub
     Public Function Run()
         Try
+            StopReader()
             ' This must be True before ConnThread starts, or its loop never runs.
             Abort = True
             'If Connection Opeas Presiously, Then Close it
             If ClientSocket IsNot Nothing Then
-                If ClientSocket.Connected Then ClientSocket.Close()
+                ClientSocket.Close()
             End If
             ClientSocket = New System.Net.Sockets.Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
             Dim conTimeout As Integer = 3000
@@ -54,6 +56,7 @@ Public Class EthernetInterface_POS
                 ClientSocket.Close()
                 Throw New ApplicationException("Failed to connect server.")
             End If
+            ClientSocket.EndConnect(result)
             ConnSocket = New Thread(AddressOf ConnThread)
             ConnSocket.Start()
             Return True
@@ -61,12 +64,20 @@ Public Class EthernetInterface_POS
             Return False
         End Try
     End Function
+    Private Sub StopReader()
+        Abort = False
+        If ConnSocket IsNot Nothing AndAlso ConnSocket.IsAlive AndAlso ConnSocket IsNot Thread.CurrentThread Then
+            ConnSocket.Join()
+        End If
+    End Sub
     Public Function Send(ByVal PacketToSend() As Byte, Optional ByVal _size As Integer = 0)
         Dim send_ As Integer
         Try
             ' This needs a prior Run, since ClientSocket is used here without a check. A dropped
             ' link is reopened with a 5000 ms limit.
             If ClientSocket.Connected = False Then
+                StopReader()
+                ClientSocket.Close()
                 ClientSocket = New System.Net.Sockets.Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
                 Dim conTimeout As Integer = 5000
 
@@ -76,6 +87,9 @@ Public Class EthernetInterface_POS
                     ClientSocket.Close()
                     Throw New ApplicationException("Failed to connect server.")
                 End If
+                Abort = True
+                ConnSocket = New Thread(AddressOf ConnThread)
+                ConnSocket.Start()
             End If
             ' A _size of 0 means the full array is sent. Otherwise only the first _size bytes go
             ' out.
