@@ -275,28 +275,6 @@ Namespace LanriFen
                     End If
                     Textn.TextWrapping = TextWrapping.Wrap
 
-                    ' The bitmap exists only to get a Graphics for MeasureString. Its 2200 px
-                    ' height is just canvas room for the measurement.
-                    Dim b As New System.Drawing.Bitmap(CInt(Textn.Width), 2200)
-                    Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(b)
-
-                    ' Shrinks the font 1 point at a time until the wrapped caption is shorter than
-                    ' the box. The measurement uses the 170-wide box set above. Once CInt of the
-                    ' size reaches zero, the Font constructor throws and the outer Catch reports
-                    ' it.
-                    Do
-                        Dim MyFont As New System.Drawing.Font(Textn.FontFamily.ToString(), CInt(Textn.FontSize), System.Drawing.FontStyle.Regular)
-                        Dim test As New System.Drawing.SizeF
-                        test = g.MeasureString(Textn.Text, MyFont, CInt(Textn.Width))
-
-                        If test.Height < Textn.Height Then
-                            Exit Do
-                        Else
-                            Textn.FontSize -= 1
-
-                        End If
-                    Loop
-
 
                     Textn.VerticalAlignment = VerticalAlignment.Top
                     Textn.HorizontalAlignment = HorizontalAlignment.Left
@@ -356,6 +334,31 @@ Namespace LanriFen
                             End If
                         End If
                     End If
+
+                    ' The bitmap exists only to get a Graphics for MeasureString. Its 2200 px
+                    ' height is just canvas room for the measurement.
+                    Using b As New System.Drawing.Bitmap(CInt(Textn.Width), 2200)
+                        Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(b)
+
+                            ' Shrinks the font 1 point at a time until the wrapped caption is shorter than
+                            ' the box. The measurement uses the final box width set above. Once CInt of the
+                            ' size reaches zero, the Font constructor throws and the outer Catch reports
+                            ' it.
+                            Do
+                                Using MyFont As New System.Drawing.Font(Textn.FontFamily.ToString(), CInt(Textn.FontSize), System.Drawing.FontStyle.Regular)
+                                    Dim test As New System.Drawing.SizeF
+                                    test = g.MeasureString(Textn.Text, MyFont, CInt(Textn.Width))
+
+                                    If test.Height < Textn.Height Then
+                                        Exit Do
+                                    Else
+                                        Textn.FontSize -= 1
+
+                                    End If
+                                End Using
+                            Loop
+                        End Using
+                    End Using
 
                     CustomImage.Stretch = Stretch.Uniform
                     CustomImage.Source = NewImage
