@@ -50,7 +50,7 @@ Partial Public Class MainWindow
                                                                            FltGoodGroup.Items.Filter = Function(item) DirectCast(item, GoodGroup).GoodType = IndexGoodType
                                                                            FltGoodGroup.Items.Refresh()
 
-                                                                       End Sub, IndexGoodType)
+                                                                       End Sub)
         Catch ex As Exception
             ' Puts the method name in Source so the log shows where the failure came from.
             ex.Source = System.Reflection.MethodInfo.GetCurrentMethod.Name
