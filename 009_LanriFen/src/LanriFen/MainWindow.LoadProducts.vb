@@ -282,6 +282,7 @@ Partial Class MainWindow
                         Dim nameFont As New System.Drawing.Font(chkbx.FontFamily.ToString(), CInt(chkbx.FontSize), System.Drawing.FontStyle.Bold)
                         Dim nameSize As New System.Drawing.SizeF
                         nameSize = nameGraphics.MeasureString(chkbx.Text, nameFont, CInt(chkbx.Width))
+                        nameFont.Dispose()
                         ' If Height is not set on the text box or by its style, it is NaN, this
                         ' comparison is false, and the starting size is kept. If the text never
                         ' fits, the size keeps falling until the Font constructor rejects it and
@@ -291,6 +292,8 @@ Partial Class MainWindow
                         End If
                         chkbx.FontSize -= 1
                     Loop
+                    nameGraphics.Dispose()
+                    nameBitmap.Dispose()
                 Else
                     chkbx.Style = TryCast(Me.FindResource("FaTextBoxStyle"), Style)
                     chkbx.FontFamily = New FontFamily(Config.FontName)
@@ -301,11 +304,14 @@ Partial Class MainWindow
                         Dim nameFont As New System.Drawing.Font(chkbx.FontFamily.ToString(), CInt(chkbx.FontSize), System.Drawing.FontStyle.Bold)
                         Dim nameSize As New System.Drawing.SizeF
                         nameSize = nameGraphics.MeasureString(chkbx.Text, nameFont, CInt(chkbx.Width))
+                        nameFont.Dispose()
                         If Not nameSize.Height >= chkbx.Height Then
                             Exit Do
                         End If
                         chkbx.FontSize -= 1
                     Loop
+                    nameGraphics.Dispose()
+                    nameBitmap.Dispose()
                 End If
                 ' Only MoveFromBottom cards let the name wrap. Otherwise it stays on one line at
                 ' the shrunk size.
