@@ -117,27 +117,6 @@ Partial Public Class MainWindow
                 txt.IsHitTestVisible = False
                 txt.Foreground = Brushes.White
                 txt.TextWrapping = TextWrapping.Wrap
-                ' The font is shrunk only on two-row screens. It is measured with GDI+ at the
-                ' 170-wide, 80-high box set above, one point at a time, until the wrapped text is
-                ' shorter than 80. A font size that reaches 0 makes the Font constructor throw,
-                ' which ends up in the Catch.
-                If CountRowInGroup > CountRowInPage Then
-                    Dim bb As New System.Drawing.Bitmap(CInt(txt.Width), 2200)
-                    Dim gg As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bb)
-                    Do
-                        'Convert the WPF styles to their WinForm equivalent
-                        Dim myfont As New System.Drawing.Font(txt.FontFamily.ToString, CInt(txt.FontSize), System.Drawing.FontStyle.Regular)
-
-                        Dim sizeF As New System.Drawing.SizeF
-                        sizeF = gg.MeasureString(txt.Text, myfont, CInt(txt.Width))
-
-                        If sizeF.Height >= txt.Height Then
-                            txt.FontSize -= 1
-                        Else
-                            Exit Do
-                        End If
-                    Loop
-                End If
 
                 're-declare some objects as new objects
                 img = New Image()
@@ -166,6 +145,31 @@ Partial Public Class MainWindow
                     txt.Width = 134 * ScreenScale.WidthRatio
                     img.Width = 134 * ScreenScale.WidthRatio
                     img.Height = (img.Width * 3) / 4
+                End If
+
+                ' The font is shrunk only on two-row screens. It is measured with GDI+ at the
+                ' box's final width and 80 height, one point at a time, until the wrapped text is
+                ' shorter than 80. A font size that reaches 0 makes the Font constructor throw,
+                ' which ends up in the Catch.
+                If CountRowInGroup > CountRowInPage Then
+                    Using bb As New System.Drawing.Bitmap(CInt(txt.Width), 2200)
+                        Using gg As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bb)
+                            Do
+                                'Convert the WPF styles to their WinForm equivalent
+                                Using myfont As New System.Drawing.Font(txt.FontFamily.ToString, CInt(txt.FontSize), System.Drawing.FontStyle.Regular)
+
+                                    Dim sizeF As New System.Drawing.SizeF
+                                    sizeF = gg.MeasureString(txt.Text, myfont, CInt(txt.Width))
+
+                                    If sizeF.Height >= txt.Height Then
+                                        txt.FontSize -= 1
+                                    Else
+                                        Exit Do
+                                    End If
+                                End Using
+                            Loop
+                        End Using
+                    End Using
                 End If
 
                 img.Stretch = Stretch.Uniform
