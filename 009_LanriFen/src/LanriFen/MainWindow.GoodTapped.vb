@@ -55,9 +55,10 @@ Partial Public Class MainWindow
             MyDispatcher.Invoke(DispatcherPriority.Background, New CanvasDelegates.HideCanvasesHandler(AddressOf HideAllAllImageCanvases), CanvasDelegates.CanvasScope.All)
 
             Dim RadIndex As Integer = CInt(ImgBtn_Container.Tag)
-            ' Only the first product with the inventory flag and this warehouse is used. When none
-            ' matches, the tap does nothing after the canvases are hidden.
-            Dim GroupIndex As Integer = ProductsInfo(RadIndex).ToList.FindIndex(Function(x) x.StockFlag = IS_INVENTORY AndAlso x.WarehouseId = WAREHOUSE_ID)
+            ' Only the tapped product, and only with the inventory flag and this warehouse, is used.
+            ' When none matches, the tap does nothing after the canvases are hidden.
+            Dim TileCode As Integer = CInt(Sender.Tag)
+            Dim GroupIndex As Integer = ProductsInfo(RadIndex).ToList.FindIndex(Function(x) x.Code = TileCode AndAlso x.StockFlag = IS_INVENTORY AndAlso x.WarehouseId = WAREHOUSE_ID)
             If GroupIndex <> -1 Then
                 If ProductsInfo(RadIndex)(GroupIndex).Barcode IsNot Nothing AndAlso ProductsInfo(RadIndex)(GroupIndex).Barcode.Length > 0 Then
                     If Sender.Name > ScreenWidth - (450 * ScreenScale.WidthRatio) Then
