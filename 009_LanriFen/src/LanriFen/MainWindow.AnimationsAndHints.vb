@@ -197,7 +197,7 @@ Partial Public Class MainWindow
     ''' appear only once RotateNo exceeds RotateNo_Max; for example, with a maximum of 2 they appear
     ''' on the third call.
     ''' </summary>
-    Public Shared Sub da_Completed(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub da_Completed(ByVal sender As Object, ByVal e As EventArgs) Handles da.Completed
         Try
             If da_Finished Then
                 RotateNo = 0 : HintIma.Visibility = Visibility.Hidden : HintTxt.Visibility = Visibility.Hidden
