@@ -40,7 +40,7 @@ Partial Public Class MainWindow
                 For Each CheckImage As Image In ColorGrid.Children.OfType(Of Image)()
                     ' Check-mark images store the bare option ID as their Tag. The first match is
                     ' the mark for this option.
-                    If CheckImage.Tag = OptionId Then
+                    If Not TypeOf CheckImage.Tag Is String AndAlso CheckImage.Tag = OptionId Then
                         If State = 0 Then
                             CheckImage.Visibility = Visibility.Hidden
                             Dim SelectedIndex As Integer = DataOrder.SelectedOptions.FindIndex(Function(p) p.ID = OptionId)
@@ -53,8 +53,8 @@ Partial Public Class MainWindow
                                 ' Stores the entry from MainData.AllOptions, not the one from
                                 ' DataOrder.Options.
                                 DataOrder.SelectedOptions.Add(MainData.AllOptions(OptionIndex))
-                                CheckImage.Visibility = Visibility.Visible
                             End If
+                            CheckImage.Visibility = Visibility.Visible
                         End If
                         Exit For
                     End If
@@ -110,7 +110,7 @@ Partial Public Class MainWindow
                     GridLeft = Convert.ToInt32(202 * ScreenScale.HeightRatio)
                 End If
                 If MainData.Setting.OrderType = 2 Then
-                    CenterGoodChanger_MouseDown(New Point(sender.Margin.Left - 164, GridLeft))
+                    CenterGoodChanger_MouseDown(New Point(sender.Margin.Left - Convert.ToDouble(164 * ScreenScale.WidthRatio), GridLeft))
                 Else
                     GoodChanger_MouseDown(New Point(sender.Margin.Left - Convert.ToDouble(164 * ScreenScale.WidthRatio), GridLeft), DataOrder.GoodsCount)
                 End If
