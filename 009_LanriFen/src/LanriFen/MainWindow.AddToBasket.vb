@@ -71,7 +71,6 @@ Partial Public Class MainWindow
                     'Error In Server
 
                     stMenuOfBasketFood_Errors = CStr(tDT.Rows(0).Item("xError"))
-                    stMenuOfBasketFood_Errors = "MainWindow.xaml.vb - 3396"
                     MsgShow(stMenuOfBasketFood_Errors, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
                     Exit Sub
                 End If
