@@ -84,7 +84,7 @@ Else
             MainWindowLng.en_TimeFormat)
             }
             Dim RunFa As New Run
-            If LoginInfo.cur_User.pref_Lang = publicValues.langs.En Then
+            If LoginInfo.cur_User.pref_Lang <> publicValues.langs.En Then
 RunFa.Text = LoginInfo.str_SelPayType_Fa
                 RunFa.FontSize = 29 * LoginInfo.r_Width_Fa
                 RunEn.FontSize = 29 * LoginInfo.r_Width_Fa
