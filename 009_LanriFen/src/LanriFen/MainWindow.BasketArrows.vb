@@ -103,8 +103,8 @@ Partial Public Class MainWindow
                                 Else
                                     Brush_New = item.Margin.Top
                                 End If
-                                If ProductCenter - (GroupCount * ProductMiddle) < Made_Left_Brush Then Made_Left_Brush = Brush_New
-                                If ProductCenter - (GroupCount * ProductMiddle) > Made_Right_Brush Then Made_Right_Brush = Brush_New
+                                If Brush_New < Made_Left_Brush Then Made_Left_Brush = Brush_New
+                                If Brush_New > Made_Right_Brush Then Made_Right_Brush = Brush_New
 
                                 If ManageType.Type = ManagTyps.LeftRight Then
                                     ' Pairs of groups share a column, odd counts in the lower row
