@@ -61,7 +61,7 @@ Partial Public Class MainWindow
                             ' A 13-character code must equal Gtin exactly. Codes of any other
                             ' length except 18 never match.
                             Dim indx = DiscountCnf.FindIndex(Function(p)
-                                                                 If (((barcode.Length = 13) AndAlso (p.Gtin = barcode.Substring(0, 13))) OrElse ((barcode.Length = 18) AndAlso (p.Gtin = barcode.Substring(7, 12)))) Then
+                                                                 If (((barcode.Length = 13) AndAlso (p.Gtin = barcode.Substring(0, 13))) OrElse ((barcode.Length = 18) AndAlso (p.Gtin = barcode.Substring(7)))) Then
                                                                      Return True
                                                                  Else
                                                                      Return False
