@@ -72,7 +72,6 @@ Partial Public Class MainWindow
                 End Select
             End If
             NumberBasket_10b.Name = "NumberBasket_10b"
-            CustomAnimation(NumberBasket_10b, W, Y, 1, -W + NumberBasket_10b.Margin.Left, 0, 0.5, Canvas.LeftProperty, False, Nothing, 0D, -1, -1.0, True)
 
             ' FindIndex returns -1 when no basket item's Name matches the tapped image's Tag. The
             ' update block is then skipped, but Q_Current is still set below.
@@ -90,6 +89,7 @@ Partial Public Class MainWindow
                 End If
                 Exit Sub
             End If
+            CustomAnimation(NumberBasket_10b, W, Y, 1, -W + NumberBasket_10b.Margin.Left, 0, 0.5, Canvas.LeftProperty, False, Nothing, 0D, -1, -1.0, True)
             If idxBasketItemSelected > -1 Then
                 Dim BasketItemSelected = theFoodCart(idxBasketItemSelected)
                 BasketItemSelected.Quantity = Qstep
