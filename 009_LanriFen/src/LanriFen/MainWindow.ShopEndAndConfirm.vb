@@ -25,34 +25,33 @@ Partial Public Class MainWindow
             End If
 
             If Sender.Name = "OrderButton" Then
-                AllFactorInfo = Nothing
-                Dim GetOnePayResource As Boolean = False
-                ' At least one selected resource must accept non-cash payment. If none does,
-                ' nothing else runs and the menu stays in place.
-                For Each q In theFoodCart
-                    If q.NotEligible = False Then
-                        GetOnePayResource = True
-                        Exit For
-                    End If
-                Next
-                If GetOnePayResource = False Then
-                    NoPayResource()
-                    Exit Sub
-                End If
-
-                mplayer.Stop()
-
-                ' Background priority queues the refresh behind the current handler, so it runs
-                ' after the pages below are swapped.
-                MyDispatcher.BeginInvoke(DispatcherPriority.Background, New NoArgDelegate(AddressOf RefreshScreen), DispatcherArgs.Empty)
-
-                MainCanvas.Children.Remove(MainMenuBar)
-                MyGrid.Children.Remove(myPageTransit)
-
                 ' Runs when no order is in progress, or when the handler is called with e Nothing.
                 ' A repeated press while an order is open is logged below instead of starting a
                 ' second order.
                 If Not IsOrderButtonClicked = True Or e Is Nothing Then
+                    AllFactorInfo = Nothing
+                    Dim GetOnePayResource As Boolean = False
+                    ' At least one selected resource must accept non-cash payment. If none does,
+                    ' nothing else runs and the menu stays in place.
+                    For Each q In theFoodCart
+                        If q.NotEligible = False Then
+                            GetOnePayResource = True
+                            Exit For
+                        End If
+                    Next
+                    If GetOnePayResource = False Then
+                        NoPayResource()
+                        Exit Sub
+                    End If
+
+                    mplayer.Stop()
+
+                    ' Background priority queues the refresh behind the current handler, so it runs
+                    ' after the pages below are swapped.
+                    MyDispatcher.BeginInvoke(DispatcherPriority.Background, New NoArgDelegate(AddressOf RefreshScreen), DispatcherArgs.Empty)
+
+                    MainCanvas.Children.Remove(MainMenuBar)
+                    MyGrid.Children.Remove(myPageTransit)
 
                     Dim activeResources = theFoodCart.ToArray()
 
@@ -61,6 +60,7 @@ Partial Public Class MainWindow
                     Dim FactorCode As Long = KioskModule.BasketTotal(activeResources, persianAlphabet, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.ThreePointShopCode, 0, 0, 0, 0, 0)
                     If FactorCode > 500000000 Then
                         MsgShow(My.Resources.NumberOrderMoreThanLimit, MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, My.Resources.ErrorDesc)
+                        MainCanvas.Children.Add(MainMenuBar)
                         Exit Sub
                     End If
 
@@ -206,7 +206,7 @@ Partial Public Class MainWindow
                     If OmidPayMode Or theSecuritySettings.CanSendSms = True Then
                         PayPrice(theSecuritySettings.CanSendSms, FactorCode, OmidPayMode, SadadMode, 0, 0, "")
                     Else
-                        If CurrentPage = Page.Main = True Then
+                        If CurrentPage = Page.Main Or CurrentPage = Page.ConfirmPage Then
                             Dim gg As DataRow = SaveOrder("", AllFactorInfo.PaymentType, 0, 1, {""}, "", 0, 0, AllFactorInfo.ThreePointShopCode, AllFactorInfo.LastFourPointShopCode, AllFactorInfo.FactorCode, 0, True)
                         End If
                     End If
