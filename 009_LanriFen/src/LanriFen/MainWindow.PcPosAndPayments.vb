@@ -54,7 +54,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
             Else
                 thelogstr &= "" & LastDbError
                 retry += 1
-                If LastDbError.Contains("") Or LastDbError.Contains("") And retry < 3 Then
+                If (LastDbError.Contains("") Or LastDbError.Contains("")) And retry < 3 Then
                     ' The retry runs on a new thread and this call ends here, so no receipt is
                     ' shown on this path.
                     AddHandler OrderManager.Reserve, AddressOf OrderSaved
