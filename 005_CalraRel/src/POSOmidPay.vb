@@ -237,15 +237,15 @@ Public Class POSOmidPay
             End If
 
             ' Keeps the first 6 and last 4 characters. A 16-digit card gives 6 digits, 6 stars and
-            ' 4 digits. A card number shorter than 6 characters, or Nothing, throws here, and the
-            ' Catch reports code 100.
-            _TheBasePOSResponseData.CardNumber = _Result.CardNo.Substring(0, 6) + "******" + _Result.CardNo.Substring(_Result.CardNo.Length - 4, 4)
+            ' 4 digits. A card number shorter than 10 characters, or Nothing, is stored as an
+            ' empty string.
+            _TheBasePOSResponseData.CardNumber = If(_Result.CardNo IsNot Nothing AndAlso _Result.CardNo.Length >= 10, _Result.CardNo.Substring(0, 6) + "******" + _Result.CardNo.Substring(_Result.CardNo.Length - 4, 4), "")
 
             _TheBasePOSResponseData.CardNumberFull = _Result.CardNo
 
-            ' The characters 1, 3 and 9 in the format are written as literals, and only the zeros
-            ' take digits. A Date of 215 renders as "1391/02/15".
-            _TheBasePOSResponseData.Date = CInt(_Result.Date).ToString("1391/00/00")
+            ' The year is the current year of the Persian calendar, and only the zeros take
+            ' digits. A Date of 215 renders as "<year>/02/15".
+            _TheBasePOSResponseData.Date = CStr(New System.Globalization.PersianCalendar().GetYear(Now)) & CInt(_Result.Date).ToString("/00/00")
 
             _TheBasePOSResponseData.ResponseFa = _Result.ErrorDescription
 
@@ -262,7 +262,7 @@ Public Class POSOmidPay
 
             _TheBasePOSResponseData.AffectedAmount = _Result.SpentAmount
             _TheBasePOSResponseData.ResponseCode = _Result.ResponseCode
-            _TheBasePOSResponseData.DateAndTime = CInt(_Result.Date).ToString("1391/00/00") & " - " & _Result.Time.Split(".")(0)
+            _TheBasePOSResponseData.DateAndTime = CStr(New System.Globalization.PersianCalendar().GetYear(Now)) & CInt(_Result.Date).ToString("/00/00") & " - " & _Result.Time.Split(".")(0)
 
             ' A pending two-step charge waits here for the kiosk. Another thread sets Ack, and
             ' optionally Ack_Result, after POSWaitforAck is raised.
