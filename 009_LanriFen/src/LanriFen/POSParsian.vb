@@ -342,6 +342,8 @@ Public Class POSParsian
             End If
             ' Reset before building the request so this call may raise POSResponse once.
             ResponseGiven = False
+            Ack = False
+            WaitVal = False
             ' Rsps must be filled after all the properties above are set, because the values are
             ' copied into the dictionary here.
             ClearRequestPayData()
@@ -556,6 +558,7 @@ Public Class POSParsian
                                         ' below.
                                         ClearRequest()
                                         CodePay = NewRequestDataSign()
+                                        CanNext = False
                                         ex.Source = "خطا در فرمت داده است"
                                         HandleEx(ex, False)
                                     End Try
@@ -823,7 +826,7 @@ Public Class POSParsian
             ' Each settlement line becomes tag 19 wrapping an index under 19 and an amount under
             ' 12. Example: "2=3000" gives the inner "190012120043000" (15 chars), sent as
             ' "19015190012120043000".
-            For Each Sta In Settel.Split(vbLf)
+            For Each Sta In Settel.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 Dim tmpRsp As String = ""
                 Dim tmp = Sta.Split("=")
                 If tmp.Length = 2 Then
@@ -841,7 +844,7 @@ Public Class POSParsian
             KeyValue = KeyValue.Replace(vbLf, vbCrLf)
             ' Each key/value pair is sent twice with the same inner block, once under tag 26 and
             ' once under tag 25.
-            For Each Sta In KeyValue.Split(vbLf)
+            For Each Sta In KeyValue.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 Dim tmpRsp As String = ""
                 Dim tmp = Sta.Split("=")
                 If tmp.Length = 2 Then
@@ -1087,7 +1090,7 @@ Public Class POSParsian
         If RawResponse.IndexOf("09") > 0 Then
             Output &= RawResponse.Substring(RawResponse.IndexOf("09") + 5, Convert.ToInt32(RawResponse.Substring(RawResponse.IndexOf("09") + 2, 3)))
         End If
-        Return Output.Replace("84", "")
+        Return Output.Substring(2)
     End Function
     Public Function GetDiscount(ByVal RawResponse As String) As String
         Dim Output As String = "8C"
@@ -1115,21 +1118,21 @@ Public Class POSParsian
         If RawResponse.IndexOf("12") > 0 Then
             Output &= RawResponse.Substring(RawResponse.IndexOf("12") + 5, Convert.ToInt32(RawResponse.Substring(RawResponse.IndexOf("12") + 2, 3)))
         End If
-        Return Output.Replace("90", "")
+        Return Output.Substring(2)
     End Function
     Public Function GetTrxnSerial(ByVal RawResponse As String) As String
         Dim Output As String = "93"
         If RawResponse.IndexOf("1D") > 0 Then
             Output &= RawResponse.Substring(RawResponse.IndexOf("1D") + 5, Convert.ToInt32(RawResponse.Substring(RawResponse.IndexOf("1D") + 2, 3)))
         End If
-        Return Output.Replace("93", "")
+        Return Output.Substring(2)
     End Function
     Public Function GetTrxnRRN(ByVal RawResponse As String) As String
         Dim Output As String = "94"
         If RawResponse.IndexOf("0F") > 0 Then
             Output &= RawResponse.Substring(RawResponse.IndexOf("0F") + 5, Convert.ToInt32(RawResponse.Substring(RawResponse.IndexOf("0F") + 2, 3)))
         End If
-        Return Output.Replace("94", "")
+        Return Output.Substring(2)
     End Function
 
     Public Function GetTrxnDateTime(ByVal RawResponse As String) As String
@@ -1137,7 +1140,7 @@ Public Class POSParsian
         If RawResponse.IndexOf("14") > 0 Then
             Output &= RawResponse.Substring(RawResponse.IndexOf("14") + 5, Convert.ToInt32(RawResponse.Substring(RawResponse.IndexOf("14") + 2, 3)))
         End If
-        Return Output.Replace("95", "")
+        Return Output.Substring(2)
     End Function
     ''' <summary>
     ''' Reads a fixed 10 characters after the tag-14 length, with no check against the stated
