@@ -166,7 +166,7 @@ Public Class POSSadad
                             i = i + 1
                         End If
                     Loop
-                    Ack_Result = "No OK from Device in to long"
+                    If i > escape AndAlso Ack_Result Is Nothing Then Ack_Result = "No OK from Device in to long"
                     If i > escape OrElse Ack_Result IsNot Nothing Then
                         t = False
                     End If
@@ -179,8 +179,8 @@ Public Class POSSadad
                     Else
                         PCPOS.ReverseTransaction()
                         m_CurrentResponse.ResponseCode = 107
-                        ' In VB, Nothing compares equal to "", so a timeout with Ack_Result still
-                        ' Nothing gets the timeout text.
+                        ' A timeout sets Ack_Result to the no-confirmation text. In VB, Nothing compares
+                        ' equal to "", so an empty Ack_Result gets the timeout text.
                         m_CurrentResponse.ResponseFa = If(Ack_Result = "", (CStr(i) + "ثانیه تایید از سرور دریافت نشد."), Ack_Result)
                         m_CurrentResponse.ResponseEn = If(Ack_Result = "", "Transaction response Time Out.", Ack_Result)
 
@@ -211,20 +211,21 @@ Public Class POSSadad
         Catch ex As Exception
 
             ' A reversal is attempted on any exception, even before the terminal was reached. Its
-            ' own failure is swallowed so the error response is still raised.
+            ' own failure is recorded and the error response is still raised.
+            Dim reversed As Boolean = True
             Try
                 'ReversTransaction
                 PCPOS.ReverseTransaction()
             Catch exp2 As Exception
-
+                reversed = False
             End Try
             ex.Source = "sadad|PayAmount"
             P.F.ErrorReport.ExceptionHandler(ex, False)
 
             Dim V_Respone As New POS.POS.POSResponseData()
             V_Respone.ResponseCode = 100
-            V_Respone.ResponseFa = "پرداخت از دستگاه سداد با خطا روبرو شده است . برای اطمینان از برقراری تراکنش پول برگشت داده شده است"
-            V_Respone.ResponseEn = "Payment Has Failed."
+            V_Respone.ResponseFa = If(reversed, "پرداخت از دستگاه سداد با خطا روبرو شده است . برای اطمینان از برقراری تراکنش پول برگشت داده شده است", POSPurposeMsg_Fa(7))
+            V_Respone.ResponseEn = If(reversed, "Payment Has Failed.", POSPurposeMsg_En(7))
             ' CInt throws OverflowException if the total exceeds Int32.MaxValue.
             V_Respone.Amount = CInt(__Amount.Sum())
 
