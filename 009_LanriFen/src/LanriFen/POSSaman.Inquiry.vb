@@ -119,14 +119,13 @@ Partial Public Class POSSaman
                             ' keeps bytes from an earlier, longer message out of it.
                             Dim g1 As String = _GetString(rcvBuffer, rcvBuffer.Length)
                             Dim gg = ""
-                            ' The loop collects the trailing run of "$". Replace then removes
-                            ' every occurrence of that run in g1, not only the one at the end. An
-                            ' all-"$" string is left unchanged.
+                            ' The loop collects the trailing run of "$". Substring then cuts only
+                            ' that run from the end of g1. An all-"$" string is left unchanged.
                             For ik = g1.Length - 1 To 0 Step -1
                                 If g1(ik) = "$" Then
                                     gg += "$"
                                 Else
-                                    If gg <> "" Then g1 = g1.Replace(gg, "")
+                                    If gg <> "" Then g1 = g1.Substring(0, ik + 1)
                                     Exit For
                                 End If
                             Next
@@ -136,7 +135,7 @@ Partial Public Class POSSaman
                             ' other code gets a signed follow-up message.
                             If Response.ResponseCode = 15 Then
                                 i1 = 0
-                                Resp = Nothing
+                                Resp = New POSResponseData
                                 ' Code 15 restarts the count and allows 2 * 60 * 1000 / 300 = 400
                                 ' polls, about two minutes, for the terminal to continue.
                                 SeqNumber = CInt(2 * 60 * 1000 / SleepTime)
