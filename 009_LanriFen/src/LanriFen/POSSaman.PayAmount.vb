@@ -253,12 +253,12 @@ Partial Public Class POSSaman
                         Dim bytes As String
                         If PortType = _PortType.Serial Then
 
-                            bytes = _SerialPort.ReadExisting()
+                            bytes = ReadSerialRaw()
                             ' A second read one poll later picks up the rest of a reply that
                             ' arrives in pieces.
                             If Not bytes = "" Then
                                 Thread.Sleep(WaitTime)
-                                Dim bytes_2 = _SerialPort.ReadExisting()
+                                Dim bytes_2 = ReadSerialRaw()
                                 If Not bytes_2 = "" Then bytes += bytes_2
                             End If
 
@@ -284,16 +284,16 @@ Partial Public Class POSSaman
                                 Array.Clear(_receBytes, 0, _receBytes.Length)
                                 _MySocket.Receive(_receBytes, _receBytes.Length, SocketFlags.None)
                             Else
-                                _receBytes = Encoding.UTF8.GetBytes(bytes)
+                                _receBytes = Encoding.GetEncoding(28591).GetBytes(bytes)
                             End If
                             Dim ByteString As String = ToHex(_receBytes, _receBytes.Length)
                             Dim _deleteStrs As String = ""
-                            For j = ByteString.Length - 1 To 0 Step -1
-                                If ByteString(j) = "05" Then
+                            For j = ByteString.Length - 2 To 0 Step -2
+                                If ByteString.Substring(j, 2) = "05" Then
                                     _deleteStrs += "05"
                                 Else
                                     If Not _deleteStrs = "" Then
-                                        ByteString = ByteString.Replace(_deleteStrs, "")
+                                        ByteString = ByteString.Substring(0, ByteString.Length - _deleteStrs.Length)
                                     End If
                                     Exit For
                                 End If
@@ -584,5 +584,13 @@ Partial Public Class POSSaman
         Port_Dispose()
         PortClose()
     End Sub
+
+    Private Function ReadSerialRaw() As String
+        Dim count As Integer = _SerialPort.BytesToRead
+        If count <= 0 Then Return ""
+        Dim buf(count - 1) As Byte
+        Dim read As Integer = _SerialPort.Read(buf, 0, count)
+        Return Encoding.GetEncoding(28591).GetString(buf, 0, read)
+    End Function
 End Class
 End Namespace
