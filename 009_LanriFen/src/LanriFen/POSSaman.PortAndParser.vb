@@ -143,7 +143,7 @@ Partial Public Class POSSaman
                                     res.RRN = _encodingASCII.GetString(ASCIItoHex(DataString.Substring(i + indextemp, 24)))
                                     indextemp = indextemp + 24
                                 ElseIf Varroot(index) = 38 Then
-                                    res.TraceNumber = _encodingASCII.GetString(ASCIItoHex(DataString.Substring(i + 6 * 8, 12)))
+                                    res.TraceNumber = _encodingASCII.GetString(ASCIItoHex(DataString.Substring(i + indextemp, 12)))
                                     indextemp = indextemp + 12
                                 ElseIf Varroot(index) = 39 Then
 
@@ -210,6 +210,8 @@ Partial Public Class POSSaman
                             Catch ex As Exception
                                 ex.Source = "Index : " + DataString
                                 DataProcessor.DetailsException(ex, False)
+                                res.ResponseCode = -1
+                                Exit For
                             End Try
                         Next
                         Exit For
@@ -217,9 +219,9 @@ Partial Public Class POSSaman
                 End If
             Next
             If res.Amount = 0 AndAlso res.AffectedAmount > 0 Then
-                resPOS.Amount = res.AffectedAmount
+                res.Amount = res.AffectedAmount
             ElseIf res.AffectedAmount = 0 AndAlso res.Amount > 0 Then
-                resPOS.AffectedAmount = res.Amount
+                res.AffectedAmount = res.Amount
             End If
             Dim ResCodeIndex As Integer = ResCodeList.FindIndex(Function(item) item.ResCode = res.ResponseCode)
 
