@@ -172,12 +172,12 @@ Partial Public Class POSSaman
                         Dim _InStrts As String
 
                         If _CommunicationType = _PortType.Serial Then
-                            _InStr = _serialPort.ReadExisting
+                            _InStr = ReadSerialRaw()
                             If _InStr <> "" Then
                                 ' This second read after another pause appends the rest of a frame
                                 ' that arrived in pieces.
                                 Thread.Sleep(Delay)
-                                _InStrts = _serialPort.ReadExisting
+                                _InStrts = ReadSerialRaw()
 
 
                                 If _InStrts <> "" Then
@@ -210,7 +210,7 @@ Partial Public Class POSSaman
                                 Array.Clear(bt, 0, bt.Length)
                                 Dim ss As Integer = PosSocket.Receive(bt, bt.Length, SocketFlags.None)
                             Else
-                                bt = Encoding.UTF8.GetBytes(_InStr)
+                                bt = Encoding.GetEncoding(28591).GetBytes(_InStr)
                             End If
                             Dim _ReVal As String = ConvertByteArrayToHexString(bt, bt.Length)
                             Dim str1 As String = ""
@@ -372,23 +372,25 @@ Partial Public Class POSSaman
                     Catch ex As Exception
                         ' Any exception ends the loop with no retry.
                         ReceiveOver = False
-                        ' Matching is by exact message text. A forcibly closed connection ends the
-                        ' loop without raising POSResponse. A timed-out connection raises it
+                        ' Matching is by exact message text. A forcibly closed connection is
+                        ' logged and raises POSResponse. A timed-out connection raises it
                         ' without logging.
                         If Not ex.Message = "An existing connection was forcibly closed by the remote host" Then
                             If Not ex.Message = "A connection attempt failed because the connected party did not properly respond after a period of time, or established connection failed because connected host has failed to respond" Then
                                 ex.Source = "VALTETEC-->POSSaman.vb-->PayBill_SSP1126"
                                 EventLog(ex, False)
                             End If
-                            Dim _ResponseData3 As New POSResponseData
-                            _ResponseData3.ResponseCode = 100
-                            _ResponseData3.ResponseFa = "در ارتباط با دستگاه خطایی رخ داده است!"
-                            _ResponseData3.ResponseEn = "Error connectind device."
-                            If Not ReadData Then
-                                RaiseEvent POSResponse(_ResponseData3)
-                                ReadData = True
-                            End If
-
+                        Else
+                            ex.Source = "VALTETEC-->POSSaman.vb-->PayBill_SSP1126"
+                            EventLog(ex, False)
+                        End If
+                        Dim _ResponseData3 As New POSResponseData
+                        _ResponseData3.ResponseCode = 100
+                        _ResponseData3.ResponseFa = "در ارتباط با دستگاه خطایی رخ داده است!"
+                        _ResponseData3.ResponseEn = "Error connectind device."
+                        If Not ReadData Then
+                            RaiseEvent POSResponse(_ResponseData3)
+                            ReadData = True
                         End If
                     End Try
 
