@@ -71,6 +71,7 @@ Partial Public Class POSSaman
     Public Delegate Sub POSResponseEventHandler(ByVal theSamanData As POS.POS.POSResponseData)
     Public Delegate Sub POSWaitforAckEventHandler(ByVal theSamanData As POS.POS.POSResponseData)
     Private theWaitLock As Boolean
+    Private ReadOnly theWaitSync As New Object
     Private Sub waitThread()
         Dim k As Integer = 0
         Do
@@ -85,9 +86,15 @@ Partial Public Class POSSaman
         aResponse.ResponseCode = 100
         aResponse.ResponseFa = "عدم پاسخگویی"
         aResponse.ResponseEn = "No Response from terminal"
-        If Not theWaitLock Then
+        Dim doRaise As Boolean = False
+        SyncLock theWaitSync
+            If Not theWaitLock Then
+                theWaitLock = True
+                doRaise = True
+            End If
+        End SyncLock
+        If doRaise Then
             RaiseEvent POSResponse(aResponse)
-            theWaitLock = True
         End If
     End Sub
 
@@ -95,10 +102,17 @@ Partial Public Class POSSaman
     Private Sub DKPC_COM_PORT_ErrorReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialErrorReceivedEventArgs) Handles DKPC_COM_PORT.ErrorReceived
         Dim aResponse As New POS.POS.POSResponseData
         aResponse.ResponseCode = 100
-        aResponse.ResponseFa = e.ToString
-        If Not theWaitLock Then
+        aResponse.ResponseFa = e.EventType.ToString
+        aResponse.ResponseEn = "Serial port error: " & e.EventType.ToString
+        Dim doRaise As Boolean = False
+        SyncLock theWaitSync
+            If Not theWaitLock Then
+                theWaitLock = True
+                doRaise = True
+            End If
+        End SyncLock
+        If doRaise Then
             RaiseEvent POSResponse(aResponse)
-            theWaitLock = True
         End If
     End Sub
 
