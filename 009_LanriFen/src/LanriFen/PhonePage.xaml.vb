@@ -372,7 +372,7 @@ Public Class PhonePage
             ' Appending stops once PhoneNum reaches 9 characters. Later presses still redraw the
             ' key and run the completeness check below.
             If PhoneNum.Length < 9 Then
-                PhoneNum += sender.Name.Replace("Ima_Phone_", "")
+                PhoneNum += Array.IndexOf({Ima_Phone_0, Ima_Phone_1, Ima_Phone_2, Ima_Phone_3, Ima_Phone_4, Ima_Phone_5, Ima_Phone_6, Ima_Phone_7, Ima_Phone_8, Ima_Phone_9}, sender).ToString()
                 PhoneText.Text = PhoneNum
                 ' Pads the display to nine slots, each missing one shown as " √ ". For example,
                 ' "12" is followed by seven placeholders, and nine characters get none.
