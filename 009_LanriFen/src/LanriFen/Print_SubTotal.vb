@@ -44,7 +44,7 @@ Partial Public Class Print_SubTotal
     Public Header_Fill As Boolean
 
     Public Sub Print_Goods()
-        Dim printpreview As PrintPreviewDialog
+        Dim printpreview As PrintPreviewDialog = Nothing
         Dim pageMargin As Drawing.Printing.Margins
         Try
             Pag_Print = True
@@ -109,7 +109,7 @@ Partial Public Class Print_SubTotal
             ' Errors are logged and not rethrown, so the caller is not told the print failed.
             CFG.modLog(ex, True)
         Finally
-
+            If printpreview IsNot Nothing Then printpreview.Dispose()
         End Try
     End Sub
 
