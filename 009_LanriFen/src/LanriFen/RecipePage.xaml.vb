@@ -72,9 +72,9 @@ Public Class RecipePage
                 canvas.Visibility = Windows.Visibility.Hidden
                 timeline = New MediaTimeline(New Uri(AppDomain.CurrentDomain.BaseDirectory & SelectedFilm))
                 player = New MediaPlayer()
-                clock = timeline.CreateClock()
                 timeline.RepeatBehavior = RepeatBehavior.Forever
                 timeline.AutoReverse = True
+                clock = timeline.CreateClock()
                 player.Clock = clock
                 ' DrawingBrush stretches to fill by default, so this rect mainly fixes a 3:2 shape
                 ' rather than the on-screen size.
