@@ -79,7 +79,7 @@ Partial Public Class TouchView
                 LoadForm.TopicEnTxt.Text = If(LTmpTable.Rows(0)("En_Title") Is DBNull.Value, "", LTmpTable.Rows(0)("En_Title"))
                 LoadForm.TopicArTxt.Text = If(LTmpTable.Rows(0)("Ar_Title") Is DBNull.Value, "", LTmpTable.Rows(0)("Ar_Title"))
                 LoadForm.CBLayout.SelectedValue = LTmpTable.Rows(0)("Layout")
-                LoadForm.CBPrinterID.SelectedValue = LTmpTable.Rows(0)("MyIndex")
+                LoadForm.CBPrinterID.SelectedValue = LTmpTable.Rows(0)("PrinterID")
                 LoadForm.CBPrinterIDKiosk.SelectedValue = LTmpTable.Rows(0)("PrinterIDKiosk")
                 LoadForm.CBActive.Checked = LTmpTable.Rows(0)("Active")
                 LoadForm.CBActiveNet.Checked = If(LTmpTable.Rows(0)("ActiveNet") Is DBNull.Value, False, LTmpTable.Rows(0)("ActiveNet"))
@@ -95,9 +95,9 @@ Partial Public Class TouchView
                 LoadForm.Gif_Bytes = If(LTmpTable.Rows(0)("Gif_Bytes") Is DBNull.Value, Nothing, LTmpTable.Rows(0)("Gif_Bytes"))
                 If LTmpTable.Rows(0)("Gif_Bytes") IsNot DBNull.Value Then
                     Dim gif As Byte() = LTmpTable.Rows(0)("Gif_Bytes")
-                    Using btm = New MemoryStream(gif)
-                        LoadForm.GifPic.Image = Image.FromFile(Application.StartupPath & "\001near.gif")
-                    End Using
+                    ' The stream stays open, as GDI+ reads an animated GIF's frames from it.
+                    Dim btm As New MemoryStream(gif)
+                    LoadForm.GifPic.Image = Image.FromStream(btm)
                 End If
                 LoadForm.StoreIDs = If(LTmpTable.Rows(0)("StoreIDs") Is DBNull.Value, Nothing, LTmpTable.Rows(0)("StoreIDs"))
                 LoadForm.CBCategory.SelectedValue = LTmpTable.Rows(0)("MyIndex")
@@ -166,9 +166,9 @@ Partial Public Class TouchView
                 Else
                     ' StoreIDs is searched for the store ID in hex, e.g. StoreID 26 matches "1A"
                     ' anywhere in the text.
-                    If Not C_Permission.ISSuperAdmin Then LSelectedStores = "AND Menus.StoreIDs LIKE '%" & Hex(CLS_Data.StoreID) & "%' OR Menus.StoreIDs LIKE '%" & Hex(CLS_Data.StoreID) & "%'"
+                    If Not C_Permission.ISSuperAdmin Then LSelectedStores = "AND (Menus.StoreIDs LIKE '%" & Hex(CLS_Data.StoreID) & "%' OR Menus.StoreIDs LIKE '%" & Hex(CLS_Data.StoreID) & "%')"
                     If CLS_Data.StoreLanguage = C_StoreLanguage.EN Then
-                        LTmpTable = C_DB.B_GetData("SELECT * FROM [DBO].[Fun_GetPageContent](" & CLS_Data.StoreID & ") WHERE 1=1 " & LSelectedStores & " AND charindex(Cast(MyIndex as nvarchar(max)),'," & LMenuIndex & ",')>0", True, True, True, 30, False, True)
+                        LTmpTable = C_DB.B_GetData("SELECT * FROM [DBO].[Fun_GetPageContent](" & CLS_Data.StoreID & ") WHERE 1=1 " & LSelectedStores & " AND charindex('," & LMenuIndex & ",',',' + Cast(Category as nvarchar(max)) + ',')>0", True, True, True, 30, False, True)
                     Else
                         LTmpTable = C_DB.B_GetData("SELECT * FROM [DBO].[Fun_GetPageContent](" & CLS_Data.StoreID & ") WHERE 1=1 " & LSelectedStores & " AND Category = " & LMenuIndex, True, True, True, 30, False, True)
                     End If
@@ -187,6 +187,9 @@ Partial Public Class TouchView
                 Next
                 For LCountI1 = 0 To LButtList.Count - 1
                     Me.Controls.Remove(LButtList(LCountI1))
+                    If LButtList(LCountI1).Image IsNot Nothing Then LButtList(LCountI1).Image.Dispose()
+                    If LButtList(LCountI1).BackgroundImage IsNot Nothing Then LButtList(LCountI1).BackgroundImage.Dispose()
+                    LButtList(LCountI1).Dispose()
                 Next
                 LCountI1 = 0
                 For Each R As DataRow In LTmpTable.Rows
@@ -216,6 +219,8 @@ Partial Public Class TouchView
                         Dim mBitmap As Image = Image.FromStream(ms)
                         ' The 50x50 thumbnail matches the 50 px button height.
                         Dim thumb As New Bitmap(mBitmap, New Size(50, 50))
+                        mBitmap.Dispose()
+                        ms.Dispose()
                         ButtonCont.Image = thumb
                     End If
                     ButtonCont.ImageAlign = ContentAlignment.BottomRight
