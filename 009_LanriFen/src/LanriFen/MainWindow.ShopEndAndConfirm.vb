@@ -46,10 +46,6 @@ Partial Public Class MainWindow
 
                     mplayer.Stop()
 
-                    ' Background priority queues the refresh behind the current handler, so it runs
-                    ' after the pages below are swapped.
-                    MyDispatcher.BeginInvoke(DispatcherPriority.Background, New NoArgDelegate(AddressOf RefreshScreen), DispatcherArgs.Empty)
-
                     MainCanvas.Children.Remove(MainMenuBar)
                     MyGrid.Children.Remove(myPageTransit)
 
@@ -63,6 +59,10 @@ Partial Public Class MainWindow
                         MainCanvas.Children.Add(MainMenuBar)
                         Exit Sub
                     End If
+
+                    ' Background priority queues the refresh behind the current handler, so it runs
+                    ' after the pages below are swapped.
+                    MyDispatcher.BeginInvoke(DispatcherPriority.Background, New NoArgDelegate(AddressOf RefreshScreen))
 
                     ' The flag is set only after the factor code passes the limit check, so a
                     ' rejected code leaves the order button usable.
