@@ -314,6 +314,8 @@ Partial Module KioskModule
                 Case "~"
                     d &= ""
                     w = 94
+                Case Else
+                    Continue For
             End Select
             ' Incremented before the multiply so the first character gets weight 1, the second
             ' weight 2, and so on.
