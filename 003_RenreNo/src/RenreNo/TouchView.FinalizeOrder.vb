@@ -431,7 +431,7 @@ Partial Public Class TouchView
                             ElseIf Not customerTable Is Nothing AndAlso customerTable.Rows.Count > 0 Then
                                 Settings.SelectedCustomer.CustomerName = If(customerTable.Rows(0)(StringPool.Value(15464)) Is DBNull.Value, "", customerTable.Rows(0)(StringPool.Value(15464)))
                                 Settings.SelectedCustomer.Address = If(customerTable.Rows(0)(StringPool.Value(21700)) Is DBNull.Value, "", customerTable.Rows(0)(StringPool.Value(21700)))
-                                Settings.SelectedCustomer.DiscountPercent = If(customerTable.Rows(0)(StringPool.Value(21763)) Is DBNull.Value And (customerTable.Rows(0)(StringPool.Value(21763)).ToString.Replace(StringPool.Value(3402), "") = ""), 0, customerTable.Rows(0)(StringPool.Value(21763)))
+                                Settings.SelectedCustomer.DiscountPercent = If(customerTable.Rows(0)(StringPool.Value(21763)) Is DBNull.Value OrElse (customerTable.Rows(0)(StringPool.Value(21763)).ToString.Replace(StringPool.Value(3402), "") = ""), 0, customerTable.Rows(0)(StringPool.Value(21763)))
                                 Settings.SelectedCustomer.Phone = If(customerTable.Rows(0)(StringPool.Value(8896)) Is DBNull.Value, "", customerTable.Rows(0)(StringPool.Value(8896)))
                                 Settings.SelectedCustomer.CourierCost = If(customerTable.Rows(0)(StringPool.Value(21740)) Is DBNull.Value, 0, customerTable.Rows(0)(StringPool.Value(21740)))
 
