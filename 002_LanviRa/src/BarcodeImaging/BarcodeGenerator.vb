@@ -23,8 +23,6 @@ Public Module BarcodeGenerator
     Private Function EncodeText(ByVal text As String)
 
         Dim pattern As String = ""
-        ' charValue is not reset for each character. A character that matches no case keeps the
-        ' value from the one before it.
         Dim charValue As Integer = 0
         Dim position As Integer = 0
         Dim weighted As Integer = 0
@@ -38,7 +36,8 @@ Public Module BarcodeGenerator
             ' Each case appends one symbol's bars and records that symbol's value for the
             ' checksum. The value must belong to the same symbol as the appended pattern, or the
             ' checksum will not match the bars. SetChecksumPattern reuses these pool entries, so
-            ' both tables must change together. A character with no case here appends no bars.
+            ' both tables must change together. A character with no case here is skipped: it adds
+            ' no bars and no checksum term.
             Select Case character
 
                 Case ChrW(32)
@@ -326,6 +325,8 @@ Public Module BarcodeGenerator
                 Case ChrW(126)
                     pattern += StringPool.ReadString(2188)
                     charValue = 94
+                Case Else
+                    Continue For
             End Select
             ' Position counts from 1, so the first character has weight 1, the second weight 2,
             ' and so on.
