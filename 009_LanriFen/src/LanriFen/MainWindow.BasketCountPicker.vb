@@ -69,7 +69,6 @@ Partial Public Class MainWindow
                 End If
             End If
             Number.Name = "NumberOnItem"
-            CustomAnimation(Number, i, TopPos, 1, CInt(-i + Number.Margin.Left), 0, 0.5, Canvas.LeftProperty, False, Nothing, 0D, -1, -1, True)
             ' This is -1 when no basket entry has this ItemId. In that case the count, labels and
             ' total are left alone.
             Dim ItemIndex_NUM As Integer = theFoodCart.FindIndex(Function(tempClass) tempClass.ItemId = sender.Tag)
@@ -86,6 +85,7 @@ Partial Public Class MainWindow
                 End If
                 Exit Sub
             End If
+            CustomAnimation(Number, i, TopPos, 1, CInt(-i + Number.Margin.Left), 0, 0.5, Canvas.LeftProperty, False, Nothing, 0D, -1, -1, True)
             If ItemIndex_NUM <> -1 Then
                 ' The entry is read, changed and then stored back into the list, so theFoodCart holds the
                 ' new count whether Flags is a value or a reference type.
