@@ -208,9 +208,8 @@ Public Class PrintBarcode
         Dim _intY As Integer = 0
 
         ' Each key is the character's code minus 32, from space = 0 to ~ = 94. The checksum
-        ' depends on that order. A character outside that range matches no case: it appends
-        ' nothing, but it still advances the position and adds the last matched key (0 if none has
-        ' matched yet) to the sum.
+        ' depends on that order. A character outside that range matches no case and is skipped: it
+        ' appends nothing and adds nothing to the sum.
         For Each ch As Char In _text
             Select Case ch
                 Case " "c
@@ -498,6 +497,8 @@ Public Class PrintBarcode
                 Case "~"c
                     _result = _result & StringPool.ReadString(2188)
                     _Code_Key = 94
+                Case Else
+                    Continue For
             End Select
 
             _intX = _intX + 1 'Count Charecter Position
