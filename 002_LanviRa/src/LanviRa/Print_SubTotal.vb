@@ -95,7 +95,7 @@ Public Class Print_SubTotal
         Try
             LogoPrint = True
 
-            Dim printPreviewDlg As New PrintPreviewDialog
+            Using printPreviewDlg As New PrintPreviewDialog
             printPreviewDlg.Document = PrintDoc
 
             ' SecondPage and listIndex are fields that carry paging state from one PrintPage call
@@ -157,6 +157,7 @@ Public Class Print_SubTotal
             Else
                 PrintDoc.Print()
             End If
+            End Using
 
 
         Catch ex As Exception
