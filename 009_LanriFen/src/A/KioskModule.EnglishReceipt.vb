@@ -256,6 +256,14 @@ Partial Module KioskModule
                             ' trimmed below.
                             isPack = False
                         End If
+                    Else
+                        isPack = False
+                    End If
+
+                    If Not isPack Then
+                        ' No package label followed the separator, so the last two characters of
+                        ' the heading are cut.
+                        If heading.Length >= 2 Then heading = heading.Substring(0, heading.Length - 2)
                     End If
 
                     ' Adds the matching special pack's name on a new line, but only when the
@@ -265,12 +273,6 @@ Partial Module KioskModule
                         If specialPackIndex2 > -1 Then
                             heading = heading & vbNewLine & OrderPackages(specialPackIndex2).DisplayName
                         End If
-                    End If
-
-                    If Not isPack Then
-                        ' No package label followed the separator, so the last two characters of
-                        ' the heading are cut.
-                        If heading.Length >= 2 Then heading = heading.Substring(0, heading.Length - 2)
                     End If
                 End If
 
