@@ -131,6 +131,7 @@ p:
                 ptpSmsModel.SendOn = Now
                 'Execute
                 Dim result As NikSMS.ReturnSmsResult = niksmsWebserviceClient.PtpSms(authModel, ptpSmsModel)
+                niksmsWebserviceClient.Close()
 
             ElseIf Globals.CurrentDatabaseConfiguration.SMSServiceProvider = ServiceProvider.KavehNegar Then
                 Dim result As String = ""
