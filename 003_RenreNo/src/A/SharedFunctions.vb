@@ -147,6 +147,7 @@ Partial Module SharedFunctions
                     PtpSms.SendOn = Now()
                     ' The reply is not examined, and this provider shows no message box.
                     Dim pkh3 = aray.GroupSms(Auth, PtpSms)
+                    aray.Close()
                 Else
                     Dim pkh1() As String = smsData.Split(",")(0).Split("'")
                     Dim pkh2() As String = smsData.Split(",")(1).Split("'")
@@ -174,6 +175,7 @@ Partial Module SharedFunctions
                     PtpSms.SendType = RenreNo.NikSMS.OperatorSmsSendType.Normal
                     PtpSms.SendOn = Now()
                     Dim pkh3 = aray.PtpSms(Auth, PtpSms)
+                    aray.Close()
                 End If
 
             ElseIf PublicVariables.Current.SmsSettings.Provider = PublicVariables.SmsProviders.KaveNegar Then
