@@ -348,6 +348,8 @@ Public Class POSParsian
             ' Reset for each call. Every exit path checks this flag, so POSResponse is raised
             ' at most once per PayAmount.
             ResponseRaisedForThisTrxn = False
+            Ack = False
+            WaitVal = False
 
             SetSalesData()
 
@@ -530,6 +532,7 @@ Public Class POSParsian
                                 Catch ex As Exception
                                     MakeReverseDtls()
                                     LastReq = GetConfirmReq()
+                                    success = False
                                     ex.Source = "Error in result."
                                     ErrorLogger.LogException(ex, False)
                                 End Try
