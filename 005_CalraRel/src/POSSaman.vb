@@ -207,12 +207,12 @@ Public Class POSSaman
                         If ThePortType = _PortType.Serial Then
 
 
-                            B = SamanPort.ReadExisting
+                            B = ReadSerialRaw()
 
 
                             If Not B = "" Then 'برای مطمئن شدن 
                                 Threading.Thread.Sleep(pollDelay)
-                                Dim moreData As String = SamanPort.ReadExisting
+                                Dim moreData As String = ReadSerialRaw()
                                 If Not moreData = "" Then
                                     B = B & moreData
                                 End If
@@ -239,7 +239,7 @@ Public Class POSSaman
                                 System.Array.Clear(ReceiveByteArray, 0, ReceiveByteArray.Length)
                                 Dim T As System.Int32 = mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
                             Else
-                                ReceiveByteArray = System.Text.Encoding.UTF8.GetBytes(B)
+                                ReceiveByteArray = System.Text.Encoding.GetEncoding(28591).GetBytes(B)
                             End If
 
 
@@ -647,12 +647,12 @@ Public Class POSSaman
                         If ThePortType = _PortType.Serial Then
 
 
-                            B = SamanPort.ReadExisting
+                            B = ReadSerialRaw()
 
 
                             If Not B = "" Then 'برای مطمئن شدن 
                                 Threading.Thread.Sleep(pollDelay)
-                                Dim moreData As String = SamanPort.ReadExisting
+                                Dim moreData As String = ReadSerialRaw()
                                 If Not moreData = "" Then
                                     B = B & moreData
                                 End If
@@ -680,7 +680,7 @@ Public Class POSSaman
                                 System.Array.Clear(ReceiveByteArray, 0, ReceiveByteArray.Length)
                                 Dim T As System.Int32 = mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
                             Else
-                                ReceiveByteArray = System.Text.Encoding.UTF8.GetBytes(B)
+                                ReceiveByteArray = System.Text.Encoding.GetEncoding(28591).GetBytes(B)
                             End If
 
 
@@ -1078,7 +1078,7 @@ Public Class POSSaman
                                     theSamanData.RRN = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 24)))
                                     BaseLenth = BaseLenth + 24 'Amountd
                                 ElseIf CodesV(Jx) = 38 Then
-                                    theSamanData.TraceNumber = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + 48, 12)))
+                                    theSamanData.TraceNumber = FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 12)))
                                     BaseLenth = BaseLenth + 12 'Amountd
                                 ElseIf CodesV(Jx) = 39 Then
                                     theSamanData.ResponseCode = CInt(FieldEncoding.GetString(GetBytes(ResponseData.Substring(iM + BaseLenth, 4))))
@@ -1148,6 +1148,8 @@ Public Class POSSaman
                         Catch ex As Exception
                             ex.Source = "PosResponseEz1063-CodesV" & ResponseData
                             ErrorLogger.LogException(ex, False)
+                            theSamanData.ResponseCode = -1
+                            Exit For
                         End Try
                     Next
                     Exit For
@@ -1233,6 +1235,14 @@ Public Class POSSaman
     End Function
 
 
+    Private Function ReadSerialRaw() As String
+        Dim count As Integer = SamanPort.BytesToRead
+        If count <= 0 Then Return ""
+        Dim buffer As Byte() = New Byte(count - 1) {}
+        Dim read As Integer = SamanPort.Read(buffer, 0, count)
+        Return System.Text.Encoding.GetEncoding(28591).GetString(buffer, 0, read)
+    End Function
+
     Private Sub A_CallHosrtsTimeout()
         Dim HostTime As Integer = 0
         Do
@@ -1253,7 +1263,8 @@ Public Class POSSaman
     Private Sub SamanPort_ErrorReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialErrorReceivedEventArgs) Handles SamanPort.ErrorReceived
         Dim theSamanData1 As New CalraRel.POS.POS.POSResponseData
         theSamanData1.ResponseCode = 100
-        theSamanData1.ResponseFa = e.ToString
+        theSamanData1.ResponseFa = e.EventType.ToString
+        theSamanData1.ResponseEn = "Serial port error: " & e.EventType.ToString
         If Not AllRespComing Then
             RaiseEvent POSResponse(theSamanData1)
             AllRespComing = True
@@ -1395,12 +1406,12 @@ Public Class POSSaman
                         If ThePortType = _PortType.Serial Then
 
 
-                            B = SamanPort.ReadExisting
+                            B = ReadSerialRaw()
 
 
                             If Not B = "" Then 'برای مطمئن شدن 
                                 Threading.Thread.Sleep(pollDelay)
-                                Dim moreData As String = SamanPort.ReadExisting
+                                Dim moreData As String = ReadSerialRaw()
                                 If Not moreData = "" Then
                                     B = B & moreData
                                 End If
@@ -1427,7 +1438,7 @@ Public Class POSSaman
                                 System.Array.Clear(ReceiveByteArray, 0, ReceiveByteArray.Length)
                                 Dim T As System.Int32 = mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
                             Else
-                                ReceiveByteArray = System.Text.Encoding.UTF8.GetBytes(B)
+                                ReceiveByteArray = System.Text.Encoding.GetEncoding(28591).GetBytes(B)
                             End If
 
 
