@@ -42,7 +42,7 @@ Public Class SetPayBillFacture
                 For i As Integer = BillFactureBasketItem.Payments.Count - 1 To 0 Step - 1
                     If BillFactureBasketItem.Payments(i).Amount < 0 Then
                         BillFactureBasketItem.Payments(i).Amount = 0
-                        MsgBox("پرداخت منفی وجود دارد", vbCritical Or vbQuestion Or vbMsgBoxRight Or vbMsgBoxRtlReading, My.Resources.CaptionError)
+                        MsgBox("پرداخت منفی وجود دارد", vbCritical Or vbMsgBoxRight Or vbMsgBoxRtlReading, My.Resources.CaptionError)
                         Continue For
                     End If
                     Tot += BillFactureBasketItem.Payments(i).Amount
