@@ -138,10 +138,10 @@ Partial Public Class MainWindow
 
                     Try
                         'Create clock and player that will control media display
-                        mediaClock = timeline.CreateClock()
                         player = New MediaPlayer()
                         timeline.RepeatBehavior = System.Windows.Media.Animation.RepeatBehavior.Forever
                         timeline.AutoReverse = True
+                        mediaClock = timeline.CreateClock()
                         'Load media from timeline into player
                         player.Clock = mediaClock
                         'Create videoDrawing and assign play to it
