@@ -116,9 +116,9 @@ Public Class InvoiceTests
             Assert.EndsWith("800", cost.Lb_Total.Text)
             cost.CB_Group.Checked = True
             Assert.Empty(MessageBoxes.Answer(Sub() cost.CB_BaseIntegration.Checked = True))
-            ' One merged row at the weighted price, then the total row.
+            ' One merged row at the weighted price with both amounts summed, then the total row.
             Assert.Equal(2, cost.DGVCost.Rows.Count)
-            Assert.Equal({"160", "5"}, {CDec(cost.DGVCost.Rows(0).Cells(cost.PriceCol.Name).Value).ToString("0"), CDec(cost.DGVCost.Rows(0).Cells(cost.QuantityCol.Name).Value).ToString("0")})
+            Assert.Equal({"160", "5", "800"}, {CDec(cost.DGVCost.Rows(0).Cells(cost.PriceCol.Name).Value).ToString("0"), CDec(cost.DGVCost.Rows(0).Cells(cost.QuantityCol.Name).Value).ToString("0"), CDec(cost.DGVCost.Rows(0).Cells(cost.TPriceCol.Name).Value).ToString("0")})
             ' The export writes the shown rows tab-separated; the print goes to the printer.
             Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cost-" & Id & ".xlsx")
             Answering(file, Sub() cost.Butt_ExcelExport.PerformClick())
