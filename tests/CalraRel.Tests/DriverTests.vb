@@ -45,6 +45,14 @@ Public Class DriverTests
         Parsian.PayAmount({15500}, {}, {}, {}, Nothing, Nothing)
 
         Assert.Equal(51, Answered().ResponseCode)
+
+        ' The same driver, after an approved sale, still reports the next decline.
+        Done.Reset()
+        Parsian.PayAmount({14000}, {}, {}, {}, Nothing, Nothing)
+        Assert.Equal(0, Answered().ResponseCode)
+        Done.Reset()
+        Parsian.PayAmount({14500}, {}, {}, {}, Nothing, Nothing)
+        Assert.Equal(51, Answered().ResponseCode)
     End Sub
 
     <Fact>
