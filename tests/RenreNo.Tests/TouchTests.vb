@@ -63,6 +63,20 @@ Public Class TouchTests
         End Using
     End Sub
 
+    ''' <summary>With a single active hall, its tables are shown without a hall button.</summary>
+    <Fact>
+    Public Sub A_single_active_hall_shows_its_tables()
+        TouchView.Publics.Saloons = {New With {.ID = 5, .IsActive = True, .Topic = "Hall"}}
+        TouchView.Gv.DoubleList_Table = {New With {.Display = True, .SaloonID = 5, .Alarm = 0, .TableNumber = 1, .TableName = "T1"}}
+        Using frm As New TouchView
+            frm.UpdateSaloons()
+            Assert.Equal("T1", Assert.Single(frm.PanelTable.Controls.OfType(Of Button)()).Text)
+            Assert.Equal(5, frm.Last_SaloonID)
+        End Using
+        TouchView.Publics.Saloons = {}
+        TouchView.Gv.DoubleList_Table = {}
+    End Sub
+
     ''' <summary>
     ''' Opens the payment dialog on the touch screen's order (25,000, take-away), with the delivery
     ''' types the program's settings would hold (nothing in this build loads them).
@@ -95,6 +109,18 @@ Public Class TouchTests
             Assert.Equal(25000D, CDec(paid.Amount))
             Assert.Equal(CInt(PayBillType.Cash), CInt(paid.PayBillTypeID))
             Assert.Equal("09121234567", frm.Mobile)
+        End Using
+    End Sub
+
+    ''' <summary>A 10% discount set while the amount to pay is shown makes that amount the rest, and the save pays it.</summary>
+    <Fact>
+    Public Sub Payment_with_a_discount_percent_pays_the_rest()
+        Using frm As SetPayBill = OpenPayment({New With {.DelTypeID = 1L, .DelTypeName = "takeaway", .CPVCCInfo = True}})
+            frm.DiscountPer.Value = 10
+            Assert.Equal("22,500", frm.PayPriceTxt.Text)
+            frm.MobileTxt.Text = "09121234567"
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.SaveButt.PerformClick()))
+            Assert.Equal(22500D, CDec(Assert.Single(frm._Payment).Amount))
         End Using
     End Sub
 
