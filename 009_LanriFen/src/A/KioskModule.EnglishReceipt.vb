@@ -354,7 +354,7 @@ Partial Module KioskModule
 
                 PrintDGV_En.PrintDateLock = orderDate.ce8f11eb15926cbe9a9908f60b8d57ddd
 
-                PrintDGV_En.PrintDate = orderDate.cab99259936a7bd0b45a5887736ff42b2
+                PrintDGV_En.PrintDate = orderDate.ReceiptDateText
                 ' Adding 100 and dropping the first digit pads the minutes to two digits. Example:
                 ' 905 gives "9:05".
                 PrintDGV_En.PrintTime = Math.Floor(orderTime / 100) & ":" & (orderTime Mod 100 + 100).ToString.Substring(1)

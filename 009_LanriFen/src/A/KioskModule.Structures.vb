@@ -211,7 +211,7 @@ Partial Module KioskModule
         ''' therefore does not detect that it was never set.
         ''' </summary>
         Public FullDateTime As DateTime
-        Public cab99259936a7bd0b45a5887736ff42b2 As String
+        Public ReceiptDateText As String
         Public ce8f11eb15926cbe9a9908f60b8d57ddd As String
         Public cc2a61c9590785ca45282c9994b0053b8 As Int32
     End Structure
