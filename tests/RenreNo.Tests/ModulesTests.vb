@@ -34,7 +34,7 @@ Public Class ModulesTests
         ' 2 x 1000 less 10% and 500, then 10% off the order: 2070; with 9% tax on that: 2070 + 186.
         Assert.Equal(2070D, SaleInvoices.ComputeLinesTotal(lines, 10))
         SaleInvoices.InvoiceOptions.TaxEnabled = True
-        PosDatabase.c023333df693caa66dc057ed189c51109.VatPercent = 9
+        PosDatabase.CurrentStation.VatPercent = 9
         Try
             Dim tax As ULong
             Assert.Equal(2256D, SaleInvoices.ComputeLinesTotal(lines, 10, tax))

@@ -230,7 +230,7 @@ Partial Module PosDatabase
                 command.Parameters("@PaymentType").Value = IIf(request.PaymentKind = 0, DBNull.Value, request.PaymentKind)
                 Dim PARAM26 As SqlParameter = command.Parameters.Add("@PaidCode", SqlDbType.Int)
                 ' This value comes from module state, not from the request.
-                command.Parameters("@PaidCode").Value = c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb
+                command.Parameters("@PaidCode").Value = CurrentStation.cb9535d08c14ab1c18cbea675552290fb
                 Dim PARAM27 As SqlParameter = command.Parameters.Add("@CashShabaCode", SqlDbType.Char, 10)
                 ' A value of only spaces is sent as DBNull. Any other value is sent with its
                 ' spaces unchanged.

@@ -25,7 +25,7 @@ Partial Module PosDatabase
 
     ''' <summary>
     ''' This loads one row set, chosen by the integer argument, into the shared fields of
-    ''' c023333df693caa66dc057ed189c51109, SaleInvoices and a PictureBox. It
+    ''' CurrentStation, SaleInvoices and a PictureBox. It
     ''' returns True only when every row is read without an exception and passes all the checks at
     ''' the end of the loop. On the early False returns, DbFailureMessage holds the
     ''' message.
@@ -75,58 +75,58 @@ Partial Module PosDatabase
             ' values win. The checks at the end of the loop are applied to each row in turn.
             For Each row As DataRow In dataTable.Rows
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(215961)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(215961)), String)
+                    CurrentStation.ce810042d2f46e70a040a1ac90d2421a2 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(215961)), String)
                 End If
                 ' The Columns.Contains check lets this column be missing from the result. Columns
                 ' read without that check must exist, or row.Item throws ArgumentException and the
                 ' function returns False.
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780833)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780833)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.ShopPrintName = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780833)), String)
+                        CurrentStation.ShopPrintName = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780833)), String)
                     End If
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(637537)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(637537)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.VatPercent = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(637537)), Decimal)
+                        CurrentStation.VatPercent = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(637537)), Decimal)
                     End If
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780858)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.ce3052e682f906dc090b7af1ec11f251f = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780858)), Integer)
+                    CurrentStation.ce3052e682f906dc090b7af1ec11f251f = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780858)), Integer)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780877)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.DefaultFooterText = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780877)), String)
+                    CurrentStation.DefaultFooterText = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780877)), String)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780900)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.c61346be69d084295f0338688ef71b4a8 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780900)), String)
+                    CurrentStation.c61346be69d084295f0338688ef71b4a8 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780900)), String)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780937)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.c38e6fe282f9a1c75cea2ca28fa021af9 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780937)), String)
+                    CurrentStation.c38e6fe282f9a1c75cea2ca28fa021af9 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780937)), String)
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780970)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780970)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.cadc451f04a842fc807241fd1bd17ad15 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780970)), String)
+                        CurrentStation.cadc451f04a842fc807241fd1bd17ad15 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(780970)), String)
                     End If
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781009)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781009)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.c6960afc00413cc69033939069f7ec5a4 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781009)), String)
+                        CurrentStation.c6960afc00413cc69033939069f7ec5a4 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781009)), String)
                     End If
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781048)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781048)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.DefaultCustomerName = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781048)), String)
+                        CurrentStation.DefaultCustomerName = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781048)), String)
                     End If
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(641691)) IsNot DBNull.Value Then
                     ' CType to Int16 throws OverflowException for values outside −32768 to 32767.
                     ' That exception is caught below and the function returns False.
-                    c023333df693caa66dc057ed189c51109.DefaultDiscountPercent = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(641691)), Int16)
+                    CurrentStation.DefaultDiscountPercent = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(641691)), Int16)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781077)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.c6de1ab19cd1195e25c48deea021e4f25 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781077)), Int16)
+                    CurrentStation.c6de1ab19cd1195e25c48deea021e4f25 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781077)), Int16)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781104)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.c8fd59693ccb1da33e5aa518bd83fa2ea = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781104)), Integer)
+                    CurrentStation.c8fd59693ccb1da33e5aa518bd83fa2ea = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781104)), Integer)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781123)) IsNot DBNull.Value Then
                     ' An Image built by Image.FromStream needs its stream to stay open for as long
@@ -135,37 +135,37 @@ Partial Module PosDatabase
                     ' ArgumentException, and the function returns False.
                     Dim imageBytes1 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781123)), Byte())
                     Dim imageStream1 As New MemoryStream(imageBytes1)
-                    c023333df693caa66dc057ed189c51109.LogoImage = Image.FromStream(imageStream1)
+                    CurrentStation.LogoImage = Image.FromStream(imageStream1)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781142)) IsNot DBNull.Value Then
                     Dim imageBytes2 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781142)), Byte())
                     Dim imageStream2 As New MemoryStream(imageBytes2)
-                    c023333df693caa66dc057ed189c51109.ccc9e03bde0e88f62aa3c57be039a8ed7 = Image.FromStream(imageStream2)
+                    CurrentStation.ccc9e03bde0e88f62aa3c57be039a8ed7 = Image.FromStream(imageStream2)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781163)) IsNot DBNull.Value Then
                     Dim imageBytes3 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781163)), Byte())
                     Dim imageStream3 As New MemoryStream(imageBytes3)
-                    c023333df693caa66dc057ed189c51109.IconImage = Image.FromStream(imageStream3)
+                    CurrentStation.IconImage = Image.FromStream(imageStream3)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781186)) IsNot DBNull.Value Then
                     Dim imageBytes4 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781186)), Byte())
                     Dim imageStream4 As New MemoryStream(imageBytes4)
-                    c023333df693caa66dc057ed189c51109.EnglishImage = Image.FromStream(imageStream4)
+                    CurrentStation.EnglishImage = Image.FromStream(imageStream4)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781217)) IsNot DBNull.Value Then
                     Dim imageBytes5 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781217)), Byte())
                     Dim imageStream5 As New MemoryStream(imageBytes5)
-                    c023333df693caa66dc057ed189c51109.ThumbnailFirstImage = Image.FromStream(imageStream5)
+                    CurrentStation.ThumbnailFirstImage = Image.FromStream(imageStream5)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781234)) IsNot DBNull.Value Then
                     Dim imageBytes6 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781234)), Byte())
                     Dim imageStream6 As New MemoryStream(imageBytes6)
-                    c023333df693caa66dc057ed189c51109.ThumbnailSecondImage = Image.FromStream(imageStream6)
+                    CurrentStation.ThumbnailSecondImage = Image.FromStream(imageStream6)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781259)) IsNot DBNull.Value Then
                     Dim imageBytes7 As Byte() = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781259)), Byte())
                     Dim imageStream7 As New MemoryStream(imageBytes7)
-                    c023333df693caa66dc057ed189c51109.ThumbnailThirdImage = Image.FromStream(imageStream7)
+                    CurrentStation.ThumbnailThirdImage = Image.FromStream(imageStream7)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(774441)) IsNot DBNull.Value Then
                     ' The bytes are read as UTF-8 and split on commas. Parts 0, 1 and 2 are
@@ -176,43 +176,43 @@ Partial Module PosDatabase
                     Dim settingsText As String = System.Text.Encoding.UTF8.GetString(CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(774441)), Byte()))
                     ' This field is set to 1 first and then assigned again on the last line of
                     ' this block.
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.c3712fe0c3f703873c0dc06d73e7d7def = 1
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.cb4c955f666d3d6e299b6eb2113254f60 = settingsText.Split(",")(0)
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.ca62fc541bfb07aeb0c1d73dc7b6f29be = settingsText.Split(",")(1)
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.cb6f94114c754e11398c86a6ad8fe4926 = settingsText.Split(",")(2)
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.PriceSource = If(settingsText.Split(",").Length > 3, settingsText.Split(",")(3), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781))
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.c3712fe0c3f703873c0dc06d73e7d7def = If(settingsText.Split(",").Length > 4, CInt(settingsText.Split(",")(4)), 1)
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.c3712fe0c3f703873c0dc06d73e7d7def = 1
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.cb4c955f666d3d6e299b6eb2113254f60 = settingsText.Split(",")(0)
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.ca62fc541bfb07aeb0c1d73dc7b6f29be = settingsText.Split(",")(1)
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.cb6f94114c754e11398c86a6ad8fe4926 = settingsText.Split(",")(2)
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.PriceSource = If(settingsText.Split(",").Length > 3, settingsText.Split(",")(3), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(9781))
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.c3712fe0c3f703873c0dc06d73e7d7def = If(settingsText.Split(",").Length > 4, CInt(settingsText.Split(",")(4)), 1)
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781284)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781284)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.ce349d971095617ccafac22cb0f07801d = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781284)), Integer)
+                        CurrentStation.ce349d971095617ccafac22cb0f07801d = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781284)), Integer)
                     End If
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781307)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781307)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.c680d3fbd0dad15a497fcc41831ca3106 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781307)), Integer)
+                        CurrentStation.c680d3fbd0dad15a497fcc41831ca3106 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781307)), Integer)
                     End If
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781334)) IsNot DBNull.Value Then
                     ' The text is split on tab (Chr(9)). Part 0 is always taken. Part 1 is
                     ' assigned only when a tab is present; without one, that field keeps its
                     ' earlier value.
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.ca692caae8f0d5e52085bba2229a8a8b1 = row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781334)).ToString.Split(Chr(9))(0)
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.ca692caae8f0d5e52085bba2229a8a8b1 = row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781334)).ToString.Split(Chr(9))(0)
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781334)).ToString.Split(Chr(9)).Length > 1 Then
-                        c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.cbfb85809807ce4b81d7ae83a60ad2ed3 = row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781334)).ToString.Split(Chr(9))(1)
+                        CurrentStation.c0df851da7b821f0640a98cf92bdd4909.cbfb85809807ce4b81d7ae83a60ad2ed3 = row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781334)).ToString.Split(Chr(9))(1)
                     Else
 
                     End If
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781349)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.c11ebc6542c128676626dacf63befe6ca = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781349)), String)
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.c11ebc6542c128676626dacf63befe6ca = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781349)), String)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781366)) IsNot DBNull.Value Then
-                    c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.c633f1be35b1fc64dc12d52f59d3e617e = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781366)), String)
+                    CurrentStation.c0df851da7b821f0640a98cf92bdd4909.c633f1be35b1fc64dc12d52f59d3e617e = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781366)), String)
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781387)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781387)) IsNot DBNull.Value Then
-                        c023333df693caa66dc057ed189c51109.c0df851da7b821f0640a98cf92bdd4909.c2a08d1cf8435079a915d8d9eb3c1b686 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781387)), String)
+                        CurrentStation.c0df851da7b821f0640a98cf92bdd4909.c2a08d1cf8435079a915d8d9eb3c1b686 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781387)), String)
                     End If
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781414)) IsNot DBNull.Value Then
@@ -327,11 +327,11 @@ Partial Module PosDatabase
                     ' which is little-endian on x86 and x64. On such a machine, 01 00 00 00 00 00
                     ' 00 00 gives 1. Any bytes after the eighth are ignored. Fewer than 8 bytes
                     ' throws ArgumentException, which the outer Catch turns into False.
-                    c023333df693caa66dc057ed189c51109.cdd683cf05dcd1373925f7d5d4a9557bd = BitConverter.ToUInt64(CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781477)), Byte()), 0)
+                    CurrentStation.cdd683cf05dcd1373925f7d5d4a9557bd = BitConverter.ToUInt64(CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781477)), Byte()), 0)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781500)) IsNot DBNull.Value Then
                     ' This follows the same 8-byte rule as the column above.
-                    c023333df693caa66dc057ed189c51109.c557914d041942efc32ba415170859991 = BitConverter.ToUInt64(CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781500)), Byte()), 0)
+                    CurrentStation.c557914d041942efc32ba415170859991 = BitConverter.ToUInt64(CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781500)), Byte()), 0)
                 End If
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781521)) IsNot DBNull.Value Then
                     Dim imageFileName As String
@@ -355,87 +355,87 @@ Partial Module PosDatabase
                 ' columns are read. When a column is absent or null, or its lookup returns no
                 ' rows, the object stays empty, and values from an earlier row or call are
                 ' dropped.
-                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba = New SaleInvoices.CallerCustomer
-                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c = New SaleInvoices.CallerCustomer
+                CurrentStation.cfa46df42282e7372c37fd0200da56eba = New SaleInvoices.CallerCustomer
+                CurrentStation.cd786b893f185308e3b61f26c671a290c = New SaleInvoices.CallerCustomer
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781530)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781530)) IsNot DBNull.Value Then
-                        With c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba
+                        With CurrentStation.cfa46df42282e7372c37fd0200da56eba
                             .EntryId = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781530)), Guid)
                         End With
                         Dim firstDetails As DataTable = New DataTable
                         ' The query text is the text for 781555, then the GUID, then the text for
                         ' 3647. A GUID's ToString holds only hex digits and hyphens. Only row 0 of
                         ' the result is read; extra rows are ignored.
-                        firstDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.EntryId.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
+                        firstDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & CurrentStation.cfa46df42282e7372c37fd0200da56eba.EntryId.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
                         ' When nothing matches, the new object keeps only its GUID, and all other
                         ' fields stay at their defaults.
                         If firstDetails.Rows.Count > 0 Then
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.PhoneNumber = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.PhoneNumber = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.c1d40581b2c48f7d954a8add9f700003f = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.c1d40581b2c48f7d954a8add9f700003f = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781803)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.c094513ef5ad4af0db3d658b6a72cdddf = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781803)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.c094513ef5ad4af0db3d658b6a72cdddf = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781803)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185116)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.NationalIdCode = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185116)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.NationalIdCode = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185116)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185700)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.c3779625c10403beb59e1954cb12bf562 = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185700)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.c3779625c10403beb59e1954cb12bf562 = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185700)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195726)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.c28e05b11bb5d0460d1d13dd67ef95c50 = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195726)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.c28e05b11bb5d0460d1d13dd67ef95c50 = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195726)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195689)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.c8dd7045f94ee0e22e389eb6da6257b6f = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195689)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.c8dd7045f94ee0e22e389eb6da6257b6f = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195689)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.ce810042d2f46e70a040a1ac90d2421a2 = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.ce810042d2f46e70a040a1ac90d2421a2 = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.ced7efc701aabf05f8cbebdebc040d1ac = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.ced7efc701aabf05f8cbebdebc040d1ac = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)), String)
                             End If
                         End If
                     End If
                 End If
                 If row.Table.Columns().Contains(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781818)) Then
                     If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781818)) IsNot DBNull.Value Then
-                        With c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c
+                        With CurrentStation.cd786b893f185308e3b61f26c671a290c
                             .EntryId = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781818)), Guid)
                         End With
                         Dim secondDetails As DataTable = New DataTable
                         ' This is the same lookup as for the first object, with the same
                         ' arguments, keyed by the second GUID.
-                        secondDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.EntryId.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
+                        secondDetails = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781555) & CurrentStation.cd786b893f185308e3b61f26c671a290c.EntryId.ToString() & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3647), True, True, True, 30UI, False, True)
                         If secondDetails.Rows.Count > 0 Then
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.PhoneNumber = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.PhoneNumber = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21794)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.c1d40581b2c48f7d954a8add9f700003f = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.c1d40581b2c48f7d954a8add9f700003f = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781803)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.c094513ef5ad4af0db3d658b6a72cdddf = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781803)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.c094513ef5ad4af0db3d658b6a72cdddf = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781803)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185116)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.NationalIdCode = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185116)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.NationalIdCode = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185116)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185700)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.c3779625c10403beb59e1954cb12bf562 = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185700)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.c3779625c10403beb59e1954cb12bf562 = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(185700)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195726)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.c28e05b11bb5d0460d1d13dd67ef95c50 = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195726)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.c28e05b11bb5d0460d1d13dd67ef95c50 = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195726)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195689)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.c8dd7045f94ee0e22e389eb6da6257b6f = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195689)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.c8dd7045f94ee0e22e389eb6da6257b6f = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195689)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.ce810042d2f46e70a040a1ac90d2421a2 = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.ce810042d2f46e70a040a1ac90d2421a2 = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)) IsNot DBNull.Value Then
-                                c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.ced7efc701aabf05f8cbebdebc040d1ac = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.ced7efc701aabf05f8cbebdebc040d1ac = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)), String)
                             End If
                         End If
                     End If
@@ -445,7 +445,7 @@ Partial Module PosDatabase
                 ' when the flag is False. Changing this to AndAlso would stop that call whenever
                 ' the flag is False. These checks run after this row's values are already in the
                 ' session, so on a False return those values stay in place.
-                If c023333df693caa66dc057ed189c51109.ca433944a56d0e94dda724a9c944f26ce And Not cd80b15535a16ac00845477cae41434dd() Then
+                If CurrentStation.ca433944a56d0e94dda724a9c944f26ce And Not cd80b15535a16ac00845477cae41434dd() Then
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781859)
                     Return False
                 End If
@@ -453,7 +453,7 @@ Partial Module PosDatabase
                 ' This branch also uses `And`, so c9fcf97eda4fdd301bc99fada7682fffa() is always
                 ' called here. The ElseIf below is reached only when this whole condition is
                 ' False, and there the same call may run a second time.
-                If c023333df693caa66dc057ed189c51109.c6aa716b74fbd9d0dee785c427c904d9d And Not c9fcf97eda4fdd301bc99fada7682fffa() Then
+                If CurrentStation.c6aa716b74fbd9d0dee785c427c904d9d And Not c9fcf97eda4fdd301bc99fada7682fffa() Then
                     ' Only the two fields of this result are used in the calculation below.
                     Dim currentDate As c41148d6ff14d4defc473532f5fc0bf7c = cf1548338b93801b117032a7d10212c56(0)
                     ' A null column returns with its own message before the elapsed arithmetic
@@ -469,15 +469,15 @@ Partial Module PosDatabase
                         ' "1900" gives 25, which fails only if the limit is below 25. Each year
                         ' counts as exactly 365 units, whatever its real length. Text that is not
                         ' numeric throws, and the outer Catch returns False.
-                        If ((CType(currentDate.c2939aa244b723c09ae07d7ece6714541, Double) - 1395) * 365 + currentDate.cf06c65870e124e8d55b03a619970d21d) - CType(System.Text.Encoding.UTF8.GetString(CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781890)), Byte())), Double) > c023333df693caa66dc057ed189c51109.cfbe5eee2069166c67ee92fcb658666b7 Then
+                        If ((CType(currentDate.c2939aa244b723c09ae07d7ece6714541, Double) - 1395) * 365 + currentDate.cf06c65870e124e8d55b03a619970d21d) - CType(System.Text.Encoding.UTF8.GetString(CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781890)), Byte())), Double) > CurrentStation.cfbe5eee2069166c67ee92fcb658666b7 Then
                             DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781952)
                             Return False
                         End If
                     End If
                     ' The raw bytes are kept only after the elapsed check has passed. A null
                     ' column returns before reaching this line.
-                    c023333df693caa66dc057ed189c51109.c4ae06e71e039902cae25c42ade04c282 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781890)), Byte())
-                ElseIf c023333df693caa66dc057ed189c51109.c0698b333c7b12e72217d433a053d025e AndAlso Not c9fcf97eda4fdd301bc99fada7682fffa() Then
+                    CurrentStation.c4ae06e71e039902cae25c42ade04c282 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781890)), Byte())
+                ElseIf CurrentStation.c0698b333c7b12e72217d433a053d025e AndAlso Not c9fcf97eda4fdd301bc99fada7682fffa() Then
                     DbFailureMessage = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(782007)
                     Return False
                 End If

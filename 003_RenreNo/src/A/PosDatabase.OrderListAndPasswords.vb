@@ -1,6 +1,6 @@
 Namespace A
 Partial Module PosDatabase
-    Public c023333df693caa66dc057ed189c51109 As StationSettings
+    Public CurrentStation As StationSettings
 
     Public Function c8de8580daa595c19379a546953f0c325(MyOrder As SaleInvoices.InvoiceRecord) As DataTable
 
@@ -78,7 +78,7 @@ Partial Module PosDatabase
                     Dim para_DevId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777380), SqlDbType.Int)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777380)).Value = MyOrder.ceee7d19c818d3be54bc0ef497701db7f
                     .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776354), SqlDbType.Int)
-                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776354)).Value = c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb
+                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(776354)).Value = CurrentStation.cb9535d08c14ab1c18cbea675552290fb
                     Dim NewParam As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778966), SqlDbType.VarChar)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778966)).Value = F
 

@@ -78,7 +78,7 @@ Partial Module PosDatabase
                 ' With myServiceON set, @Available is always 0 and the setting object is not read.
                 ' Otherwise that object must be set, or the failure lands in the outer Catch with
                 ' no message.
-                If myServiceON Then availableValueParam.Value = 0 Else availableValueParam.Value = c023333df693caa66dc057ed189c51109.AvailableStock
+                If myServiceON Then availableValueParam.Value = 0 Else availableValueParam.Value = CurrentStation.AvailableStock
                 command.Parameters.Add("@BanyakUnit", SqlDbType.Int)
                 command.Parameters("@BanyakUnit").Value = banyakUnit
                 command.Parameters.Add("@CustID", SqlDbType.Int)

@@ -21,12 +21,12 @@ Partial Module PosDatabase
             DatabaseConnected = True
             sqlCMDData.Parameters.Clear()
             Dim HoldData = sqlCMDData.Parameters.Add("@HoldData", SqlDbType.UniqueIdentifier)
-            sqlCMDData.Parameters("@HoldData").Value = If(c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.EntryId <> Nothing, c023333df693caa66dc057ed189c51109.cfa46df42282e7372c37fd0200da56eba.EntryId, DBNull.Value)
+            sqlCMDData.Parameters("@HoldData").Value = If(CurrentStation.cfa46df42282e7372c37fd0200da56eba.EntryId <> Nothing, CurrentStation.cfa46df42282e7372c37fd0200da56eba.EntryId, DBNull.Value)
             Dim ID = sqlCMDData.Parameters.Add("@ID", SqlDbType.UniqueIdentifier)
-            sqlCMDData.Parameters("@ID").Value = If(c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.EntryId = Nothing, DBNull.Value, c023333df693caa66dc057ed189c51109.cd786b893f185308e3b61f26c671a290c.EntryId)
+            sqlCMDData.Parameters("@ID").Value = If(CurrentStation.cd786b893f185308e3b61f26c671a290c.EntryId = Nothing, DBNull.Value, CurrentStation.cd786b893f185308e3b61f26c671a290c.EntryId)
             Dim IconData = sqlCMDData.Parameters.Add("@IconData", SqlDbType.VarBinary)
-            If c023333df693caa66dc057ed189c51109.IconImage Is Nothing = False Then
-               Dim cExtend = New Drawing.Bitmap(c023333df693caa66dc057ed189c51109.IconImage, New Size(CInt(100 * c023333df693caa66dc057ed189c51109.IconImage.Size.Width / c023333df693caa66dc057ed189c51109.IconImage.Size.Height), 100))
+            If CurrentStation.IconImage Is Nothing = False Then
+               Dim cExtend = New Drawing.Bitmap(CurrentStation.IconImage, New Size(CInt(100 * CurrentStation.IconImage.Size.Width / CurrentStation.IconImage.Size.Height), 100))
                Dim aMemoryStream = New IO.MemoryStream
                cExtend.Save(aMemoryStream, System.Drawing.Imaging.ImageFormat.Png)
                sqlCMDData.Parameters("@IconData").Value = aMemoryStream.ToArray
@@ -34,8 +34,8 @@ Partial Module PosDatabase
                sqlCMDData.Parameters("@IconData").Value = DBNull.Value
             End If
             Dim EnglishImageData = sqlCMDData.Parameters.Add("@EnglishImageData", SqlDbType.VarBinary)
-            If c023333df693caa66dc057ed189c51109.EnglishImage Is Nothing = False Then
-               Dim cExtend = New Drawing.Bitmap(c023333df693caa66dc057ed189c51109.EnglishImage, New Size(CInt(100 * c023333df693caa66dc057ed189c51109.EnglishImage.Width / c023333df693caa66dc057ed189c51109.EnglishImage.Size.Height), 100))
+            If CurrentStation.EnglishImage Is Nothing = False Then
+               Dim cExtend = New Drawing.Bitmap(CurrentStation.EnglishImage, New Size(CInt(100 * CurrentStation.EnglishImage.Width / CurrentStation.EnglishImage.Size.Height), 100))
                Dim aMemoryStream = New IO.MemoryStream
                cExtend.Save(aMemoryStream, System.Drawing.Imaging.ImageFormat.Png)
                sqlCMDData.Parameters("@EnglishImageData").Value = aMemoryStream.ToArray
@@ -43,8 +43,8 @@ Partial Module PosDatabase
                sqlCMDData.Parameters("@EnglishImageData").Value = DBNull.Value
             End If
             Dim ThumbnailFirstImageData = sqlCMDData.Parameters.Add("@ThumbnailFirstImageData", SqlDbType.VarBinary)
-            If c023333df693caa66dc057ed189c51109.ThumbnailFirstImage Is Nothing = False Then
-               Dim cExtend = New Drawing.Bitmap(c023333df693caa66dc057ed189c51109.ThumbnailFirstImage, New Size(300, 300))
+            If CurrentStation.ThumbnailFirstImage Is Nothing = False Then
+               Dim cExtend = New Drawing.Bitmap(CurrentStation.ThumbnailFirstImage, New Size(300, 300))
                Dim aMemoryStream = New IO.MemoryStream
                cExtend.Save(aMemoryStream, System.Drawing.Imaging.ImageFormat.Png)
                sqlCMDData.Parameters("@ThumbnailFirstImageData").Value = aMemoryStream.ToArray
@@ -52,8 +52,8 @@ Partial Module PosDatabase
                sqlCMDData.Parameters("@ThumbnailFirstImageData").Value = DBNull.Value
             End If
             Dim ThumbnailSecondImageData = sqlCMDData.Parameters.Add("@ThumbnailSecondImageData", SqlDbType.VarBinary)
-            If c023333df693caa66dc057ed189c51109.ThumbnailSecondImage Is Nothing = False Then
-               Dim cExtend = New Drawing.Bitmap(c023333df693caa66dc057ed189c51109.ThumbnailSecondImage, New Size(300, 300))
+            If CurrentStation.ThumbnailSecondImage Is Nothing = False Then
+               Dim cExtend = New Drawing.Bitmap(CurrentStation.ThumbnailSecondImage, New Size(300, 300))
                Dim aMemoryStream = New IO.MemoryStream
                cExtend.Save(aMemoryStream, System.Drawing.Imaging.ImageFormat.Png)
                sqlCMDData.Parameters("@ThumbnailSecondImageData").Value = aMemoryStream.ToArray
@@ -61,8 +61,8 @@ Partial Module PosDatabase
                sqlCMDData.Parameters("@ThumbnailSecondImageData").Value = DBNull.Value
             End If
             Dim ThumbnailThirdImageData = sqlCMDData.Parameters.Add("@ThumbnailThirdImageData", SqlDbType.VarBinary)
-            If c023333df693caa66dc057ed189c51109.ThumbnailThirdImage Is Nothing = False Then
-               Dim cExtend = New Drawing.Bitmap(c023333df693caa66dc057ed189c51109.ThumbnailThirdImage, New Size(300, 300))
+            If CurrentStation.ThumbnailThirdImage Is Nothing = False Then
+               Dim cExtend = New Drawing.Bitmap(CurrentStation.ThumbnailThirdImage, New Size(300, 300))
                Dim aMemoryStream = New IO.MemoryStream
                cExtend.Save(aMemoryStream, System.Drawing.Imaging.ImageFormat.Png)
                sqlCMDData.Parameters("@ThumbnailThirdImageData").Value = aMemoryStream.ToArray

@@ -76,7 +76,7 @@ Namespace A
                 ' The two extra columns and the larger fonts apply to one print type only.
                 ' NewFontRows is assigned again further down for every print type, so only the
                 ' footer font set here can reach the printer.
-                If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.cea6412a94aa20116b971c8f64ce49d0a Then
+                If PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.cea6412a94aa20116b971c8f64ce49d0a Then
                     Dim extraColumn As DataColumn = table.Columns.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(233656))
                     Dim noteColumn As DataColumn = table.Columns.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(823199))
                     LanviRa.PrintDGV.NewFontRows = New Font(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(118482), 14, FontStyle.Regular)
@@ -408,8 +408,8 @@ Namespace A
                         dgv.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).HeaderText = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(7)
                         dgv.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).Width = 70
                     End If
-                    If PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 IsNot Nothing Then
-                        LanviRa.PrintDGV.MyName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
+                    If PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2 IsNot Nothing Then
+                        LanviRa.PrintDGV.MyName = PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2
                     Else
                         LanviRa.PrintDGV.MyName = ""
                     End If
@@ -478,11 +478,11 @@ Namespace A
                     ' The total comes from ComputeLinesTotal with zeros for all
                     ' the trailing amounts. It is converted with CStr rather than the format
                     ' string used elsewhere.
-                    LanviRa.PrintDGV.TotalPrice = CStr(ComputeLinesTotal(orderItems, PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
+                    LanviRa.PrintDGV.TotalPrice = CStr(ComputeLinesTotal(orderItems, PosDatabase.CurrentStation.DefaultDiscountPercent, 0UL, 0UL, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor)
                     LanviRa.PrintDGV.FastPrint = PosDatabase.UseFastPrint
                     LanviRa.PrintDGV.HeaderText = headerLine
                     LanviRa.PrintDGV.OfficialPrint = officialPrint
-                    LanviRa.PrintDGV.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.LogoImage
+                    LanviRa.PrintDGV.Logo = PosDatabase.CurrentStation.LogoImage
                     ' The waiting count and guest count print as 0 when their settings are off.
                     LanviRa.PrintDGV.WaitingOnes = If(ReceiptOptions.PrintWaitingCount, waitingCount, 0)
                     LanviRa.PrintDGV.GuestNo = If(ReceiptOptions.PrintGuestCount, guestCount, 0)
@@ -511,7 +511,7 @@ Namespace A
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850628), If(CurrentInvoice.NationalIdCode Is Nothing, "", CurrentInvoice.NationalIdCode))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850651), If(CurrentInvoice.c301cfbb98a5076e0437573a6ac55f093 Is Nothing, "", CurrentInvoice.c301cfbb98a5076e0437573a6ac55f093))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270521), CurrentInvoice.PriceAmount)
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, "", PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, "", PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2))
                         ' The first field is used unless it is Nothing, DBNull or blank, and the
                         ' second field is used in those cases.
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270582), CStr(If(CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot Nothing AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot DBNull.Value AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "", CurrentInvoice.cd0c01da607b822f078af45dab7bac1db, CurrentInvoice.PaymentKind)))
@@ -521,8 +521,8 @@ Namespace A
                         If orderType = 3 AndAlso extraInfo <> "" Then LanviRa.PrintDGV.PrintFooter &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850676) & extraInfo & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
 
                         ' The store text is added only when there is no description.
-                        If PosDatabase.c023333df693caa66dc057ed189c51109.DefaultFooterText <> "" And description = "" Then
-                            LanviRa.PrintDGV.PrintFooter &= PosDatabase.c023333df693caa66dc057ed189c51109.DefaultFooterText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
+                        If PosDatabase.CurrentStation.DefaultFooterText <> "" And description = "" Then
+                            LanviRa.PrintDGV.PrintFooter &= PosDatabase.CurrentStation.DefaultFooterText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                         End If
                         Dim hasDescription As Boolean = description <> ""
                         Dim isSpecialOrder As Boolean = orderType = 3 Or InvoiceOptions.c682282da1b174aed346532f32295a6fb
@@ -532,7 +532,7 @@ Namespace A
                         ' it switches the footer font to 14 points.
                         If hasDescription And (isSpecialOrder Or hasSpecialPayment) Then
                             LanviRa.PrintDGV.NewFontFooter = New Font(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(118482), 14, FontStyle.Regular)
-                            LanviRa.PrintDGV.PrintFooter &= description & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103) & PosDatabase.c023333df693caa66dc057ed189c51109.c61346be69d084295f0338688ef71b4a8 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
+                            LanviRa.PrintDGV.PrintFooter &= description & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103) & PosDatabase.CurrentStation.c61346be69d084295f0338688ef71b4a8 & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                         End If
 
                         ' Only the first placeholder kind found in this chain is replaced, and any
@@ -612,7 +612,7 @@ Namespace A
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         ' The label depends on the print type.
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(136), c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(137))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(136), c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(137))
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (serviceCharge / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                         table.Rows.Add(summaryRow)
                     End If
@@ -670,7 +670,7 @@ Namespace A
                     Dim sumColumnName As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)
                     ' For this print type, the final total goes in the quantity column instead of
                     ' the total column.
-                    If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
+                    If PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
                         sumColumnName = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)
                     End If
                     ' CDec makes the whole expression Decimal, so subtracting discounts cannot go
@@ -683,11 +683,11 @@ Namespace A
                     dgv.DataSource = table
                     LanviRa.PrintDGV.NotPrintDateTime = ReceiptOptions.HideDateTime
                     LanviRa.PrintDGV.datagrid = dgv
-                    LanviRa.PrintDGV._thePrintType = PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119
+                    LanviRa.PrintDGV._thePrintType = PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119
                     LanviRa.PrintDGV.QR = ReceiptOptions.PrintQrCode
                     LanviRa.PrintDGV.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
                     LanviRa.PrintDGV.BespokenShow = ReceiptOptions.PrintExtras
-                    LanviRa.PrintDGV.MyStoreName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
+                    LanviRa.PrintDGV.MyStoreName = PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2
                     LanviRa.PrintDGV.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
                     LanviRa.PrintDGV.PriceUnitTopic = PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
 

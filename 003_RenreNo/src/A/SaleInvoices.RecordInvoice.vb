@@ -135,7 +135,7 @@ Partial Friend Module SaleInvoices
                 Dim p2 = invoice.InvoicePayments.ToList.Find(Function(f) f.Type = cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d)
                 ' The second amount is taken only when the configured setting equals that payment
                 ' type; otherwise it is 0.
-                If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 <> PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d OrElse p2 Is Nothing Then paidPos = 0 Else paidPos = p2.Amount
+                If PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 <> PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d OrElse p2 Is Nothing Then paidPos = 0 Else paidPos = p2.Amount
 
             End If
 
@@ -145,7 +145,7 @@ Partial Friend Module SaleInvoices
 
                 ' When the flag is set or the value is zero, 1 is sent instead of the value. The
                 ' later If does the same with the configured default.
-                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.EntryId, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.InvoicePayments, invoice.PriceAmount, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.SetMobileNumber, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.EntryId, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.PaymentKind, invoice.NationalIdCode, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.IsChargePay, InvoiceOptions.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.DestinationAmount, 0, PosDatabase.c023333df693caa66dc057ed189c51109.cb9535d08c14ab1c18cbea675552290fb)
+                Dim r As DataTable = PosDatabase.c20da60500032bca350b1ab21bb0dce99(invoice.EntryId, kalahaCount2, kalahaCount, kalaha, kalahaCountUnit2, printTakePart, invoice.InvoicePayments, invoice.PriceAmount, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 0, 1, invoice.c3c2160e5ed9a21b8962ef96bfea18d46), invoice.SetMobileNumber, 0, cd8cf5b27c7649629a18a1881dffe0ee9, invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, kalahaName, kalahaPrice, kalahaCountUnit, bits, If(invoice.c5b84b277472ec631af978615ea545a3a Or invoice.ceee7d19c818d3be54bc0ef497701db7f = 0, cf1ba40f93440b677e8a93a76e64cf086.EntryId, invoice.ceee7d19c818d3be54bc0ef497701db7f), invoice.PaymentKind, invoice.NationalIdCode, invoice.c5c2c81f763f82f0df4135063697901ef, invoice.c07398caf0b2e1d589721f0c4c22a0093, Nothing, Nothing, 0, 0, 0, Nothing, invoice.IsChargePay, InvoiceOptions.cbb5d6733f4a23caf38ffc704a3d140ae, invoice.DestinationAmount, 0, PosDatabase.CurrentStation.cb9535d08c14ab1c18cbea675552290fb)
                 ' A Nothing result means the save failed. The shared error text is shown and
                 ' cleared, and the method returns before any printing or sending.
                 If r Is Nothing Then
@@ -222,17 +222,17 @@ Partial Friend Module SaleInvoices
 
                         ' Both branches ask the same question; right-to-left styles are used only
                         ' when the setting is on.
-                        If PosDatabase.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then
+                        If PosDatabase.CurrentStation.cff129186e8a6eed315d7355c2b0bd865 Then
                             result = MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(96), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(163))
                         End If
-                        If Not PosDatabase.c023333df693caa66dc057ed189c51109.cff129186e8a6eed315d7355c2b0bd865 Then
+                        If Not PosDatabase.CurrentStation.cff129186e8a6eed315d7355c2b0bd865 Then
                             result = MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(96), MsgBoxStyle.YesNo + MsgBoxStyle.Question, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(163))
                         End If
                     End If
                     If result = Windows.Forms.DialogResult.Yes Then
                         ' The language chooses the print routine. Both routines take the same
                         ' arguments in the same order, so keep the two calls in step.
-                        If PosDatabase.c023333df693caa66dc057ed189c51109.StationLanguage = PosDatabase.Language.Tu Then
+                        If PosDatabase.CurrentStation.StationLanguage = PosDatabase.Language.Tu Then
                             PrintTurkishReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.PaymentKind, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.DestinationAmount, jaryanNum)
                         Else
                             PrintReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.PaymentKind, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.DestinationAmount, jaryanNum)
@@ -241,7 +241,7 @@ Partial Friend Module SaleInvoices
                     ' A second print runs regardless of the answer above. It needs a saved
                     ' invoice, payment type 3 and an unpaid order.
                     If Not invoice.c9a656545a0db2133f7f5defa8ff55383 AndAlso (InvoiceOptions.PrintSecondCopy Or (InvoiceOptions.PrintSecondCopyForType3 AndAlso invoice.c3c2160e5ed9a21b8962ef96bfea18d46 = 3)) AndAlso invoice.c2e456b3d1c0f62e7346a8229792c9a09 = 3 AndAlso Not printTakePart Then
-                        If PosDatabase.c023333df693caa66dc057ed189c51109.StationLanguage = PosDatabase.Language.Tu Then
+                        If PosDatabase.CurrentStation.StationLanguage = PosDatabase.Language.Tu Then
                             PrintTurkishReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.PaymentKind, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.DestinationAmount, jaryanNum)
                         Else
                             PrintReceipt(invoice.PriceAmount, invoice.c3c2160e5ed9a21b8962ef96bfea18d46, jd, invoice.cddce862dc86f75f148f8ab9f938edb8d, invoice.cbffce245ac34e21fcb14606499c80b9a, invoice.InvoicePayments, invoice.InvoiceLines.ToArray(), invoice.c2e456b3d1c0f62e7346a8229792c9a09, invoice.cf76745e1fd6ae9b91af658bec8bcd2fe, invoice.c40e3f2b71ebb5ab94080980a181985bb, invoice.c721d57809c068ed7895efed83fc39d3d, invoice.c2d2d20df656bbdbd526204bcdee1f1e9, invNumMain, invoice.PaymentKind, invoice.c318355a5caa4dee25b603a12a1880a78, invoice.c5b84b277472ec631af978615ea545a3a, invoice.c5c2c81f763f82f0df4135063697901ef, barcode, paidPos, paid, barcod, invoice.DestinationAmount, jaryanNum)

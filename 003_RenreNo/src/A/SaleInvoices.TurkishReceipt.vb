@@ -412,8 +412,8 @@ Partial Module SaleInvoices
                     grid.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).Width = 70
                 End If
 
-                LanviRa.PrintDGV_En.MyName = If(PosDatabase.c023333df693caa66dc057ed189c51109.ShopPrintName IsNot Nothing,
-                                PosDatabase.c023333df693caa66dc057ed189c51109.ShopPrintName, "")
+                LanviRa.PrintDGV_En.MyName = If(PosDatabase.CurrentStation.ShopPrintName IsNot Nothing,
+                                PosDatabase.CurrentStation.ShopPrintName, "")
 
                 LanviRa.PrintDGV_En.DeliveryTime = ""
 
@@ -482,7 +482,7 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.PrintTime = Int(orderTime / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (orderTime Mod 100 + 100).ToString().Substring(1)
 
                 LanviRa.PrintDGV_En.TotalPrice = ComputeLinesTotal(items,
-                    PosDatabase.c023333df693caa66dc057ed189c51109.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor
+                    PosDatabase.CurrentStation.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0) / PosDatabase.AmountDivisor
 
                 LanviRa.PrintDGV_En.FastPrint = PosDatabase.UseFastPrint
 
@@ -490,7 +490,7 @@ Partial Module SaleInvoices
 
                 LanviRa.PrintDGV_En.OfficialPrint = officialPrint
 
-                LanviRa.PrintDGV_En.Logo = PosDatabase.c023333df693caa66dc057ed189c51109.LogoImage
+                LanviRa.PrintDGV_En.Logo = PosDatabase.CurrentStation.LogoImage
 
                 ' Waiting and guest counts print as 0 when their settings are off.
                 LanviRa.PrintDGV_En.WaitingOnes = If(ReceiptOptions.PrintWaitingCount,
@@ -510,9 +510,9 @@ Partial Module SaleInvoices
 
                 ' The store footer text goes in only when there is no customer name. Each footer
                 ' piece ends with the 61103 separator, and the last one is trimmed further down.
-                If PosDatabase.c023333df693caa66dc057ed189c51109.DefaultCustomerName <> "" And customerName = "" Then
+                If PosDatabase.CurrentStation.DefaultCustomerName <> "" And customerName = "" Then
                     LanviRa.PrintDGV_En.PrintFooter &=
-                        PosDatabase.c023333df693caa66dc057ed189c51109.DefaultCustomerName &
+                        PosDatabase.CurrentStation.DefaultCustomerName &
                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
                 End If
                 Dim CafeName As Boolean = False
@@ -608,7 +608,7 @@ Partial Module SaleInvoices
                     summaryRow = table.NewRow()
                     ' The service charge label depends on whether
                     ' ca0cfccb9cad33093d7d02c23677cf119 equals c5937b87e00671265ea31168e193e3e6d.
-                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d,
+                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d,
                                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851205), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(194094))
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) =
                         (serviceCharge / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
@@ -665,7 +665,7 @@ Partial Module SaleInvoices
                 Dim totalColumn As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)
                 ' When this setting equals c73cc69b3cabe170bf87072145087898a, the amount due goes
                 ' into the count column instead of the total column.
-                If PosDatabase.c023333df693caa66dc057ed189c51109.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
+                If PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
                     totalColumn = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)
                 End If
                 ' The amount due is gross plus service charge plus tax, minus discountTotal and
@@ -682,7 +682,7 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
                 LanviRa.PrintDGV_En.BespokenShow = ReceiptOptions.PrintExtras
 
-                LanviRa.PrintDGV_En.MyStoreName = PosDatabase.c023333df693caa66dc057ed189c51109.ce810042d2f46e70a040a1ac90d2421a2
+                LanviRa.PrintDGV_En.MyStoreName = PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2
                 LanviRa.PrintDGV_En.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
                 LanviRa.PrintDGV_En.PriceUnitTopic = PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
 
