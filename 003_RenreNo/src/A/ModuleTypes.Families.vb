@@ -20,7 +20,7 @@ Namespace A
         ' address, credit, and the slot's state.
         Public Class CallerCustomer
             Public EntryId, CallLogId As Guid
-            Public PhoneNumber, ce810042d2f46e70a040a1ac90d2421a2, c1d40581b2c48f7d954a8add9f700003f As String
+            Public PhoneNumber, Name, c1d40581b2c48f7d954a8add9f700003f As String
             Public c094513ef5ad4af0db3d658b6a72cdddf, NationalIdCode, c3779625c10403beb59e1954cb12bf562, c28e05b11bb5d0460d1d13dd67ef95c50, c8dd7045f94ee0e22e389eb6da6257b6f, ced7efc701aabf05f8cbebdebc040d1ac As String
             Public CustomerNumber, LineNumber As Integer
             Public LineChanged, MultipleCustomers, CustomerNotFound As Boolean

@@ -211,7 +211,7 @@ Partial Module PosDatabase
                 command.Parameters.Add("@BarsoamCustomerSlipSSN", SqlDbType.VarChar)
                 command.Parameters("@BarsoamCustomerSlipSSN").Value = If(request.InvoiceCustomer IsNot Nothing AndAlso request.InvoiceCustomer.PhoneNumber IsNot Nothing, request.InvoiceCustomer.PhoneNumber, DBNull.Value)
                 command.Parameters.Add("@BarsoamCustomerSlipBankBranchName", SqlDbType.NVarChar)
-                command.Parameters("@BarsoamCustomerSlipBankBranchName").Value = If(request.InvoiceCustomer IsNot Nothing AndAlso request.InvoiceCustomer.ce810042d2f46e70a040a1ac90d2421a2 IsNot Nothing, request.InvoiceCustomer.ce810042d2f46e70a040a1ac90d2421a2, DBNull.Value)
+                command.Parameters("@BarsoamCustomerSlipBankBranchName").Value = If(request.InvoiceCustomer IsNot Nothing AndAlso request.InvoiceCustomer.Name IsNot Nothing, request.InvoiceCustomer.Name, DBNull.Value)
                 Dim PARAM19 As SqlParameter = command.Parameters.Add("@PayType", SqlDbType.Int)
                 ' Zero counts as no value and is sent as DBNull. The same rule holds for @Satr,
                 ' @PaymentType and @ChargeType.

@@ -75,7 +75,7 @@ Partial Module PosDatabase
             ' values win. The checks at the end of the loop are applied to each row in turn.
             For Each row As DataRow In dataTable.Rows
                 If row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(215961)) IsNot DBNull.Value Then
-                    CurrentStation.ce810042d2f46e70a040a1ac90d2421a2 = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(215961)), String)
+                    CurrentStation.Name = CType(row.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(215961)), String)
                 End If
                 ' The Columns.Contains check lets this column be missing from the result. Columns
                 ' read without that check must exist, or row.Item throws ArgumentException and the
@@ -392,7 +392,7 @@ Partial Module PosDatabase
                                 CurrentStation.cfa46df42282e7372c37fd0200da56eba.c8dd7045f94ee0e22e389eb6da6257b6f = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195689)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)) IsNot DBNull.Value Then
-                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.ce810042d2f46e70a040a1ac90d2421a2 = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)), String)
+                                CurrentStation.cfa46df42282e7372c37fd0200da56eba.Name = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)), String)
                             End If
                             If firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)) IsNot DBNull.Value Then
                                 CurrentStation.cfa46df42282e7372c37fd0200da56eba.ced7efc701aabf05f8cbebdebc040d1ac = CType(firstDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)), String)
@@ -432,7 +432,7 @@ Partial Module PosDatabase
                                 CurrentStation.cd786b893f185308e3b61f26c671a290c.c8dd7045f94ee0e22e389eb6da6257b6f = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195689)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)) IsNot DBNull.Value Then
-                                CurrentStation.cd786b893f185308e3b61f26c671a290c.ce810042d2f46e70a040a1ac90d2421a2 = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)), String)
+                                CurrentStation.cd786b893f185308e3b61f26c671a290c.Name = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464)), String)
                             End If
                             If secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)) IsNot DBNull.Value Then
                                 CurrentStation.cd786b893f185308e3b61f26c671a290c.ced7efc701aabf05f8cbebdebc040d1ac = CType(secondDetails.Rows(0).Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(195760)), String)

@@ -53,7 +53,7 @@ Partial Module PosDatabase
     End Structure
     Public Structure c89472b1238911fe95f2635559213c08d
         Public EntryId As Integer
-        Public ce810042d2f46e70a040a1ac90d2421a2 As String
+        Public Name As String
         Public ce945fade802232d7211a5ee5e812fb81 As Decimal
         Public IsReadyFlag As Boolean
     End Structure
@@ -93,7 +93,7 @@ Partial Module PosDatabase
     Public Structure PrinterEntry
 
         Public EntryId As Integer
-        Public ce810042d2f46e70a040a1ac90d2421a2 As String
+        Public Name As String
         Public c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
         Public IsReadyFlag As Boolean
         Public ca71d2e8397adb068590906fa59cbbcd4 As Boolean
@@ -189,7 +189,7 @@ Partial Module PosDatabase
     ''' assigned back.
     ''' </summary>
     Public Structure StationSettings
-        Public ce810042d2f46e70a040a1ac90d2421a2 As String
+        Public Name As String
         Public ShopPrintName As String
         Public LogoImage As Image
         Public ccc9e03bde0e88f62aa3c57be039a8ed7 As Image

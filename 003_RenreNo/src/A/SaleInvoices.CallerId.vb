@@ -86,19 +86,19 @@ Partial Module SaleInvoices
                             MsgBox(DbFailureMessage, DbFailureStyle, DbFailureTitle)
                         ElseIf Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                             If dt.Rows.Count = 1 Then
-                                CallerLines(BZ).ce810042d2f46e70a040a1ac90d2421a2 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
+                                CallerLines(BZ).Name = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
                                 CallerLines(BZ).c1d40581b2c48f7d954a8add9f700003f = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700))
                                 CallerLines(BZ).CustomerNumber = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21675))
                                 CallerLines(BZ).MultipleCustomers = False
                             Else
-                                CallerLines(BZ).ce810042d2f46e70a040a1ac90d2421a2 = ""
+                                CallerLines(BZ).Name = ""
                                 CallerLines(BZ).c1d40581b2c48f7d954a8add9f700003f = ""
                                 CallerLines(BZ).CustomerNumber = Nothing
                                 CallerLines(BZ).MultipleCustomers = True
                             End If
                             CallerLines(BZ).CustomerNotFound = False
                         Else
-                            CallerLines(BZ).ce810042d2f46e70a040a1ac90d2421a2 = ""
+                            CallerLines(BZ).Name = ""
                             CallerLines(BZ).c1d40581b2c48f7d954a8add9f700003f = ""
                             CallerLines(BZ).CustomerNumber = Nothing
                             CallerLines(BZ).CustomerNotFound = True
@@ -178,19 +178,19 @@ Partial Module SaleInvoices
                         MsgBox(DbFailureMessage, DbFailureStyle, DbFailureTitle)
                     ElseIf Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                         If dt.Rows.Count = 1 Then
-                            CallerLines(ids).ce810042d2f46e70a040a1ac90d2421a2 = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
+                            CallerLines(ids).Name = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(15464))
                             CallerLines(ids).c1d40581b2c48f7d954a8add9f700003f = If(dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)) Is DBNull.Value, "", dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21700)))
                             CallerLines(ids).CustomerNumber = dt.Rows(0)(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(21675))
                             CallerLines(ids).MultipleCustomers = False
                         Else
-                            CallerLines(ids).ce810042d2f46e70a040a1ac90d2421a2 = ""
+                            CallerLines(ids).Name = ""
                             CallerLines(ids).c1d40581b2c48f7d954a8add9f700003f = ""
                             CallerLines(ids).CustomerNumber = Nothing
                             CallerLines(ids).MultipleCustomers = True
                         End If
                         CallerLines(ids).CustomerNotFound = False
                     Else
-                        CallerLines(ids).ce810042d2f46e70a040a1ac90d2421a2 = ""
+                        CallerLines(ids).Name = ""
                         CallerLines(ids).c1d40581b2c48f7d954a8add9f700003f = ""
                         CallerLines(ids).CustomerNumber = Nothing
                         CallerLines(ids).CustomerNotFound = True

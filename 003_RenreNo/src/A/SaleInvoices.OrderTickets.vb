@@ -16,7 +16,7 @@ Partial Module SaleInvoices
                     If PosDatabase.PrinterEntries(i).c3c2160e5ed9a21b8962ef96bfea18d46 = 1 AndAlso PosDatabase.PrinterEntries(i).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09 = 0 OrElse order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09) Then
                         Try
                             If order.OrderLines.Length > 0 Then
-                                If Not PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then printJob.MyName = PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2
+                                If Not PosDatabase.CurrentStation.Name Is Nothing Then printJob.MyName = PosDatabase.CurrentStation.Name
                                 printJob.PrintNumber = CurrentInvoice.PriceAmount
                                 printJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
                                 ' This splits the value into its hundreds part and its last two
@@ -26,7 +26,7 @@ Partial Module SaleInvoices
                                 printJob.TotalPrice = ComputeLinesTotal(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.CurrentStation.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                                 printJob.FastPrint = PosDatabase.UseFastPrint
                                 printJob.PrinterMargin = PosDatabase.PrinterEntries(i).PrintMargin
-                                printJob.PrinterName = PosDatabase.PrinterEntries(i).ce810042d2f46e70a040a1ac90d2421a2
+                                printJob.PrinterName = PosDatabase.PrinterEntries(i).Name
                                 printJob.FillRect_BorderRect = ReceiptOptions.FillBorderRect
                                 printJob.Print_DataGridView()
                             End If
@@ -145,14 +145,14 @@ Partial Module SaleInvoices
                     Next
                     ' A printer with no qualifying items gets no slip.
                     If groupScopes.Count > 0 Then
-                        If Not PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing Then subtotalJob.MyName = PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2
+                        If Not PosDatabase.CurrentStation.Name Is Nothing Then subtotalJob.MyName = PosDatabase.CurrentStation.Name
                         subtotalJob.PrintNumber = CurrentInvoice.PriceAmount
                         subtotalJob.PrintDate = PosDatabase.TodayPersianDate.DayOfWeekName & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.DayText & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402) & PosDatabase.TodayPersianDate.MonthTitle
                         subtotalJob.PrintTime = Math.Floor(PosDatabase.CurrentTimeNumber / 100) & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(135191) & (PosDatabase.CurrentTimeNumber Mod 100).ToString("00")
                         subtotalJob.TotalPrice = ComputeLinesTotal(CurrentInvoice.InvoiceLines.ToArray, PosDatabase.CurrentStation.DefaultDiscountPercent, 0, 0, 0, 0, 0, 0, 0)
                         subtotalJob.FastPrint = PosDatabase.UseFastPrint
                         subtotalJob.PrinterMargin = PosDatabase.PrinterEntries(p).PrintMargin
-                        subtotalJob.PrinterName = PosDatabase.PrinterEntries(p).ce810042d2f46e70a040a1ac90d2421a2
+                        subtotalJob.PrinterName = PosDatabase.PrinterEntries(p).Name
                         subtotalJob.FillRect_BorderRect = ReceiptOptions.FillBorderRect
                         subtotalJob.Print_DataGridView()
                     End If

@@ -408,8 +408,8 @@ Namespace A
                         dgv.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).HeaderText = c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(7)
                         dgv.Columns(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)).Width = 70
                     End If
-                    If PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2 IsNot Nothing Then
-                        LanviRa.PrintDGV.MyName = PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2
+                    If PosDatabase.CurrentStation.Name IsNot Nothing Then
+                        LanviRa.PrintDGV.MyName = PosDatabase.CurrentStation.Name
                     Else
                         LanviRa.PrintDGV.MyName = ""
                     End If
@@ -511,7 +511,7 @@ Namespace A
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850628), If(CurrentInvoice.NationalIdCode Is Nothing, "", CurrentInvoice.NationalIdCode))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850651), If(CurrentInvoice.c301cfbb98a5076e0437573a6ac55f093 Is Nothing, "", CurrentInvoice.c301cfbb98a5076e0437573a6ac55f093))
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270521), CurrentInvoice.PriceAmount)
-                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2 Is Nothing, "", PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2))
+                        LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270609), If(PosDatabase.CurrentStation.Name Is Nothing, "", PosDatabase.CurrentStation.Name))
                         ' The first field is used unless it is Nothing, DBNull or blank, and the
                         ' second field is used in those cases.
                         LanviRa.PrintDGV.PrintFooter = LanviRa.PrintDGV.PrintFooter.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(270582), CStr(If(CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot Nothing AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db IsNot DBNull.Value AndAlso CurrentInvoice.cd0c01da607b822f078af45dab7bac1db.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "", CurrentInvoice.cd0c01da607b822f078af45dab7bac1db, CurrentInvoice.PaymentKind)))
@@ -687,7 +687,7 @@ Namespace A
                     LanviRa.PrintDGV.QR = ReceiptOptions.PrintQrCode
                     LanviRa.PrintDGV.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
                     LanviRa.PrintDGV.BespokenShow = ReceiptOptions.PrintExtras
-                    LanviRa.PrintDGV.MyStoreName = PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2
+                    LanviRa.PrintDGV.MyStoreName = PosDatabase.CurrentStation.Name
                     LanviRa.PrintDGV.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
                     LanviRa.PrintDGV.PriceUnitTopic = PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
 

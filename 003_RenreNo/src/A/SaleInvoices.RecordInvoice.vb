@@ -50,7 +50,7 @@ Partial Friend Module SaleInvoices
             Dim barcode As String = ""
             If PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55 IsNot Nothing Then
                 Dim idx = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55.ToList.FindIndex(Function(f) f.AccountId = invoice.EntryId)
-                If idx > -1 Then barcode = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55(idx).ce810042d2f46e70a040a1ac90d2421a2
+                If idx > -1 Then barcode = PosDatabase.c52b1d0e143b50d9d40eb3a2d06ab6c55(idx).Name
             End If
             For Each cd In invoice.InvoiceLines
                 ' maxIndex is used as a Boolean here and is nonzero from the second item on. The

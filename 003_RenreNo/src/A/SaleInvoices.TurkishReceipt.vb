@@ -682,7 +682,7 @@ Partial Module SaleInvoices
                 LanviRa.PrintDGV_En.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
                 LanviRa.PrintDGV_En.BespokenShow = ReceiptOptions.PrintExtras
 
-                LanviRa.PrintDGV_En.MyStoreName = PosDatabase.CurrentStation.ce810042d2f46e70a040a1ac90d2421a2
+                LanviRa.PrintDGV_En.MyStoreName = PosDatabase.CurrentStation.Name
                 LanviRa.PrintDGV_En.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd
                 LanviRa.PrintDGV_En.PriceUnitTopic = PosDatabase.c998d76ccbe7ef771929c897be9ce89f5
 
