@@ -72,7 +72,7 @@ Namespace A
             Public InvoiceLines As New List(Of PosDatabase.OrderLine)
             Public InvoicePayments As Global.RenreNo.Payment() = {}
             Public InvoiceCustomer As CallerCustomer
-            Public PriceAmount, c86bf9c6366cc1833974872fbb02b199d, PayTypeCode, ShPayTypeCode, ceee7d19c818d3be54bc0ef497701db7f, c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
+            Public PriceAmount, c86bf9c6366cc1833974872fbb02b199d, PayTypeCode, ShPayTypeCode, ceee7d19c818d3be54bc0ef497701db7f, KindCode As Integer
             Public c2e456b3d1c0f62e7346a8229792c9a09, DestinationAmount, PaymentKind, c721d57809c068ed7895efed83fc39d3d, ChargeKind, SetMobileNumber As Integer
             Public HakemiatCode, AutoComplaintCode, PaymentTotal As Integer
             Public c40e3f2b71ebb5ab94080980a181985bb, BarcodeIdNumber, FireInsTodayCode, c5c2c81f763f82f0df4135063697901ef, BillInfoCode, MainBillCode As Long

@@ -125,7 +125,7 @@ Partial Module PosDatabase
                     _drecievedcash &= CDec(request.InvoiceLines.Item(z).RawQuantity) + _sum
                     ' The sign flips when the value also sent as @OpUserIDAtStation is 6 or 8.
                     ' Example: 6 with an item value of 500 writes -500 into the slot.
-                    paybilltpid &= If(request.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or request.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1) * request.InvoiceLines.Item(z).PriceAmount
+                    paybilltpid &= If(request.KindCode = 6 Or request.KindCode = 8, -1, 1) * request.InvoiceLines.Item(z).PriceAmount
                     rrnzz &= request.InvoiceLines.Item(z).DiscountRate
                     descz &= request.InvoiceLines.Item(z).cf7ab7a87a53ca1e9d531e274dd74e8d6
                 Next
@@ -197,7 +197,7 @@ Partial Module PosDatabase
                 Dim PARAM6 As SqlParameter = command.Parameters.Add("@BarsCodeList", SqlDbType.VarChar)
                 command.Parameters("@BarsCodeList").Value = IIf(bscode = "", DBNull.Value, bscode)
                 Dim PARAM7 As SqlParameter = command.Parameters.Add("@OpUserIDAtStation", SqlDbType.Int)
-                command.Parameters("@OpUserIDAtStation").Value = request.c3c2160e5ed9a21b8962ef96bfea18d46
+                command.Parameters("@OpUserIDAtStation").Value = request.KindCode
                 command.Parameters.Add("@WorkStationOnline", SqlDbType.Bit)
                 command.Parameters("@WorkStationOnline").Value = request.c7b2df992722c81c4be62eaaa86707be2
                 Dim PARAM8 As SqlParameter = command.Parameters.Add("@StationCode", SqlDbType.Int)

@@ -64,7 +64,7 @@ Partial Module PosDatabase
                 unitIds &= item.cf7a6366434bf996f0c01b7c276b8a1e1
                 ' Quantities are negated for order types 6 and 8. Any new order type that should
                 ' count as negative must be added to this test.
-                quantities &= item.PriceAmount * If(order.c3c2160e5ed9a21b8962ef96bfea18d46 = 6 Or order.c3c2160e5ed9a21b8962ef96bfea18d46 = 8, -1, 1)
+                quantities &= item.PriceAmount * If(order.KindCode = 6 Or order.KindCode = 8, -1, 1)
 
                 If Not item.LineOptions Is Nothing Then
                     For i = 0 To item.LineOptions.Count - 1
@@ -181,7 +181,7 @@ Partial Module PosDatabase
                 Dim pReference = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777447), SqlDbType.BigInt)
                 command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777447)).Value = order.BankAccountCode
                 Dim pOrderType = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778754), SqlDbType.Int)
-                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778754)).Value = order.c3c2160e5ed9a21b8962ef96bfea18d46
+                command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(778754)).Value = order.KindCode
                 Dim pFlag = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777229), SqlDbType.Bit)
                 command.Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777229)).Value = order.c7b2df992722c81c4be62eaaa86707be2
                 Dim pAccount = command.Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777330), SqlDbType.BigInt)

@@ -70,7 +70,7 @@ Partial Module PosDatabase
                     .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777132), SqlDbType.VarChar)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777132)).Value = D
                     Dim para_UserId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779692), SqlDbType.Int)
-                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779692)).Value = MyOrder.c3c2160e5ed9a21b8962ef96bfea18d46
+                    .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779692)).Value = MyOrder.KindCode
                     Dim para_UserGrpId As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779717), SqlDbType.Int)
                     .Parameters(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(779717)).Value = MyOrder.PriceAmount
                     Dim para_Vatable As SqlClient.SqlParameter = .Parameters.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(777276), SqlDbType.Int)

@@ -148,7 +148,7 @@ Partial Module PosDatabase
             sqlCMDData.Parameters("@QrCodeData").Value = receiptConfig.QrCode
             If receiptConfig.EntryId = 0 Then
                sqlCMDData.CommandText = "UPDATE TB_ReceiptConfig SET " &
-                                         "Remark1Data=" & receiptConfig.cd1df65ba6e8aaae11cf757fe1338f4c2 & ",		" &
+                                         "Remark1Data=" & receiptConfig.Remark1 & ",		" &
                                          "Remark2Data=" & receiptConfig.Remark2 & ",		" &
                                          "Remark3Data=" & receiptConfig.Remark3 & ",		" &
                                          "Remark4Data=" & receiptConfig.Remark4 & ",		" &
@@ -159,7 +159,7 @@ Partial Module PosDatabase
                                          "RemarkData=" & If(receiptConfig.cb9535d08c14ab1c18cbea675552290fb = 0, "NULL", receiptConfig.cb9535d08c14ab1c18cbea675552290fb) & ""
             Else
                sqlCMDData.CommandText = "INSERT INTO TB_ReceiptConfig (Remark1Data, Remark2Data,Remark3Data,Remark4Data,Remark5Data,Remark6Data, " &
-                        "ShopNameData,ShopAddressData,RemarkData) VALUES (" & receiptConfig.cd1df65ba6e8aaae11cf757fe1338f4c2 & ",		" &
+                        "ShopNameData,ShopAddressData,RemarkData) VALUES (" & receiptConfig.Remark1 & ",		" &
                                          receiptConfig.Remark2 & ",		" &
                                          receiptConfig.Remark3 & ",		" &
                                          receiptConfig.Remark4 & ",		" &

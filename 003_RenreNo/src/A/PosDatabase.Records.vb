@@ -94,10 +94,10 @@ Partial Module PosDatabase
 
         Public EntryId As Integer
         Public Name As String
-        Public c3c2160e5ed9a21b8962ef96bfea18d46 As Integer
+        Public KindCode As Integer
         Public IsReadyFlag As Boolean
-        Public ca71d2e8397adb068590906fa59cbbcd4 As Boolean
-        Public cd1df65ba6e8aaae11cf757fe1338f4c2 As String
+        Public IsSecondaryPrinter As Boolean
+        Public PlaceName As String
         Public PrintMargin As Integer
         Public cf7a6366434bf996f0c01b7c276b8a1e1 As Integer
         Public c2e456b3d1c0f62e7346a8229792c9a09 As Integer
@@ -148,7 +148,7 @@ Partial Module PosDatabase
     Public Structure ReceiptConfigRecord
         Public EntryId As Integer
         Public Remark2 As String
-        Public cd1df65ba6e8aaae11cf757fe1338f4c2 As String
+        Public Remark1 As String
         Public IsReadyFlag As Boolean
         Public Remark3 As String
         Public Remark4 As String

@@ -11,9 +11,9 @@ Partial Module SaleInvoices
             For i As Integer = 0 To PosDatabase.PrinterEntries.Length - 1
                 Try
                     Dim printJob As New RenreNo.CancelPrint()
-                    ' A printer gets the ticket only when c3c2... is 1, cac5... is set, and its
+                    ' A printer gets the ticket only when KindCode is 1, cac5... is set, and its
                     ' c2e456... is 0 (any order) or equals the order's c915....
-                    If PosDatabase.PrinterEntries(i).c3c2160e5ed9a21b8962ef96bfea18d46 = 1 AndAlso PosDatabase.PrinterEntries(i).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09 = 0 OrElse order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09) Then
+                    If PosDatabase.PrinterEntries(i).KindCode = 1 AndAlso PosDatabase.PrinterEntries(i).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09 = 0 OrElse order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(i).c2e456b3d1c0f62e7346a8229792c9a09) Then
                         Try
                             If order.OrderLines.Length > 0 Then
                                 If Not PosDatabase.CurrentStation.Name Is Nothing Then printJob.MyName = PosDatabase.CurrentStation.Name
@@ -75,12 +75,12 @@ Partial Module SaleInvoices
                     If groupPrinterIndex > -1 Then targetPrinterIndex = groupPrinterIndex
                 End If
                 If targetPrinterIndex > -1 Then
-                    order.OrderLines(itemIndex).PrinterNames.Add(PosDatabase.PrinterEntries(targetPrinterIndex).cd1df65ba6e8aaae11cf757fe1338f4c2)
+                    order.OrderLines(itemIndex).PrinterNames.Add(PosDatabase.PrinterEntries(targetPrinterIndex).PlaceName)
                     order.OrderLines(itemIndex).PrinterIds.Add(PosDatabase.PrinterEntries(targetPrinterIndex).EntryId)
                 End If
-                ' Only a printer with cac5... set and ca71... clear counts as a main printer. The
+                ' Only a printer with cac5... set and IsSecondaryPrinter clear counts as a main printer. The
                 ' name and value of the last such item are kept for the second pass.
-                If targetPrinterIndex > -1 AndAlso (PosDatabase.PrinterEntries(targetPrinterIndex).IsReadyFlag And Not PosDatabase.PrinterEntries(targetPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4) Then
+                If targetPrinterIndex > -1 AndAlso (PosDatabase.PrinterEntries(targetPrinterIndex).IsReadyFlag And Not PosDatabase.PrinterEntries(targetPrinterIndex).IsSecondaryPrinter) Then
                     hasMainPrinter = True
                     lastPrinterName = order.OrderLines(itemIndex).PrinterNames(order.OrderLines(itemIndex).PrinterNames.Count - 1)
                     ' Indexing by the name list's count works because the two lists are filled in
@@ -101,13 +101,13 @@ Partial Module SaleInvoices
                 Dim assignedPrinterIndex = -1
                 If order.OrderLines(itemIndex).PrinterNames.Count = 0 Then order.OrderLines(itemIndex).HasNoPrinter = True
                 For k As Integer = 0 To order.OrderLines(itemIndex).PrinterNames.Count - 1
-                    assignedPrinterIndex = PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.cd1df65ba6e8aaae11cf757fe1338f4c2 = order.OrderLines(itemIndex).PrinterNames(k))
+                    assignedPrinterIndex = PosDatabase.PrinterEntries.ToList.FindIndex(Function(n) n.PlaceName = order.OrderLines(itemIndex).PrinterNames(k))
                     If assignedPrinterIndex > -1 Then Exit For
                 Next
-                ' An item whose printer has ca71... set is either cleared, with caa05... reset to
+                ' An item whose printer has IsSecondaryPrinter set is either cleared, with caa05... reset to
                 ' False, or moved to the last main printer, depending on ClearSecondaryPrinterLines. This happens
                 ' only when some item reached a main printer.
-                If assignedPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(assignedPrinterIndex).ca71d2e8397adb068590906fa59cbbcd4 AndAlso hasMainPrinter Then
+                If assignedPrinterIndex > -1 AndAlso PosDatabase.PrinterEntries(assignedPrinterIndex).IsSecondaryPrinter AndAlso hasMainPrinter Then
                     If ReceiptOptions.ClearSecondaryPrinterLines Then
                         order.OrderLines(itemIndex).HasNoPrinter = False
                         order.OrderLines(itemIndex).PrinterNames = New List(Of String)
@@ -123,11 +123,11 @@ Partial Module SaleInvoices
             Next
 
             For p As Integer = 0 To PosDatabase.PrinterEntries.Length - 1
-                ' OrElse binds looser than AndAlso. A printer is skipped when c3c2... is not 2, or
+                ' OrElse binds looser than AndAlso. A printer is skipped when KindCode is not 2, or
                 ' when it and the order both carry a nonzero c2e456... and the two differ. Unlike
                 ' the ticket loop, an order value of 0 passes here. For example, printer 3 with
                 ' order 0 prints, and printer 3 with order 5 is skipped.
-                If PosDatabase.PrinterEntries(p).c3c2160e5ed9a21b8962ef96bfea18d46 <> 2 OrElse PosDatabase.PrinterEntries(p).c2e456b3d1c0f62e7346a8229792c9a09 > 0 AndAlso order.c915ef25497d65f39d81d339ff9d8822e > 0 AndAlso Not order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(p).c2e456b3d1c0f62e7346a8229792c9a09 Then Continue For
+                If PosDatabase.PrinterEntries(p).KindCode <> 2 OrElse PosDatabase.PrinterEntries(p).c2e456b3d1c0f62e7346a8229792c9a09 > 0 AndAlso order.c915ef25497d65f39d81d339ff9d8822e > 0 AndAlso Not order.c915ef25497d65f39d81d339ff9d8822e = PosDatabase.PrinterEntries(p).c2e456b3d1c0f62e7346a8229792c9a09 Then Continue For
                 Try
                     Dim subtotalJob As New RenreNo.CancelPrint
                     Dim groupScopes As New List(Of LanviRa.Print_SubTotal.GroupScopeStruct)

@@ -193,7 +193,7 @@ Namespace A
                         ' part in the selection.
                         If placeIndex > -1 AndAlso PosDatabase.PrinterEntries(placeIndex).IsReadyFlag = True Then
 
-                            If PosDatabase.PrinterEntries(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 = True Then
+                            If PosDatabase.PrinterEntries(placeIndex).IsSecondaryPrinter = True Then
                                 ' A value of 0 means no place has been chosen yet. A matching id
                                 ' keeps the current value.
                                 If placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).EntryId Then
@@ -231,10 +231,10 @@ Namespace A
                     ' takes precedence when both kinds are set.
                     If ReceiptOptions.PrintPlace And placeScope.c949f495256286928eb6e1150efe78634 <> 0 Then
                         Dim placeListIndex As Integer = PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf placeScope.cd2656d703361c54afa51a1d09231b9d6)
-                        LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(placeListIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
+                        LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(placeListIndex).PlaceName
                     ElseIf ReceiptOptions.PrintPlace And placeScope.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
                         Dim number As Integer = PosDatabase.PrinterEntries.ToList.FindIndex(AddressOf placeScope.c3a4e9af1ed71deb824698dea942c9a98)
-                        LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(number).cd1df65ba6e8aaae11cf757fe1338f4c2
+                        LanviRa.PrintDGV.Place = PosDatabase.PrinterEntries(number).PlaceName
                     End If
                     Dim headerLine As String
                     headerLine = ""

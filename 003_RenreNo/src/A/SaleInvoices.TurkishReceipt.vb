@@ -179,7 +179,7 @@ Partial Module SaleInvoices
                 ' This loop settles on one place for the whole order. An item counts only when its
                 ' entry in PosDatabase.GoodsGroups has
                 ' a non-empty GroupPrinterIds and the matching place has
-                ' IsReadyFlag set. Then ca71d2e8397adb068590906fa59cbbcd4
+                ' IsReadyFlag set. Then IsSecondaryPrinter
                 ' decides which of the two ids on placeClosure it feeds. An id holds only while
                 ' every counted item agrees on it. The first disagreement resets that id to 0, and
                 ' Exit For ends the whole loop, so the other id keeps whatever it had reached. An
@@ -198,7 +198,7 @@ Partial Module SaleInvoices
                     End If
                     If placeIndex > -1 Then
                         If PosDatabase.PrinterEntries(placeIndex).IsReadyFlag Then
-                            If PosDatabase.PrinterEntries(placeIndex).ca71d2e8397adb068590906fa59cbbcd4 Then
+                            If PosDatabase.PrinterEntries(placeIndex).IsSecondaryPrinter Then
                                 If placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = 0 Or placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).EntryId Then
                                     placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f = PosDatabase.PrinterEntries(placeIndex).EntryId
                                 Else
@@ -228,11 +228,11 @@ Partial Module SaleInvoices
                 If ReceiptOptions.PrintPlace = True And placeClosure.c949f495256286928eb6e1150efe78634 <> 0 Then
                     Dim placeRowIndex As Int32
                     placeRowIndex = PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf placeClosure.cd2656d703361c54afa51a1d09231b9d6)
-                    LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(placeRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
+                    LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(placeRowIndex).PlaceName
                 ElseIf ReceiptOptions.PrintPlace = True And placeClosure.cc0009d08d7d9cf516b9eae6e7fb1399f <> 0 Then
                     Dim vipPlaceRowIndex As Int32
                     vipPlaceRowIndex = PosDatabase.PrinterEntries.ToList().FindIndex(AddressOf placeClosure.c3a4e9af1ed71deb824698dea942c9a98)
-                    LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(vipPlaceRowIndex).cd1df65ba6e8aaae11cf757fe1338f4c2
+                    LanviRa.PrintDGV_En.Place = PosDatabase.PrinterEntries(vipPlaceRowIndex).PlaceName
                 End If
 
                 Dim headerText As String
