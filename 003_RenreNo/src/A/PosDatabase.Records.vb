@@ -230,7 +230,7 @@ Partial Module PosDatabase
         ''' The enum for this field has 0 as a member, so a new instance already holds a defined
         ''' value.
         ''' </summary>
-        Public ca0cfccb9cad33093d7d02c23677cf119 As cce4fc5ea66839a49d0b4c31ab573b31f
+        Public PrintType As ReceiptPrintType
         Public c1d9aa0bbe97c270c7bd480fd16956235 As c0b717e4c027da754239cbccee60011af
         Public c09e17791cc56ba7a189a30221741b6ca As c94d00a427f55a6f9b0239733f1b7a72d
         Public c57655aa68300aef91cf0ab35b6e1e6f5 As String
@@ -394,11 +394,11 @@ Partial Module PosDatabase
     ''' Values 1 and 2 are skipped. Casting either integer to this type still compiles but gives a
     ''' value that matches no member.
     ''' </summary>
-    Public Enum cce4fc5ea66839a49d0b4c31ab573b31f
-        caeced6b5185f2aff2c9f9d293ad9a490 = 0
-        c73cc69b3cabe170bf87072145087898a = 3
-        c5937b87e00671265ea31168e193e3e6d = 4
-        cea6412a94aa20116b971c8f64ce49d0a = 5
+    Public Enum ReceiptPrintType
+        SuType = 0
+        PaType = 3
+        Refahi = 4
+        Haram = 5
     End Enum
     ''' <summary>
     ''' Code that stores these as numbers depends on the numbering. Adding members after 9 leaves
@@ -428,7 +428,7 @@ Partial Module PosDatabase
         ''' This member name also exists in the enum above with the value 5, while here it is 2.
         ''' Always qualify it with the enum type, and never compare the two by their integer values.
         ''' </summary>
-        cea6412a94aa20116b971c8f64ce49d0a = 2
+        Haram = 2
     End Enum
     Public Enum c7ad68cf337f78f50f182b57389e205b4
         c80195ef0190ba6249f7a7235c5fbec39 = 1

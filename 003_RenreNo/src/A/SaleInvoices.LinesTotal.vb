@@ -43,7 +43,7 @@ Partial Module SaleInvoices
 
             Next
 
-            If CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d Then
+            If CurrentStation.PrintType = ReceiptPrintType.Refahi Then
                 If eligibleCount > 0 Then
                     ' The half-price reduction uses the average eligible line value times the
                     ' smaller of the limit and the count. For example, 300 / 3 × 2 × 0.5 = 100.

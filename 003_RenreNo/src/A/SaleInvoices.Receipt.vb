@@ -76,7 +76,7 @@ Namespace A
                 ' The two extra columns and the larger fonts apply to one print type only.
                 ' NewFontRows is assigned again further down for every print type, so only the
                 ' footer font set here can reach the printer.
-                If PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.cea6412a94aa20116b971c8f64ce49d0a Then
+                If PosDatabase.CurrentStation.PrintType = PosDatabase.ReceiptPrintType.Haram Then
                     Dim extraColumn As DataColumn = table.Columns.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(233656))
                     Dim noteColumn As DataColumn = table.Columns.Add(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(823199))
                     LanviRa.PrintDGV.NewFontRows = New Font(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(118482), 14, FontStyle.Regular)
@@ -612,7 +612,7 @@ Namespace A
                         LanviRa.PrintDGV.TitleRowCount += 1
                         summaryRow = table.NewRow
                         ' The label depends on the print type.
-                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(136), c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(137))
+                        summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.CurrentStation.PrintType = PosDatabase.ReceiptPrintType.Refahi, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(136), c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(137))
                         summaryRow.Item(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = (serviceCharge / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
                         table.Rows.Add(summaryRow)
                     End If
@@ -670,7 +670,7 @@ Namespace A
                     Dim sumColumnName As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)
                     ' For this print type, the final total goes in the quantity column instead of
                     ' the total column.
-                    If PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
+                    If PosDatabase.CurrentStation.PrintType = PosDatabase.ReceiptPrintType.PaType Then
                         sumColumnName = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)
                     End If
                     ' CDec makes the whole expression Decimal, so subtracting discounts cannot go
@@ -683,7 +683,7 @@ Namespace A
                     dgv.DataSource = table
                     LanviRa.PrintDGV.NotPrintDateTime = ReceiptOptions.HideDateTime
                     LanviRa.PrintDGV.datagrid = dgv
-                    LanviRa.PrintDGV._thePrintType = PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119
+                    LanviRa.PrintDGV._thePrintType = PosDatabase.CurrentStation.PrintType
                     LanviRa.PrintDGV.QR = ReceiptOptions.PrintQrCode
                     LanviRa.PrintDGV.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
                     LanviRa.PrintDGV.BespokenShow = ReceiptOptions.PrintExtras

@@ -132,10 +132,10 @@ Partial Friend Module SaleInvoices
                 Dim p = invoice.InvoicePayments.ToList.Find(Function(f) f.Type = c51f7f364dd95ffea726d6111c2077448.c520ed3cbec28b5ff1601760833c201f8)
                 If p Is Nothing Then paid = 0 Else paid = p.Amount
 
-                Dim p2 = invoice.InvoicePayments.ToList.Find(Function(f) f.Type = cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d)
+                Dim p2 = invoice.InvoicePayments.ToList.Find(Function(f) f.Type = ReceiptPrintType.Refahi)
                 ' The second amount is taken only when the configured setting equals that payment
                 ' type; otherwise it is 0.
-                If PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 <> PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d OrElse p2 Is Nothing Then paidPos = 0 Else paidPos = p2.Amount
+                If PosDatabase.CurrentStation.PrintType <> PosDatabase.ReceiptPrintType.Refahi OrElse p2 Is Nothing Then paidPos = 0 Else paidPos = p2.Amount
 
             End If
 

@@ -607,8 +607,8 @@ Partial Module SaleInvoices
                     LanviRa.PrintDGV_En.TitleRowCount = LanviRa.PrintDGV_En.TitleRowCount + 1
                     summaryRow = table.NewRow()
                     ' The service charge label depends on whether
-                    ' ca0cfccb9cad33093d7d02c23677cf119 equals c5937b87e00671265ea31168e193e3e6d.
-                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c5937b87e00671265ea31168e193e3e6d,
+                    ' PrintType equals Refahi.
+                    summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = If(PosDatabase.CurrentStation.PrintType = PosDatabase.ReceiptPrintType.Refahi,
                                         c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851205), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(194094))
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) =
                         (serviceCharge / PosDatabase.AmountDivisor).ToString(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3733))
@@ -663,9 +663,9 @@ Partial Module SaleInvoices
                 summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851289) &
                                        PosDatabase.c1a8c79fc52f8a5d0861e3f6ce6851abf & c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(13310)
                 Dim totalColumn As String = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)
-                ' When this setting equals c73cc69b3cabe170bf87072145087898a, the amount due goes
+                ' When this setting equals PaType, the amount due goes
                 ' into the count column instead of the total column.
-                If PosDatabase.CurrentStation.ca0cfccb9cad33093d7d02c23677cf119 = PosDatabase.cce4fc5ea66839a49d0b4c31ab573b31f.c73cc69b3cabe170bf87072145087898a Then
+                If PosDatabase.CurrentStation.PrintType = PosDatabase.ReceiptPrintType.PaType Then
                     totalColumn = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(51855)
                 End If
                 ' The amount due is gross plus service charge plus tax, minus discountTotal and
