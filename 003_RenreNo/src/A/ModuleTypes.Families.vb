@@ -48,7 +48,7 @@ Namespace A
 
         ' The receipt's print switches (a second flag record of the same loader).
         Public Structure ReceiptSwitches
-            Public PrintPlace, c22615b697522c73298e24732080ee814, UseDailyNumber, c2f8aa28eef1bbf39825144e945a1e79b, c30bdaec7cc2d21f5863d3fe629ab9dd2, FillBorderRect As Boolean
+            Public PrintPlace, Barcode, UseDailyNumber, c2f8aa28eef1bbf39825144e945a1e79b, c30bdaec7cc2d21f5863d3fe629ab9dd2, FillBorderRect As Boolean
             Public c3865c5de369ca74cbfc33c4e79a0309e, ClearSecondaryPrinterLines, c4f714ff15db43497102daf17cbca84f2, c55925975fa8e261e0ffd42762a96617c, PrintExtras, HideDateTime As Boolean
             Public PrintDeliveryTime, c86bc96b22127f34780b25f7d39929a3a, PrintItemCount, PrintWaitingCount, PrintQrCode, cb5adf99825f7f2498854a5526cc26a45 As Boolean
             Public PrintOnlineUser, PrintGuestCount, cd3cbe3e65b01ef199d4440d762c4d4bf, cd64817cc6d3e1c757b806d98d9ccd42c, ce8d269a929a98ed6b02b53084317b601, PrintPriceSum As Boolean

@@ -74,7 +74,7 @@ Partial Module PosDatabase
         Public GoodsCode As Integer
         Public RawQuantity As ULong
         Public DiscountRate As Short
-        Public c22615b697522c73298e24732080ee814 As String
+        Public Barcode As String
     End Structure
     Public Structure ca325af99f1235b614350707ce0097186
         Public EntryId As Integer
@@ -132,7 +132,7 @@ Partial Module PosDatabase
         Public DisplayName As String
         Public c27662d0eae721fc0bec2b0ca331e77a6 As String
         Public MemberDiscount As Integer
-        Public c22615b697522c73298e24732080ee814 As String
+        Public Barcode As String
         Public c9e0a9eb1ea22eae4936a3ea702951887 As Long
         Public IsReadyFlag As Boolean
         Public ceccde85f8adcc598232277df4aec1f81 As Boolean

@@ -685,7 +685,7 @@ Namespace A
                     LanviRa.PrintDGV.datagrid = dgv
                     LanviRa.PrintDGV._thePrintType = PosDatabase.CurrentStation.PrintType
                     LanviRa.PrintDGV.QR = ReceiptOptions.PrintQrCode
-                    LanviRa.PrintDGV.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
+                    LanviRa.PrintDGV.Barcode = ReceiptOptions.Barcode
                     LanviRa.PrintDGV.BespokenShow = ReceiptOptions.PrintExtras
                     LanviRa.PrintDGV.MyStoreName = PosDatabase.CurrentStation.Name
                     LanviRa.PrintDGV.PrinterName = PosDatabase.c3edb50a06be11675a7364baef75dd2fd

@@ -679,7 +679,7 @@ Partial Module SaleInvoices
 
                 LanviRa.PrintDGV_En.datagrid = grid
                 LanviRa.PrintDGV_En.QR = ReceiptOptions.PrintQrCode
-                LanviRa.PrintDGV_En.Barcode = ReceiptOptions.c22615b697522c73298e24732080ee814
+                LanviRa.PrintDGV_En.Barcode = ReceiptOptions.Barcode
                 LanviRa.PrintDGV_En.BespokenShow = ReceiptOptions.PrintExtras
 
                 LanviRa.PrintDGV_En.MyStoreName = PosDatabase.CurrentStation.Name
