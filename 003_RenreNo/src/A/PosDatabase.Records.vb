@@ -283,7 +283,7 @@ Partial Module PosDatabase
         Public cd2faa82ad6761f48b4edb8ede882a279 As Boolean
         Public cfa46df42282e7372c37fd0200da56eba As SaleInvoices.CallerCustomer
         Public cd786b893f185308e3b61f26c671a290c As SaleInvoices.CallerCustomer
-        Public cff129186e8a6eed315d7355c2b0bd865 As Boolean
+        Public IsRightToLeft As Boolean
         Public StationLanguage As Language
         Public c63ab505d366351f157d8eaab3333f11f As Boolean
         Public c01c53481adc5b33b5e64dfec07f0deeb As Boolean

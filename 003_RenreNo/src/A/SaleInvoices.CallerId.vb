@@ -31,10 +31,10 @@ Partial Module SaleInvoices
                     Next
                 Catch ex As Exception
                     WriteErrorLog(ex, False)
-                    If CurrentStation.cff129186e8a6eed315d7355c2b0bd865 Then
+                    If CurrentStation.IsRightToLeft Then
                         MsgBox(c18a3c294013f10c3dd1e98ed1991f6a4(61), MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, c18a3c294013f10c3dd1e98ed1991f6a4(102))
                     End If
-                    If Not CurrentStation.cff129186e8a6eed315d7355c2b0bd865 Then
+                    If Not CurrentStation.IsRightToLeft Then
                         MsgBox(c18a3c294013f10c3dd1e98ed1991f6a4(61), MsgBoxStyle.Exclamation, c18a3c294013f10c3dd1e98ed1991f6a4(102))
                     End If
                     Exit Sub

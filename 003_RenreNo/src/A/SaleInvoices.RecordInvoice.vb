@@ -222,10 +222,10 @@ Partial Friend Module SaleInvoices
 
                         ' Both branches ask the same question; right-to-left styles are used only
                         ' when the setting is on.
-                        If PosDatabase.CurrentStation.cff129186e8a6eed315d7355c2b0bd865 Then
+                        If PosDatabase.CurrentStation.IsRightToLeft Then
                             result = MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(96), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(163))
                         End If
-                        If Not PosDatabase.CurrentStation.cff129186e8a6eed315d7355c2b0bd865 Then
+                        If Not PosDatabase.CurrentStation.IsRightToLeft Then
                             result = MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(96), MsgBoxStyle.YesNo + MsgBoxStyle.Question, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(163))
                         End If
                     End If
