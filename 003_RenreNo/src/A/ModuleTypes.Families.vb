@@ -173,7 +173,7 @@ Namespace A
         End Structure
 
         ' A line's extra, found by the line's code.
-        Partial Public Structure c4a9c4f56713c9f7761ba80622e82ebb5
+        Partial Public Structure SubtotalGood
             Public Function MatchesLineCode(ByVal item As OrderLine) As Boolean
                 Return EntryId = item.GoodsCode
             End Function

@@ -11,36 +11,36 @@ Partial Module PosDatabase
     ''' <summary>
     ''' Stays Nothing until the first load that returns rows.
     ''' </summary>
-    Public cd2a77ed05db1e3234440488b4752d672() As c4a9c4f56713c9f7761ba80622e82ebb5
+    Public SubtotalGoods() As SubtotalGood
     ''' <summary>
     ''' Both optional flags are passed through unchanged to the query call. Callers choose them;
     ''' this method never reads them itself.
     ''' </summary>
-    Public Sub c59e434f6962f438822350d79662d7dbd(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
+    Public Sub LoadSubtotalGoods(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
         Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(823457), True, openConnection, closeConnection, 30, False, True)
         ' When the call returns Nothing or no rows, the array is not touched. It keeps whatever an
         ' earlier load put there, or stays Nothing if no load has filled it yet.
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
             ' ReDim without Preserve drops every earlier entry and sizes the array to exactly one
             ' slot per row.
-            ReDim cd2a77ed05db1e3234440488b4752d672(0 To dt.Rows.Count - 1)
+            ReDim SubtotalGoods(0 To dt.Rows.Count - 1)
             ' i22 follows the row order of the DataTable, so entry n matches row n of the result.
             Dim i22 = 0
             For Each Row As DataRow In dt.Rows
                 ' These two columns are read with no DBNull check, so every row must hold a value
                 ' in both. A null in either one fails the assignment.
-                cd2a77ed05db1e3234440488b4752d672(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89324))
-                cd2a77ed05db1e3234440488b4752d672(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
-                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89230)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).c80b9bff58140952b9922d9f1da7d08e0 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89230))
+                SubtotalGoods(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89324))
+                SubtotalGoods(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
+                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89230)) IsNot DBNull.Value Then SubtotalGoods(i22).c80b9bff58140952b9922d9f1da7d08e0 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(89230))
                 ' The colour is read only when a member looked up by name on the stored value
                 ' equals 4, so the four indexes 0 to 3 exist. Color.FromArgb takes alpha, red,
                 ' green and blue in that order, and each must be 0 to 255. A row that fails the
                 ' check keeps the colour the structure field starts with.
-                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979)) IsNot DBNull.Value AndAlso CallByName(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979)), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781439), CallType.Get) = 4 Then cd2a77ed05db1e3234440488b4752d672(i22).cabadd209869185225c9aac2ddf8c45e4 = Color.FromArgb(CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(0)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(1)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(2)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(3)))
-                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(179712)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).cf87228518bc0384c162263083c6b6bc3 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(179712))
-                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).IsReadyFlag = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
-                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567224)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).cab53d83e1dc9a4d642028d2b8951d3b9 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567224))
-                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567593)) IsNot DBNull.Value Then cd2a77ed05db1e3234440488b4752d672(i22).c5931ff77b6ed48f63995358af4983b00 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567593))
+                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979)) IsNot DBNull.Value AndAlso CallByName(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979)), c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(781439), CallType.Get) = 4 Then SubtotalGoods(i22).cabadd209869185225c9aac2ddf8c45e4 = Color.FromArgb(CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(0)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(1)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(2)), CInt(Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567979))(3)))
+                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(179712)) IsNot DBNull.Value Then SubtotalGoods(i22).cf87228518bc0384c162263083c6b6bc3 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(179712))
+                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) IsNot DBNull.Value Then SubtotalGoods(i22).IsReadyFlag = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
+                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567224)) IsNot DBNull.Value Then SubtotalGoods(i22).cab53d83e1dc9a4d642028d2b8951d3b9 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567224))
+                If Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567593)) IsNot DBNull.Value Then SubtotalGoods(i22).c5931ff77b6ed48f63995358af4983b00 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(567593))
                 i22 = i22 + 1
             Next
         End If

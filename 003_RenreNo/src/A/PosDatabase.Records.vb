@@ -8,7 +8,7 @@ Partial Module PosDatabase
     ''' the Image, and Color.Empty in the Color field, so readers must not assume any of them is
     ''' set.
     ''' </summary>
-    Public Structure c4a9c4f56713c9f7761ba80622e82ebb5
+    Public Structure SubtotalGood
         Public EntryId As Long
         Public DisplayName As String
         Public IsReadyFlag As Boolean

@@ -188,7 +188,7 @@ Partial Module SaleInvoices
                     Dim itemClosure As New c698f722b25c109a770f0f599ce2bf390()
                     itemClosure.c0b6bf600ae4416185adb066ed93fa057 = orderedItem
                     Dim indexClosure As New c94a80035786102fafe4afd94858da510()
-                    Dim groupIndex As Integer = PosDatabase.cd2a77ed05db1e3234440488b4752d672.ToList().FindIndex(AddressOf itemClosure.MatchesRemainder)
+                    Dim groupIndex As Integer = PosDatabase.SubtotalGoods.ToList().FindIndex(AddressOf itemClosure.MatchesRemainder)
                     indexClosure.cbe31346e36b8a1b352a85d205e92336b = PosDatabase.GoodsGroups.ToList().FindIndex(AddressOf itemClosure.ce9a47d3dad26c646a4aa3b5952e736dd)
                     Dim placeIndex As Integer = -1
                     If PosDatabase.GoodsGroups(indexClosure.cbe31346e36b8a1b352a85d205e92336b).GroupPrinterIds IsNot Nothing Then
