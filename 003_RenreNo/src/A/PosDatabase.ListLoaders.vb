@@ -45,21 +45,21 @@ Partial Module PosDatabase
             Next
         End If
     End Sub
-    Public c417f6d9b619f3a477a6e33ca75925ae4() As c65870596bfb9a0e8966d547f8fdbdf91
-    Public Sub c672de77bea0e6f758eb79f2794466389(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
+    Public PagerPatterns() As PagerPattern
+    Public Sub LoadPagerPatterns(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
 
         Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824363), True, openConnection, closeConnection, 30, False, True)
         If Not dt Is Nothing AndAlso dt.Rows.Count <> 0 Then
-            ReDim c417f6d9b619f3a477a6e33ca75925ae4(0 To dt.Rows.Count - 1)
+            ReDim PagerPatterns(0 To dt.Rows.Count - 1)
             Dim i22 = 0
             For Each Row As DataRow In dt.Rows
-                c417f6d9b619f3a477a6e33ca75925ae4(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(267575))
+                PagerPatterns(i22).EntryId = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(267575))
                 ' Unlike the other loaders, this column is optional here. A null leaves the field
                 ' at its default.
-                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
-                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).IsReadyFlag = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
-                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(280699)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).cb87d93ae7eb2823f6758b945f6731946 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(280699))
-                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(193916)) Is DBNull.Value Then c417f6d9b619f3a477a6e33ca75925ae4(i22).c721d57809c068ed7895efed83fc39d3d = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(193916))
+                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) Is DBNull.Value Then PagerPatterns(i22).DisplayName = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565))
+                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433)) Is DBNull.Value Then PagerPatterns(i22).IsReadyFlag = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(96433))
+                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(280699)) Is DBNull.Value Then PagerPatterns(i22).cb87d93ae7eb2823f6758b945f6731946 = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(280699))
+                If Not Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(193916)) Is DBNull.Value Then PagerPatterns(i22).c721d57809c068ed7895efed83fc39d3d = Row(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(193916))
                 i22 = i22 + 1
             Next
         End If

@@ -33,7 +33,7 @@ Partial Module PosDatabase
         Public cd7d51af9c64221facb40d759d2bc387b As String
         Public IsReadyFlag As Boolean
     End Structure
-    Public Structure c65870596bfb9a0e8966d547f8fdbdf91
+    Public Structure PagerPattern
         Public EntryId As Integer
         Public DisplayName As String
         Public IsReadyFlag As Boolean

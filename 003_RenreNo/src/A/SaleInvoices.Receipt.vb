@@ -30,11 +30,11 @@ Namespace A
                 Dim table As DataTable
                 Dim rowCount, priceSum, patternIndex As Integer
                 'get pattern
-                If PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4 IsNot Nothing Then
+                If PosDatabase.PagerPatterns IsNot Nothing Then
                     ' FindIndex returns -1 when no entry matches, and the guard on the next line
                     ' keeps the default page value in that case.
-                    patternIndex = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4.ToList.FindIndex(AddressOf orderScope.MatchesRemainder)
-                    If patternIndex > -1 Then pageNumber = PosDatabase.c417f6d9b619f3a477a6e33ca75925ae4(patternIndex).DisplayName
+                    patternIndex = PosDatabase.PagerPatterns.ToList.FindIndex(AddressOf orderScope.MatchesRemainder)
+                    If patternIndex > -1 Then pageNumber = PosDatabase.PagerPatterns(patternIndex).DisplayName
                 End If
                 ' An empty printer name stops the call before the table is built, and the caller
                 ' gets False.
