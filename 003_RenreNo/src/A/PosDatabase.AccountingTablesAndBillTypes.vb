@@ -152,7 +152,7 @@ Partial Module PosDatabase
         Public Title As String
         Public Required As Boolean
         Public MaxCount As Integer
-        Public Options() As ce4b2a8472bc66c676d71ee0f407d6406
+        Public Options() As ItemGroupOption
     End Structure
 #Region "new"
     Public Structure PayDetail
@@ -279,7 +279,7 @@ Partial Module PosDatabase
         Public ItemPriceTag As Integer
         Public TaxType As Integer
         Public Taxation As Decimal
-        Public FoodTypeDetails As List(Of c8deeb8828e1a1a51a2c7c5e01f55be39)
+        Public FoodTypeDetails As List(Of FoodTypeDetail)
         Public Deleted As Boolean
         Public SortOrder As Integer
         Public BillTitleSuggestionID As Integer

@@ -67,7 +67,7 @@ Partial Module PosDatabase
 #End Region
 #Region "7eda"
 #Region "Brands & kinds & Models"
-    Public ce7c2c520ff568652f00e898993a5d94d() As c8deeb8828e1a1a51a2c7c5e01f55be39
+    Public ce7c2c520ff568652f00e898993a5d94d() As FoodTypeDetail
     Public Sub cdb870a7fe1d8af080e83d39ae53e051d(Optional openConnection As Boolean = True, Optional closeConnection As Boolean = True)
 
         Dim dt As DataTable = ExecuteQuery(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(824488), True, openConnection, closeConnection, 30, False, True)

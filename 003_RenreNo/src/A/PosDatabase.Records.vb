@@ -57,7 +57,7 @@ Partial Module PosDatabase
         Public ce945fade802232d7211a5ee5e812fb81 As Decimal
         Public IsReadyFlag As Boolean
     End Structure
-    Public Structure c8deeb8828e1a1a51a2c7c5e01f55be39
+    Public Structure FoodTypeDetail
         Public c4540489af7e7c105a6e4a3ab1a93e1ac As Integer
         Public DisplayName As String
         Public EntryId As Integer
@@ -178,7 +178,7 @@ Partial Module PosDatabase
         ''' </summary>
         Public PriceSource As PriceValueSource
     End Structure
-    Public Structure ce4b2a8472bc66c676d71ee0f407d6406
+    Public Structure ItemGroupOption
         Public EntryId As Integer
         Public DisplayName As String
         Public RawQuantity As ULong
