@@ -19,9 +19,9 @@ internal class ReceiptRepository
 		try
 		{
             var prms = new[]{
-                SqlHelper2.CreateInputParameter("@Serial", SqlDbType.Int, 4, saleSerial),
-                SqlHelper2.CreateInputParameter("@SaleType", SqlDbType.Int, 4, saleType),
-                SqlHelper2.CreateInputParameter("@Cat", SqlDbType.NVarChar, 8, cat),
+                SqlConnectionHelper.CreateInputParameter("@Serial", SqlDbType.Int, 4, saleSerial),
+                SqlConnectionHelper.CreateInputParameter("@SaleType", SqlDbType.Int, 4, saleType),
+                SqlConnectionHelper.CreateInputParameter("@Cat", SqlDbType.NVarChar, 8, cat),
                 };
             var dt = SqlHelper.ExecuteStoredProcedureTable(true, "[dbo].[spSAccGenText]", prms);
 			if ((dt == null || dt.Rows.Count==0)) return ret;
@@ -59,9 +59,9 @@ internal class ReceiptRepository
         try
         {
             var prms = new[]{
-                SqlHelper2.CreateInputParameter("@Serial", SqlDbType.Int, 4, saleSerial),
-                SqlHelper2.CreateInputParameter("@SaleType", SqlDbType.Int, 4, saleType),
-                SqlHelper2.CreateInputParameter("@Cat", SqlDbType.NVarChar, 8, cat),
+                SqlConnectionHelper.CreateInputParameter("@Serial", SqlDbType.Int, 4, saleSerial),
+                SqlConnectionHelper.CreateInputParameter("@SaleType", SqlDbType.Int, 4, saleType),
+                SqlConnectionHelper.CreateInputParameter("@Cat", SqlDbType.NVarChar, 8, cat),
                 };
             var obj1 = SqlHelper.ExecuteScalar(true, "[dbo].[spAccFillDocGeneratedText4d09]", prms.Length, prms);
             return true;
@@ -82,25 +82,25 @@ internal class ReceiptRepository
         try
         {
             var prms = new[]{
-                SqlHelper2.CreateInputParameter("@DocGeneratedTextID", SqlDbType.Int, 4, iD),
-                SqlHelper2.CreateInputParameter("@Date", SqlDbType.Int, 4, date),
-                SqlHelper2.CreateInputParameter("@Discount", SqlDbType.Int, 4, discount),
-                SqlHelper2.CreateInputParameter("@Tax", SqlDbType.Int, 4, tax),
-                SqlHelper2.CreateInputParameter("@ScaleNo", SqlDbType.Int, 4, scaleNo),
-                SqlHelper2.CreateInputParameter("@ItemCode", SqlDbType.Int, 4, itemCode),
-                SqlHelper2.CreateInputParameter("@UnitPrice", SqlDbType.Bit, 1, unitPrice ? 1 : 0),
-                SqlHelper2.CreateInputParameter("@ReceiptLine", SqlDbType.Int, 4, receiptLine),
-                SqlHelper2.CreateInputParameter("@Rounding", SqlDbType.Int, 4, rounding),
-                SqlHelper2.CreateInputParameter("@FinalAllPrice", SqlDbType.Int, 4, finalAllPrice),
-                SqlHelper2.CreateInputParameter("@Price", SqlDbType.NVarChar, 50, price),
-                SqlHelper2.CreateInputParameter("@PictureData", SqlDbType.NVarChar, string.IsNullOrEmpty(pictureData) ? 1 : pictureData.Length + 1, pictureData),
-                SqlHelper2.CreateInputParameter("@PictureXML", SqlDbType.NText, string.IsNullOrEmpty(pictureXml) ? 1 : pictureXml.Length + 1, pictureXml),
-                SqlHelper2.CreateInputParameter("@IsManual", SqlDbType.Bit, 1, isManual ? 1 : 0),
-                SqlHelper2.CreateInputParameter("@DoLoadFromStore", SqlDbType.Int, 4, florinDouzdahom),
-                SqlHelper2.CreateInputParameter("@StationName", SqlDbType.NVarChar, 150, stationName),
-                SqlHelper2.CreateInputParameter("@IP", SqlDbType.NVarChar, 255, iP),
-                SqlHelper2.CreateInputParameter("@Branch", SqlDbType.Int, 4, branch),
-                SqlHelper2.CreateOutputParameter("@BarcodeQuantity", SqlDbType.BigInt, 8),
+                SqlConnectionHelper.CreateInputParameter("@DocGeneratedTextID", SqlDbType.Int, 4, iD),
+                SqlConnectionHelper.CreateInputParameter("@Date", SqlDbType.Int, 4, date),
+                SqlConnectionHelper.CreateInputParameter("@Discount", SqlDbType.Int, 4, discount),
+                SqlConnectionHelper.CreateInputParameter("@Tax", SqlDbType.Int, 4, tax),
+                SqlConnectionHelper.CreateInputParameter("@ScaleNo", SqlDbType.Int, 4, scaleNo),
+                SqlConnectionHelper.CreateInputParameter("@ItemCode", SqlDbType.Int, 4, itemCode),
+                SqlConnectionHelper.CreateInputParameter("@UnitPrice", SqlDbType.Bit, 1, unitPrice ? 1 : 0),
+                SqlConnectionHelper.CreateInputParameter("@ReceiptLine", SqlDbType.Int, 4, receiptLine),
+                SqlConnectionHelper.CreateInputParameter("@Rounding", SqlDbType.Int, 4, rounding),
+                SqlConnectionHelper.CreateInputParameter("@FinalAllPrice", SqlDbType.Int, 4, finalAllPrice),
+                SqlConnectionHelper.CreateInputParameter("@Price", SqlDbType.NVarChar, 50, price),
+                SqlConnectionHelper.CreateInputParameter("@PictureData", SqlDbType.NVarChar, string.IsNullOrEmpty(pictureData) ? 1 : pictureData.Length + 1, pictureData),
+                SqlConnectionHelper.CreateInputParameter("@PictureXML", SqlDbType.NText, string.IsNullOrEmpty(pictureXml) ? 1 : pictureXml.Length + 1, pictureXml),
+                SqlConnectionHelper.CreateInputParameter("@IsManual", SqlDbType.Bit, 1, isManual ? 1 : 0),
+                SqlConnectionHelper.CreateInputParameter("@DoLoadFromStore", SqlDbType.Int, 4, florinDouzdahom),
+                SqlConnectionHelper.CreateInputParameter("@StationName", SqlDbType.NVarChar, 150, stationName),
+                SqlConnectionHelper.CreateInputParameter("@IP", SqlDbType.NVarChar, 255, iP),
+                SqlConnectionHelper.CreateInputParameter("@Branch", SqlDbType.Int, 4, branch),
+                SqlConnectionHelper.CreateOutputParameter("@BarcodeQuantity", SqlDbType.BigInt, 8),
                 };
             // One less than the array length is passed as the count, so the trailing
             // @BarcodeQuantity output parameter is the one left out of that count. Keep that
@@ -214,10 +214,10 @@ internal class ReceiptRepository
 		try
 		{
             var prms = new[] {
-                    SqlHelper2.CreateInputParameter("@GoodsCode", SqlDbType.Int, 4, goodCode),
-                    SqlHelper2.CreateInputParameter("@Branch", SqlDbType.Int, 4, branch),
-                    SqlHelper2.CreateInputParameter("@DoLoadFromStore", SqlDbType.SmallInt, 2, saleType),
-                    SqlHelper2.CreateInputParameter("@ShowZeroMojodi", SqlDbType.Bit, 1, doLoadFromStore ? 1 : 0)
+                    SqlConnectionHelper.CreateInputParameter("@GoodsCode", SqlDbType.Int, 4, goodCode),
+                    SqlConnectionHelper.CreateInputParameter("@Branch", SqlDbType.Int, 4, branch),
+                    SqlConnectionHelper.CreateInputParameter("@DoLoadFromStore", SqlDbType.SmallInt, 2, saleType),
+                    SqlConnectionHelper.CreateInputParameter("@ShowZeroMojodi", SqlDbType.Bit, 1, doLoadFromStore ? 1 : 0)
                 };
             var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[spGetGoodsDataByCode1d58]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return ret;
@@ -295,7 +295,7 @@ internal class ReceiptRepository
         float Value = 0f;
         try
         {
-            var prms = new[] { SqlHelper2.CreateInputParameter("@Amount", SqlDbType.Float, 8, Amount), SqlHelper2.CreateInputParameter("@Discount", SqlDbType.Float, 8, Discount), SqlHelper2.CreateInputParameter("@Addition", SqlDbType.Float, 8, Addition), SqlHelper2.CreateInputParameter("@Tax", SqlDbType.Float, 8, Tax), SqlHelper2.CreateInputParameter("@Rounding", SqlDbType.Float, 8, Rounding) };
+            var prms = new[] { SqlConnectionHelper.CreateInputParameter("@Amount", SqlDbType.Float, 8, Amount), SqlConnectionHelper.CreateInputParameter("@Discount", SqlDbType.Float, 8, Discount), SqlConnectionHelper.CreateInputParameter("@Addition", SqlDbType.Float, 8, Addition), SqlConnectionHelper.CreateInputParameter("@Tax", SqlDbType.Float, 8, Tax), SqlConnectionHelper.CreateInputParameter("@Rounding", SqlDbType.Float, 8, Rounding) };
             var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[CalculatePriceVATed70f]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return Value;
             foreach (DataRow dataRow in dt.Rows)
@@ -317,7 +317,7 @@ internal class ReceiptRepository
         float Value = 0f;
         try
         {
-            var prms = new[] { SqlHelper2.CreateInputParameter("@Amount", SqlDbType.Float, 8, Amount), SqlHelper2.CreateInputParameter("@Discount", SqlDbType.Float, 8, Discount), SqlHelper2.CreateInputParameter("@Addition", SqlDbType.Float, 8, Addition), SqlHelper2.CreateInputParameter("@Tax", SqlDbType.Float, 8, Tax), SqlHelper2.CreateInputParameter("@Rounding", SqlDbType.Float, 8, Rounding) };
+            var prms = new[] { SqlConnectionHelper.CreateInputParameter("@Amount", SqlDbType.Float, 8, Amount), SqlConnectionHelper.CreateInputParameter("@Discount", SqlDbType.Float, 8, Discount), SqlConnectionHelper.CreateInputParameter("@Addition", SqlDbType.Float, 8, Addition), SqlConnectionHelper.CreateInputParameter("@Tax", SqlDbType.Float, 8, Tax), SqlConnectionHelper.CreateInputParameter("@Rounding", SqlDbType.Float, 8, Rounding) };
             var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[CalculatePriceDutyce4d]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return Value;
             foreach (DataRow dataRow in dt.Rows)
@@ -339,7 +339,7 @@ internal class ReceiptRepository
         int Value = 0;
         try
         {
-            var prms = new[] { SqlHelper2.CreateInputParameter("@Price", SqlDbType.BigInt, 8, Price) };
+            var prms = new[] { SqlConnectionHelper.CreateInputParameter("@Price", SqlDbType.BigInt, 8, Price) };
             var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[GetFlorinDouzdahomLen4653]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return Value;
             foreach (DataRow dataRow in dt.Rows)
@@ -358,8 +358,8 @@ internal class ReceiptRepository
 		try
 		{
             var prms = new[] {
-                    SqlHelper2.CreateInputParameter("@Branch", SqlDbType.Int, 4, branch),
-                    SqlHelper2.CreateInputParameter("@PictureData", SqlDbType.NVarChar, string.IsNullOrEmpty(cat) ? 1 : cat.Length + 1, cat)
+                    SqlConnectionHelper.CreateInputParameter("@Branch", SqlDbType.Int, 4, branch),
+                    SqlConnectionHelper.CreateInputParameter("@PictureData", SqlDbType.NVarChar, string.IsNullOrEmpty(cat) ? 1 : cat.Length + 1, cat)
                     };
             var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[spAccGetSaleGoodsByCat97ce]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return ret;
@@ -395,7 +395,7 @@ internal class ReceiptRepository
         PrisaRo.StationType ret = null;
 		try
 		{
-            var prms = new[] {SqlHelper2.CreateInputParameter("@StationNO", SqlDbType.Int, 4, stationIP)};
+            var prms = new[] {SqlConnectionHelper.CreateInputParameter("@StationNO", SqlDbType.Int, 4, stationIP)};
             var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[spAccGetStationByIP]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return ret;
             foreach (DataRow dataTable in dt.Rows)

@@ -14,7 +14,7 @@ namespace App
         public static DataTable ExecuteQueryTable(bool connectionFlag, string query, SqlParameter[] parameters = null)
         {
             DataTable result = null;
-            var helper = new SqlHelper2(connectionFlag);
+            var helper = new SqlConnectionHelper(connectionFlag);
             try
             {
                 result = helper.GetQueryTable(query, parameters);
@@ -34,7 +34,7 @@ namespace App
         public static DataTable ExecuteStoredProcedureTable(bool connectionFlag, string procedureName, SqlParameter[] parameters = null)
         {
             DataTable result = null;
-            var helper = new SqlHelper2(connectionFlag);
+            var helper = new SqlConnectionHelper(connectionFlag);
             try
             {
                 result = helper.GetProcedureTable(procedureName, parameters);
@@ -52,7 +52,7 @@ namespace App
         /// </summary>
         public static void ExecuteNonQuery(bool connectionFlag, string query, SqlParameter[] parameters = null)
         {
-            var helper = new SqlHelper2(connectionFlag);
+            var helper = new SqlConnectionHelper(connectionFlag);
             try
             {
                 helper.ExecuteQueryScalar(query, parameters);
@@ -72,7 +72,7 @@ namespace App
         public static object ExecuteScalar(bool connectionFlag, string procedureName, int outputIndex, SqlParameter[] parameters = null)
         {
             object result = null;
-            var helper = new SqlHelper2(connectionFlag);
+            var helper = new SqlConnectionHelper(connectionFlag);
             try
             {
                 result = helper.ExecuteProcedureOutput(procedureName, parameters, outputIndex);

@@ -3,14 +3,14 @@ using System.Data;
 using System.Data.SqlClient;
 namespace App
 {
- 	internal class SqlHelper2
+ 	internal class SqlConnectionHelper
 	{
         private SqlConnection connection;
         /// <summary>
         /// When useFallback is false, DefaultText is used; otherwise FallbackText is used. The
         /// connection is created but not opened; opening happens on first use.
         /// </summary>
-        public SqlHelper2(bool useFallback)
+        public SqlConnectionHelper(bool useFallback)
 		{
             string connectionString;
 			if(!useFallback){
@@ -62,7 +62,7 @@ namespace App
             // Clearing the pool drops pooled physical connections for this connection string. The
             // next open therefore makes a new physical connection rather than reusing one.
             SqlConnection.ClearPool(connection);
-            // After Dispose this instance cannot be reopened, so each SqlHelper2 serves one
+            // After Dispose this instance cannot be reopened, so each SqlConnectionHelper serves one
             // release cycle. Methods that call ReleaseConnection consume the instance.
             connection.Dispose();
             }
