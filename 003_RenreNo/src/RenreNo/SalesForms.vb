@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ' The forms the selling screens open under other names, pointed at the program's forms that do
-' that work. Forms of other screens' issues are taken by name from My.Forms, as the home menu opens
+' that work. Forms of other screens are taken by name from My.Forms, as the home menu opens
 ' its screens (FormsNames): Nothing while that screen is not in this build.
 Namespace RenreNo
     Public Module SalesForms
@@ -90,7 +90,7 @@ Namespace RenreNo
             End Get
         End Property
 
-        ' Screens of other issues: the customer editor, the goods and category editors, the customers
+        ' Other screens: the customer editor, the goods and category editors, the customers
         ' menu, and the invoice payment dialog that also owns the split payment.
         Public ReadOnly Property CustomerFrm As AddCustomer
             Get
