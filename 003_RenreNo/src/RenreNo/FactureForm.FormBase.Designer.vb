@@ -1,7 +1,0 @@
-Namespace RenreNo
-Partial Class FactureForm
-    Inherits System.Windows.Forms.Form
-
-
-End Class
-End Namespace

@@ -1,7 +1,0 @@
-Namespace RenreNo
-Partial Class MenuAccounting
-    Inherits System.Windows.Forms.Form
-
-
-End Class
-End Namespace
