@@ -88,7 +88,7 @@ Namespace A
                         discountLine &= Texts.GTL(3485)
                         taxLine &= Texts.GTL(3485)
                     End If
-                    nameLine &= CStr(MyOrder.FoodName)
+                    nameLine &= MyOrder.FoodName
                     codeLine &= CStr(MyOrder.FoodCode)
                     priceLine &= CStr(MyOrder.Price)
                     If MyOrder.SubItems IsNot Nothing Then
@@ -100,7 +100,7 @@ Namespace A
                         Next
                     End If
                     countLine &= CStr(CDec(MyOrder.Count) + addedUnits)
-                    remarkLine &= CStr(MyOrder.Remark)
+                    remarkLine &= MyOrder.Remark
                     If MyOrder.Options IsNot Nothing Then
                         For iOption As Integer = 0 To MyOrder.Options.Count - 1
                             If MyOrder.Options(iOption).ID = 0 Then
@@ -115,7 +115,7 @@ Namespace A
                             If iOption < MyOrder.Options.Count - 1 Then optionLine &= Texts.GTL(165130)
                         Next
                     End If
-                    printerLine &= CStr(MyOrder.Printer)
+                    printerLine &= MyOrder.Printer
                     discountLine &= CStr(MyOrder.Discount)
                     taxLine &= CStr(MyOrder.Tax)
                     totalPayments += (CDec(MyOrder.Count) + addedUnits) * MyOrder.Price

@@ -124,7 +124,7 @@ Namespace A
                     ' VB "/" yields a Double. For example, a TotalPrice of 125000 with a
                     ' PriceDivisor of 100 gives 1250.
                     Dim average As Double = CType(OrderStats.TotalPrice / DataFunctions.PriceDivisor, Double)
-                    infoText = average.ToString(StringTable.GetString(3733)) + StringTable.GetString(3402) + CStr(DataFunctions.CurrencyName)
+                    infoText = average.ToString(StringTable.GetString(3733)) + StringTable.GetString(3402) + DataFunctions.CurrencyName
                     OrderStats.ReportMode = StringTable.GetString(188819)
 
                 ElseIf (OrdersForm.ReportNumberButt.BackColor = OrdersForm.ActiveCol) Then

@@ -59,11 +59,11 @@ Partial Module mdlUtama
                     mPayBanks &= "#"
                     mPayDisc &= "#"
                 End If
-                mPayDate &= CStr(m.PayDate)
+                mPayDate &= m.PayDate
                 mPayControl &= CStr(m.TotalPaid)
                 mPayOCCP &= CStr(m.Amount)
-                mPayRRN &= CStr(m.RRN)
-                mPayTrans &= CStr(m.TransNo)
+                mPayRRN &= m.RRN
+                mPayTrans &= m.TransNo
                 mPayRound &= m.Rounded
                 mPayBanks &= CStr(m.BankID)
                 mPayDisc &= CStr(m.Discount)

@@ -16,7 +16,7 @@ Partial Public Class AddContract
                 Dim Result2 As DialogResult = MsgBox(Messages(25), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Head(19))
 
                 If Result2 = DialogResult.Yes Then
-                    Dim res As Object = sqlcn.Execute(qolum + CStr(DMath.Info.Phase) + "Set IsEnable = 0 " + Sort + qcontractid + SqlText(sender.Rows(e.RowIndex).Cells(ContractIDCol.Name).Value) & "'", False, True, True, 30UI, False, True)
+                    Dim res As Object = sqlcn.Execute(qolum + DMath.Info.Phase + "Set IsEnable = 0 " + Sort + qcontractid + SqlText(sender.Rows(e.RowIndex).Cells(ContractIDCol.Name).Value) & "'", False, True, True, 30UI, False, True)
                     sqlcn.Execute("" + SqlText(sender.Rows(e.RowIndex).Cells(ContractIDCol.Name).Value) & "'", False, True, True, 30UI, False, True)
                     If sqlcn.LastError = "" Then
                         MsgBox(Messages(28), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Head(46))

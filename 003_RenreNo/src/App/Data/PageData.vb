@@ -124,9 +124,9 @@ Partial Module PageData
                        ",contfacolunaimpressao=" & Permissions.contfacolunaimpressao &
                        ",contfatimeSleepimpressao=" & Permissions.contfatimeSleepimpressao &
                        ",contfatimeSleeppagina=" & Permissions.contfatimeSleeppagina
-                comando.Parameters.AddWithValue("@contfaimpressora", If(CStr(Permissions.Settings.contfaimpressora), String.Empty))
-                comando.Parameters.AddWithValue("@contfatipo", If(CStr(Permissions.Settings.contfatipo), String.Empty))
-                comando.Parameters.AddWithValue("@contfaexcel", If(CStr(Permissions.Settings.contfaexcel), String.Empty))
+                comando.Parameters.AddWithValue("@contfaimpressora", If(Permissions.Settings.contfaimpressora, String.Empty))
+                comando.Parameters.AddWithValue("@contfatipo", If(Permissions.Settings.contfatipo, String.Empty))
+                comando.Parameters.AddWithValue("@contfaexcel", If(Permissions.Settings.contfaexcel, String.Empty))
                 comando.ExecuteNonQuery()
                 sqlcon.Close()
             End Using
