@@ -7,33 +7,33 @@ Partial Module SharedFunctions
     ''' every other path, including a caught exception, ends without Return and yields Nothing.
     ''' </summary>
     Public Function SendSms(ByVal smsData As String)
-        Dim i2 As Long
+        Dim replyCode As Long
         Dim i3() As Long
         Dim i4() As Byte
         Try
-            ' The third field is optional; without it p is empty and every %Password% becomes
+            ' The third field is optional; without it passwords is empty and every %Password% becomes
             ' empty. Example: "n1'n2,Code %Password%,ab'cd" sends "Code ab" to n1 and "Code cd" to
             ' n2, and a third number with no password would get "Code ".
-            Dim p = If(smsData.Split(",").Length <= 2, "", smsData.Split(",")(2))
+            Dim passwords = If(smsData.Split(",").Length <= 2, "", smsData.Split(",")(2))
             If PublicVariables.Current.SmsSettings.Provider = PublicVariables.SmsProviders.Razpayamak Then
                 ' A comma inside the text would shift the fields, so the text must not contain
                 ' one. smsData with no comma throws here and ends in the outer Catch.
-                Dim p1 As String = smsData.Split(",")(0) 'شماره تلفن
-                Dim p2 As String = smsData.Split(",")(1) 'متن
-                Dim p3 As New RenreNo.Razpayamak.SendSoapClient
-                Dim p11 As New List(Of String)
-                p11.AddRange(p1.Split("'"))
-                Dim p22 As New List(Of String)
-                p3.Open()
-                For i As Integer = 0 To p11.Count - 1
+                Dim phoneNumbers As String = smsData.Split(",")(0) 'شماره تلفن
+                Dim messageText As String = smsData.Split(",")(1) 'متن
+                Dim client As New RenreNo.Razpayamak.SendSoapClient
+                Dim numberList As New List(Of String)
+                numberList.AddRange(phoneNumbers.Split("'"))
+                Dim textList As New List(Of String)
+                client.Open()
+                For i As Integer = 0 To numberList.Count - 1
                     ' Only the part of the text before its first apostrophe is used. A missing
                     ' password or a Nothing ProductInventory is replaced with an empty string.
-                    p22.Add(p2.Split("'")(0).Replace("%Password%", If(p.Split("'").Length > i, p.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
+                    textList.Add(messageText.Split("'")(0).Replace("%Password%", If(passwords.Split("'").Length > i, passwords.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
                     ' A request goes for each 100 numbers and for the last ones, with the numbers of
-                    ' that batch. p22 is cleared only after a reply of 1.
-                    If (i + 1) Mod 100 = 0 OrElse i = p11.Count - 1 Then
+                    ' that batch. textList is cleared only after a reply of 1.
+                    If (i + 1) Mod 100 = 0 OrElse i = numberList.Count - 1 Then
                         Try
-                            i2 = p3.SendSms(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p11.GetRange(i + 1 - p22.Count, p22.Count).ToArray(), PublicVariables.Current.SmsSettings.SenderNumber, p22(0), False, "", i3, i4)
+                            replyCode = client.SendSms(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, numberList.GetRange(i + 1 - textList.Count, textList.Count).ToArray(), PublicVariables.Current.SmsSettings.SenderNumber, textList(0), False, "", i3, i4)
                         Catch tt As Exception
                             tt.Source = "متد ارسال پیغام"
                             LogError(tt, False)
@@ -41,79 +41,79 @@ Partial Module SharedFunctions
 
                         ' A reply of 1 counts as accepted. Any other value stops further batches
                         ' and is shown through GetSmsErrorText.
-                        If i2 = 1 Then
-                            p22 = New List(Of String)
+                        If replyCode = 1 Then
+                            textList = New List(Of String)
                         Else
 
                             Exit For
                         End If
                     End If
                 Next
-                p3.Close()
-                ' i2 holds the reply of the last request that returned, or 0 if none did. A
-                ' request that throws leaves i2 unchanged.
-                If i2 = 1 Then
+                client.Close()
+                ' replyCode holds the reply of the last request that returned, or 0 if none did. A
+                ' request that throws leaves replyCode unchanged.
+                If replyCode = 1 Then
                     ' Right-to-left layouts need MsgBoxRight and MsgBoxRtlReading. Exactly one
                     ' line of each MsgBox pair runs.
                     If PublicVariables.Current.IsRightToLeft Then MsgBox(LanguageTexts.Messages(62), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LanguageTexts.Messages(101))
                     If PublicVariables.Current.IsRightToLeft = False Then MsgBox(LanguageTexts.Messages(62), , LanguageTexts.Messages(101))
                     Return True
                 Else
-                    If PublicVariables.Current.IsRightToLeft Then MsgBox(GetSmsErrorText(i2), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LanguageTexts.Messages(102))
-                    If PublicVariables.Current.IsRightToLeft = False Then MsgBox(GetSmsErrorText(i2), , LanguageTexts.Messages(102))
+                    If PublicVariables.Current.IsRightToLeft Then MsgBox(GetSmsErrorText(replyCode), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LanguageTexts.Messages(102))
+                    If PublicVariables.Current.IsRightToLeft = False Then MsgBox(GetSmsErrorText(replyCode), , LanguageTexts.Messages(102))
                     Return False
                 End If
             ElseIf PublicVariables.Current.SmsSettings.Provider = PublicVariables.SmsProviders.Negin Then
                 ' =========Negin
-                Dim p1 As String = smsData.Split(",")(0) 'شماره تلفن
-                Dim p2 As String = smsData.Split(",")(1) 'متن
-                Dim p3 As New RenreNo.SMSNegin.SendSMSSoapClient
-                Dim p11 As New List(Of String)
-                p11.AddRange(p1.Split("'"))
+                Dim phoneNumbers As String = smsData.Split(",")(0) 'شماره تلفن
+                Dim messageText As String = smsData.Split(",")(1) 'متن
+                Dim client As New RenreNo.SMSNegin.SendSMSSoapClient
+                Dim numberList As New List(Of String)
+                numberList.AddRange(phoneNumbers.Split("'"))
                 ' The empty number is added before the text loop, so the loop also builds a text
-                ' for it, and p22 then gets one more empty entry.
-                p11.Add("")
-                Dim p22 As New List(Of String)
-                For i As Integer = 0 To p11.Count - 1
-                    p22.Add(p2.Split("'")(0).Replace("%Password%", If(p.Split("'").Length > i, p.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
+                ' for it, and textList then gets one more empty entry.
+                numberList.Add("")
+                Dim textList As New List(Of String)
+                For i As Integer = 0 To numberList.Count - 1
+                    textList.Add(messageText.Split("'")(0).Replace("%Password%", If(passwords.Split("'").Length > i, passwords.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
                 Next
-                p22.Add("")
-                p3.Open()
-                Dim p4 As Long()
+                textList.Add("")
+                client.Open()
+                Dim sendReplies As Long()
                 Try
-                    p4 = p3.MultiSMSEngine(PublicVariables.Current.SmsSettings.SenderNumber, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p11.ToArray(), p22.ToArray(), False, PublicVariables.Current.SmsSettings.ServiceCode, 0)
+                    sendReplies = client.MultiSMSEngine(PublicVariables.Current.SmsSettings.SenderNumber, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, numberList.ToArray(), textList.ToArray(), False, PublicVariables.Current.SmsSettings.ServiceCode, 0)
                 Catch ex As Exception
                     ex.Source = "متد ارسال پیغام"
                     LogError(ex, True)
                 End Try
 
-                p3.Close()
+                client.Close()
                 ' This message is shown whether or not MultiSMSEngine threw, because that
-                ' exception is only logged and p4 is not read.
+                ' exception is only logged and sendReplies is not read.
                 If PublicVariables.Current.IsRightToLeft Then MsgBox(LanguageTexts.Messages(62), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LanguageTexts.Messages(101))
                 If PublicVariables.Current.IsRightToLeft = False Then MsgBox(LanguageTexts.Messages(62), , LanguageTexts.Messages(101))
                 Return True
             ElseIf PublicVariables.Current.SmsSettings.Provider = PublicVariables.SmsProviders.Nornemex Then
                 'Nornemex
-                Dim ph1 As String = smsData.Split(",")(0) 'شماره تلفن
-                Dim ph2 As String = smsData.Split(",")(1) 'متن
-                Dim ph3 As New RenreNo.Nornemex.services_smsSoapClient
-                Dim ph11 As New List(Of String)
-                ph11.AddRange(ph1.Split("'"))
+                Dim phoneNumbers As String = smsData.Split(",")(0) 'شماره تلفن
+                Dim messageText As String = smsData.Split(",")(1) 'متن
+                Dim client As New RenreNo.Nornemex.services_smsSoapClient
+                Dim numberList As New List(Of String)
+                numberList.AddRange(phoneNumbers.Split("'"))
 
-                ph3.Open()
+                client.Open()
                 ' Each number gets its own request with its own password. A failing request is
-                ' logged and the loop continues; i2 is not checked, so success is always shown.
-                For i As Integer = 0 To ph11.Count - 1
+                ' logged and the loop continues; replyCode is not checked, so success is always shown.
+                For i As Integer = 0 To numberList.Count - 1
                     Try
-                        i2 = ph3.singleSMS(PublicVariables.Current.SmsSettings.SenderNumber, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, ph11(i), ph2.Split("'")(0).Replace("%Password%", If(p.Split("'").Length > i, p.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)), PublicVariables.Current.SmsSettings.ServiceCode)
+                        replyCode = client.singleSMS(PublicVariables.Current.SmsSettings.SenderNumber, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, numberList(i), messageText.Split("'")(0).Replace("%Password%", If(passwords.Split("'").Length > i, passwords.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)), PublicVariables.Current.SmsSettings.ServiceCode)
 
                     Catch tt As Exception
                         tt.Source = "متد ارسال پیغام"
                         LogError(tt, False)
                     End Try
                 Next
-                ph3.Close()
+                client.Close()
 
                 If PublicVariables.Current.IsRightToLeft Then MsgBox(LanguageTexts.Messages(62), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LanguageTexts.Messages(101))
                 If PublicVariables.Current.IsRightToLeft = False Then MsgBox(LanguageTexts.Messages(62), , LanguageTexts.Messages(101))
@@ -122,23 +122,23 @@ Partial Module SharedFunctions
                 ' Without %Password%, all numbers get one identical text in a single GroupSms
                 ' call. With it, PtpSms sends a personalised text to each number.
                 If smsData.Split(",")(1).Contains("%Password%") = False Then   'آیا ارسال یک پیغام به چند شماره هست؟
-                    Dim pkh1() As String = smsData.Split(",")(0).Split("'")
-                    Dim pkh2 As String = smsData.Split(",")(1)
+                    Dim numbers() As String = smsData.Split(",")(0).Split("'")
+                    Dim messageText As String = smsData.Split(",")(1)
 
-                    Dim aray As RenreNo.NikSMS.NiksmsWebserviceClient = New RenreNo.NikSMS.NiksmsWebserviceClient()
+                    Dim client As RenreNo.NikSMS.NiksmsWebserviceClient = New RenreNo.NikSMS.NiksmsWebserviceClient()
                     Dim Auth As RenreNo.NikSMS.AuthenticationModel = New RenreNo.NikSMS.AuthenticationModel()
                     Auth.Username = PublicVariables.Current.SmsSettings.UserName
                     Auth.Password = PublicVariables.Current.SmsSettings.Password
                     Dim PtpSms As RenreNo.NikSMS.GroupSmsModel = New RenreNo.NikSMS.GroupSmsModel()
                     Dim Message_Que As RenreNo.NikSMS.ArrayOfString = New RenreNo.NikSMS.ArrayOfString()
                     Dim ID_Que As RenreNo.NikSMS.ArrayOfLong = New RenreNo.NikSMS.ArrayOfLong()
-                    For i As Integer = 0 To pkh1.Length - 1
-                        Message_Que.Add(pkh1(i))
+                    For i As Integer = 0 To numbers.Length - 1
+                        Message_Que.Add(numbers(i))
                         ' IDs run from 1 to n here, but from 0 to n-1 in the PtpSms branch.
                         ID_Que.Add(i + 1)
 
                     Next
-                    PtpSms.Message = pkh2
+                    PtpSms.Message = messageText
                     PtpSms.Numbers = Message_Que
                     PtpSms.YourMessageId = ID_Que
                     PtpSms.SendOn = Now()
@@ -146,12 +146,12 @@ Partial Module SharedFunctions
                     PtpSms.SendType = RenreNo.NikSMS.OperatorSmsSendType.Normal
                     PtpSms.SendOn = Now()
                     ' The reply is not examined, and this provider shows no message box.
-                    Dim pkh3 = aray.GroupSms(Auth, PtpSms)
-                    aray.Close()
+                    Dim reply = client.GroupSms(Auth, PtpSms)
+                    client.Close()
                 Else
-                    Dim pkh1() As String = smsData.Split(",")(0).Split("'")
-                    Dim pkh2() As String = smsData.Split(",")(1).Split("'")
-                    Dim aray As RenreNo.NikSMS.NiksmsWebserviceClient = New RenreNo.NikSMS.NiksmsWebserviceClient()
+                    Dim numbers() As String = smsData.Split(",")(0).Split("'")
+                    Dim messageTexts() As String = smsData.Split(",")(1).Split("'")
+                    Dim client As RenreNo.NikSMS.NiksmsWebserviceClient = New RenreNo.NikSMS.NiksmsWebserviceClient()
                     Dim Auth As RenreNo.NikSMS.AuthenticationModel = New RenreNo.NikSMS.AuthenticationModel()
                     Auth.Username = PublicVariables.Current.SmsSettings.UserName
                     Auth.Password = PublicVariables.Current.SmsSettings.Password
@@ -159,11 +159,11 @@ Partial Module SharedFunctions
                     Dim Message_Que As RenreNo.NikSMS.ArrayOfString = New RenreNo.NikSMS.ArrayOfString()
                     Dim Number_Que As RenreNo.NikSMS.ArrayOfString = New RenreNo.NikSMS.ArrayOfString()
                     Dim ID_Que As RenreNo.NikSMS.ArrayOfLong = New RenreNo.NikSMS.ArrayOfLong()
-                    For i As Integer = 0 To pkh1.Length - 1
-                        ' pkh2(0) keeps only the text before its first apostrophe. The message
+                    For i As Integer = 0 To numbers.Length - 1
+                        ' messageTexts(0) keeps only the text before its first apostrophe. The message
                         ' list stays index-aligned with Number_Que.
-                        Message_Que.Add(pkh2(0).Replace("%Password%", If(p.Split("'").Length > i, p.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
-                        Number_Que.Add(pkh1(i))
+                        Message_Que.Add(messageTexts(0).Replace("%Password%", If(passwords.Split("'").Length > i, passwords.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
+                        Number_Que.Add(numbers(i))
                         ID_Que.Add(i)
 
                     Next
@@ -174,14 +174,14 @@ Partial Module SharedFunctions
                     PtpSms.SenderNumber = PublicVariables.Current.SmsSettings.SenderNumber
                     PtpSms.SendType = RenreNo.NikSMS.OperatorSmsSendType.Normal
                     PtpSms.SendOn = Now()
-                    Dim pkh3 = aray.PtpSms(Auth, PtpSms)
-                    aray.Close()
+                    Dim reply = client.PtpSms(Auth, PtpSms)
+                    client.Close()
                 End If
 
             ElseIf PublicVariables.Current.SmsSettings.Provider = PublicVariables.SmsProviders.KaveNegar Then
                 If smsData.Split(",")(1).Contains("%Password%") = False Then
-                    Dim m1() As String = smsData.Split(",")(0).Split("'")
-                    Dim m2 As String = smsData.Split(",")(1)
+                    Dim numbers() As String = smsData.Split(",")(0).Split("'")
+                    Dim messageText As String = smsData.Split(",")(1)
                     Dim receptor = ""
                     Dim mList As List(Of Int64)
                     Dim newKave As RenreNo.KaveNegar.v1SoapClient = New RenreNo.KaveNegar.v1SoapClient
@@ -189,9 +189,9 @@ Partial Module SharedFunctions
                     ' line, optionally followed by a sender line. Otherwise the user name and
                     ' password are used with the fixed default line.
                     If PublicVariables.Current.SmsSettings.SenderNumber IsNot Nothing AndAlso PublicVariables.Current.SmsSettings.SenderNumber.Length > 15 Then
-                        mList = newKave.SendSimpleByApikey(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0), If(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(1), "2000660110"), m2.Replace("%Password%", "").Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)), New RenreNo.KaveNegar.ArrayOfString(m1), 0, 1, 0, receptor)
+                        mList = newKave.SendSimpleByApikey(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0), If(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(1), "2000660110"), messageText.Replace("%Password%", "").Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)), New RenreNo.KaveNegar.ArrayOfString(numbers), 0, 1, 0, receptor)
                     Else
-                        mList = newKave.SendSimpleByLoginInfo(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, "2000660110", m2, New RenreNo.KaveNegar.ArrayOfString(m1), 0, 1, 0, receptor)
+                        mList = newKave.SendSimpleByLoginInfo(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, "2000660110", messageText, New RenreNo.KaveNegar.ArrayOfString(numbers), 0, 1, 0, receptor)
                     End If
                     ' A Nothing reply is the only failure signal here. Exceptions go to the outer
                     ' Catch and show no message.
@@ -203,17 +203,17 @@ Partial Module SharedFunctions
                         If PublicVariables.Current.IsRightToLeft = False Then MsgBox(LanguageTexts.Messages(62), , LanguageTexts.Messages(101))
                     End If
                 Else
-                    Dim m1() As String = smsData.Split(",")(0).Split("'")
-                    Dim m2() As String = smsData.Split(",")(1).Split("'")
-                    ' Both arrays have one slot per number, so they line up with m1 by index.
-                    Dim messagelist(m1.Length - 1) As String
-                    Dim sendarraymessages(m1.Length - 1) As Integer
+                    Dim numbers() As String = smsData.Split(",")(0).Split("'")
+                    Dim messageTexts() As String = smsData.Split(",")(1).Split("'")
+                    ' Both arrays have one slot per number, so they line up with numbers by index.
+                    Dim messagelist(numbers.Length - 1) As String
+                    Dim sendarraymessages(numbers.Length - 1) As Integer
                     Dim receptorlist As New List(Of String)
-                    For i As Integer = 0 To m1.Length - 1
+                    For i As Integer = 0 To numbers.Length - 1
                         ' messagelist receives the sender line and receptorlist the personalised
                         ' text for each number. They are passed in that order to the SendArray
                         ' calls.
-                        receptorlist.Add(m2(0).Split("'")(0).Replace("%Password%", If(p.Split("'").Length > i, p.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
+                        receptorlist.Add(messageTexts(0).Split("'")(0).Replace("%Password%", If(passwords.Split("'").Length > i, passwords.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)))
                         messagelist(i) = If(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(1), "2000660110")
                         sendarraymessages(i) = 1
                     Next
@@ -221,9 +221,9 @@ Partial Module SharedFunctions
                     Dim newKave As RenreNo.KaveNegar.v1SoapClient = New RenreNo.KaveNegar.v1SoapClient
                     Dim rnn As List(Of Int64)
                     If PublicVariables.Current.SmsSettings.SenderNumber IsNot Nothing AndAlso PublicVariables.Current.SmsSettings.SenderNumber.Length > 15 Then
-                        rnn = newKave.SendArrayByApikey(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0), New RenreNo.KaveNegar.ArrayOfString(messagelist), New RenreNo.KaveNegar.ArrayOfString(receptorlist), New RenreNo.KaveNegar.ArrayOfString(m1), 0, New RenreNo.KaveNegar.ArrayOfInt(sendarraymessages), 0, PublicVariables.KaveNegarStatus)
+                        rnn = newKave.SendArrayByApikey(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0), New RenreNo.KaveNegar.ArrayOfString(messagelist), New RenreNo.KaveNegar.ArrayOfString(receptorlist), New RenreNo.KaveNegar.ArrayOfString(numbers), 0, New RenreNo.KaveNegar.ArrayOfInt(sendarraymessages), 0, PublicVariables.KaveNegarStatus)
                     Else
-                        rnn = newKave.SendArrayByLoginInfo(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, New RenreNo.KaveNegar.ArrayOfString(messagelist), New RenreNo.KaveNegar.ArrayOfString(receptorlist), New RenreNo.KaveNegar.ArrayOfString(m1), 0, New RenreNo.KaveNegar.ArrayOfInt(sendarraymessages), 0, PublicVariables.KaveNegarStatus)
+                        rnn = newKave.SendArrayByLoginInfo(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, New RenreNo.KaveNegar.ArrayOfString(messagelist), New RenreNo.KaveNegar.ArrayOfString(receptorlist), New RenreNo.KaveNegar.ArrayOfString(numbers), 0, New RenreNo.KaveNegar.ArrayOfInt(sendarraymessages), 0, PublicVariables.KaveNegarStatus)
                     End If
                     If rnn Is Nothing Then
                         If PublicVariables.Current.IsRightToLeft Then MsgBox(LanguageTexts.Messages(63), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LanguageTexts.Messages(102))
@@ -235,23 +235,23 @@ Partial Module SharedFunctions
                 End If
             ElseIf PublicVariables.Current.SmsSettings.Provider = PublicVariables.SmsProviders.NegareshPayamak Then
                 Dim Serial As String = ""
-                Dim p1() As String = smsData.Split(",")(0).Split("'")
-                Dim p2 As String = smsData.Split(",")(1)
-                Dim p3 As New RenreNo.NegareshPayamak.SendSoapClient
+                Dim numbers() As String = smsData.Split(",")(0).Split("'")
+                Dim messageText As String = smsData.Split(",")(1)
+                Dim client As New RenreNo.NegareshPayamak.SendSoapClient
                 Dim Status = Nothing
                 ' Without %Password%, one call goes to all numbers. With it, each number gets its
                 ' own SendSimpleSMS2 call.
                 If smsData.Split(",")(1).Contains("%Password%") = False Then  'پیامک ارسالی تکی دارای پسوند است یا خیر
                     'شماره موبایل ها
-                    Status = p3.SendSimpleSMS(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p1, PublicVariables.Current.SmsSettings.SenderNumber, p2.Replace("%Password%", "").Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)), False)
+                    Status = client.SendSimpleSMS(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, numbers, PublicVariables.Current.SmsSettings.SenderNumber, messageText.Replace("%Password%", "").Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory)), False)
                 Else
-                    For i As Integer = 0 To p1.Length - 1
-                        Dim pr() As String = {p1(i)}
-                        Dim pkh2 = p2.Replace("%Password%", If(p.Split("'").Length > i, p.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory))
+                    For i As Integer = 0 To numbers.Length - 1
+                        Dim pr() As String = {numbers(i)}
+                        Dim personalText = messageText.Replace("%Password%", If(passwords.Split("'").Length > i, passwords.Split("'")(i), "")).Replace("%Inventory of product%", If(PublicVariables.Current.ProductInventory Is Nothing, "", PublicVariables.Current.ProductInventory))
                         ' Each pass replaces Status, so only the last reply is kept. The
                         ' one-element array is never Nothing, so the Nothing check below cannot
                         ' fail for this branch.
-                        Status = {p3.SendSimpleSMS2(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p1(i), PublicVariables.Current.SmsSettings.SenderNumber, pkh2, False)}
+                        Status = {client.SendSimpleSMS2(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, numbers(i), PublicVariables.Current.SmsSettings.SenderNumber, personalText, False)}
                     Next
 
 
@@ -265,24 +265,24 @@ Partial Module SharedFunctions
                 End If
             ElseIf PublicVariables.Current.SmsSettings.Provider = PublicVariables.SmsProviders.FaraPayamak Then
                 Dim Serial As String = ""
-                Dim p1() As String = smsData.Split(",")(0).Split("'") 'شماره موبایل ها
-                Dim p22(p1.Length - 1) As String
-                Dim p2() As String = smsData.Split(",")(1).Split("'") 'متن پیام ها
+                Dim numbers() As String = smsData.Split(",")(0).Split("'") 'شماره موبایل ها
+                Dim numberTexts(numbers.Length - 1) As String
+                Dim messageTexts() As String = smsData.Split(",")(1).Split("'") 'متن پیام ها
                 ' When the text count equals the number count, each number gets its own text.
                 ' Otherwise the first text goes to every number with %ToNormalMode% appended, and
                 ' if that text contains %MaxLenlessLimit% the entries stay Nothing. No placeholder
                 ' substitution is done in this branch.
-                If p2.Length = p22.Length Then
-                    p22 = p2
+                If messageTexts.Length = numberTexts.Length Then
+                    numberTexts = messageTexts
                 Else
-                    For i As Integer = 0 To p22.Length - 1
-                        If p2(0).Contains("%MaxLenlessLimit%") = False Then
-                            p22(i) = p2(0) & "%ToNormalMode%"
+                    For i As Integer = 0 To numberTexts.Length - 1
+                        If messageTexts(0).Contains("%MaxLenlessLimit%") = False Then
+                            numberTexts(i) = messageTexts(0) & "%ToNormalMode%"
                         End If
                     Next
                 End If
-                Dim nik As RenreNo.FaraPayamak.SmartSmsSoapClient = New RenreNo.FaraPayamak.SmartSmsSoapClient()
-                Dim Status() As Long = nik.SendMultipleSmartSMS(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p1, p22, PublicVariables.Current.SmsSettings.SenderNumber, Nothing, Nothing)
+                Dim client As RenreNo.FaraPayamak.SmartSmsSoapClient = New RenreNo.FaraPayamak.SmartSmsSoapClient()
+                Dim Status() As Long = client.SendMultipleSmartSMS(PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, numbers, numberTexts, PublicVariables.Current.SmsSettings.SenderNumber, Nothing, Nothing)
                 If Status Is Nothing Then
                     If PublicVariables.Current.IsRightToLeft Then MsgBox(LanguageTexts.Messages(63) & ": " & Serial, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LanguageTexts.Messages(102))
                     If PublicVariables.Current.IsRightToLeft = False Then MsgBox(LanguageTexts.Messages(63) & ": " & Serial, MsgBoxStyle.Exclamation, LanguageTexts.Messages(102))
@@ -291,27 +291,27 @@ Partial Module SharedFunctions
                     If PublicVariables.Current.IsRightToLeft = False Then MsgBox(LanguageTexts.Messages(62), , LanguageTexts.Messages(101))
                 End If
             ElseIf PublicVariables.Current.SmsSettings.Provider = PublicVariables.SmsProviders.AtiyePardaz Then
-                Dim p1() As String = smsData.Split(",")(0).Split("'")
-                Dim p2() As String = smsData.Split(",")(1).Split("'")
-                Dim p3 As New RenreNo.SMSAtiyePardaz.SMSAPIPortTypeClient
+                Dim numbers() As String = smsData.Split(",")(0).Split("'")
+                Dim messageTexts() As String = smsData.Split(",")(1).Split("'")
+                Dim client As New RenreNo.SMSAtiyePardaz.SMSAPIPortTypeClient
                 ' The sender line is the part of SenderNumber after its first line, or the fixed
                 ' default, with dashes removed. The first part is passed to SendMultiple as its
                 ' first argument.
-                Dim p4 As String = If(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(1), "2000660110").Replace("-", "")
-                Dim p5(p1.Count - 1) As String
-                Dim p6(p1.Count - 1) As Long
-                For i As Integer = 0 To p5.Length - 1
-                    p5(i) = p4
+                Dim senderLine As String = If(PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None).Length > 1, PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(1), "2000660110").Replace("-", "")
+                Dim senderLines(numbers.Count - 1) As String
+                Dim messageIds(numbers.Count - 1) As Long
+                For i As Integer = 0 To senderLines.Length - 1
+                    senderLines(i) = senderLine
                     ' Each number gets an ID built from company, branch and position. For example,
                     ' CompanyCode 3, BranchCode 12 and i 5 give (30000 + 12) * 10000 + 5 =
                     ' 300120005. IDs stay distinct only while BranchCode and the number count are
                     ' both below 10000.
-                    p6(i) = (PublicVariables.CompanyCode * 10000 + PublicVariables.BranchCode) * 10000 + i
+                    messageIds(i) = (PublicVariables.CompanyCode * 10000 + PublicVariables.BranchCode) * 10000 + i
                 Next
                 Dim usernane As String = PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0)
                 ' Texts are sent as split, without placeholder substitution. The reply is not
                 ' examined and no message box is shown.
-                Dim aa = p3.SendMultiple(usernane, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, p5, p2, p1.ToArray, p6)
+                Dim aa = client.SendMultiple(usernane, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, senderLines, messageTexts, numbers.ToArray, messageIds)
             End If
         Catch ex As Exception
             ' Any exception from any branch, including one caused by malformed smsData, is logged
