@@ -144,25 +144,25 @@ Partial Public Class AddWage
                     End If
                 Next
             End If
-            Dim A1 As MsgBoxResult
+            Dim Answer As MsgBoxResult
             If e IsNot Nothing Then
                 If M > 0 Then
-                    A1 = CType(MsgBox("AddNormalTaxToWageStaff?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec"), MsgBoxResult)
+                    Answer = CType(MsgBox("AddNormalTaxToWageStaff?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec"), MsgBoxResult)
                 Else
-                    A1 = MsgBoxResult.Yes
+                    Answer = MsgBoxResult.Yes
                 End If
-                If A1 = MsgBoxResult.Yes Then
+                If Answer = MsgBoxResult.Yes Then
                     ' 7% of M is the employee insurance share and 23% the employer share. M =
                     ' 50,000,000 gives 3,500,000 and 11,500,000.
                     Txt_InsuranceDeduction.Text = CULng(M) * 7 / 100
                     Txt_InsuranceEmployer.Text = CULng(M) * 23 / 100
                 End If
                 If W > 0 Then
-                    A1 = CType(MsgBox("AddNormalTaxToWageCompany?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec"), MsgBoxResult)
+                    Answer = CType(MsgBox("AddNormalTaxToWageCompany?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec"), MsgBoxResult)
                 Else
-                    A1 = MsgBoxResult.Yes
+                    Answer = MsgBoxResult.Yes
                 End If
-                If A1 = MsgBoxResult.Yes Then
+                If Answer = MsgBoxResult.Yes Then
                     Dim F(5) As Integer
                     ' Taxes(T) is the rate for threshold F(T), so both arrays must keep the same
                     ' order and length.
