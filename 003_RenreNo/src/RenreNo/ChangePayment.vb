@@ -538,7 +538,7 @@ Public Class ChangePayment
                 End If
             ElseIf x.Cells(Me.PayBillTypeIDCol.Name).Value = PayBillTypeID_Client_Check Then
                 Dim Temp7 As String = ""
-                Dim Temp4 As New Payment With {
+                Dim chequePayment As New Payment With {
                     .PayBillTypeID = 6,
                     .PayTypeID = If(x.Cells(Me.Col_PayTypeID.Name).Value Is DBNull.Value, 0, x.Cells(Me.Col_PayTypeID.Name).Value),
                     .Amount = x.Cells(Me.AmountCol.Name).Value,
@@ -547,13 +547,13 @@ Public Class ChangePayment
                     .Description = If(x.Cells(Me.Col_Description.Name).Value Is DBNull.Value, Nothing, x.Cells(Me.Col_Description.Name).Value),
                     .AccountID = If(x.Cells(Me.AccountIDCol.Name).Value Is DBNull.Value, 0, x.Cells(Me.AccountIDCol.Name).Value)
                 }
-                If Temp4.DueDate = 0 Then
+                If chequePayment.DueDate = 0 Then
                     MsgBox(Txt_Doc_Change_Pay_Chk_DueDate_Type, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
-                ElseIf Temp4.RRN = "" Then
+                ElseIf chequePayment.RRN = "" Then
                     MsgBox(Txt_Change_Account_Error, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
-                ElseIf Not (Official_Order = 2 Or Official_Order = 12 Or Official_Order = 3 Or Official_Order = 11) AndAlso Not (Temp4.AccountID > 0) Then
+                ElseIf Not (Official_Order = 2 Or Official_Order = 12 Or Official_Order = 3 Or Official_Order = 11) AndAlso Not (chequePayment.AccountID > 0) Then
                     MsgBox(Txt_Change_Account_Error, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
                 End If
