@@ -30,19 +30,19 @@ Partial Public Class BalanceSheet
                 '<<<------------------------------------------------------------------------------
                 '<<<------------------------------------------------
                 Dim _OpeningAccountID As List(Of Guid) = New List(Of Guid)
-                Dim ds8 As DataTable = QF.FillDataTableWithSQL("" & AppData.CurrentCompany.AccountSettings.OpeningAccountCode &
+                Dim openingAccounts As DataTable = QF.FillDataTableWithSQL("" & AppData.CurrentCompany.AccountSettings.OpeningAccountCode &
                                                                "" & InitialDate & " AND " & FinalDate, True, True, True, 30, False, True)
                 Dim _AccountCode As String = ""
                 '<<<------------------------------------------------------------------------------
-                For i1 As Integer = 0 To ds8.Rows.Count - 1
-                    _OpeningAccountID.Add(CType(ds8.Rows(i1)(1), Guid))
+                For i1 As Integer = 0 To openingAccounts.Rows.Count - 1
+                    _OpeningAccountID.Add(CType(openingAccounts.Rows(i1)(1), Guid))
                     If i1 = 0 Then
                         _AccountCode += " AND"
                     Else
                         _AccountCode += " OR"
                     End If
                     _AccountCode += " Docitems.AccountID = '" & _OpeningAccountID(i1).ToString & "'"
-                    If i1 = ds8.Rows.Count - 1 Then
+                    If i1 = openingAccounts.Rows.Count - 1 Then
                         _AccountCode += ")"
                     End If
                 Next

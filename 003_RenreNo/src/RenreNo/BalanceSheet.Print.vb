@@ -141,7 +141,7 @@ Namespace RenreNo
                     Temp_DGV.AlternatingRowsDefaultCellStyle = DGVDoc.AlternatingRowsDefaultCellStyle
 
                     ' Placing the grid on a form gives it a BindingContext. Without one, binding
-                    ' it to t2 creates no rows.
+                    ' it to printTable creates no rows.
                     Dim TF As Form
                     TF = New Form
                     TF.Controls.Add(Temp_DGV)
@@ -156,10 +156,10 @@ Namespace RenreNo
                         t = DirectCast(DGVDoc.DataSource, DataTable)
                     End If
 
-                    Dim t2 As New DataTable
+                    Dim printTable As New DataTable
 
                     For Each colonne As DataGridViewColumn In DGVDoc.Columns
-                        ' Narrow (20 px or less) and hidden columns get no column in t2, so the
+                        ' Narrow (20 px or less) and hidden columns get no column in printTable, so the
                         ' row loop skips them as well.
                         If colonne.Width <= 20 Or Not colonne.Visible Then Continue For
                         If colonne.DataPropertyName = " " Then Continue For
@@ -189,10 +189,10 @@ Namespace RenreNo
 
                             ' Two grid columns sharing a DataPropertyName make this Add throw,
                             ' which aborts the print.
-                            Dim colu As DataColumn = t2.Columns.Add(colonne.DataPropertyName, colonne.ValueType)
+                            Dim colu As DataColumn = printTable.Columns.Add(colonne.DataPropertyName, colonne.ValueType)
 
                         Else
-                            Dim colu As DataColumn = t2.Columns.Add(colonne.DataPropertyName)
+                            Dim colu As DataColumn = printTable.Columns.Add(colonne.DataPropertyName)
 
                         End If
 
@@ -200,9 +200,9 @@ Namespace RenreNo
                     Dim BalanceDebit As Long
                     Dim BalanceCredit As Long
                     For Each ligne As DataGridViewRow In DGVDoc.Rows
-                        Dim nr As DataRow = t2.NewRow
+                        Dim nr As DataRow = printTable.NewRow
                         For Each colonne As DataGridViewColumn In DGVDoc.Columns
-                            ' Only columns that made it into t2 are copied. Everything else in the
+                            ' Only columns that made it into printTable are copied. Everything else in the
                             ' grid row is ignored.
                             If Not nr.Table.Columns.Contains(colonne.DataPropertyName) Then Continue For
 
@@ -238,11 +238,11 @@ Namespace RenreNo
 
                         Next
 
-                        t2.Rows.Add(nr)
+                        printTable.Rows.Add(nr)
                     Next
 
 
-                    Dim dv2 As New DataView(t2)
+                    Dim dv2 As New DataView(printTable)
 
                     If DGVDoc.SortOrder = System.Windows.Forms.SortOrder.Ascending Then
                         dv2.Sort = DGVDoc.SortedColumn.DataPropertyName & d2
@@ -250,12 +250,12 @@ Namespace RenreNo
                         dv2.Sort = DGVDoc.SortedColumn.DataPropertyName & d15
                     End If
 
-                    ' Binding happens before the total rows are added. Rows added to t2 afterwards
+                    ' Binding happens before the total rows are added. Rows added to printTable afterwards
                     ' still show in Temp_DGV.
-                    Temp_DGV.DataSource = t2
+                    Temp_DGV.DataSource = printTable
 
                     ' First footer row: the totals row.
-                    Dim Newd As DataRow = t2.NewRow
+                    Dim Newd As DataRow = printTable.NewRow
 
 
                     If RBArticle.Checked = True Then
@@ -266,7 +266,7 @@ Namespace RenreNo
                         If DGVDoc.Columns(BalanceOnlineCol.Name).Visible Then
                             ' Copies the last data row's f19 value. The empty-grid check at the
                             ' start ensures that row exists.
-                            If Newd.Table.Columns.Contains(f19) Then Newd(f19) = t2.Rows(t2.Rows.Count - 1)(f19)
+                            If Newd.Table.Columns.Contains(f19) Then Newd(f19) = printTable.Rows(printTable.Rows.Count - 1)(f19)
                         End If
                         Pprinter.TitleRowCount = 1
                     Else
@@ -283,22 +283,22 @@ Namespace RenreNo
                     If Newd.Table.Columns.Contains(b9) Then Newd(b9) = TotalDebitTxt.Text.Replace(f6, "")
                     If Newd.Table.Columns.Contains(f23) Then Newd(f23) = TotalCreditTxt.Text.Replace(f6, "")
                     If Newd.Table.Columns.Contains(f24) Then Newd(f24) = f25
-                    t2.Rows.Add(Newd)
+                    printTable.Rows.Add(Newd)
 
                     ' Only non-article reports get a second footer row holding the balance text
                     ' boxes' values.
                     If Not RBArticle.Checked Then
                         Pprinter.MainColumn = f10
-                        Dim Newd2 As DataRow = t2.NewRow
+                        Dim Newd2 As DataRow = printTable.NewRow
                         If Newd2.Table.Columns.Contains(f10) Then Newd2(f10) = f28
                         If Newd2.Table.Columns.Contains(a8) Then Newd2(a8) = BalanceDebitTxt.Text.Replace(f6, "")
                         If Newd2.Table.Columns.Contains(b1) Then Newd2(b1) = BalanceCreditTxt.Text.Replace(f6, "")
-                        t2.Rows.Add(Newd2)
+                        printTable.Rows.Add(Newd2)
                     End If
                     Pprinter.AutoHeight = True
                     Pprinter.FastPrint = FastPrintMode
-                    ' One less than the number of columns in t2.
-                    Pprinter.ColumnCount = t2.Columns.Count - 1
+                    ' One less than the number of columns in printTable.
+                    Pprinter.ColumnCount = printTable.Columns.Count - 1
 
                     Pprinter.PrintTheDataGridView(Temp_DGV, Nothing)
                     TF.Dispose()
