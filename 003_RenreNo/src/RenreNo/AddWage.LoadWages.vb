@@ -273,15 +273,15 @@ Partial Public Class AddWage
             DateText2 = "Year*100+Month=" & If(CInt(sender.SelectedValue) = 1, Year - 1, Year) & ((CInt(sender.SelectedValue) + 12 - 2) Mod 12 + 1).ToString("00") & " AND ContractID='" & ContractOnMonth.ID.ToString() & "'"
         End If
 
-        Dim dt2 As DataTable =
+        Dim previousWage As DataTable =
             Functions.LoadDBTable("SELECT * FROM Wage WHERE " & DateText2, True, True, True, 30, False, True)
         ' Stays 0 when there is no previous row or the query failed.
         Txt_RemainingBefore.Text = 0
-        If dt2 Is Nothing Then
+        If previousWage Is Nothing Then
             MsgBox(Functions.DBErrorMessage,
                MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, Windowtitle)
-        ElseIf dt2.Rows.Count > 0 Then
-            Txt_RemainingBefore.Text = If(dt2.Rows(0)("Remaining") Is DBNull.Value, 0, dt2.Rows(0)("Remaining"))
+        ElseIf previousWage.Rows.Count > 0 Then
+            Txt_RemainingBefore.Text = If(previousWage.Rows(0)("Remaining") Is DBNull.Value, 0, previousWage.Rows(0)("Remaining"))
         End If
 
         If dt Is Nothing Then
