@@ -542,10 +542,10 @@ Public Class ComplexPayBillFacture
         End If
     End Sub
     Private Sub DGVPayBills_PayBillTypeMenuItem1_Click(sender As ToolStripMenuItem, e As EventArgs)
-        Dim c1 As Integer = sender.Tag(1)
-        Dim c2 As Integer = sender.Tag(0)
-        Dim sender1 As Integer = sender.Name
-        If sender1 = 6 Then
+        Dim rowIndex As Integer = sender.Tag(1)
+        Dim accountID As Integer = sender.Tag(0)
+        Dim payBillTypeID As Integer = sender.Name
+        If payBillTypeID = 6 Then
             If e Is Nothing Then
                 PCImputFacture.Close()
                 PCImputFacture.NumberOnly = True
@@ -555,11 +555,11 @@ Public Class ComplexPayBillFacture
                     PCImputFacture.CBBankID.DataSource = Banks
                     PCImputFacture.CBBankID.DisplayMember = "Name"
                     PCImputFacture.CBBankID.ValueMember = "AccountID"
-                    If Not DGVPayBills.Rows(c1).Cells(AccountIDCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(c1).Cells(AccountIDCol.Name).Value Is DBNull.Value Then
+                    If Not DGVPayBills.Rows(rowIndex).Cells(AccountIDCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(rowIndex).Cells(AccountIDCol.Name).Value Is DBNull.Value Then
 
                         ' The stored head account is divided back to a bank ID, e.g. 7000 selects
                         ' bank 7.
-                        PCImputFacture.CBBankID.SelectedValue = DGVPayBills.Rows(c1).Cells(AccountIDCol.Name).Value \ 1000
+                        PCImputFacture.CBBankID.SelectedValue = DGVPayBills.Rows(rowIndex).Cells(AccountIDCol.Name).Value \ 1000
                     End If
                 End If
                 PCImputFacture.LbBankID.Visible = True
@@ -567,20 +567,20 @@ Public Class ComplexPayBillFacture
                 PCImputFacture.InputLb.Text = "شماره چک"
                 PCImputFacture.InputTxt.MaxLength = 11
                 PCImputFacture.InputTxt.TextAlign = HorizontalAlignment.Center
-                If Not DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value Is DBNull.Value Then
-                    PCImputFacture.Defualt_Date = DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value
+                If Not DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value Is DBNull.Value Then
+                    PCImputFacture.Defualt_Date = DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value
                 End If
-                If Not DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value Is DBNull.Value Then
-                    PCImputFacture.Defualt_Txt = DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value
+                If Not DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value Is DBNull.Value Then
+                    PCImputFacture.Defualt_Txt = DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value
                 End If
                 If PCImputFacture.ShowDialog() = DialogResult.OK Then
-                    DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value = CInt(PCImputFacture.CB_Initial_Year.Text * 10000 + PCImputFacture.CB_Initial_Month.Text * 100 + PCImputFacture.CB_Initial_Day.Text)
-                    DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value = PCImputFacture.InputTxt.Text
+                    DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value = CInt(PCImputFacture.CB_Initial_Year.Text * 10000 + PCImputFacture.CB_Initial_Month.Text * 100 + PCImputFacture.CB_Initial_Day.Text)
+                    DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value = PCImputFacture.InputTxt.Text
 
                     If Permits.Order_Purchase = True Then
                         ' The chosen bank is scaled back to the head-account key, e.g. bank 9
-                        ' becomes 9000. Without this permit, c2 stays 0.
-                        c2 = PCImputFacture.CBBankID.SelectedValue * 1000
+                        ' becomes 9000. Without this permit, accountID stays 0.
+                        accountID = PCImputFacture.CBBankID.SelectedValue * 1000
                     End If
                 Else
                     Exit Sub
@@ -593,21 +593,21 @@ Public Class ComplexPayBillFacture
                 PCImputFacture.InputLb.Text = "شماره چک"
                 PCImputFacture.InputTxt.MaxLength = 11
                 PCImputFacture.InputTxt.TextAlign = HorizontalAlignment.Center
-                If Not DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value Is DBNull.Value Then
-                    PCImputFacture.Defualt_Date = DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value
+                If Not DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value Is DBNull.Value Then
+                    PCImputFacture.Defualt_Date = DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value
                 End If
                 ' Only the part after the first tab is offered as the default cheque number.
-                If Not DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value Is DBNull.Value AndAlso DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value.ToString.Split(vbTab).Length > 1 Then
-                    PCImputFacture.Defualt_Txt = DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value.ToString.Split(vbTab)(1)
+                If Not DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value Is DBNull.Value AndAlso DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value.ToString.Split(vbTab).Length > 1 Then
+                    PCImputFacture.Defualt_Txt = DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value.ToString.Split(vbTab)(1)
                 End If
                 If PCImputFacture.ShowDialog() = DialogResult.OK Then
-                    DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value = CInt(PCImputFacture.CB_Initial_Year.Text * 10000 + PCImputFacture.CB_Initial_Month.Text * 100 + PCImputFacture.CB_Initial_Day.Text)
-                    DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value = PCImputFacture.InputTxt.Text
+                    DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value = CInt(PCImputFacture.CB_Initial_Year.Text * 10000 + PCImputFacture.CB_Initial_Month.Text * 100 + PCImputFacture.CB_Initial_Day.Text)
+                    DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value = PCImputFacture.InputTxt.Text
                 Else
                     Exit Sub
                 End If
             End If
-        ElseIf sender1 = 5 Then
+        ElseIf payBillTypeID = 5 Then
             PCImputFacture.Close()
 
             PCImputFacture.NumberOnly = True
@@ -616,16 +616,16 @@ Public Class ComplexPayBillFacture
             PCImputFacture.InputLb.Text = "تاریخ"
             PCImputFacture.InputTxt.Visible = False
             PCImputFacture.InputTxt.TextAlign = HorizontalAlignment.Center
-            If Not DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value Is DBNull.Value Then
-                PCImputFacture.Defualt_Date = DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value
+            If Not DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value Is DBNull.Value Then
+                PCImputFacture.Defualt_Date = DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value
             End If
             If PCImputFacture.ShowDialog() = DialogResult.OK Then
-                DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value = CInt(PCImputFacture.CB_Initial_Year.Text * 10000 + PCImputFacture.CB_Initial_Month.Text * 100 + PCImputFacture.CB_Initial_Day.Text)
+                DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value = CInt(PCImputFacture.CB_Initial_Year.Text * 10000 + PCImputFacture.CB_Initial_Month.Text * 100 + PCImputFacture.CB_Initial_Day.Text)
             Else
                 Exit Sub
             End If
 
-        ElseIf sender1 = 2 Then
+        ElseIf payBillTypeID = 2 Then
             PCImputFacture.Close()
             PCImputFacture.NumberOnly = True
             PCImputFacture.Panel_Date.Visible = True
@@ -633,27 +633,27 @@ Public Class ComplexPayBillFacture
             PCImputFacture.InputLb.Text = "شماره سند"
             PCImputFacture.InputTxt.MaxLength = 11
             PCImputFacture.InputTxt.TextAlign = HorizontalAlignment.Center
-            If Not DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value Is DBNull.Value Then
-                PCImputFacture.Defualt_Date = DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value
+            If Not DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value Is DBNull.Value Then
+                PCImputFacture.Defualt_Date = DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value
             End If
-            If Not DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value Is DBNull.Value Then
-                If Not DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value = "" AndAlso DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value.ToString.Split(vbTab).Length > 1 Then
-                    PCImputFacture.Defualt_Txt = DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value.ToString.Split(vbTab)(1)
+            If Not DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value Is Nothing AndAlso Not DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value Is DBNull.Value Then
+                If Not DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value = "" AndAlso DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value.ToString.Split(vbTab).Length > 1 Then
+                    PCImputFacture.Defualt_Txt = DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value.ToString.Split(vbTab)(1)
 
                 End If
 
             End If
             If PCImputFacture.ShowDialog() = DialogResult.OK Then
-                DGVPayBills.Rows(c1).Cells(DueDateCol.Name).Value = CInt(PCImputFacture.CB_Initial_Year.Text * 10000 + PCImputFacture.CB_Initial_Month.Text * 100 + PCImputFacture.CB_Initial_Day.Text)
-                DGVPayBills.Rows(c1).Cells(RRNCol.Name).Value = PCImputFacture.InputTxt.Text
+                DGVPayBills.Rows(rowIndex).Cells(DueDateCol.Name).Value = CInt(PCImputFacture.CB_Initial_Year.Text * 10000 + PCImputFacture.CB_Initial_Month.Text * 100 + PCImputFacture.CB_Initial_Day.Text)
+                DGVPayBills.Rows(rowIndex).Cells(RRNCol.Name).Value = PCImputFacture.InputTxt.Text
             Else
                 Exit Sub
             End If
         End If
         ' Only cash, cheque and balance rows take the account. Instalment rows keep whatever
         ' AccountID they had, and a cancelled prompt exits before this point.
-        If sender1 = 1 Or sender1 = 2 Or sender1 = 6 Then
-            DGVPayBills.Rows(c1).Cells(AccountIDCol.Name).Value = c2
+        If payBillTypeID = 1 Or payBillTypeID = 2 Or payBillTypeID = 6 Then
+            DGVPayBills.Rows(rowIndex).Cells(AccountIDCol.Name).Value = accountID
         End If
 
     End Sub
