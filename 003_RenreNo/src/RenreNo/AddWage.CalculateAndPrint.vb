@@ -147,7 +147,7 @@ Partial Public Class AddWage
             Dim Answer As MsgBoxResult
             If e IsNot Nothing Then
                 If M > 0 Then
-                    Answer = CType(MsgBox("AddNormalTaxToWageStaff?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec"), MsgBoxResult)
+                    Answer = MsgBox("AddNormalTaxToWageStaff?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec")
                 Else
                     Answer = MsgBoxResult.Yes
                 End If
@@ -158,7 +158,7 @@ Partial Public Class AddWage
                     Txt_InsuranceEmployer.Text = CULng(M) * 23 / 100
                 End If
                 If W > 0 Then
-                    Answer = CType(MsgBox("AddNormalTaxToWageCompany?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec"), MsgBoxResult)
+                    Answer = MsgBox("AddNormalTaxToWageCompany?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Valtetec")
                 Else
                     Answer = MsgBoxResult.Yes
                 End If
