@@ -50,7 +50,7 @@ Partial Module SaleInvoices
             intText = intText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
             signedText = signedText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
             extraText = extraText.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194), "").Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191), "")
-            Dim priceParts = CType(priceText.Split(","), String())
+            Dim priceParts = priceText.Split(",")
             ' Prices are required. An empty or malformed part makes Decimal.Parse throw under the
             ' current culture, which ends in the outer catch.
             Dim prices() As Decimal = Array.ConvertAll(priceParts, New Converter(Of String, Decimal)(AddressOf Decimal.Parse))
@@ -65,7 +65,7 @@ Partial Module SaleInvoices
             ' Optional lists stay Nothing when empty, and the matching item field is then left
             ' unset.
             If decimalText <> "" Then
-                Dim decimalParts = CType(decimalText.Split(","), String())
+                Dim decimalParts = decimalText.Split(",")
                 decimalValues = Array.ConvertAll(decimalParts, New Converter(Of String, Decimal)(AddressOf Decimal.Parse))
             End If
             intText = StripOuterBrackets(intText)
@@ -92,13 +92,13 @@ Partial Module SaleInvoices
             wholeText = StripOuterBrackets(wholeText)
             Dim wholeValues As Integer()
             If wholeText <> "" Then
-                Dim wholeParts = CType(wholeText.Split(","), String())
+                Dim wholeParts = wholeText.Split(",")
                 wholeValues = Array.ConvertAll(wholeParts, New Converter(Of String, Integer)(AddressOf Integer.Parse))
             End If
             absText = StripOuterBrackets(absText)
             Dim absValues As Integer()
             If absText <> "" Then
-                Dim absParts = CType(absText.Split(","), String())
+                Dim absParts = absText.Split(",")
                 absValues = Array.ConvertAll(absParts, New Converter(Of String, Integer)(AddressOf Integer.Parse))
             End If
 
