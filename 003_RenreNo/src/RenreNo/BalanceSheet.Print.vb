@@ -65,7 +65,7 @@ Namespace RenreNo
                         Central_Infos = d9
                         ' Text made up only of ca5 characters counts as empty, so an unselected or
                         ' placeholder code is left out of the subtitle.
-                        If DirectCast(CBParentParentCode, ComboBox).Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & f8 & DirectCast(CBParentParentCode, ComboBox).Text
+                        If CBParentParentCode.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & f8 & CBParentParentCode.Text
 
                         If CBDetailAccounts1.Text <> "" Or CBDetailAccounts2.Text <> "" Then
                             Central_Infos = Central_Infos & d10
@@ -81,7 +81,7 @@ Namespace RenreNo
                             End If
                         End If
                     ElseIf RBLedger.Checked Then
-                        If DirectCast(CBParentParentCode, ComboBox).Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & DirectCast(CBParentParentCode, ComboBox).Text & f9
+                        If CBParentParentCode.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & CBParentParentCode.Text & f9
                         Central_Infos = Central_Infos & d14
                         If CBParentCode.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & f8 & CBParentCode.Text
 
@@ -94,7 +94,7 @@ Namespace RenreNo
                             End If
                         End If
                     ElseIf RBDetail.Checked Then
-                        If DirectCast(CBParentParentCode, ComboBox).Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & DirectCast(CBParentParentCode, ComboBox).Text & f9
+                        If CBParentParentCode.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & CBParentParentCode.Text & f9
                         If CBParentCode.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & CBParentCode.Text & f9
                         Central_Infos = Central_Infos & d10
                         If CBLedger.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & f8 & CBLedger.Text
@@ -103,7 +103,7 @@ Namespace RenreNo
                     ' This runs after the report-type branch above, so its text is appended to
                     ' whatever that branch produced.
                     If DGVDoc.Columns(BalanceOnlineCol.Name).Visible Then
-                        If DirectCast(CBParentParentCode, ComboBox).Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & DirectCast(CBParentParentCode, ComboBox).Text & f9
+                        If CBParentParentCode.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & CBParentParentCode.Text & f9
                         If CBParentCode.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & CBParentCode.Text & f9
                         If CBLedger.Text.Replace(ca5, "") <> "" Then Central_Infos = Central_Infos & CBLedger.Text & f9
                         If CBDetailAccounts1.Text = "" And CBDetailAccounts2.Text = "" Then
