@@ -102,8 +102,7 @@ Partial Module GlobalModule
     End Sub
 
     Private Sub KillTouchKeyboardHost()
-        Dim processes As Process() = Process.GetProcesses()
-        Dim processList As Process() = processes
+        Dim processList As Process() = Process.GetProcesses()
 
         For i = 0 To processList.Length - 1
             Dim proc As Process = processList(i)
