@@ -308,10 +308,10 @@ Partial Module SharedFunctions
                     ' both below 10000.
                     messageIds(i) = (PublicVariables.CompanyCode * 10000 + PublicVariables.BranchCode) * 10000 + i
                 Next
-                Dim usernane As String = PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0)
+                Dim organization As String = PublicVariables.Current.SmsSettings.SenderNumber.Split({vbCrLf}, StringSplitOptions.None)(0)
                 ' Texts are sent as split, without placeholder substitution. The reply is not
                 ' examined and no message box is shown.
-                Dim aa = client.SendMultiple(usernane, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, senderLines, messageTexts, numbers.ToArray, messageIds)
+                Dim reply = client.SendMultiple(organization, PublicVariables.Current.SmsSettings.UserName, PublicVariables.Current.SmsSettings.Password, senderLines, messageTexts, numbers.ToArray, messageIds)
             End If
         Catch ex As Exception
             ' Any exception from any branch, including one caused by malformed smsData, is logged
