@@ -149,20 +149,20 @@ p:
                 ' the key and its second line, with "UserName" removed, is the sender. Shorter
                 ' values use the username and password login below.
                 If Globals.CurrentDatabaseConfiguration.SMSLogin IsNot Nothing AndAlso Globals.CurrentDatabaseConfiguration.SMSLogin.Length > 15 Then
-                    Dim uname As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 1, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(1), "").Replace("UserName", "")
+                    Dim senderLine As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 1, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(1), "").Replace("UserName", "")
                     Dim PasswordKey As String = Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(0)
 
 
-                    Dim v1 = New KaveNegar.SendSimpleByApikeyRequestBody(PasswordKey, uname, message, arrayofstr, 0, 1, statusCode, result)
-                    model = New KaveNegar.SendSimpleByApikeyRequest(v1)
-                    SendSimpleByApikeyResponse = kaveNegarClient.SendSimpleByApikey(PasswordKey, uname, message, arrayofstr, 0, 1, 0, result)
+                    Dim requestBody = New KaveNegar.SendSimpleByApikeyRequestBody(PasswordKey, senderLine, message, arrayofstr, 0, 1, statusCode, result)
+                    model = New KaveNegar.SendSimpleByApikeyRequest(requestBody)
+                    SendSimpleByApikeyResponse = kaveNegarClient.SendSimpleByApikey(PasswordKey, senderLine, message, arrayofstr, 0, 1, 0, result)
                 Else
                     ' In login mode the first line of SMSLogin, with "UserName" removed, is passed
                     ' as the sender.
-                    Dim PasswordKey As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 0, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(0), "").Replace("UserName", "")
-                    Dim v1 = New KaveNegar.SendSimpleByLoginInfoRequestBody(Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, PasswordKey, message, arrayofstr, 0, 1, statusCode, result)
-                    Dim loginModel As New KaveNegar.SendSimpleByLoginInfoRequest(v1)
-                    SendSimpleByApikeyResponse = kaveNegarClient.SendSimpleByLoginInfo(Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, PasswordKey, message, arrayofstr, 0, 1, 0, result)
+                    Dim senderLine As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 0, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(0), "").Replace("UserName", "")
+                    Dim requestBody = New KaveNegar.SendSimpleByLoginInfoRequestBody(Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, senderLine, message, arrayofstr, 0, 1, statusCode, result)
+                    Dim loginModel As New KaveNegar.SendSimpleByLoginInfoRequest(requestBody)
+                    SendSimpleByApikeyResponse = kaveNegarClient.SendSimpleByLoginInfo(Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, senderLine, message, arrayofstr, 0, 1, 0, result)
                 End If
 
                 ' Success means the reply holds at least one entry. Otherwise the failure dialog
@@ -244,11 +244,11 @@ p:
 
                 ' SMSLogin holds the key on its first line and the sender on its second. When the
                 ' second line is missing the sender is empty.
-                Dim uname As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 1, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(1), "").Replace("UserName", "")
-                Dim PasswordKey As String = Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(0)
+                Dim senderLine As String = If(Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None).Length > 1, Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(1), "").Replace("UserName", "")
+                Dim organization As String = Globals.CurrentDatabaseConfiguration.SMSLogin.Split({vbCrLf}, StringSplitOptions.None)(0)
 
                 ' The send results are not checked and no dialog is shown.
-                result = services.Send(PasswordKey, Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, uname, message, mobileList.ToArray)
+                result = services.Send(organization, Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, senderLine, message, mobileList.ToArray)
             End If
         Catch c As Exception
             ' This catches any failure that reaches this point, including malformed parameters and
