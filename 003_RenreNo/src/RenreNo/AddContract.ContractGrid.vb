@@ -87,9 +87,9 @@ Partial Public Class AddContract
             Dim pointsKAR() As NumericUpDown = {NUD_I_1, NUD_I_2, NUD_I_3, NUD_I_4, NUD_I_5, NUD_I_6, NUD_I_7, NUD_F_1, NUD_F_2, NUD_F_3, NUD_F_4, NUD_F_5, NUD_F_6, NUD_F_7, NUD_O_1, NUD_O_2, NUD_O_3, NUD_O_4, NUD_O_5, NUD_O_6, NUD_O_7, NUD_D_1, NUD_D_2, NUD_D_3, NUD_D_4, NUD_D_5, NUD_D_6, NUD_D_7, NUD_R_1, NUD_R_2, NUD_R_3, NUD_R_4, NUD_R_5, NUD_R_6, NUD_R_7}
             Dim Days() As Button = {DayofWeek1, DayofWeek2, DayofWeek3, DayofWeek4, DayofWeek5, DayofWeek6, DayofWeek7}
 
-            For iiiii As Integer = 0 To 6
-                If Days(iiiii).BackColor = Color.Lime Then
-                    amlkard += DMath.ToHours(CInt(pointsKAR(7 + iiiii).Value * 10)) - DMath.ToHours(CInt(pointsKAR(iiiii).Value * 10)) - DMath.ToHours(CInt(pointsKAR(28 + iiiii).Value * 10))
+            For dayIndex As Integer = 0 To 6
+                If Days(dayIndex).BackColor = Color.Lime Then
+                    amlkard += DMath.ToHours(CInt(pointsKAR(7 + dayIndex).Value * 10)) - DMath.ToHours(CInt(pointsKAR(dayIndex).Value * 10)) - DMath.ToHours(CInt(pointsKAR(28 + dayIndex).Value * 10))
                 End If
             Next
 
