@@ -178,7 +178,7 @@ Public Class ChangePayment
     ''' </summary>
     Private Sub ContextStripClickItem(sender As ToolStripMenuItem, e As EventArgs)
         Dim rowIndex As Integer = CInt(sender.Tag(1))
-        Dim Cell As Integer = CInt(sender.Tag(0))
+        Dim AccountID As Integer = CInt(sender.Tag(0))
         Dim PayBillTypeID As Integer = CInt(sender.Name)
         Dim temp As New Payment
         Dim Code As String = Nothing
@@ -214,7 +214,7 @@ Public Class ChangePayment
                     Me.DGVPayBills.Rows(rowIndex).Cells(Me.RRNCol.Name).Value = Payment.InputBox.InputTxt.Text
                     ' The chosen bank is stored in the same times-1000 scale, so bank 7 becomes
                     ' 7000. It is written to the account cell at the end of this method.
-                    If Order_Purchase Then Cell = Payment.InputBox.CBBankID.SelectedValue * 1000
+                    If Order_Purchase Then AccountID = Payment.InputBox.CBBankID.SelectedValue * 1000
                 Else
                     Exit Sub
                 End If
@@ -275,10 +275,10 @@ Public Class ChangePayment
         End If
 
 
-        ' Only types 1, 2 and 6 carry an account. Cell is the menu item's account ID. When the
-        ' method is called directly, Tag(0) is 0, so Cell stays 0 unless the purchase bank choice
+        ' Only types 1, 2 and 6 carry an account. AccountID is the menu item's account ID. When the
+        ' method is called directly, Tag(0) is 0, so AccountID stays 0 unless the purchase bank choice
         ' replaced it. Cancelling any prompt above exits first, so the old account stays.
-        If PayBillTypeID = 1 Or PayBillTypeID = 2 Or PayBillTypeID = 6 Then Me.DGVPayBills.Rows(rowIndex).Cells(Me.AccountIDCol.Name).Value = Cell
+        If PayBillTypeID = 1 Or PayBillTypeID = 2 Or PayBillTypeID = 6 Then Me.DGVPayBills.Rows(rowIndex).Cells(Me.AccountIDCol.Name).Value = AccountID
 
     End Sub
 
@@ -390,12 +390,12 @@ Public Class ChangePayment
                             End If
                         End If
                         For Each item As Account_Array In i
-                            Dim i2 As ToolStripItem = MenuParent.Items.Add(item.Name)
+                            Dim accountItem As ToolStripItem = MenuParent.Items.Add(item.Name)
                             ' Name carries the type ID and Tag carries {account ID, row index}, as
                             ' ContextStripClickItem expects.
-                            i2.Name = indexPayBill
-                            i2.Tag = New Integer() {item.ID, e.RowIndex}
-                            AddHandler i2.Click, AddressOf ContextStripClickItem
+                            accountItem.Name = indexPayBill
+                            accountItem.Tag = New Integer() {item.ID, e.RowIndex}
+                            AddHandler accountItem.Click, AddressOf ContextStripClickItem
                         Next
                         ' The menu opens at the grid's top-left corner, and the chosen item runs
                         ' ContextStripClickItem.
