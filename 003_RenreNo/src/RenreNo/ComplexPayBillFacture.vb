@@ -392,9 +392,9 @@ Public Class ComplexPayBillFacture
                     ' Cheque rows list the non-type-1 sub-accounts; cash rows list the type-1
                     ' ones.
                     sender1 = SubAccount.ToList.FindAll(Function(ca3 As Account) (ca3.AccountID > 2 And Not ca3.AccountTypeID = 1)).ToArray
-                    cmbIndex = 2
+                    cmbIndex = PayBillTypeIDs.Check
                 ElseIf sender.Rows(e.RowIndex).Cells(PayBillTypeIDCol.Name).Value = PayBillTypeIDs.Installment Then
-                    cmbIndex = 5
+                    cmbIndex = PayBillTypeIDs.Installment
                     PayBillTypeMenuItem = New ToolStripMenuItem()
                     PayBillTypeMenuItem.Name = cmbIndex
                     ' Account 0 with the row index, and no EventArgs, tell the handler this is a
@@ -404,9 +404,9 @@ Public Class ComplexPayBillFacture
                     Exit Sub
                 ElseIf sender.Rows(e.RowIndex).Cells(PayBillTypeIDCol.Name).Value = PayBillTypeIDs.Cash Then
                     sender1 = SubAccount.ToList.FindAll(Function(ca3 As Account) (ca3.AccountID > 2 And ca3.AccountTypeID = 1)).ToArray
-                    cmbIndex = 1
+                    cmbIndex = PayBillTypeIDs.Cash
                 ElseIf sender.Rows(e.RowIndex).Cells(PayBillTypeIDCol.Name).Value = PayBillTypeIDs.Remain Then
-                    cmbIndex = 6
+                    cmbIndex = PayBillTypeIDs.Remain
                     If FactureTypeID = 2 Or FactureTypeID = 12 Or FactureTypeID = 3 Or FactureTypeID = 11 Or FactureTypeID = 14 Or FactureTypeID = 16 Then
                         PayBillTypeMenuItem = New ToolStripMenuItem()
                         PayBillTypeMenuItem.Name = cmbIndex
@@ -545,7 +545,7 @@ Public Class ComplexPayBillFacture
         Dim rowIndex As Integer = sender.Tag(1)
         Dim accountID As Integer = sender.Tag(0)
         Dim payBillTypeID As Integer = sender.Name
-        If payBillTypeID = 6 Then
+        If payBillTypeID = PayBillTypeIDs.Remain Then
             If e Is Nothing Then
                 PCImputFacture.Close()
                 PCImputFacture.NumberOnly = True
@@ -607,7 +607,7 @@ Public Class ComplexPayBillFacture
                     Exit Sub
                 End If
             End If
-        ElseIf payBillTypeID = 5 Then
+        ElseIf payBillTypeID = PayBillTypeIDs.Installment Then
             PCImputFacture.Close()
 
             PCImputFacture.NumberOnly = True
@@ -625,7 +625,7 @@ Public Class ComplexPayBillFacture
                 Exit Sub
             End If
 
-        ElseIf payBillTypeID = 2 Then
+        ElseIf payBillTypeID = PayBillTypeIDs.Check Then
             PCImputFacture.Close()
             PCImputFacture.NumberOnly = True
             PCImputFacture.Panel_Date.Visible = True
@@ -652,7 +652,7 @@ Public Class ComplexPayBillFacture
         End If
         ' Only cash, cheque and balance rows take the account. Instalment rows keep whatever
         ' AccountID they had, and a cancelled prompt exits before this point.
-        If payBillTypeID = 1 Or payBillTypeID = 2 Or payBillTypeID = 6 Then
+        If payBillTypeID = PayBillTypeIDs.Cash Or payBillTypeID = PayBillTypeIDs.Check Or payBillTypeID = PayBillTypeIDs.Remain Then
             DGVPayBills.Rows(rowIndex).Cells(AccountIDCol.Name).Value = accountID
         End If
 
