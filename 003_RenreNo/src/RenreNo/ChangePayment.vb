@@ -493,7 +493,7 @@ Public Class ChangePayment
             ElseIf x.Cells(Me.PayBillTypeIDCol.Name).Value = PayBillTypeID_Client_Open Then
                 ' These Payment objects only gather the row's values for the checks below. What is
                 ' saved is the grid's DataTable.
-                Dim Temp1 As New Payment With {
+                Dim openPayment As New Payment With {
                     .PayBillTypeID = 1,
                     .PayTypeID = If(x.Cells(Me.Col_PayTypeID.Name).Value Is DBNull.Value, 0, x.Cells(Me.Col_PayTypeID.Name).Value),
                     .Amount = x.Cells(Me.AmountCol.Name).Value,
@@ -503,13 +503,13 @@ Public Class ChangePayment
                 }
                 ' Each type has its required fields. The first row that lacks one stops the save
                 ' with a message, and nothing is written.
-                If Temp1.AccountID = 0 Then
+                If openPayment.AccountID = 0 Then
                     MsgBox(Txt_Doc_Change_Pay_AccountID_Empty, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
                 End If
 
             ElseIf x.Cells(Me.PayBillTypeIDCol.Name).Value = PayBillTypeID_Cheque_Payment Then
-                Dim Temp2 As New Payment With {
+                Dim chequePayment As New Payment With {
                     .PayBillTypeID = 2,
                     .PayTypeID = If(x.Cells(Me.Col_PayTypeID.Name).Value Is DBNull.Value, 0, x.Cells(Me.Col_PayTypeID.Name).Value),
                     .Amount = x.Cells(Me.AmountCol.Name).Value,
@@ -518,12 +518,12 @@ Public Class ChangePayment
                     .Description = If(x.Cells(Me.Col_Description.Name).Value Is DBNull.Value, Nothing, x.Cells(Me.Col_Description.Name).Value),
                     .DueDate = If(x.Cells(Me.DueDateCol.Name).Value Is DBNull.Value, 0, x.Cells(Me.DueDateCol.Name).Value)
                 }
-                If Temp2.AccountID = 0 Then
+                If chequePayment.AccountID = 0 Then
                     MsgBox(Txt_Doc_Change_Pay_Chk_DueDate_Type, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
                 End If
             ElseIf x.Cells(Me.PayBillTypeIDCol.Name).Value = PayBillTypeID_Move Then
-                Dim Temp3 As New Payment With {
+                Dim movePayment As New Payment With {
                     .AccountID = If(x.Cells(Me.AccountIDCol.Name).Value Is DBNull.Value, 0, x.Cells(Me.AccountIDCol.Name).Value),
                     .RRN = If(x.Cells(Me.RRNCol.Name).Value Is DBNull.Value, "", x.Cells(Me.RRNCol.Name).Value),
                     .PayBillTypeID = 5,
@@ -532,13 +532,13 @@ Public Class ChangePayment
                     .Description = If(x.Cells(Me.Col_Description.Name).Value Is DBNull.Value, Nothing, x.Cells(Me.Col_Description.Name).Value),
                     .Amount = x.Cells(Me.AmountCol.Name).Value
                 }
-                If Temp3.DueDate = 0 Then
+                If movePayment.DueDate = 0 Then
                     MsgBox(Txt_Doc_Change_Pay_Chk_DueDate_Type, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
                 End If
             ElseIf x.Cells(Me.PayBillTypeIDCol.Name).Value = PayBillTypeID_Client_Check Then
                 Dim Temp7 As String = ""
-                Dim chequePayment As New Payment With {
+                Dim clientChequePayment As New Payment With {
                     .PayBillTypeID = 6,
                     .PayTypeID = If(x.Cells(Me.Col_PayTypeID.Name).Value Is DBNull.Value, 0, x.Cells(Me.Col_PayTypeID.Name).Value),
                     .Amount = x.Cells(Me.AmountCol.Name).Value,
@@ -547,13 +547,13 @@ Public Class ChangePayment
                     .Description = If(x.Cells(Me.Col_Description.Name).Value Is DBNull.Value, Nothing, x.Cells(Me.Col_Description.Name).Value),
                     .AccountID = If(x.Cells(Me.AccountIDCol.Name).Value Is DBNull.Value, 0, x.Cells(Me.AccountIDCol.Name).Value)
                 }
-                If chequePayment.DueDate = 0 Then
+                If clientChequePayment.DueDate = 0 Then
                     MsgBox(Txt_Doc_Change_Pay_Chk_DueDate_Type, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
-                ElseIf chequePayment.RRN = "" Then
+                ElseIf clientChequePayment.RRN = "" Then
                     MsgBox(Txt_Change_Account_Error, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
-                ElseIf Not (Official_Order = 2 Or Official_Order = 12 Or Official_Order = 3 Or Official_Order = 11) AndAlso Not (chequePayment.AccountID > 0) Then
+                ElseIf Not (Official_Order = 2 Or Official_Order = 12 Or Official_Order = 3 Or Official_Order = 11) AndAlso Not (clientChequePayment.AccountID > 0) Then
                     MsgBox(Txt_Change_Account_Error, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
                 End If
