@@ -49,7 +49,7 @@ Namespace A
         ' The receipt's print switches (a second flag record of the same loader).
         Public Structure ReceiptSwitches
             Public PrintPlace, Barcode, UseDailyNumber, c2f8aa28eef1bbf39825144e945a1e79b, c30bdaec7cc2d21f5863d3fe629ab9dd2, FillBorderRect As Boolean
-            Public c3865c5de369ca74cbfc33c4e79a0309e, ClearSecondaryPrinterLines, c4f714ff15db43497102daf17cbca84f2, c55925975fa8e261e0ffd42762a96617c, PrintExtras, HideDateTime As Boolean
+            Public PrintPaymentTitle, ClearSecondaryPrinterLines, c4f714ff15db43497102daf17cbca84f2, c55925975fa8e261e0ffd42762a96617c, PrintExtras, HideDateTime As Boolean
             Public PrintDeliveryTime, c86bc96b22127f34780b25f7d39929a3a, PrintItemCount, PrintWaitingCount, PrintQrCode, cb5adf99825f7f2498854a5526cc26a45 As Boolean
             Public PrintOnlineUser, PrintGuestCount, cd3cbe3e65b01ef199d4440d762c4d4bf, cd64817cc6d3e1c757b806d98d9ccd42c, ce8d269a929a98ed6b02b53084317b601, PrintPriceSum As Boolean
         End Structure
@@ -80,7 +80,7 @@ Namespace A
             Public OtherDebtKind, YearNumber As Byte
             Public BillBarcode, c492122916e71555a4cb39ac8976eb1dd, PaymentCode, MunicipalCode, BillBarcodeOwner, NationalIdCode As String
             Public c55f6758afcf656e2546f5a6b832c217d, c824e9c01bc38951cee8787bd4e8ec0e0, c465cca3bba501d4f47e290be5f86a8ed, c8f58ac8341c9c99d15f690537c22ddd7, cf6cadcdda270978562c1696b7d77247f, c7eb4c390db4be9abd38b9484bfaaa636, cfacb091bb702ad563191d99d0df049a7 As String
-            Public c7b2df992722c81c4be62eaaa86707be2, Is114Pay, IsChargePay, c4464569a35a28c3867cc509b97f96905, c6acb895476c82e400f44ad8be8965a12, cadc2b48b1b7bf6c8a7a2d76e25a9a893 As Boolean
+            Public WorkStationOnline, Is114Pay, IsChargePay, c4464569a35a28c3867cc509b97f96905, c6acb895476c82e400f44ad8be8965a12, cadc2b48b1b7bf6c8a7a2d76e25a9a893 As Boolean
             Public c5215a73d80bfae7375ab18fa2912589f, c71d3d59aa0768c23552bdb1ec2df3933 As Boolean
         End Class
 
@@ -125,7 +125,7 @@ Namespace A
             Public RawQuantity As Long
             Public PriceAmount, DiscountRate As Decimal
             Public DisplayName, c27662d0eae721fc0bec2b0ca331e77a6, cb4c955f666d3d6e299b6eb2113254f60, ccc897a05e559c6e9c349ba57accc34e7, cc7ce115fb498d6b9f8f53f7b91ded952 As String
-            Public cbddf63364e42966ba341ed1dd8e85d4c, HasNoPrinter As Boolean
+            Public ExcludedFromReduction, HasNoPrinter As Boolean
             Public LineExtras As List(Of OrderLineExtra)
             Public LineOptions As List(Of OrderLineOption)
             Public PrinterNames As List(Of String)

@@ -199,7 +199,7 @@ Partial Module PosDatabase
                 Dim PARAM7 As SqlParameter = command.Parameters.Add("@OpUserIDAtStation", SqlDbType.Int)
                 command.Parameters("@OpUserIDAtStation").Value = request.KindCode
                 command.Parameters.Add("@WorkStationOnline", SqlDbType.Bit)
-                command.Parameters("@WorkStationOnline").Value = request.c7b2df992722c81c4be62eaaa86707be2
+                command.Parameters("@WorkStationOnline").Value = request.WorkStationOnline
                 Dim PARAM8 As SqlParameter = command.Parameters.Add("@StationCode", SqlDbType.Int)
                 command.Parameters("@StationCode").Value = request.PriceAmount
                 Dim PARAM9 As SqlParameter = command.Parameters.Add("@HakemiatID", SqlDbType.Int)

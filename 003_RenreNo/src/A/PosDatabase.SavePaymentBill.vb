@@ -62,11 +62,11 @@ Namespace A
 
                 If Not billInfo.InvoicePayments Is Nothing AndAlso billInfo.InvoicePayments.ToList.FindIndex(Function(pay) pay.PayBillTypeID = 4) > -1 Then
 
-                    billInfo.c7b2df992722c81c4be62eaaa86707be2 = False
+                    billInfo.WorkStationOnline = False
 
                 Else
 
-                    billInfo.c7b2df992722c81c4be62eaaa86707be2 = True
+                    billInfo.WorkStationOnline = True
 
                 End If
 

@@ -36,7 +36,7 @@ Partial Module SaleInvoices
 
                 If InvoiceOptions.TaxEnabled And InvoiceOptions.TaxPerItem Then taxAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - discountPercent / 100) * item.TaxRate / 100
 
-                If Not item.cbddf63364e42966ba341ed1dd8e85d4c Then
+                If Not item.ExcludedFromReduction Then
                     eligibleCount += 1 * item.PriceAmount
                     eligibleTotal += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100)
                 End If

@@ -256,7 +256,7 @@ Namespace A
                     End If
                     ' hasPaymentText starts True and is cleared only in the final Else. It then
                     ' decides which separator comes before the group text.
-                    If ReceiptOptions.c3865c5de369ca74cbfc33c4e79a0309e Then
+                    If ReceiptOptions.PrintPaymentTitle Then
                         hasPaymentText = True
                         If headerExtra IsNot Nothing AndAlso headerExtra.Replace(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(3402), "") <> "" Then
                             If headerLine <> "" Then headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)

@@ -258,7 +258,7 @@ Partial Module SaleInvoices
                 ' only on orderType. hasPaymentTitle stays False when the setting is off or
                 ' nothing matched, and that decides which separator comes before the service
                 ' title.
-                If ReceiptOptions.c3865c5de369ca74cbfc33c4e79a0309e = True Then
+                If ReceiptOptions.PrintPaymentTitle = True Then
                     hasPaymentTitle = True
                     If (payments IsNot Nothing) AndAlso (payments.ToList().FindIndex(AddressOf z.cb2e69da77236bd99063a3897d65adebd.cd7250028c4b0e18daf7783cce80025d7) > -1) And orderType = 3 Then
                         If headerText <> "" Then headerText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(61103)
