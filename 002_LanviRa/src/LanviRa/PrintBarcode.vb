@@ -745,7 +745,6 @@ Public Class PrintBarcode
         Dim _intX As Integer = 0
         'Calculet The Barcode Width
         For _Code As Integer = 0 To _text.Length - 1
-            Dim str As String = _text(_Code)
             ' The bitmap width is the pattern length × moduleWidth. For example, a 90-character pattern
             ' at scale 1 gives a bitmap 90 pixels wide.
             _intX = _intX + moduleWidth

@@ -114,7 +114,7 @@ Public Class Print_SubTotal
             PrintDoc.PrinterSettings.PrinterName = PrinterName
             ' A printer that reports no paper sizes is treated as not found, and the job stops
             ' before any handler or paper change.
-            If CInt(PrintDoc.PrinterSettings.PaperSizes.Count) = 0 Then
+            If PrintDoc.PrinterSettings.PaperSizes.Count = 0 Then
                 MsgBox("プリンタの検出に失敗しました", Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRight Or Microsoft.VisualBasic.MsgBoxStyle.MsgBoxRtlReading Or Microsoft.VisualBasic.MsgBoxStyle.Exclamation, "エラー")
                 Exit Sub
             End If
@@ -250,7 +250,7 @@ Public Class Print_SubTotal
 
                 ' The logo is centred in a 100x100 box. For example, margins 50..750 give x = (750
                 ' + 50 - 100) / 2 = 350.
-                rectOuter = New Rectangle((e.MarginBounds.Right + e.MarginBounds.Left - 100) / 2, topIndex1 + CInt(30), 100, 100)
+                rectOuter = New Rectangle((e.MarginBounds.Right + e.MarginBounds.Left - 100) / 2, topIndex1 + 30, 100, 100)
                 myPaperSize = Logo.Size()
 
                 e.Graphics.DrawImage(Logo, rectOuter)
@@ -589,7 +589,7 @@ Public Class Print_SubTotal
             '------ 会社ロゴ印刷 ------'
             If Not Logo Is Nothing And LogoPrint Then
 
-                rectOuter = New Rectangle((e.MarginBounds.Right + e.MarginBounds.Left - 100) / 2, topIndex1 + CInt(30), 100, 100)
+                rectOuter = New Rectangle((e.MarginBounds.Right + e.MarginBounds.Left - 100) / 2, topIndex1 + 30, 100, 100)
                 myPaperSize = Logo.Size()
 
                 e.Graphics.DrawImage(Logo, rectOuter)
