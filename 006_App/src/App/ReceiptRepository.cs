@@ -27,18 +27,18 @@ internal class ReceiptRepository
 			if ((dt == null || dt.Rows.Count==0)) return ret;
 			foreach (DataRow dataRow in dt.Rows)
 			{
-                var obj = new SaleRecord();
-                obj.ID = ConversionHelper.ToInt64OrDefault(dataRow["ID"], 0L);
-                obj.Date = ConversionHelper.ToStringOrDefault(dataRow["Date"], "");
-                obj.Time = ConversionHelper.ToStringOrDefault(dataRow["Time"], "");
-                obj.Receipt = ConversionHelper.ToInt32OrDefault(dataRow["Receipt"], 0);
-                obj.ScaleNo = ConversionHelper.ToInt32OrDefault(dataRow["ScaleNo"], 0);
-                obj.FinalPrice = ConversionHelper.ToInt64OrDefault(dataRow["FinalPrice"], 0L);
-                obj.ItemCode = ConversionHelper.ToInt32OrDefault(dataRow["ItemCode"], 0);
-                obj.UnitPrice = ConversionHelper.ToInt32OrDefault(dataRow["UnitPrice"], 0);
-                obj.ReceiptLine = ConversionHelper.ToInt32OrDefault(dataRow["ReceiptLine"], 0);
-                obj.Amount = ConversionHelper.ToSingleOrDefault(dataRow["Amount"], 0f);
-                ret.Add(obj);
+                var saleRecord = new SaleRecord();
+                saleRecord.ID = ConversionHelper.ToInt64OrDefault(dataRow["ID"], 0L);
+                saleRecord.Date = ConversionHelper.ToStringOrDefault(dataRow["Date"], "");
+                saleRecord.Time = ConversionHelper.ToStringOrDefault(dataRow["Time"], "");
+                saleRecord.Receipt = ConversionHelper.ToInt32OrDefault(dataRow["Receipt"], 0);
+                saleRecord.ScaleNo = ConversionHelper.ToInt32OrDefault(dataRow["ScaleNo"], 0);
+                saleRecord.FinalPrice = ConversionHelper.ToInt64OrDefault(dataRow["FinalPrice"], 0L);
+                saleRecord.ItemCode = ConversionHelper.ToInt32OrDefault(dataRow["ItemCode"], 0);
+                saleRecord.UnitPrice = ConversionHelper.ToInt32OrDefault(dataRow["UnitPrice"], 0);
+                saleRecord.ReceiptLine = ConversionHelper.ToInt32OrDefault(dataRow["ReceiptLine"], 0);
+                saleRecord.Amount = ConversionHelper.ToSingleOrDefault(dataRow["Amount"], 0f);
+                ret.Add(saleRecord);
 			}
 		}
 		catch (Exception exception)
@@ -63,7 +63,7 @@ internal class ReceiptRepository
                 SqlConnectionHelper.CreateInputParameter("@SaleType", SqlDbType.Int, 4, saleType),
                 SqlConnectionHelper.CreateInputParameter("@Cat", SqlDbType.NVarChar, 8, cat),
                 };
-            var obj1 = SqlHelper.ExecuteScalar(true, "[dbo].[spAccFillDocGeneratedText4d09]", prms.Length, prms);
+            SqlHelper.ExecuteScalar(true, "[dbo].[spAccFillDocGeneratedText4d09]", prms.Length, prms);
             return true;
         }
         catch (Exception exception)
@@ -105,9 +105,9 @@ internal class ReceiptRepository
             // One less than the array length is passed as the count, so the trailing
             // @BarcodeQuantity output parameter is the one left out of that count. Keep that
             // output last if parameters are added.
-            var obj1 = SqlHelper.ExecuteScalar(false, "[dbo].[spAccSetDocGeneratedText3703]", prms.Length - 1, prms);
-            if (obj1 == null) return ret;
-            ret = ConversionHelper.ToInt64OrDefault(obj1, 0L);
+            var scalar = SqlHelper.ExecuteScalar(false, "[dbo].[spAccSetDocGeneratedText3703]", prms.Length - 1, prms);
+            if (scalar == null) return ret;
+            ret = ConversionHelper.ToInt64OrDefault(scalar, 0L);
         }
         catch (Exception exception)
         {
@@ -398,12 +398,12 @@ internal class ReceiptRepository
             var prms = new[] {SqlConnectionHelper.CreateInputParameter("@StationNO", SqlDbType.Int, 4, stationIP)};
             var dt = SqlHelper.ExecuteStoredProcedureTable(false, "[dbo].[spAccGetStationByIP]", prms);
             if ((dt == null || dt.Rows.Count == 0)) return ret;
-            foreach (DataRow dataTable in dt.Rows)
+            foreach (DataRow dataRow in dt.Rows)
             {
                 ret = new PrisaRo.StationType();
-                ret.IP = ConversionHelper.ToStringOrDefault(dataTable["IP"], "");
-                ret.StationName = ConversionHelper.ToStringOrDefault(dataTable["StationName"], "");
-                ret.Branch = ConversionHelper.ToInt32OrDefault(dataTable["Branch"], 0);
+                ret.IP = ConversionHelper.ToStringOrDefault(dataRow["IP"], "");
+                ret.StationName = ConversionHelper.ToStringOrDefault(dataRow["StationName"], "");
+                ret.Branch = ConversionHelper.ToInt32OrDefault(dataRow["Branch"], 0);
             }
 		}
 		catch (Exception exception)
@@ -425,10 +425,10 @@ internal class ReceiptRepository
 		{
             var dt = SqlHelper.ExecuteQueryTable(false, "[dbo].[spAccGetSaleCat]", null);
             if ((dt == null || dt.Rows.Count == 0)) return ret;
-            foreach (DataRow dataTable in dt.Rows)
+            foreach (DataRow dataRow in dt.Rows)
             {
-                if (ConversionHelper.ToInt32OrDefault(dataTable["StationNo"], 0) == stationIP){ 
-                    ret = ConversionHelper.ToInt32OrDefault(dataTable["Cat"], 0);
+                if (ConversionHelper.ToInt32OrDefault(dataRow["StationNo"], 0) == stationIP){ 
+                    ret = ConversionHelper.ToInt32OrDefault(dataRow["Cat"], 0);
                     return ret;    
                 }
             }
