@@ -31,7 +31,7 @@ namespace App
             else{
             // Only the Open state counts as open. Connecting, Broken or Executing states also lead
             // to an Open call.
-            flag=((object) (connection.State)).Equals((object)(ConnectionState.Open));
+            flag=connection.State.Equals(ConnectionState.Open);
 			if(!flag){ 
 						  try
                       {
