@@ -48,8 +48,8 @@ namespace PosInterface
             for (int i = 0; i < length; i++)
             {
                 // Output is uppercase, while ByteArrayToString gives lowercase for the same bytes.
-                outS += HexChars[(int)(inputB[i] >> 4)];        // hi nibble
-                outS += HexChars[(int)(inputB[i] & 0x0f)];      // lo nibble				
+                outS += HexChars[inputB[i] >> 4];        // hi nibble
+                outS += HexChars[inputB[i] & 0x0f];      // lo nibble				
             }
 
             return outS;
@@ -60,10 +60,10 @@ namespace PosInterface
             string hex = "";
             foreach (char c in asciiString)
             {
-                int tmp = c;
+                int charCode = c;
                 // Formats each character's code as two or more lowercase hex digits, e.g. 'A'
                 // gives "41". Codes above 0xFF give more than two digits.
-                hex += String.Format("{0:x2}", (uint)System.Convert.ToUInt32(tmp.ToString()));
+                hex += String.Format("{0:x2}", System.Convert.ToUInt32(charCode.ToString()));
             }
             return hex;
         }
