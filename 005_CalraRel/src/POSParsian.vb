@@ -374,7 +374,7 @@ Public Class POSParsian
             ' AndAlso, so the transport of the other mode is never touched.
             If ((PortType = _PortType.Serial AndAlso ParsianPort.IsOpen) Or (PortType = _PortType.LAN AndAlso connected AndAlso listen.Connected)) Then
                 If PortType = _PortType.LAN Then
-                    Dim bytesSent As Integer = listen.Send(LastReq, LastReq.Length, SocketFlags.None)
+                    listen.Send(LastReq, LastReq.Length, SocketFlags.None)
                     ' The whole 1000-byte buffer is decoded below. A shorter reply is
                     ' therefore followed by NUL characters, and a longer one arrives over
                     ' several polls.
@@ -657,7 +657,7 @@ Public Class POSParsian
                                     print_request += 1
                                     waitCount = 0
                                     If PortType = _PortType.LAN Then
-                                        Dim sentCount As Integer = listen.Send(LastReq, LastReq.Length, SocketFlags.None)
+                                        listen.Send(LastReq, LastReq.Length, SocketFlags.None)
                                     Else
                                         ParsianPort.Write(LastReq, 0, LastReq.Length)
                                     End If

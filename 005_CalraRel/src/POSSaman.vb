@@ -185,7 +185,7 @@ Public Class POSSaman
 
             If (ThePortType = _PortType.Serial AndAlso SamanPort.IsOpen) Or (ThePortType = _PortType.LAN AndAlso CC AndAlso mmtSocket.Connected) Then
                 If ThePortType = _PortType.LAN Then
-                    Dim w As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                    mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
 
                     ReceiveByteArray = New [Byte](mmtSocket.ReceiveBufferSize - 1) {}
                 Else
@@ -237,7 +237,7 @@ Public Class POSSaman
                         If (ThePortType = _PortType.Serial AndAlso B.Length > 0) Or (ThePortType = _PortType.LAN AndAlso mmtSocket.Available <> 0) Then
                             If ThePortType = _PortType.LAN Then
                                 System.Array.Clear(ReceiveByteArray, 0, ReceiveByteArray.Length)
-                                Dim T As System.Int32 = mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
+                                mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
                             Else
                                 ReceiveByteArray = System.Text.Encoding.GetEncoding(28591).GetBytes(B)
                             End If
@@ -625,7 +625,7 @@ Public Class POSSaman
 
             If (ThePortType = _PortType.Serial AndAlso SamanPort.IsOpen) Or (ThePortType = _PortType.LAN AndAlso CC AndAlso mmtSocket.Connected) Then
                 If ThePortType = _PortType.LAN Then
-                    Dim w As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                    mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
 
                     ReceiveByteArray = New [Byte](mmtSocket.ReceiveBufferSize - 1) {}
                 Else
@@ -678,7 +678,7 @@ Public Class POSSaman
                         If (ThePortType = _PortType.Serial AndAlso B.Length > 0) Or (ThePortType = _PortType.LAN AndAlso mmtSocket.Available <> 0) Then
                             If ThePortType = _PortType.LAN Then
                                 System.Array.Clear(ReceiveByteArray, 0, ReceiveByteArray.Length)
-                                Dim T As System.Int32 = mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
+                                mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
                             Else
                                 ReceiveByteArray = System.Text.Encoding.GetEncoding(28591).GetBytes(B)
                             End If
@@ -883,7 +883,7 @@ Public Class POSSaman
                                     iM = 0
                                     If ThePortType = _PortType.LAN Then
 
-                                        Dim bytesSent As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                                        mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
                                     Else
                                         SamanPort.Write(signedMessage, 0, signedMessage.Length)
 
@@ -1384,7 +1384,7 @@ Public Class POSSaman
 
             If (ThePortType = _PortType.Serial AndAlso SamanPort.IsOpen) Or (ThePortType = _PortType.LAN AndAlso CC AndAlso mmtSocket.Connected) Then
                 If ThePortType = _PortType.LAN Then
-                    Dim w As System.Int32 = mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
+                    mmtSocket.Send(signedMessage, signedMessage.Length, System.Net.Sockets.SocketFlags.None) 'Command M5 
 
                     ReceiveByteArray = New [Byte](mmtSocket.ReceiveBufferSize - 1) {}
                 Else
@@ -1436,7 +1436,7 @@ Public Class POSSaman
                         If (ThePortType = _PortType.Serial AndAlso B.Length > 0) Or (ThePortType = _PortType.LAN AndAlso mmtSocket.Available <> 0) Then
                             If ThePortType = _PortType.LAN Then
                                 System.Array.Clear(ReceiveByteArray, 0, ReceiveByteArray.Length)
-                                Dim T As System.Int32 = mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
+                                mmtSocket.Receive(ReceiveByteArray, ReceiveByteArray.Length, System.Net.Sockets.SocketFlags.None)
                             Else
                                 ReceiveByteArray = System.Text.Encoding.GetEncoding(28591).GetBytes(B)
                             End If
