@@ -472,7 +472,7 @@ Namespace AldaNix
                                                 memStream.Position = 0
 
                                                 Dim tempBuffer As Byte() = New Byte(CInt(memStream.Length - 1)) {}
-                                                Dim readCount As Integer = memStream.Read(tempBuffer, 0, tempBuffer.Length)
+                                                memStream.Read(tempBuffer, 0, tempBuffer.Length)
 
                                                 memStream.Close()
                                                 request.GetRequestStream().Write(tempBuffer, 0, tempBuffer.Length)
@@ -569,7 +569,7 @@ Namespace AldaNix
                                                 memStream.Position = 0
 
                                                 Dim tempBuffer As Byte() = New Byte(CInt(memStream.Length - 1)) {}
-                                                Dim readCount As Integer = memStream.Read(tempBuffer, 0, tempBuffer.Length)
+                                                memStream.Read(tempBuffer, 0, tempBuffer.Length)
 
                                                 memStream.Close()
                                                 request.GetRequestStream().Write(tempBuffer, 0, tempBuffer.Length)
@@ -679,7 +679,7 @@ Namespace AldaNix
                                                 memStream.Position = 0
 
                                                 Dim tempBuffer As Byte() = New Byte(CInt(memStream.Length - 1)) {}
-                                                Dim readCount As Integer = memStream.Read(tempBuffer, 0, tempBuffer.Length)
+                                                memStream.Read(tempBuffer, 0, tempBuffer.Length)
 
                                                 memStream.Close()
                                                 request.GetRequestStream().Write(tempBuffer, 0, tempBuffer.Length)
