@@ -447,7 +447,7 @@ Partial Public Class PrintDGV
                     ' push the cursor down.
                     Dim HeightOfPrint As Integer = CInt(e.Graphics.MeasureString(am.Text, am.Font, CInt(rf.Width)).Height)
                     am.Brushes = Brushes.Black
-                    am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width, CInt(HeightOfPrint))
+                    am.rect = New RectangleF(e.MarginBounds.Left, PagerY, e.MarginBounds.Width, HeightOfPrint)
                     am.TextFormat = TitleVerticalToLV
                     PrintArray.Add(am)
                     PagerY += HeightOfPrint

@@ -135,7 +135,7 @@ Public Class Print_SubTotal
             ' The first paper size is the fallback. The loop below prefers A4.
             PrintDoc.DefaultPageSettings.PaperSize = PrintDoc.PrinterSettings.PaperSizes(0)
 
-            For i As Integer = 0 To CInt(PrintDoc.PrinterSettings.PaperSizes.Count - 1)
+            For i As Integer = 0 To PrintDoc.PrinterSettings.PaperSizes.Count - 1
                 '_____ サイズ _____'
                 If PrintDoc.PrinterSettings.PaperSizes(i).PaperName = "A4" Then
                     ' An A4 paper size replaces the packed PrinterMargin with fixed 50 on every
@@ -267,10 +267,10 @@ Public Class Print_SubTotal
                 ' multi-line header text.
                 maxHeight = CInt(e.Graphics.MeasureString(HeaderText, New Font("Meiryo", 14, FontStyle.Bold), e.MarginBounds.Width).Height)
                 If Header_Fill Then
-                    e.Graphics.FillRectangle(Brushes.Black, New Rectangle(e.MarginBounds.Left + 5, CInt(pageBoundsTop), e.MarginBounds.Width - 10, maxHeight))
+                    e.Graphics.FillRectangle(Brushes.Black, New Rectangle(e.MarginBounds.Left + 5, pageBoundsTop, e.MarginBounds.Width - 10, maxHeight))
                     onePrintText.Brushes = Brushes.White
                 Else
-                    e.Graphics.DrawRectangle(Pens.Black, New Rectangle(e.MarginBounds.Left + 5, CInt(pageBoundsTop), e.MarginBounds.Width - 10, maxHeight))
+                    e.Graphics.DrawRectangle(Pens.Black, New Rectangle(e.MarginBounds.Left + 5, pageBoundsTop, e.MarginBounds.Width - 10, maxHeight))
                     onePrintText.Brushes = Brushes.Black
 
                 End If
@@ -605,7 +605,7 @@ Public Class Print_SubTotal
                 onePrintText.TextFormat = tfstr3
                 myTextList.Add(onePrintText)
 
-                topIndex1 += CInt(maxHeight)
+                topIndex1 += maxHeight
             End If
 
             ' A "＊" in HeaderText adds the pager image. The markers are then removed from
