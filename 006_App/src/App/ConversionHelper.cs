@@ -87,7 +87,7 @@ namespace App
 		/// </summary>
 		public static string ToHexString(byte[] bytes){ StringBuilder builder = new StringBuilder(bytes.Length * 2); foreach (byte b in bytes) builder.AppendFormat(StringTable.ReadPackedString(1746), b); return builder.ToString();}
 		public static string JoinWithSeparators(string value1, string value2, string value3, string value4, string value5, string value6, string value7, string value8, string value9, string value10, string value11){ return value1 + StringTable.ReadPackedString(1407) + value2 + StringTable.ReadPackedString(1414) + value3 + StringTable.ReadPackedString(1414) + value4 + StringTable.ReadPackedString(1414) + value5 + StringTable.ReadPackedString(1414) + value6 + StringTable.ReadPackedString(1414) + value7 + StringTable.ReadPackedString(1414) + value8 + StringTable.ReadPackedString(1414) + value9 + StringTable.ReadPackedString(1414) + value10 + StringTable.ReadPackedString(1414) + value11 + StringTable.ReadPackedString(1414);}
-		public static Bitmap LoadBitmap(string path){ Bitmap bitmap = new Bitmap(path); return bitmap;}
+		public static Bitmap LoadBitmap(string path){ return new Bitmap(path);}
 		/// <summary>
 		/// Looks up a non-public instance method named by a fixed prefix plus handlerName. That
 		/// method must take exactly one argument. If no method is found, an ArgumentException is
