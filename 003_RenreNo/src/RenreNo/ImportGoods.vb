@@ -24,11 +24,11 @@ Public Class ImportGoods
                 fs = New FileInfo(openFile.FileName)
                 Dim xmlDoc As New Xml.XmlDocument()
                 xmlDoc.Load(openFile.FileName)
-                For i As Integer = 0 To CInt(xmlDoc.ChildNodes.Count - 1)
+                For i As Integer = 0 To xmlDoc.ChildNodes.Count - 1
                     Dim xml_str = xmlDoc.ChildNodes(i).InnerText
                 Next
                 Dim GoodsList As XmlNodeList = xmlDoc.GetElementsByTagName("GOODS")
-                For i As Integer = 0 To CInt(GoodsList.Count - 1)
+                For i As Integer = 0 To GoodsList.Count - 1
                     Dim Good_str = GoodsList(i).InnerXml
                     Dim Good_str_add_root As String = "<root>" + Good_str + "</root>"
                     Dim Good_xmlDoc As New Xml.XmlDocument
@@ -39,10 +39,10 @@ Public Class ImportGoods
                     Dim Good_dt_Barcode_col = dt.Columns.Add("Barcode")
                     dt.Columns.Add("GoodTypeID")
                     GoodBarcodeList = New List(Of String)
-                    For j As Integer = 0 To CInt(Good_xmlDoc.ChildNodes(0).ChildNodes.Count - 1)
+                    For j As Integer = 0 To Good_xmlDoc.ChildNodes(0).ChildNodes.Count - 1
                         Dim Goods_dr = dt.NewRow
                         Dim good_node_str = Good_xmlDoc.ChildNodes(0).ChildNodes(j).InnerXml
-                        For k As Integer = 0 To CInt(Good_xmlDoc.ChildNodes(0).ChildNodes(j).Attributes.Count - 1)
+                        For k As Integer = 0 To Good_xmlDoc.ChildNodes(0).ChildNodes(j).Attributes.Count - 1
                             If Good_xmlDoc.ChildNodes(0).ChildNodes(j).Attributes(k).Name = "goodTypeTopic" Then
                                 Goods_dr.Item("GoodTopic") = Good_xmlDoc.ChildNodes(0).ChildNodes(j).Attributes(k).Value.ToString.Replace(ResourceManager.GetString("i0049"), "\\t").Replace("""", """""").Replace("\n", "\\n")
                                 If Goods_dr.Item("GoodTopic").ToString.Length > 100 Then
@@ -69,7 +69,7 @@ Public Class ImportGoods
                     End If
                 Next
                 Dim GoodTypeList As XmlNodeList = xmlDoc.GetElementsByTagName("GOODTYPE")
-                For i As Integer = 0 To CInt(GoodTypeList.Count - 1)
+                For i As Integer = 0 To GoodTypeList.Count - 1
                     Dim GoodsType_Node As String = "<root>" + GoodTypeList(i).InnerXml + "</root>"
                     Dim GoodsType_xmlDoc As New Xml.XmlDocument
                     GoodsType_xmlDoc.LoadXml(GoodsType_Node)
@@ -87,9 +87,9 @@ Public Class ImportGoods
                     Dim ParentText As String
                     Dim ChildParentID As String
                     Dim ChildParentText As String
-                    For j As Integer = 0 To CInt(GoodsType_xmlDoc.ChildNodes(0).ChildNodes.Count - 1)
+                    For j As Integer = 0 To GoodsType_xmlDoc.ChildNodes(0).ChildNodes.Count - 1
                         Type_dr = Type_dt.NewRow
-                        For k As Integer = 0 To CInt(GoodsType_xmlDoc.ChildNodes(0).ChildNodes(j).Attributes.Count - 1)
+                        For k As Integer = 0 To GoodsType_xmlDoc.ChildNodes(0).ChildNodes(j).Attributes.Count - 1
                             If GoodsType_xmlDoc.ChildNodes(0).ChildNodes(j).Attributes(k).Name = "goodTypeTopic" Then
                                 Type_dr.Item("GoodTopic") = GoodsType_xmlDoc.ChildNodes(0).ChildNodes(j).Attributes(k).Value.ToString.Replace(ResourceManager.GetString("i0049"), "\\t").Replace("""", """""").Replace("\n", "\\n")
                                 If Type_dr.Item("GoodTopic").ToString.Length > 100 Then
@@ -105,10 +105,10 @@ Public Class ImportGoods
                         Dim ChildGoodTypeList_Node As String = "<root>" + GoodsType_xmlDoc.ChildNodes(0).ChildNodes(j).InnerXml + "</root>"
                         Dim ChildGoodTypeList_xmlDoc As New Xml.XmlDocument
                         ChildGoodTypeList_xmlDoc.LoadXml(ChildGoodTypeList_Node)
-                        For l As Integer = 0 To CInt(ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes.Count - 1)
+                        For l As Integer = 0 To ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes.Count - 1
                             Type_dr = Type_dt.NewRow
                             If ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(l).Name = "GOODSTYPE" Then
-                                For m As Integer = 0 To CInt(ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(l).Attributes.Count - 1)
+                                For m As Integer = 0 To ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(l).Attributes.Count - 1
                                     If ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(l).Attributes(m).Name = "goodTypeTopic" Then
                                         Type_dr.Item("GoodTopic") = ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(l).Attributes(m).Value.ToString.Replace(ResourceManager.GetString("i0049"), "\\t").Replace("""", """""").Replace("\n", "\\n")
                                         If Type_dr.Item("GoodTopic").ToString.Length > 100 Then
@@ -127,10 +127,10 @@ Public Class ImportGoods
                                 Dim GrandChildGoodTypeList_Node As String = "<root>" + ChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(l).InnerXml + "</root>"
                                 Dim GrandChildGoodTypeList_xmlDoc As New Xml.XmlDocument
                                 GrandChildGoodTypeList_xmlDoc.LoadXml(GrandChildGoodTypeList_Node)
-                                For n As Integer = 0 To CInt(GrandChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes.Count - 1)
+                                For n As Integer = 0 To GrandChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes.Count - 1
                                     Type_dr = Type_dt.NewRow
                                     If GrandChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(n).Name = "GOODSTYPE" Then
-                                        For o As Integer = 0 To CInt(GrandChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(n).Attributes.Count - 1)
+                                        For o As Integer = 0 To GrandChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(n).Attributes.Count - 1
                                             If GrandChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(n).Attributes(o).Name = "goodTypeTopic" Then
                                                 Type_dr.Item("GoodTopic") = GrandChildGoodTypeList_xmlDoc.ChildNodes(0).ChildNodes(n).Attributes(o).Value.ToString.Replace(ResourceManager.GetString("i0049"), "\\t").Replace("""", """""").Replace("\n", "\\n")
                                                 If Type_dr.Item("GoodTopic").ToString.Length > 100 Then
@@ -230,7 +230,7 @@ Public Class ImportGoods
             Try
                 Dim GoodType_Array As String() = row_good.Cells(GoodTypeIDCol.Name).Value().ToString().Split("/")
                 Dim GoodType_id As String
-                For GoodTypeIDStrList = 0 To CInt(GoodType_Array.Length - 1)
+                For GoodTypeIDStrList = 0 To GoodType_Array.Length - 1
                     If GoodTypeIDStrList = 0 Then
                         GoodType_id = CInt(GoodType_Array(GoodTypeIDStrList))
                     Else
