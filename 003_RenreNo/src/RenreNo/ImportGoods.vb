@@ -8,7 +8,7 @@ Public Class ImportGoods
     Dim th As New Threading.Thread(AddressOf Fill_Datagrid)
     Dim import_dgv_goodtype_count As Integer
     Dim import_dgv_good_count As Integer
-    Dim bl As Boolean
+    Dim ImportFinished As Boolean
     Private Sub Butt_Import_Click(sender As Button, e As EventArgs) Handles Butt_Import.Click
         If th.IsAlive Then
             MsgBox(ResourceManager.GetString("m0067"), MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, ResourceManager.GetString("t0013"))
@@ -166,7 +166,7 @@ Public Class ImportGoods
         If DGV_Good.Rows.Count > 0 Then
             ProgressBar2.Value = (CDbl(import_dgv_good_count) / CDbl(DGV_Good.Rows.Count)) * 100
         End If
-        If bl Then
+        If ImportFinished Then
             Me.Close()
         End If
     End Sub
@@ -290,7 +290,7 @@ Public Class ImportGoods
 
         If ImportDatagrid Then
             MsgBox(ResourceManager.GetString("i0179"), MsgBoxStyle.OkOnly + MsgBoxStyle.Information + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Message1.i0125)
-            bl = True
+            ImportFinished = True
         Else
             Select Case MsgBox(ResourceManager.GetString("m0123"), MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, ResourceManager.GetString("t0013"))
             End Select
