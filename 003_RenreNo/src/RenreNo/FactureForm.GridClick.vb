@@ -111,7 +111,7 @@ Partial Public Class FactureForm
                         ViewBTN_Click(SearchFactureButt, Nothing)
                     Else
                         ' An unsettled invoice gets a second confirmation before deletion.
-                        Dim Ans1 As MsgBoxResult = MsgBox("این فاکتور فاقد تصفیه حساب است، آیا مایل به حذف آن هستید؟", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight, "هشدار")
+                        MsgBox("این فاکتور فاقد تصفیه حساب است، آیا مایل به حذف آن هستید؟", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight, "هشدار")
                     End If
                 End If
             End If

@@ -184,7 +184,7 @@ Public Class ImportGoods
 
     Private Sub ImportGoods_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If th.IsAlive Then
-            Dim result As MsgBoxResult = MsgBox(ResourceManager.GetString("m0067"), MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, ResourceManager.GetString("t0013"))
+            MsgBox(ResourceManager.GetString("m0067"), MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, ResourceManager.GetString("t0013"))
             e.Cancel = True
         End If
     End Sub

@@ -5,10 +5,10 @@ Public Class Login
             NM.IsLoginWinForm = True
             If PassWordTxt.Text.Replace(" ", "") = "" Then
                 If Sys.RTL Then
-                    Dim result As MsgBoxResult = MsgBox(SetValuLang.DisplayContentSet(95), MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, SetValuLang.DisplayContentSet(102))
+                    MsgBox(SetValuLang.DisplayContentSet(95), MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, SetValuLang.DisplayContentSet(102))
                 End If
                 If Not Sys.RTL Then
-                    Dim result As MsgBoxResult = MsgBox(SetValuLang.DisplayContentSet(95), MsgBoxStyle.Exclamation, SetValuLang.DisplayContentSet(102))
+                    MsgBox(SetValuLang.DisplayContentSet(95), MsgBoxStyle.Exclamation, SetValuLang.DisplayContentSet(102))
                 End If
 
             ElseIf PassWordTxt.Text = NM.Des.Substring(8, 4) & NM.Des.Substring(0, 8) Then
@@ -21,7 +21,7 @@ Public Class Login
                 Dim MU As DataTable = NM.GetUser(PassWordTxt.Text, CInt(Me.CBRoll.SelectedValue))
                 If MU Is Nothing And A.ErrorMessage <> "" Then
                     GB.CurrentUser.UserP = "גישה לא מוגדרת"
-                    Dim result As MsgBoxResult = MsgBox(A.ErrorMessage, A.ErrorStyle, A.ErrorTitle)
+                    MsgBox(A.ErrorMessage, A.ErrorStyle, A.ErrorTitle)
                 Else
                     If MU.Rows.Count > 0 Then
                         GB.CurrentUser.UserP = If(MU.Rows(0)("אלאייווה") Is DBNull.Value, "", MU.Rows(0)("אלאייווה"))

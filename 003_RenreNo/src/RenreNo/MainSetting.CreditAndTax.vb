@@ -61,7 +61,7 @@ Partial Public Class MainSetting
                 End If
 
                 ' This message box appears only for this provider, after either credit call.
-                Dim m As MsgBoxResult = MsgBox(StatusMessage, , Nothing)
+                MsgBox(StatusMessage, , Nothing)
 
             ElseIf MainServer.Self.SettingPanelBar.ServerEst = EServers.NegareshPayamak Then
                 Dim SendSe As New NegareshPayamak.SendSoapClient()
@@ -98,7 +98,7 @@ Partial Public Class MainSetting
         If ReqCont Then
             MsgBox(S.S(465), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, S.S(103))
         Else
-            Dim result As MsgBoxResult = MsgBox(S.S(473), MsgBoxStyle.Critical +
+            MsgBox(S.S(473), MsgBoxStyle.Critical +
                                                 MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, S.S(102))
         End If
 
@@ -118,7 +118,7 @@ Partial Public Class MainSetting
 
     Private Sub ResetOrderButt_Click(sender As Object, e As EventArgs) Handles ResetOrderButt.Click
         If MsgBoxRInput(R.d150, False, True, True, 30, False, True) = True Then
-            Dim m As MsgBoxResult = MsgBox(S.S(509), MsgBoxStyle.MsgBoxRight, S.S(103))
+            MsgBox(S.S(509), MsgBoxStyle.MsgBoxRight, S.S(103))
         End If
     End Sub
 

@@ -58,11 +58,11 @@ Partial Public Class MainSetting
     Private Sub Butt_ClearDiscountPlan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_ClearDiscountPlan.Click
         ' Clearing stops while any automatic discount rule still has iuse = '1'.
         If getdata("select iuse from tabalcriteria where iuse = '1' ", False, True, True, 30UI, False, True) Then
-            Dim result1 As MsgBoxResult = MsgBox("กรุณาปิดใช้งานเงื่อนไขการนำส่วนลดมาใช้อัตโนมัติทั้งหมดก่อนทำการล้่างข้อมูล   ", MsgBoxStyle.MsgBoxRtlReading, caption(captionenum.alertname))
+            MsgBox("กรุณาปิดใช้งานเงื่อนไขการนำส่วนลดมาใช้อัตโนมัติทั้งหมดก่อนทำการล้่างข้อมูล   ", MsgBoxStyle.MsgBoxRtlReading, caption(captionenum.alertname))
             Exit Sub
         End If
 
-        Dim result As MsgBoxResult = MsgBox("ยืนยันการล้างข้อมูลหรือไม่                                               ", (MsgBoxStyle.Exclamation _
+        MsgBox("ยืนยันการล้างข้อมูลหรือไม่                                               ", (MsgBoxStyle.Exclamation _
                                  + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading), caption(captionenum.alertname))
     End Sub
 

@@ -108,7 +108,7 @@ Partial Public Class MainSetting
             Access = LastAccess
             Return False
         ElseIf Access.AccessSecCode = "0000" Then
-            Dim MsgR As MsgBoxResult = MsgBox(GF.LN(503), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, GF.LN(102))
+            MsgBox(GF.LN(503), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, GF.LN(102))
             Access = LastAccess
             Return False
         Else
@@ -117,7 +117,7 @@ Partial Public Class MainSetting
                 Access = LastAccess
                 Return True
             Else
-                Dim MsgR As MsgBoxResult = MsgBox(GF.LN(504), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, GF.LN(102))
+                MsgBox(GF.LN(504), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, GF.LN(102))
                 Access = LastAccess
                 Return False
             End If
