@@ -190,10 +190,10 @@ Partial Public Class FactureForm
             DGVFacture.Columns(PayBillTypeIDCol.Name).Visible = UnitVis
 
             If table Is Nothing And _ExceptionMessage <> "" Then
-                Dim re = MsgBox(_ExceptionMessage, _ExceptionStyle, _ExceptionTitle)
+                MsgBox(_ExceptionMessage, _ExceptionStyle, _ExceptionTitle)
 
 
-                Dim re2 = MsgBox(cond, MsgBoxStyle.OkOnly)
+                MsgBox(cond, MsgBoxStyle.OkOnly)
                 Return
 
             End If

@@ -47,7 +47,7 @@ Namespace RenreNo
                         ' Only the second failed check closes the form, after the user dismisses
                         ' the message. The count resets only when the service runs on this PC.
                         If AttemptingSync = 2 Then
-                            Dim result = MsgBox(LangTexts.Texts(50), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading,
+                            MsgBox(LangTexts.Texts(50), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading,
                         Titles.NoneTitle)
                             Me.Close()
                         End If
@@ -91,7 +91,7 @@ Namespace RenreNo
                     ' a modal box runs its own message loop.
                     If Not Checker2 AndAlso Not GetDate() Then
                         Checker2 = True
-                        Dim result = MsgBox(GLOBALPROGRAMMING.NotSynchronosWithTET,
+                        MsgBox(GLOBALPROGRAMMING.NotSynchronosWithTET,
                                     GLOBALPROGRAMMING.NotSynchronosWithTET_Style, GLOBALPROGRAMMING.Critical_Setting)
                         Checker2 = False
                     End If
@@ -200,7 +200,7 @@ Namespace RenreNo
                         ' right-to-left, or the default.
                         If GLOBALPROGRAMMING.Options.MemoryOptionFastUpSafeDown Then MsgBox(LangTexts.Texts(51), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LangTexts.Texts(103))
                         If Not GLOBALPROGRAMMING.Options.MemoryOptionFastUpSafeDown Then
-                            Dim result = MsgBox(LangTexts.Texts(51), , LangTexts.Texts(103))
+                            MsgBox(LangTexts.Texts(51), , LangTexts.Texts(103))
                         End If
                     ElseIf Data.Rows(0)(0) = 1 Then
                         Using FS As New IO.FileStream(System.AppDomain.CurrentDomain.BaseDirectory() & "\green.png",
@@ -211,16 +211,16 @@ Namespace RenreNo
                         End Using
                         If GLOBALPROGRAMMING.Options.MemoryOptionFastUpSafeDown Then MsgBox(LangTexts.Texts(52), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LangTexts.Texts(103))
                         If Not GLOBALPROGRAMMING.Options.MemoryOptionFastUpSafeDown Then
-                            Dim result = MsgBox(LangTexts.Texts(52), , LangTexts.Texts(103))
+                            MsgBox(LangTexts.Texts(52), , LangTexts.Texts(103))
                         End If
                     End If
                 Else
                     If GLOBALPROGRAMMING.Options.MemoryOptionFastUpSafeDown Then
-                        Dim result = MsgBox(LangTexts.Texts(53), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LangTexts.Texts(102))
+                        MsgBox(LangTexts.Texts(53), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, LangTexts.Texts(102))
                     End If
 
                     If Not GLOBALPROGRAMMING.Options.MemoryOptionFastUpSafeDown Then
-                        Dim result = MsgBox(LangTexts.Texts(53), MsgBoxStyle.Exclamation, LangTexts.Texts(102))
+                        MsgBox(LangTexts.Texts(53), MsgBoxStyle.Exclamation, LangTexts.Texts(102))
                     End If
 
                 End If

@@ -82,7 +82,7 @@ Partial Public Class MainSetting
         ' Editing a user needs both a personal ID and a role. Each missing value gets its own
         ' message.
         If sender.Rows(e.RowIndex).Cells(PersonalIDCol.Name).Value Is DBNull.Value Then
-          Dim msgresult = MsgBox(ANGStru(489), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
+          MsgBox(ANGStru(489), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
         ElseIf sender.Rows(e.RowIndex).Cells(RollIDCol.Name).Value Is DBNull.Value Then
           MsgBox(ANGStru(490), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
         Else
@@ -147,7 +147,7 @@ Partial Public Class MainSetting
       Dim Info As New System.IO.FileInfo(Filedialog.FileName)
       ' Logo files are capped at 1,000,000 bytes. Grid images are capped at 500,000.
       If Info.Length > 1000000 Then
-        Dim msgresult = MsgBox(ANGStru(494), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
+        MsgBox(ANGStru(494), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
       Else
         ' The picture box loads from the file path. The silver background shows that a logo is
         ' set.
@@ -170,7 +170,7 @@ Partial Public Class MainSetting
     If Filedialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
       Dim Info As New System.IO.FileInfo(Filedialog.FileName)
       If Info.Length > 1000000 Then
-        Dim msgresult = MsgBox(ANGStru(494), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
+        MsgBox(ANGStru(494), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
       Else
         PB_SecondLogo.ImageLocation = Filedialog.FileName
         PB_SecondLogo.BackColor = Color.Silver

@@ -28,7 +28,7 @@ Partial Public Class MainSetting
         Try
             If sender.Name = SaveStore.Name Or sender.Name = Butt_SaveMsg.Name Then
                 If NUDTax.Value < 0 Then
-                    Dim s = MsgBox(AllStrings.TaxCantZero, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
+                    MsgBox(AllStrings.TaxCantZero, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
                 End If
                 StoreSetting.LogoPic = LogoPic.Image
                 StoreSetting.PBLogo = PB_SecondLogo.Image
@@ -132,7 +132,7 @@ Partial Public Class MainSetting
                     saveresult = True
                 Else
                     saveresult = False
-                    Dim s1 = MsgBox(CostumMessageBox)
+                    MsgBox(CostumMessageBox)
                 End If
                 ' Delivery types are saved whether or not the settings save worked, and their
                 ' result does not affect the message.
@@ -144,14 +144,14 @@ Partial Public Class MainSetting
                 QueryUpdate = "Insert Into StartOrderNumber (StartNumber, StoreID) Values (" & StartOrderNumberVal.Value & "," & StoreID & ")"
                 If ExecuteSqlForDataTable(QueryUpdate, False, True, True, 30, False, True) Then
                     If saveresult Then
-                        Dim s2 = MsgBox(AllStrings.SaveSusseccfully, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Done)
+                        MsgBox(AllStrings.SaveSusseccfully, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Done)
                     Else
-                        Dim s2 = MsgBox(AllStrings.SettingNotSaved, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
+                        MsgBox(AllStrings.SettingNotSaved, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
                     End If
                 ElseIf saveresult Then
-                    Dim s2 = MsgBox(AllStrings.StartOrderNumberNotSaved, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
+                    MsgBox(AllStrings.StartOrderNumberNotSaved, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
                 Else
-                    Dim s2 = MsgBox(AllStrings.SaveSettingUnSusseccfully, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
+                    MsgBox(AllStrings.SaveSettingUnSusseccfully, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
                 End If
             ElseIf sender.Name = SavePrinter.Name Then
                 ' Rows are checked in grid order, and the first invalid row stops the save with
@@ -220,7 +220,7 @@ Partial Public Class MainSetting
                 If SaveSettings() Then
                     MsgBox(AllStrings.Save_Susseccfully, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Done)
                 Else
-                    Dim s = MsgBox(AllStrings.SaveSettingUnSusseccfully, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
+                    MsgBox(AllStrings.SaveSettingUnSusseccfully, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
                 End If
             ElseIf sender.Name = SaveSaloon.Name Then
                 For Each Row As DataGridViewRow In DGVSaloon.Rows
@@ -322,7 +322,7 @@ Partial Public Class MainSetting
                         Dim MyDtTable = GetRollTable(CostumAuthenticateUser.Password, CostumAuthenticateUser.LoginName)
                         If MyDtTable Is Nothing And CostumMessageBox <> "" Then
                             CostumAuthenticateUser.Roll = ""
-                            Dim s = MsgBox(CostumMessageBox, CostumMessageStyle, CostumMessageTittle)
+                            MsgBox(CostumMessageBox, CostumMessageStyle, CostumMessageTittle)
                         Else
                             If MyDtTable.Rows.Count > 0 Then
                                 ' A DBNull RollID is stored as an empty string.
@@ -389,9 +389,9 @@ Partial Public Class MainSetting
                 PrintSetting.DiffDelivery = CBDiffDelivery.Checked
                 PrintSetting.NotPrintDateTime = CBNotPrintDateTime.Checked
                 If SaveSettings() Then
-                    Dim s = MsgBox(AllStrings.PrintSettingSaveSusseccfully, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Done)
+                    MsgBox(AllStrings.PrintSettingSaveSusseccfully, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Done)
                 Else
-                    Dim s = MsgBox(AllStrings.SaveSettingUnSusseccfully, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
+                    MsgBox(AllStrings.SaveSettingUnSusseccfully, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, AllStrings.Attention)
                 End If
 
             ElseIf sender.Name = SaveKiosk.Name Then

@@ -142,7 +142,7 @@ Partial Public Class MainSetting
             DTGadget = SQLQuery("Select * From Gadget", True, True, True, 30, False, True)
             ' A message appears only when the query returned Nothing and left an error text.
             If DTGadget Is Nothing And ErrorMessage <> "" Then
-                Dim M = MsgBox(ErrorMessage, Tools.MsgType, Tools.MessageTitle)
+                MsgBox(ErrorMessage, Tools.MsgType, Tools.MessageTitle)
             End If
             If Not DTGadget Is Nothing AndAlso DTGadget.Rows.Count <> 0 Then
                 ' Reads column 2 of the first Gadget row by position, so it depends on the table's
@@ -156,7 +156,7 @@ Partial Public Class MainSetting
                 DTAccount = SQLQuery("Select * From vAccount_P", True, True, True, 30, False, True)
                 Dim DRowAccount As DataRow
                 If DTAccount Is Nothing Then
-                    Dim M = MsgBox(ErrorMessage)
+                    MsgBox(ErrorMessage)
                 Else
                     ' The placeholder row with ID 0 lets a stored account of 0 match a visible
                     ' item. It is added last, so it appears at the end of the list.
