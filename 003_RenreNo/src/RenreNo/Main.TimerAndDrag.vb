@@ -16,7 +16,7 @@ Namespace RenreNo
         Inherits Form
 
         Dim RealFactorNumber As Decimal
-        Dim Checker2 As Boolean
+        Dim MessageBoxOpen As Boolean
         Dim IsFormBeingDragged As Boolean
         Dim MouseDownOffset As Point
         Dim LoopCounter As Short
@@ -87,13 +87,13 @@ Namespace RenreNo
                 End If
 
                 If RefTim = 0 Then ' Refreshing orders
-                    ' Checker2 blocks a second message box, because the timer keeps ticking while
+                    ' MessageBoxOpen blocks a second message box, because the timer keeps ticking while
                     ' a modal box runs its own message loop.
-                    If Not Checker2 AndAlso Not GetDate() Then
-                        Checker2 = True
+                    If Not MessageBoxOpen AndAlso Not GetDate() Then
+                        MessageBoxOpen = True
                         MsgBox(GLOBALPROGRAMMING.NotSynchronosWithTET,
                                     GLOBALPROGRAMMING.NotSynchronosWithTET_Style, GLOBALPROGRAMMING.Critical_Setting)
-                        Checker2 = False
+                        MessageBoxOpen = False
                     End If
 
                     If GLOBALPROGRAMMING.LastOrderNumberOnPrint <> 0 Then
@@ -113,8 +113,8 @@ Namespace RenreNo
 
                     End If
                     If timeFilter <> If(GLOBALPROGRAMMING.LastOrderNumberOnPrint < GLOBALPROGRAMMING.Options.Report_Time_Change * 100, NikuEngine.ToShamsiDM(GLOBALPROGRAMMING.TodayDate), GLOBALPROGRAMMING.TodayDate) And
-                    Not Checker2 Then 'is different
-                        Checker2 = True
+                    Not MessageBoxOpen Then 'is different
+                        MessageBoxOpen = True
                         If choice = MsgBoxResult.Yes Then '  if it is set as default and today
                             G.MDIMAIN.PnlNewOrders.CBNowDate.Checked = True
                             timeFilter = GLOBALPROGRAMMING.TodayDate
@@ -122,11 +122,11 @@ Namespace RenreNo
                             timeFilter = GLOBALPROGRAMMING.TodayDate Then timeFilter = CInt(NikuEngine.ToShamsiDM(timeFilter))
 
                         End If
-                        Checker2 = False
+                        MessageBoxOpen = False
                     End If
                     ' Printing and deleting run only on the master saloon and never while one of
                     ' the message boxes above is open.
-                    If Not Checker2 AndAlso NikuEngine.NikuIsRunning AndAlso NikuEngine.CurrentSaloon.IsMasterSaloon Then
+                    If Not MessageBoxOpen AndAlso NikuEngine.NikuIsRunning AndAlso NikuEngine.CurrentSaloon.IsMasterSaloon Then
                         NikuEngine.Check_For_Print_and_Delete(False, True, G.MDIMAIN.PnlNewOrders.Selected_Order_Type, timeFilter)
                         If GLOBALPROGRAMMING.Options.Orders_Are_Changed Then
                             GLOBALPROGRAMMING.GRAPHIC_CONTROL_Change(True, True)
