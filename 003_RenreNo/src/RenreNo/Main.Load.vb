@@ -52,7 +52,7 @@ Partial Public Class Main
             End If
 
 
-            Dim aa As Boolean = GetDate()
+            GetDate()
             Me.Location = New Point(0, 0)
 
             ' In Farsi the window is maximized, so its button is hidden and each title button

@@ -25,7 +25,7 @@ Partial Public Class Main
         ChangePass.ShowDialog()
     End Sub
     Private Sub Butt_Help_Click(sender As Object, e As EventArgs) Handles Butt_Help.Click
-        Dim p As Process = Process.Start(rm(276253))
+        Process.Start(rm(276253))
     End Sub
     Private Sub Butt_Maximize_Click(sender As Object, e As EventArgs) Handles Butt_Maximize.Click
 

@@ -60,12 +60,12 @@ Partial Public Class MainSetting
                     "TO DISK=@BackupFile" & vbNewLine + _
                     "WITH CHECKSUM"
                     cmd.Parameters.AddWithValue("@BackupFile", folderPath & "\" & PostInfo(0).PostNo.Replace(":", "") & PostInfo(0).PostName.Replace(".", "") & "_Backup.bak")
-                    Dim re As Integer = cmd.ExecuteNonQuery
+                    cmd.ExecuteNonQuery
                     MsgBox(Lp_Response(496), MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Lp_Response(101))
                 Catch ex As Exception
                     ex.Source = "BackupMyD"
                     ErrorReport(ex, False)
-                    Dim ss As MsgBoxResult = (MsgBox(Lp_Response(497), vbCritical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Lp_Response(102)))
+                    MsgBox(Lp_Response(497), vbCritical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Lp_Response(102))
                 End Try
                 sqlConnection1.Close()
             End Using
@@ -111,7 +111,7 @@ Partial Public Class MainSetting
                         Call CreateDeskTable(True, True)
                         Call CreateCategoryTaxTable(True, True)
                         Call CreateModifierTable(True, True)
-                        Dim versionOk As Boolean = CheckDatabaseVersion(30)
+                        CheckDatabaseVersion(30)
                         Call CreateNoteModifierTable(True, True)
                         Call CreateModifierCustomerTable(True, True)
                         Call CreateFoodTable(True, True)
@@ -123,7 +123,7 @@ Partial Public Class MainSetting
             Catch ex As Exception
                 ex.Source = "Restor  Data"
                 ErrorReport(ex, False)
-                Dim ss As MsgBoxResult = (MsgBox(Lp_Response(500), vbCritical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Lp_Response(102)))
+                MsgBox(Lp_Response(500), vbCritical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, Lp_Response(102))
             End Try
         End If
     End Sub

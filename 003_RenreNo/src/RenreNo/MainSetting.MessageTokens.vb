@@ -62,8 +62,7 @@ Partial Public Class MainSetting
             ElseIf sender.Name = OrderingNumTxtAdd.Name Then
                 SMSReadyTxt.Text += "#سفارش_شماره_سفارش#"
             End If
-            ' Focus returns a Boolean that is not used; the variable only holds it.
-            Dim txtbx6 = SMSReadyTxt.Focus()
+            SMSReadyTxt.Focus()
             SMSReadyTxt.SelectionStart = SMSReadyTxt.TextLength
 
         ElseIf Me.SelectedControl.Name = SMSSellTxt.Name Then
@@ -107,7 +106,7 @@ Partial Public Class MainSetting
             ElseIf sender.Name = OrderingNumTxtAdd.Name Then
                 SMSSellWebsiteTxt.Text += "#سفارش_شماره_سفارش#"
             End If
-            Dim txtbx8 = SMSSellWebsiteTxt.Focus()
+            SMSSellWebsiteTxt.Focus()
             SMSSellWebsiteTxt.SelectionStart = SMSSellWebsiteTxt.TextLength
 
         ElseIf Me.SelectedControl.Name = SMSTableEmptyTxt.Name Then
@@ -129,7 +128,7 @@ Partial Public Class MainSetting
             ElseIf sender.Name = OrderingNumTxtAdd.Name Then
                 SMSTableEmptyTxt.Text += "#سفارش_شماره_سفارش#"
             End If
-            Dim txtbx9 = SMSTableEmptyTxt.Focus()
+            SMSTableEmptyTxt.Focus()
             SMSTableEmptyTxt.SelectionStart = SMSTableEmptyTxt.TextLength
 
 
@@ -160,7 +159,7 @@ Partial Public Class MainSetting
                 ' and one after the second.
                 Txt_KioskFishMessage.Text += "#پیام_یادگاری#  #پیام_حدیث# #پیام_شعر#"
             End If
-            Dim txtbx10 = Txt_KioskFishMessage.Focus()
+            Txt_KioskFishMessage.Focus()
             Txt_KioskFishMessage.SelectionStart = Txt_KioskFishMessage.TextLength
 
         ElseIf Me.SelectedControl.Name = Txt_CourierFishMessage.Name Then
@@ -186,7 +185,7 @@ Partial Public Class MainSetting
             ElseIf sender.Name = Butt_AddAll.Name Then
                 Txt_CourierFishMessage.Text += "#پیام_یادگاری#  #پیام_حدیث# #پیام_شعر#"
             End If
-            Dim txtbx11 = Txt_CourierFishMessage.Focus()
+            Txt_CourierFishMessage.Focus()
             Txt_CourierFishMessage.SelectionStart = Txt_CourierFishMessage.TextLength
 
 
@@ -213,7 +212,7 @@ Partial Public Class MainSetting
             ElseIf sender.Name = Butt_AddAll.Name Then
                 Txt_KioskDisplayMessage.Text += "#پیام_یادگاری#  #پیام_حدیث# #پیام_شعر#"
             End If
-            Dim txtbx12 = Txt_KioskDisplayMessage.Focus()
+            Txt_KioskDisplayMessage.Focus()
             Txt_KioskDisplayMessage.SelectionStart = Txt_KioskDisplayMessage.TextLength
 
 
@@ -251,7 +250,7 @@ Partial Public Class MainSetting
                 Txt_KioskFishMessage_En.SelectionStart = Txt_KioskFishMessage_En.TextLength
             Else
                 Txt_FishMessage_En.Text += "#پیام_حدیث#"
-                Dim txtbx13 = Txt_FishMessage_En.Focus()
+                Txt_FishMessage_En.Focus()
                 Txt_FishMessage_En.SelectionStart = Txt_FishMessage_En.TextLength
             End If
         ElseIf sender.Name = Butt_AddPoem_En.Name Then
@@ -260,7 +259,7 @@ Partial Public Class MainSetting
                 Txt_KioskFishMessage_En.SelectionStart = Txt_KioskFishMessage_En.TextLength
             Else
                 Txt_FishMessage_En.Text += "#پیام_شعر#"
-                Dim txtbx14 = Txt_FishMessage_En.Focus()
+                Txt_FishMessage_En.Focus()
                 Txt_FishMessage_En.SelectionStart = Txt_FishMessage_En.TextLength
             End If
         ElseIf sender.Name = Butt_AddQuote_En.Name Then
@@ -270,7 +269,7 @@ Partial Public Class MainSetting
                 Txt_KioskFishMessage_En.SelectionStart = Txt_KioskFishMessage_En.TextLength
             Else
                 Txt_FishMessage_En.Text += "#پیام_یادگاری#"
-                Dim txtbx15 = Txt_FishMessage_En.Focus()
+                Txt_FishMessage_En.Focus()
                 Txt_FishMessage_En.SelectionStart = Txt_FishMessage_En.TextLength
             End If
 

@@ -121,7 +121,7 @@ Partial Public Class MainSetting
                 CostumFileCopy(My.Application.Info.DirectoryPath & "\image.jpg", My.Application.Info.DirectoryPath & "\MiniImage.jpg")
                 ' Keys and values are paired by position, so both arrays must stay the same length
                 ' and in the same order.
-                Dim ss = UpdateAppSetting(New String() {"LedgerID_Cash", "LedgerID_Sales", "LedgerID_Store"}, New String() {CStr(StoreSetting.LedgerIDCash), CStr(StoreSetting.LedgerIDSales), CStr(StoreSetting.LedgerIDStore)})
+                UpdateAppSetting(New String() {"LedgerID_Cash", "LedgerID_Sales", "LedgerID_Store"}, New String() {CStr(StoreSetting.LedgerIDCash), CStr(StoreSetting.LedgerIDSales), CStr(StoreSetting.LedgerIDStore)})
                 CostumFileDelete(My.Application.Info.DirectoryPath & "\image.jpg")
                 CostumFileMove(My.Application.Info.DirectoryPath & "\MiniImage.jpg", My.Application.Info.DirectoryPath & "\image.jpg")
                 CostumFileDelete(My.Application.Info.DirectoryPath & "\MiniImage.jpg")
