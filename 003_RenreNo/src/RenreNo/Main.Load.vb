@@ -44,9 +44,7 @@ Partial Public Class Main
             End If
             ' Any result other than OK from the loading screen ends the process at once through
             ' End, so nothing below runs.
-            Dim resCaption As DialogResult = LoadingFrm.ShowDialog()
-
-            If resCaption = Windows.Forms.DialogResult.OK Then
+            If LoadingFrm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Else
                 End
             End If

@@ -26,10 +26,8 @@ Namespace RenreNo
             Dim timeFilter As Integer
             Dim choice As MsgBoxResult
             Try
-                Dim secondsCounter As Boolean = GLOBALPROGRAMMING.Options.NikuCheckEnabled AndAlso
-                                     LoopCounter Mod 10 = 0
-
-                If secondsCounter Then
+                If GLOBALPROGRAMMING.Options.NikuCheckEnabled AndAlso
+                                     LoopCounter Mod 10 = 0 Then
                     'Niku should run every 10 seconds
                     LoopCounter = 0
                     LoopCounter += 1S
