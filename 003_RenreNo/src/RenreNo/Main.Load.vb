@@ -258,8 +258,8 @@ Partial Public Class Main
 
 
     Private Sub CodeToolTip()
-        Dim FFF_Yy As New ToolTip
-        With FFF_Yy
+        Dim Tip As New ToolTip
+        With Tip
             .UseFading = True
             .UseAnimation = True
             .IsBalloon = True

@@ -98,18 +98,18 @@ Partial Public Class Main
 
         ' loc counts the steps completed, so the logged Source names the step that threw.
         Try
-            Dim D As Color
+            Dim TextColor As Color
 
             Select Case True
                 Case Code >= 16 Or Code < 6
-                    D = Color.White
+                    TextColor = Color.White
                 Case Else
-                    D = Color.Teal
+                    TextColor = Color.Teal
             End Select
-            TimeLab.ForeColor = D
-            DateLab.ForeColor = D
-            LbStoreName.ForeColor = D
-            LabFullName.ForeColor = D
+            TimeLab.ForeColor = TextColor
+            DateLab.ForeColor = TextColor
+            LbStoreName.ForeColor = TextColor
+            LabFullName.ForeColor = TextColor
             loc += 1
             Dim head As Point = New Point(0, 0)
             Dim tail As Point = New Point(0, RectangleShape1.Height)
