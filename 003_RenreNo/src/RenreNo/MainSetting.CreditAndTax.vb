@@ -11,40 +11,40 @@ Partial Public Class MainSetting
 
 
     ''' <summary>
-    ''' Each provider branch leaves its reply in Sm, and Sm ends up in CreditTxt. Any exception from
+    ''' Each provider branch leaves its reply in CreditText, and CreditText ends up in CreditTxt. Any exception from
     ''' a call or conversion goes to the Catch below.
     ''' </summary>
     Private Sub CreditButt_Click(sender As Object, e As EventArgs) Handles CreditButt.Click
         Try
-            Dim Sm As String = ""
+            Dim CreditText As String = ""
             If MainServer.Self.SettingPanelBar.ServerEst = EServers.Razpayamak Then
-                Dim SendSe As New Razpayamak.SendSoapClient()
-                Sm = SendSe.GetCredit(MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password)
+                Dim SmsClient As New Razpayamak.SendSoapClient()
+                CreditText = SmsClient.GetCredit(MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password)
                 ' CDbl accepts a decimal reply. A zero credit shows a fixed message instead of a
                 ' number. CInt rounds to the nearest integer, to even on a tie: "12.5" gives 12.
-                If CDbl(Sm) = 0 Then
-                    Sm = S.S(505)
+                If CDbl(CreditText) = 0 Then
+                    CreditText = S.S(505)
                 Else
-                    Sm = CInt(Sm).ToString(RLC.RGL("d45"))
-                    Sm &= S.S(506)
+                    CreditText = CInt(CreditText).ToString(RLC.RGL("d45"))
+                    CreditText &= S.S(506)
                 End If
 
             ElseIf MainServer.Self.SettingPanelBar.ServerEst = EServers.SMSNegin Then
-                Dim SendSe As New SMSNegin.SendSMSSoapClient()
-                Sm = SendSe.GetSystemCredit(CInt(MainServer.Self.SettingPanelBar.SMS_LineNumber), MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password)
+                Dim SmsClient As New SMSNegin.SendSMSSoapClient()
+                CreditText = SmsClient.GetSystemCredit(CInt(MainServer.Self.SettingPanelBar.SMS_LineNumber), MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password)
                 ' A two-character reply starting with ChrW(1607) is handed to CharTools.GetChar.
                 ' Any other reply must parse as an integer.
-                If Sm.Length = 2 And Sm.Substring(0, 1) = ChrW(1607) Then
-                    Sm = CharTools.GetChar(Sm)
+                If CreditText.Length = 2 And CreditText.Substring(0, 1) = ChrW(1607) Then
+                    CreditText = CharTools.GetChar(CreditText)
                 Else
-                    Sm = CInt(Sm).ToString(RLC.RGL("d45"))
+                    CreditText = CInt(CreditText).ToString(RLC.RGL("d45"))
                 End If
             ElseIf MainServer.Self.SettingPanelBar.ServerEst = EServers.Nornemex Then
 
-                Dim SendSe As New Nornemex.services_smsSoapClient()
+                Dim SmsClient As New Nornemex.services_smsSoapClient()
 
             ElseIf MainServer.Self.SettingPanelBar.ServerEst = EServers.KaveNegar Then
-                Dim SendSe As New KaveNegar.v1SoapClient()
+                Dim SmsClient As New KaveNegar.v1SoapClient()
                 Dim Status As Integer
                 Dim StatusMessage As String
                 ' A line-number value longer than 15 characters is taken as an API key. Only the
@@ -53,30 +53,30 @@ Partial Public Class MainSetting
                     Dim ApiKey As String = MainServer.Self.SettingPanelBar.SMS_LineNumber.Split(CChar(vbCr))(0)
                     Dim Body As New KaveNegar.RemainCreditByApiKeyRequestBody(ApiKey, Status, StatusMessage)
                     Dim Req As New KaveNegar.RemainCreditByApiKeyRequest(Body)
-                    Sm = SendSe.RemainCreditByApiKey(ApiKey, Status, StatusMessage)
+                    CreditText = SmsClient.RemainCreditByApiKey(ApiKey, Status, StatusMessage)
                 Else
                     Dim Body As New KaveNegar.RemainCreditByLoginInfoRequestBody(MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password, Status, StatusMessage)
                     Dim Req As New KaveNegar.RemainCreditByLoginInfoRequest(Body)
-                    Sm = SendSe.RemainCreditByLoginInfo(MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password, 0, StatusMessage)
+                    CreditText = SmsClient.RemainCreditByLoginInfo(MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password, 0, StatusMessage)
                 End If
 
                 ' This message box appears only for this provider, after either credit call.
                 MsgBox(StatusMessage, , Nothing)
 
             ElseIf MainServer.Self.SettingPanelBar.ServerEst = EServers.NegareshPayamak Then
-                Dim SendSe As New NegareshPayamak.SendSoapClient()
-                Sm = SendSe.GetCredit(MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password)
+                Dim SmsClient As New NegareshPayamak.SendSoapClient()
+                CreditText = SmsClient.GetCredit(MainServer.Self.SettingPanelBar.SMS_UserName, MainServer.Self.SettingPanelBar.SMS_Password)
                 ' A non-numeric reply is shown as it came back.
-                If IsNumeric(Sm) = False Then
-                    Sm = Sm
+                If IsNumeric(CreditText) = False Then
+                    CreditText = CreditText
                 Else
-                    Dim Credit As Integer = CInt(Sm)
-                    Sm = Credit.ToString(RLC.RGL("d43"))
+                    Dim Credit As Integer = CInt(CreditText)
+                    CreditText = Credit.ToString(RLC.RGL("d43"))
 
                 End If
             End If
-            ' When no branch assigns Sm, the box is cleared.
-            CreditTxt.Text = Sm
+            ' When no branch assigns CreditText, the box is cleared.
+            CreditTxt.Text = CreditText
         Catch ex As Exception
             ' Tags the exception with a fixed source before it is shown.
             ex.Source = "aea504"
