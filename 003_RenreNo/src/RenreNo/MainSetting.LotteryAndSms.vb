@@ -15,38 +15,36 @@ Namespace RenreNo
                 Start = CBIYear.Text & CBIMonth.Text & CBIDay.Text
                 Final = CBDYear.Text & CBDMonth.Text & CBDDay.Text
             Catch ex As Exception
-                ' In each style, 16 + 32 add up to 48, the exclamation icon, and 1048576 is
-                ' right-to-left reading.
-                MsgBox(General.msgOutput("0701"), 16 + 32 + 1048576, General.msgOutput("0000"))
+                MsgBox(General.msgOutput("0701"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000"))
                 Exit Sub
             End Try
             If sender.Name = LotteryStart.Name Then
                 ' Spaces are stripped so a box of blanks counts as empty.
                 If GrantTxt.Text.Replace(" ", "") = "" Then
-                    MsgBox(General.msgOutput("0702"), 16 + 32 + 1048576, General.msgOutput("0000"))
+                    MsgBox(General.msgOutput("0702"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000"))
                     Exit Sub
                 End If
                 Dim GrantNum As Long
                 Try
-                    GrantNum = GrantTxt.Text : If GrantNum <= 0 Then MsgBox(General.msgOutput("0703"), 16 + 32 + 1048576, General.msgOutput("0000")) : Exit Sub
+                    GrantNum = GrantTxt.Text : If GrantNum <= 0 Then MsgBox(General.msgOutput("0703"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000")) : Exit Sub
                 Catch ex As Exception
-                    MsgBox(General.msgOutput("0704"), 16 + 32 + 1048576, General.msgOutput("0000")) : Exit Sub
+                    MsgBox(General.msgOutput("0704"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000")) : Exit Sub
                 End Try
 
-                If NUDPersonNum.Value = 0 Then MsgBox(General.msgOutput("0705"), 16 + 32 + 1048576, General.msgOutput("0000")) : Exit Sub
+                If NUDPersonNum.Value = 0 Then MsgBox(General.msgOutput("0705"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000")) : Exit Sub
 
                 ' At least one of rank, gift or amount must be given.
                 If CBRank.SelectedValue Is DBNull.Value And CBGift.SelectedValue Is DBNull.Value And AmountTxt.Text.Replace(" ", "") = "" Then
-                    MsgBox(General.msgOutput("0706"), 16 + 32 + 1048576, General.msgOutput("0000"))
+                    MsgBox(General.msgOutput("0706"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000"))
                     Exit Sub
                 End If
                 ' The amount is checked only when it alone supplies the prize.
                 If CBRank.SelectedValue Is DBNull.Value And CBGift.SelectedValue Is DBNull.Value Then
                     Dim AmountNum As Long
                     Try
-                        AmountNum = AmountTxt.Text.Replace(" ", "") : If AmountNum <= 0 Then MsgBox(General.msgOutput("0707"), 16 + 32 + 1048576, General.msgOutput("0000")) : Exit Sub
+                        AmountNum = AmountTxt.Text.Replace(" ", "") : If AmountNum <= 0 Then MsgBox(General.msgOutput("0707"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000")) : Exit Sub
                     Catch ex As Exception
-                        MsgBox(General.msgOutput("0708"), 16 + 32 + 1048576, General.msgOutput("0000")) : Exit Sub
+                        MsgBox(General.msgOutput("0708"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000")) : Exit Sub
                     End Try
                 End If
 
@@ -106,7 +104,7 @@ Where Con.RowNum_<=@GrantNum"
                 Dim selectedPersons As New List(Of Person)
 
                 If listPersons.Count = 0 Then
-                    MsgBox(General.msgOutput("0711"), 16 + 32 + 1048576, General.msgOutput("0000"))
+                    MsgBox(General.msgOutput("0711"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000"))
                     Exit Sub
                 End If
 
@@ -130,7 +128,7 @@ Where Con.RowNum_<=@GrantNum"
                         tempObj.CPGiftType = "IRR"
                     End If
                     If MsgBox("نفر " & TempInd + 1 & " ام با کد کشور " & listPersons(valueIndex).CCountryCode & " و شماره عضویت " & listPersons(valueIndex).CMID & " با کد " & listPersons(valueIndex).CCode & " است." & vbCrLf & "جایزه: " & tempObj.CPGiftType & " به ارزش " & CInt(tempObj.CAmount / General.ValueofPoint).ToString("N0") & " " & General.CurrencyName & " میباشد." & vbCrLf & "آیا تایید می‌شود؟",
-                            4 + 16 + 32 + 524288 + 1048576, General.msgOutput("0103")) = MsgBoxResult.Yes Then
+                            MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0103")) = MsgBoxResult.Yes Then
                         selectedPersons.Add(listPersons(valueIndex))
                         ' A CGiftID of 0 is stored as NULL.
                         General.Select_Command("INSERT INTO GiftLottery(CTID, CUserID, CGiftID, CRCount, CMID) VALUES(" & General.CurrentTransactionID & "," & General.UserID & "," & IIf(tempObj.CGiftID = 0, "NULL", tempObj.CGiftID) & "," & tempObj.CAmount & "," & listPersons(valueIndex).CMID & ")", False, True, True, 30UI, False, True)
@@ -138,9 +136,9 @@ Where Con.RowNum_<=@GrantNum"
                         ' copies stay in the pool.
                         Dim winnerCMID = listPersons(valueIndex).CMID
                         listPersons.RemoveAll(Function(p) p.CMID = winnerCMID)
-                        MsgBox(General.msgOutput("0710"), 1048576, General.msgOutput("0103"))
+                        MsgBox(General.msgOutput("0710"), MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0103"))
                         If listPersons.Count = 0 Then
-                            MsgBox(General.msgOutput("0711"), 16 + 32 + 1048576, General.msgOutput("0000")) : Exit Sub
+                            MsgBox(General.msgOutput("0711"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000")) : Exit Sub
                         End If
                     End If
                 Next
@@ -181,7 +179,7 @@ WHERE Trans.CTimeDate BETWEEN " & Start & " AND " & Final & Condition, True, Tru
                             ' Assigning Text resets the caret, so it is moved back to the end.
                             sender.Select(sender.Text.Length, 0)
                         Catch ex As Exception
-                            MsgBox(General.msgOutput("0712"), 16 + 32 + 524288 + 1048576, General.msgOutput("0000"))
+                            MsgBox(General.msgOutput("0712"), MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, General.msgOutput("0000"))
                             sender.Text = 0
                             sender.SelectAll()
                         End Try
