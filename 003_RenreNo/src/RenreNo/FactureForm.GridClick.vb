@@ -55,8 +55,8 @@ Partial Public Class FactureForm
                 ' Only detail accounts of Type 2 are offered in the editor's account list.
                 Dim DblCond = DetailAccountList.ToList.FindAll(Function(r) r.Type = 2).ToArray
                 Dim Tbl = New DataTable
-                Dim cl = Tbl.Columns.Add("CashBoxDetailName")
-                Dim cl1 = Tbl.Columns.Add("CashBoxDetailID", GetType(Integer))
+                Tbl.Columns.Add("CashBoxDetailName")
+                Tbl.Columns.Add("CashBoxDetailID", GetType(Integer))
                 For i = 0 To DblCond.Length - 1
                     Dim rw = Tbl.NewRow
                     rw("CashBoxDetailName") = DblCond(i).ValtetecAccountDetailGroup

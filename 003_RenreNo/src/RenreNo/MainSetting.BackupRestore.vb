@@ -152,14 +152,14 @@ Partial Public Class MainSetting
             ' DB_ID guards against a database that doesn't exist, which would make ALTER DATABASE
             ' fail.
             da.CommandText = "use master" + vbNewLine + "IF DB_ID('" + DBName + "') IS NOT NULL" + vbNewLine + "ALTER DATABASE " + DBName + " SET SINGLE_USER WITH ROLLBACK IMMEDIATE"
-            Dim dffg As Integer = da.ExecuteNonQuery
+            da.ExecuteNonQuery
             ' Failures in this block are only logged. The parameterized restore below always runs
             ' afterwards and replaces whatever this one restored.
             Try
 
                 ' Single quotes are removed so the path cannot close the string literal early.
                 da.CommandText = "use master" + vbNewLine + "Restore database " & DBName & " from disk='" & backupFile.Replace("'", "") & "' WITH REPLACE"
-                Dim dff2 As Integer = da.ExecuteNonQuery
+                da.ExecuteNonQuery
             Catch ex As Exception
                 ex.Source = "restor2"
                 ErrorReport(ex, False)
@@ -172,16 +172,16 @@ Partial Public Class MainSetting
 
 
             Try
-                Dim DD = da.ExecuteNonQuery
+                da.ExecuteNonQuery
             Catch ex As Exception
                 ex.Source = "restor3"
                 ErrorReport(ex, False)
-                Dim Dr As MsgBoxResult = (MsgBox("خطا در بازگردانی دیتابیس :" & ex.Message))
+                MsgBox("خطا در بازگردانی دیتابیس :" & ex.Message)
                 ' This retry runs without its own handler, so a second failure goes up to the
                 ' caller's Catch.
                 backupQuery = backupQuery & " WITH REPLACE"
                 da.CommandText = backupQuery
-                Dim fg = da.ExecuteNonQuery
+                da.ExecuteNonQuery
             End Try
             con.Close()
             MsgBox(Lp_Response(502), MsgBoxStyle.MsgBoxRtlReading, Lp_Response(101))
