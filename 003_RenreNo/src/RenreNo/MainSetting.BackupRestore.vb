@@ -135,31 +135,31 @@ Partial Public Class MainSetting
     ''' </summary>
     Private Sub restore1(ByVal backupFile As String)
         Using con As New SqlConnection(ConStr)
-            Dim da As SqlCommand = New SqlCommand
-            Dim dap As New SqlDataAdapter(da)
+            Dim cmd As SqlCommand = New SqlCommand
+            Dim dap As New SqlDataAdapter(cmd)
             Dim dt As New DataTable
             Dim dt2 As New DataTable
-            da.CommandTimeout = 0
-            da.Connection = con
-            da.CommandType = CommandType.Text
+            cmd.CommandTimeout = 0
+            cmd.Connection = con
+            cmd.CommandType = CommandType.Text
             con.Open()
             Dim backupQuery As String = String.Empty
-            da.CommandText = "use master" + vbNewLine + "SELECT spid FROM sys.sysprocesses WHERE dbid = DB_ID('" + DBName + "')"
+            cmd.CommandText = "use master" + vbNewLine + "SELECT spid FROM sys.sysprocesses WHERE dbid = DB_ID('" + DBName + "')"
             dt = New DataTable
             dap.Fill(dt)
             con.Close()
             Call con.Open()
             ' DB_ID guards against a database that doesn't exist, which would make ALTER DATABASE
             ' fail.
-            da.CommandText = "use master" + vbNewLine + "IF DB_ID('" + DBName + "') IS NOT NULL" + vbNewLine + "ALTER DATABASE " + DBName + " SET SINGLE_USER WITH ROLLBACK IMMEDIATE"
-            da.ExecuteNonQuery
+            cmd.CommandText = "use master" + vbNewLine + "IF DB_ID('" + DBName + "') IS NOT NULL" + vbNewLine + "ALTER DATABASE " + DBName + " SET SINGLE_USER WITH ROLLBACK IMMEDIATE"
+            cmd.ExecuteNonQuery
             ' Failures in this block are only logged. The parameterized restore below always runs
             ' afterwards and replaces whatever this one restored.
             Try
 
                 ' Single quotes are removed so the path cannot close the string literal early.
-                da.CommandText = "use master" + vbNewLine + "Restore database " & DBName & " from disk='" & backupFile.Replace("'", "") & "' WITH REPLACE"
-                da.ExecuteNonQuery
+                cmd.CommandText = "use master" + vbNewLine + "Restore database " & DBName & " from disk='" & backupFile.Replace("'", "") & "' WITH REPLACE"
+                cmd.ExecuteNonQuery
             Catch ex As Exception
                 ex.Source = "restor2"
                 ErrorReport(ex, False)
@@ -167,12 +167,12 @@ Partial Public Class MainSetting
             ' WITH REPLACE lets the restore overwrite an existing database of the same name.
             backupQuery = "use master" + vbNewLine + "IF DB_ID('" + DBName + "') IS NOT NULL" + vbNewLine + "ALTER DATABASE " + DBName + " SET SINGLE_USER WITH ROLLBACK IMMEDIATE" + vbNewLine + _
             "Restore database " & DBName & " from disk=@BackupFile"
-            da.Parameters.AddWithValue("@BackupFile", backupFile)
-            da.CommandText = backupQuery & " WITH REPLACE"
+            cmd.Parameters.AddWithValue("@BackupFile", backupFile)
+            cmd.CommandText = backupQuery & " WITH REPLACE"
 
 
             Try
-                da.ExecuteNonQuery
+                cmd.ExecuteNonQuery
             Catch ex As Exception
                 ex.Source = "restor3"
                 ErrorReport(ex, False)
@@ -180,8 +180,8 @@ Partial Public Class MainSetting
                 ' This retry runs without its own handler, so a second failure goes up to the
                 ' caller's Catch.
                 backupQuery = backupQuery & " WITH REPLACE"
-                da.CommandText = backupQuery
-                da.ExecuteNonQuery
+                cmd.CommandText = backupQuery
+                cmd.ExecuteNonQuery
             End Try
             con.Close()
             MsgBox(Lp_Response(502), MsgBoxStyle.MsgBoxRtlReading, Lp_Response(101))
