@@ -8,7 +8,7 @@ Namespace RenreNo
         Public Sub New()
             InitializeComponent()
             ' The first open loads the store's settings and lays the tabs out (Load, DrawItem).
-            _IDD = True
+            FirstOpenPending = True
         End Sub
 
         Private Sub InitializeComponent()

@@ -6,14 +6,14 @@ Partial Public Class MainSetting
     ''' While True, Load runs its setup and CheckSave skips the prompt. Load, DrawItem and nothing
     ''' else here clear it.
     ''' </summary>
-    Dim _IDD As Boolean
+    Dim FirstOpenPending As Boolean
     Dim NameTab As String
     Dim SaveWorks As Boolean
 
     Private Sub MainSetting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Setup runs only when _IDD is set, and _IDD is cleared at the end, so it runs once each
+        ' Setup runs only when FirstOpenPending is set, and FirstOpenPending is cleared at the end, so it runs once each
         ' time the flag is set.
-        If _IDD Then
+        If FirstOpenPending Then
 
             If myStore.StoreLine = LineTypes.Kiosk Then
                 Butt_AddTableNumber.Visible = False
@@ -189,7 +189,7 @@ Partial Public Class MainSetting
             Txt_CourierFishMessage.Visible = SettingForm.IsToolbar
             Lb_CourierMsg.Visible = SettingForm.IsToolbar
         End If
-        _IDD = False
+        FirstOpenPending = False
     End Sub
 
     ''' <summary>
@@ -215,12 +215,12 @@ Partial Public Class MainSetting
         _y = e.Bounds.Top + (e.Bounds.Height - stringSize.Height) / 2
         g.DrawString(strTitle, tc.Font, Brushes.Black, _x, _y)
 
-        If _IDD Then
+        If FirstOpenPending Then
             TabControl_Main.Height = Me.Height - TabControl_Main.Location.Y
-            ' Moves SaveQuote below the quote grid. This runs only while _IDD is set, and _IDD is
+            ' Moves SaveQuote below the quote grid. This runs only while FirstOpenPending is set, and FirstOpenPending is
             ' cleared next, so later redraws do not push the button down again.
             SaveQuote.Location = New Point(SaveQuote.Location.X, SaveQuote.Location.Y + DGVQuote.Height + 10)
-            _IDD = False
+            FirstOpenPending = False
         End If
     End Sub
 
@@ -235,8 +235,8 @@ Partial Public Class MainSetting
     End Sub
 
     Private Sub CheckSave()
-        ' No prompt while _IDD is set or when SaveWorks is False. On No, nothing is saved.
-        If _IDD Or Not SaveWorks Then Exit Sub
+        ' No prompt while FirstOpenPending is set or when SaveWorks is False. On No, nothing is saved.
+        If FirstOpenPending Or Not SaveWorks Then Exit Sub
 
         ' The message box uses right-aligned, right-to-left layout.
         Dim UserAnswer = MsgBox(y_Global(454), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, y_Global(99))
