@@ -35,8 +35,8 @@ Public Class ImportGoods
                     Good_xmlDoc.LoadXml(Good_str_add_root)
                     Dim dt = New DataTable()
                     dt.Columns.Add("GoodID")
-                    Dim Good_dt_GoodTopic_col = dt.Columns.Add("GoodTopic")
-                    Dim Good_dt_Barcode_col = dt.Columns.Add("Barcode")
+                    dt.Columns.Add("GoodTopic")
+                    dt.Columns.Add("Barcode")
                     dt.Columns.Add("GoodTypeID")
                     GoodBarcodeList = New List(Of String)
                     For j As Integer = 0 To Good_xmlDoc.ChildNodes(0).ChildNodes.Count - 1
@@ -76,8 +76,8 @@ Public Class ImportGoods
                     Dim Type_dt = New DataTable()
                     Type_dt.Columns.Add("GoodTypeID")
                     Type_dt.Columns.Add("good_typeID")
-                    Dim Type_dt_GoodTypeTopic_col = Type_dt.Columns.Add("GoodTopic")
-                    Dim Type_dt_GoodTypeID = Type_dt.Columns.Add("goodParentID")
+                    Type_dt.Columns.Add("GoodTopic")
+                    Type_dt.Columns.Add("goodParentID")
                     Type_dt.Columns.Add("goodParentTopic")
 
                     GoodBarcodeList = New List(Of String)
@@ -195,7 +195,7 @@ Public Class ImportGoods
         Select Case MsgBox(ResourceManager.GetString("m0110"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, ResourceManager.GetString("i0087"))
             Case MsgBoxResult.Yes
                 MySQL_Account.Connect(ResourceManager.GetString("i0159"), False, True, False, 30UI, False, True)
-                Dim SQL_exFactor = MySQL_Account.Connect(ResourceManager.GetString("c0008"), False, True, False, 30UI, False, True)
+                MySQL_Account.Connect(ResourceManager.GetString("c0008"), False, True, False, 30UI, False, True)
 
                 For Each row_goodtype As DataGridViewRow In DGV_GoodType.Rows
 

@@ -136,11 +136,11 @@ Partial Public Class MainSetting
                 End If
                 ' Delivery types are saved whether or not the settings save worked, and their
                 ' result does not affect the message.
-                Dim k = SaveDataGrid(DGV_DeliveryTypes.DataSource, "Select * From DeliveryType", False, Nothing)
+                SaveDataGrid(DGV_DeliveryTypes.DataSource, "Select * From DeliveryType", False, Nothing)
                 ' The start order number for this store is replaced by deleting its row and
                 ' inserting a new one. Only the insert's result decides the message below.
                 Dim QueryUpdate = "Delete From StartOrderNumber Where StoreID = " & StoreID
-                Dim f = ExecuteSqlForDataTable(QueryUpdate, False, True, True, 30, False, True)
+                ExecuteSqlForDataTable(QueryUpdate, False, True, True, 30, False, True)
                 QueryUpdate = "Insert Into StartOrderNumber (StartNumber, StoreID) Values (" & StartOrderNumberVal.Value & "," & StoreID & ")"
                 If ExecuteSqlForDataTable(QueryUpdate, False, True, True, 30, False, True) Then
                     If saveresult Then

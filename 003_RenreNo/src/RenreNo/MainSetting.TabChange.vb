@@ -299,7 +299,7 @@ Partial Public Class MainSetting
             For Each StrPrinter As Object In Printing.PrinterSettings.InstalledPrinters
                 ' A printer name stored in the Printer table that is not installed on this machine
                 ' will not be in this list. The combo column then raises DataError for that cell.
-                Dim add = PrinterNameCol.Items.Add(StrPrinter)
+                PrinterNameCol.Items.Add(StrPrinter)
             Next
             Dim DTPrinterType As DataTable
             DTPrinterType = SQLQuery("Select * From PrinterType", True, True, True, 30, False, True)
