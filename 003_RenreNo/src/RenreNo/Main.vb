@@ -116,7 +116,7 @@ Partial Public Class Main
         ' Only the width is compared, so a saved size that differs in height alone is not
         ' restored.
         If Screen.PrimaryScreen.Bounds.Width <> ScreenResolution.SavedWidth Then
-            Dim result As Object = ScreenResolution.ChangeResolution(ScreenResolution.SavedWidth, ScreenResolution.SavedHeight)
+            ScreenResolution.ChangeResolution(ScreenResolution.SavedWidth, ScreenResolution.SavedHeight)
         End If
 
     End Sub

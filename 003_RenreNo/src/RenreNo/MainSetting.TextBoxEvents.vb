@@ -69,7 +69,7 @@ Partial Public Class MainSetting
     End Sub
 
     Private Sub VirtualKeyboardButt_Click(sender As Object, e As EventArgs) Handles VirtualKeyboardButt.Click
-        Dim P As Process = Process.Start("osk.exe")
+        Process.Start("osk.exe")
     End Sub
 
     Public Function LoginValidation()
