@@ -12,8 +12,8 @@ Partial Public Class MainSetting
   Private Sub _CellValiding(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles DGVKiosk.CellValidating
     If e.RowIndex > -1 Then
       If sender.Columns(e.ColumnIndex).Name = IPCol.Name Then
-        Dim st As String = e.FormattedValue
-        If st.Split(".").Length <> 4 Or Not Array.TrueForAll(st.Split("."), AddressOf _IsIPv4Part) Then
+        Dim ipText As String = e.FormattedValue
+        If ipText.Split(".").Length <> 4 Or Not Array.TrueForAll(ipText.Split("."), AddressOf _IsIPv4Part) Then
           MsgBox(ANGStru(488), vbQuestion + vbCritical + vbMsgBoxRtlReading + vbMsgBoxRight, ANGStru(102))
           ' Reverts the cell to the value it had before this edit.
           sender.CancelEdit()
