@@ -41,7 +41,7 @@ Partial Public Class MenuAccounting
             ' Length is in bytes. Any file over 1,000,000 bytes is rejected and no picture box is
             ' changed.
             If ImageFileInfo.Length > 1000000 Then
-                MsgBox("The size of the photo should not exceed 1 Megabyte.", CType((MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading), MsgBoxStyle), "Error")
+                MsgBox("The size of the photo should not exceed 1 Megabyte.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Error")
             ElseIf Butt_Attach.Name = Butt_Attach_Facture_Ima.Name Then
                 PB_Facture_Ima.ImageLocation = OpenFileDialog.FileName
                 PB_Facture_Ima.BackColor = Color.Silver
@@ -97,12 +97,12 @@ Partial Public Class MenuAccounting
         If IsCustomerInfoOkay() Then
             ' A False return from SaveDataTable is reported as missing sign info.
             If SaveDataTable(CType(DGV_Signs.DataSource, DataTable), "Signs", False, Nothing) Then
-                MsgBox("Done.", CType((MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.OkOnly), MsgBoxStyle), "Info")
+                MsgBox("Done.", MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.OkOnly, "Info")
             Else
-                MsgBox("Please entered sign(s) info!", CType(((MsgBoxStyle.Critical Or MsgBoxStyle.Question) Or MsgBoxStyle.MsgBoxRtlReading), MsgBoxStyle), "Error")
+                MsgBox("Please entered sign(s) info!", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading, "Error")
             End If
         Else
-            MsgBox("Please entered customer(s) info!", CType(((MsgBoxStyle.Critical Or MsgBoxStyle.Question) Or MsgBoxStyle.MsgBoxRtlReading), MsgBoxStyle), "Error")
+            MsgBox("Please entered customer(s) info!", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRtlReading, "Error")
         End If
     End Sub
 
@@ -137,7 +137,7 @@ Partial Public Class MenuAccounting
                             Else
                                 ' One out-of-period document aborts the whole merge, so nothing is
                                 ' opened even if the other selected documents are valid.
-                                MsgBox("Please select the " & Environment.NewLine & " document for the current year and month.", CType((MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading), MsgBoxStyle), "Error")
+                                MsgBox("Please select the " & Environment.NewLine & " document for the current year and month.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Error")
                                 Exit Sub
                             End If
                         End If
@@ -155,7 +155,7 @@ Partial Public Class MenuAccounting
                                 ListDocNums.Add(ListCheck.Rows(0).Item(CalraRel.Models.Wallet.Doc.DocNumber))
                                 ListDocRegDates.Add(ListCheck.Rows(0).Item(CalraRel.Models.HumanResource.FinalRecipte.RegDate))
                             Else
-                                MsgBox("Please select the " & Environment.NewLine & " document for the current year and month.", CType((MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading), MsgBoxStyle), "Error")
+                                MsgBox("Please select the " & Environment.NewLine & " document for the current year and month.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Error")
                                 Exit Sub
                             End If
                         End If
@@ -185,7 +185,7 @@ Partial Public Class MenuAccounting
                 End If
             End If
         Else
-            MsgBox("You can only unify documents that correspond to the same treasury credit/debit operation and with the same customer.", CType((MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading), MsgBoxStyle), "Error")
+            MsgBox("You can only unify documents that correspond to the same treasury credit/debit operation and with the same customer.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Error")
         End If
 
     End Sub
@@ -265,7 +265,7 @@ Partial Public Class MenuAccounting
                 ' If an invoice exists but the row has no invoice number, the user is warned and
                 ' the recorder is not set. When no invoice is found, the recorder is still set.
                 If chf.Rows.Count > 0 AndAlso sender.Rows(e.RowIndex).Cells(Col_InvoiceNumberTreasury.Name).Value Is DBNull.Value Then
-                    MsgBox("please enter the invoice number corresponding to this treasury credit amount," & Environment.NewLine & " otherwise a document with this number" & Environment.NewLine & " will not be generated, the payment  is" & Environment.NewLine & " associated with a debt.", CType((MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading), MsgBoxStyle), "Error")
+                    MsgBox("please enter the invoice number corresponding to this treasury credit amount," & Environment.NewLine & " otherwise a document with this number" & Environment.NewLine & " will not be generated, the payment  is" & Environment.NewLine & " associated with a debt.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "Error")
                     Exit Sub
                 Else
                     sender.Rows(e.RowIndex).Cells(Col_RecorderID_.Name).Value = myUser.ID ' This Column is for Detecting Doc Users
