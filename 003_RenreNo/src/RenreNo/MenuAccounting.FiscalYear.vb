@@ -47,15 +47,15 @@ Partial Public Class MenuAccounting
     Public Sub Set_Fiscial_Year(_SelectedDate As Integer)
         ' These defaults reuse the start and end months left by the previous call, and they stand
         ' if no fiscal year row matches.
-        Initial_YearMonth = CInt(_SelectedDate \ 10000) * 100 + Int_Range_Month_Start
-        Final_YearMonth = CInt(_SelectedDate \ 10000) * 100 + Int_Range_Month_End
+        Initial_YearMonth = (_SelectedDate \ 10000) * 100 + Int_Range_Month_Start
+        Final_YearMonth = (_SelectedDate \ 10000) * 100 + Int_Range_Month_End
 
         Table_Fiscial_Year = Get_Data(GL.Select_TB(ConstFiscialYear), True, False, False, 30UI, False, True)
         If Table_Fiscial_Year.Rows.Count > 0 Then
             ' CopyToDataTable throws on an empty row set, so each Select is checked for rows
             ' first.
-            If Table_Fiscial_Year.Select(ConstMonth & CInt(_SelectedDate \ 10000)).Length > 0 Then
-                Dim Table_Fiscial_Year_Apply As DataTable = Table_Fiscial_Year.Select(ConstMonth & CInt(_SelectedDate \ 10000)).CopyToDataTable
+            If Table_Fiscial_Year.Select(ConstMonth & (_SelectedDate \ 10000)).Length > 0 Then
+                Dim Table_Fiscial_Year_Apply As DataTable = Table_Fiscial_Year.Select(ConstMonth & (_SelectedDate \ 10000)).CopyToDataTable
                 If Table_Fiscial_Year_Apply.Rows.Count > 0 Then
                     CB_FiscalYear.SelectedValue = Table_Fiscial_Year_Apply.Rows(0).Item(Col_Month)
                     Int_Range_Month_Start = Table_Fiscial_Year_Apply.Rows(0).Item(Col_Month)
@@ -63,39 +63,39 @@ Partial Public Class MenuAccounting
                     ' later month means it opened the year before: start 4 with date 20240315
                     ' gives 202304.
                     If Int_Range_Month_Start = 1 Then
-                        Initial_YearMonth = CInt(_SelectedDate \ 10000) * 100 + Int_Range_Month_Start
+                        Initial_YearMonth = (_SelectedDate \ 10000) * 100 + Int_Range_Month_Start
                     Else
-                        Initial_YearMonth = CInt((_SelectedDate \ 10000) - 1) * 100 + Int_Range_Month_Start
+                        Initial_YearMonth = ((_SelectedDate \ 10000) - 1) * 100 + Int_Range_Month_Start
                     End If
 
                 End If
-                If Table_Fiscial_Year.Select(ConstMonth & CInt(_SelectedDate \ 10000 + 1)).Count > 0 Then
-                    Table_Fiscial_Year_Apply = Table_Fiscial_Year.Select(ConstMonth & CInt(_SelectedDate \ 10000 + 1)).CopyToDataTable
+                If Table_Fiscial_Year.Select(ConstMonth & (_SelectedDate \ 10000 + 1)).Count > 0 Then
+                    Table_Fiscial_Year_Apply = Table_Fiscial_Year.Select(ConstMonth & (_SelectedDate \ 10000 + 1)).CopyToDataTable
                     If Table_Fiscial_Year_Apply.Rows.Count > 0 Then
                         ' The end month is the month before the next year's start month. Start 4
                         ' gives (4 + 11) Mod 12 = 3, and start 1 gives 0, which becomes 12.
                         Int_Range_Month_End = (Table_Fiscial_Year_Apply.Rows(0).Item(Col_Month) + 11) Mod 12
                         If Int_Range_Month_End = 0 Then Int_Range_Month_End = 12
-                        Final_YearMonth = CInt(_SelectedDate \ 10000) * 100 + Int_Range_Month_End
+                        Final_YearMonth = (_SelectedDate \ 10000) * 100 + Int_Range_Month_End
                     End If
                 End If
                 ' If the date's yyyymm is past the computed end, the date belongs to the next
                 ' fiscal year. For example, 20240415 against an end of 202403 moves to the
                 ' following year's row.
-                If Final_YearMonth < CInt(_SelectedDate \ 100) Then
-                    If Table_Fiscial_Year.Select(ConstMonth & CInt(_SelectedDate \ 10000 + 1)).Length > 0 Then
-                        Table_Fiscial_Year_Apply = Table_Fiscial_Year.Select(ConstMonth & CInt(_SelectedDate \ 10000 + 1)).CopyToDataTable
+                If Final_YearMonth < (_SelectedDate \ 100) Then
+                    If Table_Fiscial_Year.Select(ConstMonth & (_SelectedDate \ 10000 + 1)).Length > 0 Then
+                        Table_Fiscial_Year_Apply = Table_Fiscial_Year.Select(ConstMonth & (_SelectedDate \ 10000 + 1)).CopyToDataTable
                         If Table_Fiscial_Year_Apply.Rows.Count > 0 Then
                             CB_FiscalYear.SelectedValue = Table_Fiscial_Year_Apply.Rows(0).Item(Col_Month)
                             Int_Range_Month_Start = Table_Fiscial_Year_Apply.Rows(0).Item(Col_Month)
                             If Int_Range_Month_Start = 1 Then
                                 ' With a January start in the following year's row, the range
                                 ' starts at January of the next calendar year.
-                                Initial_YearMonth = CInt((_SelectedDate \ 10000) + 1) * 100 + Int_Range_Month_Start
+                                Initial_YearMonth = ((_SelectedDate \ 10000) + 1) * 100 + Int_Range_Month_Start
                             Else
                                 ' (year + 1) - 1 is the current calendar year, so start month 4
                                 ' with date 20240415 gives 202404.
-                                Initial_YearMonth = CInt((_SelectedDate \ 10000 + 1) - 1) * 100 + Int_Range_Month_Start
+                                Initial_YearMonth = ((_SelectedDate \ 10000 + 1) - 1) * 100 + Int_Range_Month_Start
                             End If
                         End If
                     End If
@@ -103,8 +103,8 @@ Partial Public Class MenuAccounting
                     ' Clone copies only the columns, so when no row exists two years ahead the
                     ' table stays empty and the end set above is kept.
                     Dim Table_Fiscial_Year_Apply_2 As DataTable = Table_Fiscial_Year.Clone
-                    If Table_Fiscial_Year.Select(ConstMonth & CInt(_SelectedDate \ 10000 + 1 + 1)).Length > 0 Then
-                        Table_Fiscial_Year_Apply_2 = Table_Fiscial_Year.Select(ConstMonth & CInt(_SelectedDate \ 10000 + 1 + 1)).CopyToDataTable
+                    If Table_Fiscial_Year.Select(ConstMonth & (_SelectedDate \ 10000 + 1 + 1)).Length > 0 Then
+                        Table_Fiscial_Year_Apply_2 = Table_Fiscial_Year.Select(ConstMonth & (_SelectedDate \ 10000 + 1 + 1)).CopyToDataTable
                     End If
                     If Table_Fiscial_Year_Apply_2.Rows.Count > 0 Then
                         Int_Range_Month_End = (Table_Fiscial_Year_Apply_2.Rows(0).Item(Col_Month) + 11) Mod 12
@@ -113,7 +113,7 @@ Partial Public Class MenuAccounting
 
                         ' The end is the month before the start month two years ahead, placed in
                         ' the next calendar year. Start 4 gives 202503.
-                        Final_YearMonth = CInt((_SelectedDate \ 10000 + 1)) * 100 + Int_Range_Month_End
+                        Final_YearMonth = (_SelectedDate \ 10000 + 1) * 100 + Int_Range_Month_End
                     Else
 
                     End If

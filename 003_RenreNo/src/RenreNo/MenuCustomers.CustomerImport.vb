@@ -31,7 +31,7 @@ Partial Public Class MenuCustomers
                 If Not strSheetName.EndsWith(unblank0F) Then
                     Try
                         ' Rows whose customer_name is empty are left out by the query itself.
-                        Dim sqlAdpparamimp As New OleDbDataAdapter(selAllCust & CStr(sprParameterCustomerTable) & "" & strSheetName & "] where customer_name <> '' ", OleConnimpFile)
+                        Dim sqlAdpparamimp As New OleDbDataAdapter(selAllCust & sprParameterCustomerTable & "" & strSheetName & "] where customer_name <> '' ", OleConnimpFile)
                         Dim ds1 As Integer = sqlAdpparamimp.Fill(dtCurrentTableimp)
                         Dim rsx5 As MsgBoxResult = MsgBox(dtCurrentTableimp.Rows.Count)
                         Exit For

@@ -69,7 +69,7 @@ Partial Class MenuGoodSetting
                             Dim Index As Integer = Food.ToList.FindIndex(Function(x) x.FoodID = sender.SelectedValue)
                             ' A missing item or a zero price leaves the label blank, which also
                             ' avoids dividing by zero.
-                            If Index = -1 OrElse CDec(Food(Index).Price) = 0 Then
+                            If Index = -1 OrElse Food(Index).Price = 0 Then
                                 TotalCostLb.Text = ""
                             Else
                                 ' The share is kept to one decimal. For example, cost 30,000,

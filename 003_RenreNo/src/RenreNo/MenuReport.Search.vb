@@ -1326,7 +1326,7 @@ Partial Public Class MenuReport
 
             TSell.Text = (CDbl(MoneyItem.AllCash) / IrReal_ToConvert).ToString("N0")
 
-            AddedValueTax.Text = (CDec(MoneyItem.AllTax) / IrReal_ToConvert).ToString("N0")
+            AddedValueTax.Text = (MoneyItem.AllTax / IrReal_ToConvert).ToString("N0")
             If IsVersion2015 = True Then
                 LbCourier.Text = "ارزش افزوده"
                 LbTCash.Text = "سود حاشیه"

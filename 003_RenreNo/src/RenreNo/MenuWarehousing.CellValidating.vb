@@ -16,8 +16,8 @@ Partial Public Class MenuWarehousing
 
             ' Any column other than the status ID whose name contains "Col_" or "Txt_" takes this
             ' numeric branch; the status ID column goes to the status branch.
-            If (Table.Columns(e.ColumnIndex).Name.ToString.Contains("Col_") Or _
-                Table.Columns(e.ColumnIndex).Name.ToString.Contains("Txt_")) AndAlso _
+            If (Table.Columns(e.ColumnIndex).Name.Contains("Col_") Or _
+                Table.Columns(e.ColumnIndex).Name.Contains("Txt_")) AndAlso _
                 Table.Columns(e.ColumnIndex).Name <> Col_StatusID.Name Then
                 ' FormattedValue is the text the user typed, tested before it is parsed into the
                 ' cell.
