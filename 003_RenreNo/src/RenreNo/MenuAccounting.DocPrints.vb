@@ -575,8 +575,7 @@ Namespace RenreNo
                                                             ' throws into the Catch below.
                                                             If Dgv.Columns(CC).DataPropertyName = Cl_Date Then
                                                                 If Not Dgv.Item(CC, Rr).FormattedValue Is DBNull.Value Then
-                                                                    Dim temp As Integer = CInt(Dgv.Item(CC, Rr).Value)
-                                                                    temp2 = temp.ToString("0")
+                                                                    temp2 = CInt(Dgv.Item(CC, Rr).Value).ToString("0")
                                                                 End If
                                                             Else
                                                                 ' Both newline characters and commas become "~" so

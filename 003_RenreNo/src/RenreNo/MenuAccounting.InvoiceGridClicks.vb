@@ -328,8 +328,7 @@ Namespace RenreNo
                                     CurrentFacture.ro = CType(sender.Rows(e.RowIndex).DataBoundItem, System.Data.DataRowView).Row
                                     If CurrentFacture.FactoreTypeID = 14 Or CurrentFacture.FactoreTypeID = 15 Or CurrentFacture.FactoreTypeID = 16 Then
                                         If CurrentFacture.ro(StoreIDsCol.DataPropertyName) IsNot DBNull.Value Then
-                                            Dim G = CurrentFacture.ro(StoreIDsCol.DataPropertyName)
-                                            BarcodeNumber = CStr(G)
+                                            BarcodeNumber = CStr(CurrentFacture.ro(StoreIDsCol.DataPropertyName))
                                             CurrentFacture.ro(StoreIDsCol.DataPropertyName) = DBNull.Value
                                         End If
                                     End If

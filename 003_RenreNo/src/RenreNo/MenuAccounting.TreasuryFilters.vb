@@ -168,12 +168,12 @@ Partial Public Class MenuAccounting
 
                     ' The "Save" permission controls both the save button and whether the receipt
                     ' columns can be edited.
-                    Dim b As Boolean = GetTreasryButtons("Save")
-                    SaveChequeButt.Visible = b
-                    DGV_Treasury.Columns(Col_Received_Treasury.Name).ReadOnly = Not b
-                    DGV_Treasury.Columns(Col_ReceiptURL_Treasury.Name).ReadOnly = Not b
-                    DGV_Treasury.Columns(Col_ReceivedDate_Treasury.Name).ReadOnly = Not b
-                    DGV_Treasury.Columns(Col_DepositedAmount_Treasury.Name).ReadOnly = Not b
+                    Dim CanSave As Boolean = GetTreasryButtons("Save")
+                    SaveChequeButt.Visible = CanSave
+                    DGV_Treasury.Columns(Col_Received_Treasury.Name).ReadOnly = Not CanSave
+                    DGV_Treasury.Columns(Col_ReceiptURL_Treasury.Name).ReadOnly = Not CanSave
+                    DGV_Treasury.Columns(Col_ReceivedDate_Treasury.Name).ReadOnly = Not CanSave
+                    DGV_Treasury.Columns(Col_DepositedAmount_Treasury.Name).ReadOnly = Not CanSave
                 ElseIf RBPayable.Checked Then
                     dv.RowFilter = "TreasuryStatusType in (1)"
                     CB_TreasuryStatus.DisplayMember = "SettlementPayStatusLabel"
@@ -208,8 +208,7 @@ Partial Public Class MenuAccounting
                 ' view.
                 dv = New DataView(DT_TreasuryStatus)
                 If RBRecievable.Checked Then
-                    Dim b As Boolean = GetTreasryButtons("Save")
-                    SaveChequeButt.Visible = b
+                    SaveChequeButt.Visible = GetTreasryButtons("Save")
                     dv.RowFilter = "TreasuryStatusType in (3, 4)"
                     CB_TreasuryStatus.DisplayMember = "SettlementChequesLabel"
                     CType(DGV_Treasury.Columns(DGV_Treasury.Columns(TreasuryStatusIDCol.Name).Index), DataGridViewComboBoxColumn).DisplayMember = "SettlementChequesLabel"

@@ -87,8 +87,7 @@ Partial Public Class MenuPayroll
     End Sub
 
     Private Sub StateHoliDayDate(ByVal sender As Button, ByVal e As EventArgs)
-        Dim DayNumber = sender.Tag
-        Dim Day As Integer = DayNumber
+        Dim Day As Integer = sender.Tag
 
         ' The button colour is the state that gets toggled. A red button sets the bit (working
         ' day) and any other colour clears it.

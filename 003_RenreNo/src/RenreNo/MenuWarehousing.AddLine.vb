@@ -192,8 +192,7 @@ Go_Throgh_Price:
 
 
                     End If
-                    Dim bym = If(Textinputbox IsNot Nothing AndAlso Textinputbox.Replace(MConvertCurrency(3402), "") <> "", MConvertCurrency(106974) & Textinputbox.Replace("'", "''") & MConvertCurrency(3647), MConvertCurrency(25895))
-                    Dim InputTextMessage = bym
+                    Dim InputTextMessage = If(Textinputbox IsNot Nothing AndAlso Textinputbox.Replace(MConvertCurrency(3402), "") <> "", MConvertCurrency(106974) & Textinputbox.Replace("'", "''") & MConvertCurrency(3647), MConvertCurrency(25895))
                     Dim Tbl As DataTable
                     If result = Windows.Forms.DialogResult.Yes Then
                         If PriceTxt.Text.Replace(MConvertCurrency(3485), "") >= 0 Then
