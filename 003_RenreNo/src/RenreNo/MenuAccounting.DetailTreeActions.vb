@@ -183,7 +183,7 @@ Partial Public Class MenuAccounting
                     ' Collects the account's direct children, which are what the
                     ' first warning lists.
                     Dim dtLedgeraccounts As DataTable = SQLConnectCheck(Customerstatement.sELEDGERACCOUNTStr & " Where ParentDetailAccountID=" & CurrentAccount(NodeIndex).DetailAccountID, True, True, True, 30, False, True)
-                    Dim dt As String = ""
+                    Dim LinkedNames As String = ""
 
                     If dtLedgeraccounts.Rows.Count > 0 Then
 
@@ -191,49 +191,46 @@ Partial Public Class MenuAccounting
                         ' it runs to Count - 1.
                         Dim r As Integer = If(dtLedgeraccounts.Rows.Count > 10, 10, dtLedgeraccounts.Rows.Count - 1)
                         For i As Integer = 0 To r
-                            dt &= "'" & dtLedgeraccounts.Rows(i)("Topic") & "',"
-                            Dim st = dt
+                            LinkedNames &= "'" & dtLedgeraccounts.Rows(i)("Topic") & "',"
                             Dim IntX As Integer = dtLedgeraccounts.Rows(i)("LedgerAccountID")
                             ' ToString("000") pads to three digits, so 7 prints as 007.
-                            dt = st & " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
+                            LinkedNames &= " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
                         Next
-                        dt = "سرفصل های زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & dt
-                        MsgBox(dt, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
+                        LinkedNames = "سرفصل های زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & LinkedNames
+                        MsgBox(LinkedNames, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
 
                     End If
 
                     dtLedgeraccounts = SQLConnectCheck(CustomerAccount.sCUSTOMERSTr & " Where (CustomerTypeID=" & Customers & " Or CustomerTypeID=" & Companies & ") And CurrentAccountID=" & CurrentAccount(NodeIndex).DetailAccountID, True, True, True, 30, False, True)
 
                     If dtLedgeraccounts.Rows.Count > 0 Then
-                        dt = ""
+                        LinkedNames = ""
                         Dim r As Integer = If(dtLedgeraccounts.Rows.Count > 10, 10, dtLedgeraccounts.Rows.Count - 1)
                         For i As Integer = 0 To r
-                            dt &= "'" & dtLedgeraccounts.Rows(i)("Fullname") & "',"
-                            Dim st = dt
+                            LinkedNames &= "'" & dtLedgeraccounts.Rows(i)("Fullname") & "',"
                             Dim IntX As Integer = dtLedgeraccounts.Rows(i)("CustomerID")
-                            dt = st & " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
+                            LinkedNames &= " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
                         Next
-                        MsgBox("مشتریان زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & dt, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
+                        MsgBox("مشتریان زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & LinkedNames, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
 
                     End If
                     dtLedgeraccounts = SQLConnectCheck(CustomerAccount.sCUSTOMERSTr & " Where CustomerTypeID=" & Staff & " And CurrentAccountID=" & CurrentAccount(NodeIndex).DetailAccountID, True, True, True, 30, False, True)
                     If dtLedgeraccounts.Rows.Count > 0 Then
-                        dt = ""
+                        LinkedNames = ""
                         Dim r As Integer = If(dtLedgeraccounts.Rows.Count > 10, 10, dtLedgeraccounts.Rows.Count - 1)
                         For i As Integer = 0 To r
-                            dt &= "'" & dtLedgeraccounts.Rows(i)("Fullname") & "',"
-                            Dim st = dt
+                            LinkedNames &= "'" & dtLedgeraccounts.Rows(i)("Fullname") & "',"
                             Dim IntX As Integer = dtLedgeraccounts.Rows(i)("CustomerID")
-                            dt = st & " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
+                            LinkedNames &= " سرفصل شماره:" & IntX.ToString("000") & vbCrLf
                         Next
-                        MsgBox("اشخاص زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & dt, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
+                        MsgBox("اشخاص زیر از حساب سرفصل حذف خواهند شد." & vbCrLf & LinkedNames, MsgBoxStyle.Critical + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
 
                     End If
 
-                    ' dt stays non-empty if any of the three checks found rows, so the delete
+                    ' LinkedNames stays non-empty if any of the three checks found rows, so the delete
                     ' question is only asked when nothing is linked. The earlier boxes only warn
                     ' and offer no choice.
-                    If dt = "" Then
+                    If LinkedNames = "" Then
                         Dim r1 = MsgBox("سرفصل زیر حذف خواهد شد." & vbCrLf & "آیا در حذف این سرفصل مطمئن هستید؟", MsgBoxStyle.YesNo + vbQuestion + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
 
                         If r1 = vbYes Then
