@@ -67,8 +67,8 @@ Partial Public Class MenuWarehousing
                     ' True when no header ID is held yet. That case inserts a new
                     ' Warehousing_Relation row and keeps its ID; otherwise only the two stores of
                     ' the existing header are rewritten.
-                    Dim ChangedStatus = PurchaseID_ = Nothing
-                    If ChangedStatus Then
+                    Dim IsNewHeader = PurchaseID_ = Nothing
+                    If IsNewHeader Then
                         Dim tblHeader As DataTable = DataModule.DoStandardProcedure("INSERT INTO Warehousing_Relation (Store_FromID, Store_ToID, Date_Relation, Time_Relation, UserID) OUTPUT INSERTED.ID SELECT " _
                                                                 & CB_fromStore_Request.SelectedValue & "," & CB_toStore_Request.SelectedValue & "," & DataModule.TodayDate & "," & DataModule.CurrentTime & "," & PermisionModule.CurrentUser.UserID & " ", True, True, True, 30, False, True)
                         ' OUTPUT INSERTED.ID returns a single row whose first column is the new
