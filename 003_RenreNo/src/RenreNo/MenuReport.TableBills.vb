@@ -10,152 +10,152 @@ Partial Public Class MenuReport
     ''' call.
     ''' </summary>
     Private Sub LoadTableBills(ByVal restNo As Integer, ByVal tableNo As Integer, ByVal fromTime As Integer, ByVal toTime As Integer, ByVal useOrderTypeList As Boolean, ByVal orderTypes As Integer)
-        Dim o As String
-        Dim p, ab, ad, ae, af, ag As String
+        Dim BillTypeClause As String
+        Dim p, BillsQuery, ad, ae, af, ag As String
         Dim CountOrdersDel As Integer
         Dim dr As DataRow
 
 
         DGVOrders.Visible = True
 
-        ab = "select              TCASHIERSID,             TRESTNO,              TTABLENO,               CD,                CT1 from PayBills " &
+        BillsQuery = "select              TCASHIERSID,             TRESTNO,              TTABLENO,               CD,                CT1 from PayBills " &
             "where trestno=" & restNo & " and                 TTABLENO=" & tableNo
         ' The range 0 to 2359 counts as the whole span, so the time clause is added only when the
         ' range is narrower.
         If fromTime > 0 Or toTime < 2359 Then
-            ab = ab & " and cd between " & fromTime & " and " & toTime
+            BillsQuery = BillsQuery & " and cd between " & fromTime & " and " & toTime
         End If
-        If CB_Official.Checked Then ab = ab & " and isnull(official,0)=1"
+        If CB_Official.Checked Then BillsQuery = BillsQuery & " and isnull(official,0)=1"
 
         ' Checked bill types are OR-ed inside one group that the first match opens with " and (".
         ' Each item's "Qu" field goes in as a raw predicate.
-        o = ""
+        BillTypeClause = ""
         For i As Integer = 0 To CLPayBillType.Items.Count - 1
             If CLPayBillType.GetItemChecked(i) Then
-                If o = "" Then
-                    o = o & " and (  "
+                If BillTypeClause = "" Then
+                    BillTypeClause = BillTypeClause & " and (  "
                 Else
-                    o = o & " or "
+                    BillTypeClause = BillTypeClause & " or "
                 End If
 
-                o = o & " ( " & CLPayBillType.Items.Item(i)("Qu") & ") "
+                BillTypeClause = BillTypeClause & " ( " & CLPayBillType.Items.Item(i)("Qu") & ") "
             End If
         Next
 
         If CBNotPay.Checked Then
-            If o = "" Then
-                o = o & " and (  "
+            If BillTypeClause = "" Then
+                BillTypeClause = BillTypeClause & " and (  "
             Else
-                o = o & " or "
+                BillTypeClause = BillTypeClause & " or "
             End If
-            o = o & "  ( ISNULL(ct1,0)=NetPAyCashAMount) "
+            BillTypeClause = BillTypeClause & "  ( ISNULL(ct1,0)=NetPAyCashAMount) "
         End If
 
         If CBCancel.Checked Then
-            If o = "" Then
-                o = o & " and (  "
+            If BillTypeClause = "" Then
+                BillTypeClause = BillTypeClause & " and (  "
             Else
-                o = o & " or "
+                BillTypeClause = BillTypeClause & " or "
             End If
-            o = o & "  ( SALE=200 ) "
+            BillTypeClause = BillTypeClause & "  ( SALE=200 ) "
         End If
         ' The group is closed only if something opened it, so an empty selection adds no clause.
-        If Not o = "" Then o = o & " )"
-        ab = ab + o
+        If Not BillTypeClause = "" Then BillTypeClause = BillTypeClause & " )"
+        BillsQuery = BillsQuery + BillTypeClause
 
-        o = ""
-        If Not o = "" Then o = o & " )"
-        ab = ab + o
+        BillTypeClause = ""
+        If Not BillTypeClause = "" Then BillTypeClause = BillTypeClause & " )"
+        BillsQuery = BillsQuery + BillTypeClause
 
         ' Applies only to a positive Integer selection with visible text. The value is
         ' concatenated straight into the SQL.
         If TypeOf CBGood.SelectedValue Is Integer AndAlso CBGood.SelectedValue > 0 AndAlso Not CBGood.Text = "" Then
-            ab = ab & " AND EXISTS(SELECT top 1 1 from basket with(nolock) where (CUSTID=BASKETGUID and token=" & CBGood.SelectedValue & ") or (TOKENGROUP=BASKETGUID and TOKEN=" & CBGood.SelectedValue & ") or (TOKENGROUP=BASKETGUID and TOKEN=" & CBGood.SelectedValue & ") or (TOKENSITEM=BASKETGUID and TOKENSITEM=" & CBGood.SelectedValue & ") )"
+            BillsQuery = BillsQuery & " AND EXISTS(SELECT top 1 1 from basket with(nolock) where (CUSTID=BASKETGUID and token=" & CBGood.SelectedValue & ") or (TOKENGROUP=BASKETGUID and TOKEN=" & CBGood.SelectedValue & ") or (TOKENGROUP=BASKETGUID and TOKEN=" & CBGood.SelectedValue & ") or (TOKENSITEM=BASKETGUID and TOKENSITEM=" & CBGood.SelectedValue & ") )"
         End If
 
 
         ' Only one customer filter applies. The customer code wins over the company, which wins
         ' over the any-customer checkbox.
         If Not Me.CustomerCodeVal.Value = 0 Then
-            ab = ab + " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =basketguid and TCUSTOMERCODE=" & CustomerCodeVal.Value & ")"
+            BillsQuery = BillsQuery + " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =basketguid and TCUSTOMERCODE=" & CustomerCodeVal.Value & ")"
         ElseIf Not Me.CBCompany.Text = "" AndAlso Not CBCompany.SelectedValue Is Nothing Then
-            ab = ab & " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =basketguid and  TCOMPANY=" & CBCompany.SelectedValue & ")"
+            BillsQuery = BillsQuery & " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =basketguid and  TCOMPANY=" & CBCompany.SelectedValue & ")"
 
         ElseIf CBCustomer.Checked = True Then
-            ab = ab + " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =basketguid and  TCUSTOMERCODE>0)"
+            BillsQuery = BillsQuery + " AND EXISTS(SELECT top 1 1 from basket with(nolock) where CUSTID =basketguid and  TCUSTOMERCODE>0)"
         End If
         If useOrderTypeList = True Then
 
             If CLOrderType.Visible = True Then
-                Dim oto As String = ""
+                Dim OrderTypeClause As String = ""
                 For i As Integer = 0 To CLOrderType.Items.Count - 1
                     If CLOrderType.GetItemChecked(i) Then
-                        If oto = "" Then
-                            oto = oto & " and (  "
+                        If OrderTypeClause = "" Then
+                            OrderTypeClause = OrderTypeClause & " and (  "
                         Else
-                            oto = oto & " or "
+                            OrderTypeClause = OrderTypeClause & " or "
                         End If
 
-                        oto = oto & " ( ordertype=" & CLOrderType.Items.Item(i)("id") & ") "
+                        OrderTypeClause = OrderTypeClause & " ( ordertype=" & CLOrderType.Items.Item(i)("id") & ") "
                     End If
                 Next
-                If Not oto = "" Then oto = oto & " )"
-                If Not oto = "" Then ab = ab & oto
+                If Not OrderTypeClause = "" Then OrderTypeClause = OrderTypeClause & " )"
+                If Not OrderTypeClause = "" Then BillsQuery = BillsQuery & OrderTypeClause
             End If
 
         Else
-            Dim oto As String = ""
+            Dim OrderTypeClause As String = ""
 
             ' Each decimal digit of orderTypes is one order type. For example, 13 gives
             ' ordertype=1 or ordertype=3, and 0 gives ordertype=0.
             For i As Integer = 0 To orderTypes.ToString.Length - 1
-                If oto = "" Then
-                    oto = oto & " and (  "
+                If OrderTypeClause = "" Then
+                    OrderTypeClause = OrderTypeClause & " and (  "
                 Else
-                    oto = oto & " or "
+                    OrderTypeClause = OrderTypeClause & " or "
                 End If
 
-                oto = oto & " ( ordertype=" & orderTypes.ToString.Substring(i, 1) & ") "
+                OrderTypeClause = OrderTypeClause & " ( ordertype=" & orderTypes.ToString.Substring(i, 1) & ") "
             Next
-            If Not oto = "" Then oto = oto & " )"
-            If Not oto = "" Then ab = ab & oto
+            If Not OrderTypeClause = "" Then OrderTypeClause = OrderTypeClause & " )"
+            If Not OrderTypeClause = "" Then BillsQuery = BillsQuery & OrderTypeClause
         End If
 
         If CBPersonalKioskTabletID.Visible Then
             If Not CBPersonalKioskTabletID.SelectedValue Is Nothing Then
-                ab = ab & " AND Exists (select top 1 1 from baskethistory with(nolock) where CUSTID=PayBills.BASKETGUID AND CASHIERSID=" & CBPersonalKioskTabletID.SelectedValue & ") AND PayBills.TCASHIERSID=" & CBPersonalKioskTabletID.SelectedValue
+                BillsQuery = BillsQuery & " AND Exists (select top 1 1 from baskethistory with(nolock) where CUSTID=PayBills.BASKETGUID AND CASHIERSID=" & CBPersonalKioskTabletID.SelectedValue & ") AND PayBills.TCASHIERSID=" & CBPersonalKioskTabletID.SelectedValue
             End If
 
         End If
         If CB_Official.Checked Then
-            ab = ab + " and isnull(official,0)=1"
+            BillsQuery = BillsQuery + " and isnull(official,0)=1"
         End If
         If CBDeliver.Checked Then
-            ab = ab + " and isnull( Delivered,0)=1   "
+            BillsQuery = BillsQuery + " and isnull( Delivered,0)=1   "
         End If
         ' Status choices are OR-ed: cancelled is SALE=200, paid is SALE=500 and not paid is
         ' SALE>1000.
         If CBCancel.Checked Or CBPay.Checked Or CBNotPay.Checked Then
-            ab = ab & " and (  "
+            BillsQuery = BillsQuery & " and (  "
 
 
-            Dim tmps As String = ""
-            If CBCancel.Checked Then tmps = tmps & "  ( SALE=200 ) "
+            Dim SaleStatusClause As String = ""
+            If CBCancel.Checked Then SaleStatusClause = SaleStatusClause & "  ( SALE=200 ) "
             If CBPay.Checked Then
-                If Not tmps = "" Then tmps = tmps & " or "
-                tmps = tmps & " paybills.SALE=500 "
+                If Not SaleStatusClause = "" Then SaleStatusClause = SaleStatusClause & " or "
+                SaleStatusClause = SaleStatusClause & " paybills.SALE=500 "
             End If
             If CBNotPay.Checked Then
-                If Not tmps = "" Then tmps = tmps & " or "
-                tmps = tmps & " paybills.SALE>1000 "
+                If Not SaleStatusClause = "" Then SaleStatusClause = SaleStatusClause & " or "
+                SaleStatusClause = SaleStatusClause & " paybills.SALE>1000 "
             End If
 
-            ab = ab & tmps & ")"
+            BillsQuery = BillsQuery & SaleStatusClause & ")"
         End If
 
-        If CBChangedOrder.Checked Then ab += " and (Prepcate=0 or  exists(select top 1 1 from BasketOrders O with(nolock) where O.TOrderGuid=Paybills.BasketGuid and O.TPrepCat=0))"
+        If CBChangedOrder.Checked Then BillsQuery += " and (Prepcate=0 or  exists(select top 1 1 from BasketOrders O with(nolock) where O.TOrderGuid=Paybills.BasketGuid and O.TPrepCat=0))"
 
-        ab = ab & " group by paybills.      TCASHIERSID,           paybills.   TRESTNO,              paybills.    TTABLENO,                 paybills. CD,                PayBills.CT1  order by cd "
+        BillsQuery = BillsQuery & " group by paybills.      TCASHIERSID,           paybills.   TRESTNO,              paybills.    TTABLENO,                 paybills. CD,                PayBills.CT1  order by cd "
         p = ""
 
         ad = ""
@@ -165,9 +165,9 @@ Partial Public Class MenuReport
         ae = ""
         ag = "" & ad & ""
 
-        Dim Dtkat As DataTable = SQLStringWithOutTran("" & af & "" & ag & "" & ab & ae & p & "", True, True, True, 30, False, True)
+        Dim Dtkat As DataTable = SQLStringWithOutTran("" & af & "" & ag & "" & BillsQuery & ae & p & "", True, True, True, 30, False, True)
 
-        If Dtkat Is Nothing And Not OutputStringDataBase = "" Then MsgBox("לא ניתן לתשאל את מסד הנתונים המבוקש " & OutputStringDataBase, MsgErrorStyle, MsgErrorTitle) : MsgBox(ab)
+        If Dtkat Is Nothing And Not OutputStringDataBase = "" Then MsgBox("לא ניתן לתשאל את מסד הנתונים המבוקש " & OutputStringDataBase, MsgErrorStyle, MsgErrorTitle) : MsgBox(BillsQuery)
         If Dtkat Is Nothing Then Exit Sub
 
         For i As Integer = 0 To Dtkat.Rows.Count - 1 Step 1
@@ -244,7 +244,7 @@ Partial Public Class MenuReport
         DGVOrders.Rows(DGVOrders.RowCount - 1).DefaultCellStyle = OpenColorOrdersTotal
 
         ReportData.Totals.zeroorders = CountOrdersDel
-        LoadDataGridViewSettings(ab, True)
+        LoadDataGridViewSettings(BillsQuery, True)
 
 
     End Sub
