@@ -942,32 +942,32 @@ Partial Public Class MenuReport
                     End If
                     If NumberOrderType <> 0 Then
                         If CLOrderType.Visible Then
-                            Dim TT As String = ""
+                            Dim OrderTypeClause As String = ""
                             For i As Integer = 0 To CLOrderType.Items.Count - 1
                                 If CLOrderType.GetItemChecked(i) Then
-                                    If TT = "" Then
-                                        TT &= "AND ("
+                                    If OrderTypeClause = "" Then
+                                        OrderTypeClause &= "AND ("
                                     Else
-                                        TT &= " OR"
+                                        OrderTypeClause &= " OR"
                                     End If
-                                    TT &= " LastEvent.OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
+                                    OrderTypeClause &= " LastEvent.OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
                                 End If
                             Next
-                            If TT <> "" Then TT &= ")"
-                            If TT <> "" Then WWorkTime &= TT
+                            If OrderTypeClause <> "" Then OrderTypeClause &= ")"
+                            If OrderTypeClause <> "" Then WWorkTime &= OrderTypeClause
                         End If
                     Else
-                        Dim TT As String = ""
+                        Dim OrderTypeClause As String = ""
                         For i As Integer = 0 To OrderType.ToString.Length - 1
-                            If TT = "" Then
-                                TT &= "AND ("
+                            If OrderTypeClause = "" Then
+                                OrderTypeClause &= "AND ("
                             Else
-                                TT &= " OR"
+                                OrderTypeClause &= " OR"
                             End If
-                            TT &= " LastEvent.OrderType Like '%" & OrderType.ToString.Substring(i, 1) & ",%'"
+                            OrderTypeClause &= " LastEvent.OrderType Like '%" & OrderType.ToString.Substring(i, 1) & ",%'"
                         Next
-                        If TT <> "" Then TT &= ")"
-                        If TT <> "" Then WWorkTime &= TT
+                        If OrderTypeClause <> "" Then OrderTypeClause &= ")"
+                        If OrderTypeClause <> "" Then WWorkTime &= OrderTypeClause
                     End If
 
                     If CBOrderType.Visible AndAlso CBOrderType.SelectedValue IsNot Nothing AndAlso CBOrderType.SelectedValue IsNot DBNull.Value Then
