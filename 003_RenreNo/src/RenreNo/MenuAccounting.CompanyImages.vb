@@ -223,8 +223,8 @@ Partial Public Class MenuAccounting
     Private Sub AddRowsNum(sender As DataGridView, e As Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DGV_Facture.DataBindingComplete, DGV_Inventory.DataBindingComplete, DGV_Stuff.DataBindingComplete, DGV_MainInventory.DataBindingComplete, DGV_Treasury.DataBindingComplete, DGVDoc_Doc.DataBindingComplete, DGV_Report.DataBindingComplete
         ' Only DGV_Facture maps to a column named "Col_". Every other grid looks up a column named
         ' exactly like itself, so each grid listed in Handles must contain that column.
-        CType(sender.Columns(sender.Name.Replace(NameOf(DGV_Facture), "Col_")), DataGridViewColumn).Visible = False
-        CType(sender.Columns(sender.Name.Replace(NameOf(DGV_Facture), "Col_")), DataGridViewColumn).HeaderText = "Ordre"
+        sender.Columns(sender.Name.Replace(NameOf(DGV_Facture), "Col_")).Visible = False
+        sender.Columns(sender.Name.Replace(NameOf(DGV_Facture), "Col_")).HeaderText = "Ordre"
 
         sender.RowHeadersVisible = True
         sender.RowHeadersWidth = 70
@@ -247,12 +247,12 @@ Partial Public Class MenuAccounting
             ' the first column of the first result row.
             Dim dt As DataTable = LocalDB.Exec_QueryWithParams(CalraRel.Models.Wallet.Doc.TakeIdAccountByIdDetailAccount & CBDetailAccountFacture.SelectedValue \ 10, True, True, True, 30UI, False, True)
             If dt.Rows.Count > 0 Then
-                CType(sender, ComboBox).Tag = dt.Rows(0).Item(0)
+                sender.Tag = dt.Rows(0).Item(0)
             Else
-                CType(sender, ComboBox).Tag = Nothing
+                sender.Tag = Nothing
             End If
         Else
-            CType(sender, ComboBox).Tag = Nothing
+            sender.Tag = Nothing
         End If
     End Sub
 

@@ -123,11 +123,11 @@ Partial Public Class MenuAccounting
 
         ' Tag holds the account ID and Name holds the grid row index, both set in
         ' CB_PaymentType_SelectedIndexChanged.
-        Dim AccountID As Integer = CType(sender, ToolStripMenuItem).Tag
+        Dim AccountID As Integer = sender.Tag
         Dim Payment As New Payment
         Dim Description As String = Nothing
 
-        DGV_Treasury.Rows(CType(sender, ToolStripMenuItem).Name).Cells(AccountIDCol.Name).Value = CType(sender, ToolStripMenuItem).Tag
+        DGV_Treasury.Rows(sender.Name).Cells(AccountIDCol.Name).Value = sender.Tag
 
     End Sub
 

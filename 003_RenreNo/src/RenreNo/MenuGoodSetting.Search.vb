@@ -15,7 +15,7 @@ Partial Public Class MenuGoodSetting
 
     Private Sub Txt_Ingredient_KeyDown(sender As TextBox, e As KeyEventArgs) Handles SearchTxtBespoken.KeyDown, SearchTxtGood.KeyDown, SearchTxtGoodType.KeyDown, SearchTxtIngredient.KeyDown, SearchTxtIngredient1.KeyDown, SearchTxtPackage.KeyDown, SearchTxtPacking.KeyDown, SearchTxtScoop.KeyDown
         If e.KeyCode = Keys.Enter Then
-            CType(sender, TextBox).Tag = 1
+            sender.Tag = 1
             Search(sender, Nothing)
         End If
     End Sub
@@ -24,9 +24,9 @@ Partial Public Class MenuGoodSetting
         Try
             Dim myDao As Boolean = _takeSearchNumber
             Cursor = Cursors.WaitCursor
-            Dim searchText As String = CType(sender, TextBox).Text.Replace("'", "''")
+            Dim searchText As String = sender.Text.Replace("'", "''")
 
-            If CType(sender, TextBox).Name = SearchTxtIngredient.Name Then
+            If sender.Name = SearchTxtIngredient.Name Then
                 Dim check As String = ""
                 If GlobalsTaxCollectProject.isListen = False Then
                     If TMt.ReadedCardInfo.CardID > 0 Then
@@ -50,7 +50,7 @@ Partial Public Class MenuGoodSetting
                         End If
                     Next
                 End If
-            ElseIf CType(sender, TextBox).Name = SearchTxtGood.Name Then
+            ElseIf sender.Name = SearchTxtGood.Name Then
                 Dim check As String = ""
                 If GlobalsTaxCollectProject.isListen = False Then
                     check = "            And (GoodID In (Select GoodID From GoodByPOS Where CardID = " & Hex(TMt.ReadedCardInfo.POSID) & ") Or GoodTypeID In (Select GoodTypeID From GoodTypeByPOS Where CardID = " & Hex(TMt.ReadedCardInfo.POSID) & ")) "
@@ -100,7 +100,7 @@ Partial Public Class MenuGoodSetting
                     DGVGood.Sort(DGVGood.Columns(SortCol.Name), If(SortColOder = SortOrder.Ascending, ListSortDirection.Ascending, ListSortDirection.Descending))
                 End If
 
-            ElseIf CType(sender, TextBox).Name = SearchTxtIngredient1.Name Then
+            ElseIf sender.Name = SearchTxtIngredient1.Name Then
                 Dim ListByPOSSearch As DataTable
                 If RBIngredient.Checked = True Then
                     ListByPOSSearch = TMt.GetListTable("Select * " & " From " & mySearchSub & " Where NAME Like '%" & UCase(searchText) & "%' " & If(CBGood.Text.Split(CChar("-"))(0) = "", "", " And IngredientID = " & CLng(Val(CBGood.Text.Split(CChar("-"))(0)))) & Gctx & "", True, True, True, 30, False, True)
@@ -111,7 +111,7 @@ Partial Public Class MenuGoodSetting
                 ListBox1.DataSource = ListByPOSSearch
                 ListBox1.DisplayMember = "NAME"
                 ListBox1.ValueMember = "ID"
-            ElseIf CType(sender, TextBox).Name = SearchTxtIngredientType.Name Then
+            ElseIf sender.Name = SearchTxtIngredientType.Name Then
                 Dim i As Integer = DGVIngredient.Columns(IngredientTypeIDCol2.Name).DisplayIndex
                 DGVIngredient.Columns.RemoveAt(DGVIngredient.Columns(IngredientTypeIDCol2.Name).Index)
 
@@ -145,7 +145,7 @@ Partial Public Class MenuGoodSetting
 
                 DGVIngredient.Columns.Add(IngredientTypeIDCol2)
                 DGVIngredient.Columns(IngredientTypeIDCol2.Name).DisplayIndex = i
-            ElseIf CType(sender, TextBox).Name = SearchTxtBespoken.Name Then
+            ElseIf sender.Name = SearchTxtBespoken.Name Then
                 Dim ListByPOSSearch As DataTable = TMt.GetListTable("Select BespokenID as SIZE_ID" _
                                                           & ",unsignstring([BespokenSize]) as SIZE" _
                                                           & ",Price_Co_Tax as PRICE" _
@@ -164,27 +164,27 @@ Partial Public Class MenuGoodSetting
                         End If
                     Next
                 End If
-            ElseIf CType(sender, TextBox).Name = SearchTxtScoop.Name Then
+            ElseIf sender.Name = SearchTxtScoop.Name Then
                 Dim ListByPOSSearch As DataTable = TMt.GetListTable("Select ScoopID as UNIT_ID" _
                                                           & ",unsignstring([ScoopName]) as UNIT " _
                                                          & " From Scoop Where unsignstring([ScoopName]) Like '%" & UCase(searchText) & "%'  ", True, True, True, 30, False, True)
 
                 DGVScoops.DataSource = ListByPOSSearch
-            ElseIf CType(sender, TextBox).Name = SearchTxtPacking.Name Then
+            ElseIf sender.Name = SearchTxtPacking.Name Then
                 Dim ListByPOSSearch As DataTable = TMt.GetListTable("Select PackingID as PACKING_ID" _
                                                     & ",unsignstring([PackingName]) as PACKING " _
                                                     & " From Packing Where unsignstring([PackingName]) Like '%" & UCase(searchText) & "%'  ", True, True, True, 30, False, True)
 
                 DGVPackings.DataSource = ListByPOSSearch
-            ElseIf CType(sender, TextBox).Name = SearchTxtGoodType.Name Then
+            ElseIf sender.Name = SearchTxtGoodType.Name Then
                 Dim myT2 As String = ""
 
-                If Not (CType(sender, TextBox).Tag Is Nothing) AndAlso (CType(sender, TextBox).Tag = 1) Then myT2 = myT2 & " And unsignstring([GoodTypeName]) like '%" & searchText & "%' "
+                If Not (sender.Tag Is Nothing) AndAlso (sender.Tag = 1) Then myT2 = myT2 & " And unsignstring([GoodTypeName]) like '%" & searchText & "%' "
                 If GlobalsTaxCollectProject.isListen = False Then myT2 = myT2 & " And GoodTypeID In (Select GoodTypeID From GoodTypeByPOS Where CardID = " & Hex(TMt.ReadedCardInfo.POSID) & ") "
 
                 Dim myTableGoodType As DataTable = CType(TMt.GetListTable("Select GoodTypeID as ID, barcode as CODE, unsignstring([GoodTypeName]) as NAME, [PrinterName], [GoodOrderNumber], [JobsellPrint], IsDiscount, Cast(IsTypeofGood as bit) as IsTypeofGood, Cast(TakeAway as bit) as TakeAway, [GoodTypeImage], StatusID From GoodType Where 1 = 1 " & myT2 & " ", True, True, True, 30, False, True), System.Data.DataTable)
                 DGVGoodType.DataSource = myTableGoodType
-            ElseIf CType(sender, TextBox).Name = SearchTxtPackage.Name Then
+            ElseIf sender.Name = SearchTxtPackage.Name Then
                 Dim listpackage As DataTable = TMt.GetListTable("Select PackageID as PACK_ID" _
                                                           & ",unsignstring([PackageName]) as PACKAGE" _
                                                           & ",Price_Co_Tax as PRICE" _
