@@ -223,34 +223,34 @@ Partial Public Class MenuReport
                 Dim STot As Decimal = 0
                 Dim C As New DataTable()
                 If Not T.Columns.Contains(NumberCol_.Name) Then
-                    Dim Column = C.Columns.Add(NumberCol_.Name, GetType(Long))
+                    C.Columns.Add(NumberCol_.Name, GetType(Long))
                 End If
                 If Not T.Columns.Contains(PrePriceCol_.Name) Then
                     C.Columns.Add(PrePriceCol_.Name, GetType(Long))
                 End If
                 If Not T.Columns.Contains(AfterDiscountCol_.Name) Then
-                    Dim Column As DataColumn = C.Columns.Add(AfterDiscountCol_.Name, GetType(Long))
+                    C.Columns.Add(AfterDiscountCol_.Name, GetType(Long))
                 End If
                 If Not T.Columns.Contains(PhotoCol_.Name) Then
                     C.Columns.Add(PhotoCol_.Name, GetType(Guid))
                 End If
                 If Not T.Columns.Contains(DoughModeCol_.Name) Then
-                    Dim Column = C.Columns.Add(DoughModeCol_.Name, GetType(String))
+                    C.Columns.Add(DoughModeCol_.Name, GetType(String))
                 End If
                 If Not T.Columns.Contains(PriceCol_.Name) Then
-                    Dim Column = C.Columns.Add(PriceCol_.Name, GetType(String))
+                    C.Columns.Add(PriceCol_.Name, GetType(String))
                 End If
                 If Not T.Columns.Contains(PricePurchaseCol_.Name) Then
-                    Dim Column = C.Columns.Add(PricePurchaseCol_.Name, GetType(Long))
+                    C.Columns.Add(PricePurchaseCol_.Name, GetType(Long))
                 End If
                 If Not T.Columns.Contains(SerialNumberCol_.Name) Then
-                    Dim Column = C.Columns.Add(SerialNumberCol_.Name, GetType(Long))
+                    C.Columns.Add(SerialNumberCol_.Name, GetType(Long))
                 End If
                 For Each C1 As DataColumn In T.Columns
                     Dim C2 As New DataColumn(C1.ColumnName, C1.DataType)
                     C.Columns.Add(C2)
                 Next
-                Dim Column1 = C.Columns.Add(BesMargin.Name)
+                C.Columns.Add(BesMargin.Name)
                 Dim Status As Boolean = True
                 Dim Idx As Integer = 0
                 For Each r As DataRow In T.Rows
@@ -527,26 +527,26 @@ Partial Public Class MenuReport
                     DGVReport.Columns(BenefitCol_.Name).Visible = False
 
                     T1 = New DataTable()
-                    Dim Column1 = T1.Columns.Add(NumberCol_.Name, GetType(Long))
-                    Dim Column2 = T1.Columns.Add(GoodsID_.Name, GetType(Long))
-                    Dim Column3 = T1.Columns.Add(GoodTypeID_.Name, GetType(Long))
-                    Dim Column4 = T1.Columns.Add(Cost_.Name, GetType(Long))
-                    Dim Column5 = T1.Columns.Add(Price_.Name, GetType(Decimal))
-                    Dim Column6 = T1.Columns.Add(SmallPrice_.Name, GetType(Long))
-                    Dim Column7 = T1.Columns.Add(Abrisham_.Name, GetType(Long))
-                    Dim Column8 = T1.Columns.Add(PrePriceCol_.Name, GetType(Long))
-                    Dim Column9 = T1.Columns.Add(AfterDiscountCol_.Name, GetType(Long))
+                    T1.Columns.Add(NumberCol_.Name, GetType(Long))
+                    T1.Columns.Add(GoodsID_.Name, GetType(Long))
+                    T1.Columns.Add(GoodTypeID_.Name, GetType(Long))
+                    T1.Columns.Add(Cost_.Name, GetType(Long))
+                    T1.Columns.Add(Price_.Name, GetType(Decimal))
+                    T1.Columns.Add(SmallPrice_.Name, GetType(Long))
+                    T1.Columns.Add(Abrisham_.Name, GetType(Long))
+                    T1.Columns.Add(PrePriceCol_.Name, GetType(Long))
+                    T1.Columns.Add(AfterDiscountCol_.Name, GetType(Long))
                     T1.Columns.Add(WeightCol_.Name, GetType(Long))
-                    Dim Column10 = T1.Columns.Add(TotalPurchaseCol_.Name, GetType(Long))
-                    Dim Column11 = T1.Columns.Add(PricePurchaseCol_.Name, GetType(Long))
-                    Dim Column12 = T1.Columns.Add(TopicCol_.Name)
-                    Dim Column13 = T1.Columns.Add(OrderDateCol_.Name, GetType(Integer))
-                    Dim Column14 = T1.Columns.Add(DiscountCol_.Name, GetType(Integer))
+                    T1.Columns.Add(TotalPurchaseCol_.Name, GetType(Long))
+                    T1.Columns.Add(PricePurchaseCol_.Name, GetType(Long))
+                    T1.Columns.Add(TopicCol_.Name)
+                    T1.Columns.Add(OrderDateCol_.Name, GetType(Integer))
+                    T1.Columns.Add(DiscountCol_.Name, GetType(Integer))
                     T1.Columns.Add(InviteCodeCol_.Name, GetType(Integer))
-                    Dim Column15 = T1.Columns.Add(MenuModeCol_.Name, GetType(Integer))
-                    Dim Column16 = T1.Columns.Add(DoughModeCol_.Name)
-                    Dim Column17 = T1.Columns.Add(PhotoCol_.Name, GetType(Integer))
-                    Dim Column18 = T1.Columns.Add(BesMargin.Name, GetType(Decimal))
+                    T1.Columns.Add(MenuModeCol_.Name, GetType(Integer))
+                    T1.Columns.Add(DoughModeCol_.Name)
+                    T1.Columns.Add(PhotoCol_.Name, GetType(Integer))
+                    T1.Columns.Add(BesMargin.Name, GetType(Decimal))
 
                     Dim CommandText As String = " Where Date >= " & S & " And Date <= " & F
 
@@ -614,7 +614,7 @@ Partial Public Class MenuReport
                     T1 = GetDGVPurchaseByCriteria(RBIngredient.Checked, S, F, fromT, toT, OrderType, CB_Delivered.Checked, CBIngredientType.Checked, CBLedger.Checked, If(CBPersonalKioskTabletID.SelectedValue Is Nothing, DBNull.Value, CBPersonalKioskTabletID.SelectedValue), ReportType, CustomerCodeVal.Value, CompanyPartnerID, CompanyID, -1, -1, CB_Official.Checked, NUD_ContractNumber.Value, If(CB_IngredientType.SelectedValue Is Nothing, If(CBIngredient.SelectedValue Is Nothing, 0, CBIngredient.SelectedValue), CB_IngredientType.SelectedValue), If(CB_Ledger.SelectedValue Is Nothing, 0, CB_Ledger.SelectedValue), CB_Purchase.Checked)
 
                     If T1 IsNot Nothing Then
-                        Dim C2 = T1.Columns.Add(BesMargin.Name)
+                        T1.Columns.Add(BesMargin.Name)
                     End If
                 End If
 
@@ -632,26 +632,26 @@ Partial Public Class MenuReport
                 Dim STot As Decimal = 0
                 Dim T1Q = New DataTable()
                 If Not T1.Columns.Contains(NumberCol_.Name) Then
-                    Dim Column = T1Q.Columns.Add(NumberCol_.Name, GetType(Long))
+                    T1Q.Columns.Add(NumberCol_.Name, GetType(Long))
                 End If
                 For Each C1 As DataColumn In T1.Columns
                     Dim C2 As New DataColumn(C1.ColumnName, C1.DataType)
                     T1Q.Columns.Add(C2)
                 Next
                 If Not T1.Columns.Contains(TotalPurchaseCol_.Name) Then
-                    Dim Column = T1Q.Columns.Add(TotalPurchaseCol_.Name, GetType(Long))
+                    T1Q.Columns.Add(TotalPurchaseCol_.Name, GetType(Long))
                 End If
                 If Not T1.Columns.Contains(SerialNumberCol_.Name) Then
                     T1Q.Columns.Add(SerialNumberCol_.Name, GetType(Long))
                 End If
                 If Not T1.Columns.Contains(PricePurchaseCol_.Name) Then
-                    Dim Column = T1Q.Columns.Add(PricePurchaseCol_.Name, GetType(Long))
+                    T1Q.Columns.Add(PricePurchaseCol_.Name, GetType(Long))
                 End If
                 If Not T1.Columns.Contains(PrePriceCol_.Name) Then
-                    Dim Column = T1Q.Columns.Add(PrePriceCol_.Name, GetType(Long))
+                    T1Q.Columns.Add(PrePriceCol_.Name, GetType(Long))
                 End If
                 If Not T1.Columns.Contains(AfterDiscountCol_.Name) Then
-                    Dim Column = T1Q.Columns.Add(AfterDiscountCol_.Name, GetType(Long))
+                    T1Q.Columns.Add(AfterDiscountCol_.Name, GetType(Long))
                 End If
                 Dim Idx As Integer = 0
                 For Each r As DataRow In T1.Rows
