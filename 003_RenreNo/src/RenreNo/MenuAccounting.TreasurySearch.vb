@@ -171,7 +171,7 @@ Partial Public Class MenuAccounting
         End If
 
         If TreasuryKind <> 0 Then
-            WhereClause = WhereClause & "" & CInt(TreasuryKind)
+            WhereClause = WhereClause & "" & TreasuryKind
         End If
 
         Dim SelectColumns As String
