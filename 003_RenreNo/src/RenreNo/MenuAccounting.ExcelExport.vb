@@ -11,7 +11,7 @@ Partial Public Class MenuAccounting
     ''' </summary>
     Private Sub Excel_Click(ByVal sender As System.Windows.Forms.Button, ByVal e As System.EventArgs) Handles Butt_ExportExcell_Treasury.Click, _
                 Butt_ExportExcell_Doc.Click, Butt_ExportExcelFactor.Click, Butt_Excel_Inventory.Click, Butt_ReportByDeatail.Click
-        Dim str1 As String, report$ = ""
+        Dim cellText As String, report$ = ""
 
         Dim dgv As DataGridView
         Dim myFile As StreamWriter = Nothing
@@ -175,13 +175,13 @@ Partial Public Class MenuAccounting
                                                     And dgv.Columns(y).DataPropertyName <> Col_Cancel.DataPropertyName _
                                                     And dgv.Columns(y).DataPropertyName <> Col_SelFacture.DataPropertyName) Then
 
-                        str1 = dgv.Columns(y).HeaderText
+                        cellText = dgv.Columns(y).HeaderText
                         ' The tab is left out only after the grid's last column. If that column is
                         ' filtered out, the line ends with a tab.
                         If y <> dgv.Columns.Count - 1 Then
-                            report &= str1 & vbTab
+                            report &= cellText & vbTab
                         Else
-                            report &= str1
+                            report &= cellText
                         End If
                     End If
                 Next
@@ -207,23 +207,23 @@ Partial Public Class MenuAccounting
                                             ' are those added by these replacements. Carriage
                                             ' returns and tabs become commas so that a cell cannot
                                             ' split a line or a column.
-                                            str1 = dgv.Item(x, y).FormattedValue.ToString.Replace(",", "").Replace(separate, ",").Replace(vbCr, ",").Replace(vbTab, ",")
+                                            cellText = dgv.Item(x, y).FormattedValue.ToString.Replace(",", "").Replace(separate, ",").Replace(vbCr, ",").Replace(vbTab, ",")
                                         Else
-                                            str1 = ""
+                                            cellText = ""
                                         End If
                                     Catch ex As Exception
-                                        ' A failure here is logged, and the previous value of str1
+                                        ' A failure here is logged, and the previous value of cellText
                                         ' is written for this cell.
                                         SaveError(ex, True)
                                     End Try
                                 Else
-                                    str1 = ""
+                                    cellText = ""
                                 End If
 
                                 If x <> dgv.Columns.Count - 1 Then
-                                    report &= str1 & vbTab
+                                    report &= cellText & vbTab
                                 Else
-                                    report &= str1
+                                    report &= cellText
                                 End If
 
                             End If
