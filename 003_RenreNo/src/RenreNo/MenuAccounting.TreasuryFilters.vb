@@ -254,9 +254,9 @@ Partial Public Class MenuAccounting
                 Lb_TreasuryStatus.Visible = False
                 CB_TreasuryStatus.Visible = False
 
-                Dim dv4 As New DataView(DT_Accounts)
-                dv4.RowFilter = "DisplayPosCash=1"
-                CB_Account.DataSource = dv4
+                Dim dv As New DataView(DT_Accounts)
+                dv.RowFilter = "DisplayPosCash=1"
+                CB_Account.DataSource = dv
                 Lb_Account.Text = "Caisse"
                 My.Settings.TreasuryTypeID = TreasuryTpe.Cash
                 DGV_Treasury.Columns(TreasuryStatusIDCol.Name).Visible = False
@@ -272,11 +272,11 @@ Partial Public Class MenuAccounting
                 CB_Account.Visible = True
                 Lb_TreasuryStatus.Visible = True
                 CB_TreasuryStatus.Visible = True
-                Dim dv4 As New DataView(DT_Accounts)
+                Dim dv As New DataView(DT_Accounts)
                 ' "All" lists bank accounts and point-of-sale cash accounts together. This is the
                 ' union of the Cheque/Bank and Cash filters.
-                dv4.RowFilter = "BankID is not null or DisplayPosCash=1"
-                CB_Account.DataSource = dv4
+                dv.RowFilter = "BankID is not null or DisplayPosCash=1"
+                CB_Account.DataSource = dv
                 Lb_Account.Text = "Banque/Caisse"
                 My.Settings.TreasuryTypeID = TreasuryTpe.All
                 RBPayable.Text = "Dépense"
