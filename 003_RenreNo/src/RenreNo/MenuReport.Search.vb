@@ -564,8 +564,8 @@ Partial Public Class MenuReport
                         For j As Integer = 0 To Ingredients.Length - 1
                             Try
                                 If CBIngredient.Visible AndAlso CBIngredient.SelectedValue IsNot Nothing Then
-                                    Dim Slot1 As Integer = GrindingS.ToList.FindIndex(Function(o) o.IngredientID = CBIngredient.SelectedValue)
-                                    If Slot1 = -1 Then
+                                    Dim SelectedIngredientIndex As Integer = GrindingS.ToList.FindIndex(Function(o) o.IngredientID = CBIngredient.SelectedValue)
+                                    If SelectedIngredientIndex = -1 Then
                                         Continue For
                                     End If
                                 End If
@@ -582,9 +582,9 @@ Partial Public Class MenuReport
                                     T1.Rows(T1.Rows.IndexOf(Rows(0)))(Price_.Name) += 1
                                 Else
                                     Dim _NewRow = T1.NewRow
-                                    Dim s1 As Integer = GrindingS.ToList.FindIndex(Function(o) o.IngredientID = Ingredients(j))
-                                    If s1 > -1 Then
-                                        Dim Thing As IngredientS = GrindingS(s1)
+                                    Dim IngredientIndex As Integer = GrindingS.ToList.FindIndex(Function(o) o.IngredientID = Ingredients(j))
+                                    If IngredientIndex > -1 Then
+                                        Dim Thing As IngredientS = GrindingS(IngredientIndex)
                                         _NewRow(TopicCol_.Name) = Thing.IngredientName
                                         _NewRow(DoughModeCol_.Name) = DT.Rows(i)(TopicCol_.Name)
                                     End If
