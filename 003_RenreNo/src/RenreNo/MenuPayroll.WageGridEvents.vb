@@ -8,7 +8,7 @@ Partial Public Class MenuPayroll
 
     Dim style As DataGridViewCellStyle
     Private Printing_IsStarted As Boolean
-    Dim P2 As Boolean
+    Dim FreezeFirstRowOnBind As Boolean
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Stopping the timer first makes each start print only once.
@@ -39,16 +39,16 @@ Partial Public Class MenuPayroll
     Private Sub DGV_Wages_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DGV_Wages.DataBindingComplete
 
         Try
-            ' P2 is cleared only when there is more than one row. A bind with one row or none
+            ' FreezeFirstRowOnBind is cleared only when there is more than one row. A bind with one row or none
             ' leaves it set for the next bind.
-            If P2 = True Then
+            If FreezeFirstRowOnBind = True Then
                 If DGV_Wages.Rows.Count > 1 Then
                     ' Row 0 is frozen and given the shared style, so it stays in place and looks
                     ' different from the other rows.
                     DGV_Wages.Rows.Item(0).Frozen = True
                     DGV_Wages.Sort(DGV_Wages.Columns(RadifCol.Name), System.ComponentModel.ListSortDirection.Ascending)
                     DGV_Wages.Rows(0).DefaultCellStyle = style
-                    P2 = False
+                    FreezeFirstRowOnBind = False
                 End If
             End If
 
