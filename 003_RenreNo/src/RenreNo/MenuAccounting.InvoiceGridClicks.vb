@@ -462,8 +462,7 @@ Namespace RenreNo
                                         If Not sender.Rows(e.RowIndex).Cells(Col_POS.Name).Value Is DBNull.Value Then
                                             CustomerDefaultData.Customer_Facture_POS = CBool(sender.Rows(e.RowIndex).Cells(Col_POS.Name).Value)
                                         End If
-                                        Dim X = sender.Rows(e.RowIndex).Cells(Col_ContractNumber.Name).Value
-                                        If Not X Is DBNull.Value Then
+                                        If Not sender.Rows(e.RowIndex).Cells(Col_ContractNumber.Name).Value Is DBNull.Value Then
                                             CustomerDefaultData.Customer_Facture_ContractNo = CInt(sender.Rows(e.RowIndex).Cells(Col_ContractNumber.Name).Value)
                                         End If
                                     ElseIf CBFactoreType.SelectedValue = enumFactureType.Treaty Then

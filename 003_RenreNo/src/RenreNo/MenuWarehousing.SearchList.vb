@@ -171,9 +171,8 @@ Partial Public Class MenuWarehousing
             ' When the list has no value member, SelectedValue is a DataRowView, and its first
             ' column is used as the id.
             Dim SelId As Object = If(TypeOf sender.SelectedValue Is DataRowView, sender.SelectedValue(0), sender.SelectedValue)
-            Dim DTR As Integer = DT.Select("id=" & SelId).Length
             ' A value is copied into the combo only if that id exists in the combo's own table.
-            If DTR > 0 Then
+            If DT.Select("id=" & SelId).Length > 0 Then
 
                 ' The flag is set before assigning, so the following Enter on the list does not
                 ' repeat the selection.
