@@ -58,8 +58,8 @@ Partial Public Class MenuAccounting
 
                 Else
 
-                    Dim ID As String = "Select  * from Accounting_TreasuryHistory_Tbl where Treasury_ID = " & sender.Rows(e.RowIndex).Cells(TreasuryIDCol.Name).Value.ToString & " order by Record_Date desc"
-                    Dim DT As DataTable = ExecuteQuery(ID, True, True, True, 30, False, True)
+                    Dim HistoryQuery As String = "Select  * from Accounting_TreasuryHistory_Tbl where Treasury_ID = " & sender.Rows(e.RowIndex).Cells(TreasuryIDCol.Name).Value.ToString & " order by Record_Date desc"
+                    Dim DT As DataTable = ExecuteQuery(HistoryQuery, True, True, True, 30, False, True)
                     ' With no history rows, nothing is shown.
                     If DT.Rows.Count > 0 Then
                         Dim theinputBoxList As New UCList(DT)
@@ -91,12 +91,12 @@ Partial Public Class MenuAccounting
                 If sender.Rows(e.RowIndex).Cells(FactureIDColTreasury.Name).Value Is DBNull.Value Then
 
                 Else
-                    Dim ID As String = "Select  SanadHesab.ID from Accounting_Hesab_Tbl" & _
+                    Dim PostedDocQuery As String = "Select  SanadHesab.ID from Accounting_Hesab_Tbl" & _
                                        "  INNER JOIN Accounting_Sanad_Tbl on Accounting_Sanad_Tbl.ID = Accounting_Hesab_Tbl.Sanad_ID" & _
                                        "  INNER JOIN Accounting_SanadHesab_Tbl SanadHesab on SanadHesab.Sanad_ID = Accounting_Sanad_Tbl.ID" & _
                                        "   where Accounting_Hesab_Tbl.Reference = " & sender.Rows(e.RowIndex).Cells(FactureIDColTreasury.Name).Value.ToString & ""
 
-                    Dim DT As DataTable = ExecuteQuery(ID, True, True, True, 30, False, True)
+                    Dim DT As DataTable = ExecuteQuery(PostedDocQuery, True, True, True, 30, False, True)
                     ' A facture that already has a posted accounting document needs an invoice
                     ' number before a received date can be set.
                     If DT.Rows.Count > 0 AndAlso sender.Rows(e.RowIndex).Cells(Col_InvoiceNumberTreasury.Name).Value Is DBNull.Value Then
