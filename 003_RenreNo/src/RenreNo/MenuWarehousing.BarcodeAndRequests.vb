@@ -173,8 +173,8 @@ Partial Public Class MenuWarehousing
             ElseIf sender.Columns(e.ColumnIndex).Name = Date_Col.Name Then
                 ' Loads the requests of the clicked order. The order's own store is returned as
                 ' FromStoreID_Request.
-                Dim dgv As DataTable = GetData("Select dbo.Inventory_PO.StoreID FromStoreID_Request, dbo.Inventory_Requests.* from Inventory_PO inner join Inventory_Topic on Inventory_PO.Topic = Inventory_Topic.Code inner join Inventory_requests on Inventory_PO.ID = Inventory_Requests.PurchaseOrderID where PurchaseOrderID= '" & ToGuidLiteral(sender.Rows(e.RowIndex).Cells(Col_PurchaseOrderID.Name).Value) & "'", True, True, True, 30UI, False, True)
-                DGV_PurchaseOrder.DataSource = dgv
+                Dim RequestsTable As DataTable = GetData("Select dbo.Inventory_PO.StoreID FromStoreID_Request, dbo.Inventory_Requests.* from Inventory_PO inner join Inventory_Topic on Inventory_PO.Topic = Inventory_Topic.Code inner join Inventory_requests on Inventory_PO.ID = Inventory_Requests.PurchaseOrderID where PurchaseOrderID= '" & ToGuidLiteral(sender.Rows(e.RowIndex).Cells(Col_PurchaseOrderID.Name).Value) & "'", True, True, True, 30UI, False, True)
+                DGV_PurchaseOrder.DataSource = RequestsTable
                 _purchaseOrderID = sender.Rows(e.RowIndex).Cells(Col_PurchaseOrderID.Name).Value
                 CB_fromStore_Request.SelectedValue = sender.Rows(e.RowIndex).Cells(Col_fromStoreID_Request.Name).Value
                 CB_toStore_Request.SelectedValue = sender.Rows(e.RowIndex).Cells(Col_toStoreID.Name).Value
