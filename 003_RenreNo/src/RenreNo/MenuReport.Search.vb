@@ -471,21 +471,21 @@ Partial Public Class MenuReport
                 TInternetTxt.Visible = False
                 TInternetTxt.Visible = False
 
-                Dim idxgg As String = ""
+                Dim ReportTypeDigits As String = ""
                 If CBTimeSeveranceIngredient.Checked Then
-                    idxgg &= "1"
+                    ReportTypeDigits &= "1"
                 End If
                 If CBDateSeveranceIngredient.Checked Then
-                    idxgg &= "2"
+                    ReportTypeDigits &= "2"
                 End If
                 If CBCustomers.Checked Then
-                    idxgg &= "3"
+                    ReportTypeDigits &= "3"
                 End If
                 Dim ReportType As Integer
-                If idxgg = "" Then
+                If ReportTypeDigits = "" Then
                     ReportType = 0
                 Else
-                    ReportType = idxgg
+                    ReportType = ReportTypeDigits
                 End If
                 If DGVReport.Columns.Contains(OrderNumberCol_.Name) Then
                     DGVReport.Columns(OrderNumberCol_.Name).Visible = (CBOrderSeverance.Checked)
@@ -996,7 +996,7 @@ Partial Public Class MenuReport
                         WWorkTime = WWorkTime & StateSt & " )"
                     End If
                     WWorkTime &= " Order By "
-                    Dim IsChanged As String = ""
+                    Dim ExtraOrderColumns As String = ""
                     If CBChangedOrder.Checked Then
                         WWorkTime &= " SelectedValue,"
                     End If
@@ -1027,15 +1027,15 @@ Partial Public Class MenuReport
                     Dim DT As DataTable
                     If CB_Fast.Checked Then
                         If CB_CustomerOrder.Checked Then
-                            DT = GetShortTable("SET NOCOUNT ON; " & SelectText & " FROM ViewCustomerOrders LastEvent WHERE 1 = 1 " & WWorkTime & " LastEvent.Date, LastEvent.FirstTime" & IsChanged & ";", True, True, True, 60, False, True)
+                            DT = GetShortTable("SET NOCOUNT ON; " & SelectText & " FROM ViewCustomerOrders LastEvent WHERE 1 = 1 " & WWorkTime & " LastEvent.Date, LastEvent.FirstTime" & ExtraOrderColumns & ";", True, True, True, 60, False, True)
                         Else
-                            DT = GetShortTable("SET NOCOUNT ON; DECLARE @OrderColumn NVARCHAR(50) = '" & OrderColumn & "'; " & SelectText & " FROM ViewOrders LastEvent WHERE 1 = 1 " & WWorkTime & " LastEvent.Date, LastEvent.FirstTime" & IsChanged & ";", True, True, True, 60, False, True)
+                            DT = GetShortTable("SET NOCOUNT ON; DECLARE @OrderColumn NVARCHAR(50) = '" & OrderColumn & "'; " & SelectText & " FROM ViewOrders LastEvent WHERE 1 = 1 " & WWorkTime & " LastEvent.Date, LastEvent.FirstTime" & ExtraOrderColumns & ";", True, True, True, 60, False, True)
                         End If
                     Else
                         If CB_CustomerOrder.Checked Then
-                            DT = GetShortTable("SET NOCOUNT ON; SET ARITHABORT ON; " & SelectText & " FROM ViewCustomerOrders LastEvent WHERE 1 = 1 " & WWorkTime & " LastEvent.Date, LastEvent.FirstTime" & IsChanged & ";", True, True, True, 60, False, True)
+                            DT = GetShortTable("SET NOCOUNT ON; SET ARITHABORT ON; " & SelectText & " FROM ViewCustomerOrders LastEvent WHERE 1 = 1 " & WWorkTime & " LastEvent.Date, LastEvent.FirstTime" & ExtraOrderColumns & ";", True, True, True, 60, False, True)
                         Else
-                            DT = GetShortTable("SET NOCOUNT ON; DECLARE @OrderColumn NVARCHAR(50) = '" & OrderColumn & "'; SET ARITHABORT ON; " & SelectText & " FROM ViewOrders LastEvent WHERE 1 = 1 " & WWorkTime & " LastEvent.Date, LastEvent.FirstTime, LastEvent.ID" & IsChanged & ";", True, True, True, 60, False, True)
+                            DT = GetShortTable("SET NOCOUNT ON; DECLARE @OrderColumn NVARCHAR(50) = '" & OrderColumn & "'; SET ARITHABORT ON; " & SelectText & " FROM ViewOrders LastEvent WHERE 1 = 1 " & WWorkTime & " LastEvent.Date, LastEvent.FirstTime, LastEvent.ID" & ExtraOrderColumns & ";", True, True, True, 60, False, True)
                         End If
                     End If
                     If DT Is Nothing And ErrMsg <> "" Then
