@@ -51,9 +51,9 @@ Partial Public Class MenuGoodSetting
 
                 Next
             End If
-            Dim cbgood As Boolean = GlobalSetting.GetChangedRows(DGVIngredient.DataSource, "", False, Nothing)
+            Dim Saved As Boolean = GlobalSetting.GetChangedRows(DGVIngredient.DataSource, "", False, Nothing)
             SearchTxtGoodType_TextChanged(SearchTxtIngredient, Nothing)
-            If cbgood Then
+            If Saved Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Ingredient_DatagridView(True, True)
             Else
@@ -69,9 +69,9 @@ Partial Public Class MenuGoodSetting
                     Exit Sub
                 End If
             Next
-            Dim cbgood As Boolean = GlobalSetting.GetChangedRows(DGVIngredientType.DataSource, "", False, Nothing)
+            Dim Saved As Boolean = GlobalSetting.GetChangedRows(DGVIngredientType.DataSource, "", False, Nothing)
             SearchTxtGoodType_TextChanged(SearchTxtIngredientType, Nothing)
-            If cbgood Then
+            If Saved Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Ingredient_DatagridView(True, True)
 
@@ -145,18 +145,18 @@ Partial Public Class MenuGoodSetting
                     Dct.Add(item.Cells(TopicCol3.Name).Value)
                 End If
             Next
-            Dim dgv As DataTable = DGVGood.DataSource
-            If dgv.Rows.Count > 0 Then
-                For i As Integer = 0 To dgv.Rows.Count - 1
-                    If dgv.Rows(i).RowState = DataRowState.Deleted Then Continue For
-                    If Not dgv.Rows(i).Item(PriceCol3.DataPropertyName) Is DBNull.Value Then
-                        dgv.Rows(i).Item(PriceCol3.DataPropertyName) *= GlobalSetting.DigitShow
+            Dim GoodTable As DataTable = DGVGood.DataSource
+            If GoodTable.Rows.Count > 0 Then
+                For i As Integer = 0 To GoodTable.Rows.Count - 1
+                    If GoodTable.Rows(i).RowState = DataRowState.Deleted Then Continue For
+                    If Not GoodTable.Rows(i).Item(PriceCol3.DataPropertyName) Is DBNull.Value Then
+                        GoodTable.Rows(i).Item(PriceCol3.DataPropertyName) *= GlobalSetting.DigitShow
                     End If
-                    If Not dgv.Rows(i).Item(TaxCol3.DataPropertyName) Is DBNull.Value Then
-                        dgv.Rows(i).Item(TaxCol3.DataPropertyName) *= GlobalSetting.DigitShow
+                    If Not GoodTable.Rows(i).Item(TaxCol3.DataPropertyName) Is DBNull.Value Then
+                        GoodTable.Rows(i).Item(TaxCol3.DataPropertyName) *= GlobalSetting.DigitShow
                     End If
-                    If Not dgv.Rows(i).Item(OldPriceCol.DataPropertyName) Is DBNull.Value Then
-                        dgv.Rows(i).Item(OldPriceCol.DataPropertyName) *= GlobalSetting.DigitShow
+                    If Not GoodTable.Rows(i).Item(OldPriceCol.DataPropertyName) Is DBNull.Value Then
+                        GoodTable.Rows(i).Item(OldPriceCol.DataPropertyName) *= GlobalSetting.DigitShow
                     End If
                 Next
             End If
@@ -164,9 +164,9 @@ Partial Public Class MenuGoodSetting
             If RBOffLine Then
                 LimitTxt += " AND Count<>-2 AND Count<>-3"
             End If
-            Dim cbgood As Boolean = GlobalSetting.GetChangedRows(dgv, "Select * From Good Where (Status='1')" & LimitTxt & "", False, Nothing)
+            Dim Saved As Boolean = GlobalSetting.GetChangedRows(GoodTable, "Select * From Good Where (Status='1')" & LimitTxt & "", False, Nothing)
             SearchTxtGoodType_TextChanged(SearchTxtGood, Nothing)
-            If cbgood Then
+            If Saved Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Good_DataGridView(True, True)
             Else
@@ -238,9 +238,9 @@ Partial Public Class MenuGoodSetting
 
                 Next
             End If
-            Dim cbgood As Boolean = GlobalSetting.GetChangedRows(DGVBespoken.DataSource, "", False, Nothing)
+            Dim Saved As Boolean = GlobalSetting.GetChangedRows(DGVBespoken.DataSource, "", False, Nothing)
             SearchTxtGoodType_TextChanged(SearchTxtBespoken, Nothing)
-            If cbgood Then
+            If Saved Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Bespoken_DataGridView(True, True)
 
@@ -265,8 +265,8 @@ Partial Public Class MenuGoodSetting
                     Exit Sub
                 End If
             Next
-            Dim cbgood As Boolean = GlobalSetting.GetChangedRows(DGVScoops.DataSource, "", False, Nothing)
-            If cbgood Then
+            Dim Saved As Boolean = GlobalSetting.GetChangedRows(DGVScoops.DataSource, "", False, Nothing)
+            If Saved Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Scoops_DatagridView(True, True)
             Else
@@ -286,8 +286,8 @@ Partial Public Class MenuGoodSetting
                     Exit Sub
                 End If
             Next
-            Dim cbgood As Boolean = GlobalSetting.GetChangedRows(DGVPackings.DataSource, "", False, Nothing)
-            If cbgood Then
+            Dim Saved As Boolean = GlobalSetting.GetChangedRows(DGVPackings.DataSource, "", False, Nothing)
+            If Saved Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Packing_DatagridView(True, True)
             Else
@@ -321,9 +321,9 @@ Partial Public Class MenuGoodSetting
 
                 Next
             End If
-            Dim cbgood As Boolean = GlobalSetting.GetChangedRows(DGVPackage.DataSource, "", False, Nothing)
+            Dim Saved As Boolean = GlobalSetting.GetChangedRows(DGVPackage.DataSource, "", False, Nothing)
             SearchTxtGoodType_TextChanged(SearchTxtPackage, Nothing)
-            If cbgood Then
+            If Saved Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Package_DataGridView(True, True)
 
@@ -379,8 +379,8 @@ Partial Public Class MenuGoodSetting
                 End Try
                 i += 1
             Next
-            Dim cbgood As Boolean = GlobalSetting.ReadDataTable("Call PackageGoodSet('" & BTxt.Replace("\", "\\").Replace("'", "''") & "','" & NTxt & "','" & PriceTxt & "','" & PerTxt & "', " & CBPackage.SelectedValue & ")", False, True, True, 30, False, True)
-            If cbgood Then
+            Dim Saved As Boolean = GlobalSetting.ReadDataTable("Call PackageGoodSet('" & BTxt.Replace("\", "\\").Replace("'", "''") & "','" & NTxt & "','" & PriceTxt & "','" & PerTxt & "', " & CBPackage.SelectedValue & ")", False, True, True, 30, False, True)
+            If Saved Then
                 Dim Rel = MsgBox("บันทึกรายการสำเร็จ", vbMsgBoxRight + vbMsgBoxRtlReading, "ยืนยันการบันทึก")
                 GlobalSetting.Set_Package_DataGridView(True, True)
             Else
