@@ -214,8 +214,8 @@ Partial Public Class MenuWarehousing
                     Add_Butt_Click(Add_Butt, Nothing)
                     If _CalledAfterSave Then
                         ' Nothing equals Guid.Empty, so an unset order adds no filter.
-                        Dim CB_PO As String = If(_purchaseOrderID_Transfer = Nothing, "", " AND Inventory_PO.ID = '" & _purchaseOrderID_Transfer.ToString & "'")
-                        GetData("Select * FROM Inventory_PO where 1 = 1" & CB_PO & " AND Inventory_PO.IngredientID = " _
+                        Dim PurchaseOrderClause As String = If(_purchaseOrderID_Transfer = Nothing, "", " AND Inventory_PO.ID = '" & _purchaseOrderID_Transfer.ToString & "'")
+                        GetData("Select * FROM Inventory_PO where 1 = 1" & PurchaseOrderClause & " AND Inventory_PO.IngredientID = " _
                                 & ToIntegerLiteral(sender.Rows(e.RowIndex).Cells(Col_IngredientID_Request.Name).Value) & " AND Inventory_PO.ID = '" & ToGuidLiteral(sender.Rows(e.RowIndex).Cells(Col_PurchaseOrderID_.Name).Value) & "'", _
                                 False, True, True, 30UI, False, True)
                     End If
