@@ -21,7 +21,7 @@ Partial Public Class MenuCustomers
     End Sub
     Private Sub ExportButt_Click(sender As Button, e As EventArgs) Handles ExportCustomerButt.Click, ExportCustomerReportButt.Click, ExportExcelButt.Click
 
-        Dim txts As String = ""
+        Dim line As String = ""
         Dim DGV As DataGridView
         Dim sw As StreamWriter = Nothing
         Try
@@ -42,13 +42,13 @@ Partial Public Class MenuCustomers
             For i = 0 To DGV.Columns.Count - 1
                 If Not (DGV.Columns(i).Name = ChangedCol.Name Or DGV.Columns(i).Name = SelectCol.Name Or DGV.Columns(i).Name = SelectCol.Name Or DGV.Columns(i).Name = CustomerIDCol.Name Or DGV.Columns(i).Name = OrdersCol.Name Or DGV.Columns(i).Name = EditCol.Name) Then
                     Dim value As String = DGV.Columns(i).HeaderText
-                    txts = txts + value + ","
+                    line = line + value + ","
                 End If
             Next
 
-            If txts.EndsWith(",") Then txts = txts.Remove(txts.Length - 1)
-            sw.WriteLine(txts)
-            txts = ""
+            If line.EndsWith(",") Then line = line.Remove(line.Length - 1)
+            sw.WriteLine(line)
+            line = ""
             For We = 0 To DGV.Rows.Count - 1
                 For j = 0 To DGV.Columns.Count - 1
                     If Not (DGV.Columns(j).Name = ChangedCol.Name Or DGV.Columns(j).Name = SelectCol.Name Or DGV.Columns(j).Name = SelectCol.Name Or DGV.Columns(j).Name = CustomerIDCol.Name Or DGV.Columns(j).Name = OrdersCol.Name Or DGV.Columns(j).Name = EditCol.Name) Then
@@ -58,12 +58,12 @@ Partial Public Class MenuCustomers
                         Else
                             value = ""
                         End If
-                        txts = txts + value + ","
+                        line = line + value + ","
                     End If
                 Next
-                If txts.EndsWith(",") Then txts = txts.Remove(txts.Length - 1)
-                sw.WriteLine(txts)
-                txts = ""
+                If line.EndsWith(",") Then line = line.Remove(line.Length - 1)
+                sw.WriteLine(line)
+                line = ""
             Next
             sw.Close()
 
