@@ -80,7 +80,7 @@ Partial Public Class MenuCustomers
                     ' The parsed value is discarded; only the exception matters. Convert.ToInt64
                     ' rejects non-numeric text and values beyond Int64, and CULng rejects
                     ' negatives. Leading zeros parse, so "0912..." passes.
-                    Dim zip As ULong = CULng(Convert.ToInt64(row.Cells(PhoneColCurier.Name).Value))
+                    Dim ParsedNumber As ULong = CULng(Convert.ToInt64(row.Cells(PhoneColCurier.Name).Value))
                 Catch ex As Exception
                     MsgBox("شماره تلفن برای نماینده " & row.Cells(FullNameCol1.Name).Value & " اشتباه است", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبیه")
 
@@ -90,7 +90,7 @@ Partial Public Class MenuCustomers
                     Exit Sub
                 End Try
                 Try
-                    Dim zip As ULong = CULng(Convert.ToInt64(row.Cells(MobileColCourier.Name).Value))
+                    Dim ParsedNumber As ULong = CULng(Convert.ToInt64(row.Cells(MobileColCourier.Name).Value))
                 Catch ex As Exception
                     MsgBox("شماره کارت برای نماینده " & row.Cells(FullNameCol1.Name).Value & " اشتباه است", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبیه")
 
@@ -146,11 +146,11 @@ Partial Public Class MenuCustomers
                 ' the mobile parses, so the message only appears when neither number is numeric.
                 If Not row.Cells(PhoneCol.Name).Value Is DBNull.Value AndAlso row.Cells(PhoneCol.Name).Value.ToString().Replace(" ", "") <> "" Then
                     Try
-                        Dim zip As ULong = CULng(Convert.ToInt64(row.Cells(PhoneCol.Name).Value))
+                        Dim ParsedNumber As ULong = CULng(Convert.ToInt64(row.Cells(PhoneCol.Name).Value))
                     Catch ex As Exception
                         Try
 
-                            Dim zip As ULong = CULng(Convert.ToInt64(row.Cells(MobileCol.Name).Value))
+                            Dim ParsedNumber As ULong = CULng(Convert.ToInt64(row.Cells(MobileCol.Name).Value))
 
                         Catch ex2 As Exception
 
@@ -168,11 +168,11 @@ Partial Public Class MenuCustomers
 
                 If Not row.Cells(MobileCol.Name).Value Is DBNull.Value AndAlso row.Cells(MobileCol.Name).Value.ToString().Replace(" ", "") <> "" Then
                     Try
-                        Dim zip As ULong = CULng(Convert.ToInt64(row.Cells(MobileCol.Name).Value))
+                        Dim ParsedNumber As ULong = CULng(Convert.ToInt64(row.Cells(MobileCol.Name).Value))
                     Catch ex As Exception
                         Try
 
-                            Dim zip As ULong = CULng(Convert.ToInt64(row.Cells(MobileCol.Name).Value))
+                            Dim ParsedNumber As ULong = CULng(Convert.ToInt64(row.Cells(MobileCol.Name).Value))
 
                         Catch ex2 As Exception
 
