@@ -433,7 +433,7 @@ Namespace RenreNo
                                 tempform = New Form
                                 tempform.Controls.Add(Dgv)
                                 Dim Line As String = ""
-                                Dim temp2 As String
+                                Dim cellText As String
 
                                 Excel.WriteLine("عنوان گزارش :" + PrintDoc.PrintTextCenter.Replace(CompanyName, "").Replace("   کد حساب:  ", "").Replace(" ", ""))
 
@@ -445,13 +445,13 @@ Namespace RenreNo
 
                                     For CC As Integer = 0 To Dgv.Columns.Count - 1
                                         If Dgv.Columns(CC).Visible = True Then
-                                            temp2 = Dgv.Columns(CC).HeaderText
+                                            cellText = Dgv.Columns(CC).HeaderText
                                             ' The replacements run in sequence, so a later one
                                             ' also rewrites text produced by an earlier one. For
                                             ' example, "بدهكار" becomes Cl_Date, and a later step
                                             ' rewrites Cl_Date again. Reordering this chain
                                             ' changes the exported headers.
-                                            Line += temp2.Replace("نام", "عنوان حسابها").Replace(Cl_DocNumb, "ردیف").Replace(RegDateH, "حوزه پخش").Replace("مشتری", "تفصیل شناور").Replace(Cl_Name, "شماره ردیف").Replace(Cl_Account, SegAgg).Replace("کد", Cl_DocNumb).Replace("بدهکار", Cl_Date).Replace(NO_Col, Cl_BedCRC_).Replace(Cl_Date, Cl_BesCRC_).Replace(Cl_BesCRC, Cl_Remaind_).Replace(Cl_BedCRC, Cl_PeriodNumb).Replace(Cl_SubjectID, Cl_Date).Replace("Subject_ID", Cl_DocNumb)
+                                            Line += cellText.Replace("نام", "عنوان حسابها").Replace(Cl_DocNumb, "ردیف").Replace(RegDateH, "حوزه پخش").Replace("مشتری", "تفصیل شناور").Replace(Cl_Name, "شماره ردیف").Replace(Cl_Account, SegAgg).Replace("کد", Cl_DocNumb).Replace("بدهکار", Cl_Date).Replace(NO_Col, Cl_BedCRC_).Replace(Cl_Date, Cl_BesCRC_).Replace(Cl_BesCRC, Cl_Remaind_).Replace(Cl_BedCRC, Cl_PeriodNumb).Replace(Cl_SubjectID, Cl_Date).Replace("Subject_ID", Cl_DocNumb)
                                             If Not CC = Dgv.Columns.Count - 1 Then Line += ","
                                         End If
                                     Next
@@ -481,7 +481,7 @@ Namespace RenreNo
                                                             ' Removes ", " and turns other commas into "~", so a
                                                             ' cell cannot add fields. CR becomes a field
                                                             ' separator and LF becomes "~".
-                                                            temp2 = Dgv.Item(CC, Rr).FormattedValue.ToString.Replace(", ", "").Replace(",", "~").Replace(Chr(13), ",").Replace(Chr(10), "~")
+                                                            cellText = Dgv.Item(CC, Rr).FormattedValue.ToString.Replace(", ", "").Replace(",", "~").Replace(Chr(13), ",").Replace(Chr(10), "~")
                                                         End If
 
                                                     Catch ex As Exception
@@ -490,9 +490,9 @@ Namespace RenreNo
                                                         modEventLog.ShowException(ex, True)
                                                     End Try
                                                 Else
-                                                    temp2 = ""
+                                                    cellText = ""
                                                 End If
-                                                Line += temp2
+                                                Line += cellText
                                                 If Not CC = Dgv.Columns.Count - 1 Then Line += ","
                                             End If
 
@@ -544,15 +544,15 @@ Namespace RenreNo
                                     tempform = New Form
                                     tempform.Controls.Add(Dgv)
                                     Dim Line As String = ""
-                                    Dim temp2 As String
+                                    Dim cellText As String
                                     Dgv.DataSource = DT_Print(0)
                                     For CC As Integer = 0 To Dgv.Columns.Count - 1
                                         If Dgv.Columns(CC).Visible = True AndAlso Dgv.Columns(CC).DataPropertyName <> "نام" Then
-                                            temp2 = Dgv.Columns(CC).HeaderText
+                                            cellText = Dgv.Columns(CC).HeaderText
                                             ' This uses the same chained renaming as the cover
                                             ' export. The order matters because each Replace sees
                                             ' the output of the ones before it.
-                                            Line += temp2.Replace("نام", "عنوان حسابها").Replace(Cl_DocNumb, "ردیف").Replace(RegDateH, "حوزه پخش").Replace("مشتری", "تفصیل شناور").Replace(Cl_Name, "شماره ردیف").Replace(Cl_Account, SegAgg).Replace("کد", Cl_DocNumb).Replace("بدهکار", Cl_Date).Replace(NO_Col, Cl_BedCRC_).Replace(Cl_Date, Cl_BesCRC_).Replace(Cl_BesCRC, Cl_Remaind_).Replace(Cl_BedCRC, Cl_PeriodNumb).Replace(Cl_SubjectID, Cl_Date).Replace("Subject_ID", Cl_DocNumb)
+                                            Line += cellText.Replace("نام", "عنوان حسابها").Replace(Cl_DocNumb, "ردیف").Replace(RegDateH, "حوزه پخش").Replace("مشتری", "تفصیل شناور").Replace(Cl_Name, "شماره ردیف").Replace(Cl_Account, SegAgg).Replace("کد", Cl_DocNumb).Replace("بدهکار", Cl_Date).Replace(NO_Col, Cl_BedCRC_).Replace(Cl_Date, Cl_BesCRC_).Replace(Cl_BesCRC, Cl_Remaind_).Replace(Cl_BedCRC, Cl_PeriodNumb).Replace(Cl_SubjectID, Cl_Date).Replace("Subject_ID", Cl_DocNumb)
                                             If Not CC = Dgv.Columns.Count - 1 Then Line += ","
                                         End If
 
@@ -575,12 +575,12 @@ Namespace RenreNo
                                                             ' throws into the Catch below.
                                                             If Dgv.Columns(CC).DataPropertyName = Cl_Date Then
                                                                 If Not Dgv.Item(CC, Rr).FormattedValue Is DBNull.Value Then
-                                                                    temp2 = CInt(Dgv.Item(CC, Rr).Value).ToString("0")
+                                                                    cellText = CInt(Dgv.Item(CC, Rr).Value).ToString("0")
                                                                 End If
                                                             Else
                                                                 ' Both newline characters and commas become "~" so
                                                                 ' each row stays on one CSV line.
-                                                                If Dgv.Item(CC, Rr).FormattedValue IsNot DBNull.Value AndAlso Dgv.Item(CC, Rr).FormattedValue.ToString <> "" Then temp2 = Dgv.Item(CC, Rr).FormattedValue.ToString.Replace(", ", "").Replace(Chr(10), "~").Replace(Chr(13), "~").Replace(",", "~")
+                                                                If Dgv.Item(CC, Rr).FormattedValue IsNot DBNull.Value AndAlso Dgv.Item(CC, Rr).FormattedValue.ToString <> "" Then cellText = Dgv.Item(CC, Rr).FormattedValue.ToString.Replace(", ", "").Replace(Chr(10), "~").Replace(Chr(13), "~").Replace(",", "~")
 
                                                             End If
                                                         Catch ex As Exception
@@ -588,9 +588,9 @@ Namespace RenreNo
                                                         End Try
 
                                                     Else
-                                                        temp2 = ""
+                                                        cellText = ""
                                                     End If
-                                                    Line += temp2
+                                                    Line += cellText
                                                     If Not CC = Dgv.Columns.Count - 1 Then Line += ","
                                                 End If
                                             Next
