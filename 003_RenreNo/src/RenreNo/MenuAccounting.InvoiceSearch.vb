@@ -69,10 +69,10 @@ Partial Public Class MenuAccounting
 
             DGV_Facture.Visible = True
             ' Only used to hide the unify-document button for these types.
-            Dim FactureType As Boolean = (CBFactoreType.SelectedValue = DocType.PSP_Inp Or CBFactoreType.SelectedValue = DocType.Exp_Buy Or CBFactoreType.SelectedValue = DocType.InpBuy Or CBFactoreType.SelectedValue = DocType.Damages_Inp Or CBFactoreType.SelectedValue = DocType.InpMasraf Or CBFactoreType.SelectedValue = DocType.ExpMasraf Or CBFactoreType.SelectedValue = DocType.Carry_Req)
+            Dim HideUnifyDocFacture As Boolean = (CBFactoreType.SelectedValue = DocType.PSP_Inp Or CBFactoreType.SelectedValue = DocType.Exp_Buy Or CBFactoreType.SelectedValue = DocType.InpBuy Or CBFactoreType.SelectedValue = DocType.Damages_Inp Or CBFactoreType.SelectedValue = DocType.InpMasraf Or CBFactoreType.SelectedValue = DocType.ExpMasraf Or CBFactoreType.SelectedValue = DocType.Carry_Req)
             Butt_HeadBreak.Visible = CBFactoreType.SelectedValue = DocType.Exp_Inp
             Butt_Overhead.Visible = CBFactoreType.SelectedValue = DocType.Exp_Inp
-            Butt_UnifyDocFacture.Visible = ISRealRymak(GetTxt(329080)) AndAlso Not FactureType
+            Butt_UnifyDocFacture.Visible = ISRealRymak(GetTxt(329080)) AndAlso Not HideUnifyDocFacture
             Butt_UnifyDoc.Visible = ISRealRymak(GetTxt(329080))
 
 
