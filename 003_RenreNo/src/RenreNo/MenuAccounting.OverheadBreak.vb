@@ -24,9 +24,9 @@ Partial Public Class MenuAccounting
         ' Dates are packed as yyyymmdd integers so they compare as plain numbers. A negative month
         ' means that month in the year before, e.g. year 1402, month -11, day 5 gives 14011105.
         Dim Mdate As Integer = (Myear + MSign) * 10000 + Math.Abs(CInt(MONTHCOMBOS.SelectedItem)) * 100 + DAYCOMBOS.Text
-        Dim Myear2 As Integer = (YEARCOMBOF.SelectedItem + If(MONTHCOMBOF.SelectedItem < 0, -1, 0)) * 10000 + Math.Abs(CInt(MONTHCOMBOF.SelectedItem)) * 100 + DAYCOMBOF.Text
+        Dim EndDate As Integer = (YEARCOMBOF.SelectedItem + If(MONTHCOMBOF.SelectedItem < 0, -1, 0)) * 10000 + Math.Abs(CInt(MONTHCOMBOF.SelectedItem)) * 100 + DAYCOMBOF.Text
         ' The S date must not be after the F date; equal dates pass.
-        If Mdate > Myear2 Then
+        If Mdate > EndDate Then
             MsgBox("دامنه تاریخ وارد شده صحیح نمی باشد", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خطار")
             Exit Sub
         End If
