@@ -10,9 +10,9 @@ Partial Public Class MenuAccounting
     ''' </summary>
     Private Sub AddMenuFile(ByVal FileMenuName2 As ToolStripMenuItem, ByVal e As EventArgs)
 
-        Dim idx2 = CodingDatas.ToList.FindIndex(Function(f) f.ColumnID = FileMenuName2.Tag)
+        Dim LedgerIndex = CodingDatas.ToList.FindIndex(Function(f) f.ColumnID = FileMenuName2.Tag)
         Dim isDone As Boolean = False
-        If idx2 > -1 Then
+        If LedgerIndex > -1 Then
             ' ShowDialog throws on a form that is already visible, so any open instance is closed
             ' before its fields are reset and shown modally.
             CodingFrm.Close()
@@ -63,15 +63,15 @@ Partial Public Class MenuAccounting
                 CodingFrm.CBParent.DataSource = dt
 
                 ' Only the codes directly under the selected entry are considered; with none, Max is 0.
-                Dim maxCode As Integer = CodingDatas.ToList.FindAll(Function(f) Int(f.LedgerID / 100) = CodingDatas(idx2).LedgerID).Select(Function(f) f.LedgerID).DefaultIfEmpty(0).Max()
+                Dim maxCode As Integer = CodingDatas.ToList.FindAll(Function(f) Int(f.LedgerID / 100) = CodingDatas(LedgerIndex).LedgerID).Select(Function(f) f.LedgerID).DefaultIfEmpty(0).Max()
 
-                CodingFrm.CBParent.SelectedValue = CodingDatas(idx2).LedgerID
+                CodingFrm.CBParent.SelectedValue = CodingDatas(LedgerIndex).LedgerID
                 ' The new code is one past the largest child code. Only when that maximum is 0
                 ' is it derived from the selected entry instead, e.g. LedgerID 5 gives 501.
-                CodingFrm.LedgerIDTxt.Text = If(maxCode = 0, 100 * CodingDatas(idx2).LedgerID + 1, maxCode + 1)
-                CodingFrm.CategoryID = CodingDatas(idx2).CategoryID + 1
+                CodingFrm.LedgerIDTxt.Text = If(maxCode = 0, 100 * CodingDatas(LedgerIndex).LedgerID + 1, maxCode + 1)
+                CodingFrm.CategoryID = CodingDatas(LedgerIndex).CategoryID + 1
 
-                CodingFrm.CBDetailable.Checked = CodingDatas(idx2).Detailable
+                CodingFrm.CBDetailable.Checked = CodingDatas(LedgerIndex).Detailable
                 CodingFrm.CBActive.Checked = True
 
 
@@ -84,7 +84,7 @@ Partial Public Class MenuAccounting
 
                 ' Siblings share the truncated LedgerID/100 and exclude the entry itself. 512 and
                 ' 587 both give 5.
-                Dim ChildLedger() As LedgersData = CodingDatas.ToList.FindAll(Function(f) Int(f.LedgerID / 100) = Int(CodingDatas(idx2).LedgerID / 100) And f.LedgerID <> CodingDatas(idx2).LedgerID).ToArray
+                Dim ChildLedger() As LedgersData = CodingDatas.ToList.FindAll(Function(f) Int(f.LedgerID / 100) = Int(CodingDatas(LedgerIndex).LedgerID / 100) And f.LedgerID <> CodingDatas(LedgerIndex).LedgerID).ToArray
 
                 For i = 0 To ChildLedger.Length - 1
                     Dim NR As DataRow = dt.NewRow
@@ -94,16 +94,16 @@ Partial Public Class MenuAccounting
                 Next
 
                 CodingFrm.CBParent.DataSource = dt
-                CodingFrm.CBParent.SelectedValue = CodingDatas(idx2).TopLedgerID
-                CodingFrm.CBTypeID.SelectedValue = CodingDatas(idx2).TypeID
+                CodingFrm.CBParent.SelectedValue = CodingDatas(LedgerIndex).TopLedgerID
+                CodingFrm.CBTypeID.SelectedValue = CodingDatas(LedgerIndex).TypeID
 
-                CodingFrm.TopicTxt.Text = CodingDatas(idx2).Ledger_Name
-                CodingFrm.Topic_EnTxt.Text = CodingDatas(idx2).Ledger_En
-                CodingFrm.LedgerIDTxt.Text = CodingDatas(idx2).LedgerID
-                CodingFrm.LedgerID = CodingDatas(idx2).LedgerID
-                CodingFrm.CategoryID = CodingDatas(idx2).CategoryID
-                CodingFrm.CBActive.Checked = CodingDatas(idx2).Active
-                CodingFrm.CBDetailable.Checked = CodingDatas(idx2).Detailable
+                CodingFrm.TopicTxt.Text = CodingDatas(LedgerIndex).Ledger_Name
+                CodingFrm.Topic_EnTxt.Text = CodingDatas(LedgerIndex).Ledger_En
+                CodingFrm.LedgerIDTxt.Text = CodingDatas(LedgerIndex).LedgerID
+                CodingFrm.LedgerID = CodingDatas(LedgerIndex).LedgerID
+                CodingFrm.CategoryID = CodingDatas(LedgerIndex).CategoryID
+                CodingFrm.CBActive.Checked = CodingDatas(LedgerIndex).Active
+                CodingFrm.CBDetailable.Checked = CodingDatas(LedgerIndex).Detailable
 
                 If CodingFrm.ShowDialog = Windows.Forms.DialogResult.OK Then
                     isDone = True
@@ -111,7 +111,7 @@ Partial Public Class MenuAccounting
 
             ElseIf FileMenuName2.Name = "DeleteToolStripMenuItem" Then
 
-                Dim dtJournals As DataTable = readData("select * from Journals where LedgerID = " & CodingDatas(idx2).LedgerID, True, True, True, 30, False, True)
+                Dim dtJournals As DataTable = readData("select * from Journals where LedgerID = " & CodingDatas(LedgerIndex).LedgerID, True, True, True, 30, False, True)
 
                 ' Deletion is refused while any journal row still references this ledger.
                 If dtJournals.Rows.Count > 0 Then
@@ -125,9 +125,9 @@ Partial Public Class MenuAccounting
                     MsgBox("تراکنش هایی برای این حساب موجود است . برای حذف باید این تراکنش ها پاک شوند :" & vbNewLine & s, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "توجه")
                 Else
                     If MsgBox("آیا مایلید که حساب فعال شود", vbYesNo + vbQuestion + vbMsgBoxRight + vbMsgBoxRtlReading, "توجه") = vbYes Then
-                        isDone = readData("update Coding set Active = 0 where LedgerID = " & CodingDatas(idx2).LedgerID, False, True, True, 30, False, True)
+                        isDone = readData("update Coding set Active = 0 where LedgerID = " & CodingDatas(LedgerIndex).LedgerID, False, True, True, 30, False, True)
                         ' Both statements must succeed for the tree to reload.
-                        isDone = isDone And readData("Delete from Coding where LedgerID = " & CodingDatas(idx2).LedgerID & "", False, True, True, 30, False, True)
+                        isDone = isDone And readData("Delete from Coding where LedgerID = " & CodingDatas(LedgerIndex).LedgerID & "", False, True, True, 30, False, True)
                     End If
                 End If
 
@@ -148,7 +148,7 @@ Partial Public Class MenuAccounting
                 ' correctly.
                 Dim answer As Windows.Forms.DialogResult = CType(MsgBox("آیا مایلید تراکنش های این حساب به حساب انتخاب شده منتقل شود", vbYesNo + vbQuestion + vbMsgBoxRight + vbMsgBoxRtlReading, "توجه"), Windows.Forms.DialogResult)
                 If answer = Windows.Forms.DialogResult.Yes Then
-                    Dim sql As String = "update Journals set LedgerID = " & targetLedgerID & " where LedgerID = " & CodingDatas(idx2).LedgerID & ""
+                    Dim sql As String = "update Journals set LedgerID = " & targetLedgerID & " where LedgerID = " & CodingDatas(LedgerIndex).LedgerID & ""
                     ' This branch never sets isDone, so the tree is not reloaded after a move.
                     If readData(sql, False, True, True, 30, False, True) Then
                         MsgBox("عملیات با موفقیت انجام شد.", vbMsgBoxRtlReading, "موفقیت آمیز")
@@ -160,10 +160,10 @@ Partial Public Class MenuAccounting
             ElseIf FileMenuName2.Name = "ActivationToolStripMenuItem" Then
                 ' The new value is the inverse of the cached Active flag, not a fresh read from
                 ' the database.
-                isDone = readData("update Coding set Active = " & If(CodingDatas(idx2).Active = True, "0", "1") & " where LedgerID = " & CodingDatas(idx2).LedgerID, False, True, True, 30, False, True)
+                isDone = readData("update Coding set Active = " & If(CodingDatas(LedgerIndex).Active = True, "0", "1") & " where LedgerID = " & CodingDatas(LedgerIndex).LedgerID, False, True, True, 30, False, True)
 
             ElseIf FileMenuName2.Name = "ExpandorClose2ToolStripMenuItem" Then
-                isDone = readData("update Coding set Detailable = " & If(CodingDatas(idx2).Detailable = True, "0", "1") & " where LedgerID = " & CodingDatas(idx2).LedgerID, False, True, True, 30, False, True)
+                isDone = readData("update Coding set Detailable = " & If(CodingDatas(LedgerIndex).Detailable = True, "0", "1") & " where LedgerID = " & CodingDatas(LedgerIndex).LedgerID, False, True, True, 30, False, True)
             End If
 
             If isDone Then
