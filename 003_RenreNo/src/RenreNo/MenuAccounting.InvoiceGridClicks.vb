@@ -340,19 +340,19 @@ Namespace RenreNo
                                     Next
                                     CustomerDefaultData.thePayment = New Payment(0) {}
                                     If sender.Columns.Contains("") AndAlso sender.Rows(e.RowIndex).Cells("").Value IsNot Nothing AndAlso Not sender.Rows(e.RowIndex).Cells("").Value Is DBNull.Value Then
-                                        Dim A As List(Of Payment) = New List(Of Payment)
-                                        For Each S As String In sender.Rows(e.RowIndex).Cells("").Value.ToString.Split(",")
-                                            Dim AA As New Payment
-                                            AA.PayBillTypeID = S.Split(":")(0)
-                                            AA.Amount = S.Split(":")(1)
-                                            AA.RRN = S.Split(":")(2)
-                                            AA.AccountID = S.Split(":")(3)
-                                            If S.Split(":").Length > 4 AndAlso S.Split(":")(4) <> "" Then AA.DueDate = S.Split(":")(4)
-                                            If S.Split(":").Length > 5 AndAlso S.Split(":")(5) <> "" Then AA.Description = S.Split(":")(5)
-                                            If S.Split(":").Length > 6 AndAlso S.Split(":")(6) <> "" Then AA.PayTypeID = S.Split(":")(6)
-                                            A.Add(AA)
+                                        Dim PaymentList As List(Of Payment) = New List(Of Payment)
+                                        For Each PaymentText As String In sender.Rows(e.RowIndex).Cells("").Value.ToString.Split(",")
+                                            Dim PaymentItem As New Payment
+                                            PaymentItem.PayBillTypeID = PaymentText.Split(":")(0)
+                                            PaymentItem.Amount = PaymentText.Split(":")(1)
+                                            PaymentItem.RRN = PaymentText.Split(":")(2)
+                                            PaymentItem.AccountID = PaymentText.Split(":")(3)
+                                            If PaymentText.Split(":").Length > 4 AndAlso PaymentText.Split(":")(4) <> "" Then PaymentItem.DueDate = PaymentText.Split(":")(4)
+                                            If PaymentText.Split(":").Length > 5 AndAlso PaymentText.Split(":")(5) <> "" Then PaymentItem.Description = PaymentText.Split(":")(5)
+                                            If PaymentText.Split(":").Length > 6 AndAlso PaymentText.Split(":")(6) <> "" Then PaymentItem.PayTypeID = PaymentText.Split(":")(6)
+                                            PaymentList.Add(PaymentItem)
                                         Next
-                                        CustomerDefaultData.thePayment = A.ToArray
+                                        CustomerDefaultData.thePayment = PaymentList.ToArray
                                     End If
                                     Dim CustomerTDT As DataTable = New DataTable
                                     CurrentFacture.CBDetailAccountFacture.Enabled = False
