@@ -1169,18 +1169,18 @@ Partial Public Class MenuReport
                 If CB_Purchase.Checked Then
                     If fromT > 0 Or toT < 2359 Then Where = Where & " AND P.Time >= " & fromT & " AND P.Time <= " & toT
                     If NumberOrderType <> 0 Then
-                        Dim OT As String = ""
+                        Dim OrderTypeClause As String = ""
                         For i As Integer = 0 To CLOrderType.Items.Count - 1
                             If CLOrderType.GetItemChecked(i) Then
-                                If OT = "" Then
-                                    OT &= ""
+                                If OrderTypeClause = "" Then
+                                    OrderTypeClause &= ""
                                 Else
-                                    OT &= " OR"
+                                    OrderTypeClause &= " OR"
                                 End If
-                                OT &= " P.OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
+                                OrderTypeClause &= " P.OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
                             End If
                         Next
-                        If OT <> "" Then Where = Where & "AND (" & OT & " )"
+                        If OrderTypeClause <> "" Then Where = Where & "AND (" & OrderTypeClause & " )"
                     End If
                     If CBOrderType.Visible AndAlso CBOrderType.SelectedValue IsNot Nothing AndAlso CBOrderType.SelectedValue IsNot DBNull.Value Then
                         Where &= " AND P.OrderType = " & CBOrderType.SelectedValue
@@ -1203,18 +1203,18 @@ Partial Public Class MenuReport
                 Else
                     If fromT > 0 Or toT < 2359 Then Where = Where & " AND FirstTime >= " & fromT & " AND FirstTime <= " & toT
                     If NumberOrderType <> 0 Then
-                        Dim OT As String = ""
+                        Dim OrderTypeClause As String = ""
                         For i As Integer = 0 To CLOrderType.Items.Count - 1
                             If CLOrderType.GetItemChecked(i) Then
-                                If OT = "" Then
-                                    OT &= ""
+                                If OrderTypeClause = "" Then
+                                    OrderTypeClause &= ""
                                 Else
-                                    OT &= " OR"
+                                    OrderTypeClause &= " OR"
                                 End If
-                                OT &= " OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
+                                OrderTypeClause &= " OrderType Like '%" & CLOrderType.Items(i)("DataCode") & ",%'"
                             End If
                         Next
-                        If OT <> "" Then Where = Where & "AND (" & OT & " )"
+                        If OrderTypeClause <> "" Then Where = Where & "AND (" & OrderTypeClause & " )"
                     End If
                     If CBOrderType.Visible AndAlso CBOrderType.SelectedValue IsNot Nothing AndAlso CBOrderType.SelectedValue IsNot DBNull.Value Then
                         Where &= " AND OrderType = " & CBOrderType.SelectedValue
