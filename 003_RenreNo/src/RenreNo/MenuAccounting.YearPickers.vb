@@ -135,9 +135,9 @@ Partial Public Class MenuAccounting
                 CB_Final_Month_Doc.Items(CB_Final_Month_Doc.Items.Count - 1)
             ' Gives yyyymm for the chosen month, e.g. year 1402 with month -10 gives 140110. If
             ' that is past the current month, the current month is selected instead.
-            Dim GG As Integer = (CB_Final_Year_Doc.SelectedItem + If(CB_Final_Month_Doc.SelectedItem < 0, -1, 0)) * 100 +
+            Dim SelectedYearMonth As Integer = (CB_Final_Year_Doc.SelectedItem + If(CB_Final_Month_Doc.SelectedItem < 0, -1, 0)) * 100 +
                      Abs(CInt(CB_Final_Month_Doc.SelectedItem))
-            If GG > CurrentDate \ 100 Then
+            If SelectedYearMonth > CurrentDate \ 100 Then
                 CB_Final_Month_Doc.SelectedItem = ((CurrentDate \ 100) Mod 100).ToString("00")
             End If
         End If
