@@ -157,7 +157,7 @@ Partial Public Class SetPayBill
             For Each item In gInvoice.Items
                 ' Items without an account are left out of the per-account amounts.
                 If item.PayBillTypeID Is Nothing Then Continue For
-                Dim fnd = lstPaybacks.FindIndex(Function(x) CBool(x.AccountID Is item.PayBillTypeID))
+                Dim fnd = lstPaybacks.FindIndex(Function(x) x.AccountID Is item.PayBillTypeID)
                 If fnd = -1 Then
                     Dim list = New CalraRel.POS.POS.PayStruct
                     list.AccountID = item.PayBillTypeID

@@ -83,7 +83,7 @@ Namespace LanriFen
                                 ' "NumberClear;" field, so only the tile linked to this keypad is
                                 ' relabelled.
                                 If child.Name = NameofCanvasNumberBasket And child.Tag = sender.Tag.ToString.Replace(sender.Tag.ToString.Split(";")(0) & ";", "") Then
-                                    For Each DeleteNumber As TextBlock In CType(child, Canvas).Children.OfType(Of TextBlock)()
+                                    For Each DeleteNumber As TextBlock In child.Children.OfType(Of TextBlock)()
                                         If DeleteNumber.Name = "Price_NumberBasket" Then
                                             DeleteNumber.Inlines.Clear()
                                             ' "#,###" groups thousands (12500 gives "12,500"), and
