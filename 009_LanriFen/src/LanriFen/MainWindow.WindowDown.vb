@@ -42,7 +42,7 @@ Partial Public Class MainWindow
     ''' press closes at most one overlay, in the order of the ElseIf chain below.
     ''' </summary>
     Private Sub MainWindow_Down(ByVal sender As Object, ByVal e As EventArgs)
-        Dim sssss As Boolean = False
+        Dim overlayClosed As Boolean = False
         Dim mString As MouseEventArgs
         Dim tString As TouchEventArgs
         Try
@@ -99,17 +99,17 @@ Partial Public Class MainWindow
             HintTextParent4Ctrl = 0
             HintCan.Visibility = Windows.Visibility.Hidden
 
-            Dim flag As Boolean = False
+            Dim cornerBoxEnlarged As Boolean = False
             ' The box counts as enlarged unless its height already equals the collapsed height, 43
             ' * FactorHeight (e.g. factor 2 gives 86). A press on "StackPanel" never shrinks it.
             If Source = "StackPanel" OrElse imgCornerText Is Nothing OrElse Not imgCornerText.Height > 0 OrElse CInt(imgCornerText.Height) = Convert.ToInt32(43I * ScreenScale.HeightRatio) Then 'Dar hale kootah shodan Nist
 
-                flag = False
+                cornerBoxEnlarged = False
             Else
-                flag = True
+                cornerBoxEnlarged = True
             End If
-            If flag = True Then
-                sssss = True
+            If cornerBoxEnlarged = True Then
+                overlayClosed = True
                 With imgCornerText
 
                     .Margin = New Thickness(Convert.ToDouble(13I * ScreenScale.WidthRatio), Convert.ToDouble(63I * ScreenScale.HeightRatio), 0, 0)
@@ -127,28 +127,28 @@ Partial Public Class MainWindow
                 ' again.
                 imgCornerText = Nothing
             ElseIf ExiteCanvas.IsLoaded And Not Source = "ExiteImage" And Not Source = "ExiteImageP" And Not Source = "ExiteImageEn" Then
-                sssss = True
+                overlayClosed = True
                 Dim a As New Image
                 a.Name = "ExiteImage"
                 ' Reuses ExiteIma_Down with a dummy image named "ExiteImage".
                 ExiteIma_Down(a, Nothing)
             ElseIf iSaadatCanvasP.IsLoaded And Not Source = "iSaadatImageP" And Not Source = "iSaadatImageEn" Then
-                sssss = True
+                overlayClosed = True
                 isSaadatPanelP = False
                 MainCanvas.Children.Remove(iSaadatCanvasP)
                 MainDotImage.Visibility = Windows.Visibility.Hidden
             ElseIf iSaadatCanvas.IsLoaded And Not Source = "iSaadatImage" And Not Source = "iSaadatImageMain" And Not Source = "iSaadatImageP" And Not Source = "iSaadatImageEn" Then
-                sssss = True
+                overlayClosed = True
                 isSaadatPanel = False
                 MainCanvas.Children.Remove(iSaadatCanvas)
                 MainDotImage.Visibility = Windows.Visibility.Hidden
             ElseIf aviniCanvas.IsLoaded And Not Source = "Materialbpy2" And Not Source = "MaterialbpyP" Then
 
-                sssss = True
+                overlayClosed = True
                 isAviniPanel = False
                 tele2.Children.Remove(aviniCanvas)
             ElseIf SelectedGoodGrid.IsLoaded And (Source.Contains("Goods_") Or Source = "OnlineHelpImage") Then
-                sssss = True
+                overlayClosed = True
                 Dim a As New Image
                 a.Name = "SelectedGoodClose"
                 SelectedGood_Down(a, Nothing)
@@ -156,7 +156,7 @@ Partial Public Class MainWindow
             End If
 
             ' Handled is set only when an overlay was closed, so other presses keep routing.
-            If sssss Then
+            If overlayClosed Then
                 If IsTouchScreen Then
                     tString.Handled = True
                 Else
