@@ -33,11 +33,11 @@ Partial Public Class TouchView
                 End If
                 DGVSelectedGoods.DataSource = DGVSelectedItemsDT
                 ClosePermissions.DeleteOrderEdit = False
-                Dim tmp6 As List(Of Payment) = ClosePermissions.DeleteOrderEditPayments.ToList()
-                Dim tmp7 As Integer = tmp6.FindIndex(Function(x) x.PayMethod = Language.GetTxt(203394))
+                Dim editPayments As List(Of Payment) = ClosePermissions.DeleteOrderEditPayments.ToList()
+                Dim matchingPaymentIndex As Integer = editPayments.FindIndex(Function(x) x.PayMethod = Language.GetTxt(203394))
                 ' Column visibility changes only when a matching payment exists or that setting is
                 ' off; otherwise the columns keep whatever state they already had.
-                If tmp7 > -1 OrElse Not ApplySetting(Language.GetTxt(203394)) Then
+                If matchingPaymentIndex > -1 OrElse Not ApplySetting(Language.GetTxt(203394)) Then
                     If sender.Name = Language.GetTxt(640908) Then
                         ' The first list leaves the index empty, while the other two lists set a
                         ' key and hide all three columns.

@@ -30,7 +30,7 @@ Partial Public Class MainWindow
 
     Private Sub ArrowKey_Down(ByVal Sender As Image, ByVal e As EventArgs)
         Try
-            Dim aa = 0
+            Dim stepCount = 0
 
 
             MyDispatcher.Invoke(Windows.Threading.DispatcherPriority.Background, New ArgDelegate(AddressOf RotateNextItem), RotateAction.NextItem)
@@ -112,11 +112,11 @@ Partial Public Class MainWindow
                         Icbo_Prv.Visibility = Visibility.Visible
                     End If
                 End If
-                aa = aa + 1
+                stepCount = stepCount + 1
                 ' Automatic stepping repeats while the pressed arrow stays visible and fewer than
                 ' RotateCount steps have run. The exit test comes before the extents are
                 ' recomputed, so the next pass checks against the total offset so far.
-                If Sender.Visibility = Visibility.Visible AndAlso aa < Tmr_AppSetup.RotateCount Then
+                If Sender.Visibility = Visibility.Visible AndAlso stepCount < Tmr_AppSetup.RotateCount Then
                 Else
                     Exit Do
                 End If
