@@ -230,20 +230,20 @@ Partial Module PrintModule
                 ' PrinterGroups(i) describe the same printer. Codes that matched no printer are -1
                 ' and skipped.
                 If (PrinterFlag.Count > 0) Then
-                    For xxxx As Integer = 0 To PrinterFlag.Count - 1
-                        If PrinterFlag(xxxx) = -1 Then
+                    For flagIndex As Integer = 0 To PrinterFlag.Count - 1
+                        If PrinterFlag(flagIndex) = -1 Then
                             Continue For
                         End If
-                        order.Items(itemIndex).PrinterTitles.Add(Printers(PrinterFlag(xxxx)).Title)
-                        order.Items(itemIndex).PrinterGroups.Add(Printers(PrinterFlag(xxxx)).GroupId)
+                        order.Items(itemIndex).PrinterTitles.Add(Printers(PrinterFlag(flagIndex)).Title)
+                        order.Items(itemIndex).PrinterGroups.Add(Printers(PrinterFlag(flagIndex)).GroupId)
                     Next
                 End If
                 If PrinterFlag.Count > 0 Then
-                    For xxxx As Integer = 0 To PrinterFlag.Count - 1
-                        If PrinterFlag(xxxx) = -1 Then
+                    For flagIndex As Integer = 0 To PrinterFlag.Count - 1
+                        If PrinterFlag(flagIndex) = -1 Then
                             Continue For
                         End If
-                        If (Printers(PrinterFlag(xxxx)).Enabled) And (Not Printers(PrinterFlag(xxxx)).IsMain) Then
+                        If (Printers(PrinterFlag(flagIndex)).Enabled) And (Not Printers(PrinterFlag(flagIndex)).IsMain) Then
                             PN = True
                             SubHeaderText = order.Items(itemIndex).PrinterTitles(order.Items(itemIndex).PrinterTitles.Count - 1)
                             BespokenWeight = order.Items(itemIndex).PrinterGroups(order.Items(itemIndex).PrinterTitles.Count - 1)
@@ -312,7 +312,7 @@ Partial Module PrintModule
                     End If
                 Next
 
-                For xxxx As Integer = 0 To NewPrinterFlagList.Count - 1
+                For flagIndex As Integer = 0 To NewPrinterFlagList.Count - 1
                     Dim NewClass As New Print_SubTotal
                     NewClass.PrintDate = order.OrderDate.DayText & TextStore.GetText(3630) & order.OrderDate.MonthText
                     NewClass.PrintTime = Math.Floor(order.Time / 100) & TextStore.GetText(3624) & (order.Time Mod 100)
@@ -339,7 +339,7 @@ Partial Module PrintModule
                     Dim name_box_no As String = ""
                     NewClass.PrintFooter = ""
                     For printerIndex As Integer = 0 To Printers.Length - 1
-                        If (Printers(printerIndex).DeviceName = NewPrinterFlagList(xxxx).DeviceName) Then
+                        If (Printers(printerIndex).DeviceName = NewPrinterFlagList(flagIndex).DeviceName) Then
                             If (Printers(printerIndex).PrintMode <> 2) Then Continue For
                             For Each z As OrderItem In order.Items
                                 Dim Index As Integer = Linq.Enumerable.ToList(Of Category)(Categories).FindIndex(Function(x As Category) x.Code = z.GroupCode)
@@ -439,16 +439,16 @@ Partial Module PrintModule
                     ' grouped ticket is printed.
                     If (ListGroupStruct.Count > 0) Then
                         ListGroupStruct.Sort(AddressOf ComparePrinterGroups)
-                        NewClass.PrinterName = NewPrinterFlagList(xxxx).DeviceName
-                        NewClass.PrinterMargin = NewPrinterFlagList(xxxx).Margin
+                        NewClass.PrinterName = NewPrinterFlagList(flagIndex).DeviceName
+                        NewClass.PrinterMargin = NewPrinterFlagList(flagIndex).Margin
                         NewClass.GroupScopeStructList = ListGroupStruct.ToArray
                         NewClass.HeaderText = Result_String
 
                         If (PrintOptions.ShowPrinterTitle) Then
                             If (NewClass.HeaderText <> "") Then
-                                NewClass.HeaderText = NewPrinterFlagList(xxxx).Title & TextStore.GetText(25998) & NewClass.HeaderText
+                                NewClass.HeaderText = NewPrinterFlagList(flagIndex).Title & TextStore.GetText(25998) & NewClass.HeaderText
                             Else
-                                NewClass.HeaderText = NewPrinterFlagList(xxxx).Title
+                                NewClass.HeaderText = NewPrinterFlagList(flagIndex).Title
                             End If
                         End If
                         NewClass.Print_Goods()
