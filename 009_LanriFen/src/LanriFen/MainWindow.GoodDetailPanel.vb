@@ -43,7 +43,7 @@ Partial Public Class MainWindow
             MainGrid.Margin = New Thickness(30 * ScreenScale.WidthRatio, 0, 0, 0)
 
             MainCanvas.Children.Remove(MainGrid)
-            Dim s As Integer = MainCanvas.Children.Add(MainGrid)
+            MainCanvas.Children.Add(MainGrid)
             Panel.SetZIndex(MainGrid, 5)
             Banner1 = New Image()
             Banner1.Name = "Banner"

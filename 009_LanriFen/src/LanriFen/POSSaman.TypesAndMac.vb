@@ -76,8 +76,7 @@ Partial Public Class POSSaman
         Dim k As Integer = 0
         Do
             Thread.Sleep(200)
-            Dim tempbool As Boolean = serialData <> ""
-            If tempbool Then
+            If serialData <> "" Then
                 Exit Do
             End If
             k = k + 1
