@@ -7,24 +7,24 @@ Partial Public Class TouchView
 
         If e Is Nothing OrElse e.KeyCode = Keys.Enter Then
 
-            If CType(sender, TextBox).Name = SearchCode.Name Then
+            If sender.Name = SearchCode.Name Then
 
                 Dim No As Integer
                 Dim ReTb As DataTable
 
                 Try
-                    No = CInt(CType(sender, TextBox).Text)
+                    No = CInt(sender.Text)
                 Catch ex As Exception
                     If FormSetting.DisplayMsg Then MsgBox(CultureText(75), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, CultureText(102))
                     If Not FormSetting.DisplayMsg Then MsgBox(CultureText(75), MsgBoxStyle.Exclamation, CultureText(102))
-                    CType(sender, TextBox).Text = ""
+                    sender.Text = ""
                     Exit Sub
                 End Try
 
-                ReTb = ExecuteTable(My.Resources.SQL_SelectCustomerTable.SearchCustomer_SelectCustomer & CType(sender, TextBox).Text.Replace("-", "").Replace("(", "") & My.Resources.SQL_SelectCustomerTable.SearchCustomer_SelectCustomer2, True, True, True, 30UI, False, True)
+                ReTb = ExecuteTable(My.Resources.SQL_SelectCustomerTable.SearchCustomer_SelectCustomer & sender.Text.Replace("-", "").Replace("(", "") & My.Resources.SQL_SelectCustomerTable.SearchCustomer_SelectCustomer2, True, True, True, 30UI, False, True)
                 If ReTb Is Nothing And LocalDB <> "" Then
                     Dim msgrt As MsgBoxResult = MsgBox(LocalDB, ErrMsgStyle, ErrMsgTitle)
-                    CType(sender, TextBox).Text = ""
+                    sender.Text = ""
                 ElseIf Not ReTb Is Nothing AndAlso ReTb.Rows.Count > 0 Then
                     TVPCustomer(0).WorkType = 0
                     TVPCustomer(0).CDNo = CInt(ReTb.Rows(0).Item("CustomerID"))
@@ -44,14 +44,14 @@ Partial Public Class TouchView
 
                 End If
 
-            ElseIf CType(sender, TextBox).Name = SearchName.Name Or CType(sender, TextBox).Name = SearchTel.Name Then
+            ElseIf sender.Name = SearchName.Name Or sender.Name = SearchTel.Name Then
 
                 Dim ReTb As New DataTable
 
-                If CType(sender, TextBox).Name = SearchName.Name Then
-                    ReTb = ExecuteTable(My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip & CType(sender, TextBox).Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip_Tel1 & CType(sender, TextBox).Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip_Tel1 & CType(sender, TextBox).Text.Replace("-", ".").Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2, True, True, True, 30UI, False, True)
-                ElseIf CType(sender, TextBox).Name = SearchTel.Name Then
-                    ReTb = ExecuteTable(My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2_Tel1 & CType(sender, TextBox).Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2_TEL2 & CType(sender, TextBox).Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2_Tel3 & CType(sender, TextBox).Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2_Tel4, True, True, True, 30UI, False, True)
+                If sender.Name = SearchName.Name Then
+                    ReTb = ExecuteTable(My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip & sender.Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip_Tel1 & sender.Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip_Tel1 & sender.Text.Replace("-", ".").Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2, True, True, True, 30UI, False, True)
+                ElseIf sender.Name = SearchTel.Name Then
+                    ReTb = ExecuteTable(My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2_Tel1 & sender.Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2_TEL2 & sender.Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2_Tel3 & sender.Text.Replace("'", "''") & My.Resources.SQL_SelectCustomerTable.SearchAddress_SelectFromTelSlip2_Tel4, True, True, True, 30UI, False, True)
                 End If
 
                 If ReTb Is Nothing And LocalDB <> "" Then
@@ -82,16 +82,16 @@ Partial Public Class TouchView
                     If FormSetting.DisplayMsg Then MsgBox(CultureText(92), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, CultureText(102))
                     If Not FormSetting.DisplayMsg Then MsgBox(CultureText(92), MsgBoxStyle.Exclamation, CultureText(102))
 
-                    If CType(sender, TextBox).Name = SearchTel.Name Then
+                    If sender.Name = SearchTel.Name Then
                         TVPCustomer(0).WorkType = 0
                         TVPCustomer(0).FirstFocuse = True
                         TVPCustomer(0).CDNm = ""
                         TVPCustomer(0).CDMemberCode = ""
                         TVPCustomer(0).CDNo = 0
                         TVPCustomer(0).FirstFocuse = True
-                        TVPCustomer(0).SearchTel = CType(sender, TextBox).Text
+                        TVPCustomer(0).SearchTel = sender.Text
                         TVPCustomer(0).SearchItem = SearchItem.Name
-                        TelNumber0.Text = CType(sender, TextBox).Text
+                        TelNumber0.Text = sender.Text
                     Else
                         TVPCustomer(0).SearchItem = SearchItem.None
                     End If
@@ -101,7 +101,7 @@ Partial Public Class TouchView
 
             End If
 
-            CType(sender, TextBox).Text = ""
+            sender.Text = ""
         End If
 
     End Sub
