@@ -12,7 +12,7 @@ Partial Module KioskModule
     Function PrintEnglishReceipt(startPrintNumber As Integer, orderType As Integer, orderDate As DateRecord, orderTime As Integer, c2dd65e3922a64e30243368f67174a132 As String, orderKinds() As OrderKindFlags, receiptLines() As BasketLine, serviceType As Integer, orderText As String, discountTotal As Integer, c791cdca6f92f18bad1ef567d1fe4d4a6 As Integer, isMultiPortion As Boolean, c6eafc7d7fe8384eea25bc7d70ae763f9 As String, c3a0f61099ab732d4babc4309d272f492 As Integer, isOfficial As Boolean, isReception As Boolean, cdae587313ba8c5fad277be13506dedde As Integer, cb7bf461336307084cf8d2969068153b7 As String, taxesAndDuties As Integer, valueAdded As ULong, waitingCount As Integer, guestCount As Integer, orderNumber As Integer) As Object
         Try
             WriteLogLine(c2365ce7a35342e3934ec4f170c5176bb & "" & c261c1b32e895c552e7751329f5bb88ad & "" & startPrintNumber)
-            Dim o As String = 0
+            Dim pagerNumber As String = 0
             Dim PackingDis = False
             Dim hasdiscount As Boolean = False
             Dim KK As Integer = 0
@@ -338,7 +338,7 @@ Partial Module KioskModule
                 PrintDGV_En.PrinterName = PrinterName
 
                 PrintDGV_En.margins = MarginPrinter
-                PrintDGV_En.PagerNumber = o
+                PrintDGV_En.PagerNumber = pagerNumber
 
                 ' In this mode an item with no wait prints an empty number. Otherwise the other
                 ' number parameter is used.
