@@ -76,25 +76,25 @@ Partial Public Class TouchView
             Reset_Click()
 
             Dim ItemCode As Integer = sender.Tag.ToString.Split(",")(1)
-            Dim dt5 As DataTable = GetDataTable(lngstr(893192) & ItemCode, True, True, True, 30UI, False, True)
-            If dt5 Is Nothing And Not ErrorText = "" Then
+            Dim customerTable As DataTable = GetDataTable(lngstr(893192) & ItemCode, True, True, True, 30UI, False, True)
+            If customerTable Is Nothing And Not ErrorText = "" Then
                 MsgBox(ErrorText, ErrorStyle, ErrorTitle)
-            ElseIf Not dt5 Is Nothing AndAlso dt5.Rows.Count > 0 Then
+            ElseIf Not customerTable Is Nothing AndAlso customerTable.Rows.Count > 0 Then
                 TTMsg.TTEio.TTeRead.ProcessComm = True
-                TTMsg.TTEio.TTeRead.CustomerName = If(dt5.Rows(0)(lngstr(15464)) Is DBNull.Value, "", dt5.Rows(0)(lngstr(15464)))
+                TTMsg.TTEio.TTeRead.CustomerName = If(customerTable.Rows(0)(lngstr(15464)) Is DBNull.Value, "", customerTable.Rows(0)(lngstr(15464)))
                 TTMsg.TTEio.TTeRead.CustomerIndex = ItemCode
-                TTMsg.TTEio.TTeRead.CustomerAddress = If(dt5.Rows(0)(lngstr(21700)) Is DBNull.Value, "", dt5.Rows(0)(lngstr(21700)))
+                TTMsg.TTEio.TTeRead.CustomerAddress = If(customerTable.Rows(0)(lngstr(21700)) Is DBNull.Value, "", customerTable.Rows(0)(lngstr(21700)))
                 ' A null or blank piece value becomes 0.
-                TTMsg.TTEio.TTeRead.CustomerPiece = If(dt5.Rows(0)(lngstr(21763)) Is DBNull.Value OrElse dt5.Rows(0)(lngstr(21763)).ToString.Replace(lngstr(3402), "") = "", 0, dt5.Rows(0)(lngstr(21763)))
-                TTMsg.TTEio.TTeRead.TaxGroupID = If(dt5.Rows(0)(lngstr(8896)) Is DBNull.Value, "", dt5.Rows(0)(lngstr(8896)))
-                TTMsg.TTEio.TTeRead.CustomerMobile = If(dt5.Rows(0)(lngstr(21715)) Is DBNull.Value, "", dt5.Rows(0)(lngstr(21715)))
-                TTMsg.TTEio.TTeRead.CustomerGender = If(dt5.Rows(0)(lngstr(21740)) Is DBNull.Value, 0, dt5.Rows(0)(lngstr(21740)))
+                TTMsg.TTEio.TTeRead.CustomerPiece = If(customerTable.Rows(0)(lngstr(21763)) Is DBNull.Value OrElse customerTable.Rows(0)(lngstr(21763)).ToString.Replace(lngstr(3402), "") = "", 0, customerTable.Rows(0)(lngstr(21763)))
+                TTMsg.TTEio.TTeRead.TaxGroupID = If(customerTable.Rows(0)(lngstr(8896)) Is DBNull.Value, "", customerTable.Rows(0)(lngstr(8896)))
+                TTMsg.TTEio.TTeRead.CustomerMobile = If(customerTable.Rows(0)(lngstr(21715)) Is DBNull.Value, "", customerTable.Rows(0)(lngstr(21715)))
+                TTMsg.TTEio.TTeRead.CustomerGender = If(customerTable.Rows(0)(lngstr(21740)) Is DBNull.Value, 0, customerTable.Rows(0)(lngstr(21740)))
                 ' The first column wins over the second; if both are blank, the code keeps its
                 ' earlier value.
-                If dt5.Rows(0)(lngstr(406)) IsNot Nothing AndAlso dt5.Rows(0)(lngstr(406)) IsNot DBNull.Value AndAlso dt5.Rows(0)(lngstr(406)) <> "" Then
-                    TTMsg.TTEio.TTeRead.CustomerCode = dt5.Rows(0)(lngstr(406))
-                ElseIf dt5.Rows(0)(lngstr(21794)) IsNot Nothing AndAlso dt5.Rows(0)(lngstr(21794)) IsNot DBNull.Value AndAlso dt5.Rows(0)(lngstr(21794)) <> "" Then
-                    TTMsg.TTEio.TTeRead.CustomerCode = dt5.Rows(0)(lngstr(21794))
+                If customerTable.Rows(0)(lngstr(406)) IsNot Nothing AndAlso customerTable.Rows(0)(lngstr(406)) IsNot DBNull.Value AndAlso customerTable.Rows(0)(lngstr(406)) <> "" Then
+                    TTMsg.TTEio.TTeRead.CustomerCode = customerTable.Rows(0)(lngstr(406))
+                ElseIf customerTable.Rows(0)(lngstr(21794)) IsNot Nothing AndAlso customerTable.Rows(0)(lngstr(21794)) IsNot DBNull.Value AndAlso customerTable.Rows(0)(lngstr(21794)) <> "" Then
+                    TTMsg.TTEio.TTeRead.CustomerCode = customerTable.Rows(0)(lngstr(21794))
                 End If
 
                 ' This only ever shows the box; the text below is filled in even when it stays

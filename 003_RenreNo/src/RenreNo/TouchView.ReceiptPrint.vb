@@ -43,8 +43,8 @@ Partial Public Class TouchView
                 GuidID.ToString & "'   and a.type <> 6  and Branches.Status = 1 and Branches.PosVersion <> 7 order by  a.datein,a.timein"
 
             ' Only the first row is read, which is the earliest by datein and timein.
-            Dim ds2 As DataTable = LoadTableToDataTable(qu, True, True, True, 30, False, True)
-            If ds2 Is Nothing OrElse ds2.Rows.Count = 0 Then
+            Dim orderTable As DataTable = LoadTableToDataTable(qu, True, True, True, 30, False, True)
+            If orderTable Is Nothing OrElse orderTable.Rows.Count = 0 Then
                 ' When UseCanadianCoinsRounding is set, the warning is shown right-aligned with
                 ' right-to-left reading.
                 If gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(70), MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, gc_strMsgMessage(102))
@@ -54,20 +54,20 @@ Partial Public Class TouchView
             ' Printing needs a customer code of exactly 11 characters starting with "12", for
             ' example "12345678901". A null code, a 10-character code or one starting "13" all
             ' skip printing and show message 71.
-            If ds2.Rows(0).Item("cuscodeid") IsNot DBNull.Value AndAlso ds2.Rows(0).Item("cuscodeid").ToString.Length = 11 AndAlso ds2.Rows(0).Item("cuscodeid").ToString.Substring(0, 2) = "12" Then
-                If ds2.Rows(0).Item("cusName") IsNot DBNull.Value Then
-                    InvName = ds2.Rows(0).Item("cusName")
+            If orderTable.Rows(0).Item("cuscodeid") IsNot DBNull.Value AndAlso orderTable.Rows(0).Item("cuscodeid").ToString.Length = 11 AndAlso orderTable.Rows(0).Item("cuscodeid").ToString.Substring(0, 2) = "12" Then
+                If orderTable.Rows(0).Item("cusName") IsNot DBNull.Value Then
+                    InvName = orderTable.Rows(0).Item("cusName")
                 End If
                 ' When the second customer name is null, the branch name is used in its place.
-                If ds2.Rows(0).Item("cusName2") IsNot DBNull.Value Then
-                    cName = ds2.Rows(0).Item("cusName2")
+                If orderTable.Rows(0).Item("cusName2") IsNot DBNull.Value Then
+                    cName = orderTable.Rows(0).Item("cusName2")
                 Else
-                    If ds2.Rows(0).Item("VatName") IsNot DBNull.Value Then
-                        cName = ds2.Rows(0).Item("VatName")
+                    If orderTable.Rows(0).Item("VatName") IsNot DBNull.Value Then
+                        cName = orderTable.Rows(0).Item("VatName")
                     End If
                 End If
-                If ds2.Rows(0).Item("cusAddress") IsNot DBNull.Value Then
-                    InvAddress = ds2.Rows(0).Item("cusAddress")
+                If orderTable.Rows(0).Item("cusAddress") IsNot DBNull.Value Then
+                    InvAddress = orderTable.Rows(0).Item("cusAddress")
                 End If
                 Dim addText As String
                 If gc_clsOption.ConfigPrint.PrintConfigText = "" Then
@@ -79,7 +79,7 @@ Partial Public Class TouchView
                     ' address, <<datein/>> the order type, <<tableName/>> the tax ID, <<taxId/>>
                     ' the second name, <<total/>> the company tax ID and <<servicecharge/>> the
                     ' VAT rate.
-                    addText = gc_clsOption.ConfigPrint.PrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
+                    addText = gc_clsOption.ConfigPrint.PrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", orderTable.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
 
                 End If
 
@@ -88,7 +88,7 @@ Partial Public Class TouchView
                 Mythread = New Thread(AddressOf InvPrintReceiptBefor)
                 ' The thread gets the customer code and the template text joined by a tab, for
                 ' example "12345678901" & vbTab & text.
-                Mythread.Start(ds2.Rows(0).Item("cuscodeid") & vbTab & addText)
+                Mythread.Start(orderTable.Rows(0).Item("cuscodeid") & vbTab & addText)
             Else
                 If gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(71), MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, gc_strMsgMessage(102))
                 If Not gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(71), MsgBoxStyle.Exclamation, gc_strMsgMessage(102))
@@ -116,25 +116,25 @@ Partial Public Class TouchView
             qu = "select a.cusID,a.cusName,a.cusName2,a.cusTaxID,a.cusAddress,a.pay,a.servicecharge,a.total,a.datein,a.timein,cuscodeid,Branches.Name VatName,Branches.vatrate,a.cusDiscount,a.cusDelivery,a.cusnettotal,a.qty from orders a left join Branches on a.BranchID = Branches.BranchID where a.orderID='" &
                 GuidID.ToString & "'   and a.type <> 6  and Branches.Status = 1 and Branches.PosVersion <> 7 order by  a.datein,a.timein"
 
-            Dim ds2 As DataTable = LoadTableToDataTable(qu, True, True, True, 30, False, True)
-            If ds2 Is Nothing OrElse ds2.Rows.Count = 0 Then
+            Dim orderTable As DataTable = LoadTableToDataTable(qu, True, True, True, 30, False, True)
+            If orderTable Is Nothing OrElse orderTable.Rows.Count = 0 Then
                 If gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(70), MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, gc_strMsgMessage(102))
                 If Not gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(70), MsgBoxStyle.Exclamation, gc_strMsgMessage(102))
                 Return
             End If
-            If ds2.Rows(0).Item("cuscodeid") IsNot DBNull.Value AndAlso ds2.Rows(0).Item("cuscodeid").ToString.Length = 11 AndAlso ds2.Rows(0).Item("cuscodeid").ToString.Substring(0, 2) = "12" Then
-                If ds2.Rows(0).Item("cusName") IsNot DBNull.Value Then
-                    InvName = ds2.Rows(0).Item("cusName")
+            If orderTable.Rows(0).Item("cuscodeid") IsNot DBNull.Value AndAlso orderTable.Rows(0).Item("cuscodeid").ToString.Length = 11 AndAlso orderTable.Rows(0).Item("cuscodeid").ToString.Substring(0, 2) = "12" Then
+                If orderTable.Rows(0).Item("cusName") IsNot DBNull.Value Then
+                    InvName = orderTable.Rows(0).Item("cusName")
                 End If
-                If ds2.Rows(0).Item("cusName2") IsNot DBNull.Value Then
-                    cName = ds2.Rows(0).Item("cusName2")
+                If orderTable.Rows(0).Item("cusName2") IsNot DBNull.Value Then
+                    cName = orderTable.Rows(0).Item("cusName2")
                 Else
-                    If ds2.Rows(0).Item("VatName") IsNot DBNull.Value Then
-                        cName = ds2.Rows(0).Item("VatName")
+                    If orderTable.Rows(0).Item("VatName") IsNot DBNull.Value Then
+                        cName = orderTable.Rows(0).Item("VatName")
                     End If
                 End If
-                If ds2.Rows(0).Item("cusAddress") IsNot DBNull.Value Then
-                    InvAddress = ds2.Rows(0).Item("cusAddress")
+                If orderTable.Rows(0).Item("cusAddress") IsNot DBNull.Value Then
+                    InvAddress = orderTable.Rows(0).Item("cusAddress")
                 End If
 
                 Dim addText As String
@@ -143,16 +143,16 @@ Partial Public Class TouchView
                 Else
                     ' Orders whose customer is the branch's own CusID use the VAT reprint
                     ' template, and all others use the plain reprint template.
-                    If ds2.Rows(0).Item("cusID") = gc_clsBranch.CusID Then
-                        addText = gc_clsOption.ConfigPrint.VatRePrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
+                    If orderTable.Rows(0).Item("cusID") = gc_clsBranch.CusID Then
+                        addText = gc_clsOption.ConfigPrint.VatRePrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", orderTable.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
                     Else
-                        addText = gc_clsOption.ConfigPrint.RePrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", ds2.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
+                        addText = gc_clsOption.ConfigPrint.RePrintConfigText.Replace("<<qty/>>", InvAddress).Replace("<<datein/>>", orderType).Replace("<<custName/>>", InvName).Replace("<<tableName/>>", orderTable.Rows(0).Item("cusTaxID").ToString).Replace("<<taxId/>>", cName).Replace("<<total/>>", If(gc_clsOption.PrintCompTaxId Is Nothing, "", gc_clsOption.PrintCompTaxId)).Replace("<<servicecharge/>>", VatRate)
                     End If
 
                 End If
                 Mythread = New Thread(AddressOf InvPrintReceiptBefor)
 
-                Mythread.Start(ds2.Rows(0).Item("cuscodeid") & vbTab & addText)
+                Mythread.Start(orderTable.Rows(0).Item("cuscodeid") & vbTab & addText)
             Else
                 If gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(71), MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, gc_strMsgMessage(102))
                 If Not gc_clsOption.UseCanadianCoinsRounding Then MsgBox(gc_strMsgMessage(71), MsgBoxStyle.Exclamation, gc_strMsgMessage(102))

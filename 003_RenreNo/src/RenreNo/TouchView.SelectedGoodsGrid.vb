@@ -286,10 +286,10 @@ Partial Public Class TouchView
 
                     BespokenTxt.Text += bespokenname.Split("`")(i)
 
-                    Dim temp1 As New Bespokens
-                    temp1.Price = 0
-                    temp1.Name = bespokenname.Split("`")(i)
-                    Bespokenlist.Add(temp1)
+                    Dim newBespoken As New Bespokens
+                    newBespoken.Price = 0
+                    newBespoken.Name = bespokenname.Split("`")(i)
+                    Bespokenlist.Add(newBespoken)
 
                 Else
                     BespokenTxt.Text += listofBespoken(foundIndex).Name
