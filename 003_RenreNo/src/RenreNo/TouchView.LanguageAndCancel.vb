@@ -115,7 +115,7 @@ Partial Public Class TouchView
             ' CurTime is read as HHMM, so with RestHour 4 any time before 400 counts as the
             ' previous business day and the date is passed through CloseDay.
             If CurTime < (Sys_Info.RestHour * 100) And NewDate = cMiladiDate Then
-                NewDate = CInt(CloseDay(NewDate))
+                NewDate = CloseDay(NewDate)
             End If
         Else
             ' Year, month and day item texts are joined in that order, so month and day items must

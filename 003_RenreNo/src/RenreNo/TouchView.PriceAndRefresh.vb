@@ -254,7 +254,7 @@ Partial Public Class TouchView
             If CBNowDate.Checked Then
                 TriggerID = InternalOrderNumber
                 If LastOrderTimeStamp < Setting.OrderNumberBase * 100 And TriggerID = InternalOrderNumber Then
-                    TriggerID = CInt(FindActivePlace(TriggerID))
+                    TriggerID = FindActivePlace(TriggerID)
                 End If
             Else
                 ' The combo items are joined as strings before parsing, so items "3", "12" and "5"

@@ -165,7 +165,7 @@ Namespace A
         End Sub
 
         Public Function GetBarcodeImage(ByVal Text As String, ByVal Width As UShort, ByVal Height As UShort) As Image
-            Return CreateBarcode(CStr(PrepareBarcodeText(Text)), Width, Height)
+            Return CreateBarcode(PrepareBarcodeText(Text), Width, Height)
         End Function
     End Module
 End Namespace
