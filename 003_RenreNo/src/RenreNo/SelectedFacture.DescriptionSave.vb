@@ -18,7 +18,7 @@ Partial Public Class SelectedFacture
         Dim IsRepair = FactoreTypeID = 2 Or FactoreTypeID = 4 Or FactoreTypeID = 7 Or FactoreTypeID = 9 Or FactoreTypeID = 12 Or FactoreTypeID = 10
 
         If HaveInvoice Then
-            Suc = UpNewSalFactor($"{CStr(flagDesArea.DOCFACTOR)}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}' where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
+            Suc = UpNewSalFactor($"{flagDesArea.DOCFACTOR}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}' where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
         ElseIf IsRepair Then
             'Calculate RepairStatus , RepairStatusParam1
             Dim EstablishmentDat = If(Me.Txt_EstablishmentDate.Text IsNot Nothing AndAlso Me.Txt_EstablishmentDate.Text <> "" AndAlso Me.Txt_EstablishmentDate.Text <> "0" _
@@ -44,18 +44,18 @@ Partial Public Class SelectedFacture
             Dim ContractNumber = If(Me.Txt_ContractNumber.Text IsNot Nothing AndAlso Me.Txt_ContractNumber.Text.Replace(",", "") <> "", $"'{Txt_ContractNumber.Text.Replace("'", "''")}'", "Null")
 
             If ro.Table.Columns.Contains("FirstSelectedLetterID") = True Then
-                Suc = UpNewSalFactor($"{CStr(flagDesArea.DOCFACTOR)}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}'
+                Suc = UpNewSalFactor($"{flagDesArea.DOCFACTOR}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}'
 ,RepairStatus={RepairStatus},ConsumerID={ConsumerType},EstablishmentDate={EstablishmentDat},FactureDate={FactureDat},PredictionSendDattime={PredictionSend},RepairStatusParam1={RepairStatusParam1},RepairStatusParam2={RepairStatusParam2},SupportDes={SupportParam},SupportStatus={SupportStatus},PSP={PSP},POS={POS},Support={Support},DigitalSignature={DigitalSignature},Reserve={Reserve},IsPrint={IsPrint},CustomerRepairStatus={CustomerRepairStatus},Address={Address},ContractNumber={ContractNumber} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
             Else
-                Suc = UpNewSalFactor($"{CStr(flagDesArea.DOCFACTOR)}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}'
+                Suc = UpNewSalFactor($"{flagDesArea.DOCFACTOR}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}'
 ,RepairStatus={RepairStatus},ConsumerID={ConsumerType},PredictionSendDattime={PredictionSend},RepairStatusParam1={RepairStatusParam1},RepairStatusParam2={RepairStatusParam2},SupportDes={SupportParam},SupportStatus={SupportStatus},PSP={PSP},POS={POS},CustomerRepairStatus={CustomerRepairStatus},Address={Address} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
             End If
 
         ElseIf FactoreTypeID = 5 Then
-            Suc = UpNewSalFactor($"{CStr(flagDesArea.DOCFACTOR)}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}',IsRepairPresented={If(Me.CB_Support.Checked = True, "1", "0")} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
+            Suc = UpNewSalFactor($"{flagDesArea.DOCFACTOR}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}',IsRepairPresented={If(Me.CB_Support.Checked = True, "1", "0")} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
         ElseIf FactoreTypeID = 14 Then
             Dim Address = If(Me.Txt_Address.Text IsNot Nothing AndAlso Me.Txt_Address.Text <> "", $"N'{Me.Txt_Address.Text.Replace("'", "''")}'", "Null")
-            Suc = UpNewSalFactor($"{CStr(flagDesArea.DOCFACTOR)}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}',Address={Address} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
+            Suc = UpNewSalFactor($"{flagDesArea.DOCFACTOR}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}',Address={Address} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
         ElseIf FactoreTypeID = 15 Then
             Dim InvoiceNumber = If(Me.Txt_InvoiceNumber.Text IsNot Nothing AndAlso Me.Txt_InvoiceNumber.Text <> "" AndAlso Me.Txt_InvoiceNumber.Text <> "0" _
                              AndAlso IsNumeric(Me.Txt_InvoiceNumber.Text), Me.Txt_InvoiceNumber.Text, "Null")
@@ -66,7 +66,7 @@ Partial Public Class SelectedFacture
             Dim TrackingCode = If(Me.Txt_TrackingCode.Text IsNot Nothing AndAlso Me.Txt_TrackingCode.Text <> "" AndAlso Me.Txt_TrackingCode.Text <> "0" _
                              AndAlso IsNumeric(Me.Txt_TrackingCode.Text), $"'{Me.Txt_TrackingCode.Text}'", "Null")
             Dim OfficialNumber = If(Me.Txt_OfficialNumber.Text IsNot Nothing AndAlso Me.Txt_OfficialNumber.Text <> "" AndAlso Me.Txt_OfficialNumber.Text <> "0", $"'{Me.Txt_OfficialNumber.Text.Replace("'", "''")}'", "Null")
-            Suc = UpNewSalFactor($"{CStr(flagDesArea.DOCFACTOR)}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}',OfficialNumber={OfficialNumber},InvoiceNumber={InvoiceNumber},PredictionSend={PredictionSend},TrackingCode={TrackingCode},OfficialNumberPrim={OfficialNumberPrim} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
+            Suc = UpNewSalFactor($"{flagDesArea.DOCFACTOR}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}',OfficialNumber={OfficialNumber},InvoiceNumber={InvoiceNumber},PredictionSend={PredictionSend},TrackingCode={TrackingCode},OfficialNumberPrim={OfficialNumberPrim} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
 
         ElseIf FactoreTypeID = 16 Then
             Dim VoteBasis As String = If(Me.CB_PSP.SelectedValue IsNot DBNull.Value AndAlso Me.CB_PSP.SelectedValue IsNot Nothing, Me.CB_PSP.SelectedValue, "Null")
@@ -74,7 +74,7 @@ Partial Public Class SelectedFacture
             Dim SupportParam = If(Me.Txt_SupportDes.Text IsNot Nothing AndAlso Me.Txt_SupportDes.Text.Replace(",", "") <> "", $"'{Me.Txt_SupportDes.Text.Replace("'", "''")}'", "Null")
             Dim RepairStatus As String = If(Me.CB_RepairStatus.SelectedValue IsNot DBNull.Value AndAlso Me.CB_RepairStatus.SelectedValue IsNot Nothing, Me.CB_RepairStatus.SelectedValue, "Null")
             Dim SupportStatus As String = If(Me.CB_SupportStatus.SelectedValue IsNot DBNull.Value AndAlso Me.CB_SupportStatus.SelectedValue IsNot Nothing, Me.CB_SupportStatus.SelectedValue, "Null")
-            Suc = UpNewSalFactor($"{CStr(flagDesArea.DOCFACTOR)}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}',SupportDes={SupportParam},RepairStatus={RepairStatus},SupportStatus={SupportStatus},RepairStatusParam1={RepairStatusParam1},VoteBasis={VoteBasis} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
+            Suc = UpNewSalFactor($"{flagDesArea.DOCFACTOR}update Factors Set Des='{DesTxt.Text.Replace("'", "''")}',SupportDes={SupportParam},RepairStatus={RepairStatus},SupportStatus={SupportStatus},RepairStatusParam1={RepairStatusParam1},VoteBasis={VoteBasis} where OfficialNumber='{ro("OfficialNumber").ToString}'", False, True, True, 30, False, True)
         End If
 
         If Suc Then

@@ -153,7 +153,7 @@ Partial Public Class TouchView
                 MyCancelPrint.PrinterName = PrinterName
                 MyCancelPrint.Print_DataGridView()
                 ' Ord_Number falls back to the order ID when the order number is 0.
-                Order.Print_Ord2(New Order.OrdInfo With {.Ord_ID = CInt(Order.Cur_Order.cOrder_ID), .Ord_Number = CInt(If(Order.Cur_Order.cOrder_Number = 0, Order.Cur_Order.cOrder_ID, Order.Cur_Order.cOrder_Number)), .Ord_Date = Order.Cur_Order.cOrder_Date, .Ord_Goods = Order.Cur_Order.Goods.ToArray, .Ord_Count = Order.Cur_Order.GoodsCount, .IsCanceled = True})
+                Order.Print_Ord2(New Order.OrdInfo With {.Ord_ID = Order.Cur_Order.cOrder_ID, .Ord_Number = If(Order.Cur_Order.cOrder_Number = 0, Order.Cur_Order.cOrder_ID, Order.Cur_Order.cOrder_Number), .Ord_Date = Order.Cur_Order.cOrder_Date, .Ord_Goods = Order.Cur_Order.Goods.ToArray, .Ord_Count = Order.Cur_Order.GoodsCount, .IsCanceled = True})
 
             End If
 

@@ -35,7 +35,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                 ' used. With neither, FinalPayment stays 0 and Award is False.
                 If DTRow(3) IsNot DBNull.Value AndAlso DTRow(3) > 0 Then
                     FinalPayment = DTRow(3)
-                ElseIf CDec(Order.Brutto) > 0 Then
+                ElseIf Order.Brutto > 0 Then
                     FinalPayment = Order.Brutto
                 End If
                 If DTRow(4) IsNot DBNull.Value Then
@@ -183,7 +183,7 @@ Public Sub _OrderSaved(DTRow As DataRow)
                     End If
                 Else
                     Dim OrderAttachment As String = ""
-                    If CurrentConfig.currentOrderProvider = OrderProvider.Arya AndAlso CDec(Order.PayedByKiosk) > 0 Then
+                    If CurrentConfig.currentOrderProvider = OrderProvider.Arya AndAlso Order.PayedByKiosk > 0 Then
                         Dim Labels() As String = {"", "", "", ""}
                         Dim InfoText As String = ""
                         Dim InfoName As String = ""
