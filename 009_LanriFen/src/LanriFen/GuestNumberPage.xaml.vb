@@ -43,7 +43,7 @@ Public Class GuestNumberPage
         '--------------------------------------Person Number--------------------------------------------
         Dim PersonNum As New System.Windows.Controls.Image
         Dim Source As New BitmapImage
-        Source = LoadImage(ImgPersonNum, 0)
+        Source = LoadImage(ImgPersonNum, Rotation.Rotate0)
         ' Sized from the bitmap's pixel dimensions, so this image is not scaled by ScreenScale.
         PersonNum.Width = Source.PixelWidth
         PersonNum.Height = Source.PixelHeight
@@ -132,7 +132,7 @@ Public Class GuestNumberPage
             NumBox_ImgArr(i).Width = 64 * ScreenScale.WidthRatio
             NumBox_ImgArr(i).Height = 64 * ScreenScale.HeightRatio
             Source = New BitmapImage
-            Source = LoadImage(ImgNumberBox_Initial, 0)
+            Source = LoadImage(ImgNumberBox_Initial, Rotation.Rotate0)
             NumBox_ImgArr(i).Source = Source
             ' With Center alignment a left margin shifts the key by half its value. The -150/0/150
             ' columns land 75 scaled units either side of centre. The -50 lifts every row by a
@@ -142,7 +142,7 @@ Public Class GuestNumberPage
         Next
         '-----------------------------------------Number back---------------------------------
         Source = New BitmapImage
-        Source = LoadImage(ImgNumBack, 0)
+        Source = LoadImage(ImgNumBack, Rotation.Rotate0)
         NumBack.Width = Source.PixelWidth
         NumBack.Height = Source.PixelHeight
         NumBack.Source = Source
@@ -157,7 +157,7 @@ Public Class GuestNumberPage
         '--------------------------------------Deny------------------------------------------
         Source = New BitmapImage
         Deny.Name = NameDeny
-        Source = LoadImage(ImgDeny, 0)
+        Source = LoadImage(ImgDeny, Rotation.Rotate0)
         Deny.Width = Source.PixelWidth
         Deny.Height = Source.PixelHeight
         Deny.Source = Source
@@ -194,7 +194,7 @@ Public Class GuestNumberPage
         Dispatcher.BeginInvoke(DispatcherPriority.Background, New Sound.SoundDelegate(AddressOf Sound.PlaySound), Sound.EffectName.KeyDown)
 
         Dim Source As New BitmapImage
-        Source = LoadImage(ImgNumberBox_Down, 0)
+        Source = LoadImage(ImgNumberBox_Down, Rotation.Rotate0)
         sender.Source = Source
 
     End Sub
@@ -202,7 +202,7 @@ Public Class GuestNumberPage
     Private Sub Ima_GuestNumber_Up(sender As Image, e As EventArgs)
         Dim Source As New BitmapImage
 
-        Source = LoadImage(ImgNumberBox_Up, 0)
+        Source = LoadImage(ImgNumberBox_Up, Rotation.Rotate0)
         sender.Source = Source
 
         ' Appends whatever follows "Ima_" in the key's Name, so the text added depends on the

@@ -47,7 +47,7 @@ Partial Public Class MainWindow
             Panel.SetZIndex(MainGrid, 5)
             Banner1 = New Image()
             Banner1.Name = "Banner"
-            Dim bitmapImage1 As BitmapImage = LoadImage("resources\BoardBG.png", 0)
+            Dim bitmapImage1 As BitmapImage = LoadImage("resources\BoardBG.png", Rotation.Rotate0)
             Banner1.Width = ScreenWidth
             Banner1.Height = ScreenHeight
             Banner1.Stretch = System.Windows.Media.Stretch.Fill
@@ -67,9 +67,9 @@ Partial Public Class MainWindow
             ' does not short-circuit, so InventoryDetails is read even when a description exists
             ' and must not be Nothing. A description of only spaces counts as empty.
             If (Not CurrentGood.DescEN Is Nothing AndAlso CurrentGood.DescEN.Replace(" ", "") <> "") Or CurrentGood.InventoryDetails.Length > 0 Then
-                bitmapImage1 = LoadImage("resources\iconBox.png", 0)
+                bitmapImage1 = LoadImage("resources\iconBox.png", Rotation.Rotate0)
             Else
-                bitmapImage1 = LoadImage("resources\iconBox1.png", 0)
+                bitmapImage1 = LoadImage("resources\iconBox1.png", Rotation.Rotate0)
             End If
 
             ' PixelWidth2 keeps the icon box width so the price box and discount tag can be placed
@@ -80,7 +80,7 @@ Partial Public Class MainWindow
             Logo.Margin = New Thickness(0, MarginTop + 27 * ScreenScale.HeightRatio, 0, 0)
 
             Dim Logo2 As Image = New Image()
-            bitmapImage1 = LoadImage("resources\NewPriceBox.png", 0)
+            bitmapImage1 = LoadImage("resources\NewPriceBox.png", Rotation.Rotate0)
             Logo2.Name = "PriceBox"
 
             Logo2.Width = bitmapImage1.PixelWidth
@@ -163,9 +163,9 @@ Partial Public Class MainWindow
                     ScreenShot.Height = 475 * ScreenScale.HeightRatio
 
                     If File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Advertises\" & item & "\ScreenShot.jpg") Then
-                        bitmapImage1 = LoadImage("Advertises\" & item & "\ScreenShot.jpg", 0)
+                        bitmapImage1 = LoadImage("Advertises\" & item & "\ScreenShot.jpg", Rotation.Rotate0)
                     Else
-                        bitmapImage1 = LoadImage("Advertises\" & item & "\Video1.png", 0)
+                        bitmapImage1 = LoadImage("Advertises\" & item & "\Video1.png", Rotation.Rotate0)
                     End If
                     ScreenShot.Source = bitmapImage1
 
@@ -188,7 +188,7 @@ Partial Public Class MainWindow
 
             Dim Banner2 As Image = New Image()
             Banner2.Name = "PriceTag_"
-            bitmapImage1 = LoadImage("resources\discount.png", 0)
+            bitmapImage1 = LoadImage("resources\discount.png", Rotation.Rotate0)
 
             Banner2.Width = bitmapImage1.PixelWidth
             Banner2.Height = bitmapImage1.PixelHeight
@@ -216,7 +216,7 @@ Partial Public Class MainWindow
                 Dim PriceKolFar As Image = New Image()
                 PriceKolFar.Name = "PriceFarKol"
 
-                bitmapImage1 = LoadImage("resources\FalsePrice.png", 0)
+                bitmapImage1 = LoadImage("resources\FalsePrice.png", Rotation.Rotate0)
 
                 PriceKolFar.Width = bitmapImage1.PixelWidth
                 PriceKolFar.Height = bitmapImage1.PixelHeight + 3
