@@ -40,9 +40,9 @@ Partial Public Class ChangeAppset
             ' A VB array bound is the upper index, so Length - 1 makes the buffer exactly the
             ' file's size.
             Dim fss(FS.Length - 1) As Byte
-            Dim fs1 As Integer = FS.Read(fss, 0, FS.Length)
+            FS.Read(fss, 0, FS.Length)
             FS.Close()
-            FSO.Write(fss, 1, CInt(fss.Length - 2))
+            FSO.Write(fss, 1, fss.Length - 2)
             FSO.Flush()
             FSO.Close()
         End If
@@ -70,7 +70,7 @@ Partial Public Class ChangeAppset
             fss(1) = 85
             ' The data fills indexes 1 through Length, so the value set at index 1 is replaced
             ' whenever the source has any bytes. The last slot stays zero.
-            Dim fs1 As Integer = FS.Read(fss, 1, FS.Length)
+            FS.Read(fss, 1, FS.Length)
             FS.Close()
             FSO.Write(fss, 0, fss.Length)
             FSO.Flush()

@@ -209,7 +209,7 @@ Partial Public Class ChangeAppset1
             buff(1) = 85
             ' The input is read starting at offset 1, and the final buffer byte stays 0.
             ' ReverseFile depends on this layout.
-            Dim a As Integer = infilestream.Read(buff, 1, CInt(infilestream.Length))
+            infilestream.Read(buff, 1, CInt(infilestream.Length))
             infilestream.Close()
             outfilestream.Write(buff, 0, buff.Length)
             outfilestream.Flush()
