@@ -162,7 +162,7 @@ Public Class DeliveryPage
             BackButton.Margin = New Thickness(-(TextImage.Width), CDbl((107 * ScreenScale.WidthRatio)), 0, 0)
             BackButton.VerticalAlignment = Windows.VerticalAlignment.Top
             BackButton.HorizontalAlignment = Windows.HorizontalAlignment.Center
-            Dim ix As Integer = MainGrid.Children.Add(BackButton)
+            MainGrid.Children.Add(BackButton)
             If IsTouchScreen Then
                 ' Handlers are attached to all four option images, including ones never added to
                 ' the grid. Those stay as the field's empty Image and receive no input. Back

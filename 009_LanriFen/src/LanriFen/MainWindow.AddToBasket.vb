@@ -102,7 +102,7 @@ Partial Public Class MainWindow
                     dcFoodNameGapWith = 220 * ScreenScale.WidthRatio
                     Panel.SetZIndex(scvCBasketGoodShow, 4)
                     scvBasketAllWidth = 660 * ScreenScale.WidthRatio
-                    Dim nShowIndex As Integer = MainCanvas.Children.Add(scvCBasketGoodShow)
+                    MainCanvas.Children.Add(scvCBasketGoodShow)
 
                     tMoodyImage = New Image
                     tBMI = New BitmapImage
@@ -118,7 +118,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Stretch = Stretch.Fill
                     tMoodyImage.Source = tBMI
                     tMoodyImage.Margin = New Thickness(0, 0, 0, 0)
-                    Dim nSlideIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
+                    scvCBasketGoodShow.Children.Add(tMoodyImage)
                     ' This places the panel so the bottom of the slide image lines up with the
                     ' bottom of the screen.
                     scvCBasketGoodShow.Margin = New Thickness(0, ScreenHeight - tMoodyImage.Height, 0, 0)
@@ -225,7 +225,7 @@ Partial Public Class MainWindow
                     ' The text sits over the basket images and must not catch touches or clicks
                     ' meant for them.
                     tbInBasket.IsHitTestVisible = False
-                    Dim nTextIndex As Integer = scvCBasketGoodShow.Children.Add(tbInBasket)
+                    scvCBasketGoodShow.Children.Add(tbInBasket)
                     dcBasketGoodWidthTextBlock = tbInBasket
 
 
@@ -317,7 +317,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Margin = New Thickness(0, nMinTop, 0, 0)
 
 
-                    Dim nHandleIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
+                    scvCBasketGoodShow.Children.Add(tMoodyImage)
                     tMoodyImage = New Image
                     tMoodyImage.Name = "imgBasketEnLine"
                     tBMI = New BitmapImage
@@ -346,7 +346,7 @@ Partial Public Class MainWindow
                     tMoodyImage.Source = tBMI
                     tMoodyImage.Margin = New Thickness(Convert.ToDouble(14 * ScreenScale.WidthRatio), 0, 0, 0)
                     Panel.SetZIndex(tMoodyImage, 4)
-                    Dim nGroundIndex As Integer = scvCBasketGoodShow.Children.Add(tMoodyImage)
+                    scvCBasketGoodShow.Children.Add(tMoodyImage)
                     mimgGround = tMoodyImage
 
                     If IsTouchScreen Then
@@ -485,7 +485,7 @@ Partial Public Class MainWindow
             Else
                 scvNewBasket.Margin = New Thickness(0, Convert.ToDouble(scvBasketAllWidth - dcFoodNameGapWith), 0, 0)
             End If
-            Dim nNewIndex As Integer = scvCBasketGoodColl.Children.Add(scvNewBasket)
+            scvCBasketGoodColl.Children.Add(scvNewBasket)
 
 
             ' The counter has to match the number of unit canvases in scvCBasketGoodColl. This

@@ -56,7 +56,7 @@ Partial Public Class MainWindow
             ' The background goes straight onto MainCanvas at ZIndex 3, below MainGrid at 5, so
             ' all grid content draws over it.
             Panel.SetZIndex(Banner1, 3)
-            Dim animSaleB As Integer = MainCanvas.Children.Add(Banner1)
+            MainCanvas.Children.Add(Banner1)
             MyGoods = Banner1
 
             Dim Logo As Image = New Image()
@@ -107,7 +107,7 @@ Partial Public Class MainWindow
             End If
 
             ' The icon is added after the price box, so at equal ZIndex it draws on top of it.
-            Dim animIcon As Integer = MainGrid.Children.Add(Logo)
+            MainGrid.Children.Add(Logo)
 
             If AppConfig.UseMediaTimeLineForAdvertise Then
                 ' Video1.wmv wins over Video1.mp4. Without either, ScreenShot.jpg is shown,
@@ -198,7 +198,7 @@ Partial Public Class MainWindow
             ' Icon 600, tag 300 and ScreenWidth 1080 give 560. Icon 900 gives 1200 > 1110, so 1080 -
             ' 300 + 30 = 810.
             Banner2.Margin = New Thickness(If((Banner2.Width + PixelWidth2 > ScreenWidth + 30), ScreenWidth - Banner2.Width + 30, PixelWidth2 - 40), MarginTop + 80 * ScreenScale.HeightRatio, 0, 0)
-            Dim animV As Integer = MainGrid.Children.Add(Banner2)
+            MainGrid.Children.Add(Banner2)
 
             CustomAnimation(Banner2, Banner2.Margin.Left, Banner2.Margin.Top, 1, 0, 1, 0.5, Image.OpacityProperty, False, Nothing, 0.2D, -1, 0, True)
 
@@ -224,7 +224,7 @@ Partial Public Class MainWindow
                 PriceKolFar.Margin = New Thickness(-Me.Width * 0.5, MarginTop + 400 * ScreenScale.HeightRatio, 0, 0)
                 PriceKolFar.VerticalAlignment = Windows.VerticalAlignment.Top
                 PriceKolFar.HorizontalAlignment = Windows.HorizontalAlignment.Center
-                Dim animKfar As Integer = MainGrid.Children.Add(PriceKolFar)
+                MainGrid.Children.Add(PriceKolFar)
                 If IsTouchScreen Then
                     AddHandler PriceKolFar.TouchDown, AddressOf PriceKolFar_TouchDown
                 Else
@@ -296,7 +296,7 @@ Partial Public Class MainWindow
             ProductName.HorizontalAlignment = Windows.HorizontalAlignment.Center
             ProductName.Margin = New Thickness(0, MarginTop + 46 * ScreenScale.HeightRatio, 0, 0)
             ProductName.IsHitTestVisible = False
-            Dim animpn As Integer = MainGrid.Children.Add(ProductName)
+            MainGrid.Children.Add(ProductName)
 
             ' The second text box only holds a short caption. It keeps its default text when there
             ' is neither a description nor contents.
@@ -327,7 +327,7 @@ Partial Public Class MainWindow
             ProductName.TextAlignment = TextAlignment.Left
             ProductName.TextWrapping = TextWrapping.Wrap
             ProductName.IsHitTestVisible = False
-            Dim animPrp As Integer = MainGrid.Children.Add(ProductName)
+            MainGrid.Children.Add(ProductName)
 
             ProductName = New TextBox()
             If Config.Language = Languages.En Then
@@ -370,7 +370,7 @@ Partial Public Class MainWindow
             ProductName.TextAlignment = TextAlignment.Left
             ProductName.TextWrapping = TextWrapping.Wrap
             ProductName.IsHitTestVisible = False
-            Dim animPRr As Integer = MainGrid.Children.Add(ProductName)
+            MainGrid.Children.Add(ProductName)
 
             Dim ProductPrice As TextBlock
             ProductPrice = New TextBlock()
@@ -414,7 +414,7 @@ Partial Public Class MainWindow
 
             ProductPrice.IsHitTestVisible = False
 
-            Dim animTx As Integer = MainGrid.Children.Add(ProductPrice)
+            MainGrid.Children.Add(ProductPrice)
 
         Catch ex As Exception
             ' Errors are traced without rethrowing, so the caller cannot tell that the panel is

@@ -36,7 +36,7 @@ Partial Public Class MainWindow
             ' Set before any row is built, so it stays True even if building fails.
             Me.IsShowingCanGroup = True
 
-            Dim Position = Me.MainCanvas.Children.Add(canGoodCategory)
+            Me.MainCanvas.Children.Add(canGoodCategory)
             Panel.SetZIndex(canGoodCategory, 5)
 
             canGoodCategory.Width = Convert.ToDouble(200 * ScreenScale.WidthRatio)
@@ -84,7 +84,7 @@ Partial Public Class MainWindow
                 ' given to GoodCan_Down.
                 GoodImageMenu.Tag = CanGroup.Categories(Counter)
                 GoodImageMenu.Margin = New Thickness(Convert.ToDouble(ImagePositionX - (60 * ScreenScale.WidthRatio)), ImagePositionY, 0, 0)
-                Dim GoodImagePosition = canGoodCategory.Children.Add(GoodImageMenu)
+                canGoodCategory.Children.Add(GoodImageMenu)
                 ' Only one input event is wired, so a touch kiosk ignores mouse clicks and a mouse
                 ' kiosk ignores touch.
                 If IsTouchScreen Then
@@ -117,7 +117,7 @@ Partial Public Class MainWindow
                     Else
                         GoodImageMenu.Margin = New Thickness(ImagePositionX + 49.78792822185971 * Convert.ToDouble(ScreenScale.WidthRatio), ImagePositionY + 52.10526315789474 * Convert.ToDouble(ScreenScale.HeightRatio), 0, 0)
                     End If
-                    Dim ShadowImagePosition = canGoodCategory.Children.Add(GoodImageMenu)
+                    canGoodCategory.Children.Add(GoodImageMenu)
                 End If
 
                 Dim GoodText As New TextBox

@@ -61,7 +61,7 @@ Partial Public Class MainWindow
             LinkImage.HorizontalAlignment = HorizontalAlignment.Left
             LinkImage.Visibility = Windows.Visibility.Visible
             System.Windows.Controls.Panel.SetZIndex(LinkImage, 10)
-            Dim iLink = TopCanvas.Children.Add(LinkImage)
+            TopCanvas.Children.Add(LinkImage)
 
             Dim strContent As List(Of String) = New List(Of String)()
             Dim strNames As List(Of String) = New List(Of String)()
@@ -183,7 +183,7 @@ Partial Public Class MainWindow
                 imageLock.HorizontalAlignment = HorizontalAlignment.Left
                 imageLock.Visibility = Windows.Visibility.Visible
 
-                Dim listindex5 = MainCanvas.Children.Add(imageLock)
+                MainCanvas.Children.Add(imageLock)
                 System.Windows.Controls.Panel.SetZIndex(imageLock, 10)
                 imageLock.Opacity = opZoom
             End If
@@ -234,7 +234,7 @@ Partial Public Class MainWindow
             hintImage.Visibility = Windows.Visibility.Hidden
 
             System.Windows.Controls.Panel.SetZIndex(hintImage, 11)
-            Dim listindex6 = HintCan.Children.Add(hintImage)
+            HintCan.Children.Add(hintImage)
 
             Dim hintText1 As TextBox = New TextBox()
             hintText1.[Name] = "hintText1"
@@ -270,7 +270,7 @@ Partial Public Class MainWindow
                 hintText1.Margin = New Thickness(3 * ScreenScale.WidthRatio, -5 * ScreenScale.HeightRatio, 0, 0)
             End If
 
-            Dim listindex7 = TopCanvas.Children.Add(hintText1)
+            TopCanvas.Children.Add(hintText1)
             System.Windows.Controls.Panel.SetZIndex(hintText1, 10)
 
             ' The caption boxes are kept in fields so their text can be changed after the screen
@@ -297,7 +297,7 @@ Partial Public Class MainWindow
             hintText1.VerticalAlignment = VerticalAlignment.Top
             hintText1.HorizontalAlignment = HorizontalAlignment.Left
             hintText1.Margin = New Thickness((ScreenWidth / 2) - (hintText1.Width / 2), -5 * ScreenScale.HeightRatio, 0, 0)
-            Dim listindex8 = TopCanvas.Children.Add(hintText1)
+            TopCanvas.Children.Add(hintText1)
             System.Windows.Controls.Panel.SetZIndex(hintText1, 10)
             hintTextHint = hintText1
 
@@ -332,7 +332,7 @@ Partial Public Class MainWindow
             ' edge is 1920 - 300 - 10 = 1610.
             hintText1.Margin = New Thickness(ScreenWidth - hintText1.Width - (10 * ScreenScale.WidthRatio), 0, 0, 0)
 
-            Dim listindex9 = TopCanvas.Children.Add(hintText1)
+            TopCanvas.Children.Add(hintText1)
             System.Windows.Controls.Panel.SetZIndex(hintText1, 10)
 
             hintTextVideo = hintText1

@@ -89,7 +89,7 @@ Partial Public Class MainWindow
                 daccanempty.VerticalAlignment = VerticalAlignment.Top
                 daccanempty.HorizontalAlignment = HorizontalAlignment.Left
                 daccanempty.Visibility = System.Windows.Visibility.Visible
-                Dim d As Integer = Me.MainCanvas.Children.Add(daccanempty)
+                Me.MainCanvas.Children.Add(daccanempty)
                 Panel.SetZIndex(daccanempty, 10)
                 daccanempty.Opacity = percent
             End If
@@ -141,7 +141,7 @@ Partial Public Class MainWindow
                 dochardaccancheck.Margin = New Thickness((ScreenWidth) / 2 - dochardaccancheck.Width / 2, fg + 550, 0, 0)
                 dochardaccancheck.Visibility = System.Windows.Visibility.Visible
                 Panel.SetZIndex(dochardaccancheck, 10)
-                Dim gjhijoi As Integer = Me.MainCanvas.Children.Add(dochardaccancheck)
+                Me.MainCanvas.Children.Add(dochardaccancheck)
                 dochardaccancheck.Opacity = percent
                 If IsTouchScreen Then
                     AddHandler dochardaccancheck.TouchDown, AddressOf dochardaccancheck_TouchDown
@@ -162,7 +162,7 @@ Partial Public Class MainWindow
             daccanemptyquestion.HorizontalAlignment = HorizontalAlignment.Left
             daccanemptyquestion.Visibility = System.Windows.Visibility.Visible
             Panel.SetZIndex(daccanemptyquestion, 10)
-            Dim ghgghj As Integer = Me.MainCanvas.Children.Add(daccanemptyquestion)
+            Me.MainCanvas.Children.Add(daccanemptyquestion)
             daccanemptyquestion.Opacity = percent
 
             hintImage = New Image()
@@ -181,7 +181,7 @@ Partial Public Class MainWindow
             hintImage.HorizontalAlignment = HorizontalAlignment.Left
             ' This places the hint background above the elements at index 10 within HintCan.
             Panel.SetZIndex(hintImage, 11)
-            Dim tghgdtfht As Integer = Me.HintCan.Children.Add(hintImage)
+            Me.HintCan.Children.Add(hintImage)
 
             Dim hintText As TextBox = New TextBox
             hintText.Name = "hintBoldText"
@@ -240,7 +240,7 @@ Partial Public Class MainWindow
             ' margin is 540 - 150 = 390.
             hintText.Margin = New Thickness((ScreenWidth / 2) - hintText.Width / 2, -5 * ScreenScale.HeightRatio, 0, 0)
 
-            Dim xfdgfg As Integer = Me.TopCanvas.Children.Add(hintText)
+            Me.TopCanvas.Children.Add(hintText)
 
             Panel.SetZIndex(hintText, 10)
             hintThinText = hintText
@@ -267,7 +267,7 @@ Partial Public Class MainWindow
             ' This is right-aligned with a 10-unit gap. For example, with a width of 1080 and a
             ' factor of 1, the left margin is 1080 - 300 - 10 = 770.
             hintText.Margin = New Thickness((ScreenWidth) - hintText.Width - 10 * ScreenScale.WidthRatio, 0, 0, 0)
-            Dim glhmol As Integer = Me.TopCanvas.Children.Add(hintText)
+            Me.TopCanvas.Children.Add(hintText)
             Panel.SetZIndex(hintText, 10)
             hintPriceText = hintText
         Catch ex As Exception

@@ -208,7 +208,7 @@ Partial Public Class MainWindow
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             img.Margin = New Thickness(0, 53 * ScreenScale.HeightRatio, 0, 0)
-            Dim headerIndex = Me.OverlayCanvas.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
             ' The header and the retry image start hidden. The close, Class1 and again images are
             ' visible from the start.
             img.Visibility = Windows.Visibility.Hidden
@@ -224,7 +224,7 @@ Partial Public Class MainWindow
             ' Offsets are design pixels multiplied by the horizontal or vertical scale factor.
             img.Margin = New Thickness(41 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
             img.Visibility = Windows.Visibility.Hidden
-            Dim repeatIndex = Me.OverlayCanvas.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
             OverlayRetryImage = img
             ' Only the retry image and the again image receive input handlers here. The close
             ' image gets none.
@@ -249,7 +249,7 @@ Partial Public Class MainWindow
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             img.Margin = New Thickness(132 * ScreenScale.WidthRatio, 0, 0, 0)
-            Dim closeIndex = Me.OverlayCanvas.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
 
             img = New Image
             bitmap = New BitmapImage
@@ -258,7 +258,7 @@ Partial Public Class MainWindow
             img.Height = bitmap.PixelHeight
             img.Source = bitmap
             img.Margin = New Thickness(174 * ScreenScale.WidthRatio, 108 * ScreenScale.HeightRatio, 0, 0)
-            Dim deliveryIndex = Me.OverlayCanvas.Children.Add(img)
+            Me.OverlayCanvas.Children.Add(img)
             Me.OverlayDeliveryImage = img
 
             img = New Image

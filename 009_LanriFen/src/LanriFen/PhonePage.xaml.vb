@@ -59,7 +59,7 @@ Public Class PhonePage
             _LogoPhoneImage.Margin = New Thickness(0, 186 * ScreenScale.HeightRatio, 0, 0)
             _LogoPhoneImage.VerticalAlignment = VerticalAlignment.Top
             _LogoPhoneImage.HorizontalAlignment = VerticalAlignment.Center
-            Dim _l As Integer = MainGrid.Children.Add(_LogoPhoneImage)
+            MainGrid.Children.Add(_LogoPhoneImage)
 
             ' Horizontal offsets from the center column. Each button's margin is taken from these
             ' plus the row heights below.
@@ -126,7 +126,7 @@ Public Class PhonePage
                 PhoneBtn(i).Margin = New Thickness(PhoneBtnLeftX(i), PhoneBtnTopY(i), 0, 0)
                 ' A failed Add is logged, and the remaining buttons are still placed.
                 Try
-                    Dim _RegBtn As Integer = MainGrid.Children.Add(PhoneBtn(i))
+                    MainGrid.Children.Add(PhoneBtn(i))
                 Catch ex As Exception
                     KioskModule.LogError(ex, False)
                 End Try
@@ -143,7 +143,7 @@ Public Class PhonePage
             PhoneBtn(PhoneBtn.Length - 1).Width = 64 * ScreenScale.WidthRatio
             PhoneBtn(PhoneBtn.Length - 1).Height = 64 * ScreenScale.HeightRatio
             PhoneBtn(PhoneBtn.Length - 1).Margin = New Thickness(PhoneBtnLeftX(PhoneBtn.Length - 1), PhoneBtnTopY(PhoneBtn.Length - 1), 0, 0)
-            Dim _r As Integer = MainGrid.Children.Add(PhoneBtn(PhoneBtn.Length - 1))
+            MainGrid.Children.Add(PhoneBtn(PhoneBtn.Length - 1))
 
             Dim _BitmapImageBack As New BitmapImage
             _BitmapImageBack = LoadImage("PhoneBackground_PNG", Rotation.Rotate0)
@@ -156,7 +156,7 @@ Public Class PhonePage
             ' NumBack is added after the keys, so it sits above them. Turning off hit testing
             ' keeps it from swallowing presses where they overlap.
             NumBack.IsHitTestVisible = False
-            Dim _ret As Integer = MainGrid.Children.Add(NumBack)
+            MainGrid.Children.Add(NumBack)
 
             Dim AppBandary As New BitmapImage
             Approve.Name = "PhoneButtonApprove"
@@ -167,7 +167,7 @@ Public Class PhonePage
             Approve.Margin = New Thickness(680 * ScreenScale.WidthRatio, 598 * ScreenScale.HeightRatio, 0, 0)
             Approve.VerticalAlignment = VerticalAlignment.Top
             Approve.HorizontalAlignment = VerticalAlignment.Center
-            Dim _RetApp As Integer = MainGrid.Children.Add(Approve)
+            MainGrid.Children.Add(Approve)
 
             Dim _BitmapImageDo As New BitmapImage
             Ima_Phone_Eye.Name = "PhoneKeyBackgroundNormal"
@@ -178,7 +178,7 @@ Public Class PhonePage
             Ima_Phone_Eye.Margin = New Thickness(375 * ScreenScale.WidthRatio, 415 * ScreenScale.HeightRatio, 0, 0)
             Ima_Phone_Eye.VerticalAlignment = VerticalAlignment.Top
             Ima_Phone_Eye.HorizontalAlignment = VerticalAlignment.Center
-            Dim _RetDo As Integer = MainGrid.Children.Add(Ima_Phone_Eye)
+            MainGrid.Children.Add(Ima_Phone_Eye)
             Dim _BitmapImageDeny As New BitmapImage
             Deny.Name = "PhoneButtonDeny"
             _BitmapImageDeny = LoadImage("PhoneButtonDeny_PNG", Rotation.Rotate0)
@@ -188,7 +188,7 @@ Public Class PhonePage
             Deny.Margin = New Thickness(-700 * ScreenScale.WidthRatio, 107 * ScreenScale.HeightRatio, 0, 0)
             Deny.VerticalAlignment = VerticalAlignment.Top
             Deny.HorizontalAlignment = VerticalAlignment.Center
-            Dim _RetDeny As Integer = MainGrid.Children.Add(Deny)
+            MainGrid.Children.Add(Deny)
 
             PhoneText.Width = 245 * ScreenScale.WidthRatio
             PhoneText.Height = 64 * ScreenScale.HeightRatio
@@ -210,7 +210,7 @@ Public Class PhonePage
             ' The box cannot take focus or touches, so its text changes only through the keypad
             ' handlers.
             PhoneText.IsHitTestVisible = False
-            Dim _l2 As Integer = MainGrid.Children.Add(PhoneText)
+            MainGrid.Children.Add(PhoneText)
             ' "+98" is only a display hint and never part of PhoneNum. The first key press or
             ' EyeClick overwrites it.
             If PhoneText.Text = "" Then PhoneText.Text = "+98"

@@ -107,7 +107,7 @@ Public Class TableNumberPage
             Numbers(Numbers.Length - 1).Height = 64 * ScreenScale.HeightRatio
             Numbers(Numbers.Length - 1).Margin = New Thickness(NumberMarginX(Numbers.Length - 1), NumberMarginY(Numbers.Length - 1), 0, 0)
 
-            Dim numManegor = MainGrid.Children.Add(Numbers(Numbers.Length - 1))
+            MainGrid.Children.Add(Numbers(Numbers.Length - 1))
 
             'Setting Background of text box
             bm = New BitmapImage()
@@ -135,7 +135,7 @@ Public Class TableNumberPage
             Approve.Margin = New Thickness(680 * ScreenScale.WidthRatio, 598 * ScreenScale.HeightRatio, 0, 0)
             Approve.VerticalAlignment = VerticalAlignment.Top
             Approve.HorizontalAlignment = HorizontalAlignment.Center
-            Dim apve = MainGrid.Children.Add(Approve)
+            MainGrid.Children.Add(Approve)
 
 
             bm = New BitmapImage()
@@ -148,7 +148,7 @@ Public Class TableNumberPage
             Deny.VerticalAlignment = VerticalAlignment.Top
             Deny.HorizontalAlignment = HorizontalAlignment.Center
 
-            Dim de = MainGrid.Children.Add(Deny)
+            MainGrid.Children.Add(Deny)
 
             TableText.Width = 245 * ScreenScale.WidthRatio
             TableText.Height = 64 * ScreenScale.HeightRatio
