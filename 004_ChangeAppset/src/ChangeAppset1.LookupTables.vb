@@ -9,10 +9,10 @@ Partial Class ChangeAppset1
     Private Function LanguageTable() As Object
         Dim LanguageDataTable As New DataTable
 
-        Dim LanCol As DataColumn = LanguageDataTable.Columns.Add("Language")
+        LanguageDataTable.Columns.Add("Language")
         ' Type.GetType with the full name gives Int32, so values compare as numbers rather than
         ' text. The "Language" column has no type given and holds String.
-        Dim LanValCol As DataColumn = LanguageDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
+        LanguageDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
 
         Dim LanRow As DataRow
         LanRow = LanguageDataTable.NewRow
@@ -55,7 +55,7 @@ Partial Class ChangeAppset1
     Private Function PeriodTable() As Object
         Dim PeriodDataTable As New DataTable
         PeriodDataTable.Columns.Add("Language")
-        Dim PeriodValCol As DataColumn = PeriodDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
+        PeriodDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
 
         Dim PeriodRow As DataRow
         PeriodRow = PeriodDataTable.NewRow
@@ -90,8 +90,8 @@ Partial Class ChangeAppset1
     ''' </summary>
     Private Function PayMethodTable() As Object
         Dim PayMethodDataTable As New DataTable
-        Dim PayMethodCol As DataColumn = PayMethodDataTable.Columns.Add("Language")
-        Dim PayMethodValCol As DataColumn = PayMethodDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
+        PayMethodDataTable.Columns.Add("Language")
+        PayMethodDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
 
         Dim PayMethodRow As DataRow
         PayMethodRow = PayMethodDataTable.NewRow
@@ -154,7 +154,7 @@ Partial Class ChangeAppset1
     Private Function LabelTypeTable() As Object
         Dim LabelTypeDataTable As New DataTable
         LabelTypeDataTable.Columns.Add("Language")
-        Dim LabelTypeValCol As DataColumn = LabelTypeDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
+        LabelTypeDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
 
         Dim LabelTypeRow As DataRow
         LabelTypeRow = LabelTypeDataTable.NewRow
@@ -192,8 +192,8 @@ Partial Class ChangeAppset1
     ''' </summary>
     Private Function LabelExtensionTable() As Object
         Dim LabelExtensionDataTable As New DataTable
-        Dim LabelExtensionCol As DataColumn = LabelExtensionDataTable.Columns.Add("Language")
-        Dim LabelExtensionValCol As DataColumn = LabelExtensionDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
+        LabelExtensionDataTable.Columns.Add("Language")
+        LabelExtensionDataTable.Columns.Add("Value", Type.GetType("System.Int32"))
 
         Dim LabelExtensionRow As DataRow
         LabelExtensionRow = LabelExtensionDataTable.NewRow

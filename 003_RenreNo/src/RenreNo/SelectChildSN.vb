@@ -78,10 +78,10 @@ Public Class SelectChildSN
                         ' The column names match the grid columns' DataPropertyName values, so
                         ' this table binds to the existing columns.
                         Dim dg As New DataTable
-                        Dim dc As DataColumn = dg.Columns.Add("StuffID", GetType(Integer))
-                        Dim d0 As DataColumn = dg.Columns.Add("StuffName")
-                        Dim d1 As DataColumn = dg.Columns.Add("SN")
-                        Dim d2 As DataColumn = dg.Columns.Add("PrintCol")
+                        dg.Columns.Add("StuffID", GetType(Integer))
+                        dg.Columns.Add("StuffName")
+                        dg.Columns.Add("SN")
+                        dg.Columns.Add("PrintCol")
 
                         For jo = 0 To sourTable.Rows.Count - 1
                             ' StuffID here carries one extra trailing digit, so it is divided by

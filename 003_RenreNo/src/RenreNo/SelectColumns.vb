@@ -24,11 +24,11 @@ Public Class SelectColumns
 
             Dim DT As New Data.DataTable
 
-            Dim DisIndex_Col As DataColumn = DT.Columns.Add("DisplayIndex", GetType(Short))
-            Dim CINDX As DataColumn = DT.Columns.Add("ColumnIndex", GetType(Short))
-            Dim ColName As DataColumn = DT.Columns.Add("ColumnName")
-            Dim SelCol As DataColumn = DT.Columns.Add("Values", GetType(Boolean))
-            Dim Col_FrozenC As DataColumn = DT.Columns.Add("Frozen", GetType(Boolean))
+            DT.Columns.Add("DisplayIndex", GetType(Short))
+            DT.Columns.Add("ColumnIndex", GetType(Short))
+            DT.Columns.Add("ColumnName")
+            DT.Columns.Add("Values", GetType(Boolean))
+            DT.Columns.Add("Frozen", GetType(Boolean))
 
             If DGV IsNot Nothing Then
 

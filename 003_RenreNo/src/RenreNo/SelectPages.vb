@@ -31,7 +31,7 @@ Public Class SelectPages
             If JSON_Str Is Nothing = False Then
                 DT_Pages = New DataTable()
                 Col_Name = DT_Pages.Columns.Add("Name")
-                Dim CollTitle As DataColumn = DT_Pages.Columns.Add("Title")
+                DT_Pages.Columns.Add("Title")
                 Dim Col_Active As DataColumn = DT_Pages.Columns.Add("Active", GetType(Boolean))
                 Dim Col_ShowUnit As DataColumn = DT_Pages.Columns.Add("ShowUnit", GetType(Boolean))
                 DT_Pages.Columns.Add("Mandatory", GetType(Boolean))

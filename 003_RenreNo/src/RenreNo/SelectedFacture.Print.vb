@@ -832,7 +832,7 @@ Partial Public Class SelectedFacture
                         Dim dtIma As New DataTable()
                         dtIma.Columns.Add("Name", GetType(Integer))
                         dtIma.Columns.Add("Signeture")
-                        Dim ImaCol As DataColumn = dtIma.Columns.Add("Ima")
+                        dtIma.Columns.Add("Ima")
 
                         For t As Integer = 0 To SignatureTable.Rows.Count - 1
                             Dim drnew As DataRow = dtIma.NewRow
@@ -1161,7 +1161,7 @@ Partial Public Class SelectedFacture
                                 DGV.Columns(col.Name).ValueType = col.ValueType
                                 dt_print.Columns.Add(col.DataPropertyName, col.ValueType)
                             Else
-                                Dim NewCol5 As DataColumn = dt_print.Columns.Add(col.DataPropertyName)
+                                dt_print.Columns.Add(col.DataPropertyName)
                             End If
 
                         End If

@@ -169,9 +169,9 @@ Partial Class KioskData
         Try
 
             Dim Rtn As New DataTable
-            Dim clm As DataColumn = Rtn.Columns.Add(StringTable.GetString(2283), GetType(Long))
+            Rtn.Columns.Add(StringTable.GetString(2283), GetType(Long))
 
-            Dim cl As DataColumn = Rtn.Columns.Add(StringTable.GetString(21482))
+            Rtn.Columns.Add(StringTable.GetString(21482))
 
             Using myCon As New SqlConnection(ConnectionString)
 
@@ -193,10 +193,10 @@ Partial Class KioskData
                 End Try
 
                 Cmm.Parameters.Clear()
-                Dim pp2_3 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(32964), SqlDbType.UniqueIdentifier)
+                Cmm.Parameters.Add(StringTable.GetString(32964), SqlDbType.UniqueIdentifier)
                 Cmm.Parameters(StringTable.GetString(32964)).Value = If(groupId.ToString.Replace(StringTable.GetString(21209), "").Replace(StringTable.GetString(3621), "") = "", DBNull.Value, groupId)
 
-                Dim pp3 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(32975), SqlDbType.Int)
+                Cmm.Parameters.Add(StringTable.GetString(32975), SqlDbType.Int)
                 Cmm.Parameters(StringTable.GetString(32975)).Value = typeId
 
                 Cmm.Parameters.Add(StringTable.GetString(32992), SqlDbType.Int)
@@ -205,26 +205,26 @@ Partial Class KioskData
                 Cmm.Parameters.Add(StringTable.GetString(33019), SqlDbType.Decimal)
                 Cmm.Parameters(StringTable.GetString(33019)).Value = amount
 
-                Dim pp2_7 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33048), SqlDbType.UniqueIdentifier)
+                Cmm.Parameters.Add(StringTable.GetString(33048), SqlDbType.UniqueIdentifier)
                 Cmm.Parameters(StringTable.GetString(33048)).Value = referenceId
 
-                Dim pp5_2 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33069), SqlDbType.Int)
+                Cmm.Parameters.Add(StringTable.GetString(33069), SqlDbType.Int)
                 Cmm.Parameters(StringTable.GetString(33069)).Value = IIf(externalId = 0, DBNull.Value, externalId)
 
-                Dim pp5_3 As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33094), SqlDbType.Int)
+                Cmm.Parameters.Add(StringTable.GetString(33094), SqlDbType.Int)
                 Cmm.Parameters(StringTable.GetString(33094)).Value = IIf(customerId = 0, DBNull.Value, customerId)
 
-                Dim ppCreateCard As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33119), SqlDbType.Bit)
+                Cmm.Parameters.Add(StringTable.GetString(33119), SqlDbType.Bit)
                 Cmm.Parameters(StringTable.GetString(33119)).Value = createCard
 
                 Cmm.Parameters.Add(StringTable.GetString(30964), SqlDbType.BigInt)
                 Cmm.Parameters(StringTable.GetString(30964)).Direction = System.Data.ParameterDirection.Output
 
-                Dim ppxml As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(33144), SqlDbType.NVarChar, 5000)
+                Cmm.Parameters.Add(StringTable.GetString(33144), SqlDbType.NVarChar, 5000)
                 Cmm.Parameters(StringTable.GetString(33144)).Direction = System.Data.ParameterDirection.InputOutput
                 Cmm.Parameters(StringTable.GetString(33144)).Value = If(xmlData IsNot Nothing, xmlData, DBNull.Value)
 
-                Dim ppTitle As SqlParameter = Cmm.Parameters.Add(StringTable.GetString(31552), SqlDbType.NVarChar)
+                Cmm.Parameters.Add(StringTable.GetString(31552), SqlDbType.NVarChar)
                 Cmm.Parameters(StringTable.GetString(31552)).Value = If(title IsNot Nothing, title, DBNull.Value)
 
                 Cmm.CommandText = StringTable.GetString(33161)

@@ -243,7 +243,7 @@ Namespace A
                         Return False
                     End Try
                     command.Parameters.Clear()
-                    Dim idParameter As SqlParameter = command.Parameters.Add(StringTable.GetString(30877), SqlDbType.UniqueIdentifier)
+                    command.Parameters.Add(StringTable.GetString(30877), SqlDbType.UniqueIdentifier)
                     command.Parameters(StringTable.GetString(30877)).Value = id
                     table = New DataTable
                     command.CommandText = StringTable.GetString(31877)
@@ -289,7 +289,7 @@ Namespace A
                         Return False
                     End Try
                     command.Parameters.Clear()
-                    Dim imageParameter As SqlParameter = command.Parameters.Add(StringTable.GetString(32224), SqlDbType.VarBinary)
+                    command.Parameters.Add(StringTable.GetString(32224), SqlDbType.VarBinary)
                     command.Parameters(StringTable.GetString(32224)).Value = imageBytes
                     ' The file is written before the database update, so a failed update leaves
                     ' the file behind. Passing False overwrites any earlier file for the same

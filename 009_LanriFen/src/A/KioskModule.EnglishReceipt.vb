@@ -47,16 +47,16 @@ Partial Module KioskModule
 
 
             Dim dt_Order As New DataTable : dt_Order.Clear() : dt_Order.Columns.Clear()
-            Dim Col_ProductTitle As DataColumn = dt_Order.Columns.Add("نام‌کالا")
+            dt_Order.Columns.Add("نام‌کالا")
             dt_Order.Columns.Add("فی")
-            Dim Col_Count As DataColumn = dt_Order.Columns.Add("تعداد")
+            dt_Order.Columns.Add("تعداد")
             If PackingDis Then
-                Dim Col_PackingDis As DataColumn = dt_Order.Columns.Add("تخفیف بسته‌بندی")
+                dt_Order.Columns.Add("تخفیف بسته‌بندی")
             End If
             If hasdiscount Then
-                Dim Col_Discount As DataColumn = dt_Order.Columns.Add("درصد تخفیف")
+                dt_Order.Columns.Add("درصد تخفیف")
             End If
-            Dim Col_Factor As DataColumn = dt_Order.Columns.Add("مبلغ کل")
+            dt_Order.Columns.Add("مبلغ کل")
             Dim i = 0
             For Each PrintedProduct In receiptLines
                 Dim dr_OrderProduct As DataRow = dt_Order.NewRow
