@@ -496,7 +496,7 @@ Partial Public Class ChangeAppset1
             DeleteOriginalFile(txtFSPath.Replace(".ily", ".txt"))
             ' The success message appears only after the database write and all three file
             ' steps have finished without an exception.
-            Dim result = MsgBox("הנתונים עודכנו בהצלחה", MsgBoxStyle.MsgBoxRtlReading, "הנתונים עודכנו")
+            MsgBox("הנתונים עודכנו בהצלחה", MsgBoxStyle.MsgBoxRtlReading, "הנתונים עודכנו")
         Catch ex As Exception
             ' Any failure after the connection opened lands here, including SQL errors, file
             ' errors and build errors. The full exception text is shown, and no database

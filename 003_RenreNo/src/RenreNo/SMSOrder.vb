@@ -43,7 +43,7 @@ Public Class SMSOrder
             ORD = "SELECT xx.Cl_ID, Cust_Phone1, Cust_FName, OD_Dates.Date_Date, ISNULL(ix.Ix_Printed, 0) [Ix_Printed] FROM OD_Orders AS xx INNER JOIN RCPT_Customers ON xx.Cl_ID = RCPT_Customers.Cl_ID INNER JOIN OD_Dates ON xx.Or_ID = OD_Dates.Or_ID LEFT JOIN OD_ReceiptStatus AS ix ON xx.Or_Status = ix.Ix_Code WHERE xx.Or_ID = " & OrderNumber & " AND OD_Dates.Date_Date >= " & If(PO.DBVersion >= PO.sa.MinDBVersion * 100, PO.DateA, Tools.ToSqlDate(PO.DateA))
             DR = PO.QueryDR(ORD, True, True, True, 30, False, True)
             If DR Is Nothing OrElse DR.Rows.Count = 0 Then
-                Dim result1 As MsgBoxResult = MsgBox("رقم الطلب غير موجود", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + vbQuestion, "تنبيه")
+                MsgBox("رقم الطلب غير موجود", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + vbQuestion, "تنبيه")
             Else
                 ' Accepts only 11-character numbers starting with "01"; "01012345678" passes, a
                 ' 10-digit number gets the invalid-number message.
@@ -87,7 +87,7 @@ Public Class SMSOrder
                     SendSMStr = New Thread(AddressOf Tools.SendSMS)
                     SendSMStr.Start(DR.Rows(0).Item("Cust_Phone1") & "|" & SMS_TXT)
                 Else
-                    Dim result9 As MsgBoxResult = MsgBox("رقم الهاتف غير موجود أو غير صحيح من قبل", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + vbQuestion, "تنبيه")
+                    MsgBox("رقم الهاتف غير موجود أو غير صحيح من قبل", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Critical + vbQuestion, "تنبيه")
                 End If
             End If
         Catch ex As Exception

@@ -99,7 +99,7 @@ Public Class SelectBespoken
 
     Private Sub EnterButt_Click(sender As Object, e As EventArgs) Handles EnterButt.Click
         If BespokenID = "" And SpecialBespokenTxt.Text.Replace(JGEC, "") = "" Then
-            Dim ans As MsgBoxResult = MsgBox("ابتدا بسته مطلوب را انتخاب و یا شماره آنرا وارد نمایید.", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical, "توجه")
+            MsgBox("ابتدا بسته مطلوب را انتخاب و یا شماره آنرا وارد نمایید.", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Critical, "توجه")
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Else
             ' Non-blank text box input overrides digits collected from key presses and clicked

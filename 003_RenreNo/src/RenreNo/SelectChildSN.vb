@@ -231,7 +231,7 @@ Public Class SelectChildSN
             ' An empty grid warns and closes the dialog without setting DialogResult, so the
             ' caller sees it as cancelled.
             If DGVSNs.DataSource.Rows.Count = 0 Then
-                Dim Msgg As MsgBoxResult = MsgBox("لا يوجد اسم رئيسى فى ذات الحركة لهذا الاسم " & vbCrLf & ParentSN & " !", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
+                MsgBox("لا يوجد اسم رئيسى فى ذات الحركة لهذا الاسم " & vbCrLf & ParentSN & " !", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
                 Me.Close()
             End If
         Catch ex As Exception
@@ -298,7 +298,7 @@ Public Class SelectChildSN
                         PrintBarcode.Print_Barcode()
                     End If
                 Else
-                    Dim Msg As MsgBoxResult = MsgBox("يجب إضافة متسلسل فرعى أولاً لطباعته", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
+                    MsgBox("يجب إضافة متسلسل فرعى أولاً لطباعته", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
                 End If
             ElseIf sender.Columns(e.ColumnIndex).Name = SNCol.Name Then
                 StoreBalanceFr.Close()
@@ -313,7 +313,7 @@ Public Class SelectChildSN
                     sourTable = GetDataTable_MODATATABLE("select *, TblLocalDocketsItems.PerAmo as QTY, ISNULL(TblLocalDocketsItems.PerAmo,0)*.3 as PerPrice from GetSNBalance INNER JOIN TblLocalDocketsItems ON GetSNBalance.InstallmentsDetailID = TblLocalDocketsItems.InstallmentsDetailID where TblLocalDocketsItems.[StoreID] = " & StoreID & " and GetSNBalance.StuffID= " & sender.Rows(e.RowIndex).Cells(StuffIDCol.Name).Value, True, True, True, 30, False, True)
                 End If
                 If sourTable.Rows.Count = 0 Then
-                    Dim Msgic As MsgBoxResult = MsgBox("لا توجد أسماء متسلسلة بطرازات مكررة" & If(StoreID > 0, vbCrLf & "فرع رقم:" & StoreID, "") & "   !", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
+                    MsgBox("لا توجد أسماء متسلسلة بطرازات مكررة" & If(StoreID > 0, vbCrLf & "فرع رقم:" & StoreID, "") & "   !", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
                 Else
                     StoreBalanceFr.DGV_SN.DataSource = sourTable
                     If StoreBalanceFr.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -359,7 +359,7 @@ Public Class SelectChildSN
     ''' Handling this event replaces the grid's default error dialog with the exception text.
     ''' </summary>
     Private Sub DGVSNs_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles DGVSNs.DataError
-        Dim msarr As MsgBoxResult = MsgBox(e.Exception.Message)
+        MsgBox(e.Exception.Message)
     End Sub
 
     Private Sub DGVSNs_CellValidating(sender As DataGridView, e As DataGridViewCellValidatingEventArgs) Handles DGVSNs.CellValidating
@@ -370,7 +370,7 @@ Public Class SelectChildSN
                 ' the cell.
                 Dim sourTable As DataTable = GetDataTable_MODATATABLE("select * from GetSNBalance where StuffID=" & sender.Rows(e.RowIndex).Cells(StuffIDCol.Name).Value & " and  SN='" & CStr(e.FormattedValue).Replace("'", "''") & "'", True, True, True, 30, False, True)
                 If sourTable.Rows.Count = 0 Then
-                    Dim msgarr As MsgBoxResult = MsgBox("يجب كتابة إسم مضاف مسبقاً أولاً", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
+                    MsgBox("يجب كتابة إسم مضاف مسبقاً أولاً", MsgBoxStyle.Exclamation + vbOKOnly + MsgBoxStyle.MsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
                     sender.CancelEdit()
                 Else
                     For i As Integer = 0 To sender.Rows.Count - 1

@@ -89,7 +89,7 @@ Public Class SelectPages
             ' A single row without a name or title aborts the whole save. JSON_Str is left
             ' unchanged and the dialog stays open.
             If DGVPageManagement.Rows(i).Cells(Me.ColName.Name).Value Is DBNull.Value OrElse DGVPageManagement.Rows(i).Cells(Me.ColName.Name).Value Is Nothing OrElse DGVPageManagement.Rows(i).Cells(Me.ColTitle.Name).Value Is DBNull.Value OrElse DGVPageManagement.Rows(i).Cells(Me.ColTitle.Name).Value Is Nothing Then
-                Dim R = MsgBox("نام یا عنوانی انتخاب نشده است!", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, vbNullString)
+                MsgBox("نام یا عنوانی انتخاب نشده است!", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, vbNullString)
                 Exit Sub
             End If
             Dim Row As DataRow = DT_Pages.NewRow

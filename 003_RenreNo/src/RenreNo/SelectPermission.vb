@@ -57,7 +57,7 @@ Public Class SelectPermission
         End If
         ' When no page is checked, null is sent in place of the list.
         If GetDataTable("StoredProcedureExecute('P_InsertUserPermissions','@PageIDs," + If(PageIDs = "", "null", "'" & PageIDs & "'") + ",@UserID," & UserID, False, True, True, 30UI, False, True) Then
-            Dim res As MsgBoxResult = MsgBox("تم الحفظ  ", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تم تعديل الصلاحيات للمستخدم.")
+            MsgBox("تم الحفظ  ", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تم تعديل الصلاحيات للمستخدم.")
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Else

@@ -19,7 +19,7 @@ Public Class SelectPrinters
             Me.KeyPreview = True
             Dim DTF As DataTable = GetData("SELECT * FROM Printers_View", True, True, True, 30UI, False, True)
             If DTF.Rows.Count = 0 Then
-                Dim d As MsgBoxResult = MsgBox("هشدار : پرینتری تعریف نشده است", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading)
+                MsgBox("هشدار : پرینتری تعریف نشده است", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRtlReading)
                 Me.Close()
             Else
                 If PrinterIDs IsNot Nothing Then

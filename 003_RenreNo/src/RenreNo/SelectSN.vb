@@ -321,7 +321,7 @@ Public Class SelectSN
                     If RowWithRowIndex Then
                         Dim res As DataTable = SQL.SQLDo(My.MyDictionary.Trans(257472) & number2 & My.MyDictionary.Trans(257744) & SqlText(sender.Rows(e.RowIndex).Cells(SNCol.Name).Value) & My.MyDictionary.Trans(257809), True, True, True, 30, False, True)
                         If res.Rows.Count = 0 OrElse res.Rows(0)(0) Is DBNull.Value Then
-                            Dim ress As MsgBoxResult = MsgBox(My.MyDictionary.Trans(256917), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.MyDictionary.Trans(11931))
+                            MsgBox(My.MyDictionary.Trans(256917), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.MyDictionary.Trans(11931))
                         Else
                             Dim ba = CType(res.Rows(0)(0), Byte())
                             BespokeIngredients.Close()

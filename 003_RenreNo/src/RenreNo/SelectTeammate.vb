@@ -156,7 +156,7 @@ Public Class SelectTeammate
                         ' The chosen partner item must have at least Quantity times AddNumber in
                         ' stock. Otherwise the row is left unchanged.
                         If My.Forms.SelectParent.Store < (Quantity * AddNumber) Then
-                            Dim ISS As MsgBoxResult = MsgBox("موجودی کافی از این محصول در شخص مورد نظر شما وجود ندارد.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "هشدار")
+                            MsgBox("موجودی کافی از این محصول در شخص مورد نظر شما وجود ندارد.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "هشدار")
                         Else
                             DGV_Teammate.Rows(e.RowIndex).Cells(IngredientIDCol.Name).Value = My.Forms.SelectParent.ParentID
                             DGV_Teammate.Rows(e.RowIndex).Cells(TopicCol.Name).Value = My.Forms.SelectParent.Topic
@@ -168,7 +168,7 @@ Public Class SelectTeammate
                     ' Totals are recomputed even when the picker was cancelled or rejected.
                     Calculate()
                 Else
-                    Dim SDS As MsgBoxResult = MsgBox("برای این شماره جنسی هم کار نگذاشته شده است.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "هشدار")
+                    MsgBox("برای این شماره جنسی هم کار نگذاشته شده است.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "هشدار")
                     Exit Sub
                 End If
             End If

@@ -46,9 +46,9 @@ Partial Public Class SelectedFacture
                             ' gives "Fi_206_OfficialPrintDate = Fi_4_PersianDate". A False result
                             ' shows the retry message and leaves the flag set.
                             If RunQuery("UPDATE Factures SET Fi_205_Tracking_transform = 0, Fi_206_PrintDate = " & PersianDateNow & ", Fi_206_OfficialPrintDate = " & If(PrintOfficialDate > 0, PrintOfficialDate, "Fi_4_PersianDate") & " WHERE Fi_29_FactureId = '" & ro("Fi_29_FactureId").ToString() & "'", False, True, True, 30, False, True) Then
-                                Dim yess = MsgBox("فاکتور رسمی و تحویل شد.", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, C_FactureExit)
+                                MsgBox("فاکتور رسمی و تحویل شد.", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, C_FactureExit)
                             Else
-                                Dim noo = MsgBox("پرینتر در حال حاضر قابل دسترسی نمی باشد، لطفا پس از اطمینان از روشن بودن پرینتر، عملیات پرینت فاکتور را مجددا امتحان کنید", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, C_NotExit)
+                                MsgBox("پرینتر در حال حاضر قابل دسترسی نمی باشد، لطفا پس از اطمینان از روشن بودن پرینتر، عملیات پرینت فاکتور را مجددا امتحان کنید", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading, C_NotExit)
                             End If
 
                         End If

@@ -46,7 +46,7 @@ Partial Public Class SelectedFacture
                         End If
 
                         If SumoOfCollectionOfExportedOfficialPapersUnderInvoice Then
-                            Dim s As MsgBoxResult = MsgBox("هذا المستند (فاتورة تسليم ) مرتبط بوصول جباية تم تصديره", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "تنبيه")
+                            MsgBox("هذا المستند (فاتورة تسليم ) مرتبط بوصول جباية تم تصديره", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "تنبيه")
 
                             DialogResult = DialogResult.OK
                             Me.Close()
@@ -212,7 +212,7 @@ Partial Public Class SelectedFacture
                             Dim Ans As MsgBoxResult = MsgBox("هذه الفاتورة المؤمنة مرتبطة بإحدى المهام المضافة لدفتر اليومية" & vbCrLf & vbCrLf & "هل تريد سحب هذا السجل من دفتر اليومية ؟", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "")
                             If Ans = MsgBoxResult.Yes Then
                                 Cancel_the_CasesOfUpdate_Loads(ro("FactureID"))
-                                Dim g As MsgBoxResult = MsgBox(invoice_Creation_Date_, MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "تنبيه")
+                                MsgBox(invoice_Creation_Date_, MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "تنبيه")
                             End If
                         Else
                             MsgBox("لم يتم العثور على مهمة مرتبطة بهذه الفاتورة لسحبها من دفتر اليومية", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "تنبيه")
@@ -222,7 +222,7 @@ Partial Public Class SelectedFacture
                         ' entry.
                         DialogResult = DialogResult.OK
                     Else
-                        Dim c As MsgBoxResult = MsgBox(invoice_Creation_Date_, MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Question + MsgBoxStyle.Critical, "خطأ")
+                        MsgBox(invoice_Creation_Date_, MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Question + MsgBoxStyle.Critical, "خطأ")
                         DialogResult = DialogResult.Cancel
                     End If
 

@@ -85,7 +85,7 @@ Partial Public Class SelectedFacture
             End If
 
         Else
-            Dim Result As MsgBoxResult = MsgBox($"اهلا بک ، مشکلی در اعمال کد اشتراکی پیش آمده است ، بر روی محو فایل کلیک کنید", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
+            MsgBox($"اهلا بک ، مشکلی در اعمال کد اشتراکی پیش آمده است ، بر روی محو فایل کلیک کنید", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "هشدار")
         End If
 
     End Sub

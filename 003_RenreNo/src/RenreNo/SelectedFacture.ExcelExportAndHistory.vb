@@ -169,7 +169,7 @@ Partial Public Class SelectedFacture
                     Exit Do
                 End If
             End If
-            Dim msgboxR2 As MsgBoxResult = MsgBox("لم يتم تحديد التاريخ الهجري", MsgBoxStyle.Critical + MsgBoxStyle.Question + vbMsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
+            MsgBox("لم يتم تحديد التاريخ الهجري", MsgBoxStyle.Critical + MsgBoxStyle.Question + vbMsgBoxRight + vbMsgBoxRtlReading, "تنبيه")
         Loop
     End Sub
 

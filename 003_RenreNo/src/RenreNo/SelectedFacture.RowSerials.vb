@@ -75,7 +75,7 @@ Partial Public Class SelectedFacture
         If DTT.Rows.Count > 0 Then
             For i = 0 To DTT.Rows.Count - 1
                 If DTT.Rows(i)(My.Resources.ID) Is DBNull.Value Then
-                    Dim answer_Msg_Btn1 As MsgBoxResult = MsgBox(My.Resources.LoadStuffsSn_Error, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.Resources.Alert)
+                    MsgBox(My.Resources.LoadStuffsSn_Error, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, My.Resources.Alert)
                     Exit Sub
                 Else
                     SelectSN.Close()

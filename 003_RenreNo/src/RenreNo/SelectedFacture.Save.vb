@@ -80,7 +80,7 @@ Partial Public Class SelectedFacture
                         ' Only last digits 0 and 1 are accepted. Any other digit ends the whole
                         ' save here, because Exit Sub leaves the method, not just this row.
                         If Selected_Cus_Op.StuffID Mod 10 > 1 Then
-                            Dim mm As MsgBoxResult = MsgBox("تعداد کالای خریداری شده اشتباه است ", MsgBoxStyle.Exclamation, "خطر")
+                            MsgBox("تعداد کالای خریداری شده اشتباه است ", MsgBoxStyle.Exclamation, "خطر")
                             Dim CountError As Exception = New Exception("تعداد کالای خریداری شده اشتباه است ")
                             MoneyBox(CountError, False)
                             Exit Sub

@@ -118,7 +118,7 @@ Partial Public Class SelectedFacture
                     End If
                 End If
                 If DT.Rows.Count = 0 OrElse DT.Rows(0)(0).ToString.Replace(CHDBNullName, "").Replace(CHNullName, "") = "" Then
-                    Dim m As MsgBoxResult = MsgBox("جهت استفاده از این قابلیت باید در تنظیمات برگشت از فروش بند تغییر کد فنی انتخاب شود؟،" & vbCrLf & "در صورت انتخاب قابلیت برگشت ده قلم در فاکتور پشتیبانی نمیشود!", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, CHCaption)
+                    MsgBox("جهت استفاده از این قابلیت باید در تنظیمات برگشت از فروش بند تغییر کد فنی انتخاب شود؟،" & vbCrLf & "در صورت انتخاب قابلیت برگشت ده قلم در فاکتور پشتیبانی نمیشود!", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, CHCaption)
                     Exit Sub
                 End If
                 ' The dialog opens only when a derived item was found or a matching record was

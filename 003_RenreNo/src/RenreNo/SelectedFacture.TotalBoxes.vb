@@ -70,7 +70,7 @@ Partial Public Class SelectedFacture
                         If TotalValue + TaxValue - DiscountValue >= 0 Then
                             TotalPriceTxt.Text = (TotalValue + TaxValue - DiscountValue + CourierValue).ToString("N0")
                         Else
-                            Dim e1 As MsgBoxResult = MsgBox(" مقدار قیمت نهایی کمتر از صفر برآورد شده، دوباره تلاش کنید.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "کاربر گرامی")
+                            MsgBox(" مقدار قیمت نهایی کمتر از صفر برآورد شده، دوباره تلاش کنید.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "کاربر گرامی")
                             TotalPriceTxt.Text = 0
                         End If
                         ' Here the tax percentage is taken against the price after discount. For

@@ -241,7 +241,7 @@ Partial Public Class SelectedOrder
                     ' PayTypeTxt and the loop goes on. A non-numeric amount makes Convert.ToInt64
                     ' throw a FormatException out of this Load handler.
                     If Convert.ToInt64(PayAll(k).Split(":")(1)) < 0 Then
-                        Dim myret As MsgBoxResult = MsgBox("لطفا نوع پرداخت را انتخاب کنید", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
+                        MsgBox("لطفا نوع پرداخت را انتخاب کنید", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, "خطا")
                     Else
                         ' Credit entries are skipped entirely, with no text and no "<br>". Only
                         ' non-credit payments with a non-negative amount are listed.

@@ -112,10 +112,10 @@ Partial Public Class TouchView
                 ' Id 0 means no invoice has been kept yet, so only a message is shown.
                 If RetailModule.LastInvoice.Id = 0L Then
                     If MainSystem.Config.IsRightToLeft Then
-                        Dim rtlResult As MsgBoxResult = MsgBox(Lang.Texts(85), MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, Lang.Texts(102))
+                        MsgBox(Lang.Texts(85), MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, Lang.Texts(102))
                     End If
                     If Not MainSystem.Config.IsRightToLeft Then
-                        Dim result As MsgBoxResult = MsgBox(Lang.Texts(85), MsgBoxStyle.Exclamation, Lang.Texts(102))
+                        MsgBox(Lang.Texts(85), MsgBoxStyle.Exclamation, Lang.Texts(102))
                     End If
                 Else
                     Dim payments As List(Of Payment) = RetailModule.LastInvoice.Payments.ToList()

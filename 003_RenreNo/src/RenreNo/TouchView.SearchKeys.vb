@@ -23,7 +23,7 @@ Partial Public Class TouchView
 
                 ReTb = ExecuteTable(My.Resources.SQL_SelectCustomerTable.SearchCustomer_SelectCustomer & sender.Text.Replace("-", "").Replace("(", "") & My.Resources.SQL_SelectCustomerTable.SearchCustomer_SelectCustomer2, True, True, True, 30UI, False, True)
                 If ReTb Is Nothing And LocalDB <> "" Then
-                    Dim msgrt As MsgBoxResult = MsgBox(LocalDB, ErrMsgStyle, ErrMsgTitle)
+                    MsgBox(LocalDB, ErrMsgStyle, ErrMsgTitle)
                     sender.Text = ""
                 ElseIf Not ReTb Is Nothing AndAlso ReTb.Rows.Count > 0 Then
                     TVPCustomer(0).WorkType = 0

@@ -105,7 +105,7 @@ Partial Public Class TouchView
                                     ' customer-type message.
                                     If HasPostOrder.Rows(0).Item("Paid") Then
                                         Dim TableName As String = GetTableName(HasPostOrder.Rows(0).Item("SaloonID"), HasPostOrder.Rows(0).Item("TableID"), ReadyOrderIndexer)
-                                        Dim ans3 As MsgBoxResult = MsgBox(Info(293), MsgBoxStyle.MsgBoxRtlReading)
+                                        MsgBox(Info(293), MsgBoxStyle.MsgBoxRtlReading)
                                         Reset_Click()
                                         RefreshTablesList(True, True)
                                         UpdateTables(Last_SaloonID)

@@ -47,7 +47,7 @@ Partial Public Class TouchView
         Catch ex As Exception
             If check_system.EnableSound = True Then Dim Ans = MsgBox(MultiLanguage.Language.OtherErrTumar, vbMsgBoxRight + vbMsgBoxRtlReading + vbCritical + vbQuestion, MultiLanguage.Language.InfoFrame)
             If check_system.EnableSound = False Then
-                Dim AnsWarn = MsgBox(MultiLanguage.Language.OtherErrTumar, MsgBoxStyle.Exclamation, MultiLanguage.Language.InfoFrame)
+                MsgBox(MultiLanguage.Language.OtherErrTumar, MsgBoxStyle.Exclamation, MultiLanguage.Language.InfoFrame)
 
             End If
 
@@ -118,7 +118,7 @@ Partial Public Class TouchView
                 Dim itemsearch = DGVSelectedGoods.Rows.Item(DGVSelectedGoods.RowCount - 1)
                 itemsearch.Cells("columncash").Value = MultiLanguage.Language.CashErrNothing
 
-                Dim result_not_sel = MsgBox(MultiLanguage.Language.OtherErrTumar, vbMsgBoxRight + vbMsgBoxRtlReading)
+                MsgBox(MultiLanguage.Language.OtherErrTumar, vbMsgBoxRight + vbMsgBoxRtlReading)
 
             End If
 

@@ -77,7 +77,7 @@ Partial Public Class TouchView
                 ' comparison. Checking the now-date box skips this refusal.
                 If Not CBNowDate.Checked And If(TodayNumber < SystemSetting.CalendarSwitch * 100, ConvertDate(WorkDate), WorkDate) <> CInt(YEARCOMBOS.SelectedItem & MONTHCOMBOS.SelectedItem & DAYCOMBOS.SelectedItem) Then
                     If SystemSetting.RightToLeft Then
-                        Dim Result As MsgBoxResult = MsgBox(MessageTexts(84), MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, MessageTexts(102))
+                        MsgBox(MessageTexts(84), MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading, MessageTexts(102))
                     End If
                     If Not SystemSetting.RightToLeft Then MsgBox(MessageTexts(84), MsgBoxStyle.Exclamation, MessageTexts(102))
                     Return

@@ -74,7 +74,7 @@ Partial Module KioskModule
             Catch exx As Exception
                 ' Reached when renaming or writing fails. This box appears even when the caller
                 ' asked for no dialog.
-                Dim rslt As MsgBoxResult = MsgBox(exx.Message, MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "خطا")
+                MsgBox(exx.Message, MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "خطا")
             End Try
         Catch ex As Exception
 

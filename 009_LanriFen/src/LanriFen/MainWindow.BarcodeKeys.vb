@@ -140,7 +140,7 @@ Partial Public Class MainWindow
 
         Catch ex As Exception
             ex.Source = "ReadBarcodePage_KeyDown"
-            Dim rese = MsgBox(ex.ToString)
+            MsgBox(ex.ToString)
         End Try
     End Sub
 

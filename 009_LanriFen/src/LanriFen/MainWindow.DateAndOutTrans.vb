@@ -55,7 +55,7 @@ Partial Public Class MainWindow
             Globals.DbStat = ""
             If KioskData.CanConnect() = False Then
                 ' The process ends once the box is closed, whatever button is chosen.
-                Dim res As MsgBoxResult = MsgBox(StringTable.GetString(9646), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, StringTable.GetString(1142))
+                MsgBox(StringTable.GetString(9646), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, StringTable.GetString(1142))
                 End
             End If
             Dim ImgFolder As String = AppDomain.CurrentDomain.BaseDirectory & StringTable.GetString(9691)

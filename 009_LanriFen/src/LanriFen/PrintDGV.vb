@@ -103,7 +103,7 @@ Partial Public Class PrintDGV
             ' An empty paper size list is taken as an unusable printer, and the method stops
             ' before any handler or paper size is set.
             If PrintDoc.PrinterSettings.PaperSizes.Count = 0 Then
-                Dim dialog = MsgBox("خطا در پرینتر", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical, "خطا")
+                MsgBox("خطا در پرینتر", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical, "خطا")
                 Exit Sub
             End If
             ' Detach all three page routines first, so repeated calls never stack handlers and
