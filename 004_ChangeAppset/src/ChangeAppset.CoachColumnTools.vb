@@ -152,7 +152,7 @@ Partial Public Class ChangeAppset
                     ' not, Fill throws, and the outer Catch shows the exception before the file is
                     ' re-wrapped.
                     contactsCommand.CommandText = "select * from Coach where SPC_SStr||''<>''"
-                    Dim myAdapter2 As Integer = myAdapter.Fill(dtPassedCoach)
+                    myAdapter.Fill(dtPassedCoach)
                     ' With no matching rows the column is added as Numeric(n); otherwise it is
                     ' added as Numeric(n, 0).
                     If dtPassedCoach.Rows.Count = 0 Then

@@ -156,7 +156,7 @@ Partial Public Class ChangeAppset
                         End If
                         ' The address is stored exactly as typed, as text.
                         cmdItems.Parameters.AddWithValue("@Value", LeaderIpTextBox.Text)
-                        Dim result As Integer = cmdItems.ExecuteNonQuery
+                        cmdItems.ExecuteNonQuery
                         connection.Close()
                     Finally
                         If Not (connection Is Nothing) Then

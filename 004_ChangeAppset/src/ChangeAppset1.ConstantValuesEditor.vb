@@ -480,7 +480,7 @@ Partial Public Class ChangeAppset1
                 End If
 
                 ' ExecuteNonQuery returns the number of rows affected, not a key of a new row.
-                Dim ID As Integer = OleDbCmd.ExecuteNonQuery
+                OleDbCmd.ExecuteNonQuery
 
                 ' The connection is closed before the files are deleted and rebuilt below, so
                 ' this connection no longer holds the database file open when those steps

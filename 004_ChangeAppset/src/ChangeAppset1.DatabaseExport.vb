@@ -214,7 +214,7 @@ Partial Public Class ChangeAppset1
                 MsgBox("Xảy ra lỗi trong khi thực thi " & ex.ToString)
                 Command1 &= "  update Code set Code = :NewCode where type = :CodeType"
                 CmdSQL.CommandText = Command1
-                Dim b = CmdSQL.ExecuteNonQuery()
+                CmdSQL.ExecuteNonQuery()
             End Try
             MsgBox("Done!", MsgBoxStyle.MsgBoxRtlReading, "Đổi hệ cơ sở dữ liệu")
             ConDBCommand.Close()

@@ -488,7 +488,7 @@ Public Class SelectSN
                         Try
 
                             Dim da As New OleDbDataAdapter(My.MyDictionary.Trans(215884) & sheet & My.MyDictionary.Trans(215915), oledbConn)
-                            Dim ff = da.Fill(dT)
+                            da.Fill(dT)
                             Dim r As MsgBoxResult = MsgBox(dT.Rows.Count)
                             Exit For
                         Catch ex As Exception

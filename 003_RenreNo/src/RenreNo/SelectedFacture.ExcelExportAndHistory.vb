@@ -113,7 +113,7 @@ Partial Public Class SelectedFacture
         ElseIf FactoreTypeID = 16 Then
             SelectedOrder.theFacture_Type = SelectedOrder.Facture_Type.Contract
         End If
-        Dim exist As DialogResult = SelectedOrder.ShowDialog()
+        SelectedOrder.ShowDialog()
     End Sub
 
     ''' <summary>

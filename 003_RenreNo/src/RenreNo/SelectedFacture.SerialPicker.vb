@@ -155,7 +155,7 @@ Partial Public Class SelectedFacture
                     Else
                         SelectSN.DGVSNStore.Columns(SelectSN.SelectCol.Name).Visible = False
                     End If
-                    Dim DSN As DialogResult = SelectSN.ShowDialog()
+                    SelectSN.ShowDialog()
                 End If
             End If
         End If

@@ -67,7 +67,7 @@ Partial Public Class TouchView
         ExtKdNr(0).Geaendert = False
         ExtKdNr(0).CloudCustomer = True
 
-        Dim Ergebnis As DialogResult = aManageCustomer.ShowDialog(Me)
+        aManageCustomer.ShowDialog(Me)
 
         ' The screen is reset whatever the dialog returns.
         Reset_Click()

@@ -42,7 +42,7 @@ Partial Public Class TouchView
                 Dim dt As DataTable = GetDataTable(lngstr(893008), True, True, True, 30UI, False, True)
                 ControlPanel.frmCustomer.DGVCustomer.DataSource = dt
 
-                Dim cres As DialogResult = ControlPanel.frmCustomer.ShowDialog
+                ControlPanel.frmCustomer.ShowDialog
                 If ControlPanel.frmCustomer.ro Is Nothing = False Then
                     Dim r As DataRow = ControlPanel.frmCustomer.ro
                     ControlPanel.ControlPanel.Close()

@@ -250,7 +250,7 @@ Partial Public Class TouchView
             Call MSG_OK_Data(ex, True)
         End Try
         ' This runs after a caught error too, but not after the Exit Sub inside the Try.
-        Dim L As Boolean = DGVSelectedGoods.Focus
+        DGVSelectedGoods.Focus
         ' Scrolling to the maximum shows the right edge, where the first buttons are placed.
         Me.HorizontalScroll.Value = Me.HorizontalScroll.Maximum
 

@@ -88,7 +88,7 @@ Partial Public Class TouchView
                         Price2.Visible = False
                     End If
                 End If
-                Dim focused As Boolean = DGVPayBillOrders.Focus()
+                DGVPayBillOrders.Focus()
             Else
                 ' This is the expanded width for non-Classic layouts. Position is computed from it
                 ' before Width is set.

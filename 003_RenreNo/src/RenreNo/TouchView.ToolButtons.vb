@@ -124,7 +124,7 @@ Partial Public Class TouchView
 
         End If
         ' Focus returns to the grid on every path.
-        Dim result_focus As Boolean = DGVSelectedGoods.Focus()
+        DGVSelectedGoods.Focus()
 
     End Sub
 

@@ -228,7 +228,7 @@ Partial Class KioskData
                 Cmm.Parameters(StringTable.GetString(31552)).Value = If(title IsNot Nothing, title, DBNull.Value)
 
                 Cmm.CommandText = StringTable.GetString(33161)
-                Dim q As Integer = Cmm.ExecuteNonQuery()
+                Cmm.ExecuteNonQuery()
 
                 myCon.Close()
                 Dim r As DataRow = Rtn.NewRow()

@@ -131,7 +131,7 @@ Public Class EthernetInterface
                             ' Handlers get the whole buffer, not just the recve bytes read.
                             ' Clearing leaves the unused tail as zeros.
                             Array.Clear(ReciveBuffer, 0, ReciveBuffer.Length)
-                            Dim recve As Integer = ClientSocket.Receive(ReciveBuffer, ReciveBuffer.Length, SocketFlags.None)
+                            ClientSocket.Receive(ReciveBuffer, ReciveBuffer.Length, SocketFlags.None)
 
                             RaiseEvent DataRecieved(ClientSocket.RemoteEndPoint.ToString().Split(":")(0), SenderPort, ReciveBuffer)
 

@@ -423,7 +423,7 @@ Public Class POSParsian
 
                             If _PortTypeUsed = _PortType.LAN Then
                                 Array.Clear(_tmpByteRaw, 0, _tmpByteRaw.Length)
-                                Dim t_Length As Integer = sockTCP.Receive(_tmpByteRaw, _tmpByteRaw.Length, Net.Sockets.SocketFlags.None)
+                                sockTCP.Receive(_tmpByteRaw, _tmpByteRaw.Length, Net.Sockets.SocketFlags.None)
 
                             Else
                                 ' On serial the text read is re-encoded to bytes so both

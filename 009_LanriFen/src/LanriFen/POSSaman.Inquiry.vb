@@ -110,7 +110,7 @@ Partial Public Class POSSaman
                         If (PortType = _PortType.Serial AndAlso str1.Length > 0) Or (PortType = _PortType.LAN AndAlso soket.Available <> 0) Then
                             If PortType = _PortType.LAN Then
                                 Array.Clear(rcvBuffer, 0, rcvBuffer.Length)
-                                Dim ret As Integer = soket.Receive(rcvBuffer, rcvBuffer.Length, SocketFlags.None)
+                                soket.Receive(rcvBuffer, rcvBuffer.Length, SocketFlags.None)
                             Else
                                 rcvBuffer = Encoding.UTF8.GetBytes(str1)
                             End If

@@ -230,7 +230,7 @@ Partial Public Class POSSaman
 
             If (PortType = _PortType.Serial AndAlso _SerialPort.IsOpen) Or (PortType = _PortType.LAN AndAlso connected AndAlso _MySocket.Connected) Then
                 If PortType = _PortType.LAN Then
-                    Dim rr As Int32 = _MySocket.Send(requestData, requestData.Length, SocketFlags.None)
+                    _MySocket.Send(requestData, requestData.Length, SocketFlags.None)
                     ' The buffer matches ReceiveBufferSize (1000 bytes). A longer reply is read
                     ' across several polls.
                     _receBytes = New [Byte](_MySocket.ReceiveBufferSize - 1) {}

@@ -68,7 +68,7 @@ Partial Friend Class SettingWindow
                 End If
                 cmmMaster.CommandText = "SELECT * FROM [Setting]"
                 dta = New DataTable()
-                Dim res As Integer = damMaster.Fill(dta)
+                damMaster.Fill(dta)
 
                 ' Each row holds the value in column 0 and the key name in column 1. Keys not
                 ' matched below are ignored. If a key appears twice, the later row wins.
