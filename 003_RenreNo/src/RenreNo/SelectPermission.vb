@@ -18,7 +18,7 @@ Public Class SelectPermission
                     Dim newNode1 = New TreeNode(DTPermission.Rows(I)("PageText"))
                     newNode1.Tag = DTPermission.Rows(I)("PageID")
                     newNode1.Name = DTPermission.Rows(I)("PageText")
-                    Dim nodeText As Integer = TriStateTreeView1.Nodes(RootNodesCount).Nodes.Add(newNode1)
+                    TriStateTreeView1.Nodes(RootNodesCount).Nodes.Add(newNode1)
                     Exit For
                 End If
             Next

@@ -211,7 +211,7 @@ Public Class SelectedFactureCost
                 Next
                 writer.Close()
                 Dim result = MsgBox("باز کردن فایل خروجی", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "خروجی اکسل")
-                Dim Ropen As Process = Process.Start(DialogSave.FileName)
+                Process.Start(DialogSave.FileName)
             End If
         Catch ex As Exception
             ' This message is replaced with a note to close the spreadsheet program first.
