@@ -121,7 +121,7 @@ Partial Public Class ChangeAppset
             DeleteOriginalFile(FileAddress)
             Me.BuildTelsarexFormatFile(FileAddress.Replace(".bak", ".bin"), FileAddress)
             Me.DeleteOriginalFile(FileAddress.Replace(".bak", ".bin"))
-            Dim res2 As MsgBoxResult = MsgBox("عملیات انتخابی با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRtlReading, "")
+            MsgBox("عملیات انتخابی با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRtlReading, "")
         End If
 
     End Sub
@@ -242,7 +242,7 @@ Partial Public Class ChangeAppset
             DeleteOriginalFile(FileAddress)
             Me.BuildTelsarexFormatFile(FileAddress.Replace(".bak", ".bin"), FileAddress)
             Me.DeleteOriginalFile(FileAddress.Replace(".bak", ".bin"))
-            Dim res2 As MsgBoxResult = MsgBox("عملیات انتخابی با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRtlReading, "")
+            MsgBox("عملیات انتخابی با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRtlReading, "")
         Catch ex As Exception
             Dim res As MsgBoxResult = MsgBox(ex.ToString())
         End Try
@@ -281,7 +281,7 @@ Partial Public Class ChangeAppset
             DeleteOriginalFile(FileAddress)
             Me.BuildTelsarexFormatFile(FileAddress.Replace(".bak", ".bin"), FileAddress)
             Me.DeleteOriginalFile(FileAddress.Replace(".bak", ".bin"))
-            Dim res2 As MsgBoxResult = MsgBox("عملیات انتخابی با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRtlReading, "")
+            MsgBox("عملیات انتخابی با موفقیت انجام شد.", MsgBoxStyle.MsgBoxRtlReading, "")
 
         Catch ex As Exception
             Dim res As MsgBoxResult = MsgBox(ex.ToString())

@@ -23,7 +23,7 @@ Public Class SelectKiosk
             Dim KiosksDT As DataTable = M.ReadRecordsOf("SELECT * FROM dbo.Kiosk WHERE IsActive = 1", True, True, True, 30, False, True)
 
             If KiosksDT.Rows.Count = 0 Then
-                Dim msgrslt = MsgBox("دستگاهی یافت نشد.", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading)
+                MsgBox("دستگاهی یافت نشد.", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading)
                 Me.Close()
                 Exit Sub
             End If
@@ -86,7 +86,7 @@ Public Class SelectKiosk
                 ' IDs above 255 do not fit the Byte array, so the row is left out entirely,
                 ' keeping all four lists the same length.
                 If DGVKiosk.Rows(row).Cells(KioskIDCol.Name).Value > CByte(255) Then
-                    Dim msgrslt = MsgBox("Kiosk یافت نشد.", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, Nothing)
+                    MsgBox("Kiosk یافت نشد.", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRtlReading, Nothing)
                 Else
 
                     KioskIDsTmp.Add(DGVKiosk.Rows(row).Cells(KioskIDCol.Name).Value)

@@ -12,7 +12,7 @@ Partial Public Class SelectedFacture
             "," & DGVStuff.Rows(e.RowIndex).Cells(e.ColumnIndex).Value & vbCr & vbLf &
              e.Exception.Message
 
-        Dim ress As MsgBoxResult = MsgBox(myStr)
+        MsgBox(myStr)
     End Sub
 
     Private Sub DefaultValidationHandling(Txt As TextBox, e As System.ComponentModel.CancelEventArgs) Handles Txt_ContractNumber.Validating, Txt_InvoiceNumber.Validating
@@ -141,7 +141,7 @@ Partial Public Class SelectedFacture
                 Dim fi As New FileInfo(myDlg.FileName)
                 ' Files over 10,000,000 bytes are rejected and the path stays unchanged.
                 If fi.Length > 10000000 Then
-                    Dim ress As MsgBoxResult = MsgBox(PublicConstants.Constants.AttachedFileMaxSizeError, MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, PublicConstants.Constants.ErrorString)
+                    MsgBox(PublicConstants.Constants.AttachedFileMaxSizeError, MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.MsgBoxRtlReading Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, PublicConstants.Constants.ErrorString)
                 Else ' success
 
                     Txt_TrackingCode.Text = myDlg.FileName

@@ -236,7 +236,7 @@ Partial Public Class SelectedOrder
                     ' With an empty grid or no known options, the last row's BespokenIDs is set to
                     ' "0".
                     DGVGoods.Rows(DGVGoods.RowCount - 1).Cells("BespokenIDs").Value = "0"
-                    Dim msg = MsgBox("مشتری محصول و تعداد را ثبت نکرده است.", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading)
+                    MsgBox("مشتری محصول و تعداد را ثبت نکرده است.", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading)
                 End If
 
                 DGVGoods.Focus()
@@ -285,7 +285,7 @@ Partial Public Class SelectedOrder
         If sender.Columns(e.ColumnIndex).Name = PersonalID_KioskIDCol.Name Then
             DGVOrderArchive.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
         Else
-            Dim msg = MsgBox(e.Exception.Message)
+            MsgBox(e.Exception.Message)
 
         End If
 
@@ -293,7 +293,7 @@ Partial Public Class SelectedOrder
 
     Private Sub DGVGoods_DataError(sender As Object, e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGVGoods.DataError
         ' The failing value is shown before the message, and the error is not cancelled here.
-        Dim msg = MsgBox(sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value & e.Exception.Message)
+        MsgBox(sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value & e.Exception.Message)
     End Sub
 
 
