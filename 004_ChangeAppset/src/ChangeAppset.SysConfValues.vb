@@ -63,7 +63,7 @@ Partial Public Class ChangeAppset
                 End If
                 ' ExecuteNonQuery returns the number of affected rows. Nothing here compares it,
                 ' so an update that matches no row still goes on to the success message.
-                Dim res As Integer = command.ExecuteNonQuery()
+                command.ExecuteNonQuery()
                 ' The database file has to be released before it is repacked and deleted below.
                 ' Both this Close and the dispose at End Using happen before those steps.
                 cn.Close()
@@ -110,7 +110,7 @@ Partial Public Class ChangeAppset
                 End Try
                 Dim dt As New System.Data.DataTable
                 command.CommandText = Chr(147) + Chr(172) + Chr(173) + Chr(171) + Chr(160) + " " + Chr(172) + Chr(144) + Chr(172) + Chr(136) + Chr(190) + Chr(184) + " " + Chr(134) + Chr(168) + Chr(156) + Chr(131) + Chr(184) + " " + Chr(164) + Chr(190) + Chr(181) + Chr(172) + Chr(152) + Chr(176) + " " + Chr(154) + Chr(188) + Chr(148)
-                Dim res1 As Integer = adapter.Fill(dt)
+                adapter.Fill(dt)
                 If dt.Rows.Count = 0 Then
                     command.CommandText = Chr(132) + Chr(172) + Chr(173) + Chr(171) + Chr(160) + Chr(186) + Chr(158) + Chr(172) + " (" + Chr(164) + Chr(190) + CStr(SysConf_New_BP_Code.Value) + "," + Chr(160) + Chr(168) + Chr(156) + Chr(131) + Chr(184) + ", " + Chr(187) + Chr(191) + ")" + Chr(134) + Chr(182) + Chr(173) + Chr(144) + Chr(172) + " " + Chr(150) + Chr(183) + Chr(186) + Chr(172)
                 Else
@@ -153,13 +153,13 @@ Partial Public Class ChangeAppset
                 End Try
                 Dim dt As New System.Data.DataTable
                 command.CommandText = Chr(147) + Chr(172) + Chr(173) + Chr(171) + Chr(160) + " " + Chr(172) + Chr(144) + Chr(172) + Chr(136) + Chr(190) + Chr(184) + " " + Chr(132) + Chr(181) + Chr(159) + Chr(180) + " " + Chr(164) + Chr(190) + Chr(181) + Chr(172) + Chr(152) + Chr(176) + " " + Chr(154) + Chr(188) + Chr(148)
-                Dim res1 As Integer = adapter.Fill(dt)
+                adapter.Fill(dt)
                 If dt.Rows.Count = 0 Then
                     command.CommandText = Chr(132) + Chr(172) + Chr(173) + Chr(171) + Chr(160) + Chr(186) + Chr(158) + Chr(172) + " (" + Chr(164) + Chr(190) + CStr(SysConf_New_DS_ID.Value) + "," + Chr(132) + Chr(181) + Chr(159) + Chr(180) + ", " + Chr(187) + Chr(191) + ")" + Chr(134) + Chr(182) + Chr(173) + Chr(144) + Chr(172) + " " + Chr(150) + Chr(183) + Chr(186) + Chr(172)
                 Else
                     command.CommandText = Chr(159) + Chr(172) + Chr(187) + Chr(141) + " " + Chr(132) + Chr(181) + Chr(159) + Chr(180) + Chr(183) + Chr(181) + Chr(187) + " " + Chr(159) + Chr(135) + Chr(173) + Chr(160) + Chr(134) + Chr(150) + Chr(183) + Chr(186) + Chr(172) + ", " + Chr(147) + Chr(190) + Chr(132) + Chr(181) + Chr(159) + Chr(180) + " " + Chr(190) + Chr(134) + Chr(150) + Chr(183) + Chr(186) + Chr(172) + "=" + Chr(187) + Chr(190) + Chr(186) + Chr(183) + CStr(SysConf_New_DS_ID.Value) + " " + Chr(159) + Chr(135) + Chr(172) + Chr(182) + Chr(173) + Chr(190) + " " + Chr(164) + Chr(188) + Chr(148) + " " + Chr(171) + Chr(164) + Chr(190) + " = " + Chr(181) + Chr(185) + Chr(190) + Chr(172)
                 End If
-                Dim res As Integer = command.ExecuteNonQuery()
+                command.ExecuteNonQuery()
                 cn.Close()
             End Using
             ' The original is deleted before the repack. Only the temporary copy holds the data
@@ -196,7 +196,7 @@ Partial Public Class ChangeAppset
                 End Try
                 Dim dt As New System.Data.DataTable
                 command.CommandText = Chr(147) + Chr(172) + Chr(173) + Chr(171) + Chr(160) + " " + Chr(172) + Chr(144) + Chr(172) + Chr(136) + Chr(190) + Chr(184) + " " + Chr(152) + Chr(181) + Chr(183) + Chr(182) + Chr(144) + Chr(190) + Chr(187) + Chr(185) + " " + Chr(164) + Chr(190) + Chr(181) + Chr(172) + Chr(152) + Chr(176) + " " + Chr(154) + Chr(188) + Chr(148)
-                Dim res1 As Integer = adapter.Fill(dt)
+                adapter.Fill(dt)
                 If dt.Rows.Count = 0 Then
                     command.CommandText = Chr(132) + Chr(172) + Chr(173) + Chr(171) + Chr(160) + Chr(186) + Chr(158) + Chr(172) + " (" + Chr(164) + Chr(190) + CStr(SysConf_New_Price_ID.Value) + "," + Chr(152) + Chr(181) + Chr(183) + Chr(182) + Chr(144) + Chr(190) + Chr(187) + Chr(185) + ", " + Chr(187) + Chr(191) + ")" + Chr(134) + Chr(182) + Chr(173) + Chr(144) + Chr(172) + " " + Chr(150) + Chr(183) + Chr(186) + Chr(172)
                 Else

@@ -110,7 +110,7 @@ Partial Public Class ChangeAppset1
         Combo_Client_Repeat1.DisplayMember = StringTable.GetString(20380)
 
         My.Forms.ChangeAppset1.Close()
-        Dim dr As DialogResult = My.Forms.ChangeAppset1.ShowDialog()
+        My.Forms.ChangeAppset1.ShowDialog()
         OpenFileDialog1.Filter = StringTable.GetString(9948)
         OpenFileDialog1.RestoreDirectory = False
         Connection_New_Server.Text = OpenFileDialog1.DefaultExt

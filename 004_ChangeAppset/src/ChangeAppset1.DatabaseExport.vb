@@ -174,7 +174,7 @@ Partial Public Class ChangeAppset1
                     sqlCmd.CommandText = "select * into " & NameCom & "." & NameCom & " from " & ExportFile & "\" & SysCom
                     sqlCmd.CommandText &= " select * into " & NameCom & " from " & ExportFile & "\" & SysCom2
                     Export_Commands(ExportFile)
-                    Dim a = sqlCmd.ExecuteNonQuery
+                    sqlCmd.ExecuteNonQuery
                 Catch ex As Exception
                     Mb &= ex.Message & vbCrLf
                 End Try

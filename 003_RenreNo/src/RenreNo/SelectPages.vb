@@ -32,8 +32,8 @@ Public Class SelectPages
                 DT_Pages = New DataTable()
                 Col_Name = DT_Pages.Columns.Add("Name")
                 DT_Pages.Columns.Add("Title")
-                Dim Col_Active As DataColumn = DT_Pages.Columns.Add("Active", GetType(Boolean))
-                Dim Col_ShowUnit As DataColumn = DT_Pages.Columns.Add("ShowUnit", GetType(Boolean))
+                DT_Pages.Columns.Add("Active", GetType(Boolean))
+                DT_Pages.Columns.Add("ShowUnit", GetType(Boolean))
                 DT_Pages.Columns.Add("Mandatory", GetType(Boolean))
 
 
@@ -78,9 +78,9 @@ Public Class SelectPages
     End Sub
     Private Sub SaveButt_Click(sender As Object, e As EventArgs) Handles SaveButt.Click
         Dim DT_Pages As New DataTable()
-        Dim Col_Name As DataColumn = DT_Pages.Columns.Add("Name")
+        DT_Pages.Columns.Add("Name")
         DT_Pages.Columns.Add("Title")
-        Dim Col_Active As DataColumn = DT_Pages.Columns.Add("Active", GetType(Boolean))
+        DT_Pages.Columns.Add("Active", GetType(Boolean))
         DT_Pages.Columns.Add("ShowUnit", GetType(Boolean))
         Dim Col_Mandatory As DataColumn = DT_Pages.Columns.Add("Mandatory", GetType(Boolean))
 

@@ -317,7 +317,7 @@ Public Class DeliveryPage
                         A1.HorizontalAlignment = Windows.HorizontalAlignment.Left
                         A1.Tag = Globals.SaloonList(i).SaloonId
                         A1.IsHitTestVisible = True
-                        Dim idx As Integer = MainGrid.Children.Add(A1)
+                        MainGrid.Children.Add(A1)
 
                         AddCardImg = New Windows.Controls.Image
                         AddCardImg.Name = "Card"
@@ -363,7 +363,7 @@ Public Class DeliveryPage
                         tb.FlowDirection = Windows.FlowDirection.RightToLeft
                         tb.Margin = New Thickness(AddCardImg.Width / 2 - 20, 10, 0, 0)
                         tb.IsHitTestVisible = False
-                        Dim tb1 = A1.Children.Add(tb)
+                        A1.Children.Add(tb)
 
                         ' This stacks SaloonList canvases 100 apart around AddCard's top. With 3
                         ' entries the offsets are 0, 100 and 200. With 4 they are -50, 50, 150 and
@@ -411,7 +411,7 @@ Public Class DeliveryPage
                     A1.HorizontalAlignment = Windows.HorizontalAlignment.Center
                     A1.Tag = DataLayer.GritOnline(i).SaloonId
                     A1.IsHitTestVisible = True
-                    Dim idx As Integer = MainGrid.Children.Add(A1)
+                    MainGrid.Children.Add(A1)
 
                     AddImg = New Windows.Controls.Image
                     AddImg.Name = "SaloonCard"
@@ -461,7 +461,7 @@ Public Class DeliveryPage
                     gr.Dispose()
                     bmp.Dispose()
                     tb.Margin = New Thickness(AddImg.Width / 2 - tb.Width / 2, AddImg.Height / 2 - textSize.Height / 2.6, 0, 0)
-                    Dim tb1 = A1.Children.Add(tb)
+                    A1.Children.Add(tb)
 
                     ' Indexes below the last multiple of rowsN are in full rows, and the rest are
                     ' in the last, shorter row. Example: 7 entries with rowsN 3 means 0..5 are in
