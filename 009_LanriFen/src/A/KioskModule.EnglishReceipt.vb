@@ -17,7 +17,7 @@ Partial Module KioskModule
             Dim hasdiscount As Boolean = False
             Dim KK As Integer = 0
             Dim MaxWaiting = 0
-            Dim issh = False
+            Dim orderKindAdded = False
 
             ' Without a printer name there is nowhere to send the job, so the method stops here,
             ' before any table is built.
@@ -177,8 +177,8 @@ Partial Module KioskModule
 
                 'سفارش شتابی
                 If SettingSwitches.QuickOrder Then
-                    issh = True
-                    ' The first matching branch wins. When no branch matches, issh goes back to
+                    orderKindAdded = True
+                    ' The first matching branch wins. When no branch matches, orderKindAdded goes back to
                     ' False, and the package section then joins with " , " instead of a new line.
                     If orderKinds IsNot Nothing AndAlso orderKinds.ToList.FindIndex(Function(q) q.c58d05eb2084be3d2e4f99d95161c4d51) > -1 And orderType = 3 Then
                         If heading <> "" Then heading &= " , "
@@ -208,14 +208,14 @@ Partial Module KioskModule
                         If heading <> "" Then heading &= " , "
                         heading &= "خودم می برم"
                     Else
-                        issh = False
+                        orderKindAdded = False
                     End If
                 End If
                 'Specialpacks
                 If OrderPackages IsNot Nothing AndAlso OrderPackages.ToList.FindAll(Function(q) q.IsSpecial).Count > 0 Or ExtraSwitches.cc27b354aeaeb5745c0bd13fdf073b656 Then
                     Dim isPack As Boolean = True
 
-                    If issh Then
+                    If orderKindAdded Then
                         heading &= vbNewLine
                     Else
                         If heading <> "" Then heading &= " , "
