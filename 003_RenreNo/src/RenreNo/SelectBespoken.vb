@@ -108,8 +108,8 @@ Public Class SelectBespoken
                 BespokenID = SpecialBespokenTxt.Text
             End If
             ' An entry matches either a package code as text or an exact title.
-            Dim batmp As Integer = AllBespoken.ToList.FindIndex(Function(aa) CStr(aa.Code) = BespokenID Or aa.Title = BespokenID)
-            If batmp > -1 Then
+            Dim bespokenIndex As Integer = AllBespoken.ToList.FindIndex(Function(aa) CStr(aa.Code) = BespokenID Or aa.Title = BespokenID)
+            If bespokenIndex > -1 Then
                 Me.DialogResult = Windows.Forms.DialogResult.OK
             Else
                 Try
@@ -133,9 +133,9 @@ Public Class SelectBespoken
     End Sub
 
     Private Sub SpecialBespokenTxt_TextChanged(sender As Object, e As EventArgs) Handles SpecialBespokenTxt.TextChanged
-        Dim bix As Integer = AllBespoken.ToList.FindIndex(Function(aa) CStr(aa.Code) = SpecialBespokenTxt.Text Or aa.Title = SpecialBespokenTxt.Text)
-        If bix > -1 Then
-            Label1.Text = AllBespoken(bix).Title
+        Dim bespokenIndex As Integer = AllBespoken.ToList.FindIndex(Function(aa) CStr(aa.Code) = SpecialBespokenTxt.Text Or aa.Title = SpecialBespokenTxt.Text)
+        If bespokenIndex > -1 Then
+            Label1.Text = AllBespoken(bespokenIndex).Title
         Else
             Label1.Text = ""
         End If
