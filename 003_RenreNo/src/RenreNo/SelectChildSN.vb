@@ -120,16 +120,16 @@ Public Class SelectChildSN
                                 querySTr &= ")"
                                 querySTr = querySTr.Replace("/", ")")
 
-                                Dim dr2 As DataTable = GetDataTable_MODATATABLE("select * from GetSNBalance where StuffID=" & dg.Rows(j).Item("StuffID") & querySTr, True, True, True, 30, False, True)
+                                Dim snBalanceTable As DataTable = GetDataTable_MODATATABLE("select * from GetSNBalance where StuffID=" & dg.Rows(j).Item("StuffID") & querySTr, True, True, True, 30, False, True)
                                 Dim GroupStuffID = dg.Rows(j).Item("StuffID")
-                                For jo = 0 To dr2.Rows.Count - 1
+                                For jo = 0 To snBalanceTable.Rows.Count - 1
                                     If j > dg.Rows.Count - 1 OrElse dg.Rows(j).Item("StuffID") <> GroupStuffID Then Exit For
-                                    dg.Rows(j).Item("SN") = dr2.Rows(jo).Item("SN")
+                                    dg.Rows(j).Item("SN") = snBalanceTable.Rows(jo).Item("SN")
                                     ' Writing to j also moves the outer loop forward, so each
                                     ' returned serial goes into a following row of dg.
                                     j += 1
                                 Next
-                                If dr2.Rows.Count > 0 Then j -= 1
+                                If snBalanceTable.Rows.Count > 0 Then j -= 1
                             Next
                         End If
                         DGVSNs.DataSource = dg
@@ -341,10 +341,10 @@ Public Class SelectChildSN
 
                     ' The total is appended as an extra row of the same table, with only Details
                     ' and BegAmount filled in and every other column null.
-                    Dim dr21 As DataRow = sourTable.NewRow
-                    dr21.Item("Details") = "المجموع"
-                    dr21.Item("BegAmount") = Tot
-                    sourTable.Rows.Add(dr21)
+                    Dim totalRow As DataRow = sourTable.NewRow
+                    totalRow.Item("Details") = "المجموع"
+                    totalRow.Item("BegAmount") = Tot
+                    sourTable.Rows.Add(totalRow)
 
                     SelectStoreFr.Close()
                     SelectStoreFr.DGVStore.DataSource = sourTable
