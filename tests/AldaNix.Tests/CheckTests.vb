@@ -43,4 +43,19 @@ Public Class CheckTests
         Assert.False(Global.AldaNix.DBModule.ReadStore())
         Assert.Equal("نرم افزار غیر فعال شده است.", Global.AldaNix.DBModule.msg)
     End Sub
+
+    <Fact>
+    Public Sub ReadStoreTakesEachPrintAndOrderFlagFromItsOwnBit()
+        ' Only the first print byte's top bit (Barcode) and the order byte's second bit (Discount)
+        ' are set. The flags are loaded before the lock check ends the load.
+        Database.Execute("UPDATE Store SET StoreVal = @p0, PrintSetting = @p1, OrderSetting = @p2", Database.StaleCode(), New Byte() {128}, New Byte() {64})
+        Global.AldaNix.DBModule.MyStore.LockActive = True
+        Global.AldaNix.DBModule.MyStore.TrailActive = False
+        Assert.False(Global.AldaNix.DBModule.ReadStore())
+        Database.Execute("UPDATE Store SET PrintSetting = NULL, OrderSetting = NULL")
+        Assert.True(Global.AldaNix.MainModule.thePrintType.Barcode)
+        Assert.False(Global.AldaNix.MainModule.thePrintType.PayBillShow)
+        Assert.True(Global.AldaNix.MainModule.theOrderSetting.Discount)
+        Assert.False(Global.AldaNix.MainModule.theOrderSetting.SeperationKioskPrint)
+    End Sub
 End Class

@@ -1156,53 +1156,53 @@ recountOrder:
                 If SRow("SMSReady") IsNot DBNull.Value Then MyStore.theSMS.SMSReady = CType(SRow("SMSReady"), String)
                 If SRow("SMSCourier") IsNot DBNull.Value Then MyStore.theSMS.SMSCourier = CType(SRow("SMSCourier"), String)
                 If SRow("PrintSetting") IsNot DBNull.Value Then
-                    MainModule.thePrintType.Barcode = Math.Floor(SRow("PrintSetting")(0) Mod 256 / 128)
-                    MainModule.thePrintType.BespokenShow = Math.Floor(SRow("PrintSetting")(0) Mod 128 / 64)
-                    MainModule.thePrintType.ElseGoodTypeShow = Math.Floor(SRow("PrintSetting")(0) Mod 64 / 32)
-                    MainModule.thePrintType.Landscape = Math.Floor(SRow("PrintSetting")(0) Mod 32 / 16)
-                    MainModule.thePrintType.TableHeader = Math.Floor(SRow("PrintSetting")(0) Mod 16 / 8)
-                    MainModule.thePrintType.WaitingTimeShow = Math.Floor(SRow("PrintSetting")(0) Mod 8 / 4)
-                    MainModule.thePrintType.CashierNameShow = Math.Floor(SRow("PrintSetting")(0) Mod 4 / 2)
+                    MainModule.thePrintType.Barcode = Math.Floor((SRow("PrintSetting")(0) Mod 256) / 128)
+                    MainModule.thePrintType.BespokenShow = Math.Floor((SRow("PrintSetting")(0) Mod 128) / 64)
+                    MainModule.thePrintType.ElseGoodTypeShow = Math.Floor((SRow("PrintSetting")(0) Mod 64) / 32)
+                    MainModule.thePrintType.Landscape = Math.Floor((SRow("PrintSetting")(0) Mod 32) / 16)
+                    MainModule.thePrintType.TableHeader = Math.Floor((SRow("PrintSetting")(0) Mod 16) / 8)
+                    MainModule.thePrintType.WaitingTimeShow = Math.Floor((SRow("PrintSetting")(0) Mod 8) / 4)
+                    MainModule.thePrintType.CashierNameShow = Math.Floor((SRow("PrintSetting")(0) Mod 4) / 2)
                     MainModule.thePrintType.PayBillShow = Math.Floor(SRow("PrintSetting")(0) Mod 2)
                     ' The second byte is optional. When it is absent, those flags keep their
                     ' earlier values.
                     If SRow("PrintSetting").length > 1 Then
-                        MainModule.thePrintType.ShowPrinterName = Math.Floor(SRow("PrintSetting")(1) Mod 256 / 128)
-                        MainModule.thePrintType.HeaderKioskOrder = Math.Floor(SRow("PrintSetting")(1) Mod 128 / 64)
-                        MainModule.thePrintType.ShowChildasSubtitle = Math.Floor(SRow("PrintSetting")(1) Mod 64 / 32)
-                        MainModule.thePrintType.PlaceShow = Math.Floor(SRow("PrintSetting")(1) Mod 32 / 16)
+                        MainModule.thePrintType.ShowPrinterName = Math.Floor((SRow("PrintSetting")(1) Mod 256) / 128)
+                        MainModule.thePrintType.HeaderKioskOrder = Math.Floor((SRow("PrintSetting")(1) Mod 128) / 64)
+                        MainModule.thePrintType.ShowChildasSubtitle = Math.Floor((SRow("PrintSetting")(1) Mod 64) / 32)
+                        MainModule.thePrintType.PlaceShow = Math.Floor((SRow("PrintSetting")(1) Mod 32) / 16)
                     End If
 
                 End If
                 If SRow("OrderSetting") IsNot DBNull.Value Then
-                    MainModule.theOrderSetting.Courier = Math.Floor(SRow("OrderSetting")(0) Mod 256 / 128)
-                    MainModule.theOrderSetting.Discount = Math.Floor(SRow("OrderSetting")(0) Mod 128 / 64)
-                    MainModule.theOrderSetting.Pager = Math.Floor(SRow("OrderSetting")(0) Mod 64 / 32)
-                    MainModule.theOrderSetting.Bespoken = Math.Floor(SRow("OrderSetting")(0) Mod 32 / 16)
-                    MainModule.theOrderSetting.CashPrint = Math.Floor(SRow("OrderSetting")(0) Mod 16 / 8)
-                    MainModule.theOrderSetting.ColorGoodType = Math.Floor(SRow("OrderSetting")(0) Mod 8 / 4)
-                    MainModule.theOrderSetting.GoodIDShowInManager = Math.Floor(SRow("OrderSetting")(0) Mod 4 / 2)
+                    MainModule.theOrderSetting.Courier = Math.Floor((SRow("OrderSetting")(0) Mod 256) / 128)
+                    MainModule.theOrderSetting.Discount = Math.Floor((SRow("OrderSetting")(0) Mod 128) / 64)
+                    MainModule.theOrderSetting.Pager = Math.Floor((SRow("OrderSetting")(0) Mod 64) / 32)
+                    MainModule.theOrderSetting.Bespoken = Math.Floor((SRow("OrderSetting")(0) Mod 32) / 16)
+                    MainModule.theOrderSetting.CashPrint = Math.Floor((SRow("OrderSetting")(0) Mod 16) / 8)
+                    MainModule.theOrderSetting.ColorGoodType = Math.Floor((SRow("OrderSetting")(0) Mod 8) / 4)
+                    MainModule.theOrderSetting.GoodIDShowInManager = Math.Floor((SRow("OrderSetting")(0) Mod 4) / 2)
                     MainModule.theOrderSetting.SeperationKioskPrint = Math.Floor(SRow("OrderSetting")(0) Mod 2)
                     ' The second and third bytes are optional. Flags held in a missing byte keep
                     ' their earlier values.
                     If SRow("OrderSetting").length > 1 Then
-                        MainModule.theOrderSetting.OfficialPrint = Math.Floor(SRow("OrderSetting")(1) Mod 256 / 128)
-                        MainModule.theOrderSetting.rePrint = Math.Floor(SRow("OrderSetting")(1) Mod 128 / 64)
-                        MainModule.theOrderSetting.ZeroNumberEnable = Math.Floor(SRow("OrderSetting")(1) Mod 64 / 32)
-                        MainModule.theOrderSetting.RestMoney = Math.Floor(SRow("OrderSetting")(1) Mod 32 / 16)
-                        MainModule.theOrderSetting.InstancePrintForCourier = Math.Floor(SRow("OrderSetting")(1) Mod 16 / 8)
-                        MainModule.theOrderSetting.AddedValueActive = Math.Floor(SRow("OrderSetting")(1) Mod 8 / 4)
-                        MainModule.theOrderSetting.AddedValueMode = Math.Floor(SRow("OrderSetting")(1) Mod 4 / 2)
+                        MainModule.theOrderSetting.OfficialPrint = Math.Floor((SRow("OrderSetting")(1) Mod 256) / 128)
+                        MainModule.theOrderSetting.rePrint = Math.Floor((SRow("OrderSetting")(1) Mod 128) / 64)
+                        MainModule.theOrderSetting.ZeroNumberEnable = Math.Floor((SRow("OrderSetting")(1) Mod 64) / 32)
+                        MainModule.theOrderSetting.RestMoney = Math.Floor((SRow("OrderSetting")(1) Mod 32) / 16)
+                        MainModule.theOrderSetting.InstancePrintForCourier = Math.Floor((SRow("OrderSetting")(1) Mod 16) / 8)
+                        MainModule.theOrderSetting.AddedValueActive = Math.Floor((SRow("OrderSetting")(1) Mod 8) / 4)
+                        MainModule.theOrderSetting.AddedValueMode = Math.Floor((SRow("OrderSetting")(1) Mod 4) / 2)
                         MainModule.theOrderSetting.RefreshOrder = Math.Floor(SRow("OrderSetting")(1) Mod 2)
                     End If
                     If SRow("OrderSetting").length > 2 Then
-                        MainModule.theOrderSetting.NetActive = Math.Floor(SRow("OrderSetting")(2) Mod 256 / 128)
-                        MainModule.theOrderSetting.SendCourierSMSAutomatically = Math.Floor(SRow("OrderSetting")(2) Mod 128 / 64)
-                        MainModule.theOrderSetting.FontFit = Math.Floor(SRow("OrderSetting")(2) Mod 64 / 32)
-                        MainModule.theOrderSetting.AccountingOrder = Math.Floor(SRow("OrderSetting")(2) Mod 32 / 16)
-                        MainModule.theOrderSetting.AccountingFacture = Math.Floor(SRow("OrderSetting")(2) Mod 16 / 8)
-                        MainModule.theOrderSetting.InstancePrintForTablet = Math.Floor(SRow("OrderSetting")(2) Mod 8 / 4)
-                        MainModule.theOrderSetting.UpdateDelivery = Math.Floor(SRow("OrderSetting")(2) Mod 4 / 2)
+                        MainModule.theOrderSetting.NetActive = Math.Floor((SRow("OrderSetting")(2) Mod 256) / 128)
+                        MainModule.theOrderSetting.SendCourierSMSAutomatically = Math.Floor((SRow("OrderSetting")(2) Mod 128) / 64)
+                        MainModule.theOrderSetting.FontFit = Math.Floor((SRow("OrderSetting")(2) Mod 64) / 32)
+                        MainModule.theOrderSetting.AccountingOrder = Math.Floor((SRow("OrderSetting")(2) Mod 32) / 16)
+                        MainModule.theOrderSetting.AccountingFacture = Math.Floor((SRow("OrderSetting")(2) Mod 16) / 8)
+                        MainModule.theOrderSetting.InstancePrintForTablet = Math.Floor((SRow("OrderSetting")(2) Mod 8) / 4)
+                        MainModule.theOrderSetting.UpdateDelivery = Math.Floor((SRow("OrderSetting")(2) Mod 4) / 2)
                     End If
                 End If
                 ' BitConverter reads the first eight bytes in machine byte order. A shorter value
