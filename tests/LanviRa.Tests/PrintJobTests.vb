@@ -81,6 +81,23 @@ Public Class PrintJobTests
     End Sub
 
     <Fact>
+    Public Sub GridReport_LeavesTheGridsZeroCellsAsTheyAre()
+        Dim grid As New DataGridView With {.AllowUserToAddRows = False}
+        Dim form As New Form
+        form.Controls.Add(grid)
+        grid.Columns.Add("NameCol", "Name")
+        grid.Columns.Add("QtyCol", "Qty")
+        grid.Rows.Add("Salt", "0")
+        Dim report As New PrintDGVCopy("Tahoma", "Tahoma", "90") With {.Advance_Deactive = True, .FastPrint = True, .PrintTitle = "Empty stock report"}
+        Dim before As HashSet(Of String) = PdfPrinter.Existing()
+        report.PrintTheDataGridView(grid, Nothing)
+
+        Assert.NotNull(PdfPrinter.PrintedPdf(before, containing:="Empty stock report"))
+        ' The zero is left out of the print's copy, not out of the screen's grid.
+        Assert.Equal("0", grid.Rows(0).Cells("QtyCol").Value)
+    End Sub
+
+    <Fact>
     Public Sub AccountingDocument_PrintsItsPageToThePrinter()
         Dim doc As New DataTable
         For Each name As String In {"Row", "Code", "Account", "Debit", "Credit"}

@@ -646,7 +646,8 @@ Partial Public Class PrintDGVCopy
                                 Else
                                 End If
                             Else
-                                ' A formatted "0" is stored as the number 0 rather than the text.
+                                ' A formatted "0" is stored as the number 0 rather than the text;
+                                ' the check below then leaves that cell of the copy blank.
                                 If Datagrid.Rows(x1).Cells(T_C(X).Name).FormattedValue = "0" Then
                                     dt_prt.Rows(x1).Cells(T_C(X).Name).Value = 0
                                 Else
@@ -656,7 +657,7 @@ Partial Public Class PrintDGVCopy
                             End If
                             If Not dt_prt.Rows(x1).Cells(T_C(X).Name).Value Is Nothing Then
                                 If dt_prt.Rows(x1).Cells(T_C(X).Name).Value.ToString = "0" Then
-                                    Datagrid.Rows(x1).Cells(T_C(X).Name).Value = ""
+                                    dt_prt.Rows(x1).Cells(T_C(X).Name).Value = ""
                                 End If
                             End If
 
