@@ -539,9 +539,9 @@ Public Class PrintBarcode
     ''' <summary>
     ''' Turns the checksum value into its pattern and returns it only through the shared
     ''' Code_V_Started field. The assigned pool entries run in the same order as EncodePattern's,
-    ''' from key 0 (space) to key 94 (~), so an edit to one list must be mirrored in the other. A
-    ''' value that matches no case leaves Code_V_Started as it was, which is "0" after the reset
-    ''' before the call.
+    ''' from key 0 (space) to key 94 (~), so an edit to one list must be mirrored in the other;
+    ''' values 95 to 102 have their patterns written out. A value that matches no case leaves
+    ''' Code_V_Started as it was, which is "0" after the reset before the call.
     ''' </summary>
     Private Shared Sub CRCCodeGenterated(CodeGenterated As Integer)
         Select Case CodeGenterated
@@ -735,6 +735,10 @@ Public Class PrintBarcode
                 Code_V_Started = StringPool.ReadString(2165)
             Case CInt(StringPool.ReadString(2746))
                 Code_V_Started = StringPool.ReadString(2188)
+            Case 95 To 102
+                ' The symbols of values 95 to 102, which no character maps to (DEL, FNC3, FNC2,
+                ' SHIFT, CODE C, CODE B, CODE A, FNC1), as Code 128 defines them.
+                Code_V_Started = {"10111101000", "10111100010", "11110101000", "11110100010", "10111011110", "10111101110", "11101011110", "11110101110"}(CodeGenterated - 95)
         End Select
     End Sub
 
