@@ -737,13 +737,13 @@ Namespace AldaNix
                             Try
                                 Dim listResponse As HttpWebResponse = request.GetResponse()
                                 responseText = New StreamReader(listResponse.GetResponseStream()).ReadToEnd()
-                                listResponse.Close()
                                 If listResponse.StatusCode <> HttpStatusCode.OK And listResponse.StatusCode <> HttpStatusCode.BadRequest Then
                                     Throw New Exception(listResponse.StatusDescription)
                                 End If
                                 If listResponse.StatusCode = HttpStatusCode.BadRequest Then
                                     Throw New Exception(responseText)
                                 End If
+                                listResponse.Close()
                             Catch ex As WebException
 
                                 Dim loggedException As New Exception
