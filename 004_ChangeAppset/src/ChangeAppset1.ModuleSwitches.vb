@@ -50,12 +50,12 @@ Partial Public Class ChangeAppset1
     End Function
 
     ''' <summary>
-    ''' Grants the Everyone group Modify on the folder. The inheritance flags carry the rule down to
-    ''' every subfolder and file beneath it.
+    ''' Grants the Everyone group Modify on the folder, beside the rules it already has. The
+    ''' inheritance flags carry the rule down to every subfolder and file beneath it.
     ''' </summary>
     Private Sub Spread(ByVal DirectoryPath As String)
         Dim dir As New System.IO.DirectoryInfo(DirectoryPath)
-        Dim dirAC As New System.Security.AccessControl.DirectorySecurity
+        Dim dirAC As System.Security.AccessControl.DirectorySecurity = dir.GetAccessControl()
         dirAC.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule("Everyone", System.Security.AccessControl.FileSystemRights.Modify, System.Security.AccessControl.InheritanceFlags.ContainerInherit Or System.Security.AccessControl.InheritanceFlags.ObjectInherit, System.Security.AccessControl.PropagationFlags.None, System.Security.AccessControl.AccessControlType.Allow))
         dir.SetAccessControl(dirAC)
     End Sub
