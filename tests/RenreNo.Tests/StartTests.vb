@@ -55,6 +55,25 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ChangePass_refuses_the_old_password_of_another_user_of_the_role()
+        Dim roleId As Integer = CInt(Scalar("INSERT INTO Roles (RollName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "role " & Guid.NewGuid().ToString("N")))
+        Scalar("INSERT INTO Users (PersonalID, RollID, PassWord, ColX, ColAJ, [אלאייווה]) VALUES (1, @p0, N'mine', N'me', 1, N'13')", roleId)
+        Scalar("INSERT INTO Users (PersonalID, RollID, PassWord, ColX, ColAJ, [אלאייווה]) VALUES (2, @p0, N'theirs', N'other', 1, N'13')", roleId)
+        Dim frm As New ChangePass With {.PersonalID = 1, .RollID = roleId, .PassWord = True}
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            frm.OldPassTxt.Text = "theirs"
+            frm.NewPassTxt.Text = "new"
+            frm.reNewPassTxt.Text = "new"
+            MessageBoxes.Answer(Sub() frm.Save.PerformClick())
+            Assert.Equal("mine", Scalar("SELECT PassWord FROM Users WHERE RollID = @p0 AND PersonalID = 1", roleId))
+            Assert.False(frm.IsDisposed)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FirstPage_shows_only_the_parts_the_user_may_use()
         GB.CurrentUser.UserName = "cashier"
         GB.CurrentUser.AccessLevel = 2

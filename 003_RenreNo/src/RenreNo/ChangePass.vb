@@ -78,11 +78,11 @@ Public Class ChangePass
                                     Exit Sub
                                 End If
                             Else
-                                ' Any returned row is taken as a match for the old password under
-                                ' the selected role.
+                                ' Only a returned row of the edited user (PersonalID) is taken as a
+                                ' match for the old password under the selected role.
                                 Dim User1 As DataTable = NM.GetUser(OldPassTxt.Text, CBRoll.SelectedValue)
 
-                                If User1.Rows.Count > 0 Then
+                                If User1.Select("PersonalID = " & PersonalID).Length > 0 Then
                                     If NM.EditUser(Me.NewPassTxt.Text, PersonalID, CBRoll.SelectedValue) Then
                                         Me.Close()
                                         Dim result As MsgBoxResult = MsgBox("تم التعديل بنجاح", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبيه")
