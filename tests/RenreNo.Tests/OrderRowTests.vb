@@ -14,10 +14,21 @@ Public Class OrderRowTests
     ''' <summary>
     ''' The row's id, amounts, code and its payments ("type:amount:rrn:account[:due]" entries) come
     ''' into the order in hand, and its code shows under the order-items title; the goods are read
-    ''' by hidden column names, so the reading stops there, logged, with no goods table.
+    ''' by hidden column names, so the reading stops there, logged, with no goods table. The order
+    ''' view names no list; the touch screen names the row's list, and the row is then read into a
+    ''' row of the paid list's table.
     ''' </summary>
-    <Fact>
-    Public Sub An_order_row_brings_its_payments_amounts_and_code_and_stops_at_its_goods()
+    <Theory>
+    <InlineData("")>
+    <InlineData("DGVPayBillOrders")>
+    Public Sub An_order_row_brings_its_payments_amounts_and_code_and_stops_at_its_goods(ByVal list As String)
+        Dim paidList As New DataTable
+        For Each name As String In {"ordBarcode", "ordCheckPayedAmount", "ordPropertyOrderManualCount", "ordReferencePhone", "ordNoQuality",
+                                    "ProdfldReferenceNumber", "prdProductsCount", "ordDiscount", "ordHasDiscountCode", "ordHasFreeShipping", "ordWrittenOffPriceInfo"}
+            paidList.Columns.Add(name)
+        Next
+        SalesForms.OrdersForm.DGVPayBillOrders.DataSource = paidList
+        Reports.CurrentOrder = New Reports.OrderInHand
         Using frm As New Form, grid As New DataGridView
             frm.Controls.Add(grid)
             For Each name As String In {"ordBarcode", "ordCheckPayedAmount", "ordPropertyOrderManualCount", "ordHasFreeShipping",
@@ -30,7 +41,7 @@ Public Class OrderRowTests
             Dim status As New TextBox, total As New TextBox, discount As New TextBox, code As New TextBox, tax As New TextBox
 
             Dim items As DataTable = Nothing
-            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() items = Reports.PrintBarcode("", grid.Rows(0), grid, status, total, discount, code, tax))
+            Dim shown As List(Of String) = MessageBoxes.Answer(Sub() items = Reports.PrintBarcode(list, grid.Rows(0), grid, status, total, discount, code, tax))
 
             Assert.Equal(4711, CInt(Reports.CurrentOrder.OrderID))
             Assert.Equal(1500, Reports.CurrentOrder.Discount)

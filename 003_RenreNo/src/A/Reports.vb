@@ -33,7 +33,8 @@ Partial Module Reports
             My.Forms.OrdersIndex.DGVOrdersIndex = suffix
             Dim orderRow As DataRow
             ' With an empty mode a detached row with its own schema is built. The two flag columns
-            ' are Boolean and may stay DBNull until they are assigned.
+            ' are Boolean and may stay DBNull until they are assigned. Otherwise the row is a new,
+            ' detached row of the paid list's table, so the list's own rows stay as they are.
             If mode = "" Then
                 Dim emptyTable As New DataTable
                 emptyTable.Columns.Add("ordBarcode", Type.GetType("System.Boolean"))
@@ -49,7 +50,7 @@ Partial Module Reports
                 emptyTable.Columns.Add("ordWrittenOffPriceInfo", Type.GetType("System.String"))
                 orderRow = emptyTable.NewRow
             Else
-                orderRow = CType(My.Forms.OrdersIndex.DGVPayBillOrders.DataSource.Select, DataRow)
+                orderRow = CType(My.Forms.OrdersIndex.DGVPayBillOrders.DataSource, DataTable).NewRow
             End If
             orderRow("ordBarcode") = row.Cells("ordBarcode" & suffix).Value
             orderRow("ordCheckPayedAmount") = row.Cells("ordCheckPayedAmount" & suffix).Value
