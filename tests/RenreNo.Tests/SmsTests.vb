@@ -102,6 +102,17 @@ Public Class SmsTests
     End Sub
 
     <Fact>
+    Public Sub SendSMS_through_Negin_that_fails_says_so()
+        Dim account As String = NewAccount()
+        Globals.CurrentDatabaseConfiguration = New DatabaseConfiguration With {.SMSServiceProvider = ServiceProvider.SMSNegin, .SMSUsername = account, .SMSPassword = "secret", .SMSLogin = "line", .SMSSenderNumber = "1"}
+
+        Dim shown As List(Of String) = Run(Sub() A.modAPI.SendSMS("6912345678,Your order is ready"))
+
+        Assert.Empty(Sent(account))
+        Assert.Equal({Str_Language_Txt(63)}, shown)
+    End Sub
+
+    <Fact>
     Public Sub The_panel_credit_falls_by_the_messages_sent()
         Dim account As String = NewAccount()
         PublicVariables.Current.SmsSettings = New PublicVariables.SmsSetting With {.Provider = PublicVariables.SmsProviders.Razpayamak, .UserName = account, .Password = "secret", .SenderNumber = "3000"}

@@ -52,10 +52,12 @@ Partial Module modAPI
 
                     Dim servicess As New SMSNegin.SendSMSSoapClient
                     servicess.Open()
+                    Dim sent As Boolean = False
                     Try
                         ' CInt throws when SMSLogin is not numeric. That error is caught and
-                        ' logged just below like a connection failure.
+                        ' logged just below like a connection failure, and the failure text is shown.
                         Dim result As Long = servicess.SingleSMSEngine(CInt(Globals.CurrentDatabaseConfiguration.SMSLogin), Globals.CurrentDatabaseConfiguration.SMSUsername, Globals.CurrentDatabaseConfiguration.SMSPassword, PhoneNumber, message, False, Globals.CurrentDatabaseConfiguration.SMSSenderNumber)
+                        sent = True
                     Catch ex As Exception
                         ' Source is replaced with a fixed message before logging, so the log entry
                         ' describes the connection problem and not the throwing component.
@@ -63,8 +65,8 @@ Partial Module modAPI
                         LogError(ex, False)
                     End Try
                     servicess.Close()
-                    If Globals.IsRightToLeft Then MsgBox(Language.Values(62), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Language.Values(101))
-                    If Not Globals.IsRightToLeft Then MsgBox(Language.Values(62), MsgBoxStyle.OkOnly, Language.Values(101))
+                    If Globals.IsRightToLeft Then MsgBox(If(sent, Language.Values(62), Language.Values(63)), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, Language.Values(101))
+                    If Not Globals.IsRightToLeft Then MsgBox(If(sent, Language.Values(62), Language.Values(63)), MsgBoxStyle.OkOnly, Language.Values(101))
                 End If
             ElseIf Globals.CurrentDatabaseConfiguration.SMSServiceProvider = ServiceProvider.Nornemex Then
                 If Globals.CurrentDatabaseConfiguration.SMSUsername.Replace("Username", "") = "" Or Globals.CurrentDatabaseConfiguration.SMSPassword.Replace("Username", "") = "" Then
