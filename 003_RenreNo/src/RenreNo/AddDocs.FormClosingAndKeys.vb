@@ -71,25 +71,25 @@ Partial Public Class AddDocs
     End Sub
 
     ''' <summary>
-    ''' Escape closes the form. S, P, E, T, R and D each act with or without Ctrl, because the
-    ''' trailing Or test matches the bare key too.
+    ''' Escape closes the form. S, P, E, T, R and D each act only with Ctrl, so the bare letters
+    ''' typed into the form's fields do nothing here.
     ''' </summary>
     Private Sub AddDocs_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
-        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.S Or e.KeyCode = Keys.S Then
+        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.S Then
             If SaveButt.Visible Then SaveButt_Click(SaveButt, Nothing)
 
-        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.P Or e.KeyCode = Keys.P Then
+        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.P Then
             PrintButt_Click(PrintButt, Nothing)
-        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.E Or e.KeyCode = Keys.E Then
+        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.E Then
             If Butt_Copy.Visible Then Butt_Copy_Click(Butt_Copy, Nothing)
-        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.T Or e.KeyCode = Keys.T Then
+        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.T Then
             Dim sd As Boolean = DesTxt.Focus
-        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.R Or e.KeyCode = Keys.R Then
+        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.R Then
             If DelButt.Visible Then DelButt_Click(DelButt, Nothing)
 
-        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.D Or e.KeyCode = Keys.D Then
+        ElseIf e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.D Then
             If DGVDoc.SelectedCells.Count > 0 Then
                 If DGVDoc.SelectedCells(0).RowIndex > -1 Then
                     ' The first selected cell's row gets the delete-column double-click action. F1
