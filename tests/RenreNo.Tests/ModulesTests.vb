@@ -45,6 +45,22 @@ Public Class ModulesTests
     End Sub
 
     <Fact>
+    Public Sub Per_item_tax_is_taken_on_the_line_after_its_own_discount()
+        ' 2 x 1000 less 10% is 1800; 9% tax of the line is 162 (not 180, on the price before the discount).
+        Dim lines = {New PosDatabase.OrderLine With {.RawQuantity = 2, .PriceAmount = 1000, .DiscountRate = 10, .TaxRate = 9}}
+        SaleInvoices.InvoiceOptions.TaxEnabled = True
+        SaleInvoices.InvoiceOptions.TaxPerItem = True
+        Try
+            Dim tax As ULong
+            Assert.Equal(1962D, SaleInvoices.ComputeLinesTotal(lines, 0, tax))
+            Assert.Equal(162UL, tax)
+        Finally
+            SaleInvoices.InvoiceOptions.TaxEnabled = False
+            SaleInvoices.InvoiceOptions.TaxPerItem = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Previous_Persian_day_steps_back_across_months_and_leap_years()
         Assert.Equal(14020314, Utilities.GetPreviousDay(14020315))
         Assert.Equal(14020131, Utilities.GetPreviousDay(14020201))

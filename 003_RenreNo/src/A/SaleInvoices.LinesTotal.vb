@@ -34,7 +34,7 @@ Partial Module SaleInvoices
                 ' This counts the order discount only, taken before any item discount.
                 discountAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (discountPercent / 100)
 
-                If InvoiceOptions.TaxEnabled And InvoiceOptions.TaxPerItem Then taxAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - discountPercent / 100) * item.TaxRate / 100
+                If InvoiceOptions.TaxEnabled And InvoiceOptions.TaxPerItem Then taxAmount += (item.RawQuantity + extrasPrice) * item.PriceAmount * (1 - item.DiscountRate / 100) * (1 - discountPercent / 100) * item.TaxRate / 100
 
                 If Not item.ExcludedFromReduction Then
                     eligibleCount += 1 * item.PriceAmount
