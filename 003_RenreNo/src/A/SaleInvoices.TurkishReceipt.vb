@@ -591,7 +591,7 @@ Partial Module SaleInvoices
                     table.Rows.Add(summaryRow)
                 End If
                 If ReceiptOptions.PrintPriceSum = True Then
-                    LanviRa.PrintDGV.TitleRowCount = LanviRa.PrintDGV.TitleRowCount + 1
+                    LanviRa.PrintDGV_En.TitleRowCount = LanviRa.PrintDGV_En.TitleRowCount + 1
                     summaryRow = table.NewRow()
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(10565)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(851188)
                     summaryRow(c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(144726)) = priceSum
