@@ -353,7 +353,7 @@ Namespace A
                         End If
                         ' The section name is added only when groupOption is non-zero and more
                         ' than one section matches.
-                        If orderScope.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c47e011d5305a62c577080692b2662b8b).Count > 1 Then
+                        If orderScope.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c47e011d5305a62c577080692b2662b8b).Count > 1 Then
                             Dim sectionIndex As Integer = PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindIndex(AddressOf orderScope.c69945be3aec6f93e89c7a3f8721d15c6)
                             If sectionIndex > -1 Then headerLine &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14(sectionIndex).DisplayName
                         End If

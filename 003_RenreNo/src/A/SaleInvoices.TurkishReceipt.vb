@@ -360,7 +360,7 @@ Partial Module SaleInvoices
                     End If
                     ' The salon name is added only for a nonzero salon id when more than one entry
                     ' matches.
-                    If serviceClosure.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c15ed347b824c79b0d89b12e0fdd86abc).Count > 1) Then
+                    If serviceClosure.c55d15dc2cdba670bb41ac09898472d91 <> 0 AndAlso PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14 IsNot Nothing AndAlso (PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindAll(AddressOf z.cb2e69da77236bd99063a3897d65adebd.c15ed347b824c79b0d89b12e0fdd86abc).Count > 1) Then
                         Dim salonIndex As Int32 = PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14.ToList.FindIndex(AddressOf serviceClosure.c69945be3aec6f93e89c7a3f8721d15c6)
                         If salonIndex > -1 Then headerText &= c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(850513) & PosDatabase.cb45c0e6f2ccbcc82ac45152ff9f69c14(salonIndex).DisplayName
                     End If
