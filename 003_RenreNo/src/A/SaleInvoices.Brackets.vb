@@ -8,6 +8,7 @@ Partial Module SaleInvoices
             ' The character from key 161194 raises the depth and the one from key 161191 lowers
             ' it.
             If CStr(bracketed(i)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161194) Then
+                If depth = 0 Then startIndex = i
                 depth = depth + 1
             ElseIf CStr(bracketed(i)) = c1b57895ba0b67ae8de8e16d02e8326c4.c92358b3935084c3742e8af0accbe79fb(161191) Then
                 depth = depth - 1
@@ -15,8 +16,8 @@ Partial Module SaleInvoices
                 ' pairs are ignored.
                 If depth = 0 Then
                     endIndex = i
-                    ' startIndex is still 0, so the slice runs from index 1 to just before the
-                    ' closing character: "(ab)c" gives "ab".
+                    ' startIndex holds the first opening character, so the slice runs from just
+                    ' after it to just before the closing character: "x(ab)c" gives "ab".
                     bracketed = bracketed.Substring(startIndex + 1, endIndex - startIndex - 1)
                     startIndex = endIndex + 1
                     Return bracketed
