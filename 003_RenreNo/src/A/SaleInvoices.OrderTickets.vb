@@ -133,10 +133,11 @@ Partial Module SaleInvoices
                     Dim groupScopes As New List(Of LanviRa.Print_SubTotal.GroupScopeStruct)
                     For Each orderItem In order.OrderLines
                         Dim extraIndex = PosDatabase.SubtotalGoods.ToList.FindIndex(Function(n) n.MatchesLineCode(orderItem))
-                        ' And binds tighter than Or here. The value test is paired with cf03... >
-                        ' 0, and the cf7a... test with its own nonzero check. An item also
-                        ' qualifies when it matches an entry in SubtotalGoods.
-                        If PosDatabase.PrinterEntries(p).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(p).EntryId > 0 And orderItem.PrinterIds.FindIndex(Function(a) Not a = If(PosDatabase.PrinterEntries(p).EntryId > 0, -1, 0)) Or (PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
+                        ' And binds tighter than Or here. The value test (a printer value other
+                        ' than -1) is paired with EntryId > 0, and the cf7a... test with its own
+                        ' nonzero check. An item also qualifies when it matches an entry in
+                        ' SubtotalGoods.
+                        If PosDatabase.PrinterEntries(p).IsReadyFlag AndAlso (PosDatabase.PrinterEntries(p).EntryId > 0 And orderItem.PrinterIds.FindIndex(Function(a) Not a = If(PosDatabase.PrinterEntries(p).EntryId > 0, -1, 0)) > -1 Or (PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 > 0 And PosDatabase.PrinterEntries(p).cf7a6366434bf996f0c01b7c276b8a1e1 = orderItem.cf7a6366434bf996f0c01b7c276b8a1e1) Or extraIndex > -1) Then
                             ' One scope is added per qualifying item, in the order of the item
                             ' list.
                             Dim groupScope As New LanviRa.Print_SubTotal.GroupScopeStruct With {.Name = orderItem.DisplayName, .Number = orderItem.PriceAmount, .LayoutIndex = orderItem.SubtotalLayoutIndex}
