@@ -33,7 +33,7 @@ Partial Module SaleInvoices
             ' returned.
             If typeText = "" Then
                 If PosDatabase.CurrentStation.IsRightToLeft Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102))
-                If PosDatabase.CurrentStation.IsRightToLeft = False Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), CInt(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102)))
+                If PosDatabase.CurrentStation.IsRightToLeft = False Then MsgBox(c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(54), , c2e7db8cac82932e361f38cfa86975096.c18a3c294013f10c3dd1e98ed1991f6a4(102))
                 Return Nothing
             End If
 
