@@ -124,4 +124,15 @@ Public Class ModulesTests
         Assert.Equal("1|350|r|7|0||0", saved("Payments"))
         Assert.Equal(9, saved("UserID"))
     End Sub
+
+    <Fact>
+    Public Sub A_bill_s_instalments_go_in_order_of_their_due_dates()
+        Dim bill As New SaleInvoices.InvoiceRecord With {.PriceAmount = 350,
+            .InvoiceCustomer = New SaleInvoices.CallerCustomer With {.CustomerNumber = 9}}
+        bill.InvoiceLines.Add(New PosDatabase.OrderLine With {.GoodsCode = 12, .PriceAmount = 250, .RawQuantity = 1})
+        bill.InvoiceLines.Add(New PosDatabase.OrderLine With {.GoodsCode = 11, .PriceAmount = 100, .RawQuantity = 1})
+        Dim saved As DataRow = PosDatabase.SavePaymentBill(bill).Rows(0)
+        Assert.Equal("100,250", saved("DueDates"))
+        Assert.Equal("11,12", saved("RRNs"))
+    End Sub
 End Class

@@ -12,9 +12,9 @@ Namespace A
         Function SavePaymentBill(ByVal billInfo As SaleInvoices.InvoiceRecord) As DataTable
             Try
 
-                billInfo.InvoiceLines.Sort(Function(x, y) x.GoodsCode < y.GoodsCode)
-                billInfo.InvoiceLines.Sort(Function(x, y) x.PriceAmount < y.PriceAmount)
-                billInfo.InvoiceLines.Sort(Function(x, y) x.DiscountRate < y.DiscountRate)
+                billInfo.InvoiceLines.Sort(Function(x, y) x.GoodsCode.CompareTo(y.GoodsCode))
+                billInfo.InvoiceLines.Sort(Function(x, y) x.PriceAmount.CompareTo(y.PriceAmount))
+                billInfo.InvoiceLines.Sort(Function(x, y) x.DiscountRate.CompareTo(y.DiscountRate))
 
                 Dim dueDates = ""
                 Dim rrns = ""
