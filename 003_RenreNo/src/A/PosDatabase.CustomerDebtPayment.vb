@@ -19,7 +19,7 @@ Partial Module PosDatabase
     ''' summary on for display and returns the result table. Any failure returns Nothing.
     ''' </summary>
     Public Function RecordCustomerDebtPayment(ByVal request As SaleInvoices.InvoiceRecord) As System.Data.DataTable
-        ' _sum starts at 0 once per call and is shared by all items.
+        ' _sum holds the nested amounts of the item in hand: it starts again at 0 for each item.
         Dim _sum As Integer
         Try
             Dim PayList As List(Of RenreNo.Payment) = request.InvoicePayments.ToList()
@@ -95,6 +95,7 @@ Partial Module PosDatabase
                             End If
                         Next
                     End If
+                    _sum = 0
                     ' A missing or empty nested list makes the slot hold the item's single value
                     ' instead. Only the nested branch adds to _sum.
                     If request.InvoiceLines.Item(z).LineExtras Is Nothing OrElse request.InvoiceLines.Item(z).LineExtras.Count = 0 Then
@@ -105,8 +106,6 @@ Partial Module PosDatabase
                             ' 2000007. The first value must stay below 1000000 for the two to stay
                             ' apart.
                             Debtsamount &= request.InvoiceLines.Item(z).LineExtras.Item(x).EntryId + (request.InvoiceLines.Item(z).LineExtras.Item(x).PriceAmount * 1000000)
-                            ' _sum is never reset between items. Nested amounts of every earlier
-                            ' item carry forward into the received cash of later items.
                             _sum += request.InvoiceLines.Item(z).LineExtras.Item(x).RawQuantity
                             If x < request.InvoiceLines.Item(z).LineExtras.Count - 1 Then
                                 Debtsamount += " & "
@@ -119,9 +118,9 @@ Partial Module PosDatabase
                     _dbcode &= request.InvoiceLines.Item(z).TaxRate
                     refferenceid &= request.InvoiceLines.Item(z).GoodsCode
                     orz &= request.InvoiceLines.Item(z).cf7a6366434bf996f0c01b7c276b8a1e1
-                    ' Received cash per item is its own amount plus the running _sum. Example:
-                    ' item one has its own 100 and nested amounts 10 and 20, giving 130. Item two
-                    ' has its own 50 and no nested list, giving 80.
+                    ' Received cash per item is its own amount plus its own nested amounts (_sum).
+                    ' Example: item one has its own 100 and nested amounts 10 and 20, giving 130.
+                    ' Item two has its own 50 and no nested list, giving 50.
                     _drecievedcash &= CDec(request.InvoiceLines.Item(z).RawQuantity) + _sum
                     ' The sign flips when the value also sent as @OpUserIDAtStation is 6 or 8.
                     ' Example: 6 with an item value of 500 writes -500 into the slot.
