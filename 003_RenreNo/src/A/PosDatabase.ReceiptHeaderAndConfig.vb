@@ -146,7 +146,7 @@ Partial Module PosDatabase
             sqlCMDData.Parameters("@RC_SettlePay_ID").Value = If(receiptConfig.SettlePayId = 0, DBNull.Value, receiptConfig.SettlePayId)
             Dim QrCodeData = sqlCMDData.Parameters.Add("@QrCodeData", SqlDbType.VarChar)
             sqlCMDData.Parameters("@QrCodeData").Value = receiptConfig.QrCode
-            If receiptConfig.EntryId = 0 Then
+            If receiptConfig.EntryId <> 0 Then
                sqlCMDData.CommandText = "UPDATE TB_ReceiptConfig SET " &
                                          "Remark1Data=" & receiptConfig.Remark1 & ",		" &
                                          "Remark2Data=" & receiptConfig.Remark2 & ",		" &
@@ -156,7 +156,10 @@ Partial Module PosDatabase
                                          "Remark6Data=" & receiptConfig.Remark6 & ",		" &
                                          "ShopNameData=" & If(receiptConfig.ShopNameId = 0, "NULL", receiptConfig.ShopNameId) & ",		" &
                                          "ShopAddressData=" & If(receiptConfig.ShopAddress = 0, "NULL", receiptConfig.ShopAddress) & ",		" &
-                                         "RemarkData=" & If(receiptConfig.cb9535d08c14ab1c18cbea675552290fb = 0, "NULL", receiptConfig.cb9535d08c14ab1c18cbea675552290fb) & ""
+                                         "RemarkData=" & If(receiptConfig.cb9535d08c14ab1c18cbea675552290fb = 0, "NULL", receiptConfig.cb9535d08c14ab1c18cbea675552290fb) & ",		" &
+                                         "IsReadyData= @IsReady, " &
+                                         "ImageFooterData=@ImageFooterData " &
+                                         "WHERE RC_ID=" & receiptConfig.EntryId
             Else
                sqlCMDData.CommandText = "INSERT INTO TB_ReceiptConfig (Remark1Data, Remark2Data,Remark3Data,Remark4Data,Remark5Data,Remark6Data, " &
                         "ShopNameData,ShopAddressData,RemarkData) VALUES (" & receiptConfig.Remark1 & ",		" &
@@ -168,11 +171,11 @@ Partial Module PosDatabase
                                          If(receiptConfig.ShopNameId = 0, "NULL", receiptConfig.ShopNameId) & ",		" &
                                          If(receiptConfig.ShopAddress = 0, "NULL", receiptConfig.ShopAddress) & ",		" &
                                          If(receiptConfig.cb9535d08c14ab1c18cbea675552290fb = 0, "NULL", receiptConfig.cb9535d08c14ab1c18cbea675552290fb) & ") " &
-                        "SET @ReceiptConfig_ID = SCOPE_IDENTITY() " &
+                        "DECLARE @ReceiptConfig_ID bigint SET @ReceiptConfig_ID = SCOPE_IDENTITY() " &
                         "UPDATE TB_ReceiptConfig SET " &
                         "IsReadyData= @IsReady, " &
                         "ImageFooterData=@ImageFooterData " &
-                        "WHERE RC_ID=" & receiptConfig.EntryId
+                        "WHERE RC_ID=@ReceiptConfig_ID"
             End If
             sqlCMDData.ExecuteNonQuery()
             sqlDBConnection.Close()
