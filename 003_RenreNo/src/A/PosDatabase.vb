@@ -55,7 +55,7 @@ Partial Module PosDatabase
 					MainWindowAccess.ProgramWindows.MainScreen.Cursor = Cursors.Default
 					Return False
 				End Try
-				command.CommandText = sqlText
+				command.CommandText = cleanedSql
 				If returnTable = False Then
 					Dim affected As Integer = command.ExecuteNonQuery()
 					' The cursor is reset before each normal return, because leaving the method
