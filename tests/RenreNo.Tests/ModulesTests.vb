@@ -72,13 +72,16 @@ Public Class ModulesTests
     <Fact>
     Public Sub An_item_is_saved_new_and_then_updated_by_its_record()
         Dim code As Integer = New Random().Next(1, Integer.MaxValue)
-        Dim save = Function(name As String, record As Integer) DerivativeModule.saveItem("", "123", name, "", 1UL, 2UL, 5000UL, 7, code, Nothing, 3, 1, 1, 0, 0, Nothing, True, False, False, False, True, 1UL, 1UL, 4, 0, Nothing, "1403/01/01", Nothing, Nothing, Nothing, False, False, False, Nothing, 0, Nothing, -1, -1, 0, 1, record, "", "", "", -1, Nothing, Nothing, Nothing, Nothing)
-        Assert.True(save("Tea", 0))
+        Dim save = Function(name As String, record As Integer, group As Object) DerivativeModule.saveItem("", "123", name, "", 1UL, 2UL, 5000UL, 7, code, Nothing, 3, 1, 1, 0, 0, Nothing, True, False, False, False, True, 1UL, 1UL, group, 0, Nothing, "1403/01/01", Nothing, Nothing, Nothing, False, False, False, Nothing, 0, Nothing, -1, -1, 0, 1, record, "", "", "", -1, Nothing, Nothing, Nothing, Nothing)
+        Assert.True(save("Tea", 0, 4))
         Dim saved As DataRow = ReadTable("SELECT * FROM Item WHERE item_code = @p0", code & "/3").Rows(0)
         Assert.Equal("Tea", saved("itemName"))
         Assert.Equal(4, saved("ig_id"))
-        Assert.True(save("Green tea", saved("record_id")))
+        Assert.True(save("Green tea", saved("record_id"), 4))
         Assert.Equal("Green tea", ReadTable("SELECT * FROM Item WHERE record_id = @p0", saved("record_id")).Rows(0)("itemName"))
+        ' A new item of no group is saved with none.
+        MessageBoxes.Answer(Sub() Assert.True(save("Water", 0, DBNull.Value)))
+        Assert.True(IsDBNull(ReadTable("SELECT * FROM Item WHERE item_code = @p0 AND itemName = @p1", code & "/3", "Water").Rows(0)("ig_id")))
     End Sub
 
     <Fact>

@@ -205,8 +205,10 @@ Partial Module DerivativeModule
                 myCommand.Parameters.Item(My.Resources.buy_to_date).Value = IIf(buyToDate Is Nothing, DBNull.Value, buyToDate)
 
                 If record_id = 0 Then
+                    myCommand.Parameters.Add("@ig_id", SqlDbType.Int)
+                    myCommand.Parameters.Item("@ig_id").Value = ig_id
                     myCommand.CommandText = My.Resources.UPDATE_ITEM_STATEMENT & CStr(category_id) & My.Resources.qw00907 _
-                                            & CStr(item_id) & "/" & CStr(wh_id) & My.Resources._AND & ig_id & My.Resources.close_statement
+                                            & CStr(item_id) & "/" & CStr(wh_id) & My.Resources._AND & "@ig_id" & My.Resources.close_statement
                 Else
                     myCommand.CommandText = My.Resources.item_statement2 & CStr(category_id) & My.Resources.qw00908 _
                                             & CStr(item_id) & My.Resources.qw00909 & CStr(wh_id) & My.Resources.where_item_id & CStr(record_id)
