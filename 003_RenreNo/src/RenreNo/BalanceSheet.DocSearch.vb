@@ -153,18 +153,18 @@ Partial Public Class BalanceSheet
                 End If
 
                 If DocumentNumberTxt.Visible AndAlso DocumentNumberTxt.Text.Contains("-") Then
-                    WhereString = WhereString & "" & DocNumberColumn & "" & DocumentNumberTxt.Text.Split("-"c)(0) & "" & DocNumberColumn & "" & DocumentNumberTxt.Text.Split("-"c)(1) & ")"
+                    WhereString = WhereString & "" & DocNumberColumn & "" & CLng(DocumentNumberTxt.Text.Split("-"c)(0)) & "" & DocNumberColumn & "" & CLng(DocumentNumberTxt.Text.Split("-"c)(1)) & ")"
                 ElseIf DocumentNumberTxt.Visible AndAlso DocumentNumberTxt.Text.Contains(",") Then
                     Dim DocumentLengthString As String = ""
                     For i2 As Integer = 0 To DocumentNumberTxt.Text.Split(","c).Length - 1
                         If i2 > 0 Then
                             DocumentLengthString += " OR"
                         End If
-                        DocumentLengthString = DocumentLengthString & "" & DocNumberColumn & "" & DocumentNumberTxt.Text.Split(","c)(i2)
+                        DocumentLengthString = DocumentLengthString & "" & DocNumberColumn & "" & CLng(DocumentNumberTxt.Text.Split(","c)(i2))
                     Next
                     WhereString = WhereString & "" & DocumentLengthString & ")"
                 ElseIf DocumentNumberTxt.Visible AndAlso DocumentNumberTxt.Text.Replace("", "") <> "" Then
-                    WhereString = WhereString & "" & DocNumberColumn & "" & DocumentNumberTxt.Text
+                    WhereString = WhereString & "" & DocNumberColumn & "" & CLng(DocumentNumberTxt.Text)
                 End If
 
                 If Txt_DocDes.Text IsNot Nothing AndAlso Txt_DocDes.Text.Replace("", "") <> "" Then
