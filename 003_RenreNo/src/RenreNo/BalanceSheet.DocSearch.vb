@@ -168,8 +168,8 @@ Partial Public Class BalanceSheet
                 End If
 
                 If Txt_DocDes.Text IsNot Nothing AndAlso Txt_DocDes.Text.Replace("", "") <> "" Then
-                    WhereString = WhereString & "" & Txt_DocDes.Text.Replace("", "").Replace("", "") & "" &
-                                  Txt_DocDes.Text.Replace("", "").Replace("", "") & "" & Txt_DocDes.Text & "" & Txt_DocDes.Text & "" & Txt_DocDes.Text & ""
+                    WhereString = WhereString & "" & Txt_DocDes.Text.Replace("", "").Replace("", "").Replace("'", "''") & "" &
+                                  Txt_DocDes.Text.Replace("", "").Replace("", "").Replace("'", "''") & "" & Txt_DocDes.Text.Replace("'", "''") & "" & Txt_DocDes.Text.Replace("'", "''") & "" & Txt_DocDes.Text.Replace("'", "''") & ""
                 End If
 
                 If CB_Manual.Checked Then
