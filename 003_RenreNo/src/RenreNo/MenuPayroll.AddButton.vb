@@ -86,15 +86,15 @@ Partial Public Class MenuPayroll
                         Return
                     End If
                     Dim SelectEmployee As String = "" & SelectedYear & "" & SelectedYear & CB_Month.SelectedValue & "" & CurrentYear & "" & CurrentYear & CB_Month.SelectedValue & _
-                                                   PayrollColums._ValtetecID & " = " & dtbl.Rows(RowIndex)(PayrollColums.NamedIn640) & ""
-                    Dim EmployeeDetail As DataTable = ClsMain.ReturnDataTable("SELECT TOP (1) dbo.Employee.ValtetecID, dbo.Employee.CompKey, dbo.Company.FullName as CompanyName, " & _
+                                                   PayrollColums._ValtetecID & " = @ValtetecID" & ""
+                    Dim EmployeeDetail As DataTable = ExecuteQuery("SELECT TOP (1) dbo.Employee.ValtetecID, dbo.Employee.CompKey, dbo.Company.FullName as CompanyName, " & _
                                                                 "dbo.Employee.FullName, dbo.Employee.hireDate, dbo.Employee.firedate, " & _
                                                                 "dbo.Employee.rehiredate, dbo.EmployeeInfo.JobTitle, dbo.Employee.CompLName, dbo.EmployeeInfo.JobDepartment, " & _
                                                                 "dbo.Employee.SSN, dbo.Employee.MaritalStatus, dbo.EmployeeInfo.WagesNotes " & _
                                                           "FROM dbo.Employee INNER JOIN " & _
                                                                 "dbo.EmployeeInfo ON dbo.Employee.ValtetecID = dbo.EmployeeInfo.ValtetecID LEFT JOIN " & _
                                                                 "dbo.Company ON dbo.Employee.CompKey = dbo.Company.CompKey " & _
-                                                          "WHERE " & SelectEmployee, True, True, True, 30, False, True)
+                                                          "WHERE " & SelectEmployee, True, True, True, 30, False, True, {New SqlParameter("@ValtetecID", dtbl.Rows(RowIndex)(PayrollColums.NamedIn640))})
                     Dim _Result As MsgBoxResult
                     If EmployeeDetail.Rows.Count = 0 Then
                         _Result = MsgBox("(" & dtbl.Rows(RowIndex)(PayrollColums.EmployeeCode) & ")" & " لم يتم العثور عليه (N) لرقم " & MONTH_NAME_ARABIC(CInt(CB_Month.SelectedValue) - 1) & " راتب شهر  ، هل تريد الاستمرار بدون حال الموظف؟", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MSG_Caption)
@@ -106,8 +106,8 @@ Partial Public Class MenuPayroll
                         End If
                     Else
                         Dim _AlreadyExist As String = " AND dbo.Payroll." & PayrollColums._PayrollYear & " = " & SelectedYear & CB_Month.SelectedValue & _
-                                                      " AND dbo.Payroll." & PayrollColums._ValtetecID & " = " & dtbl.Rows(RowIndex)(PayrollColums.NamedIn640)
-                        Dim AlreadyExist As DataTable = ClsMain.ReturnDataTable("SELECT * FROM Payroll WHERE dbo.Payroll.Sum19 = 1" & _AlreadyExist, True, True, True, 30, False, True)
+                                                      " AND dbo.Payroll." & PayrollColums._ValtetecID & " = @ValtetecID"
+                        Dim AlreadyExist As DataTable = ExecuteQuery("SELECT * FROM Payroll WHERE dbo.Payroll.Sum19 = 1" & _AlreadyExist, True, True, True, 30, False, True, {New SqlParameter("@ValtetecID", dtbl.Rows(RowIndex)(PayrollColums.NamedIn640))})
                         If AlreadyExist.Rows.Count > 0 AndAlso AlreadyExist.Rows(0)(0) > 0 Then
                             _Result = MsgBox("(" & dtbl.Rows(RowIndex)(PayrollColums.EmployeeCode) & ")" & " لم يتم العثور عليه (N) لرقم " & MONTH_NAME_ARABIC(CInt(CB_Month.SelectedValue) - 1) & " راتب شهر  ، هل تريد الاستمرار بدون حال الموظف؟", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MSG_Caption)
                             If _Result = MsgBoxResult.Yes Then
@@ -137,15 +137,15 @@ Partial Public Class MenuPayroll
                     Dim AlreadySentIDs As String = ""
                     For i As Integer = 0 To dtbl.Rows.Count - 1
                         Dim SelectEmployee As String = "" & SelectedYear & "" & SelectedYear & CB_Month.SelectedValue & "" & SelectedYear & "" & SelectedYear & CB_Month.SelectedValue & _
-                                                       PayrollColums._ValtetecID & " = " & dtbl.Rows(i)(PayrollColums.NamedIn640) & ""
-                        Dim EmployeeDetail As DataTable = ClsMain.ReturnDataTable("SELECT TOP (1) dbo.Employee.ValtetecID, dbo.Employee.CompKey, dbo.Company.FullName as CompanyName, " & _
+                                                       PayrollColums._ValtetecID & " = @ValtetecID" & ""
+                        Dim EmployeeDetail As DataTable = ExecuteQuery("SELECT TOP (1) dbo.Employee.ValtetecID, dbo.Employee.CompKey, dbo.Company.FullName as CompanyName, " & _
                                                                 "dbo.Employee.FullName, dbo.Employee.hireDate, dbo.Employee.firedate, " & _
                                                                 "dbo.Employee.rehiredate, dbo.EmployeeInfo.JobTitle, dbo.Employee.CompLName, dbo.EmployeeInfo.JobDepartment, " & _
                                                                 "dbo.Employee.SSN, dbo.Employee.MaritalStatus, dbo.EmployeeInfo.WagesNotes " & _
                                                           "FROM dbo.Employee INNER JOIN " & _
                                                                 "dbo.EmployeeInfo ON dbo.Employee.ValtetecID = dbo.EmployeeInfo.ValtetecID LEFT JOIN " & _
                                                                 "dbo.Company ON dbo.Employee.CompKey = dbo.Company.CompKey " & _
-                                                          "WHERE " & SelectEmployee, True, True, True, 30, False, True)
+                                                          "WHERE " & SelectEmployee, True, True, True, 30, False, True, {New SqlParameter("@ValtetecID", dtbl.Rows(i)(PayrollColums.NamedIn640))})
                         If EmployeeDetail.Rows.Count > 0 Then
                             If EmployeeDetail.Rows(0)(PayrollColums.IN_Vig) Is DBNull.Value Then
                                 Dim result As MsgBoxResult
@@ -162,7 +162,7 @@ Partial Public Class MenuPayroll
                                 Return
                             End If
                             AlreadySentIDs &= "" & CurrentUserID & "," & SelectedYear & CB_Month.SelectedValue & ":" & EmployeeDetail.Rows(0)("ValtetecID").ToString & "" & "," & _
-                                dtbl.Rows(i)(PayrollColums.NamedIn640) & "," & _
+                                CLng(dtbl.Rows(i)(PayrollColums.NamedIn640)) & "," & _
                                 EmployeeDetail.Rows(0)(PayrollColums.OUT_Vig) & "," & _
                                 EmployeeDetail.Rows(0)(PayrollColums.IN_Vig) & "," & _
                                 EmployeeDetail.Rows(0)(PayrollColums.PayDate) & "," & _
