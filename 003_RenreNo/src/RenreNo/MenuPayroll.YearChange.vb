@@ -238,10 +238,7 @@ Namespace RenreNo
                         TableToShow.Rows.InsertAt(SummaryRow, 0)
                     End If
 
-                    ' When NewSalaryCalculation is on, DGV_Wages is not rebound here.
-                    If Not NewSalaryCalculation Then
-                        DGV_Wages.DataSource = TableToShow
-                    End If
+                    DGV_Wages.DataSource = TableToShow
 
                     CB_Staff.SelectedValue = DBNull.Value
 
