@@ -69,9 +69,9 @@ Partial Public Class MenuAccounting
                 If DGV_Facture.Rows(i).Cells(Col_WagesCost.Name).Value IsNot DBNull.Value Then
                     WageCost = CLng(DGV_Facture.Rows(i).Cells(Col_WagesCost.Name).Value)
                 End If
-                ' UpdateCost and GrossProfit are never changed from 0, so this update always sets
-                ' Update_Cost and Gross_Profit to NULL.
-                Dim ssql As String = CStr("UPDATE FactureDetail SET Overhead_Cost=" & CStr(OverheadCost) & ",Wage_Cost=" & CStr(WageCost) & ",Update_Cost=" & IIf(UpdateCost = 0, "NULL", UpdateCost) & ",Gross_Profit=" & IIf(GrossProfit = 0, "NULL", GrossProfit) & ",Modified_date=dbo.GetValtetecFinanceDate() WHERE Facture_ID=" & DGV_Facture.Rows(i).Cells(FactureIDCol.Name).Value.ToString & ";")
+                ' UpdateCost and GrossProfit are never changed from 0, so this update keeps the
+                ' stored Update_Cost and Gross_Profit.
+                Dim ssql As String = CStr("UPDATE FactureDetail SET Overhead_Cost=" & CStr(OverheadCost) & ",Wage_Cost=" & CStr(WageCost) & ",Update_Cost=" & IIf(UpdateCost = 0, "Update_Cost", UpdateCost) & ",Gross_Profit=" & IIf(GrossProfit = 0, "Gross_Profit", GrossProfit) & ",Modified_date=dbo.GetValtetecFinanceDate() WHERE Facture_ID=" & DGV_Facture.Rows(i).Cells(FactureIDCol.Name).Value.ToString & ";")
                 SQLByPass(ssql, False, True, True, 30UI, False, True)
             End If
         Next
