@@ -208,6 +208,24 @@ Public Class AccountingTests
     End Sub
 
     <Fact>
+    Public Sub Invoice_type_with_no_not_balanced_marking_counts_as_balanced()
+        Dim menu As New MenuAccounting
+        Try
+            Dim types As New DataTable
+            types.Columns.Add("ID", GetType(Integer)) : types.Columns.Add("Name")
+            types.Columns.Add("ApprovedPosition999", GetType(Boolean)) : types.Columns.Add("NotBalanced999", GetType(Boolean))
+            types.Rows.Add(999, "type", True, False)
+            menu.DT_FactureTypes = types
+            menu.CBFactoreType.DisplayMember = "Name" : menu.CBFactoreType.ValueMember = "ID"
+            menu.CBFactoreType.DataSource = types
+            menu.CBFactoreType.SelectedValue = 999
+            Assert.True(CBool(GetType(MenuAccounting).GetField("Balanced", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(menu)))
+        Finally
+            menu.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Codings_groups_box_lists_the_picked_group_s_ledgers()
         Dim menu As New MenuAccounting
         Try

@@ -47,7 +47,7 @@ Partial Public Class MenuAccounting
                 CBRecorder.SelectedValue = DBNull.Value
                 CBRecorder.Enabled = True
             End If
-            If DT_FactureTypes IsNot Nothing AndAlso DT_FactureTypes.Select("NotBalanced" & CBFactoreType.SelectedValue).Length = 0 Then
+            If DT_FactureTypes IsNot Nothing AndAlso DT_FactureTypes.Select("NotBalanced" & CBFactoreType.SelectedValue).Length <> 0 Then
                 Balanced = False
             Else
                 Balanced = True
