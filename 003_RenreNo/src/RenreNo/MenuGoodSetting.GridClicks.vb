@@ -250,7 +250,7 @@ Partial Public Class MenuGoodSetting
                 AddGoodType.CBLayout.DataSource = table
                 AddGoodType.CBLayout.DisplayMember = TopicCol2.Name
                 AddGoodType.CBLayout.ValueMember = IDCol.Name
-                table = LoadDataGrid(GetPrinters, True, True, True, 30, False, True)
+                table = LoadDataGrid(GetCategories, True, True, True, 30, False, True)
                 Dim newRow As DataRow = table.NewRow()
                 newRow(TopicCol2.Name) = LayOutSelete
                 newRow(IDCol.Name) = DBNull.Value

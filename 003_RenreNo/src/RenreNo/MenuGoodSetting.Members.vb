@@ -123,6 +123,7 @@ Namespace RenreNo
         Private Const GetLayOut As String = GetGoodLayOut
         Private Const GetGoodType_Secondary As String = "SELECT GoodTypeID AS IDCol1, GoodTypeName AS TopicCol2 FROM GoodType"
         Private Const GetPrinters As String = "SELECT ID AS IDCol, PrinterName AS TopicCol2, ID AS IDCol3, PrinterName AS TopicCol3 FROM Printer"
+        Private Const GetCategories As String = "SELECT CategoryID AS IDCol, CategoryName AS TopicCol2 FROM Category"
         Private Const GetStores As String = "SELECT ID AS IDCol2, Name AS TopicCol2 FROM Stores"
         ''' <summary>The categories a category may hang under: all but itself (the caller adds its number).</summary>
         Private Const GetGoodType As String = "SELECT GoodTypeID AS ID, GoodTypeName AS Name FROM GoodType WHERE GoodTypeID <> "
