@@ -237,6 +237,13 @@ Partial Public Class MenuCustomers
                 Dim a = MsgBox(SucOperation, MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "موفقیت آمیز")
 
             Else
+                ' The costs scaled before the save are divided back, so the grid keeps the values
+                ' as entered for another attempt.
+                For i As Integer = 0 To DGVCustomer.RowCount - 1 Step 1
+                    If Not DGVCustomer.Rows(i).IsNewRow AndAlso DGVCustomer.Rows(i).Cells(CourierCostColCustomer.Name).Value IsNot DBNull.Value Then
+                        DGVCustomer.Rows(i).Cells(CourierCostColCustomer.Name).Value /= TomToman
+                    End If
+                Next
 
                 Dim a = MsgBox(FailOperation, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "تنبیه")
 
