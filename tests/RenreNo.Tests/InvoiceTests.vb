@@ -105,6 +105,21 @@ Public Class InvoiceTests
     End Sub
 
     <Fact>
+    Public Sub Split_payment_saves_a_balance_row_of_no_account_on_a_type_14_invoice()
+        Scalar("INSERT INTO PayBillTypes (PayBillTypeID, Name, DocumentTypeID) SELECT 6, 'Balance', 1 WHERE NOT EXISTS (SELECT 1 FROM PayBillTypes WHERE PayBillTypeID = 6)")
+        MainFacture = Sale()
+        MainFacture.F_PayList = Nothing
+        ' Without the bank permit the grid gives a type 14 invoice's balance row account 0.
+        Using split As New ComplexPayBillFacture With {.FactureTypeID = 14}
+            split.TPriceTxt.Text = "4,100"
+            MessageBoxes.Answer(Sub() split.Show())
+            split.DGVPayBills.Rows.Add(6L, Nothing, 4100L, 14051001L, 0L, "123")
+            Assert.Empty(MessageBoxes.Answer(Sub() split.PayComplex.PerformClick()))
+            Assert.Equal(DialogResult.OK, split.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Cost_list_totals_merges_by_ingredient_and_prints()
         Dim facture As Guid = Guid.NewGuid
         Scalar("INSERT INTO Inventory_Ingredient (ID, Topic) VALUES (@p0, 'Flour')", Id)

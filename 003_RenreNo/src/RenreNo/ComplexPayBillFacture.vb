@@ -262,7 +262,7 @@ Public Class ComplexPayBillFacture
                         End If
                         ' For these facture types a balance row may be saved without an account;
                         ' every other type needs one above 0.
-                        If FactureTypeID = 2 Or FactureTypeID = 12 Or FactureTypeID = 3 Or FactureTypeID = 11 Then
+                        If FactureTypeID = 2 Or FactureTypeID = 12 Or FactureTypeID = 3 Or FactureTypeID = 11 Or FactureTypeID = 14 Or FactureTypeID = 16 Then
                         Else
                             If Not Payment.AccountID > 0 Then
                                 MsgBox("شما سطر حاوی مانده برای این فاکتور نیافتید !", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.MsgBoxRight, "توجه")
