@@ -111,7 +111,7 @@ Partial Public Class FactureForm
                         ViewBTN_Click(SearchFactureButt, Nothing)
                     Else
                         ' An unsettled invoice gets a second confirmation before deletion.
-                        MsgBox("این فاکتور فاقد تصفیه حساب است، آیا مایل به حذف آن هستید؟", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight, "هشدار")
+                        If MsgBox("این فاکتور فاقد تصفیه حساب است، آیا مایل به حذف آن هستید؟", MsgBoxStyle.MsgBoxRtlReading + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxRight, "هشدار") = MsgBoxResult.Yes AndAlso A.ExecuteQuery("DeleteFacture @FactureID", False, True, True, 30UI, False, True, {New SqlClient.SqlParameter("@FactureID", FactureID)}) Then ViewBTN_Click(SearchFactureButt, Nothing)
                     End If
                 End If
             End If
