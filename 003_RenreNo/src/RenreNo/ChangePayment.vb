@@ -553,7 +553,7 @@ Public Class ChangePayment
                 ElseIf clientChequePayment.RRN = "" Then
                     MsgBox(Txt_Change_Account_Error, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
-                ElseIf Not (Official_Order = 2 Or Official_Order = 12 Or Official_Order = 3 Or Official_Order = 11) AndAlso Not (clientChequePayment.AccountID > 0) Then
+                ElseIf Not (Official_Order = 2 Or Official_Order = 12 Or Official_Order = 3 Or Official_Order = 11 Or Official_Order = 14 Or Official_Order = 16) AndAlso Not (clientChequePayment.AccountID > 0) Then
                     MsgBox(Txt_Change_Account_Error, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, MsgBoxTitle)
                     Exit Sub
                 End If
