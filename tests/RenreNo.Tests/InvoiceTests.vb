@@ -49,6 +49,20 @@ Public Class InvoiceTests
     End Sub
 
     <Fact>
+    Public Sub An_unsettled_sale_is_deleted_from_the_invoice_list_after_its_two_prompts()
+        Dim saved As DataTable = FS_BuyID(Sale())
+        Using frm As New FactureForm
+            MessageBoxes.Answer(Sub() frm.Show())
+            frm.FactureNumberTxt.Text = saved.Rows(0)(0).ToString
+            MessageBoxes.Answer(Sub() frm.RBOrder.Checked = True)
+            Assert.Single(frm.DGVFacture.Rows)
+            Assert.Equal(2, MessageBoxes.Answer(Sub() Invoke(frm, "DGVFacture_CellClick", frm.DGVFacture, New DataGridViewCellEventArgs(frm.DelCol.Index, 0)), True).Count)
+            Assert.Empty(frm.DGVFacture.Rows)
+        End Using
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Factures WHERE FactureID = @p0", saved.Rows(0)(1))))
+    End Sub
+
+    <Fact>
     Public Sub Paying_a_registered_sale_in_cash_settles_it()
         Scalar("INSERT INTO DetailAccounts (ID, Name, Type) VALUES (@p0, @p1, 1)", Id + 1, "Cash box " & Id)
         MainFacture = Sale()

@@ -2,9 +2,9 @@ Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Runs a step of the program and answers the message boxes it shows, keeping their texts.</summary>
+''' <summary>Runs a step of the program and answers the message boxes it shows (Yes when asked for), keeping their texts.</summary>
 Public Module MessageBoxes
-    Public Function Answer(ByVal action As Action) As List(Of String)
+    Public Function Answer(ByVal action As Action, Optional ByVal yes As Boolean = False) As List(Of String)
         Dim texts As New List(Of String)
         Using closer As New Timer With {.Interval = 100}
             AddHandler closer.Tick,
@@ -13,7 +13,8 @@ Public Module MessageBoxes
                         If f.GetType().Name.Contains("MessageBox") Then
                             Dim field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                             texts.Add(If(field IsNot Nothing, CStr(field.GetValue(f)), f.Text))
-                            f.Close()
+                            Dim yesButton As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
+                            If yes AndAlso yesButton IsNot Nothing Then yesButton.PerformClick() Else f.Close()
                         End If
                     Next
                 End Sub

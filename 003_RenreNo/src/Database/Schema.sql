@@ -1350,6 +1350,15 @@ CREATE VIEW Facture_Header AS SELECT * FROM Factures
 GO
 CREATE VIEW Facture_Detail_Header AS SELECT FactureID AS FatcureID, SaleInvoiceNo FROM Factures
 GO
+-- An invoice deleted from the lists (FactureForm, MenuAccounting), with its items.
+CREATE PROCEDURE DeleteFacture
+    @FactureID uniqueidentifier
+AS
+BEGIN
+    DELETE FROM FactureItems WHERE FactureID = @FactureID
+    DELETE FROM Factures WHERE FactureID = @FactureID
+END
+GO
 -- The invoices by their year and number and by the contract number they name (EmergencyStatus
 -- is not kept: none), as the editor checks an entered invoice or contract number.
 CREATE VIEW FactureContracts AS

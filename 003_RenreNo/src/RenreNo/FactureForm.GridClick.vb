@@ -98,11 +98,11 @@ Partial Public Class FactureForm
                     ' IsValid becomes true when the invoice already has a settlement
                     ' (SaleInvoiceNo set). If no type option is checked, it stays False.
                     If RBOrder.Checked Or RBOrderReturn.Checked Or RBLendingOrder.Checked Or RBLendingOrderReturn.Checked Then
-                        IsValid = CType(FillDataTable("SELECT 1 FROM Facture_Detail_Header INNER JOIN Facture_Header ON Facture_Detail_Header.FatcureID = Facture_Header.FactureID WHERE Facture_Detail_Header.FatcureID='" + FactureID.ToString + "' AND Facture_Detail_Header.SaleInvoiceNo IS NOT NULL", False, True, True, 30, False, True), Boolean)
+                        IsValid = CType(FillDataTable("SELECT 1 FROM Facture_Detail_Header INNER JOIN Facture_Header ON Facture_Detail_Header.FatcureID = Facture_Header.FactureID WHERE Facture_Detail_Header.FatcureID='" + FactureID.ToString + "' AND Facture_Detail_Header.SaleInvoiceNo IS NOT NULL", True, True, True, 30, False, True), DataTable)?.Rows.Count > 0
                     ElseIf RBPurchase.Checked Or RBPurchaseReturn.Checked Or RBLendingPurchase.Checked Or RBLendingPurchaseReturn.Checked Then
-                        IsValid = CType(FillDataTable("SELECT 1 FROM Facture_Detail_Header INNER JOIN Facture_Header ON Facture_Detail_Header.FatcureID = Facture_Header.FactureID WHERE Facture_Detail_Header.FatcureID='" + FactureID.ToString + "' AND Facture_Detail_Header.SaleInvoiceNo IS NOT NULL", False, True, True, 30, False, True), Boolean)
+                        IsValid = CType(FillDataTable("SELECT 1 FROM Facture_Detail_Header INNER JOIN Facture_Header ON Facture_Detail_Header.FatcureID = Facture_Header.FactureID WHERE Facture_Detail_Header.FatcureID='" + FactureID.ToString + "' AND Facture_Detail_Header.SaleInvoiceNo IS NOT NULL", True, True, True, 30, False, True), DataTable)?.Rows.Count > 0
                     ElseIf RBWastage.Checked Then
-                        IsValid = CType(FillDataTable("SELECT 1 FROM Facture_Detail_Header INNER JOIN Facture_Header ON Facture_Detail_Header.FatcureID = Facture_Header.FactureID WHERE Facture_Detail_Header.FatcureID='" + FactureID.ToString + "' AND Facture_Detail_Header.SaleInvoiceNo IS NOT NULL", False, True, True, 30, False, True), Boolean)
+                        IsValid = CType(FillDataTable("SELECT 1 FROM Facture_Detail_Header INNER JOIN Facture_Header ON Facture_Detail_Header.FatcureID = Facture_Header.FactureID WHERE Facture_Detail_Header.FatcureID='" + FactureID.ToString + "' AND Facture_Detail_Header.SaleInvoiceNo IS NOT NULL", True, True, True, 30, False, True), DataTable)?.Rows.Count > 0
                     End If
                     ' A settled invoice is not deleted; the user is told to remove the linked
                     ' settlement first.
