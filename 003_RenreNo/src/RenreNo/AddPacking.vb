@@ -79,6 +79,15 @@ Public Class AddPacking
                         Dim pMessage As MsgBoxResult = MsgBox(CheckIO, CheckIOStyle, CheckIOTitle)
                     End If
                 End If
+            Else
+                ' An existing packing (its ID filled) is written back under that ID.
+                If GoodsData.Execute("UPDATE Packing SET PackingName = @p0, Image = @p1, Weight = @p2, MinValue = @p3, MaxValue = @p4, Active = @p5, UserID = @p6 WHERE PackingID = @p7", TopicTxt.Text, GoodsData.ImageBytes(PicM.Image), NUDWeight.Value, NUDMin.Value, NUDMax.Value, CBActive.Checked, varManager, CInt(PackingIDTxt.Text)) Then
+                    Dim pMessage As MsgBoxResult = MsgBox(Localize.SettingsSaved, vbMsgBoxRtlReading + vbMsgBoxRight, Localize.Inform)
+                    GetData(True, True)
+                    Me.Close()
+                Else
+                    Dim pMessage As MsgBoxResult = MsgBox(CheckIO, CheckIOStyle, CheckIOTitle)
+                End If
             End If
             ''Check For Empty Boxes
         End If
