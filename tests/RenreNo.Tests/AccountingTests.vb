@@ -27,6 +27,26 @@ Public Class AccountingTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Cheque_dialog_keeps_the_picked_status_when_the_cashed_box_is_unchecked()
+        Dim dialog As New AddTreasury With {.TreasuryType = MenuAccounting.TreasuryTpe.Cheque, .Debit_Credit = False}
+        Try
+            MessageBoxes.Answer(Sub() dialog.Show())
+            Dim statuses As New DataTable
+            statuses.Columns.Add("Name") : statuses.Columns.Add("ID", GetType(Integer))
+            statuses.Rows.Add("pending", MenuAccounting.TreasuryStatus.Pending) : statuses.Rows.Add("cashed", MenuAccounting.TreasuryStatus.cashed)
+            dialog.CB_TreasuryStatus.DisplayMember = "Name"
+            dialog.CB_TreasuryStatus.ValueMember = "ID"
+            dialog.CB_TreasuryStatus.DataSource = statuses
+            MessageBoxes.Answer(Sub() dialog.CB_Withdrawal.Checked = True)
+            dialog.CB_TreasuryStatus.SelectedIndex = 0
+            MessageBoxes.Answer(Sub() dialog.CB_Withdrawal.Checked = False)
+            Assert.Equal(0, dialog.CB_TreasuryStatus.SelectedIndex)
+        Finally
+            MessageBoxes.Answer(Sub() dialog.Dispose())
+        End Try
+    End Sub
+
     ''' <summary>The ledger dialog as the chart's "new ledger" menu item sets it up under group 9xx.</summary>
     Private Shared Function NewLedgerDialog(ByVal parent As Integer, ByVal code As String, ByVal topic As String) As AddLedger
         Dim dialog As New AddLedger With {.CategoryID = 2}

@@ -128,9 +128,9 @@ Partial Public Class AddTreasury
             CBBankID_.Visible = CB_Withdrawal.Checked
         ElseIf TreasuryType = MenuAccounting.TreasuryTpe.Cheque Then
             ' A cheque marked as withdrawn takes the default bank and is set to cashed.
-            CBDetailAccountFacture.SelectedValue = DefaultValues.Bank.ID
+            If CB_Withdrawal.Checked Then CBDetailAccountFacture.SelectedValue = DefaultValues.Bank.ID
             CBBankID_.Visible = CB_Withdrawal.Checked
-            CB_TreasuryStatus.SelectedValue = MenuAccounting.TreasuryStatus.cashed
+            If CB_Withdrawal.Checked Then CB_TreasuryStatus.SelectedValue = MenuAccounting.TreasuryStatus.cashed
             LB_Search.Visible = False
         End If
     End Sub
