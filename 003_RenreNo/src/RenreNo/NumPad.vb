@@ -3,6 +3,8 @@ Public Class NumPad
 #Region "Declarations"
 
     Declare Function SetActiveWindow Lib "user32" (ByVal hwnd As Long) As Long
+    ' The window that was active when the pad opened: the pad's keys are typed into it.
+    Dim hTarget As Long
 
 #End Region
 
@@ -24,13 +26,14 @@ Public Class NumPad
 
             NumBack.BackgroundImage = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & "IMAGES\<.jpg")
             AddHandler NumBack.Click, AddressOf Button_Clicked
+            hTarget = ActiveForm.Handle.ToInt64()
         Catch ex As Exception
             AddLog(ex, True)
         End Try
     End Sub
 
     Private Sub Button_Clicked(ByVal sender As Button, e As EventArgs)
-        Dim hBarcode = SetActiveWindow(8975651603260375040L)   'En retour, l'ancien Handle de la fenêtre avec le focus
+        Dim hBarcode = SetActiveWindow(hTarget)   'En retour, l'ancien Handle de la fenêtre avec le focus
         If sender.Name = NumBack.Name Then
             mdlCommon.SpaceBarKeys("{BACKSPACE}")
         ElseIf sender.Name.Replace("NumButt", "") = "." Then
