@@ -216,7 +216,7 @@ Partial Public Class MenuWarehousing
         End If
     End Sub
     Private Sub NumBack_Click(sender As Button, e As EventArgs)
-        Dim ITHINK As Long = SetActiveWindow(8975651603260375040L)
+        Dim ITHINK As Long = SetActiveWindow(Handle.ToInt64())
         If sender.Name = NumBack.Name Then
             Return_Enter("{BACKSPACE}")
         Else
