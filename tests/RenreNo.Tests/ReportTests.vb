@@ -73,6 +73,32 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Orders_of_a_day_give_its_row_in_the_day_report()
+        Dim day As Integer = DayWithTwoOrders()
+        Dim frm As New MenuReport
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            MessageBoxes.Answer(Sub() frm.TabControl2.SelectedTab = frm.DateTab)
+            ' The day report takes an end date, which the month range (with its licence) shows.
+            frm.NowMonthRButt.Checked = True
+            frm.CBWorkDate.Checked = False
+            For i As Integer = 0 To frm.CLPayBillType1.Items.Count - 1
+                frm.CLPayBillType1.SetItemChecked(i, False)
+            Next
+            frm.YEARCOMBOS.Text = (day \ 10000).ToString() : frm.YEARCOMBOF.Text = frm.YEARCOMBOS.Text
+            frm.MONTHCOMBOS.Text = ((day \ 100) Mod 100).ToString("00") : frm.MONTHCOMBOF.Text = frm.MONTHCOMBOS.Text
+            frm.DAYCOMBOS.Text = (day Mod 100).ToString("00") : frm.DAYCOMBOF.Text = frm.DAYCOMBOS.Text
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.SearchDate.PerformClick()))
+
+            Dim rows As DataTable = CType(frm.DGVReportByDay.DataSource, DataTable)
+            Assert.Equal(1, rows.Rows.Count)
+            Assert.Equal(220000D, CDec(rows.Rows(0)("Total")))
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub A_customer_named_in_the_report_is_picked_from_the_customer_list()
         Dim name As String = "report" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim code As Integer = CInt(Scalar("INSERT INTO Customer (FullName) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", name))

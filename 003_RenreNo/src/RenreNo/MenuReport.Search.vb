@@ -1265,9 +1265,9 @@ Partial Public Class MenuReport
                 Where &= " "
                 Dim DT As DataTable
                 If CB_Purchase.Checked Then
-                    DT = GetShortTable("SELECT " & DateColumn & " AS Date, COUNT(*) AS Number, SUM(Total) AS Total FROM ViewPurchase P" & DateWhere & Where & GroupBy & " ORDER BY " & DateColumn, True, True, True, 60, False, True)
+                    DT = GetShortTable("SELECT " & DateColumn & " AS Date, COUNT(*) AS Price_, SUM(Total) AS Total, SUM(Discount) AS Abrisham_, SUM(Tax) AS WeightCol_, SUM(CourierCost) AS CourierCost, SUM(Credit) AS Credit, SUM(Coupon) AS Coupon, SUM(Balance) AS Balance, IsCancel, IsPaid, 0 AS NumberCol_ FROM ViewPurchase P" & DateWhere & Where & GroupBy & ", IsCancel, IsPaid ORDER BY " & DateColumn, True, True, True, 60, False, True)
                 Else
-                    DT = GetShortTable("SELECT " & DateColumn & " AS Date, COUNT(*) AS Number, SUM(Total) AS Total FROM ViewOrders" & DateWhere & Where & GroupBy & " ORDER BY " & DateColumn, True, True, True, 60, False, True)
+                    DT = GetShortTable("SELECT " & DateColumn & " AS Date, COUNT(*) AS Price_, SUM(Total) AS Total, SUM(Discount) AS Abrisham_, SUM(Tax) AS WeightCol_, SUM(CourierCost) AS CourierCost, SUM(Credit) AS Credit, SUM(Coupon) AS Coupon, SUM(Balance) AS Balance, IsCancel, IsPaid, 0 AS NumberCol_ FROM ViewOrders" & DateWhere & Where & GroupBy & ", IsCancel, IsPaid ORDER BY " & DateColumn, True, True, True, 60, False, True)
                 End If
                 If DT Is Nothing Then
                     Dim RS As MsgBoxResult = MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "خطا")
