@@ -128,6 +128,26 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub A_row_of_no_order_looks_its_customer_up_by_its_customer_id()
+        Dim id As Integer = CInt(Scalar("INSERT INTO Orders (Date, WorkDate, CustomerID) VALUES (13000101, 13000101, 4321); SELECT CAST(SCOPE_IDENTITY() AS int)"))
+        Dim frm As New MenuReport
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            Dim rows As New DataTable
+            rows.Columns.Add("OrderIDCol", GetType(Integer)) : rows.Columns.Add("CustomerIDCol", GetType(Integer)) : rows.Columns.Add("CustomerNameCol")
+            rows.Rows.Add(DBNull.Value, id, "report customer")
+            frm.DGVOrders.DataSource = rows
+            ' The customer's orders window opens on hidden texts and stops there (accepted); the look-up
+            ' before it keeps the customer it finds.
+            MessageBoxes.Answer(Sub() Assert.ThrowsAny(Of Exception)(Sub() ClickCell(frm.DGVOrders, frm.CustomerNameCol.Index, 0)))
+
+            Assert.Equal(4321, CInt(GetType(MenuReport).GetField("CustomerIDrunning", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm)))
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Goods_tab_paints_the_goods_report_grid()
         Dim frm As New MenuReport
         Try

@@ -79,7 +79,7 @@ Partial Public Class MenuReport
                 If (sender.Rows(e.RowIndex).Cells(OrderIDCol.Name).Value Is DBNull.Value AndAlso Not IsNullValue(sender.Rows(e.RowIndex).Cells(CustomerIDCol.Name).Value)) Then
                     ' The column qualifier is the table name minus its final character.
                     temp = fillCombo("SELECT fascia_cliente_fatt,fascia_cliente_consegna FROM " & InfaortCust & " WHERE " & InfaortCust.Substring(0, InfaortCust.Length - 1) & ".AutoNum = " _
-                    & sender.Rows(e.RowIndex).Cells(OrderIDCol.Name).Value.ToString & ";", True, True, True, 30UI, False, True)
+                    & sender.Rows(e.RowIndex).Cells(CustomerIDCol.Name).Value.ToString & ";", True, True, True, 30UI, False, True)
                 ElseIf sender.Rows(e.RowIndex).Cells(OrderIDCol.Name).Value IsNot DBNull.Value Then
                     temp = fillCombo("SELECT fascia_cliente_fatt,fascia_cliente_consegna FROM " & InfaortCust & " WHERE " & InfaortCust.Substring(0, InfaortCust.Length - 1) & ".AutoNum = " _
                     & sender.Rows(e.RowIndex).Cells(OrderIDCol.Name).Value.ToString & ";", True, True, True, 30UI, False, True)
