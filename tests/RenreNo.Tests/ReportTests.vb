@@ -148,6 +148,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Active_goods_option_leaves_deleted_goods_out_of_the_goods_pickers()
+        Dim name As String = "deleted" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("INSERT INTO Goods (Topic, DeleteUser) VALUES (@p0, 0)", name)
+        Dim frm As New MenuReport
+        Try
+            MessageBoxes.Answer(Sub() frm.Show())
+            Assert.Empty(MessageBoxes.Answer(Sub() frm.RBActiveGoods.Checked = True))
+
+            Assert.DoesNotContain(name, CType(frm.CBGood1.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("Topic").ToString()))
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Goods_tab_paints_the_goods_report_grid()
         Dim frm As New MenuReport
         Try

@@ -13,7 +13,7 @@ Partial Public Class MenuReport
             End If
 
 
-            Dim dtGoodNames As DataTable = ReadFromTable(tProductList, True, True, True, 30, False, True)
+            Dim dtGoodNames As DataTable = ReadFromTable(tProductList & sConditions, True, True, True, 30, False, True)
             If IsNothing(dtGoodNames) Then
                 Dim AA = MsgBox(tErrorInLoadSQLTable, tErrorMsgStyle, tError)
             Else
